@@ -1,0 +1,3 @@
+Public Class BinaryPropertiesConverter
+
+End Class

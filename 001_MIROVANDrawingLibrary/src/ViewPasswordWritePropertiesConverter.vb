@@ -1,0 +1,54 @@
+Imports System
+Imports System.ComponentModel
+
+Public Class ViewPasswordWritePropertiesConverter
+    Inherits ExpandableObjectConverter
+    Public Sub New()
+    End Sub
+
+    Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
+        If sourceType Is GetType(String) Then
+            Return True
+        End If
+        Return MyBase.CanConvertFrom(context, sourceType)
+    End Function
+
+
+    Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
+        If destinationType Is GetType(ViewPasswordWrite) Then
+            Return True
+        End If
+        Return MyBase.CanConvertFrom(context, destinationType)
+    End Function
+
+
+    Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
+        If TypeOf value Is [String] Then
+            Try
+                Dim s As String = value.ToString()
+                Dim thC As New ViewPasswordWrite()
+                Dim spl As String() = s.Split(","c)
+                If Not Object.Equals(spl, Nothing) Then
+                    If (spl.Length > 0) AndAlso (Not Object.Equals(spl(0), Nothing)) Then
+                        thC.Password = Convert.ToString(spl(0))
+                    End If
+                End If
+                Return thC
+            Catch ex As Exception
+                Throw New ArgumentException("Can not convert '" & CType(value, [String]) & "' to type " + value.[GetType]().ToString())
+            End Try
+        End If
+        Return MyBase.ConvertFrom(context, culture, value)
+    End Function
+
+
+    Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
+        If destinationType Is GetType(String) AndAlso TypeOf value Is ViewPasswordWrite Then
+            Dim thC As ViewPasswordWrite = DirectCast(value, ViewPasswordWrite)
+            Return thC.ToString()
+        End If
+        Return MyBase.ConvertTo(context, culture, value, destinationType)
+    End Function
+
+
+End Class

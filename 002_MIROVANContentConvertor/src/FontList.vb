@@ -1,0 +1,87 @@
+#Region " Imports "
+
+Imports System.ComponentModel
+Imports System.Xml.Serialization
+
+#End Region
+
+''' <summary>Defines the standard collection and behaviors for Font lists.</summary>
+<LicenseProvider(GetType(Global.Licensing.ComponentLicenseProvider))> _
+Public Class FontList
+    Inherits StringConverter
+
+#Region " Implementation: Fields "
+
+    Private Shared _fonts As String()
+
+#End Region
+
+#Region " Implementation: Constructors "
+
+    Public Sub New()
+
+    End Sub
+
+#End Region
+
+#Region " Implementation: Properties "
+
+    <XmlIgnore()> Public Shared ReadOnly Property Fonts() As String()
+        Get
+            Return Nothing
+        End Get
+    End Property
+
+#End Region
+
+#Region " Implementation: Methods - (Public) "
+
+    Public Overrides Function GetStandardValues(ByVal e As ITypeDescriptorContext) As TypeConverter.StandardValuesCollection
+
+        Return Nothing
+
+    End Function
+
+    ''' <summary>
+    ''' Returning True tells the property grid that this converter supplies a value list, so the
+    ''' property is edited through a drop-down rather than a plain text box.
+    ''' </summary>
+    Public Overrides Function GetStandardValuesSupported(ByVal e As ITypeDescriptorContext) As Boolean
+
+        Return True
+
+    End Function
+
+    ''' <summary>
+    ''' True makes that list exclusive. The property grid then offers the listed values as the
+    ''' only choices instead of accepting freely typed text.
+    ''' </summary>
+    Public Overrides Function GetStandardValuesExclusive(ByVal e As ITypeDescriptorContext) As Boolean
+
+        Return True
+
+    End Function
+
+#End Region
+
+#Region " Implementation: Methods - (Shared) "
+
+    Public Shared Sub LoadList()
+
+    End Sub
+
+    Friend Shared Function IsLicenseValid() As Boolean
+
+        Return True
+
+    End Function
+
+    Friend Shared Function IsFontEditingAllowed() As Boolean
+
+        Return True
+
+    End Function
+
+#End Region
+
+End Class

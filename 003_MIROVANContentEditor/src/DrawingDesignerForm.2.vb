@@ -1,0 +1,392 @@
+Imports MIROVAN.DrawingLibrary
+Imports MIROVAN.UtilityLibrary
+
+Partial Public Class DrawingDesignerForm
+    Inherits Form
+    Implements IMRUClient
+
+    Private Sub txtID_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub TabTarget_Enter(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub SendToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ReviewProgressToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub CloseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub MeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub UndoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub RedoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub UpdateMenuState()
+
+    End Sub
+
+    Private Sub CutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub CopyToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub PasteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub FindToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ReplaceToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub GoToToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ZoomInToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ZoomOutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ZoomResetToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    ''' <summary>
+    ''' value and result are ByRef and read back by the caller; if this method never assigns them,
+    ''' the caller keeps exactly what it passed in.
+    ''' </summary>
+    Private Sub EditText(ByVal editorService As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef value As String, ByRef result As DialogResult)
+
+    End Sub
+
+    Private Sub EditTextInline(ByRef value As String, ByRef result As DialogResult)
+
+    End Sub
+
+    ''' <summary>
+    ''' value and result are ByRef, so the caller reads back whatever caption and result are left
+    ''' here, or its own values if they are never assigned.
+    ''' </summary>
+    Private Sub EditCaption(ByVal editorService As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef value As String, ByRef result As DialogResult)
+
+    End Sub
+
+    ''' <summary>
+    ''' value is ByVal, so assigning a new object to it here is not seen by the caller; only result
+    ''' flows back.
+    ''' </summary>
+    Private Sub EditWorkFile(ByVal editorService As System.Windows.Forms.Design.IWindowsFormsEditorService, ByVal value As Object, ByRef result As DialogResult)
+
+    End Sub
+
+    ''' <summary>
+    ''' isNew only tells the method whether the note is being created; the edited text and outcome
+    ''' return through value and result.
+    ''' </summary>
+    Private Sub EditNote(ByVal editorService As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef value As String, ByRef result As DialogResult, ByVal isNew As Boolean)
+
+    End Sub
+
+    ''' <summary>
+    ''' No value is passed in or out, so result is the only thing the caller gets back.
+    ''' </summary>
+    Private Sub EditStickyNote(ByVal editorService As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef result As DialogResult)
+
+    End Sub
+
+    ''' <summary>
+    ''' style is ByRef, so this method may hand the caller a different Style instance, not just
+    ''' change the one passed in.
+    ''' </summary>
+    Private Sub EditStyle(ByVal editorService As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef style As Style, ByRef result As DialogResult, ByVal isNew As Boolean)
+
+    End Sub
+
+    ''' <summary>
+    ''' value and result return to the caller through ByRef; isNew only marks whether a new shape is
+    ''' being edited.
+    ''' </summary>
+    Private Sub EditShape(ByVal editorService As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef value As String, ByRef result As DialogResult, ByVal isNew As Boolean)
+
+    End Sub
+
+    Private Sub IndentButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub LinesOutdentButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ChooseFromSiteMenuButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    ''' <summary>
+    ''' Public so code outside this form can ask it to open the HTML in Word.
+    ''' </summary>
+    Public Sub OpenHTMLInWord()
+
+    End Sub
+
+    Private Function CheckSpelling() As DialogResult
+        ' Nothing converts to DialogResult.None, the enum's zero value, so a caller checking for
+        ' OK or Cancel matches neither.
+        Return Nothing
+    End Function
+
+    Private Sub CheckSpellingSelection()
+
+    End Sub
+
+    ''' <summary>
+    ''' Publish for IMRUClient always returns True here, so every caller sees the publish as
+    ''' succeeded; the recent-documents contract expects a success result from this member.
+    ''' </summary>
+    Public Function DoPublish() As Boolean Implements UtilityLibrary.IMRUClient.Publish
+        Return True
+
+    End Function
+
+    Private Sub NavigateToUri(ByVal uri As System.Uri)
+
+    End Sub
+
+    ''' <summary>
+    ''' BackgroundWorker raises DoWork on a thread-pool thread, so controls of this form must not be
+    ''' touched here; hand results back through e.Result or the completion event instead.
+    ''' </summary>
+    Private Sub AssetsWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+
+    End Sub
+
+    Private Sub fileGetAssets_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub fileReloadAssets_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub fileExportContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub fileImportContents_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    ''' <summary>
+    ''' Public so the import can be started from outside the form as well as from its menu handlers.
+    ''' </summary>
+    Public Sub ImportShape()
+
+    End Sub
+
+    Private Sub ImportShapeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ImportGroupToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub AutoImportToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub CommentsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub CommentOptionsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ShowAnswerVariables()
+
+    End Sub
+
+    Private Sub RefreshComments()
+
+    End Sub
+
+    Private Sub SpellingOptionsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub BibliographyQueryToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub BibliographyInsertToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub BibliographyManageToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub UpdateBibliography()
+
+    End Sub
+
+    Private Sub PrincipalControlTab_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ShapeTab_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ShapeViewTab_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub RefreshTabs()
+
+    End Sub
+
+    Private Sub WebBrowserBack_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub RefreshWebBrowser()
+
+    End Sub
+
+    Private Sub AutoImportShapeView_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ShapeImport_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ShapeImportShapeView_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub GroupImport_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub GroupImportShapeView_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub RefreshImports()
+
+    End Sub
+
+    Private Sub ToolboxItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub RefreshToolbox()
+
+    End Sub
+
+    Private Sub PrintView_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    ''' <summary>
+    ''' sender defaults to Nothing, so the method can be called directly as well as from an event
+    ''' handler.
+    ''' </summary>
+    Private Sub ShowXBrowserView(Optional ByVal sender As Object = Nothing)
+
+    End Sub
+
+    Private Sub MacroRecordStart_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub MacroRecordStop_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub MacroRecordPause_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub MacroPlay_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ExportOpenXml_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ImportOpenXml_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub SpellCheck_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    ''' <summary>
+    ''' PrintDocument raises BeginPrint once per print job, before the first page; setting e.Cancel
+    ''' here stops the job.
+    ''' </summary>
+    Private Sub PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+
+    End Sub
+
+    Private Sub Print_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub RefreshPrintPreview()
+
+    End Sub
+
+End Class

@@ -1,0 +1,549 @@
+Imports System.ComponentModel
+
+Imports MIROVAN.UtilityLibrary
+
+''' <summary>
+''' DataQueryDesignerForm Class.
+''' </summary>
+Partial Public Class DataQueryDesignerForm
+    Inherits System.Windows.Forms.Form
+
+    Implements IMRUClient
+
+
+#Region " Member Variables "
+
+    Private WithEvents SelectionManager As ICSharpCode.TextEditor.Document.SelectionManager
+
+#End Region
+
+
+#Region " Properties "
+
+    ''' <summary>
+    ''' Gets or sets the Data Query Project.
+    ''' </summary>
+    Property DataQueryProject() As MIROVAN.DataAssetEngine.DataQueryFilterProject
+        Get
+            Return DataQuery_ProjectEditor.Project
+        End Get
+        Set(ByVal Value As MIROVAN.DataAssetEngine.DataQueryFilterProject)
+            ' Assigning Nothing stores a new empty project instead, so the editor is never handed
+            ' Nothing through this property.
+            If Value Is Nothing Then
+                Value = New DataAssetEngine.DataQueryFilterProject
+            End If
+            DataQuery_ProjectEditor.Project = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Gets or sets the DataInterface Property.
+    ''' </summary>
+    ''' <value>The DataInterface Property.</value>
+    ''' <returns>The DataInterface Property.</returns>
+    Public Property DataCommand() As MIROVAN.DataAssetEngine.DataCommandQuery
+
+        Get
+            Return DataQuery_ProjectEditor.DataInterface
+        End Get
+        Set(ByVal Value As MIROVAN.DataAssetEngine.DataCommandQuery)
+            ' Unlike DataQueryProject, the value is passed on as given, including Nothing.
+            DataQuery_ProjectEditor.DataInterface = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Gets or sets the Data Schema.
+    ''' </summary>
+    Public Property DataSchema() As MIROVAN.DataAssetEngine.DataSchema
+
+        Get
+            ' The schema is read from the schema editor. NewProject assigns a schema to the
+            ' project editor, not to this one.
+            Return DataQuery_SchemaEditor.DataSchema
+        End Get
+        Set(ByVal value As MIROVAN.DataAssetEngine.DataSchema)
+            DataQuery_SchemaEditor.DataSchema = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Defaults to True for every new form.
+    ''' </summary>
+    Public Property XmlSchemaInferred As Boolean = True
+
+    ''' <summary>
+    ''' Gets or Sets the Data XML.
+    ''' </summary>
+    Public Property DataXML As String
+        Get
+            Return DataQuery_DataViewer.XML
+        End Get
+        Set(value As String)
+            DataQuery_DataViewer.XML = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Starts as an empty string, so DataXSD returns "" rather than Nothing before it is set.
+    ''' Unlike DataXML, which lives in the data viewer, the XSD is kept on the form itself.
+    ''' </summary>
+    Private _DataXSD As String = ""
+    ''' <summary>
+    ''' Gets or Sets the Data XSD.
+    ''' </summary>
+    Public Property DataXSD As String
+        Get
+            Return _DataXSD
+        End Get
+        Set(value As String)
+            _DataXSD = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Gets or Sets the Data Namespace.
+    ''' </summary>
+    Public Property DataNamespace As MIROVAN.DataEngine.Core.DataNamespace
+        Get
+            ' The namespace, source type and connection string are all held by the project editor.
+            ' This form keeps no copy of them.
+            Return DataQuery_ProjectEditor.DataNamespace
+        End Get
+        Set(value As MIROVAN.DataEngine.Core.DataNamespace)
+            DataQuery_ProjectEditor.DataNamespace = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Gets or Sets the Data Source Type.
+    ''' </summary>
+    Public Property DataSourceType As MIROVAN.DataEngine.Core.DataSourceTypes
+        Get
+            Return DataQuery_ProjectEditor.DataSourceType
+        End Get
+        Set(value As MIROVAN.DataEngine.Core.DataSourceTypes)
+            DataQuery_ProjectEditor.DataSourceType = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Gets or sets the Connection String based on the Connection Editor.
+    ''' </summary>
+    ''' <value>The string that identifies how to connect to the database</value>
+    ''' <returns>The string that identifies how to connect to the database</returns>
+    Property ConnectionString As String
+        Get
+            ' Return the Connection String.
+            Return DataQuery_ProjectEditor.ConnectionString
+        End Get
+        Set(value As String)
+            DataQuery_ProjectEditor.ConnectionString = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Gets or sets the Data Processing.
+    ''' </summary>
+    Public Property DataProcessing As MIROVAN.DataAssetEngine.DataProcessing
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal Value As MIROVAN.DataAssetEngine.DataProcessing)
+
+            DataQuery_ProjectEditor.DataProcessed = Value
+
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Gets or sets the Fields.
+    ''' </summary>
+    Public Property Fields As List(Of MyList)
+        Get
+            ' Fields and Expressions are held by the builder editor. Setting them here replaces
+            ' that editor's lists.
+            Return DataQuery_BuilderEditor.Fields
+        End Get
+        Set(ByVal Value As List(Of MyList))
+            DataQuery_BuilderEditor.Fields = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Gets or sets the Expressions.
+    ''' </summary>
+    Property Expressions As List(Of MyList)
+        Get
+            Return DataQuery_BuilderEditor.Expressions
+        End Get
+        Set(ByVal Value As List(Of MyList))
+            DataQuery_BuilderEditor.Expressions = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Data Filter Collection.
+    ''' </summary>
+    <BaseName("TableName")> _
+    <TitleAttribute("Data Filter")> _
+    <EditorAttribute(GetType(ScreenCollectionEditor), GetType(System.Drawing.Design.UITypeEditor))> _
+    Property DataFilters() As DataAssetEngine.DataSetFilters
+        Get
+            ' Reads through DataQuery_ProjectEditor.Project, so a project must be set first.
+            ' NewProject and the DataQueryProject setter both assign a non-null project. The
+            ' EditorAttribute above makes a property grid open ScreenCollectionEditor for this
+            ' collection.
+            Return DataQuery_ProjectEditor.Project.DataFilters
+        End Get
+        Set(ByVal value As DataAssetEngine.DataSetFilters)
+            DataQuery_ProjectEditor.Project.DataFilters = value
+        End Set
+    End Property
+
+#End Region
+
+
+#Region " Methods "
+
+    Private Sub Validations(ByVal e As Object, ByVal as1 As System.Xml.Schema.ValidationEventArgs)
+
+    End Sub
+
+#Region " Constructor "
+
+    ''' <summary>
+    ''' Designer Form constructor.
+    ''' </summary>
+    Public Sub New()
+
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Runs after InitializeComponent, once the designer-created controls exist.
+        delegate_ProjectStatus = 0
+
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' Return whether the object is to have both OK and Cancel buttons.
+    ''' </summary>
+    Property ShowOKCancel As Boolean = True
+
+    ''' <summary>
+    ''' Returns whether the object can connect to it's source.
+    ''' </summary>
+    Property CanConnect As Boolean = True
+
+    ''' <summary>
+    ''' Gets the Data Command Text.
+    ''' </summary>
+    Property CommandText As String
+        Get
+            ' The command text lives on the current project, not on the form. It needs a project
+            ' to be set, the same as DataFilters.
+            Return DataQuery_ProjectEditor.Project.DataCommand
+        End Get
+        Set(value As String)
+            DataQuery_ProjectEditor.Project.DataCommand = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Returns the file name.
+    ''' </summary>
+    ReadOnly Property FileName As String
+        Get
+            ' There is no setter. The value always mirrors the text box, so changing the text box
+            ' changes FileName.
+            Return FileNameTextBox.Text
+        End Get
+    End Property
+
+    Function CheckChanged() As Boolean
+        Return True
+    End Function
+
+    Private Sub SaveSDT()
+    End Sub
+
+    Private Sub LoadSDT()
+    End Sub
+
+    Private Sub TextEditorControl1_ActiveTextAreaControlLostFocus(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub TextEditorControl1_ActiveTextAreaControlGotFocus(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub BeginUpdateToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub EndUpdateToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub ConnectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub DisconnectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub OpenProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub SaveProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub ContextMenuStrip_Opening(ByVal e As Object, ByVal as1 As System.ComponentModel.CancelEventArgs)
+    End Sub
+
+    Private Sub Layout1_DragDrop(ByVal e As Object, ByVal as1 As System.Windows.Forms.DragEventArgs)
+    End Sub
+
+    Private Sub Layout2_ItemDrag(ByVal e As Object, ByVal as1 As ItemDragEventArgs)
+    End Sub
+
+    Private Sub Layout1_MouseDoubleClick(ByVal e As Object, ByVal as1 As System.Windows.Forms.MouseEventArgs)
+    End Sub
+
+    Private Sub TreeView1_NodeMouseClick(ByVal e As Object, ByVal as1 As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    End Sub
+
+    Private Sub TableViewTreeView_NodeMouseClick(ByVal e As Object, ByVal as1 As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    End Sub
+
+    Private Sub InsertTableIntoXML(ByVal e As System.Windows.Forms.TreeNode, ByVal as1 As DataTable)
+    End Sub
+
+    Private Sub InsertParametersCollectionIntoXML(ByVal e As System.Windows.Forms.TreeNode, ByVal as1 As System.Data.Common.DbParameterCollection)
+    End Sub
+
+    Private Function CreateElement(ByVal e As String) As System.Windows.Forms.TreeNode
+        Return Nothing
+    End Function
+
+    Private Function FindNodeInSubTree(ByVal e As System.Windows.Forms.TreeNodeCollection, ByVal as1 As String) As System.Windows.Forms.TreeNode
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Loads the schema.
+    ''' </summary>
+    Public Sub LoadSchema()
+
+    End Sub
+
+    ''' <summary>
+    ''' Refreshes the Schema.
+    ''' </summary>
+    Private Sub RefreshSchema()
+
+    End Sub
+
+    ''' <summary>
+    ''' Loads MRUs.
+    ''' </summary>
+    Private Sub LoadMRU()
+
+    End Sub
+
+    Private Sub SaveMRU()
+
+    End Sub
+
+    Private Sub LoadSettings()
+    End Sub
+
+    Private Sub SaveSettings()
+    End Sub
+
+    Private Sub UpdateMenus()
+    End Sub
+
+    Private Sub UpdateToolbars()
+    End Sub
+
+    Private Sub UpdateStatusBar()
+    End Sub
+
+    Private Sub ShowProjectEditor()
+    End Sub
+
+    Private Sub ShowSchemaEditor()
+    End Sub
+
+    Private Sub ShowDataEditor()
+    End Sub
+
+    Private Sub ShowBuilderEditor()
+    End Sub
+
+    Private Sub ClearEditors()
+    End Sub
+
+    Private Sub LoadEditors()
+    End Sub
+
+    Private Sub SaveEditors()
+    End Sub
+
+    Private Sub ResetEditors()
+    End Sub
+
+    Private Function GetFileTitle(ByVal e As String) As String
+        Return Nothing
+    End Function
+
+    Private Sub ClearProject()
+    End Sub
+
+    ''' <summary>
+    ''' Create a new project.
+    ''' </summary>
+    Private Sub NewProject(Optional ByVal e As String = "")
+
+        ' Set Row Title Header Text.  If no file is open, then don't
+        ' display any text.
+        RowTitleFolderNameLabel.Text = ""
+        ' FileName reads this text box, so after NewProject FileName returns "".
+        FileNameTextBox.Text = ""
+        DataSourceNameTextBox.Text = ""
+        ' Set before the editor objects are replaced, and again at the end of the method.
+        ProjectStatus = 0
+        ' Clears the current-file entry so no recently used file is marked as open for the new
+        ' project.
+        DataQueryFileMRU.CurrentFile = ""
+
+        ' All three are replaced with new instances, so nothing from the previous project remains
+        ' in the project editor. The e argument does not affect the result.
+        DataQuery_ProjectEditor.DataSource = New MIROVAN.DataAssetEngine.DataSetBase
+        DataQuery_ProjectEditor.DataSchema = New MIROVAN.DataAssetEngine.DataSchema
+        DataQuery_ProjectEditor.Project = New MIROVAN.DataAssetEngine.DataQueryFilterProject
+
+        ' Show the User.
+        DataQuery_DataViewer.Select()
+        ' Select gives the data viewer focus. BringToFront moves it to the top of its parent's
+        ' z-order, so it is visible over any editors that share the same area.
+        DataQuery_DataViewer.BringToFront()
+
+        ' The project has been reset.
+        ProjectStatus = 0
+
+    End Sub
+
+    Private Sub LoadDataCommand(Optional ByVal e As MIROVAN.DataAssetEngine.DataCommandQuery = Nothing)
+    End Sub
+
+    Private Sub CloseProject(ByVal e As Object, Optional ByRef as1 As Boolean = False)
+    End Sub
+
+    Private Sub ConnectDataSource()
+    End Sub
+
+    Private Sub DisconnectDataSource()
+    End Sub
+
+    Private Sub ExecuteQuery()
+    End Sub
+
+    Private Sub ExecuteProcessing()
+    End Sub
+
+    Private Sub ProjectEditorToolStripDropDownButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub DataQueryDesignerForm_FormClosed(ByVal e As Object, ByVal as1 As System.Windows.Forms.FormClosedEventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' Handles the closing form event.
+    ''' </summary>
+    Private Sub DataQueryDesignerForm_FormClosing(ByVal e As Object, ByVal as1 As System.Windows.Forms.FormClosingEventArgs)
+
+
+    End Sub
+
+    Private Sub SchemaEditorToolStripDropDownButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub TextEditorControl1_ActiveTextAreaControlDoubleClick(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub Layout1_Refresh()
+    End Sub
+
+    Private Sub GroupControl2_DoubleClick(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub DataEditorToolStripDropDownButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub BuilderEditorToolStripDropDownButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub SaveToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub SaveProject()
+    End Sub
+
+    Private Sub SaveProjectAs()
+    End Sub
+
+    Private Sub CloseProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub WordWrapToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    End Sub
+
+    Private Sub GetStatusReportToolStripMenuItem_Click(ByVal e As Object, ByVal as1 As System.EventArgs)
+    End Sub
+
+    Private Sub SendToServerToolStripMenuItem_Click(ByVal e As Object, ByVal as1 As System.EventArgs)
+
+    End Sub
+
+    Private Sub UpdateTitle()
+    End Sub
+
+    Private Function ValidateProject() As Boolean
+        Return True
+    End Function
+
+    Private Sub ApplyChanges()
+    End Sub
+
+    Private Function SaveChanges() As Boolean
+        Return True
+    End Function
+
+    Private Sub DiscardChanges()
+    End Sub
+
+    Private Sub SaveFile(ByVal e As String)
+        ' The file name is passed as the sender argument of the click handler, with
+        ' EventArgs.Empty as the event data.
+        SaveProjectToolStripButton_Click(e, System.EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Opens a file.
+    ''' </summary>
+    ''' <param name="e">The file name that is about to be opened.</param>
+    Public Sub OpenFile(ByVal e As String)
+
+    End Sub
+
+    Private Sub RefreshProject()
+    End Sub
+
+    Private Sub ReloadProject()
+    End Sub
+
+
+#End Region
+
+End Class

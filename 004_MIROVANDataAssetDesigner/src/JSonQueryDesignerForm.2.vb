@@ -1,0 +1,473 @@
+#Region "Option Statements"
+
+Option Explicit On
+Option Strict On
+Option Infer Off
+
+#End Region
+
+#Region "Imports Statements"
+
+Imports System.Data.Common
+Imports System.Windows.Forms.TreeNode
+
+Imports ICSharpCode.TextEditor.Document
+
+Imports Saxon.Api
+
+Imports MIROVAN.DataEngine.Core
+Imports MIROVAN.UtilityLibrary
+Imports System.Xml.Schema
+
+#End Region
+
+Partial Public Class JSonQueryDesignerForm
+    Inherits System.Windows.Forms.Form
+    Implements IMRUClient
+
+#Region "Controls"
+
+    ''' <summary>
+    ''' Fields declared WithEvents can have their events bound with Handles clauses. The Private
+    ''' ones are reachable only inside this class, while the Friend ones are also reachable from the
+    ''' rest of the assembly.
+    ''' </summary>
+    Private WithEvents saveDiagramToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents CopyXPathToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents ToolStripSeparator36 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents OpenDataTreeViewContextMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents OpenJSonTreeViewContextMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ToolStripSeparator37 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents ToolStripSeparator46 As System.Windows.Forms.ToolStripSeparator
+    ''' <summary>
+    ''' SelectionManager is declared WithEvents, so a Handles clause can bind its selection events.
+    ''' </summary>
+    Private WithEvents SelectionManager As ICSharpCode.TextEditor.Document.SelectionManager
+
+#End Region
+
+#Region "Event Code"
+
+    Private Sub XmlSchemaValidationEventHandler(ByVal sender As Object, ByVal args As ValidationEventArgs)
+    End Sub
+
+#End Region
+
+#Region "Constructor"
+
+    ''' <summary>
+    ''' Controls are created in InitializeComponent, so code in this constructor must not touch any
+    ''' control before that call.
+    ''' </summary>
+    Public Sub New()
+        ' This call is required by the designer.
+        ' Add any constructor code after InitializeComponent() is called.
+        InitializeComponent()
+
+    End Sub
+
+
+#End Region
+
+#Region "Public Properties"
+
+    Public Property ShowOKCancel() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+    Public Property ShowCancel() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+    Public Property ShowClose() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+    Public Property CanConnect() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+    Public Property CommandText() As String
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+    Public ReadOnly Property FileName() As String
+        Get
+            Return Nothing
+        End Get
+    End Property
+#End Region
+
+#Region "Public Functions"
+
+    Public Sub SetXProcessor(ByVal Processor As Processor, ByVal XQueryCompiler As XQueryCompiler)
+
+    End Sub
+
+    Public Sub SetContext(ByVal Context As Object)
+
+    End Sub
+
+    Public Function CheckChanged() As Boolean
+        Return True
+    End Function
+
+#End Region
+
+#Region "Form Code"
+
+    Private Sub InitializeDesigner()
+    End Sub
+
+    Private Sub BindAddinMenus()
+
+    End Sub
+
+    Private Sub LoadDesignerSettings()
+    End Sub
+
+    Private Sub SaveDesignerSettings()
+    End Sub
+
+    Private Sub UpdateMenuState()
+    End Sub
+
+    Private Sub UpdateTitleBar()
+    End Sub
+
+    Private Function ValidateQuery() As Boolean
+        Return True
+    End Function
+
+    Private Sub ClearResults()
+    End Sub
+
+    Private Function filterFieldTreeData(ByVal filter As String) As String
+        Return Nothing
+    End Function
+
+#Disable Warning IDE1006 ' Naming Styles
+    ''' <summary>
+    ''' The IDE1006 suppression just above stays in effect to the end of the file because no
+    ''' matching Enable Warning follows it. That is what keeps these lowercase handler names free of
+    ''' naming-style warnings.
+    ''' </summary>
+    Private Sub btnTestConnection_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+
+    End Sub
+
+    Private Sub btnViewFieldType_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+
+    End Sub
+
+    Private Sub DiagramRefreshToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub DiagramFindToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub DiagramZoomInStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub DiagramZoomOutStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub ContextMenu_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    End Sub
+
+    Private Sub DesignGrid_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs)
+    End Sub
+
+    Private Sub FieldTreeView_ItemDrag(ByVal sender As Object, ByVal e As ItemDragEventArgs)
+    End Sub
+
+    Private Sub FieldTreeView_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+    End Sub
+
+    Private Sub FieldTreeView_NodeMouseClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs)
+    End Sub
+
+    Private Sub FieldTreeView_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs)
+    End Sub
+
+    Private Sub AddFieldNodes(ByVal node As TreeNode, ByVal fields As DataTable)
+    End Sub
+
+    Private Sub AddParameterNodes(ByVal node As TreeNode, ByVal parameters As DbParameterCollection)
+    End Sub
+
+    Private Function FindNode(ByVal key As String) As TreeNode
+        Return Nothing
+    End Function
+
+    Private Function FindChildNode(ByVal nodes As TreeNodeCollection, ByVal key As String) As TreeNode
+        Return Nothing
+    End Function
+
+    Private Sub ShowDataXML()
+    End Sub
+
+    Private Sub ShowDataXSD()
+    End Sub
+
+    Private Sub ShowDataJSon()
+    End Sub
+
+    Private Sub ShowResultXML()
+    End Sub
+
+    Private Sub CopyXPath()
+    End Sub
+
+    Private Sub ExportJSon()
+    End Sub
+
+    Private Sub SaveDiagram()
+    End Sub
+
+    Private Sub PrintDiagram()
+    End Sub
+
+    Private Sub PrintPreviewDiagram()
+    End Sub
+
+    Private Sub PrintTreeView()
+    End Sub
+
+    Private Sub PrintPreviewTreeView()
+    End Sub
+
+    Private Sub OpenDataTreeView()
+    End Sub
+
+    Private Sub OpenJSonTreeView()
+    End Sub
+
+    Private Function GetConnectionString() As String
+        Return Nothing
+    End Function
+
+    Private Sub PopulateTreeView(Optional ByVal sourceString As String = "")
+
+    End Sub
+
+    Private Sub LoadTreeView()
+
+    End Sub
+
+    Private Sub ValidateXML()
+
+    End Sub
+
+    Private Sub JSonQueryDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub JSonQueryDesignerForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+    End Sub
+
+    Private Sub JSonQueryDesignerForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+    End Sub
+
+    Private Sub JSonQueryDesignerForm_Shown(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub JSonQueryDesignerForm_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub RefreshDiagram()
+    End Sub
+
+    Private Sub mnuViewDataXSD_Click(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub ShowDataJSonToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub GUIDToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub TitleBar1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+
+#End Region
+
+#Region "Properties"
+
+    Public Property ConnectionString As String
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+
+    Public Property DataSourceType As DataSourceTypes
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As DataSourceTypes)
+        End Set
+    End Property
+
+    Public Property DataSource As Object
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As Object)
+        End Set
+    End Property
+
+
+    Public Property DataXML As String
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+
+    Public Property DataXSD As String
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+
+    Public Property DataJSon As String
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+
+    Public Property ResultXML As String
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+
+    Public Property ResultXDM As Saxon.Api.XdmValue
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As Saxon.Api.XdmValue)
+        End Set
+    End Property
+
+
+    Public Property StatusMessage As String
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+
+    Public Property ExecuteError As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+
+    Public Property ErrorMessage As String
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+
+    Public Property XmlSchemaInferred As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+
+#End Region
+
+    Public Property DataNamespace As DataEngine.Core.DataNamespace
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As DataEngine.Core.DataNamespace)
+        End Set
+    End Property
+
+    Public Property Queries As List(Of DataAssetEngine.QueryList)
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As List(Of DataAssetEngine.QueryList))
+        End Set
+    End Property
+
+    Public Property Fields As List(Of MyList)
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As List(Of MyList))
+        End Set
+    End Property
+
+    Public Property DataProcessing As DataAssetEngine.DataProcessing
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As DataAssetEngine.DataProcessing)
+        End Set
+    End Property
+
+
+    Public Property DisableNewFileTitle As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+
+End Class

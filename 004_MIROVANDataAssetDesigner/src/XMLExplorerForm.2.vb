@@ -1,0 +1,237 @@
+Imports System.Drawing.Printing
+
+Partial Public Class XMLExplorerForm
+    Inherits System.Windows.Forms.Form
+    Implements MIROVAN.UtilityLibrary.IMRUClient
+
+#Region "Controls"
+
+    Public WithEvents mnuDataExportCSV As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDataExportXLSX As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents FindToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ReplaceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents pnlOKCancel As System.Windows.Forms.Panel
+    Private WithEvents _lblStatus As System.Windows.Forms.Label
+    Private WithEvents btnCancel As System.Windows.Forms.Button
+    Private WithEvents btnOK As System.Windows.Forms.Button
+
+#End Region
+
+#Region "Class Properites"
+
+    ''' <summary>
+    ''' The same WithEvents rule applies here: replacing or clearing this field rewires or removes
+    ''' its handlers.
+    ''' </summary>
+    Private WithEvents DataExportForm As DataExportForm
+
+    ''' <summary>
+    ''' Because this is WithEvents, assigning another selection manager moves any Handles-clause
+    ''' handlers to the new instance, and assigning Nothing detaches them.
+    ''' </summary>
+    Private WithEvents SelectionManager As ICSharpCode.TextEditor.Document.SelectionManager
+
+    Public Property DataName As String
+    Public Property DataSource As Object
+    Public Property DataXML() As String
+    Public Property DataXSD() As String
+    Public Property DataNamespace As MIROVAN.DataEngine.Core.DataNamespace
+    Public Property DataProcessing As MIROVAN.DataAssetEngine.DataProcessing
+    ''' <summary>
+    ''' This defaults to True.
+    ''' </summary>
+    Public Property DataDiagram() As Boolean = True
+    Public Property ConnectionString As String
+    Public Property DataSourceType As MIROVAN.DataEngine.Core.DataSourceTypes
+    Public Property OverrideText As String
+    ''' <summary>
+    ''' These three default to True, so each stays set unless the caller assigns False.
+    ''' </summary>
+    Public Property DisableNewFileTitle As Boolean = True
+    Public Property DisableJSon As Boolean = True
+    Public Property DisableExport As Boolean = True
+    Public Property FileExtensions() As String
+
+#End Region
+
+#Region "Form Load Events"
+
+    ''' <summary>
+    ''' InitializeComponent must run first. Until it does, every control field above is Nothing.
+    ''' </summary>
+    Sub New()
+        InitializeComponent()
+    End Sub
+
+#End Region
+
+#Region "Operation Events"
+
+    ''' <summary>
+    ''' This is raised on every size change, including each step while the user drags the border, so
+    ''' work placed here runs many times.
+    ''' </summary>
+    Private Sub XMLExplorer_SizeChanged(e As Object, as1 As System.EventArgs) Handles Me.SizeChanged
+    End Sub
+
+    ''' <summary>
+    ''' The signature matches System.Xml.Schema.ValidationEventHandler, so it can receive schema
+    ''' validation errors and warnings. It has no Handles clause, so it runs only when attached to a
+    ''' validator.
+    ''' </summary>
+    Private Sub XMLValidationEventHandler(e As Object, as1 As System.Xml.Schema.ValidationEventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' This is raised only when FormClosing did not cancel the close.
+    ''' </summary>
+    Private Sub XMLExplorerForm_Closed(e As Object, as1 As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    End Sub
+
+    ''' <summary>
+    ''' FormClosing runs before FormClosed. Setting as1.Cancel to True keeps the form open, and
+    ''' FormClosed is then not raised.
+    ''' </summary>
+    Private Sub XMLExplorerForm_Closing(e As Object, as1 As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    End Sub
+
+#End Region
+
+#Region "Button / Button Style Size Events"
+
+    Private Sub sldSideScroll_GotFocus(e As Object, as1 As System.EventArgs)
+    End Sub
+
+    Private Sub sldTextSize_GotFocus(e As Object, as1 As System.EventArgs)
+    End Sub
+
+#End Region
+
+#Region "Dialog Properties"
+
+    ''' <summary>
+    ''' Every dialog and access property in this region defaults to True. A caller must assign False
+    ''' to change one.
+    ''' </summary>
+    Public Property ShowOKCancel As Boolean = True
+    Public Property ShowCancel As Boolean = True
+    Public Property ShowClose As Boolean = True
+
+    Public Property CanConnect As Boolean = True
+    Public Property IsReadOnly As Boolean = True
+
+#End Region
+
+#Region "Execute / Run Thread Events"
+
+    Private Sub SetDialogButtons()
+    End Sub
+
+    Private Sub SetDialogLayout()
+    End Sub
+
+    ''' <summary>
+    ''' When no argument is passed, bProgressThread is True.
+    ''' </summary>
+    Private Sub RunProcessing(Optional ByVal bProgressThread As Boolean = True)
+    End Sub
+
+    Private Sub StartProcessing()
+    End Sub
+
+    Private Sub StopProcessing()
+    End Sub
+
+    Private Sub LoadSchema()
+    End Sub
+
+    Private Sub LoadXml()
+    End Sub
+
+    Private Sub ValidateXml()
+    End Sub
+
+    Private Sub ShowDiagram()
+    End Sub
+
+    Private Sub ShowData()
+    End Sub
+
+    Public Sub RefreshData()
+    End Sub
+
+    Public Sub LoadData()
+    End Sub
+
+    Private Sub UpdateTitle()
+    End Sub
+
+    Private Sub UpdateStatus()
+    End Sub
+
+    Private Sub UpdateMenus()
+    End Sub
+
+    Private Sub UpdateExportMenus()
+    End Sub
+
+    Private Sub UpdateJSonMenus()
+    End Sub
+
+    Private Sub UpdateDocumentLength()
+    End Sub
+
+    Private Sub UpdateEditMenus()
+    End Sub
+
+    Private Sub UpdateFindMenus()
+    End Sub
+
+    Private Sub UpdateTimers()
+    End Sub
+
+    Private Sub ClearData()
+    End Sub
+
+    Private Sub SaveData()
+    End Sub
+
+#End Region
+
+    'Print Streaming Assets Dialog
+
+    Private Sub OptionsPrintPages_Click(e As Object, as1 As System.EventArgs)
+    End Sub
+
+    Private Sub PrintAction_Click(e As Object, as1 As System.EventArgs)
+    End Sub
+
+    Private Sub BasicPageStream()
+    End Sub
+
+    Private Sub XMLFilePrinting(e As PrintDocument)
+    End Sub
+
+    Private Sub PreviewPageStream()
+    End Sub
+
+    Private Sub XMLFilePreviewing(e As PrintDocument)
+    End Sub
+
+    Private Sub ShowClipboard_Click(e As Object, as1 As System.EventArgs)
+    End Sub
+
+    Private Sub CommitFiles_Click(e As Object, as1 As System.EventArgs)
+    End Sub
+
+    Private Sub PushCommit_Click(e As Object, as1 As System.EventArgs)
+    End Sub
+
+    Private Sub CloseFile_Click(e As Object, as1 As System.EventArgs)
+    End Sub
+
+    Private Sub CancelProcessing_Click(e As Object, as1 As System.EventArgs)
+    End Sub
+
+End Class

@@ -1,0 +1,135 @@
+Imports MIROVAN.ContentEditor
+Imports MIROVAN.DataAssetEngine
+Imports MIROVAN.DataReportEngine
+Imports Microsoft.VisualBasic.ControlChars
+Imports ICSharpCode.TextEditor
+Imports ICSharpCode.TextEditor.Document
+Imports Microsoft.VisualBasic.VbStrConv
+Imports System.Web
+Imports MIROVAN.UtilityLibrary
+Imports MIROVAN.DataEngine
+Imports MIROVAN.ContentEditor.Common
+Imports MIROVAN.DataEngine.Core
+Imports MIROVAN.XmlEditor
+
+
+Partial Public Class XQueryDesignerForm
+    Inherits System.Windows.Forms.Form
+    Implements IMRUClient
+
+    ''' <summary>
+    ''' The Public separators can be reached from outside the form, unlike the Private ones further
+    ''' down.
+    ''' </summary>
+    Public WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents expandOneLevelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents saveDiagramToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents CopyXPathToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents ToolStripSeparator36 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents OpenDataTreeViewContextMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents OpenXMLTreeViewContextMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ToolStripSeparator37 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents ToolStripSeparator46 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents DataToolStripMenuStop As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator48 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripSeparator49 As System.Windows.Forms.ToolStripSeparator
+
+    ''' <summary>
+    ''' The field has the same name as its type. Handles clauses on this field get events only from
+    ''' the instance the field currently holds.
+    ''' </summary>
+    Private WithEvents SelectionManager As SelectionManager
+    ''' <summary>
+    ''' Represents the connection string.
+    ''' </summary>
+    Public Property ConnectionString As String
+    ''' <summary> 
+    ''' Gets or sets the data source type for the dataset.
+    ''' </summary>
+    Public Property DataSourceType As DataSourceTypes
+    ''' <summary>
+    ''' Gets or sets the data source of the dataset.
+    ''' </summary>
+    Public Property DataSource As Object
+
+    ''' <summary>
+    ''' The property has the same name as its type. It has no initializer, so it is Nothing until a
+    ''' caller assigns it.
+    ''' </summary>
+    Public Property DataQueryProject As DataQueryProject
+
+    ''' <summary>
+    ''' Represents the 'source-data'.
+    ''' </summary>
+    Public Property DataXML As String
+    ''' <summary>
+    ''' Represend the 'source-schema'.
+    ''' </summary>
+    Public Property DataXSD As String
+    ''' <summary>
+    ''' Represent the 'context-data'
+    ''' </summary>
+    Public Property ContextXML As String
+    ''' <summary>
+    ''' List of names of each context
+    ''' </summary>
+    Public Property ContextItems As List(Of String)
+    ''' <summary>
+    ''' Represents the total number of contexts.
+    ''' </summary>
+    Public Property ContextCount As Integer
+    ''' <summary>
+    ''' Represent the output, used for inserting
+    ''' extracting data.
+    ''' </summary>
+    Public Property ResultXML As String
+    ''' <summary>
+    ''' Represent the output in XDM format. Used for displaying
+    ''' the result on the designer's XMLResultEditor.
+    ''' </summary>
+    Public Property ResultXDM As Saxon.Api.XdmValue
+    ''' <summary>
+    ''' Displays a message after executing the query.
+    ''' </summary>
+    Public Property StatusMessage As String
+    ''' <summary>
+    ''' Indicate if executing the query resulted in an error.
+    ''' </summary>
+    Public Property ExecuteError As Boolean
+    ''' <summary>
+    ''' Error message if execution failed.
+    ''' </summary>
+    Public Property ErrorMessage As String
+    ''' <summary>
+    ''' Indicate whether or not if a schema inferrence
+    ''' is performed on the source XML data.
+    ''' </summary>
+    Public Property XmlSchemaInferred As Boolean
+    ''' <summary>
+    ''' Records the current namespace of the source
+    ''' document provided by the base dataset.
+    ''' </summary>
+    Public Property DataNamespace As DataNamespace
+
+    ''' <summary>
+    ''' None of these list properties has an initializer, so each stays Nothing until it is
+    ''' assigned. Assign a list before adding items, or a NullReferenceException follows.
+    ''' </summary>
+    Public Property Queries As List(Of QueryList)
+
+    Public Property Fields As List(Of MyList)
+
+    Public Property Expressions As List(Of MyList)
+
+    ''' <summary>
+    ''' The property has the same name as its type. Like the lists above, it is Nothing until it is
+    ''' assigned.
+    ''' </summary>
+    Public Property DataProcessing As DataProcessing
+
+End Class

@@ -1,0 +1,50 @@
+Imports MIROVAN.UtilityLibrary
+
+Partial Public Class XSDDiagrams
+    Inherits Form
+    Implements IMRUClient
+
+#Region " Designer stuff "
+
+#End Region
+
+#Region " Editor stuff "
+
+#Region " Properties "
+
+#End Region
+
+#Region " Diagram Commands "
+
+#End Region
+
+#Region " Object Commands "
+
+#Region " DisplayName "
+
+#End Region
+
+#Region " AttributeDefinition "
+
+#End Region
+
+#Region " ElementDefinition "
+
+#End Region
+
+#End Region
+
+#End Region
+
+    ''' <summary>
+    ''' Bare field holder with no checks; both fields stay Nothing until a caller assigns them.
+    ''' </summary>
+    Public Class GlobalElementType
+        Public name As String
+        ''' <summary>
+        ''' Brackets are needed because Type is a VB keyword; as Object, readers must cast it.
+        ''' </summary>
+        Public [type] As Object
+    End Class
+
+End Class

@@ -1,0 +1,226 @@
+Imports System.ComponentModel
+Imports System.Xml.Serialization
+Imports MIROVAN.UtilityLibrary
+
+#Region "DataSetFilter"
+
+''' <summary>
+''' XmlType and XmlRoot keep the saved element name fixed at DataSetFilter. This type adds a table
+''' choice and an exclude switch to the inherited filter.
+''' </summary>
+<Serializable(),
+ XmlType(TypeName:="DataSetFilter"),
+ XmlRoot("DataSetFilter"),
+ LicenseProvider(GetType(UserLicenseProvider))>
+Public Class DataSetFilter
+    Inherits DataTableFilter
+
+#Region "Private Members"
+    Dim pTableName As String
+    Dim pExcludeTable As Boolean
+#End Region
+
+#Region "Public Members"
+
+    <DisplayName("Table Name")>
+    <Description("The Name of the Data Table used to Filter the Data Source.")>
+    <Category("Data Set")>
+    <TypeConverter(GetType(DataTablesList))>
+    Public Property TableName As String
+        Get
+            Return Nothing
+        End Get
+        Set(value As String)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' This shows under "Data Set" in the property editor. Per its description, it makes the filter
+    ''' leave the table out of the data set.
+    ''' </summary>
+    <Category("Data Set"),
+    DisplayName("Exclude Table"),
+    Description("The Data Filter Excludes the Data Table from the Data Set.")>
+    Public Property ExcludeTable As Boolean
+        Get
+            Return True
+        End Get
+        Set(value As Boolean)
+        End Set
+    End Property
+
+#End Region
+
+#Region "Constructor"
+
+    Public Sub New()
+        MyBase.New()
+
+    End Sub
+
+    Shared Sub New()
+        LicenseManager.Validate(GetType(DataSetFilter))
+    End Sub
+
+#End Region
+
+#Region "Clear"
+
+    ''' <summary>
+    ''' Browsable(False) hides IsEmpty from the property editor, and XmlIgnore keeps it out of saved
+    ''' XML.
+    ''' </summary>
+    <Browsable(False),
+     XmlIgnoreAttribute()>
+    Public Overrides ReadOnly Property IsEmpty As Boolean
+        Get
+            Return True
+        End Get
+    End Property
+
+    Overrides Sub Clear()
+
+    End Sub
+
+#End Region
+
+    Public Function HasFilter() As Boolean
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Compares this filter with another DataSetFilter.
+    ''' </summary>
+    Public Function IsDifferent(ByVal filter As DataSetFilter) As Boolean
+        Return True
+    End Function
+
+#Region "GetDataTable"
+
+    ''' <summary>
+    ''' Picks a table from a whole DataSet. The overload below works on one DataTable.
+    ''' </summary>
+    Public Function GetDataTable(ByVal dataSet As DataSet) As DataTable
+        Return Nothing
+    End Function
+
+#Region "GetDataResult"
+
+    Public Function GetDataTable(ByVal dataTable As DataTable) As DataTable
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Because this overload is Shared, it cannot read this filter's settings. It uses only the
+    ''' table and the rows passed in.
+    ''' </summary>
+    Public Shared Function GetDataTable(ByVal dataTable As DataTable,
+                                        ByVal dataRows() As DataRow) As DataTable
+        Return Nothing
+    End Function
+
+#End Region
+
+
+    ''' <summary>
+    ''' Also Shared. It picks from the given table by index, independent of any filter instance.
+    ''' </summary>
+    Public Shared Function GetDataTable(ByVal dataTable As DataTable,
+                                    ByVal dataIndex As Integer) As DataTable
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Shared and takes both the owning DataSet and the table, so it can reach the set's relations.
+    ''' </summary>
+    Public Shared Function RemoveDataRelations(ByVal dataSet As DataSet,
+                                               ByVal dataTable As DataTable) As DataTable
+        Return Nothing
+    End Function
+
+#End Region
+
+
+    Public Overrides Function ToString() As String
+        Return Nothing
+    End Function
+
+
+End Class
+
+#End Region
+
+#Region "DataSetFilters"
+
+''' <summary>
+''' A collection of DataSetFilter settings with lookup by name.
+''' </summary>
+<Serializable(),
+ LicenseProvider(GetType(UserLicenseProvider))>
+Public Class DataSetFilters
+    Inherits EngineCollectionBase(Of DataSetFilter)
+
+#Region "Constructors"
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    Shared Sub New()
+        LicenseManager.Validate(GetType(DataSetFilters))
+    End Sub
+
+#End Region
+
+#Region "Contains"
+
+    Public Function Contains(ByVal name As String) As Boolean
+        Return True
+    End Function
+
+
+#End Region
+
+#Region "Default Item"
+
+    ''' <summary>
+    ''' Adds a name-based default indexer, filters("name"), next to the inherited ones.
+    ''' </summary>
+    Default Public Overloads Property Item(ByVal name As String) As DataSetFilter
+        Get
+            Return Nothing
+        End Get
+        Set(value As DataSetFilter)
+        End Set
+    End Property
+
+#End Region
+
+
+#Region "Clean"
+
+    Public Function HasDuplicates() As Boolean
+        Return True
+    End Function
+
+    Public Function Clean() As Integer
+        Return 0
+    End Function
+
+#End Region
+
+
+#Region "GetDataSet"
+
+    ''' <summary>
+    ''' Applies the filters in this collection to a whole DataSet.
+    ''' </summary>
+    Public Function GetDataSet(ByVal dataSet As DataSet) As DataSet
+        Return Nothing
+    End Function
+#End Region
+
+
+End Class
+
+#End Region

@@ -1,0 +1,415 @@
+Imports System.IO
+Imports System.Drawing.Printing
+Imports System.Reflection.Assembly
+
+Imports System.Threading
+
+Imports MIROVAN.DataURIHelper
+Imports MIROVAN.UtilityLibrary
+
+Imports MIROVAN.DataEngine
+Imports MIROVAN.DataEngine.Core
+
+Imports MIROVAN.DataEngine.Configuration
+Imports MIROVAN.DataEngine.AssembliesCore
+Imports MIROVAN.DataConnect.Core
+Imports MIROVAN.DataConnect.Extensions
+Imports MIROVAN.DataConnect
+
+Imports MIROVAN.EnhControls
+
+Imports System.ComponentModel
+Imports System.Drawing.Design
+Imports System.Runtime.InteropServices
+
+#If (TARGET_DB = "ORACLE_CLIENT_9i") Then
+Imports System.Data.OracleClient
+#End If
+
+''' <summary>
+''' Main form for the data source backup application.
+''' </summary>
+<LicenseProvider(GetType(Licensed))> _
+Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
+
+#Region " Private Fields "
+
+    Private mruFileManager As MIROVAN.UtilityLibrary.MRUFileManager
+    Private docToPrint As PrintDocument
+    Private printSettings As PrinterSettings
+    ' warn on deletions
+    Private warnOnDeletions As Boolean
+    Private ignoreChanges As Boolean
+    ' set the last selected row
+    Private lastSelectedRow As String
+    ' check if the MRU file list is empty or not
+    Private mruListEmpty As Boolean
+    Private isLoaded As Boolean
+    Private isFirstLoad As Boolean = True
+    Private appDataDir As String
+
+    Private WithEvents BackupEventSink As EventSink
+    Private startTime As DateTime
+    Private isExecutingValue As Boolean
+
+    Private checkedCountValue As Integer
+    Private hasExecutedValue As Boolean
+    Private dataRawValue As String
+
+    Private dataSourceConnectionValue As MIROVAN.DataAssetEngine.DataSourceConnection
+    Private dataStoreValue As MIROVAN.DataConnect.Core.DataStoreConnection
+    Private dataStoreFactoryValue As MIROVAN.DataConnect.Core.DataStoreFactory
+
+    Public WithEvents ExecutionProgress As frmExecutionProgress
+
+    ''' <summary>
+    ''' Because this is a WithEvents field, assigning a new package moves any Handles-clause
+    ''' handlers from the old package to the new one.
+    ''' </summary>
+    Public WithEvents BackupPackage As BackupPackage
+
+    Private settingsValue As MIROVAN.DataAssetEngine.Configuration.Settings
+
+#End Region
+
+    ''' <summary>
+    ''' Runs once, before the first instance is created. If the license check fails,
+    ''' LicenseException is thrown, type initialization fails and the form can never be constructed
+    ''' in this process.
+    ''' </summary>
+    Shared Sub New()
+        LicenseManager.Validate(GetType(DataSourceBackupForm))
+    End Sub
+
+#Region " Public Properties "
+
+    Public Property IsExecuting() As Boolean
+        Get
+            Return isExecutingValue
+        End Get
+        Set(ByVal Value As Boolean)
+            isExecutingValue = Value
+        End Set
+    End Property
+
+    Public Property CheckedCount() As Integer
+        Get
+            Return checkedCountValue
+        End Get
+        Set(ByVal Value As Integer)
+            checkedCountValue = Value
+        End Set
+    End Property
+
+    Public Property HasExecuted() As Boolean
+        Get
+            Return hasExecutedValue
+        End Get
+        Set(ByVal Value As Boolean)
+            hasExecutedValue = Value
+        End Set
+    End Property
+
+    Public Property DataRaw() As String
+        Get
+            Return dataRawValue
+        End Get
+        Set(ByVal Value As String)
+            dataRawValue = Value
+        End Set
+    End Property
+
+    Public Property DataSourceConnection As MIROVAN.DataAssetEngine.DataSourceConnection
+        Get
+            Return dataSourceConnectionValue
+        End Get
+
+        Set
+            dataSourceConnectionValue = Value
+        End Set
+    End Property
+
+    Public Property DataStore As MIROVAN.DataConnect.Core.DataStoreConnection
+        Get
+            Return dataStoreValue
+        End Get
+
+        Set
+            dataStoreValue = Value
+        End Set
+    End Property
+
+    Public Property DataStoreFactory As MIROVAN.DataConnect.Core.DataStoreFactory
+        Get
+            Return dataStoreFactoryValue
+        End Get
+
+        Set
+            dataStoreFactoryValue = Value
+        End Set
+    End Property
+
+    Public Property Settings() As MIROVAN.DataAssetEngine.Configuration.Settings
+        Get
+            Return settingsValue
+        End Get
+        Set(ByVal Value As MIROVAN.DataAssetEngine.Configuration.Settings)
+            settingsValue = Value
+        End Set
+    End Property
+
+    Public Event ExecuteUpdated(ByVal sender As Object, ByVal e As WindowsFormsUpdatedEventArgs)
+
+#End Region
+
+#Region "Check Changed"
+
+    Public Function CheckChanged() As Boolean Implements MIROVAN.UtilityLibrary.IMRUClient.CheckChanged
+        Return True
+    End Function
+
+#End Region
+
+    Public ReadOnly Property DataEncryption() As MIROVAN.UtilityLibrary.DataEncryption Implements MIROVAN.UtilityLibrary.IMRUClient.DataEncryption
+        Get
+        End Get
+    End Property
+
+
+    Public Property IsDirty() As Boolean Implements MIROVAN.UtilityLibrary.IMRUClient.IsDirty
+        Get
+        End Get
+        Set
+        End Set
+    End Property
+
+#Region "Load Schema"
+
+    ''' <summary>
+    ''' Load the metadata for this package.
+    ''' </summary>
+    ''' <remarks>
+    ''' Do not cover this over with some lazy-evaluated property or do it in the
+    ''' constructor. The client decides when to actually load the metadata. For
+    ''' a form, it will be in the OnLoad override procedure.
+    ''' </remarks>
+    Public Sub LoadSchema() Implements MIROVAN.UtilityLibrary.IMRUClient.LoadSchema
+    End Sub
+
+#End Region
+
+
+#Region "Text Editing Operations"
+
+    Private Sub mnuEditSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditSelectAll.Click
+    End Sub
+
+#End Region
+
+#Region "Calculate Sizes"
+
+    Public Sub CalculateSizes()
+    End Sub
+
+    Private Sub GetControlSizes(ByVal op As BackupItem, ByVal item As ListViewItem)
+    End Sub
+
+    Private Sub UpdateFolderSizes(ByVal objectSize As Integer, ByVal datasize As Long, ByVal item As ListViewItem)
+    End Sub
+
+    Private Sub UpdateFileSizes(ByVal schema As DataTable, ByVal item As ListViewItem)
+    End Sub
+
+#End Region
+
+#Region "On Runtime Exception"
+
+#Region "On Executing"
+
+    Private Sub OnExecuting(ByVal sender As Object, ByVal e As EventArgs)
+        ' The timer is used to control the start of execution and is employed
+        ' because there could be some delay in the response for the execution
+        ' (e.g., call to a remote service)
+    End Sub
+
+#End Region
+
+#Region "On Executed"
+
+    Private Sub OnExecuted(ByVal sender As Object, ByVal e As EventArgs)
+        ' The timer is used to control the end of execution and is employed
+        ' because there is a delay in the response of the thread cancelation.
+    End Sub
+
+#End Region
+
+#End Region
+
+
+#Region "Data Binding Operations"
+
+#Region "Load Data"
+
+    Public Sub LoadData()
+    End Sub
+
+    Public Sub RefreshData()
+    End Sub
+
+#End Region
+
+#Region "Populate List"
+
+    Private Sub PopulateList()
+    End Sub
+
+    Private Sub SetBackupPackage(ByVal value As BackupPackage)
+    End Sub
+
+    Private Sub PopulateColumns()
+        Me.lsvItems.LoadColumns()   ' unbound column mode
+
+    End Sub
+
+#End Region
+
+#End Region
+
+#Region "Execute Backup"
+
+#Region "Execute Handler"
+
+    Public Sub Execute()
+        Me.DataToolStripMenuStop.Enabled = True
+        Me.DataToolStripMenuExecute.Enabled = False
+
+        Me.ToolStripProgressBar1.Visible = True
+        ' Marquee only shows activity, not a percentage. MarqueeAnimationSpeed is in milliseconds,
+        ' so 100 moves the block every 100 ms.
+        Me.ToolStripProgressBar1.Style = ProgressBarStyle.Marquee
+        Me.ToolStripProgressBar1.MarqueeAnimationSpeed = 100
+
+        Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+
+        ' Returns at once and DoWork runs on a thread-pool thread. Calling it while the worker is
+        ' still busy throws InvalidOperationException, so the Execute and Stop menu items are
+        ' switched before this call.
+        Me.BackgroundWorker1.RunWorkerAsync()
+
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+
+        If Not Me.BackupPackage Is Nothing Then
+            ' The connection is taken from the package on every run, so the form's connection
+            ' always follows the package that is currently loaded.
+            Me.DataSourceConnection = Me.BackupPackage.DataSourceConnection
+
+            ' The folder typed on the form overrides the directory stored in the package for this
+            ' run.
+            Me.BackupPackage.Directory = Me.txtBackupLocation.Text
+
+            ' 1. Calculate size of backup info
+            ' 2. Get the backup items status and set BackupItem.BackupStatus accordingly
+            ' 3. Make sure all tables have primary keys (if only identity, add a Unique Constraint)
+            ' 4. Create Connection
+            ' 5. BackupPackage.Execute(con, false)
+            ' 6. Set the backup file path and name in a textbox so user can change and save in a different dir if necessary
+            ' 7. Save the package and the file (alter existing or prompt if new)
+
+            ' 8. Check to see if the database exists in either TargetBackup, CurrentBackup or ProfiledSnapShot INI files before deleting anything
+
+            ' 9. Renaming algorithm
+            ' (1) first rename everything that needs to be deleted, because it is not added in the selected package
+            ' to {FileName}.dbs.bak
+            ' (2) rename or create "{FileName}.dbs" and "{FileName}.dbs.bak" where it is necessary, because it is set for backing up and exists already
+            ' or exists but is not set for backing up, just renamed to {FileName}.dbs.bak
+            ' (3) delete {FileName}.dbs.bak
+        Else
+            ' An exception thrown in DoWork does not reach the caller of Execute. BackgroundWorker
+            ' catches it and hands it to RunWorkerCompleted as e.Error.
+            Throw New Exception("Backup Package hasn't been loaded.")
+        End If
+
+    End Sub
+
+    Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
+
+    End Sub
+#End Region
+
+    Private Function GetBackupTempPackage() As String
+        ' This is a relative path, so a file API given it resolves it against the current
+        ' directory, which can change at run time.
+        Return "Temp\TempBackupPackage.xml"
+    End Function
+
+    Private Sub GetBackupPackage()
+        Dim package As BackupPackage = Me.BackupPackage
+
+        ' load the execute items
+        Dim rowcount As Integer = Me.lsvItems.Items.Count
+
+        Dim item As ListViewItem
+
+        ' An empty list gives a rowcount of 0, so the loop body never runs.
+        For x As Integer = 0 To rowcount - 1
+            ' For Unbound items which contain all the table/file information
+            item = Me.lsvItems.Items(x)
+
+            ' Rows of any other list item type are ignored, even if they show as checked.
+            If TypeOf item Is MIROVAN.EnhControls.EnhListViewCheckBoxItem Then
+                Dim lvItemCheckBox As EnhListViewCheckBoxItem
+
+                lvItemCheckBox = CType(item, EnhListViewCheckBoxItem)
+
+                If lvItemCheckBox.Checked Then
+
+                    ' Starts at 1 because SubItems(0) is the item's own first-column text, not a
+                    ' detail column. An item with no extra columns skips this loop.
+                    For colc As Integer = 1 To lvItemCheckBox.SubItems.Count - 1
+                        Dim lvItemSubItem As EnhListViewSubItem
+                        lvItemSubItem = lvItemCheckBox.SubItems.Item(colc)
+
+                    Next
+
+                End If
+
+            End If
+        Next
+
+    End Sub
+
+    Private Sub ExecuteBackup()
+    End Sub
+
+#Region "Save"
+
+    Public Sub SaveData() Implements MIROVAN.UtilityLibrary.IMRUClient.SaveData
+        Dim seletedVolume As String = Me.txtBackupLocation.Text
+        ' An empty location makes the DirectoryInfo constructor throw ArgumentException. A
+        ' relative path is resolved against the process's current directory, so its root is the
+        ' current drive.
+        Dim seletedVolumePathFolder As DirectoryInfo = New DirectoryInfo(seletedVolume)
+
+        ' DriveInfo accepts only a drive letter root such as "C:\". A UNC root like
+        ' "\\server\share\" makes the constructor throw ArgumentException.
+        Dim selectedDriveInfo As DriveInfo = New DriveInfo(seletedVolumePathFolder.Root.Name)
+    End Sub
+
+#End Region
+
+#End Region
+
+#Region "Open BackupPackage"
+
+    Public Sub OpenMRUFile(ByVal FileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+    End Sub
+
+    Public Function OpenFile(ByVal FileName As String) As Boolean Implements MIROVAN.UtilityLibrary.IMRUClient.OpenFile
+        Return True
+    End Function
+
+#End Region
+
+End Class

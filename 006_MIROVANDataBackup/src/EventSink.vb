@@ -1,0 +1,42 @@
+Imports System.Windows.Forms
+
+Imports MIROVAN.DataURIHelper
+Public Class EventSink
+
+    Private Shared activeFormValue As Form
+
+    Public Shared Property ActiveForm() As Form
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As Form)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Shared events keep each subscriber reachable until RemoveHandler, so forms must detach
+    ''' to be collected.
+    ''' </summary>
+    Public Shared Event BackupSettingsChanged()
+
+    Public Shared Event BackupSettingsOpen()
+
+    ''' <summary>
+    ''' ByRef parameters let a handler pass the builder p and dialog result q back to whoever
+    ''' raises it.
+    ''' </summary>
+    Public Shared Event OpenFileBackupEditor(ByVal e As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As DataBPKBuilderWrite, ByRef q As DialogResult)
+
+    Public Shared Sub OnBackupSettingsChanged()
+
+    End Sub
+
+    Public Shared Sub OnBackupSettingsOpen()
+
+    End Sub
+
+    Public Shared Sub OnOpenFileBackupEditor(ByVal e As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As DataBPKBuilderWrite, ByRef q As DialogResult)
+
+    End Sub
+
+End Class

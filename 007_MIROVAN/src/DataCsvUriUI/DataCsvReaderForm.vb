@@ -1,0 +1,82 @@
+Imports System.IO
+Imports System.ComponentModel
+
+Imports MIROVAN.DataURIHelper
+
+Namespace DataCsvUriUI
+Friend Class DataCsvReaderForm
+    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+
+#Region "Fields"
+
+    ''' <summary>
+    ''' Only the Get and Set methods below read or assign this; nothing in this class creates or
+    ''' disposes it.
+    ''' </summary>
+    Private _DataURIBuilder As DataCSVBuilderRead
+#End Region
+
+    Shared Sub New()
+        ' The shared constructor runs once, before first use of this type. LicenseManager.Validate
+        ' throws if no licence is granted, and every later use then fails too.
+        LicenseManager.Validate(GetType(DataCsvReaderForm))
+    End Sub
+
+    Public Function GetCsvReader() As DataCSVBuilderRead
+        Return _DataURIBuilder
+    End Function
+
+    Public Sub SetCsvReader(ByVal value As DataCSVBuilderRead)
+        _DataURIBuilder = value
+    End Sub
+
+    Public Overrides ReadOnly Property DefaultTitle() As String
+        Get
+            Return My.Resources.ResStrings.IDS_DefaultCsvDataSource
+        End Get
+    End Property
+
+    Public Overrides Property ConnectionString() As String
+        Get
+            ' The text box is the only store for this string, so ConnectionString and ServerName
+            ' always agree.
+            Return Me.DataUriTextBox.Text
+        End Get
+        Set(ByVal value As String)
+            Me.DataUriTextBox.Text = value
+            Me.UpdateBuilder()
+        End Set
+    End Property
+
+    Public Overrides ReadOnly Property ServerName() As String
+        Get
+            Return Me.DataUriTextBox.Text
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property DataBase() As String
+        Get
+            ' For example, C:\data\orders.csv gives "orders". Empty text gives an empty string.
+            Return System.IO.Path.GetFileNameWithoutExtension(Me.DataUriTextBox.Text)
+        End Get
+    End Property
+
+    <Browsable(False)>
+    Public Overrides ReadOnly Property IsValid() As Boolean
+        Get
+            Return True
+        End Get
+    End Property
+
+    Public Overrides Function TestConnection() As Boolean
+        Return True
+    End Function
+
+    Public Overrides Sub ShowAdvancedProperties()
+    End Sub
+
+    Private Sub UpdateBuilder()
+    End Sub
+
+End Class
+End Namespace

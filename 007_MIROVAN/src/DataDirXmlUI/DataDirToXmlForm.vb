@@ -1,0 +1,80 @@
+Imports System.IO
+Imports System.ComponentModel
+
+Imports MIROVAN.DataURIHelper
+
+Namespace DataDirXmlUI
+Friend Class DataDirToXmlForm
+    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+
+#Region "Fields"
+
+    ''' <summary>
+    ''' Held only through GetXmlBuilder and SetXmlBuilder; this class never creates it.
+    ''' </summary>
+    Private _DataURIBuilder As DataDirToXMLBuilder
+#End Region
+
+    Shared Sub New()
+        ' The licence check runs once per type, before first use. If Validate throws, this panel
+        ' cannot be created at all.
+        LicenseManager.Validate(GetType(DataDirToXmlForm))
+    End Sub
+
+    Public Function GetXmlBuilder() As DataDirToXMLBuilder
+        Return _DataURIBuilder
+    End Function
+
+    Public Sub SetXmlBuilder(ByVal value As DataDirToXMLBuilder)
+        _DataURIBuilder = value
+    End Sub
+
+    Public Overrides ReadOnly Property DefaultTitle() As String
+        Get
+            Return My.Resources.ResStrings.IDS_DefaultDirDataSource
+        End Get
+    End Property
+
+    Public Overrides Property ConnectionString() As String
+        Get
+            ' Same text as ServerName. No other field is kept.
+            Return Me.DataUriTextBox.Text
+        End Get
+        Set(ByVal value As String)
+            Me.DataUriTextBox.Text = value
+            Me.UpdateBuilder()
+        End Set
+    End Property
+
+    Public Overrides ReadOnly Property ServerName() As String
+        Get
+            Return Me.DataUriTextBox.Text
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property DataBase() As String
+        Get
+            ' For example, C:\feeds\daily gives "daily" and C:\feeds\v1.2 gives "v1". A trailing
+            ' backslash gives an empty string.
+            Return System.IO.Path.GetFileNameWithoutExtension(Me.DataUriTextBox.Text)
+        End Get
+    End Property
+
+    <Browsable(False)>
+    Public Overrides ReadOnly Property IsValid() As Boolean
+        Get
+            Return True
+        End Get
+    End Property
+
+    Public Overrides Function TestConnection() As Boolean
+        Return True
+    End Function
+
+    Public Overrides Sub ShowAdvancedProperties()
+    End Sub
+
+    Private Sub UpdateBuilder()
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,102 @@
+Imports MIROVAN.DataURIHelper
+
+Namespace DataUriXlsxForms
+<System.ComponentModel.ToolboxItem(False), System.ComponentModel.LicenseProvider(GetType(LicensingModel.DataStoreLicenseProvider))> _
+Partial Friend Class XlsxDataUriDialog
+    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+
+    ''' <summary>
+    ''' Set through SetBuilder before ConnectionString or DataBase is used. Until then it is
+    ''' Nothing.
+    ''' </summary>
+    Private _DataURI As MIROVAN.DataURIHelper.DataXLSXBuilderRead
+
+    Shared Sub New()
+        ' Runs once, before the first instance or shared member is used. A failed validation
+        ' leaves the type unusable.
+        System.ComponentModel.LicenseManager.Validate(GetType(XlsxDataUriDialog))
+    End Sub
+
+    Public Function GetBuilder() As MIROVAN.DataURIHelper.DataXLSXBuilderRead
+        Return _DataURI
+    End Function
+
+    Public Sub SetBuilder(ByVal value As MIROVAN.DataURIHelper.DataXLSXBuilderRead)
+        _DataURI = value
+    End Sub
+
+
+#Region "Properties"
+
+    Public Overrides ReadOnly Property DefaultTitle() As String
+        Get
+            Return "Microsoft Office Excel 2007"
+        End Get
+    End Property
+
+    Public Overrides Property ConnectionString() As String
+        Get
+            Return _DataURI.DataURI
+        End Get
+        Set(ByVal value As String)
+            ' The builder is updated before the text box, so the box shows what the builder holds.
+            _DataURI.DataURI = value
+
+            DataUriTextBox.Text = value
+        End Set
+    End Property
+
+    Public Overrides ReadOnly Property ServerName() As String
+        Get
+            Return "(Local File)"
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property DataBase() As String
+        Get
+            Return _DataURI.DataBase
+        End Get
+    End Property
+
+    <System.ComponentModel.Browsable(False)> _
+    Public Overrides ReadOnly Property IsValid() As Boolean
+        Get
+            Return True
+        End Get
+    End Property
+
+#End Region
+
+#Region "Methods"
+
+    Public Overrides Function TestConnection() As Boolean
+        ' Reports success every time. No attempt is made to open the workbook.
+        Return True
+    End Function
+
+    Public Overrides Sub ShowAdvancedProperties()
+
+    End Sub
+
+#End Region
+
+#Region "Designer"
+
+    Private Sub BrowseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
+        Using dlg As New OpenFileDialog
+            dlg.Filter = "Microsoft Office Excel 2007 Files(*.xlsx)|*.xlsx"
+
+            ' Only an OK result replaces the path. Cancel keeps the old one.
+            If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                ConnectionString = dlg.FileName
+            End If
+        End Using
+    End Sub
+
+    Private Sub DataUriTextBox_TextChanged(ByVal sender As System.Object, ByVal e As EventArgs)
+        ConnectionString = DataUriTextBox.Text
+    End Sub
+
+#End Region
+End Class
+End Namespace

@@ -1,0 +1,98 @@
+Imports MIROVAN.DataURIHelper
+
+Namespace DataUriXmlForms
+<System.ComponentModel.ToolboxItem(False), System.ComponentModel.LicenseProvider(GetType(LicensingModel.DataStoreLicenseProvider))> _
+Partial Friend Class XmlDataUriDialog
+    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+
+    ''' <summary>
+    ''' Holds the builder passed to SetBuilder. It stays Nothing until then, and ConnectionString
+    ''' and DataBase read through it without a check.
+    ''' </summary>
+    Private _DataURI As MIROVAN.DataURIHelper.DataXMLBuilderRead
+
+    Shared Sub New()
+        ' Runs once per type before first use. If validation throws, the type cannot be created
+        ' for the rest of the application domain.
+        System.ComponentModel.LicenseManager.Validate(GetType(XmlDataUriDialog))
+    End Sub
+
+    Public Function GetBuilder() As MIROVAN.DataURIHelper.DataXMLBuilderRead
+        Return _DataURI
+    End Function
+
+    Public Sub SetBuilder(ByVal value As MIROVAN.DataURIHelper.DataXMLBuilderRead)
+        _DataURI = value
+    End Sub
+
+
+    '****************************************************************
+    '* PROPERTIES
+    '****************************************************************
+    Public Overrides ReadOnly Property DefaultTitle() As String
+        Get
+            Return "Microsoft XML Spreadsheet"
+        End Get
+    End Property
+
+    Public Overrides Property ConnectionString() As String
+        Get
+            Return _DataURI.DataURI
+        End Get
+        Set(ByVal value As String)
+            ' The builder takes the path first, and the text box then shows the same value.
+            _DataURI.DataURI = value
+
+            DataUriTextBox.Text = value
+        End Set
+    End Property
+
+    Public Overrides ReadOnly Property ServerName() As String
+        Get
+            Return "(Local File)"
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property DataBase() As String
+        Get
+            Return _DataURI.DataBase
+        End Get
+    End Property
+
+    <System.ComponentModel.Browsable(False)> _
+    Public Overrides ReadOnly Property IsValid() As Boolean
+        Get
+            ' Any path, even an empty one, counts as valid. No file check is made.
+            Return True
+        End Get
+    End Property
+
+    '****************************************************************
+    '* METHODS
+    '****************************************************************
+    Public Overrides Function TestConnection() As Boolean
+        Return True
+    End Function
+
+    Public Overrides Sub ShowAdvancedProperties()
+    End Sub
+    '****************************************************************
+    '* DESIGNER
+    '****************************************************************
+
+    Private Sub BrowseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
+        With New OpenFileDialog()
+            .Filter = "Microsoft XML File|*.xml"
+
+            ' On Cancel the current path is left unchanged.
+            If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                ConnectionString = .FileName
+            End If
+        End With
+    End Sub
+
+    Private Sub DataUriTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        ConnectionString = DataUriTextBox.Text
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,24 @@
+Imports System.Componentmodel
+Imports System.Xml.Schema
+Imports System.Xml.Serialization
+
+<LicenseProvider(GetType(AppLicenseProvider))> _
+Partial Public Class frmLicenseRequest
+
+	Shared Sub New()
+		LicenseManager.Validate(GetType(frmLicenseRequest))
+	End Sub
+
+	Private Sub btnEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmail.Click
+		OpenURL("mailto:dataconnect@vendor.example?Subject=License%20request%20for%20MIROVAN%20DataConnect&Body=" & Me.txtRequest.Text)
+	End Sub
+
+	Private Sub btnCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopy.Click
+		System.Windows.Forms.Clipboard.SetDataObject(Me.txtRequest.Text)
+	End Sub
+
+	Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+		Me.Close()
+	End Sub
+
+End Class

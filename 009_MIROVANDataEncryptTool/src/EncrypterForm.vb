@@ -1,0 +1,215 @@
+Partial Public Class EncrypterForm
+    Implements MIROVAN.UtilityLibrary.IMRUClient
+
+    Private _mruman As MIROVAN.UtilityLibrary.MRUFileManager
+    Private _strCurrentDirectory As String
+
+    Private prdoc As Drawing.Printing.PrintDocument
+    Private pssetting As Drawing.Printing.PrinterSettings
+
+    Private _blnEnableAutoSave As Boolean
+    Private _blnPrintAutoLoadContents As Boolean
+    Private _blnisDirty As Boolean
+    Private _strLastfile As String
+    Private _blnFlag1 As Boolean
+    Private _blnFlag2 As Boolean
+
+    Private _strTDSFolder As String
+    Private _strIsdsSearch As String
+    Private _strPolFolder As String
+    Private _strPolSearch As String
+    Private _blnFlag3 As Boolean
+
+    Private _strGridSortColumn As String
+    Private _strGridSortDirOrder As String
+
+    Private _strPolasMasterKey As String
+    Private _strTDSMasterKey As String
+
+    Public _wfes As System.Windows.Forms.Design.IWindowsFormsEditorService
+
+
+    ''' <summary>
+    ''' This is the dataencryption component. It is visible on
+    ''' the main form. It performs the main encryption/decrption work.
+    ''' </summary>
+    Public WithEvents DataEncryption As MIROVAN.UtilityLibrary.DataEncryption
+
+    Public Property EncryptionError As Boolean          ' True if last encryption error occurred
+
+    ''' <summary>
+    ''' The raw data contained in the tab DataPlain.
+    ''' Handled in plain text.
+    ''' </summary>
+    Public Property DataRaw As String                   ' The plain text raw data
+
+    ''' <summary>
+    ''' The encrypted data contained in the tab DataEncrypted.
+    ''' </summary>
+    Public Property DataEncrypted As String             ' The data encrypted
+
+    ''' <summary>
+    ''' Starts as an empty string rather than Nothing, so it can be shown or concatenated before any
+    ''' status is set.
+    ''' </summary>
+    Public Property StatusMessage As String = ""
+    ''' <summary>
+    ''' Same empty-string start as StatusMessage, so the details can be read safely before anything
+    ''' is recorded.
+    ''' </summary>
+    Public Property StatusDetails As String = ""
+
+#Region "Form Open + Initialize"
+
+    ''' <summary>
+    ''' InitializeComponent must run first so the designer controls exist before anything here uses
+    ''' them. DataEncryption is declared WithEvents, so assigning it attaches any Handles
+    ''' DataEncryption handlers, and none of them fire before this assignment.
+    ''' </summary>
+    Public Sub New()
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+
+        ' Do we show the OK and Cancel buttons on the dialog?
+        ShowOKCancel = True
+
+        ' Creaate the data encryption object
+        DataEncryption = New MIROVAN.UtilityLibrary.DataEncryption
+
+    End Sub
+
+    ''' <summary>
+    ''' By default show the OK and Cancel buttons. This flag is used
+    ''' when the form needs to be called as a modal form and user input is
+    ''' expected. This is to support a <i class="MacroNames">MsgBoxEx</i>
+    ''' like model.
+    ''' </summary>
+    ''' <remarks>
+    ''' By default show the OK and Cancel buttons. This flag is used
+    ''' when the form needs to be called as a modal form and user input is
+    ''' expected. This is to support a <i class="MacroNames">MsgBoxEx</i>
+    ''' like model.
+    ''' </remarks>
+    Public Property ShowOKCancel() As Boolean = True
+
+    ''' <summary>
+    ''' By default show the Cancel button. This flag is used
+    ''' when the form needs to be called as a modal form and user input is
+    ''' expected. This is to support a <i class="MacroNames">MsgBoxEx</i>
+    ''' like model.
+    ''' </summary>
+    Public Property ShowCancel() As Boolean = True
+
+    ''' <summary>
+    ''' If true then disable the Open button. Used by
+    ''' <i class="MacroNames">GetDecryptedData</i>
+    ''' in the datapassword class.
+    ''' </summary>
+    Public Property DisableOpen() As Boolean
+
+    ''' <summary>
+    ''' If true then open data file specified by the file name in the
+    ''' FileName property and load the encrypted data into the DataEncrypted property.
+    ''' This would generally be set to True in a nested call from the datapassword form.
+    ''' </summary>
+    Public Property IsReadOnly() As Boolean
+
+    ''' <summary>
+    ''' The contents of the plain text data file - this may change
+    ''' while the file is open. Delegates to <i class="FieldNames">DataRaw</i>.
+    ''' Note this is a bit cheeky - it can be used to read the contents
+    ''' but does not affect (or interfere with) it when writing
+    ''' the file.
+    ''' </summary>
+    Public Property DataContent As String
+        Get
+            ' No separate copy is kept. DataContent and DataRaw are one value, so a read here
+            ' always returns the current DataRaw.
+            Return DataRaw
+        End Get
+        Set(ByVal value As String)
+            ' Writing DataContent replaces DataRaw itself, so every reader of DataRaw sees the new
+            ' text.
+            DataRaw = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The name of the current data file
+    ''' </summary>
+    Public ReadOnly Property FileName As String
+
+#End Region
+
+#Region "File Open + Save - MRU File"
+
+    ''' <summary>
+    ''' The MIROVAN.UtilityLibrary.IMRUClient interface requires this method. fileName is whatever
+    ''' the caller of that interface passes in.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+    End Sub
+
+#End Region
+
+#Region "File New Open Save Close Exit"
+
+#End Region
+
+#Region "Data Encrypt and Decrypt"
+
+#End Region
+
+#Region "Encrypt and Decrypt files"
+
+#End Region
+
+#Region "Send data as email"
+
+#End Region
+
+#Region "Datagrid selector"
+
+#End Region
+
+#Region "Database Transaction Support"
+
+
+#End Region
+
+#Region "Database Initialization"
+
+#End Region
+
+#Region "My Events Declarations"
+
+
+#End Region
+
+#Region "Print and print preview"
+
+#End Region
+
+
+#Region "Delete Selected Item"
+
+#End Region
+
+#Region "MDI File Open and Close From Main MDI Form"
+
+
+#End Region
+
+
+#Region "Background Worker"
+
+#End Region
+
+#Region "UI Form Layout"
+
+#End Region
+
+End Class

@@ -1,0 +1,105 @@
+Imports System.ComponentModel
+Imports System.Drawing.Design
+
+''' <summary>
+''' <b>DataURIBuilderEncrypted</b>, Base Class for <see cref="DataScriptBuilderRead"/> and <see cref="DataScriptBuilderWrite"/>.
+''' </summary>
+<Serializable(), _
+TypeConverter(GetType(DataURIPropertiesConverter))> _
+Public Class DataURIBuilderEncrypted : Inherits DataURIBuilder
+#Region "[ Declarations ]"
+    Private _Encrypted As Boolean = False
+#End Region
+#Region "[ Constructors ]"
+
+    ''' <summary>
+    ''' Constructs a new <see cref="DataURIBuilderEncrypted"/>.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+    End Sub
+    ''' <summary>
+    ''' Constructs a new <see cref="DataURIBuilderEncrypted"/>, based on <paramref name="uriString"/>.
+    ''' </summary>
+    ''' <param name="uriString">The <see cref="String"/> value to parse.</param>
+    Public Sub New(ByVal uriString As String)
+        MyBase.New(uriString)
+    End Sub
+    ''' <summary>
+    ''' Constructs a new <see cref="DataURIBuilderEncrypted"/>, based on <paramref name="uri"/>.
+    ''' </summary>
+    ''' <param name="uri">The <see cref="Uri"/> source to use as a base template for this class.</param>
+    Public Sub New(ByVal uri As Uri)
+        ' The Uri is passed on as its string form, so both constructors share one path; a
+        ' Nothing uri throws here.
+        MyBase.New(uri.ToString)
+    End Sub
+#End Region
+#Region "[ Properties ]"
+
+    ''' <summary>
+    ''' Returns <c>True</c> if the Data is Encrypted, else <c>False</c>.
+    ''' </summary>
+    <CategoryAttribute("Data"), _
+    DescriptionAttribute("Data is Encrypted at the URI Location."), _
+    DisplayNameAttribute("Encrypted"), _
+    RefreshPropertiesAttribute(RefreshProperties.All)> _
+    Public Property Encrypted() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal Value As Boolean)
+        End Set
+    End Property
+#End Region
+#Region "[ Methods ]"
+
+    ''' <summary>
+    ''' Parses the URI String to the DataURIBuilderEncrypted Object and returns as an instance of the Same Type.
+    ''' </summary>
+    ''' <param name="uriString"></param>
+    Public Overloads Shared Function Parse(ByVal uriString As String) As DataURIBuilderEncrypted
+        Dim U As DataURIBuilderEncrypted = Nothing
+        ' In this class SetData does nothing, so the result holds only constructor state;
+        ' subclasses override SetData to fill it.
+        Dim bld As New DataURIBuilderEncrypted()
+
+        bld.SetData(uriString)
+        U = bld
+
+        Return U
+    End Function
+
+    ''' <summary>
+    ''' Empty hook for subclasses; their MyBase.SetDefaults calls add nothing here.
+    ''' </summary>
+    Public Overridable Sub SetDefaults()
+    End Sub
+
+    ''' <summary>
+    ''' Empty hook for subclasses, which parse the string themselves; their MyBase.SetData calls
+    ''' add nothing here.
+    ''' </summary>
+    Public Overridable Sub SetData(ByVal Text As String)
+    End Sub
+
+    Public Overrides Function GetBuilder() As String
+        If (Encrypted) Then
+            Return String.Concat("", MyBase.GetBuilder(), "")
+        Else
+            Return MyBase.GetBuilder()
+        End If
+    End Function
+    ''' <summary>
+    ''' Named Parameter List to Append to the <see cref="DataURIBuilderEncrypted.GetBuilder"/> method.
+    ''' </summary>
+    Public Overridable Function GetParameters() As String
+        ' Subclasses return their Arguments text; here there is none, so callers must allow
+        ' Nothing.
+        Return Nothing
+    End Function
+    Public Shared Function HasParams(ByVal uriString As String) As Boolean
+        Return True 'True=None
+    End Function
+#End Region
+End Class

@@ -1,0 +1,195 @@
+#Region " Imports "
+Imports System.ComponentModel
+Imports System.Windows.Forms
+Imports System.Xml.Linq
+Imports System.Drawing
+Imports System.Runtime.InteropServices
+#End Region
+
+<LicenseProvider(GetType(LicenseTypes.ControlLicenseProvider))> _
+Partial Public Class XMLViewer
+    Inherits RichTextBox
+
+    Private Const WM_USER As Integer = &H400
+    ''' <summary>
+    ''' EM_FORMATRANGE works out to &amp;H400 + 57 = &amp;H439.
+    ''' </summary>
+    Private Const EM_FORMATRANGE As Integer = WM_USER + 57
+    ''' <summary>
+    ''' This is the ANSI SendMessage with an IntPtr lParam, so a pointer to a marshalled FORMATRANGE
+    ''' can be passed.
+    ''' </summary>
+    Private Declare Function SendMessage Lib "user32" _
+      Alias "SendMessageA" (ByVal p0 As IntPtr, _
+       ByVal p1 As Integer, ByVal p2 As IntPtr, _
+       ByVal p3 As IntPtr) As IntPtr
+
+    Shared Sub New()
+        LicenseManager.Validate(GetType(XMLViewer))
+    End Sub
+
+    Public Structure RECT
+        Public Left As Integer
+        Public Top As Integer
+        Public Right As Integer
+        Public Bottom As Integer
+
+        Shared Sub New()
+            LicenseManager.Validate(GetType(RECT))
+        End Sub
+
+    End Structure
+
+    Public Structure CHARRANGE
+        Public cpMin As Integer        ' Index of starting character
+        Public cpMax As Integer        ' Index of ending character
+
+        Shared Sub New()
+            LicenseManager.Validate(GetType(CHARRANGE))
+        End Sub
+
+    End Structure
+
+    ''' <summary>
+    ''' Marshal.StructureToPtr copies this in declaration order, so the fields must stay in the
+    ''' native FORMATRANGE order.
+    ''' </summary>
+    Public Structure FORMATRANGE
+        Public hdc As IntPtr           ' HDC to output to
+        Public hdcTarget As IntPtr     ' HDC to measure on
+        Public rc As RECT              ' Region in the HDC to output to
+        Public rcPage As RECT          ' Region in the HDC to clip to
+        Public chrg As CHARRANGE       ' Range of text to convert (can be null)
+
+        Shared Sub New()
+            LicenseManager.Validate(GetType(FORMATRANGE))
+        End Sub
+
+    End Structure
+
+    Public Sub ProcessXML(Optional ByVal bOverride As Boolean = False, Optional ByVal objXMLVSettings As XMLViewerSettings = Nothing)
+        Dim xDoc As Xml.Linq.XDocument
+        Dim xNode As Xml.Linq.XElement
+
+        If (objXMLVSettings Is Nothing) Then
+            Me.xmlViewerSettings = New XMLViewerSettings()
+        Else
+            Me.xmlViewerSettings = objXMLVSettings
+        End If
+
+        ' Parse the File or XML string, and only deal with the
+        ' Root element.  We will parse all others later.
+        If (My.Computer.FileSystem.FileExists(Me.TextFileName) AndAlso bOverride = False) Then
+            ' An existing file takes priority over Me.Text unless bOverride is True.
+            ' PreserveWhitespace keeps whitespace-only text nodes.
+            xDoc = Xml.Linq.XDocument.Load(TextFileName, Xml.Linq.LoadOptions.None Or Xml.Linq.LoadOptions.PreserveWhitespace)
+        Else
+            xDoc = Xml.Linq.XDocument.Parse(Me.Text, Xml.Linq.LoadOptions.None Or Xml.Linq.LoadOptions.PreserveWhitespace)
+        End If
+        xNode = xDoc.Root
+
+        ' Assigning Rtf replaces the whole content of the control.
+        Me.Rtf = BuildRtf(xNode, 0)
+
+        Me.SelectionStart = Len(Me.Text)
+        Me.ReadOnly = True
+        Me.ScrollBars = RichTextBoxScrollBars.ForcedBoth
+
+    End Sub
+
+    Private Function BuildRtf(ByVal xNode As Xml.Linq.XElement, ByVal Indent As Integer) As String
+        Dim strRtf As String
+        Dim xElements1() As Xml.Linq.XElement
+        Dim xElements2() As Xml.Linq.XElement
+
+        ' If node has child node, recursion...
+        ' otherwise, list text data, and end tag node
+        strRtf = xmlViewerSettings.ToRtfFormatString
+
+        xElements1 = xNode.Elements.ToArray()
+        For Each childElement As Xml.Linq.XElement In xElements1
+
+
+            xElements2 = childElement.Elements.ToArray()
+            For Each xElement2 As Xml.Linq.XElement In xElements2
+                ' Each level of recursion adds 10 to Indent and walks the grandchildren of the
+                ' current node.
+                strRtf = BuildRtf(xElement2, Indent + 10)
+
+            Next
+
+        Next
+
+        Return strRtf
+
+    End Function
+
+    Public Overloads Function Draw(ByVal x As Integer, ByVal y As Integer, ByVal g As Graphics, ByVal Width As Integer, ByVal Height As Integer, ByVal ScreenFontSize As Integer, ByVal NeededFontSize As Integer, ByVal GraphicsScale As Double, ByVal DPI As Double) As Integer
+        Dim PageWidth As Integer
+        Dim PageHeight As Integer
+        Dim LeftMargin As Integer
+        Dim TopMargin As Integer
+        Dim Cnt As Integer
+        Dim OldFont As Font
+        Dim FR As FORMATRANGE
+        Dim lParam As IntPtr
+        Dim wParam As IntPtr
+
+        'Apply View margins, I got 0.5 existing margins,I decided to add 0.25 margin on each side.
+        Width = Width - CInt(CDbl(DPI) * 0.5)
+        Height = Height - CInt(CDbl(DPI) * 0.5)
+        LeftMargin = x + CInt(CDbl(DPI) * 0.25)
+        TopMargin = y + CInt(CDbl(DPI) * 0.25)
+        PageWidth = Width - CInt(CDbl(DPI) * 0.25)
+        PageHeight = Height - CInt(CDbl(DPI) * 0.25)
+
+        g.PageUnit = GraphicsUnit.Inch
+
+        'Calculate the area to print
+        FR.rc.Top = CInt((TopMargin) * CDbl(DPI) / 3600 * CDbl(360))
+        FR.rc.Bottom = CInt((PageHeight) * CDbl(DPI) / 3600 * CDbl(360))
+        FR.rc.Left = CInt(LeftMargin * CDbl(DPI) / 3600 * CDbl(360))
+        FR.rc.Right = CInt((LeftMargin + PageWidth) * CDbl(DPI) / 3600 * CDbl(360))
+
+        'Same area as page size 
+        FR.rcPage = FR.rc
+
+        'Set up the print job
+        FR.hdc = g.GetHdc()
+        FR.hdcTarget = FR.hdc
+
+        'Use default print range
+        FR.chrg.cpMin = 0
+        ' cpMin 0 and cpMax -1 select the whole text.
+        FR.chrg.cpMax = -1
+
+        'Print as much text as can fit on a page.  The return value is the index 
+        'of the last character printed, plus 1.  This value can be passed to the 
+        'cpMin field to print the next page.
+
+        'Print the page by passing printdoc graphics object's HDC to the txtarea
+        lParam = Marshal.AllocCoTaskMem(Marshal.SizeOf(FR))
+        Marshal.StructureToPtr(FR, lParam, False)
+        ' A wParam of 1 renders to hdc. The result is the index of the first character that did
+        ' not fit.
+        Cnt = CInt(SendMessage(Me.Handle, EM_FORMATRANGE, New IntPtr(1), lParam))
+        Marshal.FreeCoTaskMem(lParam)
+        ' The HDC must go back before g is used again.
+        g.ReleaseHdc(FR.hdc)
+        Me.SelectAll()
+        OldFont = Me.SelectionFont
+        ' The font size is GraphicsScale times ScreenFontSize, so 1.5 and 10 give 15 points,
+        ' applied to the whole selection.
+        Me.SelectionFont = New Font("Microsoft Sans Serif", CSng(1 * GraphicsScale * ScreenFontSize), FontStyle.Regular)
+
+        wParam = Nothing
+        ' A zero wParam with a null lParam frees the formatting data the control cached for the
+        ' earlier call.
+        SendMessage(Me.Handle, EM_FORMATRANGE, New IntPtr(0), wParam)
+
+        Cnt = CInt(Me.SelectionLength)
+
+
+    End Function
+
+End Class

@@ -1,0 +1,3 @@
+Imports System.Reflection
+
+<Assembly: AssemblyVersionAttribute("4.0.9504.24946")> 

@@ -1,0 +1,21 @@
+Imports System.ComponentModel
+
+<LicenseProvider(GetType(ProtectedLicenseProvider))> _
+<TypeConverter(GetType(ViewPasswordWritePropertiesConverter))> Public Class ViewPasswordWrite : Inherits ViewPassword
+
+    Shared Sub New()
+        LicenseManager.Validate(GetType(ViewPasswordWrite))
+    End Sub
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    Public Sub New(ByVal Value As String)
+        MyBase.New(Value)
+    End Sub
+
+    Public Overrides Function ToString() As String
+        Return "Password[Length-" & Password.Length & ", Quality-" & EncryptionBase.GetPasswordQuality(Password) & "]"
+    End Function
+End Class

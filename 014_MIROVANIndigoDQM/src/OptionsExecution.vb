@@ -1,0 +1,26 @@
+Public Class OptionsExecution
+
+#Region " Control Events "
+
+    Private Sub OptionsExecution_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+    End Sub
+
+    ''' <summary>
+    ''' Copies checkbox states into the globals; the designer checks all three boxes, so untouched
+    ''' boxes set every flag True.
+    ''' </summary>
+    Public Sub LoadSettings()
+
+
+        gEnableDataCommandAutoExecute = chkEnableDataCommandAutoExecute.Checked
+        gEnableExecutionPlanAutoExecute = chkEnableExecutionPlanAutoExecute.Checked
+        gEnableDataGridAutoScheduling = chkScheduleUpdateViews.Checked
+
+
+    End Sub
+
+#End Region
+
+
+End Class

@@ -1,0 +1,40 @@
+Imports ICSharpCode.TextEditor.Document
+Imports MIROVAN.ContentConvertor.PDFDocument
+
+''' <summary>
+''' Page that edits the PDF export settings object in a property grid.
+''' </summary>
+Public Class OptionsPDF
+
+    Public PDFSettings As MIROVAN.ContentConvertor.PDFDocument.Settings
+
+    Public Sub New()
+
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        PDFProperties.SelectedObject = PDFSettings
+        PDFProperties.BestFitColumns()
+
+    End Sub
+
+    Private Sub PDFProperties_Click(sender As System.Object, e As System.EventArgs) Handles PDFProperties.GotFocus
+
+        Application.DoEvents()
+
+    End Sub
+
+    ''' <summary>
+    ''' Call after assigning PDFSettings. The field has no initial value, so the constructor's grid
+    ''' shows Nothing.
+    ''' </summary>
+    Public Sub LoadSettings()
+
+        PDFProperties.SelectedObject = PDFSettings
+        PDFProperties.BestFitColumns()
+
+    End Sub
+
+
+End Class

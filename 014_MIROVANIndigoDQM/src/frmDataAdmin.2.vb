@@ -1,0 +1,341 @@
+Imports System.Data.Common
+
+Imports MIROVAN.DataAssetEngine
+Imports MIROVAN.DataAssetEngine.DataAssetControl
+Imports MIROVAN.DataAssetEngine.DataFileControl
+Imports MIROVAN.DataAssetEngine.DataCASEControl
+Imports MIROVAN.DataEnginePro
+Imports MIROVAN.DataEnginePro.DataAssetControl
+
+Imports MIROVAN.DataAssetDesigner
+
+Imports MIROVAN.EnhControls
+Imports MIROVAN.Common
+
+Imports MIROVAN.IndigoDQM.Configuration
+Imports MIROVAN.UtilityLibrary.UITasks
+
+#Region " frmDataAdmin "
+
+Partial Public Class frmDataAdmin
+    Inherits System.Windows.Forms.Form
+
+#Region " Controls "
+
+    ''' <summary>
+    ''' WithEvents lets handlers in this class attach through Handles clauses. Friend members
+    ''' are reachable across the assembly, and Public ones from other assemblies as well.
+    ''' </summary>
+    Friend WithEvents ToolStripSeparator63 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents TreeFindToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsItemReportExplorer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewReportExplorer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReportExplorerToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator64 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DataGridContextMenuReportExplorer As System.Windows.Forms.ToolStripMenuItem
+    ''' <summary>
+    ''' These separators are Private, unlike most controls here, so only this class can reach
+    ''' them.
+    ''' </summary>
+    Private WithEvents ToolStripSeparator65 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ReportExplorerXMLTreeViewContextMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ToolStripSeparator66 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator67 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PasswordManagementToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolsItemXMLExplorer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsItemDigitalStopwatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator68 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSecurityFileEncryptionTool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsItemWebScrapingDesigner As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsItemDataSheetsEditor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsItemTextCleaner As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tabDataOutputs As System.Windows.Forms.TabPage
+    Friend WithEvents trvDataOutputs As System.Windows.Forms.TreeView
+    Friend WithEvents NewDataOutputToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileNewDataOutput As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator70 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolsItemPDFViewer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuManagement As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuManagementFilePackage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuManagementPassword As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsItemUtilityTextEditor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator69 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents RSSFeedsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator71 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolsItemDataStoreSource As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolsItemDataStores As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents NewMDBDataStoreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+#End Region
+
+#Region " Member Variables "
+
+#Region " Primary Data Engine Objects "
+
+    ''' <summary>
+    ''' Assigning a new object to a WithEvents field detaches this form's Handles handlers from
+    ''' the old object and attaches them to the new one. Assigning Nothing detaches them.
+    ''' </summary>
+    Private WithEvents mobjDataCommandQuery As DataCommandQuery
+    Private WithEvents mobjDataExecutionPlan As DataExecutionPlan
+
+    Private WithEvents DataProcessing As DataProcessing
+
+#End Region
+
+    ''' <summary>
+    ''' The initializer sets this to True when the form is constructed, so it reads True unless
+    ''' code sets it to False.
+    ''' </summary>
+    Public Property ForceClose As Boolean = True
+
+    ''' <summary>
+    ''' Any code that can reach this public field can replace the viewer, and doing so moves
+    ''' this form's handlers to the new instance.
+    ''' </summary>
+    Public WithEvents HtmlReportViewerCtl As HTMLDataReportViewer
+
+    ''' <summary>
+    ''' Both are Nothing until assigned, so code that reads them must handle Nothing as well as
+    ''' empty text.
+    ''' </summary>
+    Public Property SelectedControl As String
+    Public Property SelectedTab As String
+
+    Public WithEvents ExecutionProgress As frmExecutionProgress
+
+    Public Property DataView As DataViews
+
+    ''' <summary>
+    ''' These three are public WithEvents fields, so replacing one from outside rewires the
+    ''' handlers bound to it.
+    ''' </summary>
+    Public WithEvents Settings As MIROVAN.IndigoDQM.Configuration.Settings
+    Public WithEvents EventSink As MIROVAN.DataAssetEngine.EventSink
+    Public WithEvents AppEvents As AppEvents
+
+    Public ReadOnly Property DataAssetStore As DataStore
+        Get
+            Return Nothing
+        End Get
+    End Property
+
+#End Region
+
+#Region " Functions/Subroutines "
+
+    ''' <summary>
+    ''' Close raises FormClosing, where a handler can cancel it, and then FormClosed. A form
+    ''' shown with ShowDialog is hidden rather than disposed, so callers still own its disposal.
+    ''' </summary>
+    Public Sub CloseForm()
+        Me.Close()
+    End Sub
+
+#Region " Form Events "
+
+    Private Sub HandleLoad(sender As Object, e As System.EventArgs)
+
+    End Sub
+
+    Private Sub HandleShown(sender As Object, e As System.EventArgs)
+
+    End Sub
+
+    Private Sub HandleFormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs)
+
+    End Sub
+
+    Private Sub HandleFormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+
+    End Sub
+
+    Private Sub HandleActivated(sender As Object, e As System.EventArgs)
+
+    End Sub
+
+    Private Sub HandleResize2(sender As Object, e As System.EventArgs)
+
+    End Sub
+
+    Private Sub HandleTreeViewSelection(sender As Object, e As System.Windows.Forms.TreeViewEventArgs)
+
+    End Sub
+
+    Private Sub HandleRefreshRequest(sender As Object, e As System.EventArgs)
+
+    End Sub
+
+    Private Sub HandleKeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+
+    End Sub
+
+    Private Sub HandleMouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+
+    End Sub
+
+    Private Sub HandleMouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+
+    End Sub
+
+    Private Sub HandleTreeNodeMouseClick(sender As Object, e As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+
+    End Sub
+
+#End Region
+
+#Region " Menu & Layout Routines "
+
+    Private Sub InitializeMenus2()
+
+    End Sub
+
+    Private Sub ApplyMenuLayout()
+
+    End Sub
+
+    Private Sub ResetToolbar()
+
+    End Sub
+
+    ''' <summary>
+    ''' A call with no argument passes True.
+    ''' </summary>
+    Private Sub SetControlsEnabled(Optional enabled As Boolean = True)
+
+    End Sub
+
+    Private Sub ClearTreeViews()
+
+    End Sub
+
+    Private Sub BindDataOutputs()
+
+    End Sub
+
+    Private Sub SaveLayout()
+
+    End Sub
+
+    Private Sub RestoreLayout()
+
+    End Sub
+
+    Private Sub UpdateMenuState()
+
+    End Sub
+
+    Private Sub RebuildDataTree()
+
+    End Sub
+
+#End Region
+
+#Region " Data Methods & Routines "
+
+    Public Sub LoadData()
+
+    End Sub
+
+    ''' <summary>
+    ''' The default of False is compiled into each caller, so changing it here leaves callers in
+    ''' other assemblies passing the old value until they are rebuilt. RefreshRecords runs on
+    ''' every call.
+    ''' </summary>
+    Public Sub LoadDataQueries(Optional e As Boolean = False)
+
+        RefreshRecords()
+
+    End Sub
+
+    ''' <summary>
+    ''' As with LoadDataQueries, the optional default is fixed at each call site when that
+    ''' caller is compiled.
+    ''' </summary>
+    Public Sub ReloadData(Optional e As Boolean = False)
+
+    End Sub
+
+    Public Sub RefreshAll()
+
+    End Sub
+
+    Public Sub RefreshData()
+
+    End Sub
+
+#End Region
+
+#Region " Private Methods & Routines  "
+
+    Private Sub ConfigureDataViews()
+
+    End Sub
+
+    Private Sub ValidateDataSources()
+
+    End Sub
+
+    Private Sub ShowExecutionProgress()
+
+    End Sub
+
+    Private Sub HideExecutionProgress()
+
+    End Sub
+
+    Private Sub SaveDataQueries()
+
+    End Sub
+
+    Private Sub ResetDataQueries()
+
+    End Sub
+
+    Private Sub ExportDataOutputs()
+
+    End Sub
+
+    Private Sub ImportDataOutputs()
+
+    End Sub
+
+    Private Sub UpdateDataViews(Optional refresh As Boolean = False)
+
+    End Sub
+
+    Private Sub ShowStatusMessage(Optional message As String = "")
+
+    End Sub
+
+    Private Sub SetDataPanelVisible(Optional visible As Boolean = False)
+
+    End Sub
+
+    Private Sub SetReportExplorerVisible(Optional visible As Boolean = False)
+
+    End Sub
+
+    Private Sub SetDataStoreSelection(Optional selected As Boolean = False)
+
+    End Sub
+
+    Private Function AddTreeNode(ByRef treeView As TreeView, key As String, parentNode As TreeNode) As TreeNode
+        Return Nothing
+    End Function
+
+    Private Function FindTreeNode(ByRef treeView As TreeView, key As String, parentNode As TreeNode) As TreeNode
+        Return Nothing
+    End Function
+
+    Private Function AddTreeNodeWithData(ByRef treeView As TreeView, key As String, text As String, imageKey As String, tag As Object, Optional data As Object = Nothing) As TreeNode
+        Return Nothing
+    End Function
+
+#End Region
+
+#End Region
+
+End Class
+
+#End Region

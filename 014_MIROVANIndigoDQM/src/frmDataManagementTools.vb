@@ -1,0 +1,391 @@
+Imports MIROVAN.UtilityLibrary
+
+Partial Public Class frmDataManagementTools
+
+#Region " Form Level Variables "
+
+    Private mLoadastable As Boolean
+    Private mSettingsChanged As Boolean
+    Private mSettingsFileRead As Boolean
+
+    ''' <summary>
+    ''' Declared WithEvents so AppIsClosing stays attached to whichever instance is currently stored
+    ''' here, including one created after the first was disposed.
+    ''' </summary>
+    Private WithEvents frmPerformanceMonitor As PrefMon.frmPerformanceMonitor
+
+    Public WithEvents Settings As MIROVAN.IndigoDQM.Configuration.Settings
+    Public WithEvents AppEvents As AppEvents
+
+#End Region
+
+#Region " Form Manipulations / Events "
+
+    Private Sub OnRuntimeError(ByVal sender As Object, ByVal e As System.EventArgs) Handles AppEvents.RuntimeError
+    End Sub
+
+    Private Sub HandleDQMEvents(ByVal sender As Object, ByVal e As System.EventArgs) Handles AppEvents.StoreNameChange
+        ' DirectCast throws InvalidCastException if the event is raised with a sender that is not
+        ' an AppEvents.
+        Dim aSender As AppEvents = DirectCast(sender, AppEvents)
+
+    End Sub
+
+
+    Private Sub frmDataTools_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        Select Case e.CloseReason
+            Case CloseReason.UserClosing
+
+        End Select
+
+    End Sub
+
+#End Region
+
+#Region " Systems Level Notifications "
+
+    Private Sub OnShown(ByVal sender As Object, ByVal e As System.EventArgs)
+    End Sub
+
+#End Region
+
+#Region " Performance Monitor "
+
+    Private Sub StartPerformanceMonitor(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' A modeless form that has been closed is disposed, and calling Show on it would throw, so
+        ' a new instance is made then; otherwise the existing one is reused so only one monitor
+        ' window exists.
+        If frmPerformanceMonitor Is Nothing OrElse frmPerformanceMonitor.IsDisposed Then
+            frmPerformanceMonitor = New PrefMon.frmPerformanceMonitor
+
+        End If
+        frmPerformanceMonitor.Show()
+
+    End Sub
+#End Region
+
+    Private Sub OnPrefDisplayChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        ' Any value other than vbTrue or vbFalse matches neither case, and the tooltips keep their
+        ' current state.
+        Select Case Settings.ToolTips
+            Case vbTrue
+                objUI.SetToolTips(TitleBar1, 220, , , , , , , , , False)
+                objUI.SetToolTips(lsvItems, 220)
+            Case vbFalse
+                objUI.SetToolTips(TitleBar1, , , , True)
+                objUI.SetToolTips(lsvItems, , , , True)
+        End Select
+
+    End Sub
+
+    Private Sub frmDataTools_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        Dim mStoreList As String = String.Empty
+        Dim mPath As String = String.Empty
+
+    End Sub
+
+    Private Sub RibbonButton27_Click(sender As System.Object, e As System.EventArgs)
+
+    End Sub
+
+    Private Sub frmDataManagementTools_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+
+    End Sub
+
+#Region " Load / Refresh Form "
+
+    ''' <summary>
+    ''' The menu item, the context menu item and the toolbar button all share this handler, so each
+    ''' refresh path behaves the same.
+    ''' </summary>
+    Private Sub RefreshList(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuViewRefresh.Click,
+            RefreshListContextMenuItem.Click, RefreshToolStripButton.Click
+
+        RefreshData()
+
+    End Sub
+
+    ''' <summary>
+    ''' Public, so other forms can trigger a refresh without going through a menu event.
+    ''' </summary>
+    Public Sub RefreshData()
+
+    End Sub
+
+    Public Sub LoadData()
+
+
+    End Sub
+
+#End Region
+
+#Region " Tool Buttons "
+
+    Private Sub RibbonButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+#End Region
+
+#Region " Menu Handlers "
+
+    Private Sub OpenFile(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileOpen.Click
+
+
+        ' The lookup key is the two menu captions joined together, so renaming either menu item's
+        ' Text changes which source directory the dialog opens in.
+        Dim result = frm.ShowFileDialog(True, GetSourceDirectory(mnuFileExportDataStore.Text & ToolsItemDataStoreSource.Text))
+        ' Only OK reloads the list; Cancel or any other result leaves the current items as they
+        ' are.
+        Select Case result.Equals(DialogResult.OK)
+            Case True
+
+                LoadData()
+        End Select
+
+
+    End Sub
+
+    Private Sub CloseFile(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileClose.Click
+
+
+    End Sub
+
+#End Region
+
+#Region " Performance Monitor Stuff "
+
+    Private Sub ShowAboutPerformanceMonitor(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub OpenPerformanceMonitor(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+
+    End Sub
+
+    Private Sub PausePerformanceMonitor(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+#End Region
+
+#Region " View Stuff "
+
+    Private Sub ShowListAsLargeIcons(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub ShowListAsSmallIcons(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub mnuSmallIcons_Click(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub mnuList_Click(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub mnuDetails_Click(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuListDetails.Click
+
+    End Sub
+
+
+    Private Sub ViewMainToolbar(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuViewMain.Click
+
+    End Sub
+
+    Private Sub HideStatusBar(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuViewHideStatusBar.Click
+
+    End Sub
+
+    Private Sub Themes_Click(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub mnuViewGroupByVariable_Click(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Public Sub ShowPerformanceMonitor()
+
+    End Sub
+
+    ''' <summary>
+    ''' Runs each time the performance monitor window closes, whether the user closed it or the
+    ''' application is exiting.
+    ''' </summary>
+    Private Sub AppIsClosing(ByVal sender As Object, ByVal ac As System.Windows.Forms.FormClosedEventArgs) Handles frmPerformanceMonitor.FormClosed
+        LoadAppFileMenuItems()
+
+    End Sub
+
+    Private Sub ShowErrorLog(ByVal sender As Object, ByVal ac As System.EventArgs) Handles _mnuToolsErrorLog.Click
+
+    End Sub
+
+    Private Sub ShowTextEditor(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemTextEditor.Click
+
+    End Sub
+
+    Private Sub ShowXmlEditor(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemXMLEditor.Click
+
+    End Sub
+
+    Private Sub ContentEd(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemContentEditor.Click
+
+    End Sub
+
+    Private Sub ScriptEd(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemScriptEditor.Click
+
+    End Sub
+
+    Private Sub ExpressEd(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemExpressionEditor.Click
+
+    End Sub
+
+    Private Sub goQueryDesigner(sender As Object, ac As System.EventArgs) Handles ToolsItemXQueryDesigner.Click
+
+    End Sub
+
+    Private Sub goXPathQueryDesigner(sender As Object, ac As System.EventArgs) Handles ToolsItemQueryDesigner.Click
+
+    End Sub
+
+    Private Sub LayoutDataToTables(sender As Object, ac As System.EventArgs) Handles ToolsItemReportDesigner.Click
+
+    End Sub
+
+    Private Sub ShowReportViewer(sender As Object, ac As System.EventArgs) Handles ToolsItemReportViewer.Click
+
+
+    End Sub
+
+#End Region
+
+#Region " Tool Stuff "
+
+    Private Sub BackupDataStore(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolStripMenuBackupDataStore.Click
+
+    End Sub
+
+    Private Sub RestoreDataStore(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolStripMenuRestoreDataStore.Click
+
+    End Sub
+
+#End Region
+
+
+#Region " Database Utilities "
+
+    Private Sub setChartDataToExcel(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub ListChartToExcel(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ListContextMenuItem12.Click
+
+    End Sub
+
+    Private Sub LogChartDataToExcel(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub SetChartToExcel(ByVal sender As Object, ByVal ac As System.EventArgs)
+        SetComputerNames()
+
+    End Sub
+
+    Private Sub setItemImpactToExcel(ByVal sender As Object, ByVal ac As System.EventArgs)
+    End Sub
+
+#End Region
+
+#Region " Management "
+
+    Private Sub ManageFilePackages(ByVal sender As Object, ByVal ac As System.EventArgs) Handles _mnuToolsErrorLog.Click
+
+    End Sub
+
+    Private Sub raDateRange(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub raTimeRange(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub ReportRunner(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub SetComputerNames()
+
+
+    End Sub
+
+
+    Private Sub Do_Runtime_Error(ByVal sender As Object, ByVal e As System.EventArgs)
+
+
+    End Sub
+
+#End Region
+
+    Private Sub ShowSystemStatus(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+
+    Private Sub ShowSystemReport(ByVal sender As Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+    Private Sub ViewAESEncryptionSettings(ByVal sender As Object, ByVal ac As EventArgs) Handles mnuSecurityAESSettings.Click
+
+    End Sub
+
+    Private Sub ToolsItemDataTreeView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemDataTreeView.Click
+
+    End Sub
+
+    Private Sub ToolsItemDataFiltering_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemDataFiltering.Click
+
+    End Sub
+
+    ''' <summary>
+    ''' The form receives KeyDown only when it has focus itself or KeyPreview is on; keys typed into
+    ''' the list go to the list.
+    ''' </summary>
+    Private Sub KataDrop(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+        Select Case e.KeyCode
+            Case Keys.H
+                ' This requires Alt alone; Ctrl+Alt+H or Shift+Alt+H does not match.
+                If e.Modifiers = Keys.Alt Then
+
+
+                End If
+
+            ' D0 is the top-row zero key, not NumPad0. Debug.WriteLine is compiled only when DEBUG
+            ' is defined, so release builds write nothing.
+            Case Keys.D0
+                Call Debug.WriteLine(".............................")
+
+
+        End Select
+
+
+    End Sub
+
+#Region " WebScrapingProject "
+
+    Private Sub FinishSave(sender As Object, e As EventArgs)
+
+    End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,330 @@
+Imports MIROVAN.DataAssetEngine
+Imports MIROVAN.DataAssetDesigner
+Imports MIROVAN.DataReportEngine
+Imports MIROVAN.UtilityLibrary
+
+''' <summary>
+''' Dialog for editing one data report definition. Its controls and layout are declared in the
+''' designer half of this partial class.
+''' </summary>
+Public Class frmDataReport
+
+    Private pIsNewRecord As Boolean
+    Private pIsClosing As Boolean
+#Region "PROPERTIES"
+    Public Property ParentGUID As String
+    Private pIsFolderChanged As Boolean
+    Public Property FolderChanged() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+
+        End Set
+    End Property
+
+    Private pDataReportID As Integer
+    Public Property DataReportID() As Integer
+        Get
+            Return 0
+        End Get
+        Set(ByVal value As Integer)
+
+        End Set
+    End Property
+
+    Private pDataReportGUID As Guid
+    Public Property DataReportGUID() As Guid
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As Guid)
+
+        End Set
+    End Property
+
+    Private hDataReport As DataReport
+    Public Property DataReport() As DataReport
+        Get
+            Return Nothing
+        End Get
+        Set(value As DataReport)
+        End Set
+    End Property
+
+    Private pDataReportText As String
+    Public Property DataReportText() As String
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As String)
+
+        End Set
+    End Property
+
+    Private _DefaultReport As DataReport
+    ''' <summary>
+    ''' Stored and returned as given, with no checks or conversion.
+    ''' </summary>
+    Public Property DefaultReport As DataReport
+        Get
+            Return _DefaultReport
+        End Get
+        Set(value As DataReport)
+            _DefaultReport = value
+        End Set
+    End Property
+
+    Private _OriginalData As DataReport
+    ''' <summary>
+    ''' Works the same way as DefaultReport: the setter keeps the value passed in, and the getter
+    ''' hands it back.
+    ''' </summary>
+    Public Property OriginalData As DataReport
+        Get
+            Return _OriginalData
+        End Get
+        Set(value As DataReport)
+            _OriginalData = value
+        End Set
+    End Property
+
+    Private fmIsCopy As Boolean
+    Public Property IsCopy() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+
+        End Set
+    End Property
+
+    Private pIsLoaded As Boolean
+    Public Property HasLoaded() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+
+        End Set
+    End Property
+
+    Private pIsSaved As Boolean
+    Public Property HasSaved() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+
+        End Set
+    End Property
+
+    Private pIsDirty As Boolean
+    Public Property IsDirty() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+
+        End Set
+    End Property
+    Public Property IsNew() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+
+        End Set
+    End Property
+#End Region
+
+#Region "EVENTS"
+
+    ''' <summary>
+    ''' Bound through Handles to the WithEvents field cmdOK. Renaming that designer field breaks
+    ''' this binding.
+    ''' </summary>
+    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
+
+    End Sub
+
+    Private Sub btnRefreshData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub cmdPropertiesRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub frmDataReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+
+    End Sub
+
+    Private Sub frmDataReport_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub frmDataReport_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)
+
+    End Sub
+#End Region
+
+#Region "METHODS"
+
+    Private Sub InitializeForm()
+
+    End Sub
+
+    Public Function CheckChanged() As Boolean
+        Return True
+    End Function
+#End Region
+
+#Region "DATA MODEL PULL METHODS"
+
+    Public Sub LoadDefaults()
+
+
+    End Sub
+
+    Public Sub LoadData()
+    End Sub
+
+    Private Sub SaveDocumentPUSH(Optional e As DataReport = Nothing)
+
+    End Sub
+
+
+    Public Sub SaveData()
+
+    End Sub
+#End Region
+
+    Private Sub SaveReportNotes()
+
+    End Sub
+
+    Private Sub btnNotesPrintAsDocument_Click1()
+
+
+    End Sub
+
+    Private Sub PreviewData()
+
+    End Sub
+
+    Private Sub btnPrintNotes_Click(sender As Object, e As System.EventArgs)
+
+    End Sub
+
+
+    Private Sub btnDataSourceExplore_Click(sender As Object, e As System.EventArgs)
+
+    End Sub
+
+    Private Sub btnDataPreviewRefresh_Click(sender As System.Object, e As System.EventArgs)
+
+    End Sub
+
+    Private Sub LoadFile()
+
+    End Sub
+
+    Private Sub btnReportFile_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Function ValidateScripts() As Boolean
+        Return True
+    End Function
+
+#Region "REPORTING OPTIONS"
+
+    Private Sub btnNotesPlus_Click(sender As Object, e As EventArgs)
+
+
+    End Sub
+
+    Private Sub btnMiniDocPlusSM_Click(sender As Object, e As EventArgs)
+
+
+    End Sub
+
+    Private Sub btnMiniDocPlus_Click(sender As Object, e As EventArgs)
+
+
+    End Sub
+
+
+    Private Sub btnBasicDoc_Click(sender As Object, e As EventArgs)
+
+
+    End Sub
+
+    Private Sub btnProperties_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub btnReportURI_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub btnReportText_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Function CheckReportFile(ByVal filePath As String, Optional ByVal showMessage As Boolean = False) As Boolean
+        Return True
+    End Function
+
+    Private Sub btnHTMLReportLocation_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub btnHTMLReportLocationURI_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub btnAddFolder_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub btnNotes_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub PopulateDRSDataSources()
+    End Sub
+
+    Private Sub chkSaveHTMLReport_CheckedChanged(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub ImportLibraryTestReport(ByVal e As TreeNode)
+
+    End Sub
+
+#End Region
+
+#Region "MISC METHODS"
+    ''' <summary>
+    ''' Bound through Handles to cmdCancel, the same way the save handler is bound to cmdOK.
+    ''' </summary>
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
+    End Sub
+
+    Private Sub ImportLibraryTestOriginal()
+    End Sub
+#End Region
+
+#Region "MISC"
+    ''' <summary>
+    ''' Bound through Handles to the WithEvents field btnReadRDL, so renaming or removing that
+    ''' designer field stops this handler compiling. The button's icon is looked up in ImageList1 by
+    ''' the key "document-report-2.ico", which must stay registered there.
+    ''' </summary>
+    Private Sub btnReadRDL_Click(sender As Object, e As EventArgs) Handles btnReadRDL.Click
+
+    End Sub
+#End Region
+End Class

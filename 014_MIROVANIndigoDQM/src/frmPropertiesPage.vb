@@ -1,0 +1,215 @@
+Imports System.Windows.Forms
+Imports MIROVAN.DataConnect
+Imports Microsoft.Reporting.WinForms
+Imports MIROVAN.DataAssetDesigner
+Imports ICSharpCode.TextEditor.Document
+Imports System.Xml.XPath
+
+
+Public Class frmPropertiesPage
+
+	Public Property BinarySerialisation As Boolean
+		Get
+			Return True
+		End Get
+		Set(value As Boolean)
+
+		End Set
+	End Property
+	Public Property BinaryToBase64 As Boolean
+		Get
+			Return True
+		End Get
+		Set(value As Boolean)
+
+		End Set
+	End Property
+	Public Property FileExtensions As String
+		Get
+			Return Nothing
+		End Get
+		Set(value As String)
+
+		End Set
+	End Property
+
+	Public Property ShowOpenSave As Boolean
+		Get
+			Return True
+		End Get
+		Set(value As Boolean)
+
+		End Set
+	End Property
+
+	Public Property CloseOnly As Boolean
+		Get
+			Return True
+		End Get
+		Set(value As Boolean)
+
+		End Set
+	End Property
+
+	''' <summary>
+	''' Only keeps the reference; nothing here hands it to the property grid.
+	''' </summary>
+	Public Property SelectedObject As Object
+		Get
+			Return m_selectedObject
+		End Get
+		Set(value As Object)
+			m_selectedObject = value
+		End Set
+	End Property
+
+	Private m_alteredItemLabel As String
+	Private m_bClosingPending As Boolean
+	Private m_bisDirty As Boolean
+	Private m_selectedObject As Object
+
+	Private m_bUpdatingValues As Boolean
+	Private m_bIsAltered As Boolean
+
+	Private m_sOriginalXML As String
+	Private m_bExternalEditing As Boolean
+	Private m_bIsClosing As Boolean
+
+	Public Sub Initialize()
+
+	End Sub
+	''' <summary>
+	''' Stores e as the dirty flag (True when called with no argument), then refreshes the label.
+	''' </summary>
+	Public Sub SetIsDirty(Optional e As Boolean = True)
+		Dim clsCurrentContainer As Object = Me
+
+		If clsCurrentContainer IsNot Nothing Then
+			If e = False Then
+				m_bisDirty = e
+			Else
+				If e = True Then
+					m_bisDirty = e
+				End If
+
+			End If
+			SetLabelText()
+		End If
+	End Sub
+
+	Private Sub SetLabelText()
+
+
+	End Sub
+
+	Public Overloads Sub LoadData()
+
+		' An unset label yields just "Properties for ", since Nothing concatenates as an empty
+		' string.
+		Me.Text = "Properties for " & m_alteredItemLabel
+
+	End Sub
+
+	Public Overloads Sub SaveData()
+
+	End Sub
+
+	Private Function CheckData() As Boolean
+
+		Return True
+
+	End Function
+
+	Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
+
+	End Sub
+
+	Private Sub btnXML_Click(sender As Object, e As EventArgs) Handles btnXML.Click
+		Try
+
+		Catch ex As Exception
+
+		End Try
+	End Sub
+
+	Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+
+		Close()
+
+
+	End Sub
+
+	Private Sub frmPropertiesPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+		Try
+
+			m_bIsClosing = True
+		Catch ex As Exception
+
+		End Try
+	End Sub
+
+	''' <summary>
+	''' Confirms before calling DoRestart; answering No leaves every property as it is, and any
+	''' error is logged rather than raised.
+	''' </summary>
+	Private Sub btnClear_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+		Try
+			If MessageBox.Show("Are You sure you want to clear all current properties", "Confirm", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
+				DoRestart()
+			Else
+				Exit Sub
+			End If
+
+		Catch ex As Exception
+			DoErrorLog(ex.Message, "btnClear_Click")
+		End Try
+	End Sub
+
+	Private Sub btnOpen_Click(sender As Object, e As EventArgs) Handles btnOpen.Click
+		Try
+			Dim dlg As New OpenFileDialog
+			dlg.InitialDirectory = m_sOpenLocation
+			' The extIDQM extension is spliced in twice, once for the visible label and once for
+			' the match pattern.
+			dlg.Filter = "ReportPack (*." & extIDQM & ")|*." & extIDQM & "|All Files (*.*)|*.*"
+
+
+			If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
+				' Remembered before DoConfigOpen runs, so it is kept even if opening the file
+				' fails.
+				m_sOpenLocation = dlg.FileName
+
+				DoConfigOpen(dlg.FileName)
+			Else
+				Exit Sub
+			End If
+		Catch ex As Exception
+			DoErrorLog(ex.Message, "btnOpen_Click")
+		End Try
+	End Sub
+
+	Private Sub PropertyGridEx1_ResetRequired(s As Object, e As EventArgs) Handles Properties.ResetRequired
+		Try
+
+		Catch ex As Exception
+
+		End Try
+	End Sub
+
+	Private Sub Properties_PropertyValueChanged(s As Object, e As PropertyValueChangedEventArgs) Handles Properties.PropertyValueChanged
+
+	End Sub
+
+	Private Sub SetSelectedReportDefinition()
+
+	End Sub
+
+	''' <summary>
+	''' Always warns and returns True whatever sData holds; newtype must not be Nothing.
+	''' </summary>
+	Public Function ValidateRDL(sData As String, newtype As System.Type) As Boolean
+		MsgBox("Specified type [" + newtype.ToString + "] is not a type include in the current XSD. Converted data may note be compatible")
+		ValidateRDL = True
+	End Function
+
+End Class

@@ -1,0 +1,337 @@
+Imports Microsoft.Win32
+Imports System.Globalization.NumberStyles
+Imports System.Globalization.CultureInfo
+Imports System.IO
+Imports System.EventArgs
+Imports MIROVAN.UtilityLibrary
+Imports MIROVAN.DataAssetEngine
+Imports MIROVAN.DataEnginePro.Core
+Imports MIROVAN.DataEnginePro
+Imports MIROVAN.ContentEditor
+Imports MIROVAN.ContentConvertor
+Imports System.Drawing.Printing
+Imports MIROVAN.EnhControls
+
+Imports System.Drawing.Color
+Imports MIROVAN.IndigoDQM.Resources
+Imports MIROVAN.DataEncryptTool
+Imports System.Security.Cryptography.X509Certificates
+Imports System.Web.Services.Description
+
+''' <summary>
+''' The window that shows the installation's status and system log. Its controls are declared in the
+''' designer part of this partial class. In the handlers here, the parameter e is the sender and ac
+''' is the event arguments, which reverses the usual naming.
+''' </summary>
+Public Class frmSystemStatus
+
+#Region "Variables"
+
+    Private PreventChange As Boolean
+    Private doc As PrintDocument
+    Private printsettings As PrinterSettings
+    ''' <summary>
+    ''' This field is declared WithEvents, so any Handles clauses on its events attach when an
+    ''' instance is assigned and detach when the field is set to Nothing.
+    ''' </summary>
+    Public WithEvents AppEvents As AppEvents
+
+#End Region
+
+#Region "Settings"
+
+    Private Sub cmdSettings_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+
+    Private Sub SaveSettings(ByVal e As System.Object, ByVal ac As System.EventArgs)
+
+    End Sub
+
+
+    ''' <summary>
+    ''' AppEvents must hold an instance by the time the form closes, or the Dispose call raises a
+    ''' NullReferenceException.
+    ''' </summary>
+    Private Sub frmSystemStatus_FormClosed(ByVal e As System.Object, ByVal ac As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Me.AppEvents.Dispose()
+        ' Setting the WithEvents field to Nothing after disposing detaches this form's handlers,
+        ' so the disposed object keeps no link back to the closed form.
+        Me.AppEvents = Nothing
+    End Sub
+
+
+    Private Sub frmSystemStatus_Load(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles MyBase.Load
+
+    End Sub
+
+    Private Sub LoadProperties()
+    End Sub
+
+#End Region
+
+#Region "Data Store Methods"
+
+    Public Sub LoadData()
+        ' The cursor is reset before DoEvents, so queued messages, including user clicks, are
+        ' handled with the normal pointer. They may re-enter this form's handlers before LoadData
+        ' returns.
+        Me.Cursor = Cursors.Default
+        Application.DoEvents()
+    End Sub
+
+    Private Sub PreviewStore()
+    End Sub
+
+    Private Sub DeleteStore()
+    End Sub
+
+    Private Sub ResizeMe()
+    End Sub
+
+#End Region
+
+#Region "File and Toolbar Methods"
+
+    'File and toolbar menu options
+
+    Private Sub OpenMenu()
+        ' DoEvents runs before the cursor reset here, which is the reverse of LoadData. Queued
+        ' messages, including clicks that could start another menu action, are processed while the
+        ' earlier pointer is still shown. SaveMenu and DeleteMenu follow the same order.
+        Application.DoEvents()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub SaveMenu()
+        Application.DoEvents()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+
+    Private Sub DeleteMenu()
+        Application.DoEvents()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
+#Region "Events"
+
+    ''' <summary>
+    ''' Despite the name, this runs on the Click event of the log editor, not when its text changes.
+    ''' </summary>
+    Private Sub RTBTextChanged(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles txtSystemLog.Click
+
+    End Sub
+
+    Private Sub LetterCase(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub RecordCursorLocation(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub RestrictedItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub frmSystem_ImportFile(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub ShortcutMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub SaveToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub DropDownColor_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuFilePrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub mnuFilePageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub frmSystemStatus_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub frmSystemStatus_Deactivate(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub ShowButtonText(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim dlg As System.Windows.Forms.ColorDialog
+
+        dlg = New System.Windows.Forms.ColorDialog
+
+        ' Only an OK result counts as a colour choice. After Cancel or closing the dialog,
+        ' dlg.Color is not a selection.
+        If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        End If
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub ToolStripLabel1_Click(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub ToolStripLabel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub frmSystemStatus_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub txtActive_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub frmSystemStatus_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub mnuEditCopy_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuEditSelectAll_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuViewRefresh_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+#End Region
+
+#Region "Printing Functions"
+
+    Private Sub printPrintContent(ByVal sender As PrintDocument)
+
+    End Sub
+
+    Private Sub PrintPreviewMenu()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
+#Region "Tools Menu Events"
+
+    Private Sub ToolsItemSettingsAndOptions_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub ToolsItemDataStores_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub ToolsItemDataStoreSource_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub NewMDBDataStoreToolStripMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub SystemReportToolStripMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub ExitMenu()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub UpdateStatus(ByVal message As String)
+    End Sub
+
+    Private Sub ToolStripMenuBackupDataStore_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub ToolStripMenuRestoreDataStore_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+#End Region
+
+#Region "Help and List Methods"
+
+    Private Sub HelpContentsMenu()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub OpenListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub ClearListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub CopyListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub WebPageMIROVANSoftware()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub SaveListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub RefreshListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub ListContextMenuItem12_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuHelpContents_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuHelpIndex_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuHelpSearch_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuHelpReadMe_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuHelpTechSupport_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuHelpMIROVAN_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuHelpHardwareID_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuHelpLicenseInfo_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub mnuHelpAbout_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub tmrStatusBar_Tick(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+#End Region
+
+#Region "Quality Methods"
+
+    Public Sub SetPasswordQuality()
+    End Sub
+
+    Private Sub CleanDatastoreMenu(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub CleanToolStripMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+    Private Sub CleanToolStripButton_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,946 @@
+Option Compare Text
+
+Imports MIROVAN.DataEngine.Core
+Imports System.Xml.Serialization
+
+Imports System.Web
+Imports MIROVAN.DirReader
+Imports Abot
+
+Imports SCS = System.ComponentModel
+Imports SXS = System.Xml.Serialization
+
+Namespace DataAssetEngine
+    ''' <summary>
+    ''' Two serialization paths apply. Serializable lets a binary formatter copy every private field
+    ''' below, so each field type must itself be serializable for that path to succeed.
+    ''' XmlSerializer instead writes only public read/write properties and needs the public
+    ''' parameterless constructor. XmlRoot and XmlType fix the element name to DataCommandQuery both
+    ''' as a document root and when nested inside another object.
+    ''' </summary>
+    <Serializable()> _
+    <XmlRoot("DataCommandQuery")> _
+    <XmlType("DataCommandQuery")> _
+    Public Class DataCommandQuery
+        Inherits DataQuery
+
+#Region "Members"
+
+        Private m_commandtext As String
+
+        Private m_datasource As MIROVAN.DataEngine.Core.DataSourceTypes
+
+        Private m_parameters As Boolean
+        Private m_hasparameters As Boolean
+        Private m_connection As Boolean
+
+        Private m_head As Boolean
+
+        Private m_commandtimeout As Boolean
+
+        Private m_webcrawler As Boolean
+        Private m_xslttransform As Boolean
+
+        Private m_initial As String
+        Private m_referer As Boolean
+
+
+        Private m_start As Date
+        Private m_Finish As Date
+        Private m_elapsed As System.TimeSpan
+        Private m_message As System.Text.StringBuilder
+        Private m_warning As String
+        Private m_xqueryresults As String
+        Private m_xsltresults As String
+        Private m_xmlresults As String
+        Private m_schemaresults As String
+        Private m_jsonresults As String
+        Private m_csvresults As String
+
+        Private m_cancelled As Boolean
+        Private m_connectionobject As DataSourceConnection
+        Private m_dataLinkType As DataSourceConnection.DataLinkTypes
+
+
+        Private m_DataType As DataStore.ResourceSources
+        Private m_DataTypes As DataSourceConnection.DataRawTypes
+        Private m_TypeKinds As String
+        Private m_XQueryUri As String
+        Private m_Simple As Boolean
+
+        Private m_R As MIROVAN.DataReportEngine.Reporting
+
+        Private m_urihelper As DataEngine.Core.InetTransfer
+        Private m_DataSet As DataFileStream
+
+        Private m_DirReader As DirReader.DirToXML
+
+        Private m_DataClass As DataEngine.Core.DataClass
+        Private m_SiteURI As String
+        ''' <summary>
+        ''' WithEvents lets a method handle this crawler's events through a Handles clause.
+        ''' Assigning another crawler to the field detaches those handlers from the old instance and
+        ''' attaches them to the new one.
+        ''' </summary>
+        Private WithEvents WebCrawler As Abot.Crawler.PoliteWebCrawler
+
+        Private m_webcraler As DataWebCrawler
+        Private m_webScraper As DataURIHelper.DataWebScraperBuilder
+        Private m_pagelinks As List(Of String)
+        Private m_imagelinks As List(Of String)
+        Private m_WebPages As List(Of MIROVAN.DataReportEngine.WebPage)
+
+        Private m_pageCounter As Integer
+        Private m_startURL As String
+        Private m_resultsXMLFormat As DataURIHelper.DataXMLBuilderSchema.XMLDataTypes
+        Private m_resultsXMLdata As Boolean
+
+        Private m_resultsDSC As DataEngine.Core.DataSource
+        Private m_resultsdata As Object
+
+
+        Private m_value As ExecuteStatus
+
+#End Region '****************************************************************************************************************************************************
+
+#Region "Properties"
+
+        ''' <summary>
+        ''' ExecuteProgress and Executed both carry PropertyChangedEventArgs, so a handler receives
+        ''' only a PropertyName string and must read any further detail from the sender.
+        ''' </summary>
+        Public Event ExecuteProgress(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs)
+        ''' <summary>
+        ''' XmlIgnore keeps this out of the XML form of the query, and Browsable(False) hides it
+        ''' from a PropertyGrid. The same pair recurs on the result and status members below, so
+        ''' runtime state never appears in the serialized XML definition.
+        ''' </summary>
+        <SXS.XmlIgnore()> _
+        <System.ComponentModel.Browsable(False)> _
+        Public Property ExecuteState As ExecuteStatus
+            Get
+                Return Nothing
+            End Get
+            Set(value As ExecuteStatus)
+
+            End Set
+        End Property
+
+        Public Event Executed(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs)
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public Property ResultData As Object
+            Get
+                Return Nothing
+            End Get
+            Set(value As Object)
+            End Set
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public Property IncludeData As Boolean
+            Get
+                Return True
+            End Get
+            Set(value As Boolean)
+            End Set
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public Property ResultSource As DataEngine.Core.DataSource
+            Get
+                Return Nothing
+            End Get
+            Set(value As DataEngine.Core.DataSource)
+            End Set
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public Property ResultXMLType As DataURIHelper.DataXMLBuilderSchema.XMLDataTypes
+            Get
+                Return Nothing
+            End Get
+            Set(value As DataURIHelper.DataXMLBuilderSchema.XMLDataTypes)
+            End Set
+        End Property
+
+
+        <System.ComponentModel.Browsable(False)>
+        <SXS.XmlIgnore()>
+        Public Property DataRaw As String
+            Get
+                Return Nothing
+            End Get
+            Set(value As String)
+            End Set
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property HasResultXSD As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public Property StatusIcon As String
+            Get
+                Return Nothing
+            End Get
+            Set(value As String)
+            End Set
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public Property StatusText As String
+            Get
+                Return Nothing
+            End Get
+            Set(value As String)
+            End Set
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property StatusMessage As String
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property HasError As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property HasWarning As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property ExecuteError As String
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+#Region "Source Properties"
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property DataLinkType() As DataSourceConnection.DataLinkTypes
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        <System.ComponentModel.Browsable(False)>
+        <SXS.XmlIgnore()>
+        Public ReadOnly Property ResultDataType() As MIROVAN.DataEngine.Core.DataSourceTypes
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+#End Region
+
+
+#End Region
+
+
+        Public Overrides Sub CancelExecute()
+
+        End Sub
+
+#Region "Constructor"
+
+        ''' <summary>
+        ''' XmlSerializer rebuilds the object through this public parameterless constructor. Unlike
+        ''' the other two constructors it does not call Initialize, so a deserialized instance has
+        ''' none of Initialize's setup until Initialize is called.
+        ''' </summary>
+        Public Sub New()
+            MyBase.New()
+
+        End Sub
+
+
+        ''' <summary>
+        ''' Initialize runs only after MyBase.New has completed, so it can rely on whatever
+        ''' DataQuery sets up in its own constructor.
+        ''' </summary>
+        Public Sub New(ByVal e As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal p As String)
+            MyBase.New()
+
+            Initialize()
+        End Sub
+
+
+        ''' <summary>
+        ''' This constructor follows the same order as the one above: the base constructor runs
+        ''' first, then Initialize.
+        ''' </summary>
+        Public Sub New(ByVal e As DataSourceConnection.DataLinkTypes)
+            MyBase.New()
+
+            Initialize()
+
+        End Sub
+
+
+#End Region
+
+#Region "INI"
+
+
+        ''' <summary>
+        ''' Category, ReadOnly and DisplayName only change how a PropertyGrid shows this member. The
+        ''' grid lists it under Data Connection with the caption Parameters rather than its code
+        ''' name, and the user cannot edit it there.
+        ''' </summary>
+        <System.ComponentModel.DisplayName("Parameters")>
+        <SXS.XmlIgnore()>
+        <SCS.Category("Data Connection")>
+        <SCS.ReadOnly(True)>
+        Public ReadOnly Property ResultConnection As System.Data.Common.DbConnection
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property DataSourceConnection As DataSourceConnection
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Category("Data Connection")>
+        <System.ComponentModel.ReadOnly(True)>
+        <System.ComponentModel.DisplayName("Connection Time")>
+        <System.ComponentModel.Description("The Connection Time of the Data Command Query Data Source.")>
+        Public ReadOnly Property ConnectionTime As System.DateTime
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+
+        ''' <summary>
+        ''' This has no XmlIgnore but is still not written to XML, because XmlSerializer skips
+        ''' properties that have no setter. The same holds for every other ReadOnly property in this
+        ''' class.
+        ''' </summary>
+        <System.ComponentModel.Category("Data Connection")>
+        <System.ComponentModel.ReadOnly(True)>
+        <System.ComponentModel.Description("Indicates the Connection State of the Data Command Query Data Source.")>
+        <System.ComponentModel.DisplayName("Connection State")>
+        Public ReadOnly Property ConnectionState As String
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property Cancelled As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        <System.ComponentModel.Category("Execution Details")>
+        <System.ComponentModel.ReadOnly(True)>
+        <System.ComponentModel.DisplayName("Has Executed")>
+        <System.ComponentModel.Description("Indicates if the Data Command Query has Executed.")>
+        <SXS.XmlIgnore()>
+        Public ReadOnly Property HasExecuted As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+
+        <System.ComponentModel.Category("Execution Details")>
+        <System.ComponentModel.ReadOnly(True)>
+        <System.ComponentModel.DisplayName("Is Busy")>
+        <System.ComponentModel.Description("Indicates if the Data Command Query is currently Busy.")>
+        <SXS.XmlIgnore()>
+        Public ReadOnly Property IsBusy As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+
+        <System.ComponentModel.Category("Execution Details")>
+        <System.ComponentModel.ReadOnly(True)>
+        <System.ComponentModel.DisplayName("Is Executing")>
+        <System.ComponentModel.Description("Indicates if the Data Command Query is currently Executing.")>
+        <SXS.XmlIgnore()>
+        Public ReadOnly Property IsExecuting As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        <System.ComponentModel.Category("Execution Details")>
+        <System.ComponentModel.ReadOnly(True)>
+        <System.ComponentModel.DisplayName("Start Time")>
+        <System.ComponentModel.Description("The Execution Start Time of the Data Command Query.")>
+        <SXS.XmlIgnore()>
+        Public ReadOnly Property StartTime As String
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+
+        <System.ComponentModel.Category("Execution Details")>
+        <System.ComponentModel.ReadOnly(True)>
+        <System.ComponentModel.DisplayName("Finish Time")>
+        <System.ComponentModel.Description("The Execution Finish Time of the Data Command Query.")>
+        <SXS.XmlIgnore()>
+        Public ReadOnly Property FinishTime As String
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' ExpandableObjectConverter lets a PropertyGrid expand the TimeSpan into its parts. For
+        ''' example an elapsed value of 00:02:05 shows Minutes 2 and Seconds 5, alongside totals
+        ''' such as TotalSeconds 125.
+        ''' </summary>
+        <System.ComponentModel.Category("Execution Details")>
+        <System.ComponentModel.TypeConverter(GetType(System.ComponentModel.ExpandableObjectConverter))>
+        <System.ComponentModel.ReadOnly(True)>
+        <System.ComponentModel.DisplayName("Elapsed Time")>
+        <System.ComponentModel.Description("The Execution Time Elapsed for the Data Command Query from Start to Finsh.")>
+        <SXS.XmlIgnore()>
+        Public ReadOnly Property ElapsedTime As System.TimeSpan
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+
+        <System.ComponentModel.Category("Execution Details")>
+        <System.ComponentModel.ReadOnly(True)>
+        <System.ComponentModel.DisplayName("Row Count")>
+        <System.ComponentModel.Description("The Number of Rows returned for the Data Command Query Results.")>
+        <SXS.XmlIgnore()>
+        Public ReadOnly Property ResultRows As Integer
+            Get
+                Return 0
+            End Get
+        End Property
+
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property ResultXML As String
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property ResultXSD As String
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property ResultJSon As String
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        <SXS.XmlIgnore()>
+        <System.ComponentModel.Browsable(False)>
+        Public ReadOnly Property ResultCSV As String
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        Public Sub Initialize()
+
+        End Sub
+
+#End Region
+
+#Region "Methods"
+
+        ''' <summary>
+        ''' In the Dispose(Boolean) pattern the flag is True when reached from Dispose() and False
+        ''' when reached from a finalizer. Other managed objects, such as the crawler, stream or
+        ''' reader fields, may only be touched when it is True.
+        ''' </summary>
+        Protected Overrides Sub Dispose(ByVal e As Boolean)
+
+        End Sub
+
+        Public Sub Clear()
+
+        End Sub
+
+        Public Sub ClearResult()
+
+        End Sub
+
+        Public Sub ClearResultStrings()
+
+        End Sub
+
+        Public Sub ClearExecute()
+
+        End Sub
+
+        Public Sub ClearFilters()
+
+        End Sub
+
+        Public Sub SetBusy(Optional ByVal e As Boolean = True)
+
+
+        End Sub
+
+        Public Function Validate() As Boolean
+
+            Return True
+        End Function
+
+        Public Overrides Function GetDataName() As String
+
+            Return Nothing
+
+        End Function
+
+        Public Function GetServerName() As String
+
+            Return Nothing
+
+        End Function
+
+        Public Function Check(Optional ByVal e As String = "") As Boolean
+            Return True
+
+
+        End Function
+
+#End Region
+
+#Region "Functions"
+
+        Public Function Test(Optional ByVal e As Boolean = False) As Boolean
+
+            Return True
+
+        End Function
+
+        Private Sub GetDataConnection()
+
+        End Sub
+
+        Public Function LoadDataConnection() As Boolean
+
+
+            Return True
+        End Function
+
+
+        Private Function LoadDataObject(Optional ByVal e As Boolean = False) As Boolean
+
+            Return True
+        End Function
+
+        Private Sub DoSetXMLDocName()
+
+        End Sub
+
+        Private Sub DoGetNamespace()
+
+        End Sub
+
+        Private Function GetResultSchemaType() As Boolean
+            Return True
+        End Function
+
+
+        Private Function GetCommandText(ByVal e As String, ByVal p As String, ByVal s As Boolean, ByVal x As Boolean) As String
+
+
+            Return Nothing
+
+
+        End Function
+
+        Private Function GetResultDatasetCommand(ByVal e As String, ByVal p As String, ByVal s As Boolean, ByVal x As Boolean, Optional ByVal yy As Boolean = False) As String
+
+
+            Return Nothing
+
+        End Function
+
+
+        Private Function GetQuery(ByVal e As String) As String
+
+            Return Nothing
+
+        End Function
+
+
+        Public Function GetDataNamespace() As DataNamespace
+
+            Return Nothing
+
+
+        End Function
+
+
+        Public Function GetDataCommand() As String
+
+            Return Nothing
+
+        End Function
+
+        Public Function PutDataCommand(ByVal e As String) As Boolean
+
+            Return True
+
+        End Function
+
+        Public Function GetXQuery() As String
+
+
+            Return Nothing
+
+
+        End Function
+
+        Public Function GetXSLT() As String
+
+            Return Nothing
+
+        End Function
+
+        Public Function GetPython() As String
+
+            Return Nothing
+
+        End Function
+
+        Public Overrides Function GetDataFiltersXML() As String
+
+            Return Nothing
+
+        End Function
+
+        Public Function GetDataFilters() As DataSetFilters
+            Return Nothing
+        End Function
+
+        Public Function GetDataDistincts() As DataSetDistincts
+            Return Nothing
+        End Function
+
+
+        Public Function GetDataRaw() As String
+
+            Return Nothing
+
+        End Function
+
+        Private Sub DoSetResultXMLType()
+
+        End Sub
+
+        Private Sub DoResultSchema()
+
+        End Sub
+
+        Public Function GetResultXSD() As String
+
+            Return Nothing
+
+        End Function
+
+
+        Private Function GetResultDataXML() As String
+            Return Nothing
+        End Function
+
+        Private Function GetExportOptions() As Boolean
+            Return True
+        End Function
+
+        Private Function GetResultDataSource() As Boolean
+            Return True
+        End Function
+
+        Private Function DoLoadResult(ByVal e As Boolean) As Boolean
+            Return True
+        End Function
+
+        Private Function DoLoadResultData(ByVal e As Boolean) As Boolean
+            Return True
+        End Function
+
+        Public Function ApplyDataFilters() As Boolean
+
+            Return True
+        End Function
+
+        Public Function ApplySelectFilter(ByVal e As String, Optional ByVal p As String = "") As Boolean
+            Return True
+        End Function
+
+        Public Function ApplyDataFilter(ByVal e As DataSetFilter) As Boolean
+            Return True
+        End Function
+
+
+        Public Function Execute(Optional ByVal e As Boolean = False, Optional ByVal p As Boolean = False) As Boolean
+            Return True
+
+        End Function
+
+
+        Private Sub DoExecuteCommand()
+
+        End Sub
+
+        Private Function DoLoadDataSource() As Boolean
+
+            Return True
+
+        End Function
+
+
+        Public Sub UpdateExecuteStatus(ByVal e As String)
+
+
+        End Sub
+
+        Public Sub OnExecute(ByVal e As String)
+
+        End Sub
+
+        Private Sub DoDataSetError(ByVal e As Exception)
+
+
+        End Sub
+
+        Private Sub DoRenameSource()
+
+        End Sub
+
+
+        Private Sub DoExportData()
+
+
+        End Sub
+
+        Public Function HasOutputData() As Boolean
+            Return True
+        End Function
+
+        Private Sub DoReportResult()
+
+        End Sub
+
+        Public Sub WriteDataOutputs(Optional ByVal e As Boolean = False)
+
+
+        End Sub
+
+        Public Sub WriteResultDataXML()
+
+
+        End Sub
+
+        Public Sub WriteResultDataJSon()
+
+
+        End Sub
+
+        Public Sub WriteResultDataCSV()
+
+
+        End Sub
+
+        Public Function GetRSSReportURI() As DataReportEngine.DataURIBuilder
+
+            Return Nothing
+
+        End Function
+
+        Public Sub WriteResultDataRSS()
+
+
+        End Sub
+
+        Public Function GetHTMLReportURI() As DataReportEngine.DataURIBuilder
+
+            Return Nothing
+
+        End Function
+
+        Public Sub WriteHTMLReport()
+
+
+        End Sub
+
+        Public Function GetHTMLReport() As String
+
+            Return Nothing
+
+        End Function
+
+        Public Function BuildDRSReport() As String
+
+            Return Nothing
+
+        End Function
+
+        Public Function WriteRSSFeed(ByVal e As String, Optional ByVal p As Boolean = True) As String
+
+            Return Nothing
+
+        End Function
+
+        Public Sub WriteRSSXSLT(ByVal e As String)
+
+        End Sub
+
+        Public Function GetRSSFeed(Optional ByVal e As Boolean = True) As String
+
+            Return Nothing
+
+        End Function
+
+        Public Sub WriteSharedReport()
+
+
+        End Sub
+
+
+        Public Function MigrateData(Optional ByVal e As Boolean = False) As Boolean
+
+            Return True
+
+        End Function
+
+        ''' <summary>
+        ''' Every argument is optional and the level defaults to Log_Information. For example
+        ''' WriteLog("Run", "Done") logs at Log_Information. Any call with three or fewer arguments
+        ''' binds here, while passing both dates selects the overload below.
+        ''' </summary>
+        Public Sub WriteLog(Optional ByVal e As String = "", Optional ByVal p As String = "", Optional ByVal s As DataCommandLog.LogLevels = DataCommandLog.LogLevels.Log_Information)
+
+        End Sub
+
+        ''' <summary>
+        ''' This overload has no optional arguments, so all five must be supplied, including the
+        ''' start and end dates.
+        ''' </summary>
+        Public Sub WriteLog(ByVal e As String, ByVal p As String, ByVal s As DataCommandLog.LogLevels, ByVal x As Date, ByVal y As Date)
+
+
+        End Sub
+
+        Public Function GetExecutionData() As String
+
+            Return Nothing
+
+        End Function
+
+
+#End Region
+
+#Region "Select-Filters"
+
+        ''' <summary>
+        ''' The String and Guid overloads are chosen by argument type. A Guid binds here only
+        ''' through the Guid version below, and a string holding a Guid's text still binds to this
+        ''' String version, since VB has no implicit String to Guid conversion.
+        ''' </summary>
+        Public Function SelectByDataFolder(ByVal e As String) As Boolean
+
+            Return True
+
+        End Function
+
+
+        Public Function SelectByDataFolder(ByVal e As Guid) As Boolean
+
+            Return True
+
+        End Function
+
+        Public Function SelectByDataSourceConnection(ByVal e As Guid) As Boolean
+
+            Return True
+
+        End Function
+
+        ''' <summary>
+        ''' As with SelectByDataFolder, a Guid argument picks this overload and a String argument
+        ''' picks the one below.
+        ''' </summary>
+        Public Function DeleteByDataFolder(ByVal e As Guid) As Boolean
+
+            Return True
+
+        End Function
+
+        Public Function DeleteByDataFolder(ByVal e As String) As Boolean
+
+
+            Return True
+        End Function
+
+#End Region
+
+#Region "Web Crawler"
+
+        ''' <summary>
+        ''' Abot raises PageCrawlCompleted once for each page it finishes crawling. The args carry
+        ''' that page as CrawledPage.
+        ''' </summary>
+        Private Sub WebCrawler_PageCrawlCompleted(sender As Object, e As Abot.Crawler.PageCrawlCompletedArgs)
+
+        End Sub
+
+#End Region
+
+    End Class
+
+
+End Namespace

@@ -1,0 +1,21 @@
+Imports MIROVAN.UtilityLibrary
+
+Namespace DataEncryptTool.Configuration
+Public Class FormMetrics : Inherits FormSettings
+    ''' <summary>
+    ''' Only CompanyId and AppId are overridden; FormSettings supplies the rest.
+    ''' </summary>
+    Protected Overrides Function CompanyId() As String
+        Return "Quavavan"
+
+    End Function
+
+    Protected Overrides Function AppId() As String
+        Dim s As String = "DataEncryptionTool"
+
+        Return s
+
+    End Function
+
+End Class
+End Namespace

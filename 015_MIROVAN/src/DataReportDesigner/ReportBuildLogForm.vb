@@ -1,0 +1,153 @@
+Imports MIROVAN.DataReportEngine
+Imports MIROVAN.EnhControls
+Imports MIROVAN.UtilityLibrary
+Namespace DataReportDesigner
+''' <summary>
+''' Lists the build log of Report. btnOpen returns OK and btnClose returns Cancel, so a caller reads
+''' DialogResult to tell Goto from close.
+''' </summary>
+Public Class ReportBuildLogForm
+    ''' <summary>
+    ''' Log View Filters
+    ''' </summary>
+    Public Enum LogFilters
+        ''' <summary>
+        ''' First member, so LogFilter is All until it is set.
+        ''' </summary>
+        All
+        Success
+        ''' <summary>
+        ''' Bracketed because Error is a Visual Basic keyword.
+        ''' </summary>
+        [Error]
+        Warning
+    End Enum
+
+    Private _Report As Report
+    ''' <summary>
+    ''' Report object
+    ''' </summary>
+    Public Property Report() As Report
+        Get
+            Return _Report
+        End Get
+        Set(ByVal value As Report)
+            ' Nothing is accepted and stored as is.
+            _Report = value
+        End Set
+    End Property
+
+    Dim _LogFilter As LogFilters
+    ''' <summary>
+    ''' Log View Filters
+    ''' </summary>
+    Public Property LogFilter() As LogFilters
+        Get
+            Return _LogFilter
+        End Get
+        Set(ByVal value As LogFilters)
+            _LogFilter = value
+        End Set
+    End Property
+
+    Dim _BuildCount As Long
+    ''' <summary>
+    ''' Log All Count
+    ''' </summary>
+    Public Property BuildCount() As Long
+        Get
+            Return _BuildCount
+        End Get
+        Set(ByVal value As Long)
+            ' Stored as given; nothing here checks it against the other three counts.
+            _BuildCount = value
+        End Set
+    End Property
+
+    Dim _SuccessCount As Long
+    ''' <summary>
+    ''' Log Success Count
+    ''' </summary>
+    Public Property SuccessCount() As Long
+        Get
+            Return _SuccessCount
+        End Get
+        Set(ByVal value As Long)
+            _SuccessCount = value
+        End Set
+    End Property
+
+    Dim _ErrorCount As Long
+    ''' <summary>
+    ''' Log Error Count
+    ''' </summary>
+    Public Property ErrorCount() As Long
+        Get
+            Return _ErrorCount
+        End Get
+        Set(ByVal value As Long)
+            _ErrorCount = value
+        End Set
+    End Property
+
+    Dim _WarningCount As Long
+    ''' <summary>
+    ''' Log WarningCount
+    ''' </summary>
+    Public Property WarningCount() As Long
+        Get
+            Return _WarningCount
+        End Get
+        Set(ByVal value As Long)
+            _WarningCount = value
+        End Set
+    End Property
+
+#Region "Form"
+    Private Sub ReportBuildLogForm_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    End Sub
+
+    Private Sub ReportBuildLogForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+    End Sub
+
+    ''' <summary>
+    ''' Runs once, before the form is first shown.
+    ''' </summary>
+    Private Sub ReportBuildLogForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    End Sub
+
+
+#End Region
+
+#Region "Load Build Log"
+    Sub LoadData()
+    End Sub
+
+#End Region
+
+#Region "Toolbar and Context Menu"
+#Region "Log Filters"
+    ''' <summary>
+    ''' Each filter button matches one LogFilters member, from btnAll for All through btnWarnings
+    ''' for Warning.
+    ''' </summary>
+    Private Sub AllLogFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAll.Click
+    End Sub
+
+    Private Sub SuccessLogFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSuccess.Click
+    End Sub
+
+    Private Sub ErrorLogFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnErrors.Click
+
+    End Sub
+
+    Private Sub WarningLogFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnWarnings.Click
+
+    End Sub
+
+#End Region
+
+#End Region
+
+End Class
+End Namespace

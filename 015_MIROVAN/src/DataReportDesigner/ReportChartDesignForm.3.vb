@@ -1,0 +1,58 @@
+Imports MIROVAN.UtilityLibrary
+
+Namespace DataReportDesigner
+Partial Public Class ReportChartDesignForm
+    Inherits Form
+    Implements IMRUClient
+
+    Private Sub CloseButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+
+
+    Private Sub ToolButton1_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ToolButton2_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+
+    Private Sub SaveChartButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+
+    Private Sub ToolButton3_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+
+    Private Sub ExpandTablesButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ToolButton4_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+
+    Private Sub ToolButton5_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+    Private Sub ResetPercent()
+
+    End Sub
+
+    Private Sub RefreshChartButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+
+
+
+End Class
+End Namespace

@@ -1,0 +1,42 @@
+Namespace DataReportDesigner
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ReportFolderList
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents txtSelected As System.Windows.Forms.TextBox
+    Friend WithEvents cmdExpand As System.Windows.Forms.Button
+    Friend WithEvents cboSelected As System.Windows.Forms.Panel
+    Friend WithEvents _mnuPopupItem_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _mnuPopupItem_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents _mnuPopupItem_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPopup As System.Windows.Forms.ToolStripMenuItem
+
+    'Required by the Windows Form Designer
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+    End Sub
+
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ContextMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ConextMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents picFolder As System.Windows.Forms.PictureBox
+    Public WithEvents FolderTree As System.Windows.Forms.TreeView
+    Public WithEvents FolderImages As System.Windows.Forms.ImageList
+End Class
+End Namespace

@@ -1,0 +1,219 @@
+Imports Microsoft.VisualBasic.PowerPacks
+Imports MIROVAN.Forms
+Imports MIROVAN.DataReportEngine
+Imports MIROVAN.Controls
+Imports System.Drawing.Drawing2D
+
+Namespace DataReportDesigner
+''' <summary>
+''' Dialog that moves the current report item into a folder of FolderType. The move is done in the
+''' OK handler itself, not by the caller after the dialog returns.
+''' </summary>
+Public Class ReportItemFolderMove
+
+#Region "Declarations"
+
+    Private mblnCancel As Boolean
+    Private mblnAllowEscapeKey As Boolean
+    Private mblnCheckIsDirty As Boolean
+    Private mblnCheckIsNew As Boolean
+    Private mFolderType As ReportItemFolder.FolderTypes
+    Private mlngCurrentFolderID As Boolean
+
+    Private mstrSelectedFolder As String
+    Private mintSelectedFolderID As Integer
+    Private mstrSelectedFolderGUID As String
+    Private mintSelectedFolderIndex As Integer
+    Private mintSelectedFolderLevel As Integer
+
+    '/// Properties:
+    Private mobjReporting As Reporting
+
+#End Region
+
+#Region "Public Properties"
+
+
+    ''' <summary>
+    ''' Passed to both ItemMove and GetFolderNames, so set it before the user can click OK.
+    ''' </summary>
+    Public Property FolderType() As ReportItemFolder.FolderTypes
+        Get
+            Return mFolderType
+        End Get
+        Set(ByVal value As ReportItemFolder.FolderTypes)
+            mFolderType = value
+        End Set
+    End Property
+
+    Public Property FolderMove() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+
+        End Set
+    End Property
+
+    Public Property FolderSelected() As String
+        Get
+            Return mstrSelectedFolder
+        End Get
+        Set(ByVal Value As String)
+            mstrSelectedFolder = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Target folder for the move. Zero counts as unset and is replaced in cmdOK_Click.
+    ''' </summary>
+    Public Property FolderID() As Integer
+        Get
+            Return mintSelectedFolderID
+        End Get
+        Set(ByVal Value As Integer)
+            mintSelectedFolderID = Value
+        End Set
+    End Property
+
+    Public Property FolderGUID() As String
+        Get
+            Return mstrSelectedFolderGUID
+        End Get
+        Set(ByVal Value As String)
+            mstrSelectedFolderGUID = Value
+        End Set
+    End Property
+
+    Public Property FolderIndex() As Integer
+        Get
+            Return mintSelectedFolderIndex
+        End Get
+        Set(ByVal Value As Integer)
+            mintSelectedFolderIndex = Value
+        End Set
+    End Property
+
+    Public Property FolderLevel() As Integer
+        Get
+            Return mintSelectedFolderLevel
+        End Get
+        Set(ByVal Value As Integer)
+            mintSelectedFolderLevel = Value
+        End Set
+    End Property
+
+    '/// Reporting:
+    Public Property Reporting() As Reporting
+        Get
+            ' Must be assigned before OK is clicked. cmdOK_Click calls into it, so a Nothing value
+            ' throws NullReferenceException there.
+            Return mobjReporting
+        End Get
+        Set(ByVal Value As Reporting)
+            mobjReporting = Value
+        End Set
+    End Property
+
+    '/// IsDirty:
+    Public Property IsDirty() As Boolean
+        Get
+            Return mblnCheckIsDirty
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnCheckIsDirty = Value
+        End Set
+    End Property
+
+    '/// IsNew:
+    Public Property IsNew() As Boolean
+        Get
+            Return mblnCheckIsNew
+        End Get
+        Set(ByVal Value As Boolean)
+            mblnCheckIsNew = Value
+        End Set
+    End Property
+
+#End Region
+
+#Region "Form functions:"
+
+    ''' <summary>
+    ''' Order matters here. ItemMove runs first, so GetFolderNames reports the folder names after
+    ''' the move.
+    ''' </summary>
+    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+
+        ' A zero ID is replaced with 1004, so ItemMove never gets zero from this dialog.
+        If mintSelectedFolderID = 0 Then mintSelectedFolderID = 1004
+
+        ' The target ID comes only from FolderID. This handler does not read the FolderSelect1
+        ' selection.
+        mobjReporting.ReportItems.ItemMove(Me.FolderType, mintSelectedFolderID)
+
+        Me.lblCurrentFolder.Text = "Current Folder:  " & mobjReporting.GetFolderNames(CType(Me.FolderType, ReportItemFolder.FolderTypes))
+
+        Me.Close()
+
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' FormClosing runs inside Close(), after either button handler. mblnCancel ends up True only
+    ''' when the Cancel button has focus at that moment.
+    ''' </summary>
+    Private Sub ReportItemFolderSelect_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+
+        mblnCancel = Me.cmdCancel.Focused
+
+    End Sub
+
+    Private Sub FolderSelect1_SelectedFolderChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FolderSelect1.SelectedFolderChanged
+
+    End Sub
+
+    Private Sub FolderSelect1_FolderDoubleClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles FolderSelect1.FolderDoubleClicked
+
+    End Sub
+
+    Private Sub txtReportFolder_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+
+
+    End Sub
+
+    Private Sub InitData()
+
+    End Sub
+
+    Private Sub SetPreviewLayout()
+
+    End Sub
+
+    Public Sub SetData()
+
+    End Sub
+
+#End Region
+
+#Region "Folder Node Clicks"
+
+    Private Sub FOLDERFILES_DoubleClick(ByVal nd As TreeNode)
+
+    End Sub
+
+    Private Sub GO_DoubleClickFile(ByVal nd As TreeNode)
+
+    End Sub
+
+    Private Sub RUN_DOUBLECLICK(ByVal startnode As TreeNode)
+
+    End Sub
+
+#End Region
+
+End Class
+End Namespace

@@ -1,0 +1,369 @@
+Imports FastColoredTextBoxNS
+Imports System.Web
+Imports System.Web.HttpUtility
+Imports System.Data.OleDb
+Imports MIROVAN.EnhControls
+Imports System.Windows.Forms.Design
+Imports System.ComponentModel.Design
+Imports System.CodeDom.Compiler
+Imports System.CodeDom
+Imports Microsoft.Win32
+Imports MIROVAN.DataReportDesigner.FastColoredTextBoxNS
+Imports MIROVAN.DataReportDesigner.ICSharpCode.TextEditor.Document
+Imports MIROVAN.DataReportDesigner.ICSharpCode.TextEditor
+
+Namespace DataReportDesigner
+''' <summary>
+''' Hub window whose menus and toolbar open the suite's editors, designers, viewers, converters and
+''' security tools. It hides instead of closing while the start menu is in use, and closes at once
+''' on phones and tablets.
+''' </summary>
+Public Class ReportManagementTools
+
+    Public Property FormTitle As String
+
+    Public Property AppClose As Boolean
+
+    Dim DataClosing As Boolean
+    Dim TreeClosing As Boolean
+    Dim WE8Closing As Boolean
+    Dim ToolsClosing As Boolean
+
+    Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub ReportManagementTools_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        ' Disposal on a phone calls ClosePhone again, after the calls from FormClosing and
+        ' FormClosed.
+        If IsMobile = True Then
+            Me.ClosePhone()
+            Exit Sub
+        ElseIf IsTablet = True Then
+            Exit Sub
+        End If
+    End Sub
+
+    Private Sub ReportManagementTools_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If IsMobile = True Then
+            Me.ClosePhone()
+            Exit Sub
+        ElseIf IsTablet = True Then
+            Exit Sub
+        End If
+
+    End Sub
+
+    Private Sub ReportManagementTools_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If IsMobile = True Then
+            ' On a phone, ClosePhone runs here and again from FormClosed and Disposed, so a single
+            ' close can call it up to three times.
+            Me.ClosePhone()
+            Exit Sub
+        ElseIf IsTablet = True Then
+            Exit Sub
+        End If
+        If Settings.UsingStartMenu = True Then
+            ' Cancel is set before the guards below, so while the start menu is in use every close
+            ' request is refused, even one that arrives after the form is already hidden.
+            e.Cancel = True
+            ' If any one of these three flags is set, Hide is skipped and the form keeps whatever
+            ' visibility it already has.
+            If DataClosing = True Then Exit Sub
+            If TreeClosing = True Then Exit Sub
+            If WE8Closing = True Then Exit Sub
+            ' DataClosing is set here and cleared nowhere in this class, so only the first refused
+            ' close hides the form. Later requests are still cancelled but return before reaching
+            ' Hide.
+            DataClosing = True
+            Me.Hide()
+        End If
+
+    End Sub
+
+    Private Sub ReportManagementTools_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+        If IsMobile = True Then
+            ' Closing inside Load means LoadData never runs on phones or tablets, and the window
+            ' closes before it is first shown.
+            Me.Close()
+            Exit Sub
+        ElseIf IsTablet = True Then
+            Me.Close()
+            Exit Sub
+        End If
+
+        ' Reached only when the device is neither a phone nor a tablet.
+        LoadData()
+
+    End Sub
+
+    Private Sub InitializeForm()
+
+    End Sub
+
+    Private Sub InitHotKEY()
+
+    End Sub
+
+    Private Sub RemoveHotKey()
+
+    End Sub
+
+    Private Sub InitializeColumns()
+
+    End Sub
+
+    Private Sub InitView()
+
+    End Sub
+
+    Private Sub InitializeContextMenu()
+
+    End Sub
+
+    Private Sub InitializeToolbar()
+
+    End Sub
+
+    Private Sub InitializeImageList()
+
+    End Sub
+
+    Private Sub RemoveSelectedItems()
+
+    End Sub
+
+    Private Sub UpdateItemCount()
+
+    End Sub
+
+    Private Sub UpdateStoreDescription()
+
+    End Sub
+
+    Private Sub UpdateResults()
+
+    End Sub
+
+    Private Sub ShowItemProperties()
+
+    End Sub
+
+    Private Sub View_MouseEnter(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Public Sub RefreshData()
+
+    End Sub
+
+    Public Sub LoadData()
+
+        ' Select Case True takes the first case that is True, so IsHandheld is checked before
+        ' IsTablet; both give a borderless form. LoadData is public, so these branches apply when
+        ' it is called from outside Load.
+        Select Case True
+            Case IsHandheld
+                Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+            Case IsTablet
+                Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+            Case Else
+                Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        End Select
+
+        ' The window caption carries the application name, while the title bar control shows a
+        ' fixed label.
+        Me.Text = DefAppName & " - [Data Management Tools]"
+        Me.TitleBar1.Text = "Data Management - Tools"
+        Me.lblDescription.Text = "Data Store and Validation Management, Tools"
+
+        ReadDataSettings(Me)
+
+    End Sub
+
+    Private Sub mnuFileExit_Click(sender As Object, e As EventArgs) Handles mnuFileExit.Click
+        ' This goes through FormClosing, so while the start menu is in use Exit only hides the
+        ' form.
+        Me.Close()
+    End Sub
+
+    Private Sub lsvItems_DoubleClick(sender As Object, e As EventArgs)
+    End Sub
+
+    Private Sub ShowDetailsToolStripButton_Click(sender As Object, e As EventArgs) Handles DetailsIconsToolStripButton.Click
+    End Sub
+
+    Private Sub RefreshToolStripButton_Click(sender As Object, e As EventArgs) Handles RefreshToolStripButton.Click
+    End Sub
+
+    Private Sub LoadXmlDriverList()
+
+    End Sub
+
+    Private Sub LargeIconsToolStripButton_Click(sender As Object, e As EventArgs) Handles LargeIconsToolStripButton.Click
+    End Sub
+
+    Private Sub ExitToolStripButton_Click(sender As Object, e As EventArgs) Handles ExitToolStripButton.Click
+    End Sub
+
+    Private Sub OpenItemToolStripButton_Click(sender As Object, e As EventArgs) Handles OpenItemToolStripButton.Click
+    End Sub
+
+    Private Sub mnuFileClose_Click(sender As Object, e As EventArgs) Handles mnuFileClose.Click
+    End Sub
+
+    Private Sub mnuViewLargeIcons_Click(sender As Object, e As EventArgs) Handles mnuViewLargeIcons.Click
+    End Sub
+
+    Private Sub mnuListDetails_Click(sender As Object, e As EventArgs) Handles mnuListDetails.Click
+    End Sub
+
+    Private Sub ToolsItemContentEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemContentEditor.Click
+    End Sub
+
+    Private Sub ToolsItemHTMLEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemHTMLEditor.Click
+    End Sub
+
+    Private Sub ToolsItemTextEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemTextEditor.Click
+    End Sub
+
+    Private Sub ToolsItemXMLEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemXMLEditor.Click
+    End Sub
+
+    Private Sub ToolsItemScriptEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemScriptEditor.Click
+    End Sub
+
+    Private Sub ToolsItemPythonEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemPythonEditor.Click
+    End Sub
+
+    Private Sub ToolsItemExpressionEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemExpressionEditor.Click
+    End Sub
+
+    Private Sub ToolsItemReportDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemReportDesigner.Click
+    End Sub
+
+    Private Sub ToolsItemReportViewer_Click(sender As Object, e As EventArgs) Handles ToolsItemReportViewer.Click
+    End Sub
+
+    Private Sub ToolsItemXQueryDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemXQueryDesigner.Click
+    End Sub
+
+    Private Sub ToolsItemDataFiltering_Click(sender As Object, e As EventArgs) Handles ToolsItemDataFiltering.Click
+    End Sub
+
+    Private Sub ToolsItemBase64Image_Click(sender As Object, e As EventArgs) Handles ToolsItemBase64Image.Click
+    End Sub
+
+    Private Sub ToolsItemDataViewEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemDataViewEditor.Click
+    End Sub
+
+    Private Sub ToolsItemCSVEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemCSVEditor.Click
+    End Sub
+
+    Private Sub ToolsItemDataTreeView_Click(sender As Object, e As EventArgs) Handles ToolsItemDataTreeView.Click
+    End Sub
+
+    Private Sub ToolsItemXSDEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemXSDEditor.Click
+    End Sub
+
+    Private Sub ToolsItemDrawingDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemDrawingDesigner.Click
+    End Sub
+
+    Private Sub ToolsItemJSonEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemJSonEditor.Click
+    End Sub
+
+    Private Sub ToolsItemRTFEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemRTFEditor.Click
+    End Sub
+
+    Private Sub ToolsItemCSSEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemCSSEditor.Click
+    End Sub
+
+    Private Sub ToolsItemXSDDiagrams_Click(sender As Object, e As EventArgs) Handles ToolsItemXSDDiagrams.Click
+    End Sub
+
+    Private Sub ToolsItemChartDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemChartDesigner.Click
+    End Sub
+
+    Private Sub mnuSecurityEncryptionTool_Click(sender As Object, e As EventArgs) Handles mnuSecurityEncryptionTool.Click
+    End Sub
+
+    Private Sub mnuSecurityDecryptionTool_Click(sender As Object, e As EventArgs) Handles mnuSecurityDecryptionTool.Click
+    End Sub
+
+    Private Sub mnuSecurityAESSettings_Click(sender As Object, e As EventArgs) Handles mnuSecurityAESSettings.Click
+    End Sub
+
+    Private Sub mnuLicensingReportFile_Click(sender As Object, e As EventArgs) Handles mnuLicensingReportFile.Click
+    End Sub
+
+    Private Sub ToolsItemTextComparer_Click(sender As Object, e As EventArgs) Handles ToolsItemTextComparer.Click
+    End Sub
+
+    Private Sub ToolsItemReportTemplates_Click(sender As Object, e As EventArgs) Handles ToolsItemReportTemplates.Click
+    End Sub
+
+    Private Sub mnuLicensingManagement_Click(sender As Object, e As EventArgs) Handles mnuLicensingManagement.Click
+    End Sub
+
+    Private Sub ToolsItemJSonQueryDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemJSonQueryDesigner.Click
+    End Sub
+
+    Private Sub ToolsItemQueryDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemQueryDesigner.Click
+    End Sub
+
+    Private Sub ToolsItemFragmentLibrary_Click(sender As Object, e As EventArgs) Handles ToolsItemFragmentLibrary.Click
+    End Sub
+
+    Private Sub ToolsItemReportExplorer_Click(sender As Object, e As EventArgs) Handles ToolsItemReportExplorer.Click
+    End Sub
+
+    Private Sub ToolsItemXMLExplorer_Click(sender As Object, e As EventArgs) Handles ToolsItemXMLExplorer.Click
+    End Sub
+
+    Private Sub mnuFileRecent_Click(sender As Object, e As EventArgs)
+    End Sub
+
+    Private Sub ToolsItemDataTableDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemDataTableDesigner.Click
+    End Sub
+
+    Private Sub ToolsItemDigitalStopwatch_Click(sender As Object, e As EventArgs) Handles ToolsItemDigitalStopwatch.Click
+    End Sub
+
+    Private Sub mnuSecurityFileEncryptionTool_Click(sender As Object, e As EventArgs) Handles mnuSecurityFileEncryptionTool.Click
+    End Sub
+
+    Private Sub ToolsItemWebScrapingDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemWebScrapingDesigner.Click
+    End Sub
+
+    Private Sub ToolsItemDataSheetsEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemDataSheetsEditor.Click
+    End Sub
+
+    Private Sub ToolsItemTextCleaner_Click(sender As Object, e As EventArgs) Handles ToolsItemTextCleaner.Click
+    End Sub
+
+    Private Sub ToolsItemPDFViewer_Click(sender As Object, e As EventArgs) Handles ToolsItemPDFViewer.Click
+    End Sub
+
+    Private Sub mnuManagementTemplates_Click(sender As Object, e As EventArgs) Handles mnuManagementTemplates.Click
+    End Sub
+
+    Private Sub mnuManagementPublish_Click(sender As Object, e As EventArgs) Handles mnuManagementPublish.Click
+    End Sub
+
+    Private Sub mnuManagementFilePackage_Click(sender As Object, e As EventArgs) Handles mnuManagementFilePackage.Click
+    End Sub
+
+    Private Sub mnuManagementPassword_Click(sender As Object, e As EventArgs) Handles mnuManagementPassword.Click
+    End Sub
+
+    Private Sub ToolsItemUtilityTextEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemUtilityTextEditor.Click
+    End Sub
+
+    Private Sub RSSFeedsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    End Sub
+
+    Private Sub ReportManagerToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,194 @@
+Namespace DataReportDesigner
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ReportPublishManagementForm
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+
+    End Sub
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents trvFolders As System.Windows.Forms.TreeView
+    Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Public WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem 'File menu
+    Public WithEvents mnuFileNew As System.Windows.Forms.ToolStripMenuItem 'New sub menu
+    Public WithEvents mnuFileNewItem As System.Windows.Forms.ToolStripMenuItem 'New Item menu
+    Public WithEvents mnuFileNewFolder As System.Windows.Forms.ToolStripMenuItem 'New folder menu
+    Public WithEvents mnuFileEdit As System.Windows.Forms.ToolStripMenuItem 'Edit menu
+    Public WithEvents mnuFileDelete As System.Windows.Forms.ToolStripMenuItem  'Delete menu
+    Public WithEvents _mnuFileItem_3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuFilePrintPreview As System.Windows.Forms.ToolStripMenuItem 'Print preview menu
+    Public WithEvents mnuFilePrint As System.Windows.Forms.ToolStripMenuItem 'Print item menu
+    Public WithEvents _mnuFileItem_13 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem 'Exit menu
+    Public WithEvents mnuEdit As System.Windows.Forms.ToolStripMenuItem 'Edit menu
+    Public WithEvents mnuEditCopy As System.Windows.Forms.ToolStripMenuItem 'Copy item menu
+    Public WithEvents _mnuEditItem_3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuEditFind As System.Windows.Forms.ToolStripMenuItem 'Find List
+    Public WithEvents mnuViewMain As System.Windows.Forms.ToolStripMenuItem 'View Menu
+    Public WithEvents mnuViewHideStatusBar As System.Windows.Forms.ToolStripMenuItem 'Status bar menu
+    Public WithEvents _mnuView_12 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuViewRefresh As System.Windows.Forms.ToolStripMenuItem 'Refresh menu
+    Public WithEvents mnuTools As System.Windows.Forms.ToolStripMenuItem 'Tools menu
+    Public WithEvents mnuToolsNewStore As System.Windows.Forms.ToolStripMenuItem 'New store menu
+    Public WithEvents imlTreeView As System.Windows.Forms.ImageList
+    Public WithEvents SmallIcons As System.Windows.Forms.ImageList
+    Public WithEvents LargeIcons As System.Windows.Forms.ImageList
+    Public WithEvents CommonDialogSave As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents StatusStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents ItemCountToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents StorePathToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem 'Help menu
+    Public WithEvents mnuHelpContents As System.Windows.Forms.ToolStripMenuItem 'Contents menu
+    Public WithEvents mnuHelpIndex As System.Windows.Forms.ToolStripMenuItem 'Index menu
+    Public WithEvents mnuHelpSearch As System.Windows.Forms.ToolStripMenuItem 'Search menu
+    Public WithEvents _mnuHelpItem_4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuHelpReadMe As System.Windows.Forms.ToolStripMenuItem 'Read me menu
+    Public WithEvents mnuHelpTechSupport As System.Windows.Forms.ToolStripMenuItem 'Technical support
+    Public WithEvents mnuHelpMIROVAN As System.Windows.Forms.ToolStripMenuItem 'Web page menu
+    Public WithEvents _mnuHelpItem_8 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuHelpHardwareID As System.Windows.Forms.ToolStripMenuItem 'Hardware Id menu
+    Friend WithEvents mnuHelpLicenseInfo As System.Windows.Forms.ToolStripMenuItem 'License info menu
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuHelpAbout As System.Windows.Forms.ToolStripMenuItem 'About menu
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents NewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents EditToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrintToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrintPreviewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FindToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TreeContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TreeNewContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeEditContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeDeleteContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeContextMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TreeContextMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TreeRefreshContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeContextMenuItem9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TreePropertiesContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeContextMenuItem11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ListContextMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RefreshToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents NewItemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewFolderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PropertiesToolStripButton As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SelectAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InvertSelectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RefreshListContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FindToolStripButton As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFilePageSetup As System.Windows.Forms.ToolStripMenuItem 'File page setup
+    Friend WithEvents SettingsToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OptionsToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PropertiesToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents DeleteToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TitleBar As MIROVAN.EnhControls.TitleBar
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExportListContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EditToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CopyToolStripButton As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TreeCopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuEditSelectAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditInvertSelection As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportToolStripButton As System.Windows.Forms.ToolStripButton
+    Public WithEvents TreeFindToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents FindListContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MoveToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MoveToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuEditMove As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuFileExport As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFileImport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TreeExportContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeImportContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeMoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripSeparator26 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuFileProperties As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NewItemContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditItemContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteItemContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CopyItemContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StoreToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuFileOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents OpenToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StoreOpionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ItemPropertiesContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileClose As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PublishToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GoToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PublishContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuFilePublish As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveItemContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents MoveTopItemContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveUpItemContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveDownItemContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents MoveBottomItemContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveUpToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MoveDownToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents UpDownToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents mnuEditMoveTop As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents mnuEditMoveDown As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents mnuEditMoveBottom As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents mnuEditMoveUp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents lsvItems As MIROVAN.EnhControls.EnhListView
+    Friend WithEvents lsvLog As MIROVAN.EnhControls.EnhListView
+    Friend WithEvents LogContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents LogDetailsContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator60 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LogCopyContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LogContextMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LogExportContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator59 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LogClearContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LogClearAllContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator61 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents LogContextMenuListFind As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LogRefreshContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LogContextMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LogContextMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LogSelectAllContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LogInvertContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DesignerItemContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEditDesigner As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents DesignerToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblLog As System.Windows.Forms.Label
+End Class
+End Namespace

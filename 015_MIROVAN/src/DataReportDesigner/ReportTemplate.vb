@@ -1,0 +1,441 @@
+#Region " Imports "
+
+Imports System.Data.SqlClient
+Imports System.ComponentModel
+Imports System.Drawing.Design
+Imports System.Xml.Serialization
+
+Imports MIROVAN.DataAssetEngine.DataStore
+Imports MIROVAN.DataEngine.Core
+Imports MIROVAN.DataReportEngine
+Imports MIROVAN.UtilityLibrary
+
+#End Region
+
+Namespace DataReportDesigner
+
+    ''' <summary>
+    ''' Binary serialization walks every field, so each field type added here must itself be
+    ''' serializable.
+    ''' </summary>
+    <Serializable()>
+    Public Class ReportTemplate
+        Inherits ReportDesignerElement
+
+#Region " Class Objects "
+
+        Private mFolderGUID As String
+        Private mReportName As String
+        Private mDescription As String
+        Private mReference As String
+        Private mNotes As String
+        Private mReportEnabled As Boolean
+        Private mReportSource As ResourceSources
+        Private mReportFile As String
+        Private mReportText As String
+        Private mFileURI As DataURIBuilder
+        Private mCreatedBy As String
+        Private mModifiedBy As String
+        Private mCreatedDate As Date
+        Private mModifiedDate As Date
+
+
+#End Region
+
+#Region " Class Constructors "
+
+        Public Sub New()
+            MyBase.New()
+        End Sub
+
+        ''' <summary>
+        ''' The data source goes to the base element, which owns it from here on.
+        ''' </summary>
+        Public Sub New(ByVal eTrx As DataSource)
+            MyBase.New(eTrx)
+        End Sub
+
+#End Region
+
+#Region " Class Methods "
+
+        Protected Overrides Sub GetRowDataItems()
+
+        End Sub
+
+        Protected Overrides Sub SetRowDataItems()
+
+        End Sub
+
+        Public Function SelectByFolder(ByVal f As String) As Boolean
+            Return True
+        End Function
+
+        Public Function SelectByFolder(ByVal f As Guid) As Boolean
+            Return True
+        End Function
+
+        Public Function DeleteByFolder(ByVal f As Guid) As Boolean
+            Return True
+        End Function
+
+        Public Function DeleteByFolder(ByVal f As String) As Boolean
+            Return True
+        End Function
+
+#End Region
+
+#Region " Class Properties "
+
+#Region " Folder "
+
+        ''' <summary>
+        ''' Browsable(False) hides this property from the grid only. It is still public and still
+        ''' serialized.
+        ''' </summary>
+        <Browsable(False)>
+        Public Property FolderGUID() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+
+            End Set
+        End Property
+
+#End Region
+
+#Region " Report Template "
+
+        ''' <summary>
+        ''' ReadOnly only blocks editing in the grid. The public setter stays because the XML
+        ''' serializer only handles read/write public properties. XmlAttribute writes the value as
+        ''' an attribute, not as a child element.
+        ''' </summary>
+        <DisplayName("ID")>
+        <[ReadOnly](True)>
+        <Category("Report Template")>
+        <Browsable(True)>
+        <XmlAttribute()>
+        <Description("The ID of the Report Template.")>
+        Public Overrides Property ID As Integer
+            Get
+                Return 0
+            End Get
+            Set(ByVal value As Integer)
+
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Written as an XML attribute and read-only in the grid, like ID.
+        ''' </summary>
+        <Description("The GUID of the Report Template.")>
+        <[ReadOnly](True)>
+        <XmlAttribute()>
+        <Browsable(True)>
+        <Category("Report Template")>
+        <DisplayName("GUID")>
+        Public Overrides Property GUID As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+
+            End Set
+        End Property
+
+        <Description("The Report Template Name.")>
+        <Category("Report Template")>
+        <DisplayName("Name")>
+        Public Property ReportName() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+
+            End Set
+        End Property
+
+        <DisplayName("Description")>
+        <Editor(GetType(MultiLineTextEditor), GetType(UITypeEditor))>
+        <MaxLength(255)>
+        <Description("The Report Template Description.")>
+        <Category("Report Template")>
+        Public Property Description() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+
+            End Set
+        End Property
+
+        <DisplayName("Reference")>
+        <Category("Report Template")>
+        <Description("The Report Template Reference.")>
+        Public Property Reference() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+
+            End Set
+        End Property
+
+        <Description("The Report Template Notes.")>
+        <Editor(GetType(MultiLineTextEditor), GetType(UITypeEditor))>
+        <Category("Report Template")>
+        <DisplayName("Notes")>
+        Public Property Notes() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Shown as "Enabled" in the grid even though the property is named ReportEnabled.
+        ''' </summary>
+        <Description("The Report Enabled option will include the Report in the Templates.")>
+        <Category("Report Template")>
+        <DisplayName("Enabled")>
+        Public Property ReportEnabled() As Boolean
+            Get
+                Return True
+            End Get
+            Set(ByVal value As Boolean)
+            End Set
+        End Property
+
+        <DisplayName("Source")>
+        <Category("Report Template")>
+        <Description("The Report Template Source.")>
+        Public Property ReportSource() As ResourceSources
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As ResourceSources)
+
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' This property is hidden from the grid, but it is not XmlIgnore'd, so the XML serializer
+        ''' still writes it. A change to it refreshes the whole grid.
+        ''' </summary>
+        <RefreshProperties(RefreshProperties.All)>
+        <Browsable(False)>
+        Public Property ReportFile() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' XmlIgnore keeps this property out of XML output, so any value that must be saved has to
+        ''' live in another property. RefreshProperties.All makes the grid re-read every property
+        ''' after this one is edited.
+        ''' </summary>
+        <RefreshProperties(RefreshProperties.All)>
+        <Description("The Location to the shared Report Template File.")>
+        <Category("Report Template")>
+        <DisplayName("Report File")>
+        <Xml.Serialization.XmlIgnore()>
+        <EditorAttribute(GetType(ContentFilenameEditor), GetType(UITypeEditor))>
+        <FileDialogFilter("DRS files (*.drs)|*.drs|DRT files (*.drt)|*.drt|XML files (*.xml)|*.xml|All files (*.*)|*.*")>
+        Public Property FileURI() As DataURIBuilder
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As DataURIBuilder)
+
+            End Set
+        End Property
+
+        <DisplayName("Report Text")>
+        <Description("The Report Template Embedded Text RDL.")>
+        <Category("Report Template")>
+        <EditorAttribute(GetType(ReportXMLEditor), GetType(UITypeEditor))>
+        Public Property ReportText() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+
+            End Set
+        End Property
+
+#End Region
+
+#Region " User Names "
+
+        ''' <summary>
+        ''' Read-only in the grid. The setter is still needed so code and deserialization can fill
+        ''' the value.
+        ''' </summary>
+        <DisplayName("Created By")>
+        <[ReadOnly](True)>
+        <Category("User Names")>
+        <Description("The User Name of the Creator of the Report Template.")>
+        Public Property CreatedBy() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+
+            End Set
+        End Property
+
+        <[ReadOnly](True)>
+        <Category("User Names")>
+        <DisplayName("Modified By")>
+        <Description("The User Name of the Modifier of the Report Template.")>
+        Public Property ModifiedBy() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+
+            End Set
+        End Property
+
+
+#End Region
+
+#Region " Time Stamps "
+
+        ''' <summary>
+        ''' Date is a value type, so this property never holds Nothing. Assigning Nothing gives
+        ''' Date.MinValue.
+        ''' </summary>
+        <Description("The Created Date of the Report Template.")>
+        <Category("Time Stamps")>
+        <DisplayName("Created Date")>
+        <[ReadOnly](True)>
+        Public Property CreatedDate() As Date
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As Date)
+
+            End Set
+        End Property
+
+        <Description("The Modified Date of the Report Template.")>
+        <DisplayName("Modified Date")>
+        <Category("Time Stamps")>
+        <[ReadOnly](True)>
+        Public Property ModifiedDate() As Date
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As Date)
+
+            End Set
+        End Property
+
+#End Region
+#End Region
+
+    End Class
+
+    ''' <summary>
+    ''' XmlRoot and XmlType fix the element name, so renaming the class does not change the XML it
+    ''' reads or writes.
+    ''' </summary>
+    <Serializable()>
+    <XmlRoot("ReportTemplateFolder")>
+    <XmlType("ReportTemplateFolder")>
+    <DefaultPropertyAttribute("ID")>
+    Public Class ReportTemplateFolder
+        Inherits ReportFolder
+
+#Region " Class Constructors "
+
+        Public Sub New()
+            MyBase.New()
+        End Sub
+
+        Public Sub New(ByVal eTrx As DataSource)
+            MyBase.New(eTrx)
+        End Sub
+
+#End Region
+
+    End Class
+
+    <Serializable()>
+    Public Class ReportTemplateFolders
+        Inherits ReportFolders
+
+#Region " Class Constructors "
+
+        Public Sub New()
+            MyBase.New()
+        End Sub
+
+
+        Public Sub New(ByVal oFolder As ReportTemplateFolder)
+
+        End Sub
+
+#End Region
+
+#Region " Class Methods "
+
+        ''' <summary>
+        ''' An empty string is the default filter when none is passed.
+        ''' </summary>
+        Public Overrides Function LoadFolders(Optional ByVal strFileFolderURIFilter As String = "") As Boolean
+
+            Return True
+
+        End Function
+
+#End Region
+
+    End Class
+
+    ''' <summary>
+    ''' Typed collection of ReportTemplate items built on the engine's base collection.
+    ''' </summary>
+    <Serializable()>
+    Public Class ReportTemplates
+        'OVERRIDE THE BASE COLLECTION
+        Inherits EngineDataCollectionBase(Of ReportTemplate)
+
+#Region " Class Constructors "
+
+        Public Sub New()
+            MyBase.New()
+        End Sub
+
+        Public Sub New(ByVal oEngine As ReportTemplate)
+
+        End Sub
+
+#End Region
+
+#Region " Class Functions "
+
+        Public Function LoadFolders(Optional ByVal strFileFolderURIFilter As String = "") As Boolean
+
+            Return True
+
+        End Function
+
+        Public Function CloseConnections() As Boolean
+            Return True
+        End Function
+
+#End Region
+
+    End Class
+
+End Namespace

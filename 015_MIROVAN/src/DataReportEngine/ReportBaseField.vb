@@ -1,0 +1,101 @@
+Imports System.ComponentModel
+Imports System.Drawing.Design
+Imports System.Xml.Serialization
+Imports MIROVAN.Common
+Imports System.ServiceModel
+Namespace DataReportEngine
+   ''' <summary>
+   ''' Field that nests further fields. Its reference setters walk Fields recursively, so every
+   ''' descendant receives the same report.
+   ''' </summary>
+   <Serializable()> <XmlType("ReportBaseField"), XmlRoot("ReportBaseField")> Public Class ReportBaseField
+      Inherits ReportFieldBase
+      Dim m_Expressions As ReportExpressionBaseItems
+      Dim m_Fields As ReportBaseFields
+      Public Sub New()
+      End Sub
+      Public Sub New(ByVal e As String)
+      End Sub
+      ''' <summary>
+      ''' Returns or Sets the List of Expressions for the Report Field.
+      ''' </summary>
+      ''' <value></value>
+      ''' <returns>Returns ReportExpressionBaseItems. Report Field Expressions.</returns>
+      ''' <remarks></remarks>
+      <ItemName("ReportExpression"), Title("Report Expressions"), Description("The list of Report Expressions for the Report Field."), DisplayName("Expressions"), Category("Report Field")> Public Property Expressions() As ReportExpressionBaseItems
+         Get
+            Return m_Expressions
+         End Get
+         Set(ByVal value As ReportExpressionBaseItems)
+            m_Expressions = value
+            NotifyPropertyChanged("Expressions")
+         End Set
+      End Property
+      ''' <summary>
+      ''' Returns or Sets the List of SubFields for the Report Field.
+      ''' </summary>
+      ''' <value></value>
+      ''' <returns>Returns ReportBaseFields. Report Subfields.</returns>
+      ''' <remarks></remarks>
+      <ItemName("ReportField"), Title("Report Fields"), Description("The list of Report Fields for the Report Field."), DisplayName("Fields"), Category("Report Field")> Public Property Fields() As ReportBaseFields
+         Get
+            Return m_Fields
+         End Get
+         Set(ByVal value As ReportBaseFields)
+            m_Fields = value
+            NotifyPropertyChanged("Fields")
+         End Set
+      End Property
+      ''' <summary>
+      ''' Outputs the Value of the Report Field.
+      ''' </summary>
+      ''' <returns>Returns String. Field Output.</returns>
+      ''' <remarks></remarks>
+      Public Function ToOutput() As String
+         Return Nothing
+      End Function
+      Public Overrides Sub SetReport(ByVal e As Report)
+         MyBase.SetReport(e)
+         Dim itm As ReportBaseField
+         ' Fields must be assigned before this runs: neither constructor creates the collection,
+         ' and Nothing here throws NullReferenceException. The base call comes first, then each
+         ' subfield, which recurses into its own subfields.
+         For Each itm In m_Fields.Values
+            itm.SetReport(e)
+         Next
+      End Sub
+      Public Overrides Sub SetParent(ByVal e As ReportBase)
+         MyBase.SetParent(e)
+         ' Subfields get this field as parent, not e, and the report as it stands after the base
+         ' call, so that call must stay first.
+         For Each ob In Me.Fields
+            ob.SetItem(m_Report, Me)
+         Next
+      End Sub
+      Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+         MyBase.SetItem(e, p)
+         For Each ob In Me.Fields
+            ob.SetItem(m_Report, Me)
+         Next
+      End Sub
+      Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+         MyBase.SetItem(e, p, s)
+         For Each ob In Me.Fields
+            ' The source s is not passed on; subfields always receive Nothing.
+            ob.SetItem(m_Report, Me, Nothing)
+         Next
+      End Sub
+   End Class
+   ''' <summary>
+   ''' Drop-down style, but the base EditValue returns the value unchanged.
+   ''' </summary>
+   Public Class ReportFieldContextEditor
+      Inherits UITypeEditor
+      Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+         Return UITypeEditorEditStyle.DropDown
+      End Function
+      Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+         Return MyBase.EditValue(e, p, s)
+      End Function
+   End Class
+End Namespace

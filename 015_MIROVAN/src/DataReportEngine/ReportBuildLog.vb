@@ -1,0 +1,50 @@
+Imports System.Xml.Serialization
+Imports System.ComponentModel
+Imports MIROVAN.DrawingLibrary
+Imports System.Data.SqlClient
+Imports System.Net.Mail
+Imports Newtonsoft.Json
+Imports HtmlAgilityPack
+Imports Abot
+Imports ICSharpCode.TextEditor.Document
+
+Namespace DataReportEngine
+    ''' <summary>
+    ''' Entries are keyed by string, so each key holds at most one entry.
+    ''' </summary>
+    Public Class ReportBuildLog : Inherits Dictionary(Of String, ReportBuildItem)
+
+#Region "Methods"
+
+        ''' <summary>
+        ''' True when GetErrorCount returns more than zero. Warnings count only if that method
+        ''' counts them.
+        ''' </summary>
+        Public ReadOnly Property HasErrors As Boolean
+            Get
+                Return GetErrorCount() > 0
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Details is optional and defaults to an empty string.
+        ''' </summary>
+        Public Sub Write(ByVal Name As String, ByVal Status As ReportBuildItem.BuildStatuses, _
+                         ByVal Text As String, Optional ByVal Details As String = "")
+
+        End Sub
+
+        Public Overrides Function ToString() As String
+
+        End Function
+
+        Public Function GetErrorCount() As Long
+
+        End Function
+
+#End Region
+
+    End Class
+
+
+End Namespace

@@ -1,0 +1,36 @@
+Imports System
+Imports System.ComponentModel
+Imports System.Drawing.Design
+
+Namespace DataReportEngine
+
+Public Class ReportConstantFileEditor
+    Inherits System.Drawing.Design.UITypeEditor
+
+#Region " Constructors "
+
+    Public Sub New()
+        MyBase.New
+    End Sub
+
+#End Region
+
+#Region " Procedures "
+
+    Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+
+    End Function
+
+    ''' <summary>
+    ''' Defers to UITypeEditor, which returns the value unchanged, so opening this editor never
+    ''' alters the file.
+    ''' </summary>
+    Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
+        Return MyBase.EditValue(context, provider, value)
+    End Function
+
+#End Region
+
+End Class
+
+End Namespace

@@ -1,0 +1,714 @@
+Imports System.ComponentModel
+Imports System.Drawing.Design
+Imports System.Globalization
+Imports System.IO
+Imports System.Windows.Forms.DataVisualization.Charting
+Imports System.Xml.Serialization
+
+Namespace DataReportEngine
+
+#Region "ReportDataSourceItem"
+
+    ''' <summary>
+    ''' Serializable with both XmlRoot and XmlType, so the XmlSerializer uses the name
+    ''' ReportDataSourceItem whether the item is a root or nested. Members marked XmlIgnore are not
+    ''' saved.
+    ''' </summary>
+    <Serializable(), TypeConverter(GetType(ReportDataMappingPropertiesConverter)), Editor(GetType(ReportDataMappingEditor), GetType(Drawing.Design.UITypeEditor)), XmlRoot("ReportDataSourceItem"), XmlType(TypeName:="ReportDataSourceItem")> Public Class ReportDataSourceItem
+        Inherits ReportDataSource
+
+#Region "Constructors"
+        '''<summary>
+        '''Public Sub New
+        '''</summary>
+        Public Sub New()
+        End Sub
+        '''<summary>
+        '''Public Sub New
+        '''</summary>
+        Public Sub New(ByVal R As Report)
+        End Sub
+#End Region
+
+#Region "Properties"
+        Private mOutput As Text.StringBuilder
+        Private mNameLength As Integer
+        Private mName As String
+        Private mGUID As String
+        Private mEnabled As Boolean
+        Private mComments As String
+        Private mZeroRowsAction As ReportDataTableBase.ZeroRowsActions
+        Private mDataRowNullAction As ReportDataTabling.DataRowNullActions
+        Private mDataMapping As ReportDataSourceItem
+        Private mDataManipulator As ReportDataManipulator
+        Private mDataTranspose As Boolean
+
+        <DisplayName("Name"), Description("The Name of the Report Item."), Category("Report Item")>
+        Public Overridable Property Name() As String
+            Get
+                Return mName
+            End Get
+            Set(ByVal Value As String)
+                mName = Value
+                ' Name is the only place that sets NameLength, so deserialization restores it
+                ' through this setter. Len returns 0 for Nothing, so a cleared name gives 0 and
+                ' does not throw.
+                mNameLength = Len(Value)
+            End Set
+        End Property
+
+        <[ReadOnly](True), Description("The GUID of the Report Item."), Category("Report Item"), DisplayName("GUID")>
+        Public Overridable Property GUID() As String
+            Get
+                Return mGUID
+            End Get
+            Set(ByVal Value As String)
+                mGUID = Value
+            End Set
+        End Property
+
+        <DisplayName("Enabled"), Description("Enables or Disables the Report Item."), Category("Report Item")>
+        Public Overridable Property Enabled() As Boolean
+            Get
+                Return mEnabled
+            End Get
+            Set(ByVal Value As Boolean)
+                mEnabled = Value
+            End Set
+        End Property
+
+        <Category("Report Item"), Description("The Comments for the Report Item."), DisplayName("Comments"), Editor(GetType(ReportItemTextEditor), GetType(Drawing.Design.UITypeEditor))>
+        Public Overridable Property Comments() As String
+            Get
+                Return mComments
+            End Get
+            Set(ByVal Value As String)
+                mComments = Value
+            End Set
+        End Property
+
+        <DisplayName("Zero Rows Action"), Description("The Data Table Zero Rows Action."), Category("Report Data")>
+        Public Property ZeroRowsAction() As ReportDataTableBase.ZeroRowsActions
+            Get
+                Return mZeroRowsAction
+            End Get
+            Set(ByVal Value As ReportDataTableBase.ZeroRowsActions)
+                mZeroRowsAction = Value
+            End Set
+        End Property
+
+        <Description("The Data Row Null Action Output Data Row if Null by Default."), Category("Report Data"), DisplayName("Null Action")>
+        Public Property DataRowNullAction() As ReportDataTabling.DataRowNullActions
+            Get
+                Return mDataRowNullAction
+            End Get
+            Set(ByVal Value As ReportDataTabling.DataRowNullActions)
+                mDataRowNullAction = Value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' DataMapping is another ReportDataSourceItem and is serialized nested. An item mapped to
+        ''' itself, or a chain leading back to it, is a circular reference that the XmlSerializer
+        ''' rejects.
+        ''' </summary>
+        <Category("Report Data"), DisplayName("Data Mapping"), Description("The Data Source Mapping for the Report Data Table.")>
+        Public Property DataMapping() As ReportDataSourceItem
+            Get
+                Return mDataMapping
+            End Get
+            Set(ByVal Value As ReportDataSourceItem)
+                mDataMapping = Value
+            End Set
+        End Property
+
+        <TypeConverter(GetType(ReportDataManipulatorPropertiesConverter)), Category("Report Data"), Description("The Data Manipulator for the Report Data Table."), DisplayName("Data Manipulator")>
+        Public Property DataManipulator() As ReportDataManipulator
+            Get
+                Return mDataManipulator
+            End Get
+            Set(ByVal Value As ReportDataManipulator)
+                mDataManipulator = Value
+            End Set
+        End Property
+
+        <Description("The Data Transpose Mapping for the Report Data Table."), DisplayName("Data Transpose"), Category("Report Data")>
+        Public Property DataTranspose() As Boolean
+            Get
+                Return mDataTranspose
+            End Get
+            Set(ByVal Value As Boolean)
+                mDataTranspose = Value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' The export buffer is not persisted. ExportXMLOutput replaces it with a fresh
+        ''' StringBuilder on every run.
+        ''' </summary>
+        <Browsable(False), XmlIgnore()>
+        Public Property [Output]() As Text.StringBuilder
+            Get
+                Return Me.mOutput
+            End Get
+            Set(ByVal value As Text.StringBuilder)
+                Me.mOutput = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Read-only and kept in step by the Name setter. It is not saved because Name rebuilds it.
+        ''' </summary>
+        <Browsable(False), XmlIgnore()>
+        Public ReadOnly Property NameLength() As Integer
+            Get
+                Return mNameLength
+            End Get
+        End Property
+
+        <[ReadOnly](True), Category("Report Item"), XmlIgnore(), Description("The Type Name of the Report Item."), DisplayName("Type Name")>
+        Public ReadOnly Property TypeName() As String
+            Get
+                Return Me.GetType.Name
+            End Get
+        End Property
+#End Region
+
+#Region "Methods"
+
+        ''' <summary>
+        ''' Order matters here. The default schema must be loaded before DefaultSchema is read, and
+        ''' Data must be in place before OnLoadData runs. This item's Name must match a data source
+        ''' in the default schema.
+        ''' </summary>
+        Private Sub ExportXMLOutput()
+
+            ReportSchemas.CheckIsLoadedDefaultSchema(Me.Report)
+
+            Me.Data = CType(Report.DefaultSchema.DataSources, ReportDataSources).Item(Me.Name).Data
+
+            OnLoadData()
+
+            Me.mOutput = Nothing
+
+            ' A new buffer on every export, so text from an earlier export never leaks into this
+            ' file.
+            Me.mOutput = New System.Text.StringBuilder
+
+            ' The folder is created if needed, so a first export to a new path does not fail on a
+            ' missing directory.
+            If IO.Directory.Exists(IO_Folder_Export) = False Then
+                IO.Directory.CreateDirectory(IO_Folder_Export)
+            End If
+
+            ' The file is named after the item, e.g. folder C:\Out and Name Sales give
+            ' C:\Out\Sales.xml. A Name holding path characters changes the target.
+            Call ExportXML_Data(Me.mOutput, Me.IO_Folder_Export & IO.Path.DirectorySeparatorChar & Me.Name & ".xml")
+
+        End Sub
+
+        Private Function GetColumnSchemaAttribute(ByVal e As ReportDataColumn) As String
+
+            Dim S As String
+
+            S = " <xs:attribute name=""ProductName"" type=""MIROVAN.String.ProductName.Datatype""/>"
+
+            Return S
+
+        End Function
+
+        Private Sub ProcessDataRows(ByVal DataRows As List(Of DataRow))
+
+            For Each Row As DataRow In DataRows
+
+                Call ProcessDataRow(Row)
+
+            Next
+
+        End Sub
+
+        Private Sub ProcessDataRow(ByVal e As DataRow)
+
+        End Sub
+
+        Private Function ApplyColumnManipulation(ByVal e As ReportDataColumn, ByVal p As String) As String
+
+            Return p
+
+        End Function
+
+        ''' <summary>
+        ''' The raw value goes through DiscardHTML before ApplyFormat, so the format sees the
+        ''' stripped text, not markup.
+        ''' </summary>
+        Public Function GetFieldFormatted(ByVal e As ReportDataColumn, ByVal p As String) As String
+
+            Dim v = DiscardHTML(GetFieldValue(e, p))
+
+            v = ApplyFormat(e.FieldFormatting, e.Format, v)
+
+            Return v
+
+        End Function
+
+        Public Function GetFieldValue(ByVal e As ReportDataColumn, ByVal p As String) As String
+
+            Dim V As String
+
+            ' The column name is handed on as the filter expression for Data.Select in
+            ' GetFieldData.
+            V = GetFieldData(e.ColumnName, p)
+
+            Return V
+
+        End Function
+
+
+        Private Function GetFieldData(ByVal e As String, ByVal p As String) As String
+
+            ' Clone copies only the schema, so T starts empty and holds just the rows that match
+            ' the filter. Data itself is left unchanged.
+            Dim T As DataTable = Data.Clone()
+
+            For Each Row As DataRow In Data.Select(e)
+                T.ImportRow(Row)
+            Next
+
+            Return JoinFieldValues(T, p, ",")
+
+        End Function
+
+        ''' <summary>
+        ''' Returns the value of column p from the last row only. It returns an empty string when e
+        ''' is Nothing or has no rows.
+        ''' </summary>
+        Private Function JoinFieldValues(ByVal e As DataTable, ByVal p As String, ByVal s As String) As String
+
+            Dim S1 As String = ""
+            Dim indexOutputRow As Integer = 0
+            Dim NRows As Integer = 0
+
+            If e Is Nothing Then Return S1
+
+            For Each OutputRow As DataRow In e.Rows
+                indexOutputRow += 1
+                ' A DBNull in column p cannot be converted to String and throws here.
+                S1 = OutputRow(p)
+            Next
+
+            Return S1
+
+        End Function
+
+        ''' <summary>
+        ''' Unlike ExportXMLOutput, this neither creates the export folder nor resets mOutput. The
+        ''' buffer is passed as it stands.
+        ''' </summary>
+        Private Sub ExportCSVOutput()
+
+            Call ExportCSV_Data(Me.mOutput, Me.IO_Folder_Export & IO.Path.DirectorySeparatorChar & Me.Name & ".csv")
+
+        End Sub
+
+        ''' <summary>
+        ''' Writes one line per cell, as "column";"value", with no header and no row break. A row
+        ''' with Name=Ann and Age=30 gives "Name";"Ann" then "Age";"30". An empty table returns "".
+        ''' </summary>
+        Public Function ToCSV() As String
+
+            '#Standardized "Field";"Value"
+            Dim S As String = ""
+            Dim scolumn As String
+            Dim indexRow As Integer = 0
+            Dim indexColumn As Integer = 0
+            Dim NROWS As Integer = Me.Data.Rows.Count
+            Dim NCOLUMNS As Integer = Me.Data.Columns.Count
+            Dim V As String
+
+
+            For Each Row As DataRow In Me.Data.Rows
+
+                indexColumn = 0
+
+                For Each Column As DataColumn In Me.Data.Columns
+
+                    ' A line break goes only between entries, so the result has no trailing
+                    ' newline.
+                    If S.Length > 0 Then S &= vbNewLine
+                    scolumn = TeXEngine.CleanString(Column.ColumnName)
+
+                    ' A DBNull cell cannot be converted to String and throws here.
+                    V = Row.Item(indexColumn)
+                    ' Semicolons in a value are encoded as %3B so they cannot be read as the field
+                    ' separator.
+                    V = Replace(V, ";", "%3B")
+                    ' CRLF must be replaced before lone CR. Otherwise the CR of each pair would be
+                    ' replaced separately and leave a stray LF.
+                    V = Replace(V, vbCrLf, Characters.LF)
+                    V = Replace(V, vbCr, Characters.CR)
+
+                    S &= Chr(34) & scolumn & Chr(34) & ";" & Chr(34) & V & Chr(34)
+                    indexColumn += 1
+                Next
+
+                indexRow += 1
+            Next
+
+            Return S
+        End Function
+
+        Public Function ToXML() As String
+            Return ""
+        End Function
+
+        Public Sub ApplyDataStatistics(ByVal e As Windows.Forms.DataVisualization.Charting.Chart, ByVal p As ReportDataStatistics)
+
+            ' Nothing means no statistics. Otherwise each one is applied in collection order.
+            If p Is Nothing Then Exit Sub
+
+            For Each DataStatistic In p
+
+                Call ApplyDataStatistic(e, DataStatistic)
+
+            Next
+
+        End Sub
+
+        Public Sub ApplyDataStatistic(ByVal e As Windows.Forms.DataVisualization.Charting.Chart, ByVal p As ReportDataStatistic)
+
+            Dim sDataSeriesInput As String = p.InputSeries
+            Dim sDataSeriesOutput As String = sDataSeriesInput & "." & p.Name
+            Dim DataSeriesInput As DataVisualization.Charting.Series = Nothing
+            Dim DataSeriesOutput As DataVisualization.Charting.Series = Nothing
+
+            ' The input series is looked up by name first. A missing series makes the whole
+            ' statistic a no-op instead of failing on Item.
+            If e.Series.IndexOf(sDataSeriesInput) > -1 Then
+
+                DataSeriesInput = e.Series.Item(sDataSeriesInput)
+                Select Case p.Operation
+
+                    Case ReportDataStatistic.Operations.Anova
+
+                    Case ReportDataStatistic.Operations.Correlation
+                        Call ApplyCorrelation(e, DataSeriesInput)
+
+                    Case ReportDataStatistic.Operations.Covariance
+                        Call ApplyCovariance(e, DataSeriesInput)
+
+                    Case ReportDataStatistic.Operations.FTest
+                        Call ApplyFTest(e, DataSeriesInput)
+
+                    Case ReportDataStatistic.Operations.Mean
+                        Call ApplyMean(e, DataSeriesInput)
+
+                    Case ReportDataStatistic.Operations.Median
+                        Call ApplyMedian(e, DataSeriesInput)
+
+                    Case ReportDataStatistic.Operations.Variance
+                        Call ApplyVariance(e, DataSeriesInput)
+
+                    Case ReportDataStatistic.Operations.StandardDeviation
+
+                    Case ReportDataStatistic.Operations.ZTest
+                        Call ApplyZTest(e, DataSeriesInput)
+
+                    Case ReportDataStatistic.Operations.TTestEqualVariances
+                        Call ApplyTTestEqualVariances(e, DataSeriesInput)
+
+                    Case ReportDataStatistic.Operations.TTestPaired
+                        Call ApplyTTestPaired(e, DataSeriesInput)
+
+                    Case ReportDataStatistic.Operations.TTestUnequalVariances
+                        Call ApplyTTestUnequalVariances(e, DataSeriesInput)
+
+                End Select
+
+            End If
+
+        End Sub
+
+#Region "Formatting"
+
+        ''' <summary>
+        ''' All four overloads pass their arguments straight to the matching MakeString overload.
+        ''' The trailing flag defaults to True.
+        ''' </summary>
+        Public Function ToFormatted(ByVal e As String, ByVal p As String, Optional ByVal s As Boolean = True) As String
+            Return MakeString(e, p, s)
+        End Function
+
+        Public Function ToFormatted(ByVal e As String, ByVal p As ReportFieldFormatting, ByVal s As ReportDataFormats, Optional ByVal x As Boolean = True) As String
+            Return MakeString(e, p, s, x)
+        End Function
+
+        Public Function ToFormatted(ByVal e As String, ByVal p As ReportFieldFormatting, ByVal s As String, Optional ByVal x As Boolean = True) As String
+            Return MakeString(e, p, s, x)
+        End Function
+
+        Public Function ToFormatted(ByVal e As String, ByVal p As ReportDataFormats, Optional ByVal s As Boolean = True) As String
+            Return MakeString(e, p, s)
+        End Function
+
+#End Region
+
+#Region "Context"
+
+        ''' <summary>
+        ''' The context setters only forward to the base. Statistics collections need their own
+        ''' SetReport and SetItem calls.
+        ''' </summary>
+        Public Overrides Sub SetReport(ByVal e As Report)
+            MyBase.SetReport(e)
+        End Sub
+
+        Public Overrides Sub SetParent(ByVal e As ReportBase)
+            MyBase.SetParent(e)
+        End Sub
+
+        Public Overrides Sub SetNamespace(ByVal e As String)
+            MyBase.SetNamespace(e)
+        End Sub
+
+        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+            MyBase.SetItem(e, p)
+        End Sub
+
+        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+            MyBase.SetItem(e, p, s)
+        End Sub
+
+#End Region
+
+#End Region
+
+    End Class
+
+    Public Class ReportDataMappingPropertiesConverter
+        Inherits ReportBasePropertiesConverter
+
+#Region "Methods"
+
+        ''' <summary>
+        ''' Every type is reported as convertible. Whether a conversion succeeds is left to the base
+        ''' ConvertFrom and ConvertTo.
+        ''' </summary>
+        Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
+
+            Return True
+
+        End Function
+
+        Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+
+            Return True
+
+        End Function
+
+        Public Overrides Function ConvertFrom(e As ITypeDescriptorContext, p As CultureInfo, s As Object) As Object
+
+            Return MyBase.ConvertFrom(e, p, s)
+
+        End Function
+
+        Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As CultureInfo, s As Object, x As Type) As Object
+
+            Return MyBase.ConvertTo(e, p, s, x)
+
+        End Function
+
+#End Region
+
+    End Class
+
+    Public Class ReportDataMappingEditor
+        Inherits Drawing.Design.UITypeEditor
+
+#Region "Methods"
+
+        Public Overrides Function GetEditStyle(e As System.ComponentModel.ITypeDescriptorContext) As Drawing.Design.UITypeEditorEditStyle
+
+            ' Modal shows an ellipsis button in the property grid.
+            Return Drawing.Design.UITypeEditorEditStyle.Modal
+
+        End Function
+
+        Public Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+
+            Return Nothing
+
+        End Function
+
+#End Region
+
+    End Class
+
+#End Region
+
+#Region "ReportDataStatistic"
+
+    <Serializable(), System.Xml.Serialization.XmlType(TypeName:="ReportDataStatistic"), XmlRoot("ReportDataStatistic")> Public Class ReportDataStatistic
+        Inherits ReportItemRuleBase
+
+#Region "Constructors"
+        Public Sub New()
+        End Sub
+#End Region
+
+#Region "Enumerations"
+        ''' <summary>
+        ''' The XmlSerializer writes enum members by name, so renaming a member breaks saved
+        ''' reports. The integer values matter only where the enum is cast.
+        ''' </summary>
+        Public Enum Operations As Integer
+            None = 0
+            Anova = 1
+            Correlation = 2
+            Covariance = 3
+            FTest = 4
+            Mean = 5
+            Median = 6
+            Variance = 7
+            StandardDeviation = 8
+            ZTest = 9
+            TTestEqualVariances = 10
+            TTestPaired = 11
+            TTestUnequalVariances = 12
+        End Enum
+#End Region
+
+#Region "Properties"
+
+        ''' <summary>
+        ''' The getter always returns Nothing and the setter discards its value. XmlIgnore keeps it
+        ''' out of saved output, so it carries no state.
+        ''' </summary>
+        <Description("The Report Properties Page Editor for the Report Item."), XmlIgnore(), Editor(GetType(ReportBaseEditor), GetType(Drawing.Design.UITypeEditor)), Category("Report Item"), DisplayName("Editor")>
+        Public Property Editor() As ReportDataStatistic
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal Value As ReportDataStatistic)
+            End Set
+        End Property
+
+
+        Private mName As String
+        <Category("Report Item"), Description("The Data Statistic Name."), DisplayName("Name")> Public Property Name() As String
+            Get
+                Return mName
+            End Get
+            Set(ByVal Value As String)
+                mName = Value
+            End Set
+        End Property
+
+        Private mOperation As Operations
+        <DisplayName("Operation"), Description("The Data Statistic Operation."), Category("Data Statistic")> Public Property Operation() As Operations
+            Get
+                Return mOperation
+            End Get
+            Set(ByVal Value As Operations)
+                mOperation = Value
+            End Set
+        End Property
+        Private mParameters As String
+        <DisplayName("Parameters"), Description("The Parameters for the Data Statistic."), Category("Data Statistic"), Editor(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor))> Public Property Parameters() As String
+            Get
+                Return mParameters
+            End Get
+            Set(ByVal Value As String)
+                mParameters = Value
+            End Set
+        End Property
+
+        Private mInputSeries As String
+        <DisplayName("Input Series"), Description("The Input Series for the Data Statistic."), Category("Data Series")> Public Property InputSeries() As String
+            Get
+                Return mInputSeries
+            End Get
+            Set(ByVal Value As String)
+                mInputSeries = Value
+            End Set
+        End Property
+
+        Private mFieldGlobal As ReportFieldingGlobal
+
+        <Category("Report Data"), DisplayName("Field Global"), Editor(GetType(ReportGlobalSelector), GetType(Drawing.Design.UITypeEditor)), Description("The Name of the Report Field Global for the Data Statistic.")> Public Property FieldGlobal() As ReportFieldingGlobal
+            Get
+                Return mFieldGlobal
+            End Get
+            Set(ByVal Value As ReportFieldingGlobal)
+                mFieldGlobal = Value
+            End Set
+        End Property
+
+#End Region
+
+#Region "Methods"
+        ''' <summary>
+        ''' Lists and the property grid show a statistic by its Name. This returns Nothing when no
+        ''' name is set.
+        ''' </summary>
+        Public Overrides Function ToString() As String
+            Return Name
+        End Function
+#End Region
+
+    End Class
+
+    '''<summary>
+    '''ReportDataStatistics Class.
+    '''</summary>
+    '''<remarks></remarks>
+    <Serializable(), System.Xml.Serialization.XmlType(TypeName:="ReportDataStatistics"), XmlRoot("ReportDataStatistics")> Public Class ReportDataStatistics
+        Inherits EngineCollectionBase(Of ReportDataStatistic)
+
+#Region "Constructors"
+        Public Sub New()
+        End Sub
+#End Region
+
+#Region "Methods"
+
+        ''' <summary>
+        ''' Each Set method forwards to every item in the collection. An empty collection does
+        ''' nothing.
+        ''' </summary>
+        Public Sub SetReport(ByVal e As Report)
+            For Each Item As ReportDataStatistic In Me
+                Item.SetReport(e)
+            Next
+        End Sub
+
+        Public Sub SetParent(ByVal e As ReportBase)
+            For Each Item As ReportDataStatistic In Me
+                Item.SetParent(e)
+            Next
+        End Sub
+
+        Public Sub SetNamespace(ByVal e As String)
+            For Each Item As ReportDataStatistic In Me
+                Item.SetNamespace(e)
+            Next
+        End Sub
+
+        Public Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+            For Each Item As ReportDataStatistic In Me
+                Item.SetItem(e, p)
+            Next
+        End Sub
+
+        Public Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+            For Each Item As ReportDataStatistic In Me
+                Item.SetItem(e, p, s)
+            Next
+        End Sub
+
+#End Region
+
+    End Class
+
+#End Region
+
+End Namespace

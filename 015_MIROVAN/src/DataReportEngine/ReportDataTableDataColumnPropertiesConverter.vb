@@ -1,0 +1,47 @@
+Imports System
+Imports System.ComponentModel
+Imports System.Drawing.Design
+Imports System.Globalization
+Imports System.Windows.Forms.Design
+
+Namespace DataReportEngine
+''' <summary>
+''' Summary description for ReportDataTableDataColumnPropertiesConverter. 
+''' </summary>
+Public Class ReportDataTableDataColumnPropertiesConverter 
+    Inherits ExpandableObjectConverter
+
+
+    Public Sub New()
+
+
+    End Sub
+
+
+    ''' <summary>
+    ''' Every source type is reported as convertible. The property grid asks CanConvertFrom with
+    ''' String to decide whether the value cell accepts typed text.
+    ''' </summary>
+    Public Overloads Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+
+        Return True
+
+    End Function
+
+
+    Public Overloads Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+
+        Return True
+
+    End Function
+
+    Public Overloads Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As CultureInfo, ByVal s As Object, _
+        ByVal x As Type) As Object
+
+        Return Nothing
+
+    End Function 'ConvertTo
+
+
+End Class
+End Namespace

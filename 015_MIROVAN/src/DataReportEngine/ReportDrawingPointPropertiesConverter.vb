@@ -1,0 +1,34 @@
+Imports System.ComponentModel
+
+Namespace DataReportEngine
+''' <summary>
+''' Makes a report Point expand in the property grid, so X and Y can be edited separately.
+''' </summary>
+Public Class ReportDrawingPointPropertiesConverter
+    Inherits ExpandableObjectConverter
+
+    Public Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Return True
+    End Function
+
+    'Overrides the ConvertFrom method of TypeConverter.
+    Public Overrides Function ConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object) As Object
+        ' Hands back the entered text as a String, not as a parsed Point.
+        Dim v As String = s.ToString()
+        Return v
+    End Function
+
+    Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Return True
+    End Function
+
+    'Overrides the ConvertTo method of TypeConverter.
+    Public Overrides Function ConvertTo(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+        ' The collapsed row text is the object's own ToString.
+        If x Is GetType(System.String) Then
+            Return (s.ToString())
+        End If
+    End Function
+
+End Class
+End Namespace

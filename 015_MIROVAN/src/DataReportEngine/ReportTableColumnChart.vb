@@ -1,0 +1,340 @@
+#Region " Option Statements "
+
+Option Explicit On
+Option Strict On
+Option Infer Off
+
+#End Region
+
+#Region " Imports Statements "
+
+Imports System.Xml.Serialization
+Imports System.ComponentModel
+Imports System.Drawing.Design
+
+Imports MIROVAN.Common
+Imports Saxon.Api
+
+#End Region
+
+Namespace DataReportEngine
+
+#Region " ReportTableColumnChart Class "
+
+  ''' <summary>
+  ''' Report Table Column Chart Class
+  ''' </summary>
+  <Serializable()> _
+  Public Class ReportTableColumnChart
+    Inherits ReportCharting
+
+#Region " Variables and Properties "
+
+    ' variables
+    Private mColumnName As String
+    ''' <summary>
+    ''' RowIndex, DataRow and FieldContent are per-build state. Their properties are XmlIgnore and
+    ''' not browsable, so a deserialized chart holds 0 and Nothing here until the engine fills them
+    ''' in.
+    ''' </summary>
+    Private mRowIndex As Integer
+    Private mDataRow As System.Data.DataRow
+    Private mFieldContent As String
+    Private mPosition As OutputPositions
+
+    ''' <summary>
+    ''' QueryContext and RuleContext default to the enum's zero value when they are never assigned.
+    ''' </summary>
+    Private mQueryContext As ReportDataTabling.ReportDataTableContexts
+    Private mQueryContainer As String
+    Private mRuleContext As ReportDataTabling.ReportDataTableContexts
+    Private mRuleContainer As String
+
+#Region " Column Name "
+
+    ''' <summary>
+    ''' The Name of the Column for the Report Table Column Chart.
+    ''' </summary>
+    <Browsable(False)> _
+    Public Property ColumnName As String
+      Get
+        ' ColumnName is hidden from the property grid but still serialized, so it is set only from
+        ' code or from the saved XML.
+        Return Me.mColumnName
+      End Get
+      Set(ByVal value As String)
+        Me.mColumnName = value
+      End Set
+    End Property
+
+#End Region
+
+#Region " Row Index "
+
+    ''' <summary>
+    ''' The Row Index of the Report Table Column Chart.
+    ''' </summary>
+    <XmlIgnore()> _
+    <Browsable(False)> _
+    Protected Friend Property RowIndex() As Integer
+      Get
+        Return Me.mRowIndex
+      End Get
+      Set(ByVal value As Integer)
+        Me.mRowIndex = value
+      End Set
+    End Property
+
+#End Region
+
+#Region " Data Row "
+
+    ''' <summary>
+    ''' The Data Row for the Report Table Column Chart.
+    ''' </summary>
+    <XmlIgnore()> _
+    <Browsable(False)> _
+    Protected Friend Property DataRow As System.Data.DataRow
+      Get
+        Return Me.mDataRow
+      End Get
+      Set(ByVal value As System.Data.DataRow)
+        Me.mDataRow = value
+      End Set
+    End Property
+
+#End Region
+
+#Region " Field Content "
+
+    ''' <summary>
+    ''' The Field Content for the Report Table Column Chart.
+    ''' </summary>
+    <XmlIgnore()> _
+    <Browsable(False)> _
+    Protected Friend Property FieldContent() As String
+      Get
+        Return Me.mFieldContent
+      End Get
+      Set(ByVal value As String)
+        Me.mFieldContent = value
+      End Set
+    End Property
+
+#End Region
+
+#Region " Position "
+
+    ''' <summary>
+    ''' The Position of the Report Table Column Chart.
+    ''' </summary>
+    <Category("Report Output")> _
+    <Description("The Position of the Report Table Column Chart.")> _
+    <DisplayName("Chart Position")> _
+    Public Overloads Property Position As OutputPositions
+      Get
+        ' This property is declared Overloads with its own field. A base-typed reference does not
+        ' see a position set through this property.
+        Return Me.mPosition
+      End Get
+      Set(ByVal value As OutputPositions)
+        Me.mPosition = value
+      End Set
+    End Property
+
+#End Region
+
+#Region " Query Context "
+
+    ''' <summary>
+    ''' The Context of the Query for the Report Table Column Chart.
+    ''' </summary>
+    <Category("Report Chart")> _
+    <Description("The Context of the Query for the Report Table Column Chart.")> _
+    <DisplayName("Query Context")> _
+    Public Property QueryContext As ReportDataTabling.ReportDataTableContexts
+      Get
+        Return Me.mQueryContext
+      End Get
+      Set(ByVal value As ReportDataTabling.ReportDataTableContexts)
+        Me.mQueryContext = value
+      End Set
+    End Property
+
+#End Region
+
+#Region " Query Container "
+
+    ''' <summary>
+    ''' The Name of the Query Container Context of the Report Table Column Chart for a Query.
+    ''' </summary>
+    <Category("Report Chart")> _
+    <Description("The Name of the Query Container Context of the Report Table Column Chart for a Query.")> _
+    <DisplayName("Query Container")> _
+    <Editor(GetType(ReportDataColumnQueryContextEditor), GetType(UITypeEditor))> _
+    Public Property QueryContainer As String
+      Get
+        Return Me.mQueryContainer
+      End Get
+      Set(ByVal value As String)
+        Me.mQueryContainer = value
+      End Set
+    End Property
+
+#End Region
+
+#Region " Rule Context "
+
+    ''' <summary>
+    ''' The Context of the Rule for the Report Table Column Chart.
+    ''' </summary>
+    <Category("Report Condition")> _
+    <Description("The Context of the Rule for the Report Table Column Chart.")> _
+    <DisplayName("Rule Context")> _
+    Public Property RuleContext As ReportDataTabling.ReportDataTableContexts
+      Get
+        Return Me.mRuleContext
+      End Get
+      Set(ByVal value As ReportDataTabling.ReportDataTableContexts)
+        Me.mRuleContext = value
+      End Set
+    End Property
+
+#End Region
+
+#Region " Rule Container "
+
+    ''' <summary>
+    ''' The Name of the Rule Container Context of the Report Table Column Chart for a Query.
+    ''' </summary>
+    <Category("Report Condition")> _
+    <Description("The Name of the Rule Container Context of the Report Table Column Chart for a Query.")> _
+    <DisplayName("Rule Container")> _
+    <Editor(GetType(ReportDataColumnRuleContextEditor), GetType(UITypeEditor))> _
+    Public Property RuleContainer As String
+      Get
+        Return Me.mRuleContainer
+      End Get
+      Set(ByVal value As String)
+        Me.mRuleContainer = value
+      End Set
+    End Property
+
+#End Region
+
+#End Region
+
+#Region " Constructors "
+
+    ''' <summary>
+    ''' Creates a new instance of the Report Table Column Chart Object Class.
+    ''' </summary>
+    Public Sub New()
+
+      ' initialize the base class
+      MyBase.New()
+
+    End Sub
+
+#End Region
+
+#Region " Functions "
+
+    ''' <summary>
+    ''' Gets the Report Table Column Chart Rule Context.
+    ''' </summary>
+    ''' <returns>Saxon XdmNode</returns>
+    Public Function GetRuleContext() As XdmNode
+
+      Using o As New DebugStack(System.Reflection.MethodInfo.GetCurrentMethod)
+
+        ' define the return value
+        Dim v As XdmNode = Nothing
+
+        ' return value
+        Return v
+
+      End Using
+
+    End Function
+
+#Region " Query "
+
+    ''' <summary>
+    ''' Gets the Report Table Column Chart Query Context.
+    ''' </summary>
+    ''' <returns>Saxon XdmNode</returns>
+    Public Function GetQueryContext() As XdmNode
+
+      Using o As New DebugStack(System.Reflection.MethodInfo.GetCurrentMethod)
+
+        ' define the return value
+        Dim v As XdmNode = Nothing
+
+        ' return value
+        Return v
+
+      End Using
+
+    End Function
+
+#End Region
+
+#Region " RuleToBoolean "
+
+    ''' <summary>
+    ''' Validates the Display Rule Against the RuleContext and Returns a Boolean Result.
+    ''' </summary>
+    ''' <returns>Boolean Value where True displays the Section and False does not.</returns>
+    Public Overrides Function RuleToBoolean() As Boolean
+
+      ' The DebugStack is disposed on every exit path, including the early Return and the rethrown
+      ' exception.
+      Using o As New DebugStack(System.Reflection.MethodInfo.GetCurrentMethod)
+
+        ' set the return value
+        Dim v As Boolean
+
+        ' return the display state if no rule
+        If String.IsNullOrEmpty(Me.mRuleContainer) Then Return Not Me.Hidden
+
+        ' create a boolean
+        v = False
+
+        ' trap processing errors from the rule
+        Try
+
+          ' evaluate the rule
+          v = MyBase.RuleToBoolean()
+
+          ' manage exceptions
+        Catch e As System.Exception
+
+          ' set the message
+          Dim message As New System.Text.StringBuilder
+          ' A rule failure is rethrown as a plain System.Exception with this header and the
+          ' original message only. The original exception type and stack trace are not kept.
+          message.AppendLine("Report Table Column Chart Rule Filter Definition is Not Valid:")
+          message.AppendFormat("{0}", e.Message)
+
+          ' set the exception to the engine
+          Throw New System.Exception(message.ToString)
+
+        End Try
+
+        ' return value
+        Return v
+
+      End Using
+
+    End Function
+
+#End Region
+
+#End Region
+
+  End Class
+
+#End Region
+
+End Namespace

@@ -1,0 +1,1196 @@
+Imports System.ComponentModel
+Imports System.Text
+Imports System.Xml
+Imports System.Xml.Serialization
+Imports Saxon.Api
+Imports MIROVAN.ContentConvertor.PDFDocument
+Imports TuesPechkin
+
+Namespace DataReportEngine
+
+
+    ''' <summary>
+    ''' Marked for binary serialization. Fields flagged NonSerialized come back as Nothing after
+    ''' deserialization, so code that reads them later must not assume they survived a round trip.
+    ''' </summary>
+    <Serializable>
+    Public Class Reporting
+        Inherits EngineClassBase
+
+
+#Region "Global Settings"
+
+        Private m_PageCount As Integer
+        Private allsections As Boolean
+        Private m_SectionIndex As Integer
+        Private m_TocLevel As Integer
+        Private m_IsLoaded As Boolean
+        Private m_IsBuilt As Boolean
+        Private m_IsCancelled As Boolean
+        ''' <summary>
+        ''' The PDF converter's global settings are excluded from binary serialization, so a
+        ''' deserialized instance carries none.
+        ''' </summary>
+        <NonSerialized>
+        Private m_GlobalSettings As TuesPechkin.GlobalSettings
+        Private bAutoForm As Boolean
+        Private m_IsSubReport As Boolean
+        Private m_OutputFileName As String
+        Private m_ReportQueries As ReportQueries
+        Private m_ReportRules As ReportConditions
+        Private m_HasCoverPage As Boolean
+        Private m_HasTOC As Boolean
+        Private m_HasFooter As Boolean
+
+#End Region
+
+#Region "Singleton Instance"
+
+        Private _Report As Report
+        ''' <summary>
+        ''' The body buffer is per-build state and is not serialized.
+        ''' </summary>
+        <NonSerialized>
+        Private bodyHTML As StringBuilder
+
+        ''' <summary>
+        ''' Cover page fragments and results are per-build state and are not serialized.
+        ''' </summary>
+        <NonSerialized>
+        Private CoverPageSectionHTML As List(Of String)
+        <NonSerialized>
+        Private CoverPageSectionResult As String() = Nothing
+        ''' <summary>
+        ''' Created when the type is first used. InitializeProperties therefore runs at that point
+        ''' for the shared object, before any caller builds its own instance.
+        ''' </summary>
+        <NonSerialized>
+        Private Shared Instance As New Reporting
+
+        ''' <summary>
+        ''' WithEvents lets Handles clauses in this class bind to events of whatever Report is
+        ''' assigned here. Assigning a new object moves those handlers to it and detaches them from
+        ''' the old one.
+        ''' </summary>
+        Private WithEvents m_Report As Report
+        Private Shared m_NewReportFont As String
+        Private m_DesignView As Boolean
+        Private m_ReportFont As String
+        Private m_ReportFolders As ReportItemFolders
+        Private m_ReportSections As ReportSections
+
+#End Region
+
+#Region "Constructors"
+
+        ''' <summary>
+        ''' Every constructor runs InitializeProperties, so setup common to all overloads belongs
+        ''' there rather than in a single overload.
+        ''' </summary>
+        Sub New()
+            InitializeProperties()
+        End Sub
+
+        Public Sub New(XML As String)
+            InitializeProperties()
+
+        End Sub
+
+        Public Sub New(XML As XmlDocument)
+            InitializeProperties()
+
+        End Sub
+
+        Public Sub New(XML As XmlDocument, XSLTURI As Uri)
+            InitializeProperties()
+
+        End Sub
+
+        Public Sub New(XML As String, DataSource As Object)
+            InitializeProperties()
+
+        End Sub
+
+        Public Sub New(XSLTURI As Uri)
+            InitializeProperties()
+
+        End Sub
+
+        Public Sub New(XSLTURI As Uri, DataSource As Object)
+            InitializeProperties()
+
+        End Sub
+
+
+        Private Sub InitializeProperties()
+
+        End Sub
+
+#End Region
+
+#Region "Destructors"
+
+        ''' <summary>
+        ''' When disposing is True, the call comes from Dispose and managed members may be released.
+        ''' When it is False, the call comes from a finalizer, and other managed objects must not be
+        ''' touched because they may already be finalized.
+        ''' </summary>
+        Protected Overrides Sub Dispose(disposing As Boolean)
+
+        End Sub
+
+#End Region
+
+#Region "Properties"
+
+        ''' <summary>
+        ''' Shadows hides any inherited member with this name. Code holding the object through an
+        ''' EngineClassBase reference reaches the base member, not this one.
+        ''' </summary>
+        <XmlIgnore>
+        <Browsable(False)>
+        Public Shared Shadows Property Remote As Boolean
+            Get
+                Return True
+            End Get
+            Set(value As Boolean)
+            End Set
+        End Property
+
+        <DisplayName("New Report Font")>
+        <Category("Document Settings")>
+        Public Shared Property NewReportFont As String
+            Get
+                Return Nothing
+            End Get
+            Set(value As String)
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Shadows hides any inherited DesignView, so callers typed as the base class do not see
+        ''' this property. XmlIgnore keeps it out of saved XML.
+        ''' </summary>
+        <XmlIgnore>
+        <DisplayName("Design View")>
+        <Category("Document Settings")>
+        Public Shadows Property DesignView As Boolean
+            Get
+                Return True
+            End Get
+            Set(value As Boolean)
+            End Set
+        End Property
+
+
+        ''' <summary>
+        ''' Runtime-only objects are hidden from the property grid with Browsable(False) and left
+        ''' out of XML serialization with XmlIgnore. The same pattern is used for the read-only
+        ''' members that follow.
+        ''' </summary>
+        <Browsable(False)>
+        <XmlIgnore>
+        Public ReadOnly Property XProcessor As Processor
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        <Browsable(False)>
+        <XmlIgnore>
+        Public ReadOnly Property XQueryCompiler As XQueryCompiler
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        <Browsable(False)>
+        <XmlIgnore>
+        Public ReadOnly Property StyleClass As String()
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Friend limits this to the same assembly. XmlIgnore keeps it out of saved XML.
+        ''' </summary>
+        <Browsable(False)>
+        <XmlIgnore>
+        Friend ReadOnly Property IsAutoForm As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        <Browsable(False)>
+        <XmlIgnore>
+        Public ReadOnly Property Output As StringBuilder
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        <Browsable(False)>
+        <XmlIgnore>
+        Public ReadOnly Property TOC As StringBuilder
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The type converter controls how Settings is expanded and edited in the property grid.
+        ''' XmlIgnore keeps it out of the serialized report, so it must be supplied separately when
+        ''' a report is reloaded.
+        ''' </summary>
+        <TypeConverter(GetType(PDFDocumentSettingsPropertiesConverter))>
+        <Category("Document Settings")>
+        <DisplayName("PDF Settings")>
+        <XmlIgnore>
+        Public Property PDFSettings As Settings
+            Get
+                Return Nothing
+            End Get
+            Set(value As Settings)
+            End Set
+        End Property
+
+#Region "XmlSerialize"
+
+#End Region
+
+        ''' <summary>
+        ''' The property grid shows this as "Details", but XmlSerializer still uses the member name
+        ''' Report for its element. Changing DisplayName is safe for saved files, while renaming the
+        ''' property is not.
+        ''' </summary>
+        <DisplayName("Details")>
+        <Category("Reporting")>
+        Public Property Report As Report
+            Get
+                Return Nothing
+            End Get
+            Set(value As Report)
+            End Set
+        End Property
+
+        <Category("Document Settings")>
+        <DisplayName("Report Font")>
+        Public Property ReportFont As String
+            Get
+                Return Nothing
+            End Get
+            Set(value As String)
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Hidden from the property grid, but still serialized because it has no XmlIgnore.
+        ''' </summary>
+        <Browsable(False)>
+        Public Property ReportFolders As ReportItemFolders
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportItemFolders)
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' This property has no XmlIgnore, so XmlSerializer writes and reads it by its name. The
+        ''' same holds for the other public read/write properties without XmlIgnore. Renaming any of
+        ''' them changes the element name in saved reports, and older files would no longer fill
+        ''' that property.
+        ''' </summary>
+        Public Property ReportNamespaces As ReportNamespaces
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportNamespaces)
+            End Set
+        End Property
+
+        Public Property ReportNamespacesFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        Public Property ReportDataFormats As ReportDataFormats
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportDataFormats)
+            End Set
+        End Property
+
+        Public Property ReportDataFormatsFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        Public Property ReportDataSourceContexts As ReportDataSourceContexts
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportDataSourceContexts)
+            End Set
+        End Property
+
+        Public Property ReportDataContextsFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        Public Property ReportResources As ReportResources
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportResources)
+            End Set
+        End Property
+
+        Public Property ReportResourcesFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        <DisplayName("Constants")>
+        <Title("Report Constants")>
+        <Description("The Report Constants for the Report as Embedded Data or Files.")>
+        <Category("Report Design")>
+        Public Property ReportConstants As ReportConstants
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportConstants)
+            End Set
+        End Property
+
+        Public Property ReportConstantsFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        <Category("Report Design")>
+        <Title("Report Queries")>
+        <DisplayName("Queries")>
+        <Description("The Report Queries for the Report as Embedded Data or Files.")>
+        Public Property ReportQueries As ReportQueries
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportQueries)
+            End Set
+        End Property
+
+        Public Property ReportQueriesFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        <ItemName("ReportRule")>
+        <Category("Report Design")>
+        <DisplayName("Rules")>
+        <Description("The Report Rules for the Report as Embedded Data or Files.")>
+        <Title("Report Rules")>
+        Public Property ReportRules As ReportConditions
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportConditions)
+            End Set
+        End Property
+
+        Public Property ReportRulesFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        Public Property ReportStyles As ReportStyleRules
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportStyleRules)
+            End Set
+        End Property
+
+        Public Property ReportStylesFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        Public Property ReportExpressions As ReportExpressions
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportExpressions)
+            End Set
+        End Property
+
+        Public Property ReportExpressionsFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        Public Property ReportGlobals As ReportGlobals
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportGlobals)
+            End Set
+        End Property
+
+        Public Property ReportGlobalsFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        Public Property ReportRunningTotals As ReportRunningTotals
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportRunningTotals)
+            End Set
+        End Property
+
+        Public Property ReportRunningTotalsFile As ReportXMLFile
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportXMLFile)
+            End Set
+        End Property
+
+        <Category("Report Design")>
+        <Title("Report Sections")>
+        <DisplayName("Sections")>
+        <Description("The Report Sections for the Report.")>
+        Public Property ReportSections As ReportSections
+            Get
+                Return Nothing
+            End Get
+            Set(value As ReportSections)
+            End Set
+        End Property
+
+#End Region
+
+#Region "Instance"
+
+        Public Shared Function GetReporting() As Reporting
+            Return Nothing
+        End Function
+
+        Public Sub SetActive()
+
+        End Sub
+
+        Public Sub SubReporting(Optional value As Report = Nothing)
+
+        End Sub
+
+        Public Sub Close()
+
+        End Sub
+
+        Public Sub Clear()
+
+        End Sub
+
+        Public Sub ClearLog()
+
+        End Sub
+
+        Public Sub ClearData()
+
+        End Sub
+
+        Public Sub ClearSections()
+
+        End Sub
+
+        Public Sub ReLoad()
+
+        End Sub
+
+        Private Sub ResetState()
+
+        End Sub
+
+        Public Sub ClearElements()
+
+        End Sub
+
+        Public Sub ClearTemp()
+
+        End Sub
+
+        Public Sub Cancel()
+
+        End Sub
+
+#End Region
+
+#Region "LoadReporting"
+
+        Public Sub CreateNew()
+
+        End Sub
+
+        Public Sub LoadData()
+
+        End Sub
+
+        Public Sub LoadData(value As String)
+
+        End Sub
+
+        Public Sub LoadData(value As String, format As String)
+
+        End Sub
+
+        Public Sub LoadData(value As Object)
+
+        End Sub
+
+        Public Sub LoadData(value As DataSet)
+
+        End Sub
+
+        Public Sub LoadData(value As XmlDocument)
+
+        End Sub
+
+        Public Function LoadReport(value As Uri) As Boolean
+            Return True
+        End Function
+
+        Public Function LoadSubReport(value As Uri) As Boolean
+            Return True
+        End Function
+
+        Public Function GetRDL(source As Uri) As String
+            Return Nothing
+        End Function
+
+        Public Function LoadReport(value As String) As Boolean
+            Return True
+        End Function
+
+        Public Function LoadReport(value As XmlDocument) As Boolean
+            Return True
+        End Function
+
+        Public Function LoadSubReport(value As String) As Boolean
+            Return True
+        End Function
+
+        Public Function LoadSubReport(value As XmlDocument) As Boolean
+            Return True
+        End Function
+
+
+        Public Sub SaveReport(value As String)
+
+        End Sub
+
+        Public Function GetRDL() As String
+            Return Nothing
+        End Function
+
+        Public Function SetRDL(rdl As String) As Reporting
+            Return Nothing
+        End Function
+
+
+        Public Function GetDataXML() As String
+            Return Nothing
+        End Function
+
+        Public Function ValidateLicense(value As String) As Boolean
+            Return True
+        End Function
+
+        Public Sub LoadStructure()
+
+        End Sub
+
+        Public Sub LoadElements()
+
+        End Sub
+
+        Public Sub LoadFileElements()
+
+        End Sub
+
+        Public Sub LoadCSS()
+
+        End Sub
+
+        Public Sub LoadCSS(value As String, files As String)
+
+        End Sub
+
+        Public Sub LoadCSS(builder As DataURIBuilder, files As String)
+
+        End Sub
+
+        Public Sub LoadCSS(builder As DataURIBuilder)
+
+        End Sub
+
+        Public Function GetClasses(value As String) As String()
+            Return Nothing
+        End Function
+
+        Public Shared Function AddClasses(sAllClasses() As String, sNewClasses() As String) As String()
+            Return Nothing
+        End Function
+
+        Public Sub LoadNamespaces()
+
+        End Sub
+
+        Public Sub LoadFileNamespaces()
+
+        End Sub
+
+        Public Sub LoadConstants()
+
+        End Sub
+
+        Public Sub LoadQueries()
+
+        End Sub
+
+        Public Sub LoadRules()
+
+        End Sub
+
+        Public Sub LoadDataFormats()
+
+        End Sub
+
+        Public Sub LoadFileDataFormats()
+
+        End Sub
+
+        Public Sub ImportConstants(files As String)
+
+        End Sub
+
+        Public Sub ImportQueries(files As String)
+
+        End Sub
+
+        Public Sub ImportRules(files As String)
+
+        End Sub
+
+        Public Sub ImportDataFormats(value As String)
+
+        End Sub
+
+        Public Sub ImportDataSourceContexts(value As String)
+
+        End Sub
+
+        Public Sub ImportNamespaces(files As String)
+
+        End Sub
+
+        Public Sub ImportStyles(files As String)
+
+        End Sub
+
+        Public Sub ImportExpressions(files As String)
+
+        End Sub
+
+        Public Sub LoadExpressions()
+
+        End Sub
+
+        Public Sub ImportResources(files As String)
+
+        End Sub
+
+        Public Sub LoadResources()
+
+        End Sub
+
+        Public Sub LoadFileConstants()
+
+        End Sub
+
+        Public Sub LoadFileQueries()
+
+        End Sub
+
+        Private Sub LoadFileQueries(value As ReportQueries)
+
+        End Sub
+
+        Public Sub LoadFileRules()
+
+        End Sub
+
+        Private Sub LoadFileRules(value As ReportConditions)
+
+        End Sub
+
+        Public Sub LoadFileExpressions()
+
+        End Sub
+
+        Public Sub LoadFileResources()
+
+        End Sub
+
+        Public Sub LoadStyles()
+
+        End Sub
+
+        Public Sub LoadFileStyles()
+
+        End Sub
+
+        Public Sub LoadDataContexts()
+
+        End Sub
+
+        Public Sub LoadFileDataContexts()
+
+        End Sub
+
+        Public Sub LoadFileGlobals()
+
+        End Sub
+
+        Public Sub LoadFileRunningTotals()
+
+        End Sub
+
+        Public Sub LoadGlobals()
+
+        End Sub
+
+        Public Sub ImportGlobals(files As String)
+
+        End Sub
+
+        Public Sub LoadRunningTotals()
+
+        End Sub
+
+        Public Sub ImportRunningTotals(files As String)
+
+        End Sub
+#End Region
+
+#Region "Outputs"
+        Public Function GetOutputFileName() As String
+            Return Nothing
+        End Function
+
+#End Region
+
+#Region "Sections Outputs"
+        Public Function ToOutput() As String
+            Return Nothing
+        End Function
+
+        Public Function ToOutput(PDF As Boolean, Optional MIROVAN As Boolean = False) As String
+            Return Nothing
+        End Function
+
+        Public Sub Build(Optional ByVal MIROVAN As Boolean = False)
+
+        End Sub
+
+        Public Sub BuildBody(Optional ByVal MIROVAN As Boolean = False)
+
+        End Sub
+
+        Private Sub BuildCoverPage()
+
+        End Sub
+
+        Private Function AddToTOC(CoverPageHTML As StringBuilder) As Boolean
+            Return True
+        End Function
+
+        Public Sub Build(sect As ReportSection)
+
+        End Sub
+
+        Public Sub Build(base As ReportBaseOutput)
+
+        End Sub
+
+        Public Function GetOutput(base As ReportCoverPage) As String
+            Return Nothing
+        End Function
+
+        Public Function GetOutput(base As ReportTOC) As String
+            Return Nothing
+        End Function
+
+        Public Function GetOutput(base As ReportSection) As String
+            Return Nothing
+        End Function
+
+        Public Function GetOutput(base As ReportBaseOutput) As String
+            Return Nothing
+        End Function
+
+        Public Function GetBodyTag() As String
+            Return Nothing
+        End Function
+
+        Public Function GetFooter() As String
+            Return Nothing
+        End Function
+#End Region
+
+#Region "Sections"
+#Region "PDF"
+        Public Function BuildPDF() As HtmlToPdfDocument
+            Return Nothing
+        End Function
+
+
+        Public Function BuildPDF(base As ReportSectionBase) As HtmlToPdfDocument
+            Return Nothing
+
+        End Function
+
+        ''' <summary>
+        ''' When the caller passes no counter, it is -1.
+        ''' </summary>
+        Private Function GetObjectSettings(base As ReportSectionBase,
+                                           Optional ByVal counter As Integer = -1
+                                                           ) As ObjectSettings
+            Return Nothing
+
+        End Function
+
+
+        Private Sub SetTableOfContents(ByVal pdfDocument As HtmlToPdfDocument)
+
+        End Sub
+
+        Private Function GetGlobalSettings() As HtmlToPdfDocument
+            Return Nothing
+
+        End Function
+
+        Private Function GetReportPDF() As Byte()
+            Return Nothing
+
+        End Function
+
+        Private Function GetPDFSettings() As Byte()
+            Return Nothing
+        End Function
+
+        Private Sub SavePDFSettings(pdfDocument As HtmlToPdfDocument)
+
+        End Sub
+
+        Private Sub UpdateGlobalSettings()
+
+        End Sub
+
+        Public Function GetPDF() As Byte()
+            Return Nothing
+        End Function
+
+        Public Function GetPDF(base As ReportSectionBase) As Byte()
+            Return Nothing
+        End Function
+
+        Public Function GetPDFPageCount(PDF As Byte()) As Integer
+            Return 0
+        End Function
+
+        Public Function GetPDF(pdfDocument As HtmlToPdfDocument) As Byte()
+            Return Nothing
+        End Function
+
+        Private Function GetConvertResult(settings As ObjectSettings) As Byte()
+            Return Nothing
+
+        End Function
+
+        Private Function GetSectionSettings(base As ReportSectionBase) As ObjectSettings
+            Return Nothing
+
+        End Function
+
+        Private Sub GetPDFSettings(settings As ObjectSettings, base As ReportSectionBase)
+
+        End Sub
+
+
+#End Region
+
+#Region "Writers"
+
+
+#End Region
+
+
+#Region "Cover Page"
+        Public Function BuildSections() As String
+            Return Nothing
+
+        End Function
+
+        Public Function GetSections() As String
+            Return Nothing
+
+        End Function
+
+        Public Function Build(CoverPage As ReportCoverPage) As String
+            Return Nothing
+
+        End Function
+
+
+        Public Function BuildSection(section As ReportSection) As String
+            Return Nothing
+
+        End Function
+
+#End Region
+#End Region
+
+
+#Region "PDFOutput"
+
+
+        Public Function AddPDF(Documents As List(Of Byte())) As Byte()
+            Return Nothing
+        End Function
+
+
+        Public Function InsertPDF(Documents As List(Of Byte())) As Byte()
+            Return Nothing
+        End Function
+
+        Public Function MergePDF(Documents As List(Of Byte()),
+                                 Optional save As Boolean = False
+                                 ) As Byte()
+            Return Nothing
+
+
+        End Function
+
+
+#End Region
+
+#Region "#region <language tags>"
+#Region "HTML"
+
+        Public Function Publish() As Boolean
+            Return True
+        End Function
+
+        Public Function Publish(value As PublishFile) As Boolean
+            Return True
+        End Function
+
+        Public Function SaveHTML() As Boolean
+            Return True
+        End Function
+
+        Public Function SaveHTML(name As String) As Boolean
+            Return True
+        End Function
+
+        Public Function SaveHTML(value As Uri,
+                                 Optional Credential As System.Net.NetworkCredential = Nothing
+                                                                   ) As Boolean
+            Return True
+        End Function
+
+        Public Function SaveHTML(value As PublishFile) As Boolean
+            Return True
+        End Function
+
+        Public Shared Function SaveHTML(source As Uri, name As String, Optional ByVal Credential As System.Net.NetworkCredential = Nothing) As Boolean
+            Return True
+        End Function
+
+        Public Shared Sub SaveHTML(value As String, name As String)
+
+        End Sub
+
+
+        Public Function SaveText(name As String) As Boolean
+            Return True
+        End Function
+
+        Public Function SaveText(value As Uri) As Boolean
+            Return True
+        End Function
+
+        Public Function SaveText(value As PublishFile) As Boolean
+            Return True
+        End Function
+
+        Public Sub SavePDF(value As PublishFile)
+
+        End Sub
+
+        Public Sub SavePDF(source As Uri, Optional Credential As System.Net.NetworkCredential = Nothing)
+
+        End Sub
+#End Region
+
+#Region "Content"
+        Public Function GetHTML(Optional full As Boolean = True) As String
+            Return Nothing
+        End Function
+#End Region
+
+#Region "Doc X"
+
+        Public Sub SaveDocX(name As String)
+
+        End Sub
+
+        Public Sub SaveDocX(value As PublishFile)
+
+        End Sub
+
+
+        Public Function GetDocXZip() As Byte()
+            Return Nothing
+        End Function
+
+        Public Function GetDocX() As Byte()
+            Return Nothing
+        End Function
+
+#End Region
+
+
+#End Region
+
+#Region "Styles and Scripts"
+
+        Public Sub OutputCSSFile(Optional Credential As System.Net.NetworkCredential = Nothing)
+
+        End Sub
+
+        Private Function GetContents(Optional full As Boolean = False) As String
+            Return Nothing
+        End Function
+
+        Public Shared Function WriteContent(value As ReportParagraphing) As String
+            Return Nothing
+        End Function
+
+        Public Sub WriteParagraph(value As ReportParagraphing)
+
+        End Sub
+
+        Public Sub WriteParagraph(value As ReportParagraphing, headercode As String)
+
+        End Sub
+
+        Public Function GetSortTableScript() As String
+            Return Nothing
+        End Function
+
+        Public Function GetCollapsibleScript() As String
+            Return Nothing
+        End Function
+
+        Public Function GetCSS(Optional full As Boolean = False) As String
+            Return Nothing
+        End Function
+
+        Private Function GetIndentation(level As Integer) As String
+            Return Nothing
+        End Function
+
+#End Region
+
+
+        Public Sub SaveTempPDF(Optional Html As Boolean = False)
+
+        End Sub
+
+        Public Sub SavePDF(filename As String, Optional pdfonly As Boolean = False)
+
+        End Sub
+
+        Public Shared Function GetPDFSettings(ByVal value As String) As Settings
+            Return Nothing
+        End Function
+
+
+        Public Function ConvertPDF(ByVal pdfDocument As HtmlToPdfDocument) As Byte()
+            Return Nothing
+        End Function
+
+        Private Sub TransformXmlBeforeInsertIntoTemplate()
+
+        End Sub
+
+
+        ''' <summary>
+        ''' The members take the values 0 to 10 in declaration order. Inserting or reordering a
+        ''' member renumbers every member after it, which breaks any place these values are stored
+        ''' or compared as integers.
+        ''' </summary>
+        Public Enum ExportImportTypes
+            Report_Constants
+            Report_Queries
+            Report_Rules
+            Report_Namespaces
+            Report_Data_Formats
+            Report_Data_Contexts
+            Report_Expressions
+            Report_Resources
+            Report_Styles
+            Report_Globals
+            Report_Running_Totals
+        End Enum
+
+    End Class
+End Namespace

@@ -1,0 +1,97 @@
+Imports System.Drawing
+Imports System.Drawing.Design
+Imports System.Drawing.Drawing2D
+Imports System.Xml.Serialization
+
+Namespace DataReportEngine
+    Public Class TableRow
+
+#Region " Enums  "
+
+        ''' <summary>
+        ''' Implicit values: Left_Justify = 0, Right_Justify = 1, Center = 2. Not a Flags enum, so
+        ''' values are not combined.
+        ''' </summary>
+        Public Enum HAlign
+            Left_Justify
+            Right_Justify
+            Center
+        End Enum
+
+#End Region
+
+#Region " Methods  "
+
+        Public Sub AddHeaderForField(ByVal sField As String, ByVal sHeader As String)
+
+        End Sub
+
+        Public Function GetHeaderForField(ByVal sField As String) As String
+
+        End Function
+
+        Public Sub AddAlignForField(ByVal sField As String, ByVal nAlign As HAlign)
+
+        End Sub
+
+        ''' <summary>
+        ''' Alignment is stored as HAlign but returned as String.
+        ''' </summary>
+        Public Function GetAlignForField(ByVal sField As String) As String
+
+        End Function
+
+        Public Function GetAlignForTable(ByVal nAlign As HAlign) As String
+
+        End Function
+
+        Public Function FieldExists(ByVal sField As String) As Boolean
+
+        End Function
+
+        Public Sub AddWidthForField(ByVal sField As String, ByVal sWidth As String)
+
+        End Sub
+
+        Public Function GetWidthForField(ByVal sField As String) As String
+
+        End Function
+
+#End Region
+
+#Region " Properties  "
+
+        ''' <summary>
+        ''' Border, CellPadding and CellSpacing are integers, while Height and Width are kept as
+        ''' text.
+        ''' </summary>
+        Public Property Border() As Integer
+
+        Public Property CellPadding() As Integer
+
+        Public Property CellSpacing() As Integer
+
+        Public Property CSSClass() As String
+
+        Public Property Height() As String
+
+        Public Property Width() As String
+
+        Public Property Columns() As TableColumns
+
+#End Region
+
+#Region " Variables  "
+
+        ''' <summary>
+        ''' Three maps keyed by field name. A field's header, alignment and width live in separate
+        ''' maps, so each can be set without the others.
+        ''' </summary>
+        Private Headers As Dictionary(Of String, String)
+        Private Aligns As Dictionary(Of String, HAlign)
+        Private Widths As Dictionary(Of String, String)
+
+#End Region
+
+    End Class
+End Namespace

@@ -1,0 +1,46 @@
+Imports System.ComponentModel
+
+Namespace DataURIHelper
+    ''' <summary>
+    ''' XSLT input location on the encrypted builder base. Only a read-side variant appears here.
+    ''' </summary>
+    <Serializable()> _
+    Public Class DataXSLTBuilderRead
+        Inherits DataURIBuilderEncrypted
+
+        Public Sub New()
+            MyBase.new()
+        End Sub
+
+        Public Sub New(ByVal uri As String)
+            MyBase.new(uri)
+        End Sub
+
+        Public Sub New(ByVal uri As Uri)
+            MyBase.new(uri)
+        End Sub
+
+        'Get or Set the File URI
+        <Category("Location"), Description("The File resource referenced by the URI."), DisplayName("File"), FileDialogFilter("XSLT files (*.xslt)|*.xslt|All files (*.*)|*.*"), Editor(GetType(UIFilenameEditor), GetType(System.Drawing.Design.UITypeEditor)), RefreshProperties(RefreshProperties.All), OpenFile()> Public Overrides Property File As String
+            Get
+                ' The override exists only to carry the .xslt filter, the editor and OpenFile. Get
+                ' and set pass straight to the base.
+                Return MyBase.File
+            End Get
+            Set(value As String)
+                MyBase.File = value
+            End Set
+        End Property
+
+        Public Shared Function Parse(uri As String) As DataXSLTBuilderRead
+            Dim b = New DataXSLTBuilderRead(uri)
+            ' Parsing is done by the uri constructor. A freshly built instance always passes this
+            ' check.
+            If Not (TypeOf (b) Is DataXSLTBuilderRead) Then
+                Return Nothing
+            End If
+            Return b
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,30 @@
+Namespace DataURIHelper
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FlagCheckedListBox
+	Inherits System.Windows.Forms.CheckedListBox
+
+	<System.Diagnostics.DebuggerNonUserCode()> _
+	Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+		MyBase.Dispose(disposing)
+		If disposing Then
+
+			If Not (components Is Nothing) Then
+				components.Dispose()
+			End If
+
+		End If
+	End Sub
+
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.   
+	'Do not modify it using the code editor.
+	<System.Diagnostics.DebuggerStepThrough()> _
+	Private Sub InitializeComponent()
+		components = New System.ComponentModel.Container
+	End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,19 @@
+Namespace EnhControls
+
+Partial Class EnhShape
+    Inherits System.Windows.Forms.Control
+
+    Protected Overloads Overrides Sub Dispose(ByVal e As Boolean)
+
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+
+    End Sub
+
+End Class
+
+End Namespace

@@ -1,0 +1,23 @@
+Namespace EnhControls
+
+    <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+    Partial Class FlagCheckedListBox
+        Inherits System.Windows.Forms.CheckedListBox
+
+        <System.Diagnostics.DebuggerNonUserCode()> _
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing AndAlso (Not components Is Nothing) Then
+                components.Dispose()
+            End If
+            MyBase.Dispose(disposing)
+        End Sub
+
+        Private components As System.ComponentModel.IContainer
+
+        <System.Diagnostics.DebuggerStepThrough()> _
+        Private Sub InitializeComponent()
+            components = New System.ComponentModel.Container()
+        End Sub
+
+    End Class
+End Namespace

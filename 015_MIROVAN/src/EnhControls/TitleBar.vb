@@ -1,0 +1,237 @@
+Imports System.ComponentModel
+
+Namespace EnhControls
+''' <summary>
+''' The bitmap is looked up among this assembly's embedded resources, with TitleBar's namespace
+''' prefixed to the given name. Renaming the namespace or the embedded resource stops the toolbox
+''' from finding it.
+''' </summary>
+<ToolboxBitmap(GetType(TitleBar), "TitleBar.ToolboxBitmap")>
+Public Class TitleBar
+
+    Const mcvarCHANGEBGSTYLE As Boolean = False
+
+    Private mHoverUnderline As Boolean
+    Private vHover As Boolean
+
+    Private vFont As Font
+
+    Public Event FontChange(ByVal ParentForm As System.Object, p As System.Windows.Forms.PaintEventArgs)
+    Public Event AlignIconChange(ByVal ParentForm As System.Object, p As System.Windows.Forms.PaintEventArgs)
+    Public Event CancelButtonChange(ByVal ParentForm As System.Object, p As System.Windows.Forms.PaintEventArgs)
+    Public Event TitleBarIconChange(ByVal ParentForm As System.Object, p As System.Windows.Forms.PaintEventArgs)
+
+    Public Event BackColorChange(ByVal ParentForm As System.Object, ByVal p As System.EventArgs)
+    Public Event EnabledChange(ByVal ParentForm As System.Object, ByVal p As System.EventArgs)
+    Public Event CaptionChange(ByVal ParentForm As System.Object, ByVal Caption As String, ByVal p As System.EventArgs)
+    Public Event AlignCaptionChange(ByVal ParentForm As System.Object, ByVal p As System.EventArgs)
+    Public Event BorderStyleChange(ByVal ParentForm As System.Object, ByVal p As System.EventArgs)
+    Public Event ForeColorChange(ByVal ParentForm As System.Object, ByVal p As System.EventArgs)
+    Public Event HoverUnderlineChange(ByVal ParentForm As System.Object, p As System.EventArgs)
+    ''' <summary>
+    ''' This shares its name with the inherited Control.Click but has a different signature, so it
+    ''' shadows that event. Handlers attached through a TitleBar reference must take the button,
+    ''' form and argument parameters.
+    ''' </summary>
+    Public Event Cancel(ByVal CancelButton As Integer, ByVal ParentForm As System.Object, ByVal e As System.EventArgs)
+    Public Event Click(ByVal CancelButton As Integer, ByVal ParentForm As System.Object, ByVal e As System.EventArgs)
+    ''' <summary>
+    ''' This shadows Control.DoubleClick in the same way as Click.
+    ''' </summary>
+    Public Event DoubleClick(ByVal ParentForm As System.Object, ByVal e As System.EventArgs)
+
+    'Base Control
+    Sub New()
+
+        ' Llamada requerida por el diseñador.
+        InitializeComponent()
+        ' This must run after InitializeComponent, so that picTitleBar, imgCancel and Title
+        ' already exist.
+        InitProperties()
+
+        ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
+    End Sub
+
+    Public Overrides Property Cursor() As Cursor
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal value As System.Windows.Forms.Cursor)
+
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' UserControl hides Text from the property grid and the designer does not save it by default.
+    ''' These attributes show it again, let it be data-bound, and make the designer write it into
+    ''' generated code.
+    ''' </summary>
+    <Browsable(True), EditorBrowsable(EditorBrowsableState.Always), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible), Bindable(True)>
+    Public Overrides Property Text As String
+        Get
+            Return Nothing
+        End Get
+        Set(value As String)
+
+        End Set
+    End Property
+
+    Public Overrides Property Font() As System.Drawing.Font
+        Get
+            Return Nothing
+        End Get
+        Set(value As Font)
+
+        End Set
+    End Property
+
+    Public Overrides Property BackColor() As Color
+        Get
+
+        End Get
+        Set(value As Color)
+
+        End Set
+    End Property
+
+    Public Property TextImageRelation() As TextImageRelation
+        Get
+
+        End Get
+        Set(value As TextImageRelation)
+
+
+        End Set
+    End Property
+
+    Public Property TextAlign() As ContentAlignment
+        Get
+
+        End Get
+        Set(value As ContentAlignment)
+
+
+        End Set
+    End Property
+
+    Public Property HoverUnderLine As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal Value As Boolean)
+
+        End Set
+    End Property
+
+    Public Property ImageAlign() As ContentAlignment
+        Get
+
+        End Get
+        Set(value As ContentAlignment)
+
+        End Set
+    End Property
+
+    Public Property CancelButton() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+
+        End Set
+    End Property
+
+    Public Property Image() As Image
+        Get
+            Return Nothing
+        End Get
+        Set(value As Image)
+
+        End Set
+    End Property
+
+    Public Property BorderStyle() As System.Windows.Forms.BorderStyle
+        Get
+
+        End Get
+        Set(value As System.Windows.Forms.BorderStyle)
+
+
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' This has neither Overrides nor Shadows, so it implicitly shadows Control.Enabled. Code
+    ''' holding the control through a Control reference reads and sets the base property, not this
+    ''' one.
+    ''' </summary>
+    Public Property Enabled As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+
+        End Set
+    End Property
+
+    Public Overrides Property ForeColor() As Color
+        Get
+
+        End Get
+        Set(value As Color)
+
+
+        End Set
+    End Property
+
+    Public Overrides Sub Refresh()
+
+    End Sub
+
+    Private Sub Title_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub Title_MouseEnter(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub Title_MouseLeave(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub Title_MouseDown(sender As Object, e As MouseEventArgs)
+
+    End Sub
+
+    Private Sub Title_MouseUp(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub Title_DoubleClick(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub imgCancel_MouseDown(sender As Object, e As MouseEventArgs)
+
+    End Sub
+
+    Private Sub imgCancel_MouseUp(sender As Object, e As MouseEventArgs)
+
+    End Sub
+
+    Public Sub InitProperties()
+
+    End Sub
+
+    Private Sub TitleBar_SizeChanged(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Public Sub SizeControl()
+
+
+    End Sub
+
+End Class
+End Namespace

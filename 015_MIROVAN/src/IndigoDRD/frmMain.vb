@@ -1,0 +1,82 @@
+Imports MIROVAN.DataReportDesigner
+
+Namespace IndigoDRD
+Public Class frmMain
+
+    Dim mAppUI As AppUI
+    Public Property AppUI() As AppUI
+        Get
+            Return mAppUI
+        End Get
+        Set(value As AppUI)
+            mAppUI = value
+        End Set
+    End Property
+    Public WithEvents FormHandler As FormHandler
+    ''' <summary>
+    ''' The first call creates the window handle and forces value to False, so the form starts
+    ''' hidden while the tray icon and its menu still work. Later calls pass value through
+    ''' unchanged.
+    ''' </summary>
+    Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
+        If Not Me.IsHandleCreated Then
+            CreateHandle()
+            value = False
+        End If
+
+        MyBase.SetVisibleCore(value)
+    End Sub
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+    Public Sub CheckCloseApp(Optional ByVal bForce As Boolean = False, Optional ByVal bQuiet As Boolean = False)
+
+    End Sub
+
+    Private Sub OnStartUp()
+
+    End Sub
+
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+        Me.Hide()
+        Application.DoEvents()
+
+    End Sub
+
+    Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+
+        Me.Hide()
+    End Sub
+
+    Public Sub InitComponents()
+
+    End Sub
+
+    ''' <summary>
+    ''' This is wired to MouseEnter, not Click, so hovering over the item opens its submenu.
+    ''' </summary>
+    Private Sub OpenToolsPopupMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolsPopupMenuItem.MouseEnter
+        Me.OpenToolsPopupMenuItem.ShowDropDown()
+    End Sub
+
+    ''' <summary>
+    ''' Leaving the menu strip closes the submenu that hovering opened.
+    ''' </summary>
+    Private Sub PopUpContextMenuStrip_MouseLeave(sender As Object, e As EventArgs) Handles PopUpContextMenuStrip.MouseLeave
+        Me.OpenToolsPopupMenuItem.HideDropDown()
+    End Sub
+
+    Private Sub ReportDesignerPopupMenuItem_Click(sender As Object, e As EventArgs) Handles ReportDesignerPopupMenuItem.Click
+        ' FormHandler is never assigned in this class. It must be set before the menu is used, or
+        ' this call throws a NullReferenceException.
+        Me.FormHandler.OpenReportDesigner(False)
+    End Sub
+
+    Private Sub ReportManagerPopupMenuItem_Click(sender As Object, e As EventArgs) Handles ReportManagerPopupMenuItem.Click
+        Me.FormHandler.OpenReports(False)
+    End Sub
+
+End Class
+End Namespace

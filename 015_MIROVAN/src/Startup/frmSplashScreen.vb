@@ -1,0 +1,10 @@
+Imports MIROVAN
+Namespace Global.Startup
+''' <summary>
+''' A borderless, centered splash form with no icon or taskbar entry.
+''' </summary>
+Friend Class frmSplashScreen
+    Private oSender As Object
+    Private bFading As Boolean
+End Class
+End Namespace

@@ -1,0 +1,112 @@
+Imports System.IO
+Imports System.IO.Packaging
+Imports Ionic
+
+
+
+Namespace UtilityLibrary
+Public Class FileCompression
+
+	''' <summary>
+	''' The package is opened with FileMode.Create, so anything already in the stream is replaced.
+	''' Close runs in Finally, so a failed add still closes the package.
+	''' </summary>
+	Public Shared Sub ZipFiles(oFileStream As Stream, Files As List(Of String), Optional CompressionType As Integer = 0)
+		Dim pkg = ZipPackage.Open(oFileStream, FileMode.Create, FileAccess.Write)
+
+		Try
+			Dim oFile As String
+			For Each oFile In Files
+				AddToArchive(pkg, oFile)
+			Next
+
+		Finally
+			pkg.Close()
+		End Try
+	End Sub
+	Public Shared Sub ZipFiles(FileName As String, ParamArray Files As String())
+		Dim pkg = ZipPackage.Open(FileName, FileMode.Create, FileAccess.Write)
+
+		Try
+			Dim oFile As String
+			For Each oFile In Files
+				AddToArchive(pkg, oFile)
+			Next
+
+		Finally
+			pkg.Close()
+		End Try
+	End Sub
+	Public Shared Sub ZipFiles(FileName As String, Files As List(Of String), Optional CompressionType As Integer = 0)
+		Dim pkg = ZipPackage.Open(FileName, FileMode.Create, FileAccess.Write)
+
+		Try
+			Dim oFile As String
+			For Each oFile In Files
+				AddToArchive(pkg, oFile)
+			Next
+
+		Finally
+			pkg.Close()
+		End Try
+	End Sub
+	Public Shared Sub AddToArchive(pkg As Package, path As String)
+		' Only the file name becomes the part name. Two paths that share a file name map to the
+		' same part URI, and CreatePart rejects a part that already exists.
+		Dim uriFileDestination = PackUriHelper.CreatePartUri(New Uri(IO.Path.GetFileName(path), UriKind.Relative))
+
+		' Add a Package Part.
+		Dim packagePart = pkg.CreatePart(uriFileDestination, Net.Mime.MediaTypeNames.Application.Zip, CompressionOption.Maximum)
+
+		Using fileStream = New FileStream(path, FileMode.Open, FileAccess.Read)
+			CopyStream(fileStream, packagePart.GetStream())
+		End Using
+	End Sub
+	Public Shared Sub AddToArchive(upk As Package, uriFileSource As Uri)
+		' A missing file throws before any part is created, so the package gains nothing.
+		If File.Exists(uriFileSource.OriginalString) Then
+			Dim uriFileDestination = PackUriHelper.CreatePartUri(New Uri(IO.Path.GetFileName(uriFileSource.OriginalString), UriKind.Relative))
+			' Add a Package Part.
+			Dim packagePart = upk.CreatePart(uriFileDestination, Net.Mime.MediaTypeNames.Application.Zip, CompressionOption.Maximum)
+
+			Using fileStream = New FileStream(uriFileSource.LocalPath, FileMode.Open, FileAccess.Read)
+				CopyStream(fileStream, packagePart.GetStream())
+			End Using
+		Else
+			Throw New Exception("File " & uriFileSource.AbsolutePath & " does not exist")
+		End If
+	End Sub
+	Public Shared Sub AddToArchive(pkg As Package, FileName As String, FileData As Byte())
+		' FileName is used as given, so it may carry folder segments into the part name.
+		Dim uriFileDestination = PackUriHelper.CreatePartUri(New Uri(FileName, UriKind.Relative))
+
+		' Add a Package Part.
+		Dim packagePart = pkg.CreatePart(uriFileDestination, Net.Mime.MediaTypeNames.Application.Zip, CompressionOption.Maximum)
+
+		Using fdms = New MemoryStream(FileData)
+			CopyStream(fdms, packagePart.GetStream())
+		End Using
+	End Sub
+	Public Shared Function GetFiles(path As String) As Zip.ZipFile
+		Return New Zip.ZipFile(path)
+	End Function
+	Public Shared Function ExtractFiles(ByVal zipFile As String, ByVal exdir As String, Optional ExtractType As Zip.ExtractExistingFileAction = Zip.ExtractExistingFileAction.OverwriteSilently) As Zip.ZipFile
+		Dim oZ As Zip.ZipFile = Zip.ZipFile.Read(zipFile)
+
+		' This ensures a trailing backslash: "C:\out" becomes "C:\out\", and "C:\out\" is
+		' unchanged. For an empty string, -1 < -1 is false, so it stays empty.
+		If exdir.LastIndexOf("\"c) < exdir.Length - 1 Then exdir &= "\"
+
+		With oZ
+			.ExtractAll(exdir, ExtractType)
+		End With
+
+		' The returned ZipFile is still open, and the caller must dispose it.
+		Return oZ
+	End Function
+	Public Shared Sub Compress(fi As FileInfo)
+	End Sub
+	Public Shared Sub Decompress(fi As FileInfo)
+	End Sub
+End Class
+End Namespace

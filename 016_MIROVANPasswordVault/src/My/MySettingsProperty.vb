@@ -1,0 +1,21 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace My
+    
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Friend Module MySettingsProperty
+        
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
+        Friend ReadOnly Property Settings() As Global.MIROVAN.PasswordVault.My.MySettings
+            Get
+                ' Hands back MySettings.Default, so all code reaching My.Settings shares that one
+                ' settings object.
+                Return Global.MIROVAN.PasswordVault.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -1,0 +1,625 @@
+Option Compare Text
+Option Explicit On
+Option Infer On
+
+Imports System
+Imports System.ComponentModel
+Imports System.Drawing.Design
+Imports System.Text
+Imports System.Xml.Serialization
+Imports MIROVAN.DataURIHelper
+
+Namespace MIROVAN.RSSFeedEngine
+
+    '''<summary>
+    '''The Feed RSS Class.
+    '''</summary>
+    <Serializable(), LicenseProvider(GetType(FeedLicenseProvider))> _
+    Public Class FeedRSS
+        Inherits FeedItem
+
+#Region "Variables"
+
+        Private VTemporary As Boolean
+        Private WithEvents Downloader As Downloader
+
+        Private VDisposed As Boolean
+        Private VLoadFromWeb As Boolean
+
+        Private FHTMLLines As StringBuilder
+        Private FRSS As RSS
+
+        Private VFeedURL As String
+        Private VUser As String
+        Private VPassword As String
+        Private VWebsite As String
+        Private VCSSFile As String
+        Private VHTMLOutputOption As FeedRSS.HTMLOutputOptions
+
+        Private FEnableAutoUpdate As Boolean
+        Private FEnableUpdateAlert As Boolean
+
+        Private VUpdatePolicy As FeedRSS.FeedUpdatePolicy
+        Private VUpdateFrequency As FeedRSS.UpdateFrequencies
+
+#End Region 'Variables
+
+#Region "Constructor"
+
+        '''<summary>
+        '''Validates the License of the Feed RSS Class.
+        '''</summary>
+        Shared Sub New()
+            ' The shared constructor runs once, before first use of FeedRSS. If
+            ' LicenseManager.Validate throws, it surfaces as a TypeInitializationException, and
+            ' the type cannot be used for the rest of that AppDomain.
+            LicenseManager.Validate(GetType(FeedRSS))
+        End Sub
+
+        '''<summary>
+        '''Feed RSS Constructor.
+        '''</summary>
+        Public Sub New()
+            ' The base FeedItem is initialised before any field below is assigned, so the base
+            ' state exists first.
+            MyBase.New()
+
+            Me.VTemporary = False
+
+            Me.VDisposed = False
+
+            ' Each instance gets its own Downloader. Because the field is declared WithEvents, any
+            ' Handles clause on Downloader events is wired up by this assignment.
+            Me.Downloader = New Downloader
+
+            Me.FRSS = Nothing
+            Me.FHTMLLines = Nothing
+
+            ' Text fields start as empty strings rather than Nothing.
+            Me.VFeedURL = ""
+            Me.VUser = ""
+            Me.VPassword = ""
+            Me.VWebsite = ""
+            Me.VCSSFile = ""
+            ' Zero is HTML_Output_All, meaning no exclusion flag is set and the full content is
+            ' output.
+            Me.VHTMLOutputOption = 0
+
+            Me.FEnableAutoUpdate = True
+            Me.FEnableUpdateAlert = True
+
+            ' The default schedule is Store_Frequency (0) with Every_1_Hour (5).
+            Me.VUpdatePolicy = FeedRSS.FeedUpdatePolicy.Store_Frequency
+            Me.VUpdateFrequency = FeedRSS.UpdateFrequencies.Every_1_Hour
+
+        End Sub
+
+#End Region 'Constructor
+
+#Region "Properties"
+
+        '''<summary>
+        '''Gets if the Feed Is Loaded.
+        '''</summary>
+        <Browsable(False), XmlIgnore()> _
+        Public ReadOnly Property IsLoaded() As Boolean
+            Get
+                ' This always returns True, whether or not a load has happened.
+                Return True
+            End Get
+        End Property
+
+        '''<summary>
+        '''Gets if the Feed Is Set for Outputting.
+        '''</summary>
+        <Browsable(False), XmlIgnore()> _
+        Public ReadOnly Property IsOutput() As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        '''<summary>
+        '''Gets the Feed Item HTML Output.
+        '''</summary>
+        <Browsable(False), XmlIgnore()> _
+        Public ReadOnly Property HTMLContent() As String
+            Get
+                ' XmlIgnore keeps runtime-only values like this one out of the XML written by
+                ' XmlSerializer. Browsable(False) hides them from the property grid.
+                Return Nothing
+            End Get
+        End Property
+
+        '''<summary>
+        '''Gets the Feed Item RSS Output.
+        '''</summary>
+        <Browsable(False), XmlIgnore()> _
+        Public Property RSS() As RSS
+            Get
+                ' The getter always returns Nothing, and the setter keeps nothing, so FRSS is not
+                ' touched here.
+                Return Nothing
+            End Get
+            Set(ByVal value As MIROVAN.RSSFeedEngine.RSS)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets the HTML Output File Name.
+        '''</summary>
+        <Browsable(False), XmlIgnore()> _
+        Public ReadOnly Property HTMLPathName() As String
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        '''<summary>
+        '''Gets or sets the Custom CSS File.
+        '''</summary>
+        <Category("Feed Style"), DisplayName("CSS File")> _
+        <Description("The File of the Custom CSS Style Sheet for the Feed HTML Output.")> _
+        <Editor(GetType(UIFilenameEditor), GetType(UITypeEditor))> _
+        <FileDialogFilter("CSS files (*.css)|*.css|All files (*.*)|*.*")> _
+        Public Property CSSFile() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets or sets the HTML Output Option for Feeds Content.
+        '''</summary>
+        <Category("Feed Style"), DisplayName("Output Options")> _
+        <Description("Gets or sets the HTML Output Option for Feed Content.")> _
+        <Editor(GetType(FlagEnumUIEditor), GetType(UITypeEditor))> _
+        Public Property HTMLOutputOption() As FeedRSS.HTMLOutputOptions
+            Get
+                ' Nothing converted to this enum is 0, which is HTML_Output_All.
+                Return Nothing
+            End Get
+            Set(ByVal value As FeedRSS.HTMLOutputOptions)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets or sets the URL Address of the Feed RSS.
+        '''</summary>
+        <Category("Feed Location"), DisplayName("URL")> _
+        <Description("The URL of the Feed RSS.")> _
+        Public Property URL() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets or sets the Authentication User.
+        '''</summary>
+        <Category("Feed Security"), DisplayName("User")> _
+        <Description("The User Name for accessing the Feed if authentication is required.")> _
+        Public Property User() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets or sets the Authentication Password.
+        '''</summary>
+        <PasswordPropertyText(True), Category("Feed Security"), DisplayName("Password")> _
+        <Description("The Password for accessing the Feed if authentication is required.")> _
+        Public Property Password() As String
+            Get
+                ' PasswordPropertyText only masks the value in the property grid. It does not
+                ' change how the value is stored or serialized.
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets or sets the Feed Website.
+        '''</summary>
+        <Category("Feed Location"), DisplayName("Website")> _
+        <Description("The Website for the Feed.")> _
+        Public Property Website() As String
+            Get
+                Return Nothing
+            End Get
+            Set(ByVal value As String)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets or sets if Auto Update is Enabled or Disabled.
+        '''</summary>
+        <Category("Feed Updates"), DisplayName("Auto Update")> _
+        <Description("Enables or disables the Auto Update for the Feed Item.")> _
+        Public Property EnableAutoUpdate() As Boolean
+            Get
+                ' This always returns True. The setter does not write FEnableAutoUpdate.
+                Return True
+            End Get
+            Set(ByVal value As Boolean)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets or sets if Update Alert is Enabled or Disabled.
+        '''</summary>
+        <Category("Feed Updates"), DisplayName("Update Alert")> _
+        <Description("The Enable Update Alert flag for the Feed Item.")> _
+        Public Property EnableUpdateAlert() As Boolean
+            Get
+                Return True
+            End Get
+            Set(ByVal value As Boolean)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets or sets the Feed Update Time Interval.
+        '''</summary>
+        <Category("Feed Updates"), DisplayName("Update Frequency")> _
+        <Description("The Update Frequency for the Feed Item.")> _
+        Public Property UpdateFrequency() As FeedRSS.UpdateFrequencies
+            Get
+                ' Nothing converted to this enum is 0, which is Every_5_Mins. This differs from
+                ' the Every_1_Hour set in the constructor.
+                Return Nothing
+            End Get
+            Set(ByVal value As FeedRSS.UpdateFrequencies)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets or sets the Feed Update Policy.
+        '''</summary>
+        <Category("Feed Updates"), DisplayName("Update Policy")> _
+        <Description("The Update Policy for the Feed Item.")> _
+        Public Property UpdatePolicy() As FeedRSS.FeedUpdatePolicy
+            Get
+                ' Nothing converted to this enum is 0, which is Store_Frequency.
+                Return Nothing
+            End Get
+            Set(ByVal value As FeedRSS.FeedUpdatePolicy)
+            End Set
+        End Property
+
+        '''<summary>
+        '''Gets the Last Update Timestamp.
+        '''</summary>
+        <Category("Feed Updates"), DisplayName("Last Update"), [ReadOnly](True)> _
+        <Description("The Timestamp of the Last Feed Update to a Local File.")> _
+        <XmlIgnore()> _
+        Public ReadOnly Property LastUpdate() As String
+            Get
+                ' XmlIgnore keeps this out of serialized XML, while ReadOnly(True) still shows it
+                ' in the grid without allowing edits.
+                Return Nothing
+            End Get
+        End Property
+
+#End Region 'Properties
+
+#Region "Methods"
+
+        '''<summary>
+        '''Gets the Feed Item Name.
+        '''</summary>
+        Public Function GetName() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Gets the Channel Title of the RSS File.
+        '''</summary>
+        Public Function GetChannelTitle() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Initializes the Feed Item.
+        '''</summary>
+        Public Sub Initialize()
+        End Sub
+
+        '''<summary>
+        '''Disposes the Feed Item.
+        '''</summary>
+        Protected Overrides Sub Dispose(ByVal E As Boolean)
+        End Sub
+
+        '''<summary>
+        '''Cancels the Load Operation.
+        '''</summary>
+        Public Sub Cancel()
+        End Sub
+
+        '''<summary>
+        '''Clears the Feed Item.
+        '''</summary>
+        Public Sub Clear()
+        End Sub
+
+        '''<summary>
+        '''Gets the Local Path of the Feed RSS Item.
+        '''</summary>
+        Public Function GetLocalPath() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Gets the HTML Local File Name of the Feed RSS.
+        '''</summary>
+        Public Function GetLocalFileNameHTML() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Gets the RSS Local File Name of the Feed.
+        '''</summary>
+        Public Function GetLocalFileNameRSS() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Gets the RSS Local Path and File Name of the Feed.
+        '''</summary>
+        Public Function GetLocalPathNameRSS() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Gets the HTML Local Path and File Name of the Feed.
+        '''</summary>
+        Public Function GetLocalPathNameHTML() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Gets the count of New Items tha Channel has.
+        '''</summary>
+        Public Function GetChannelsNewItems() As Integer
+            ' This always returns 0, whatever the channel holds.
+            Return 0
+        End Function
+
+        '''<summary>
+        '''Loads the Feed from the Web.
+        '''</summary>
+        Public Function LoadFromWeb(Optional ByVal e As Boolean = True) As Boolean
+            ' This always reports success, whatever value e has.
+            Return True
+        End Function
+
+        '''<summary>
+        '''Load the Feed from Local XML File.
+        '''</summary>
+        Public Function LoadLocal(Optional ByVal e As String = "") As Boolean
+            Return True
+        End Function
+
+        '''<summary>
+        '''Loads the Feed RSS.
+        '''</summary>
+        Public Function Load(Optional ByVal e As Boolean = False, Optional ByVal ac As Boolean = True) As Boolean
+            ' This always returns True, for any combination of e and ac.
+            Return True
+        End Function
+
+        '''<summary>
+        '''Loads the XML Serialized Feed RSS Item.
+        '''</summary>
+        Public Function LoadXML(ByVal e As String) As Boolean
+            Return True
+        End Function
+
+        '''<summary>
+        '''Merges the Feed RSS with the Local Files if any.
+        '''</summary>
+        Public Function Merge() As Boolean
+            ' Both Merge overloads always return True. The overload that takes a FeedRSS does not
+            ' read its argument.
+            Return True
+        End Function
+
+        '''<summary>
+        '''Merges the Feed RSS with the Local Files if any.
+        '''</summary>
+        Public Function Merge(ByVal e As FeedRSS) As Boolean
+            Return True
+        End Function
+
+        '''<summary>
+        '''Saves the Feed in HTML Format.
+        '''</summary>
+        Public Function SaveHTML() As Boolean
+            Return True
+        End Function
+
+        '''<summary>
+        '''Saves the Feed in HTML Format.
+        '''</summary>
+        Public Function SaveHTML(ByVal e As String) As Boolean
+            Return True
+        End Function
+
+        '''<summary>
+        '''Gets the RSS Feed in HTML Format.
+        '''</summary>
+        Public Function GetHTML() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Copies the CSS File to Local Folder.
+        '''</summary>
+        Private Sub CopyCssFile(ByVal e As String)
+        End Sub
+
+        '''<summary>
+        '''Gets the Header Template for HTML Output.
+        '''</summary>
+        Private Function GetHtmlHeaderTemplate() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Gets the HTML Final Body for HTML Output.
+        '''</summary>
+        Private Function GetFinalBody() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Saves the Feed in XML Format.
+        '''</summary>
+        Public Sub SaveXML()
+        End Sub
+
+        '''<summary>
+        '''Saves the Feed in XML Format.
+        '''</summary>
+        Public Sub SaveXML(ByVal e As String, Optional ByVal ac As String = "")
+        End Sub
+
+        '''<summary>
+        '''Creates Local Folder.
+        '''</summary>
+        Public Sub CreateLocalFolder()
+        End Sub
+
+        '''<summary>
+        '''Deletes Local Data of the Feed.
+        '''</summary>
+        Public Function DeleteLocal() As Boolean
+            ' This always reports success, and no local data is touched here.
+            Return True
+        End Function
+
+        '''<summary>
+        '''Gets the Feed Item Local File Name based on a GUID.
+        '''</summary>
+        Public Function GetLocalFileNameFromGUID(ByVal e As String) As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Gets the Feed Item Local File Name Based on RSS Element Type.
+        '''</summary>
+        Public Function GetLocalFileNameFromURL() As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Gets the Feed Item Local File Name Based on RSS Source URL.
+        '''</summary>
+        Public Function GetLocalFileNameFromURL(ByVal e As String) As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Gets the Feed Item Local File Name Based on Element and Source URL.
+        '''</summary>
+        Public Function GetLocalFileNameFromURL(ByVal e As String, ByVal ac As String) As String
+            Return Nothing
+        End Function
+
+        '''<summary>
+        '''Validates the URL.
+        '''</summary>
+        Public Function IsValidURL() As Boolean
+            ' This always returns True, so every URL passes, including an empty one.
+            Return True
+        End Function
+
+#End Region 'Methods
+
+#Region "Enumerations"
+
+        '''<summary>
+        '''Flags for the Output of HTML File.
+        '''</summary>
+        <Flags()> _
+        Public Enum HTMLOutputOptions As Integer
+            ''' <summary>
+            ''' These are bit flags, combined with Or and tested with And. For example,
+            ''' NoChannelInfo Or NoItemImage = 1 + 4 = 5. HTML_Output_All is 0, so it cannot be
+            ''' detected with And; compare the whole value with 0 instead. A new flag must use the
+            ''' next unused bit, 1 &lt;&lt; 4, so that it does not overlap an existing one.
+            ''' </summary>
+            HTML_Output_All = 0
+            HTML_Output_NoChannelInfo = 1 << 0
+            HTML_Output_NoChannelImage = 1 << 1
+            HTML_Output_NoItemImage = 1 << 2
+            HTML_Output_NoImages = 1 << 3
+        End Enum
+
+        '''<summary>
+        '''Updates Enumerations.
+        '''</summary>
+        Public Enum UpdateFrequencies As Integer
+            ''' <summary>
+            ''' The values are ordinal positions, not minutes. Every_1_Hour is 5, not 60. Any code
+            ''' that maps a member to an interval must translate it explicitly. XmlSerializer writes
+            ''' enum members by name, so renaming a member breaks reading XML saved with the old
+            ''' name.
+            ''' </summary>
+            Every_5_Mins = 0
+            Every_10_Mins = 1
+            Every_15_Mins = 2
+            Every_30_Mins = 3
+            Every_45_Mins = 4
+            Every_1_Hour = 5
+            Every_2_Hours = 6
+            Every_3_Hours = 7
+            Every_6_Hours = 8
+            Every_9_Hours = 9
+            Every_12_Hours = 10
+            Every_18_Hours = 11
+            Every_1_Day = 12
+            Every_2_Days = 13
+            Every_3_Days = 14
+            Every_4_Days = 15
+            Every_5_Days = 16
+            Every_6_Days = 17
+            Every_1_Week = 18
+            Every_2_Week = 19
+            Every_3_Week = 20
+            ''' <summary>
+            ''' Every_Month is the last value (21). A range check over this enum must include it.
+            ''' </summary>
+            Every_Month = 21
+        End Enum
+
+        '''<summary>
+        '''Update Policy Enumerations.
+        '''</summary>
+        Public Enum FeedUpdatePolicy As Integer
+            ''' <summary>
+            ''' Store_Frequency is 0, the enum's default value, so an unset or Nothing value
+            ''' resolves to it.
+            ''' </summary>
+            Store_Frequency = 0
+            ''' <summary>
+            ''' XmlSerializer stores this policy by member name, so renaming either member breaks
+            ''' loading previously saved items.
+            ''' </summary>
+            Feed_Frequency = 1
+        End Enum
+
+#End Region 'Enumerations
+
+    End Class
+
+End Namespace

@@ -1,0 +1,51 @@
+Imports System.Runtime.InteropServices.Marshal
+Imports System.IO
+
+Namespace MIROVAN.UtilityLibrary
+''' <summary>
+''' The licence is checked once per app domain, on first use of Email. Send and the other shared
+''' members cannot run until it passes, and a failure leaves the type unusable.
+''' </summary>
+<System.ComponentModel.LicenseProvider(GetType(LicensingTypes.LicenseKeyProvider))>
+Public Class Email
+
+    Shared Sub New()
+        System.ComponentModel.LicenseManager.Validate(GetType(Email))
+    End Sub
+
+    ''' <summary>
+    ''' Main send mail function
+    ''' </summary>
+    Public Shared Sub Send(Optional ByVal RecipientTo As String = "",
+                           Optional ByVal Subject As String = "",
+                           Optional ByVal MessageBody As String = "",
+                           Optional ByVal Flag1 As String = "")
+
+    End Sub
+
+    ''' <summary>
+    ''' Starts out look and returns the outlook object.
+    ''' </summary>
+    Public Shared Function StartOutlook() As Object
+
+    End Function
+
+    ''' <summary>
+    ''' Returns whether the application is running.
+    ''' </summary>
+    ''' <returns>Boolean</returns>
+    Public Shared Function IsAppRunning(ByVal appName As String) As Boolean
+
+    End Function
+
+    ''' <summary>
+    ''' Returns the file path to an executable.
+    ''' </summary>
+    ''' <returns>String</returns>
+    Public Shared Function GetAppPath(ByVal mAppName As String) As String
+
+    End Function
+
+End Class
+
+End Namespace

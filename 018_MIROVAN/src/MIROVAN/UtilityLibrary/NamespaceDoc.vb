@@ -1,0 +1,3 @@
+Namespace MIROVAN.UtilityLibrary
+
+End Namespace

@@ -1,0 +1,84 @@
+Imports System.ComponentModel
+Imports System.Threading.SynchronizationContext
+
+Namespace MIROVAN.UtilityLibrary
+Public NotInheritable Class WaitWindow
+
+	''' <summary>
+	''' These are Friend, so only code in this assembly can set them.
+	''' </summary>
+	Private mWaitForm As AppShell.WaitForm
+	Friend _workerHandler As EventHandler(Of WaitWindowEventArgs)
+	Friend _workerArguments As List(Of Object)
+
+	''' <summary>
+	''' The constructor is private, so callers get a window only through these Show overloads.
+	''' </summary>
+	Public Shared Function Show(ByVal workerMethod As EventHandler(Of WaitWindowEventArgs)) As Object
+		Return Nothing
+	End Function
+	Public Shared Function Show(ByVal workerMethod As EventHandler(Of WaitWindowEventArgs), ByVal message As String) As Object
+		Return Nothing
+	End Function
+	Public Shared Function Show(ByVal workerMethod As EventHandler(Of WaitWindowEventArgs), ByVal message As String, ByVal ParamArray args As Object()) As Object
+		Return Nothing
+	End Function
+
+	Private Sub New()
+
+	End Sub
+
+	Public WriteOnly Property Message() As String
+		Set(ByVal value As String)
+
+		End Set
+	End Property
+
+
+	Public Sub Cancel()
+
+	End Sub
+
+	Private Function executeEvent(ByVal workerMethod As EventHandler(Of WaitWindowEventArgs), ByVal message As String, ByVal args As List(Of Object)) As Object
+		Return Nothing
+	End Function
+
+End Class
+
+Public Class WaitWindowEventArgs
+	Inherits System.EventArgs
+
+	Sub New(ByVal owner As WaitWindow, ByVal args As List(Of Object))
+		MyBase.New()
+	End Sub
+
+	Private _window As WaitWindow
+	Public ReadOnly Property Window() As WaitWindow
+		Get
+			Return _window
+		End Get
+	End Property
+
+	Private _arguments As List(Of Object)
+
+	Public ReadOnly Property Arguments() As List(Of Object)
+		Get
+			Return _arguments
+		End Get
+	End Property
+
+	Private _result As Object
+	''' <summary>
+	''' This is writable so the worker method can store a value that outlives its call.
+	''' </summary>
+	Property Result() As Object
+		Get
+			Return _result
+		End Get
+		Set(ByVal value As Object)
+			_result = value
+		End Set
+	End Property
+
+End Class
+End Namespace
