@@ -4,7 +4,6 @@ Imports System.Drawing.Design
 Imports System.Drawing.Drawing2D
 Imports System.ComponentModel.Design
 
-Namespace EnhControls
     ''' <summary>
     ''' Serializable, so every field is saved except the event subscribers.
     ''' </summary>
@@ -292,4 +291,3 @@ Namespace EnhControls
             Return Nothing
         End Function
     End Class
-End Namespace

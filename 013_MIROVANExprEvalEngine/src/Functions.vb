@@ -4,7 +4,6 @@ Imports MIROVAN.XPath
 Imports System.Security.Cryptography
 Imports Newtonsoft.Json
 
-Namespace ExprEvalEngine
 
     Partial Public Class Functions
         Inherits Dictionary(Of String, FunctionBase)
@@ -298,4 +297,3 @@ Namespace ExprEvalEngine
 
     End Class
 
-End Namespace

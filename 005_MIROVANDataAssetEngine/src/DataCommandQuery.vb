@@ -10,7 +10,6 @@ Imports Abot
 Imports SCS = System.ComponentModel
 Imports SXS = System.Xml.Serialization
 
-Namespace DataAssetEngine
     ''' <summary>
     ''' Two serialization paths apply. Serializable lets a binary formatter copy every private field
     ''' below, so each field type must itself be serializable for that path to succeed.
@@ -943,4 +942,3 @@ Namespace DataAssetEngine
     End Class
 
 
-End Namespace
