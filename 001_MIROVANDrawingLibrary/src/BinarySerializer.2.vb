@@ -2,7 +2,7 @@ Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Reflection
 Imports System.Runtime.Serialization
 
-Public NotInheritable Class BinarySerializer
+Partial Public NotInheritable Class BinarySerializer
 #Region " Nested Classes "
     ''' <summary>
     ''' This binder ensures that types defined in this library are deserialized

@@ -58,6 +58,16 @@ Description("The Factors of the Blend.")> _
     ''' Gives the two counts, for example "3,3" for three factors and three positions. A Nothing
     ''' array counts as 0.
     ''' </summary>
+    ''' <summary>
+    ''' The GDI+ blend with the same factors and positions, for the brushes.
+    ''' </summary>
+    Public Shared Widening Operator CType(ByVal value As Blend) As Drawing2D.Blend
+        Dim b As New Drawing2D.Blend
+        b.Factors = value.Factors
+        b.Positions = value.Positions
+        Return b
+    End Operator
+
     Public Overrides Function toString() As String
         If Not Factors Is Nothing AndAlso Not Positions Is Nothing Then
             Return Factors.Length & "," & Positions.Count

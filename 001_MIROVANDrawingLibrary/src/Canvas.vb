@@ -1469,7 +1469,7 @@ Imports System.Xml.Serialization
         If x1 - m_MinSize <= x Then x1 = x + m_MinSize
         If y1 - m_MinSize <= y Then y1 = y + m_MinSize
         DeSelect()
-        Dim newRichTextBox As New d(x, y, x1, y1)
+        Dim newRichTextBox As New RTFRect(x, y, x1, y1)
         With newRichTextBox
             .Name = newRichTextBox.GetType().Name + (m_Shapes.Count + 1).ToString
             .PenColor = penC
@@ -1486,7 +1486,7 @@ Imports System.Xml.Serialization
         SetIsDirty()
     End Sub
 
-    Public Sub AddRichTextBox(ByVal RichText As d)
+    Public Sub AddRichTextBox(ByVal RichText As RTFRect)
         DeSelect()
         m_Shapes.Add(RichText)
         storeDo("I", RichText)

@@ -9,4 +9,10 @@ Public Enum ClockBorderStyles
     ''' </summary>
     RoundFixedSingle = Round Or RoundFrame
     FixedSingleRoundFrame = FixedSingle Or RoundFrame
+    ''' <summary>
+    ''' The two looks of the clock shape: a round face with its frame ring, or a round face
+    ''' alone.
+    ''' </summary>
+    Style3D = [Round] Or RoundFrame
+    StyleNormal = [Round]
 End Enum

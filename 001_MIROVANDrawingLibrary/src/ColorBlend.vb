@@ -31,6 +31,16 @@ Imports System.Xml.Serialization
         End Get
     End Property
 
+    ''' <summary>
+    ''' The GDI+ colour blend with the same colours and positions, for the brushes.
+    ''' </summary>
+    Public Shared Widening Operator CType(ByVal value As ColorBlend) As Drawing2D.ColorBlend
+        Dim b As New Drawing2D.ColorBlend
+        b.Colors = value.Colors
+        b.Positions = value.Positions
+        Return b
+    End Operator
+
     Public Overrides Function ToString() As String
         ' Returns the two lengths, with Nothing counted as 0. Example: 3 positions and no colors
         ' gives "3,0".

@@ -40,7 +40,7 @@ Public Class MultiLineTextEditor
             m_MaxLength = attribute.MaxLength
         End If
 
-        Using txt As New TextBox()
+        Using txt As New System.Windows.Forms.TextBox()
             With txt
                 .MaxLength = m_MaxLength
                 .Multiline = True

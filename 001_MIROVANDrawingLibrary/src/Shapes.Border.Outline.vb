@@ -58,7 +58,7 @@ Public Class Outline
         Return o
     End Function
 
-    Public Overloads Sub Copy(ByVal Outline As Outline)
+    Public Shadows Sub Copy(ByVal Outline As Outline)
         ' The base state is copied first, then Behind is written to the field directly without
         ' calling OnChanged.
         MyBase.Copy(Outline)

@@ -489,10 +489,10 @@ ErrHeader:
         If IsNothing(TheNow) Then
             ' The fields are joined without zero padding. For example, 5 March 2021 09:07:03 gives
             ' "532021973".
-            Return (String.Concat(Day(Now), Month(Now), Year(Now), Hour(Now), Minute(Now), Second(Now)))
+            Return (String.Concat(DateAndTime.Day(Now), Month(Now), Year(Now), Hour(Now), Minute(Now), Second(Now)))
         Else
             ' TheNow must be convertible by CDate, or an InvalidCastException is raised.
-            Return (String.Concat(Day(CDate(TheNow)), Month(CDate(TheNow)), Year(CDate(TheNow)), Hour(CDate(TheNow)), Minute(CDate(TheNow)), Second(CDate(TheNow))))
+            Return (String.Concat(DateAndTime.Day(CDate(TheNow)), Month(CDate(TheNow)), Year(CDate(TheNow)), Hour(CDate(TheNow)), Minute(CDate(TheNow)), Second(CDate(TheNow))))
         End If
     End Function
 
