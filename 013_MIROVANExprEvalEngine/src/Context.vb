@@ -271,7 +271,7 @@ Public Class Context
             m_defaultContext.Globals = m_Globals
 
             'Pass by reference only to original "default" context.
-            m_defaultContext.Functions = Functions.Default
+            m_defaultContext.Functions = Functions.Defaults
         End If
 
         'Use the default context if we have it

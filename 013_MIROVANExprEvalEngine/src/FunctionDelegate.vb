@@ -12,16 +12,20 @@ Public Class FunctionDelegate
 
     Public Sub New(ByVal name As String)
         MyBase.New()
+        Me.Name = name
     End Sub
 
     Public Sub New(ByVal name As String, ByVal delegate_ As [Delegate], Optional ByVal min_args As Integer = 0, Optional ByVal max_args As Integer = 0)
-        MyBase.New()
-        Me.delegate_ = delegate_
+        Me.New(name, Nothing, delegate_, min_args, max_args)
     End Sub 'New
 
     Public Sub New(ByVal name As String, ByVal description As String, ByVal delegate_ As [Delegate], Optional ByVal min_args As Integer = 0, Optional ByVal max_args As Integer = 0)
         MyBase.New()
         Me.delegate_ = delegate_
+        Me.Name = name
+        Me.Description = description
+        Me.MinParameters = min_args
+        Me.MaxParameters = max_args
     End Sub 'New
 
     Public Property [Delegate]() As [Delegate]
@@ -47,6 +51,23 @@ Public Class FunctionDelegate
     End Function
 
 #Region "Implementation"
+
+    ''' <summary>
+    ''' The arguments of the call that is running.
+    ''' </summary>
+    Public Property Args As Object()
+
+    ''' <summary>
+    ''' Calls the delegate: one taking (arguments, evaluator) gets both, one taking only the
+    ''' argument array gets that, one taking nothing is called as it is.
+    ''' </summary>
+    Private Function Call_(ByVal args As Object(), ByVal eval As Parse.TreeEvaluator) As Object
+        Select Case Me.delegate_.Method.GetParameters().Length
+            Case 0 : Return Me.delegate_.DynamicInvoke()
+            Case 1 : Return Me.delegate_.DynamicInvoke(New Object() {args})
+            Case Else : Return Me.delegate_.DynamicInvoke(args, eval)
+        End Select
+    End Function
 
     Public Shared Function ParseList(ByVal s As String, Optional ByVal Delim As String = ",") As String()
         ' Returns a one-element array holding s unchanged.

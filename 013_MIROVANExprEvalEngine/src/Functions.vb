@@ -19,6 +19,7 @@ Imports Newtonsoft.Json
         ''' </summary>
         Public Shared ReadOnly Property Defaults() As Functions
             Get
+                If __DefaultFunctions Is Nothing Then __DefaultFunctions = CreateDefaults()
                 Return __DefaultFunctions
             End Get
         End Property

@@ -26,15 +26,21 @@ Public Class Token
 
     End Sub
     Public Sub New(ByVal StartPos As Integer, ByVal EndPos As Integer)
-
+        Me.StartPos = StartPos
+        Me.EndPos = EndPos
     End Sub
+    ''' <summary>
+    ''' The range only widens: 4-9 updated with 2-6 becomes 2-9.
+    ''' </summary>
     Public Sub UpdateRange(ByVal T As Token)
-
+        If T.StartPos < Me.StartPos Then Me.StartPos = T.StartPos
+        If T.EndPos > Me.EndPos Then Me.EndPos = T.EndPos
     End Sub
     Public Overrides Function ToString() As String
-
+        If Me.Text Is Nothing Then Return Me.GetTokenName()
+        Return Me.GetTokenName() & " '" & Me.Text & "'"
     End Function
     Public Function GetTokenName() As String
-
+        Return [Enum].GetName(GetType(Parse.TokenType), Me.Type)
     End Function
 End Class

@@ -10,17 +10,20 @@ Public Class Custom
     End Sub
     Public Sub New(ByVal name As String)
         MyBase.New()
+        Me.Name = name
     End Sub
     Public Sub New(ByVal name As String, ByVal node As MIROVAN.ExprEvalEngine.Parse.Node, ByVal variables As Variables, Optional ByVal min_args As Integer = 0, Optional ByVal max_args As Integer = 0)
-        MyBase.New()
-        m_node = node
-        Me.Variables = variables
+        Me.New(name, Nothing, node, variables, min_args, max_args)
     End Sub
 
     Public Sub New(ByVal name As String, ByVal description As String, ByVal node As MIROVAN.ExprEvalEngine.Parse.Node, ByVal variables As Variables, Optional ByVal min_args As Integer = 0, Optional ByVal max_args As Integer = 0)
         MyBase.New()
         m_node = node
-        Me.Variables = variables
+        Me.Arguments = variables
+        Me.Name = name
+        Me.Description = description
+        Me.MinParameters = min_args
+        Me.MaxParameters = max_args
     End Sub
 
     Public Overrides Function Evaluate(ByVal args() As Object, ByVal eval As MIROVAN.ExprEvalEngine.Parse.TreeEvaluator) As Object
