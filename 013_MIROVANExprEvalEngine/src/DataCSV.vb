@@ -717,6 +717,36 @@ Public Class DataCSV : Implements IDisposable
         Return d.CSV
     End Function
 
+    ''' <summary>
+    ''' Makes the data set with its one table where there is none yet.
+    ''' </summary>
+    Private Sub CheckDataset()
+        If Me._dataset Is Nothing Then Me._dataset = New DataSet()
+        If Me._dataset.Tables.Count = 0 Then Me._dataset.Tables.Add()
+    End Sub
+
+    ''' <summary>
+    ''' One entry as it is written: inside the qualifier (doubled where it stands in the value),
+    ''' or as it is where the qualifier is Chr(0).
+    ''' </summary>
+    Private Shared Function PrepareEntry(qualifier As Char, value As Object) As String
+        Dim text As String = If(value Is Nothing OrElse TypeOf value Is DBNull, "", value.ToString())
+        If qualifier = Chr(0) Then Return text
+        Return qualifier & text.Replace(qualifier, qualifier & qualifier) & qualifier
+    End Function
+
+    Private Shared Sub remove_first(ByRef s As String)
+        If s.Length > 0 Then s = s.Substring(1)
+    End Sub
+
+    Private Shared Sub remove_last(ByRef s As String)
+        If s.Length > 0 Then s = s.Substring(0, s.Length - 1)
+    End Sub
+
+    Private Shared Sub WriteFileContents(file As String, contents As String)
+        IO.File.WriteAllText(file, contents)
+    End Sub
+
     Public Shared Function XMLToCSV(xml As String, Optional separator As String = "") As String
         Dim dsData As New DataSet
         Dim row As DataRow

@@ -25,6 +25,10 @@ Public Class Matrix
     '// Values of the matrix
     Dim m_values(,) As Double
 
+    '// The dimension to work along: down the columns or along the rows
+    Public Const Vertical As Integer = 0
+    Public Const Horizontal As Integer = 1
+
 #End Region
 
 #Region " Constructor "
@@ -1131,6 +1135,15 @@ Public Class Matrix
 
 #Region " Comparison "
 
+    ''' <summary>
+    ''' Compares e with x: "~=" is True where they differ by no more than tolerance.
+    ''' </summary>
+    Public Shared Function Comparison(ByVal e As Double, ByVal op As String, ByVal x As Double, ByVal tolerance As Double) As Boolean
+        Select Case op
+            Case "~=" : Return Math.Abs(e - x) <= tolerance
+        End Select
+        Throw New ArgumentException("Unknown comparison '" & op & "'.", "op")
+    End Function
 
     Public Function Exp() As Matrix '// (Equivalent to Math.E ^ this Matrix)
         Exp = New Matrix(Me.m_rows, Me.m_cols) '// New Exp
