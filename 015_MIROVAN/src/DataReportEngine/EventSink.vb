@@ -81,7 +81,7 @@ Public Class EventSink
     Public Shared Event OpenDrawingEditor(s As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As String, ByRef r As DialogResult)
     Public Shared Event OpenResourceEditor(s As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As String, ByRef r As DialogResult)
     Public Shared Event OpenPublishFileEditor(s As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As PublishFile, ByRef r As DialogResult)
-    Public Shared Event OpenReportPublishFileEditor(s As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As ReportPublishFile, ByRef r As DialogResult)
+    Public Shared Event OpenReportPublishFileEditor(s As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As PublishFile, ByRef r As DialogResult)
     ''' <summary>
     ''' The settings object is passed ByRef, like the report element editors, so a handler may
     ''' return a different instance.
@@ -239,7 +239,7 @@ Public Class EventSink
     Public Overloads Shared Sub OnOpenPublishFileEditor(s As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As PublishFile, ByRef r As DialogResult)
         RaiseEvent OpenPublishFileEditor(s, p, r)
     End Sub
-    Public Overloads Shared Sub OnOpenReportPublishFileEditor(s As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As ReportPublishFile, ByRef r As DialogResult)
+    Public Overloads Shared Sub OnOpenReportPublishFileEditor(s As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As PublishFile, ByRef r As DialogResult)
         RaiseEvent OpenReportPublishFileEditor(s, p, r)
     End Sub
     Public Overloads Shared Sub OnOpenPDFDocumentSettingsEditor(s As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As ContentConvertor.PDFDocument.Settings, ByRef r As DialogResult)

@@ -11,7 +11,7 @@ Imports System.Data.OleDb
 Imports System.ComponentModel
 Imports System.ComponentModel.Design
 
-Imports saxon = Saxon.Api
+Imports Saxon.Api
 Imports xsl = System.Xml.Xsl
 Imports RTFPipe
 Imports MIROVAN.DataReportEngine.ReportProcessor

@@ -31,7 +31,7 @@ Namespace DataReportEngine
 #End Region
 
 #Region "Properties"
-        Private mOutput As Text.StringBuilder
+        Private mOutput As System.Text.StringBuilder
         Private mNameLength As Integer
         Private mName As String
         Private mGUID As String
@@ -147,11 +147,11 @@ Namespace DataReportEngine
         ''' StringBuilder on every run.
         ''' </summary>
         <Browsable(False), XmlIgnore()>
-        Public Property [Output]() As Text.StringBuilder
+        Public Property [Output]() As System.Text.StringBuilder
             Get
                 Return Me.mOutput
             End Get
-            Set(ByVal value As Text.StringBuilder)
+            Set(ByVal value As System.Text.StringBuilder)
                 Me.mOutput = value
             End Set
         End Property

@@ -418,7 +418,7 @@ Namespace DataReportEngine
         ''' <param name="e">Web.UI.WebControls.TableItemStyle</param>
         ''' <param name="p">ReportTableCellStyling</param>
         ''' <remarks></remarks>
-        Private Overloads Sub CellItemStyle(ByVal e As WebControls.TableItemStyle, ByVal p As ReportTableCellStyling)
+        Private Overloads Sub CellItemStyle(ByVal e As System.Web.UI.WebControls.TableItemStyle, ByVal p As ReportTableCellStyling)
 
         End Sub
 
@@ -428,7 +428,7 @@ Namespace DataReportEngine
         ''' <param name="e">Web.UI.WebControls.GridViewRow</param>
         ''' <param name="p">ReportTableCellStyling</param>
         ''' <remarks></remarks>
-        Private Overloads Sub RowItemStyle(ByVal e As WebControls.GridViewRow, ByVal p As ReportTableCellStyling)
+        Private Overloads Sub RowItemStyle(ByVal e As System.Web.UI.WebControls.GridViewRow, ByVal p As ReportTableCellStyling)
 
         End Sub
 
@@ -438,7 +438,7 @@ Namespace DataReportEngine
         ''' <param name="e">Web.UI.WebControls.TableCell</param>
         ''' <param name="p">ReportTableCellStyling</param>
         ''' <remarks></remarks>
-        Private Overloads Sub ColumnItemStyle(ByVal e As WebControls.TableCell, ByVal p As ReportTableCellStyling)
+        Private Overloads Sub ColumnItemStyle(ByVal e As System.Web.UI.WebControls.TableCell, ByVal p As ReportTableCellStyling)
 
         End Sub
 
@@ -474,35 +474,35 @@ Namespace DataReportEngine
         ''' Optional parameter defaults are compiled into each call site, so a changed default takes
         ''' effect only where the callers are rebuilt.
         ''' </summary>
-        Private Overloads Sub RowStringToOutput(ByVal e As WebControls.GridViewRow, ByVal p As ReportFieldFormatting, Optional ByVal s As String = "", Optional ByVal x As Boolean = False)
+        Private Overloads Sub RowStringToOutput(ByVal e As System.Web.UI.WebControls.GridViewRow, ByVal p As ReportFieldFormatting, Optional ByVal s As String = "", Optional ByVal x As Boolean = False)
 
         End Sub
 
-        Private Overloads Sub RowDataFormatToOutput(ByVal e As WebControls.GridViewRow, ByVal p As ReportDataFormats, Optional ByVal s As Boolean = False)
+        Private Overloads Sub RowDataFormatToOutput(ByVal e As System.Web.UI.WebControls.GridViewRow, ByVal p As ReportDataFormats, Optional ByVal s As Boolean = False)
 
         End Sub
 
-        Private Overloads Sub RowFieldFormatToOutput(ByVal e As WebControls.GridViewRow, ByVal p As ReportFieldFormatting, ByVal s As ReportDataFormats, Optional ByVal x As Boolean = False)
+        Private Overloads Sub RowFieldFormatToOutput(ByVal e As System.Web.UI.WebControls.GridViewRow, ByVal p As ReportFieldFormatting, ByVal s As ReportDataFormats, Optional ByVal x As Boolean = False)
 
         End Sub
 
-        Private Overloads Sub RowObjectToOutput(ByVal e As WebControls.GridViewRow, Optional ByVal p As String = "", Optional ByVal s As Boolean = False)
+        Private Overloads Sub RowObjectToOutput(ByVal e As System.Web.UI.WebControls.GridViewRow, Optional ByVal p As String = "", Optional ByVal s As Boolean = False)
 
         End Sub
 
-        Private Overloads Sub CellFieldFormatToOutput(ByVal e As WebControls.TableCell, ByVal p As ReportFieldFormatting, ByVal s As ReportDataFormats, Optional ByVal x As Boolean = False)
+        Private Overloads Sub CellFieldFormatToOutput(ByVal e As System.Web.UI.WebControls.TableCell, ByVal p As ReportFieldFormatting, ByVal s As ReportDataFormats, Optional ByVal x As Boolean = False)
 
         End Sub
 
-        Private Overloads Sub CellObjectToOutput(ByVal e As WebControls.TableCell, Optional ByVal p As String = "", Optional ByVal s As Boolean = False)
+        Private Overloads Sub CellObjectToOutput(ByVal e As System.Web.UI.WebControls.TableCell, Optional ByVal p As String = "", Optional ByVal s As Boolean = False)
 
         End Sub
 
-        Private Overloads Sub CellStringToOutput(ByVal e As WebControls.TableCell, ByVal p As ReportFieldFormatting, Optional ByVal s As String = "", Optional ByVal x As Boolean = False)
+        Private Overloads Sub CellStringToOutput(ByVal e As System.Web.UI.WebControls.TableCell, ByVal p As ReportFieldFormatting, Optional ByVal s As String = "", Optional ByVal x As Boolean = False)
 
         End Sub
 
-        Private Overloads Sub CellDataFormatToOutput(ByVal e As WebControls.TableCell, ByVal p As ReportDataFormats, Optional ByVal s As Boolean = False)
+        Private Overloads Sub CellDataFormatToOutput(ByVal e As System.Web.UI.WebControls.TableCell, ByVal p As ReportDataFormats, Optional ByVal s As Boolean = False)
 
         End Sub
 
@@ -530,7 +530,7 @@ Namespace DataReportEngine
         ''' <param name="e">System.Web.UI.WebControls.GridViewRow</param>
         ''' <param name="s">Integer</param>
         ''' <remarks></remarks>
-        Private Overloads Sub Borderline(ByVal sender As WebControls.GridView, ByVal e As WebControls.GridViewRow, ByVal s As Integer)
+        Private Overloads Sub Borderline(ByVal sender As System.Web.UI.WebControls.GridView, ByVal e As System.Web.UI.WebControls.GridViewRow, ByVal s As Integer)
 
         End Sub
 
@@ -575,7 +575,7 @@ Namespace DataReportEngine
         ''' <param name="sender">Web.UI.WebControls.GridView</param>
         ''' <param name="e">Web.UI.WebControls.GridViewRowEventArgs</param>
         ''' <remarks></remarks>
-        Private Overloads Sub GridViewRowDataBound(ByVal sender As Object, ByVal e As WebControls.GridViewRowEventArgs)
+        Private Overloads Sub GridViewRowDataBound(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewRowEventArgs)
 
         End Sub
 

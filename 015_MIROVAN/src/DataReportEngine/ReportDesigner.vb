@@ -720,7 +720,7 @@ Namespace DataReportEngine
 
         End Sub
 
-        Public Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As ReportTabling, ByVal x As Object)
+        Public Overloads Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As ReportTabling, ByVal x As Object)
 
 
         End Sub

@@ -28,7 +28,7 @@ Namespace DataReportEngine
 
         <Category("Link Formatting"), Description("The Report Data Field is an Image Link."), DisplayName("Image Link")> Public Property ImageLink() As Boolean
 
-        <Category("Report Field"), Description("The Value Stylings of the Report Field."), DisplayName("Value Stylings"), SizeAttribute(700, 600), Title("Report Value Stylings")> Public Property ValueStylings() As ReportFieldValueStylings
+        <Category("Report Field"), Description("The Value Stylings of the Report Field."), DisplayName("Value Stylings"), SizeAttribute(700, 600), Title("Report Value Stylings")> Public Property ValueStylings() As ReportDataTableCellValueStylings
 
 #End Region
 

@@ -368,7 +368,7 @@ Namespace DataReportEngine
     <CategoryAttribute("Report Style")>
     <DescriptionAttribute("The Font Name for the Report PDF Header / Footer.")>
     <DisplayName("Font Name")>
-    <TypeConverterAttribute(GetType(ReportFontList))>
+    <TypeConverterAttribute(GetType(MIROVAN.ContentConvertor.FontList))>
     Public Property FontName() As String
       Get
         Return _font

@@ -373,12 +373,12 @@ Public Class ReportParagraphing
     Editor(GetType(FlagEnumUIEditor), GetType(System.Drawing.Design.UITypeEditor)), _
     DisplayName("Build Option"), _
     Category("Report Output")> _
-    Public Property BuildOption() As BuildOptions
+    Public Property BuildOption() As ReportBaseOutput.BuildOptions
         Get
             ' Backed by a field declared in the base class, not in this file.
             Return Me._BuildOption
         End Get
-        Set(ByVal value As BuildOptions)
+        Set(ByVal value As ReportBaseOutput.BuildOptions)
             Me._BuildOption = value
         End Set
     End Property

@@ -13,7 +13,7 @@ Public Class TextToHTML
 
     Public Function ToHtml(sText As String, ConvertSpaces As Boolean) As String
 
-        Dim sBuilder As Text.StringBuilder = New Text.StringBuilder
+        Dim sBuilder As System.Text.StringBuilder = New System.Text.StringBuilder
         ' Lines are split on vbCrLf only, so a lone LF or CR stays inside a line.
         Dim aLines As String() = Split(sText, vbCrLf)
         Dim bFirst As Boolean = True
@@ -24,14 +24,14 @@ Public Class TextToHTML
         Return sBuilder.ToString
     End Function
 
-    Private Sub ReplaceLinks(sLine As String, ByVal sBuilder As Text.StringBuilder, ConvertSpaces As Boolean)
+    Private Sub ReplaceLinks(sLine As String, ByVal sBuilder As System.Text.StringBuilder, ConvertSpaces As Boolean)
       sBuilder.Append(sLine)
       sBuilder.Append(sBreak)
     End Sub
     ''' <summary>
     ''' Each line is appended as it stands, followed by sBreak.
     ''' </summary>
-    Private Sub ConvertSpacesToHTML(sLine As String, ByVal sBuilder As Text.StringBuilder, ConvertSpaces As Boolean)
+    Private Sub ConvertSpacesToHTML(sLine As String, ByVal sBuilder As System.Text.StringBuilder, ConvertSpaces As Boolean)
       sBuilder.Append(sLine)
       sBuilder.Append(sBreak)
     End Sub
