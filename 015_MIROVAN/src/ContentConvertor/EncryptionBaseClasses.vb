@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.ComponentModel.Design
 Imports System.Data.Common
-Imports MIROVAN.Common.Encryption
+Imports MIROVAN.DataURIHelper.DataURIEncryption
 Imports MIROVAN.Common
 Imports System.Drawing.Design
 Imports System.Xml.Serialization
@@ -70,10 +70,10 @@ Namespace ContentConvertor
 		<Browsable(False)>
 		Property EncryptedPassword As String
 			Get
-				EncryptedPassword = MIROVAN.Common.Encryption.EncryptData(_Password, "")
+				EncryptedPassword = MIROVAN.DataURIHelper.DataURIEncryption.EncryptData(_Password, "")
 			End Get
 			Set(value As String)
-				_Password = MIROVAN.Common.Encryption.DecryptData(value, "")
+				_Password = MIROVAN.DataURIHelper.DataURIEncryption.DecryptData(value, "")
 				' Like the Password setter, this keeps the view object in step with the decrypted
 				' value.
 				_ViewPassword = New ViewPasswordBase(_Password)
@@ -190,7 +190,7 @@ Namespace ContentConvertor
 		Overloads Shared Function EncryptData(ByVal plainText As String, Optional ByVal Password As String = "") As String
 			' These four overloads pass their arguments unchanged to the shared library, so text
 			' and byte results depend on it alone.
-			Return MIROVAN.Common.Encryption.EncryptData(plainText, Password)
+			Return MIROVAN.DataURIHelper.DataURIEncryption.EncryptData(plainText, Password)
 		End Function
 
 		''' <summary>
@@ -200,7 +200,7 @@ Namespace ContentConvertor
 		''' <param name="Password"></param>
 		''' <returns></returns>
 		Overloads Shared Function DecryptData(ByVal CipherText As String, Optional ByVal Password As String = "") As String
-			Return MIROVAN.Common.Encryption.DecryptData(CipherText, Password)
+			Return MIROVAN.DataURIHelper.DataURIEncryption.DecryptData(CipherText, Password)
 		End Function
 
 		''' <summary>
@@ -210,7 +210,7 @@ Namespace ContentConvertor
 		''' <param name="Password">The password.</param>
 		''' <returns>System.Byte[][].</returns>
 		Overloads Shared Function EncryptData(ByVal clearData() As Byte, Optional ByVal Password As String = "") As Byte()
-			Return MIROVAN.Common.Encryption.EncryptData(clearData, Password)
+			Return MIROVAN.DataURIHelper.DataURIEncryption.EncryptData(clearData, Password)
 		End Function
 
 		''' <summary>
@@ -220,7 +220,7 @@ Namespace ContentConvertor
 		''' <param name="Password">The password.</param>
 		''' <returns>System.Byte[][].</returns>
 		Overloads Shared Function DecryptData(ByVal cipherData() As Byte, Optional ByVal Password As String = "") As Byte()
-			Return MIROVAN.Common.Encryption.DecryptData(cipherData, Password)
+			Return MIROVAN.DataURIHelper.DataURIEncryption.DecryptData(cipherData, Password)
 		End Function
 
 

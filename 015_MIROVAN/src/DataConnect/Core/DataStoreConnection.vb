@@ -217,7 +217,7 @@ Namespace DataConnect.Core
         ''' <summary>
         ''' Gets or Sets the Language for the Data Asset Store.
         ''' </summary>
-        <TypeConverter(GetType(LanguagesList))> _
+        <TypeConverter(GetType(DataReportEngine.LanguagesList))> _
         <CategoryAttribute(strCategoryName_Properties)> _
         <DescriptionAttribute("The Language of the Data Asset Store.")> _
         <DisplayNameAttribute("Language")> _
@@ -234,7 +234,7 @@ Namespace DataConnect.Core
         ''' Gets or sets the Geographical Region of the Data Asset Store.
         ''' </summary>
         <DisplayNameAttribute("Region")> _
-        <TypeConverter(GetType(RegionsList))> _
+        <TypeConverter(GetType(DataReportEngine.RegionsList))> _
         <CategoryAttribute(strCategoryName_Properties)> _
         <DescriptionAttribute("The Region of the Data Asset Store.")> _
         Public Property Region() As String
