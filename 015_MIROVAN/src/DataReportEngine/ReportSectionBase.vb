@@ -68,8 +68,8 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <value></value>
         ''' <returns></returns>
-        ''' <remarks>The default value of the Placement of the Page Number is Bottom.</remarks>
-        <DefaultValue(TextPlacement.Bottom), _
+        ''' <remarks>The default value of the Placement of the Page Number is Footer (the bottom).</remarks>
+        <DefaultValue(TextPlacement.Footer), _
         Description("Placement of the Page Number."), _
         Category("Report PDF Section"), _
         DisplayName("Page Number Placement")> Public Property PageNumberPlacement As TextPlacement
@@ -112,8 +112,8 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <value></value>
         ''' <returns></returns>
-        ''' <remarks>The default value of the Placement of the print date is Bottom.</remarks>
-        <DefaultValue(TextPlacement.Bottom), _
+        ''' <remarks>The default value of the Placement of the print date is Footer (the bottom).</remarks>
+        <DefaultValue(TextPlacement.Footer), _
         DisplayName("Date Placing"), _
         Category("Report PDF Section"), _
         Description("Placement of the print date.")> Public Property DatePlacement As TextPlacement

@@ -79,10 +79,10 @@ Namespace DataReportEngine
         ''' <returns></returns>
         ''' <remarks>
         ''' Browsable is set to True to make this property visible at design-time in the Report Designer.<br/>
-        ''' The default Shape Type is Square.
+        ''' The default Shape Type is Rectangle.
         ''' </remarks>
         <Browsable(True), _
-        DefaultValue(Shapes.Square), _
+        DefaultValue(Shapes.Rectangle), _
         Description("The Shape Type."), _
         Category("Design")> Public Property Type As Shapes
 
