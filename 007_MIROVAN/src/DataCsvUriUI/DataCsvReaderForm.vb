@@ -5,7 +5,7 @@ Imports MIROVAN.DataURIHelper
 
 Namespace DataCsvUriUI
 Friend Class DataCsvReaderForm
-    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+    Inherits ConnectionTestControl
 
 #Region "Fields"
 

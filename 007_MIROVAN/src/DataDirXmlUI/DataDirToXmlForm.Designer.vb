@@ -3,7 +3,7 @@ Namespace DataDirXmlUI
 <Global.System.ComponentModel.ToolboxItem(False)> _
 <System.ComponentModel.LicenseProviderAttribute(GetType(LicensingModel.DataStoreLicenseProvider))> _
 Partial Class DataDirToXmlForm
-    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+    Inherits ConnectionTestControl
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -5,7 +5,7 @@ Imports MIROVAN.DataURIHelper
 
 Namespace DataDirXmlUI
 Friend Class DataDirToXmlForm
-    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+    Inherits ConnectionTestControl
 
 #Region "Fields"
 

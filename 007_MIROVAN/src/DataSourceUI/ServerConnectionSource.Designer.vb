@@ -1,7 +1,7 @@
 Namespace DataSourceUI
 Partial Class ServerConnectionSource
 
-    Inherits ConnectionControls.ConnectionTestControl
+    Inherits ConnectionTestControl
 
     'UserControl overrides dispose to clean up the component list.
 

@@ -4,7 +4,7 @@ Namespace DataSourceUI
 ''' </summary>
 <System.ComponentModel.LicenseProvider(GetType(LicensingModel.DataStoreLicenseProvider))> _
 Partial Friend Class ServerConnectionSource
-    Inherits ConnectionControls.ConnectionTestControl
+    Inherits ConnectionTestControl
 
 #Region " Constructors "
 

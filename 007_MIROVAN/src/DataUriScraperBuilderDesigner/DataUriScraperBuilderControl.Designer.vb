@@ -5,7 +5,7 @@ Namespace DataUriScraperBuilderDesigner
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated(), _
 ToolboxItem(False)> _
 Partial Class DataUriScraperBuilderControl
-    Inherits ConnectionControls.ConnectionTestControl
+    Inherits ConnectionTestControl
 
 
     'Required by the Windows Form Designer

@@ -2,7 +2,7 @@ Imports MIROVAN.DataURIHelper
 
 Namespace DataUriScraperBuilderDesigner
 Partial Friend Class DataUriScraperBuilderControl
-    Inherits ConnectionControls.ConnectionTestControl
+    Inherits ConnectionTestControl
 
     Shared Sub New()
 

@@ -5,7 +5,7 @@ Namespace DataUriScraperEditorDesigner
 ToolboxItem(False)> _
 <System.ComponentModel.LicenseProvider(GetType(LicensingModel.DataStoreLicenseProvider))> _
 Partial Class DataUriScraperEditorControl
-    Inherits ConnectionControls.ConnectionTestControl
+    Inherits ConnectionTestControl
 
 
     'Required by the Windows Form Designer

@@ -2,7 +2,7 @@ Imports MIROVAN.DataURIHelper
 
 Namespace DataUriScraperEditorDesigner
 Partial Friend Class DataUriScraperEditorControl
-    Inherits ConnectionControls.ConnectionTestControl
+    Inherits ConnectionTestControl
 
     Shared Sub New()
 

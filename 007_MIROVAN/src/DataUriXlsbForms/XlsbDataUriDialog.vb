@@ -4,7 +4,7 @@ Namespace DataUriXlsbForms
 <System.ComponentModel.ToolboxItem(False), _
     System.ComponentModel.LicenseProvider(GetType(LicensingModel.DataStoreLicenseProvider))> _
 Partial Friend Class XlsbDataUriDialog
-    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+    Inherits ConnectionTestControl
 
     ''' <summary>
     ''' Nothing until SetBuilder is called. ConnectionString and DataBase both read through it.

@@ -3,7 +3,7 @@ Imports MIROVAN.DataURIHelper
 Namespace DataUriXlsxForms
 <System.ComponentModel.ToolboxItem(False), System.ComponentModel.LicenseProvider(GetType(LicensingModel.DataStoreLicenseProvider))> _
 Partial Friend Class XlsxDataUriDialog
-    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+    Inherits ConnectionTestControl
 
     ''' <summary>
     ''' Set through SetBuilder before ConnectionString or DataBase is used. Until then it is

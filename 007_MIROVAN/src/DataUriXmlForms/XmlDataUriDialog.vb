@@ -3,7 +3,7 @@ Imports MIROVAN.DataURIHelper
 Namespace DataUriXmlForms
 <System.ComponentModel.ToolboxItem(False), System.ComponentModel.LicenseProvider(GetType(LicensingModel.DataStoreLicenseProvider))> _
 Partial Friend Class XmlDataUriDialog
-    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+    Inherits ConnectionTestControl
 
     ''' <summary>
     ''' Holds the builder passed to SetBuilder. It stays Nothing until then, and ConnectionString

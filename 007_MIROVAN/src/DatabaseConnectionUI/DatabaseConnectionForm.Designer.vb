@@ -2,7 +2,7 @@ Namespace DatabaseConnectionUI
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 <System.ComponentModel.LicenseProviderAttribute(GetType(LicensingModel.DataStoreLicenseProvider))> _
 Partial Class DatabaseConnectionForm
-    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+    Inherits ConnectionTestControl
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -5,7 +5,7 @@ Imports MIROVAN.DataConnect.Core.FrameworkSpecific
 
 Namespace DatabaseConnectionUI
 Partial Friend Class DatabaseConnectionForm
-    Inherits I1CLQD6hbdaHayBADE.ConnectionTestControl
+    Inherits ConnectionTestControl
 
     Private _ConnectionBuilder As Object
 

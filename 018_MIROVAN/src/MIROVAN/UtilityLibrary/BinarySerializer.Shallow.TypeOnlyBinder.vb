@@ -2,7 +2,7 @@ Imports System.Runtime.Serialization
 Imports System.ComponentModel
 Namespace MIROVAN.UtilityLibrary
 <LicenseProvider(GetType(LicensingTypes.LicenseKeyProvider))> _
-Public NotInheritable Class BinarySerializer
+Partial Public NotInheritable Class BinarySerializer
   ''' <summary>
   ''' Type binder does nothing but serialize the full type name (including namespace) and bind it on
   ''' deserialization as well.  It will not account for types that have been removed or changed in the new version of the file.

@@ -3,7 +3,7 @@ Namespace MIROVAN.UtilityLibrary
   ''' <summary>
   ''' Serialization of Binary Data
   ''' </summary>
-  Public NotInheritable Class BinarySerializer
+  Partial Public NotInheritable Class BinarySerializer
 
 #Region "Constructors"
 
