@@ -67,6 +67,18 @@ Namespace MIROVAN.UtilityLibrary
 
 #End Region
 
+#Region "Helpers"
+
+    ''' <summary>
+    ''' The value of the named public property of item; Nothing for a Nothing item.
+    ''' </summary>
+    Private Shared Function ObjectReflection(ByVal item As T, ByVal propertyName As String) As Object
+      If item Is Nothing Then Return Nothing
+      Return item.GetType().GetProperty(propertyName).GetValue(item, Nothing)
+    End Function
+
+#End Region
+
   End Class
 
 End Namespace

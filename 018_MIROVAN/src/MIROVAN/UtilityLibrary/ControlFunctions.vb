@@ -500,6 +500,40 @@ Namespace MIROVAN.UtilityLibrary
 
 #End Region
 
+#Region "Clipboard and Files"
+
+    ''' <summary>
+    ''' Puts text on the clipboard; an empty text clears it.
+    ''' </summary>
+    Private Shared Sub CopyToClipboard(ByVal text As String)
+      If String.IsNullOrEmpty(text) Then
+        Clipboard.Clear()
+      Else
+        Clipboard.SetText(text)
+      End If
+    End Sub
+
+    ''' <summary>
+    ''' Writes text to path, replacing what the file held.
+    ''' </summary>
+    Private Shared Sub WriteFile(ByVal path As String, ByVal text As String)
+      File.WriteAllText(path, text)
+    End Sub
+
+    ''' <summary>
+    ''' Compares text1 from its start1-th character with text2 from its start2-th character (both
+    ''' counted from 1) under options, in the current culture or, with invariantCulture, the
+    ''' invariant one. 0 means equal, as String.Compare.
+    ''' </summary>
+    Private Shared Function CompareCollators(ByVal text1 As String, ByVal invariantCulture As Boolean, ByVal text2 As String, _
+                                             ByVal start1 As Integer, ByVal start2 As Integer, _
+                                             ByVal options As Globalization.CompareOptions) As Integer
+      Dim culture As Globalization.CultureInfo = If(invariantCulture, Globalization.CultureInfo.InvariantCulture, Globalization.CultureInfo.CurrentCulture)
+      Return culture.CompareInfo.Compare(text1, start1 - 1, text2, start2 - 1, options)
+    End Function
+
+#End Region
+
   End Class
 
 End Namespace

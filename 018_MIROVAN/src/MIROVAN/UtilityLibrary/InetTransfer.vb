@@ -445,5 +445,18 @@ Namespace MIROVAN.UtilityLibrary
 
     End Sub
 
+    ''' <summary>
+    ''' Tidies an address typed as text before it becomes a Uri: trims it, turns backslashes into
+    ''' slashes when fixSlashes is set, and puts http:// before an address without a scheme.
+    ''' </summary>
+    Public Shared Function CheckUriString(ByVal URL As String, Optional ByVal fixSlashes As Boolean = False) As String
+        Dim result As String = If(URL, String.Empty).Trim()
+        If fixSlashes Then result = result.Replace("\"c, "/"c)
+        If result <> String.Empty AndAlso result.IndexOf("://", StringComparison.Ordinal) < 0 Then
+            result = "http://" & result
+        End If
+        Return result
+    End Function
+
 End Class
 End Namespace

@@ -49,12 +49,16 @@ Public Class ScreenMultiCollectionEditor
 #End Region
 
 #Region "constructor"
+  Public Sub New(ByVal type As Type)
+    MyBase.New(type)
+  End Sub
+
   ''' <summary>
   ''' The license is checked once, before the type is first used. A failure here makes the type
   ''' unusable.
   ''' </summary>
   Shared Sub New()
-    ComponentModel.LicenseManager.Validate(GetType(ScreenMultiCollectionEditor))
+    System.ComponentModel.LicenseManager.Validate(GetType(ScreenMultiCollectionEditor))
   End Sub
 
 

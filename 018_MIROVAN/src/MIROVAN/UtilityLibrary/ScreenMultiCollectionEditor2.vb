@@ -33,11 +33,15 @@ Public Class ScreenMultiCollectionEditor2
   End Property
 
 #Region "constructor"
+  Public Sub New(ByVal type As Type)
+    MyBase.New(type)
+  End Sub
+
   ''' <summary>
   ''' The license is checked once for this type, independently of the base class check.
   ''' </summary>
   Shared Sub New()
-    ComponentModel.LicenseManager.Validate(GetType(ScreenMultiCollectionEditor2))
+    System.ComponentModel.LicenseManager.Validate(GetType(ScreenMultiCollectionEditor2))
   End Sub
 
 #End Region

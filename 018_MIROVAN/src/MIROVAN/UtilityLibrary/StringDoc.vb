@@ -66,7 +66,7 @@ Namespace MIROVAN.UtilityLibrary
 	End Sub
 
 	Public Sub Save(ByVal x As String)
-		My.Computer.FileSystem.WriteAllText(x, Me.Text, False)
+		Global.My.Computer.FileSystem.WriteAllText(x, Me.Text, False)
 	End Sub
 
 #End Region

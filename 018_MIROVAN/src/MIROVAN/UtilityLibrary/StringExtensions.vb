@@ -115,6 +115,15 @@ Public NotInheritable Class StringExtensions
 
 	End Function
 
+	''' <summary>
+	''' True for a character that prints: not a control character; with allowWhitespace, tab, line
+	''' feed and carriage return count as printable too.
+	''' </summary>
+	Public Shared Function IsPrintableChar(ByVal c As Char, ByVal allowWhitespace As Boolean) As Boolean
+		If Not Char.IsControl(c) Then Return True
+		Return allowWhitespace AndAlso (c = ControlChars.Tab OrElse c = ControlChars.Lf OrElse c = ControlChars.Cr)
+	End Function
+
 	Public Shared Function ReplaceNonPrintableCharacters(ByVal data As String, ByVal p As Char) As String
 
 		Dim r As String = data
