@@ -8,6 +8,13 @@ Public Class ScreenCollectionEditor
     Inherits CollectionEditor
 
     ''' <summary>
+    ''' The designer makes the editor for the collection type of the property it edits.
+    ''' </summary>
+    Public Sub New(ByVal type As Type)
+        MyBase.New(type)
+    End Sub
+
+    ''' <summary>
     ''' Shared state is one set for all editors, so it describes only the most recent dialog.
     ''' </summary>
     Public Shared Property IsLoaded As Boolean = False

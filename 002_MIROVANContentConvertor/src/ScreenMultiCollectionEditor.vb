@@ -7,6 +7,9 @@ Imports System.Windows.Forms.Design
 <LicenseProvider(GetType(Global.Licensing.ComponentLicenseProvider))> _
 Public Class ScreenMultiCollectionEditor
 	Inherits ScreenCollectionEditor
+	Public Sub New(ByVal type As Type)
+		MyBase.New(type)
+	End Sub
 #Region "Methods"
 	Protected Overrides Function CreateNewItemTypes() As Type() 
 		Return Nothing

@@ -4,6 +4,9 @@ Imports System.Windows.Forms.Design
 <LicenseProvider(GetType(Global.Licensing.ComponentLicenseProvider))> _
 Public Class ScreenMultiCollectionEditor2
 	Inherits ScreenMultiCollectionEditor
+	Public Sub New(ByVal type As Type)
+		MyBase.New(type)
+	End Sub
 #Region "Methods"
 	Protected Overrides Function CreateNewItemTypes() As Type() 
 		Return Nothing

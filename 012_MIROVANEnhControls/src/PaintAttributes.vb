@@ -56,6 +56,44 @@ Imports System.ComponentModel.Design
             Me.m_PaintObject = e
             Me.m_PenWidth = p
         End Sub
+        ''' <summary>
+        ''' The attributes a clock element paints with: its colour and its width, as pen or brush.
+        ''' </summary>
+        Public Sub New(ByVal color As Color, ByVal width As Single)
+            Me.m_PaintObject = PaintObject.Brush
+            Me.m_PenWidth = width
+            Me.m_Color = color
+        End Sub
+
+        Private m_Color As Color
+        <NonSerialized()> Private m_Pen As Pen
+        <NonSerialized()> Private m_Brush As Brush
+
+        ''' <summary>
+        ''' The pen that outlines the element, in its colour and PenWidth; made once and remade when
+        ''' PenWidth changes.
+        ''' </summary>
+        <Browsable(False)> _
+        Public ReadOnly Property Pen() As Pen
+            Get
+                If m_Pen Is Nothing OrElse m_Pen.Width <> m_PenWidth Then
+                    If m_Pen IsNot Nothing Then m_Pen.Dispose()
+                    m_Pen = New Pen(m_Color, m_PenWidth)
+                End If
+                Return m_Pen
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The brush that fills the element, in its colour.
+        ''' </summary>
+        <Browsable(False)> _
+        Public ReadOnly Property Brush() As Brush
+            Get
+                If m_Brush Is Nothing Then m_Brush = New SolidBrush(m_Color)
+                Return m_Brush
+            End Get
+        End Property
         Public Overrides Function Equals(ByVal e As Object) As Boolean
             Return True
         End Function

@@ -80,6 +80,62 @@ Partial Public NotInheritable Class StringLogicalComparer
 #Region " Private Methods "
 
     ''' <summary>
+    ''' Compares x and y as strings: where both have a run of digits they are compared by the
+    ''' number's value ("File9" before "File10", "007" equal to "7"), other characters one by one
+    ''' by their code; when one string runs out, the one with more left is the greater.
+    ''' </summary>
+    Private Shared Function CompareValues(ByVal x As Object, ByVal y As Object) As Integer
+        Dim xText As String = x.ToString()
+        Dim yText As String = y.ToString()
+        Dim x1 As Integer = 0
+        Dim y1 As Integer = 0
+
+        While x1 < xText.Length AndAlso y1 < yText.Length
+            If Char.IsDigit(xText(x1)) AndAlso Char.IsDigit(yText(y1)) Then
+                Dim length1 As Integer = 0
+                Dim length2 As Integer = 0
+                Dim result As Integer = CompareNumbers(xText, x1, length1, yText, y1, length2)
+                If result <> 0 Then
+                    Return result
+                End If
+                x1 += length1
+                y1 += length2
+            Else
+                If xText(x1) <> yText(y1) Then
+                    Return AscW(xText(x1)) - AscW(yText(y1))
+                End If
+                x1 += 1
+                y1 += 1
+            End If
+        End While
+
+        Return (xText.Length - x1) - (yText.Length - y1)
+    End Function
+
+    ''' <summary>
+    ''' Reads the digit runs starting at index1 and index2, returns their lengths, and compares
+    ''' them by value: leading zeroes count for nothing, then the longer number is the greater.
+    ''' </summary>
+    Private Shared Function CompareNumbers(ByVal value1 As String, ByVal index1 As Integer, ByRef length1 As Integer, _
+                                           ByVal value2 As String, ByVal index2 As Integer, ByRef length2 As Integer) As Integer
+        length1 = 0
+        While index1 + length1 < value1.Length AndAlso Char.IsDigit(value1(index1 + length1))
+            length1 += 1
+        End While
+        length2 = 0
+        While index2 + length2 < value2.Length AndAlso Char.IsDigit(value2(index2 + length2))
+            length2 += 1
+        End While
+
+        Dim number1 As String = value1.Substring(index1, length1).TrimStart("0"c)
+        Dim number2 As String = value2.Substring(index2, length2).TrimStart("0"c)
+        If number1.Length <> number2.Length Then
+            Return number1.Length - number2.Length
+        End If
+        Return String.CompareOrdinal(number1, number2)
+    End Function
+
+    ''' <summary>
     ''' Obtains a next sub value (either number or text) from the string provided.
     ''' </summary>
     Private Shared Function NextSubValue(ByVal txt As Object, ByVal offset As Integer, ByRef len As Integer, _

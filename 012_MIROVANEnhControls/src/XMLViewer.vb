@@ -28,6 +28,16 @@ Partial Public Class XMLViewer
         LicenseManager.Validate(GetType(XMLViewer))
     End Sub
 
+    ''' <summary>
+    ''' The colours ProcessXML last applied; BuildRtf writes its colour table from them.
+    ''' </summary>
+    Private xmlViewerSettings As XMLViewerSettings
+
+    ''' <summary>
+    ''' An XML file to show. When it exists, ProcessXML reads it instead of the control's Text.
+    ''' </summary>
+    Public Property TextFileName As String
+
     Public Structure RECT
         Public Left As Integer
         Public Top As Integer

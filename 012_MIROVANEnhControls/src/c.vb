@@ -58,6 +58,12 @@ Public Enum HandStyle
 	Regular
 	''' <summary>Indicate pointed hand.</summary>
 	Pointed
+	''' <summary>Drawn from the image that the custom element request supplies.</summary>
+	Customize
+	''' <summary>Indicate streamlined hand.</summary>
+	Streamline
+	''' <summary>Indicate pin hand.</summary>
+	Pin
 End Enum 'HandStyle
 
 ''' <summary>Show indicator style for hour and minutes positions.</summary>
@@ -68,6 +74,14 @@ Public Enum MarkerStyle
 	Ring
 	''' <summary>Shows as a triangle.</summary>
 	Triangle
+	''' <summary>Not drawn.</summary>
+	None
+	''' <summary>Drawn from the image that the custom element request supplies.</summary>
+	Custom
+	''' <summary>Shows as a dot circle.</summary>
+	DotCircle
+	''' <summary>Shows as a double dot circle.</summary>
+	DoubleDotCircle
 End Enum 'MarkerStyle
 
 ''' <summary>Object types used to paint symbols.</summary>
