@@ -107,8 +107,10 @@ Public NotInheritable Class Settings
     Public Sub New()
         'Add initial values to settings
         Me.Margins = New MarginSettings
-        Me.OutputDPI = New DPIResolution
-        Me.ImageDPI = New DPIResolution
+        ' DPIResolution has no member for 0, so both start at the first recommended resolution
+        ' (XmlSerializer refuses to write a value that is no member).
+        Me.OutputDPI = DPIResolution.Medium_300_Dpi
+        Me.ImageDPI = DPIResolution.Medium_300_Dpi
         ' A new PrinterSettings starts out pointed at the system default printer.
         Me.PrinterSettings = New PrinterSettings
 
@@ -123,10 +125,10 @@ Public NotInheritable Class Settings
     Public Property PrinterSettings() As PrinterSettings
 
         Get
-            Return Nothing
+            Return _printerSettings
         End Get
         Set(ByVal value As PrinterSettings)
-
+            _printerSettings = value
         End Set
     End Property
 
@@ -148,11 +150,11 @@ Public NotInheritable Class Settings
     <DefaultValue(PageOrientation.Portrait)> _
     Public Property PageOrientation As PrintDocument.PageOrientation
         Get
-            Return Nothing
+            Return _pageOrientation
         End Get
 
         Set(ByVal value As PrintDocument.PageOrientation)
-
+            _pageOrientation = value
         End Set
     End Property
 
@@ -161,11 +163,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentSegment)> _
     Public Property IntelligentShrinking As Boolean
         Get
-            Return True
+            Return _intelligentShrinking
         End Get
 
         Set(ByVal value As Boolean)
-
+            _intelligentShrinking = value
         End Set
     End Property
 
@@ -174,11 +176,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentSegment)> _
     Public Property UseCompression As Boolean
         Get
-            Return True
+            Return _compression
         End Get
 
         Set(ByVal value As Boolean)
-
+            _compression = value
         End Set
     End Property
 
@@ -187,11 +189,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentSegment)>
     Public Property EnableZoom As Boolean
         Get
-            Return True
+            Return _zoomEnabled
         End Get
 
         Set(ByVal value As Boolean)
-
+            _zoomEnabled = value
         End Set
     End Property
 
@@ -200,11 +202,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentSegment)>
     Public Property ZoomFactor As Double
         Get
-            Return Nothing
+            Return _zoom
         End Get
 
         Set(ByVal value As Double)
-
+            _zoom = value
         End Set
     End Property
 
@@ -217,11 +219,11 @@ Public NotInheritable Class Settings
     <RefreshProperties(RefreshProperties.All)> _
     Public Property Margins As MarginSettings
         Get
-            Return Nothing
+            Return _marginSettings
         End Get
 
         Set(ByVal value As MarginSettings)
-
+            _marginSettings = value
         End Set
     End Property
 
@@ -235,11 +237,11 @@ Public NotInheritable Class Settings
     <TypeConverter(GetType(PaperKindSelectionConverter))> _
     Public Property PaperKind As PaperKind
         Get
-            Return Nothing
+            Return _paperKind
         End Get
 
         Set(ByVal value As PaperKind)
-
+            _paperKind = value
         End Set
     End Property
 
@@ -248,11 +250,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentSegment)> _
     Public Property OutputDPI As DPIResolution
         Get
-            Return Nothing
+            Return _outputDPI
         End Get
 
         Set(ByVal value As DPIResolution)
-
+            _outputDPI = value
         End Set
     End Property
 
@@ -261,11 +263,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentSegment)> _
     Public Property ImageDPI As DPIResolution
         Get
-            Return Nothing
+            Return _imageDPI
         End Get
 
         Set(ByVal value As DPIResolution)
-
+            _imageDPI = value
         End Set
     End Property
 
@@ -274,11 +276,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentSegment)> _
     Public Property ImageQuality As Integer
         Get
-            Return Nothing
+            Return _imageQuality
         End Get
 
         Set(ByVal value As Integer)
-
+            _imageQuality = value
         End Set
     End Property
 
@@ -287,11 +289,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentSegment)> _
     Public Property ColorMode As TuesPechkin.GlobalSettings.DocumentColorMode
         Get
-            Return Nothing
+            Return _colorMode
         End Get
 
         Set(ByVal value As TuesPechkin.GlobalSettings.DocumentColorMode)
-
+            _colorMode = value
             End Set
     End Property
 
@@ -401,10 +403,10 @@ Public NotInheritable Class Settings
     <Category("Document Security")>
     Public Property SecurityEnabled As Boolean
         Get
-            Return True
+            Return _securityEnabled
         End Get
         Set(ByVal value As Boolean)
-
+            _securityEnabled = value
         End Set
     End Property
 
@@ -420,9 +422,10 @@ Public NotInheritable Class Settings
     <XmlIgnore()>
     Public Property OwnerPassword As ViewPasswordWrite
         Get
-            Return Nothing
+            Return _securityOwnerPwd
         End Get
         Set(ByVal value As ViewPasswordWrite)
+            _securityOwnerPwd = value
         End Set
     End Property
 
@@ -433,9 +436,10 @@ Public NotInheritable Class Settings
     <Browsable(False)>
     Public Property OwnerPasswordString As String
         Get
-            Return Nothing
+            Return If(_securityOwnerPwd Is Nothing, Nothing, _securityOwnerPwd.Password)
         End Get
         Set(ByVal value As String)
+            _securityOwnerPwd = New ViewPasswordWrite(value)
 
         End Set
     End Property
@@ -448,9 +452,10 @@ Public NotInheritable Class Settings
     <XmlIgnore()>
     Public Property UserPassword As ViewPasswordWrite
         Get
-            Return Nothing
+            Return _securityUserPwd
         End Get
         Set(ByVal value As ViewPasswordWrite)
+            _securityUserPwd = value
         End Set
     End Property
 
@@ -461,9 +466,10 @@ Public NotInheritable Class Settings
     <Browsable(False)>
     Public Property UserPasswordString As String
         Get
-            Return Nothing
+            Return If(_securityUserPwd Is Nothing, Nothing, _securityUserPwd.Password)
         End Get
         Set(ByVal value As String)
+            _securityUserPwd = New ViewPasswordWrite(value)
 
         End Set
     End Property
@@ -476,10 +482,10 @@ Public NotInheritable Class Settings
     <Category("Document Security")>
     Public Property DocumentSecurityLevel As PdfDocumentSecurityLevel
         Get
-            Return Nothing
+            Return _documentSecurityLevel
         End Get
         Set(ByVal value As PdfDocumentSecurityLevel)
-
+            _documentSecurityLevel = value
         End Set
     End Property
 
@@ -490,10 +496,10 @@ Public NotInheritable Class Settings
     <EditorAttribute(GetType(ContentFilenameEditor), GetType(UITypeEditor))>
     Public Property CertFileName As String
         Get
-            Return Nothing
+            Return _certFileName
         End Get
         Set(ByVal value As String)
-
+            _certFileName = value
         End Set
     End Property
 
@@ -505,9 +511,10 @@ Public NotInheritable Class Settings
     <XmlIgnore()>
     Public Property CertPassword As ViewPasswordWrite
         Get
-            Return Nothing
+            Return _certPwd
         End Get
         Set(ByVal value As ViewPasswordWrite)
+            _certPwd = value
         End Set
     End Property
 
@@ -518,9 +525,10 @@ Public NotInheritable Class Settings
     <Browsable(False)>
     Public Property CertPasswordString As String
         Get
-            Return Nothing
+            Return If(_certPwd Is Nothing, Nothing, _certPwd.Password)
         End Get
         Set(ByVal value As String)
+            _certPwd = New ViewPasswordWrite(value)
 
         End Set
     End Property
@@ -535,10 +543,10 @@ Public NotInheritable Class Settings
     <EditorAttribute(GetType(MultiLineTextEditor), GetType(UITypeEditor))>
     Public Property CertContactInfo As String
         Get
-            Return Nothing
+            Return _certContactInfo
         End Get
         Set(ByVal value As String)
-
+            _certContactInfo = value
         End Set
     End Property
 
@@ -548,10 +556,10 @@ Public NotInheritable Class Settings
     <EditorAttribute(GetType(MultiLineTextEditor), GetType(UITypeEditor))>
     Public Property CertLocation As String
         Get
-            Return Nothing
+            Return _certLocation
         End Get
         Set(ByVal value As String)
-
+            _certLocation = value
         End Set
     End Property
 
@@ -561,10 +569,10 @@ Public NotInheritable Class Settings
     <EditorAttribute(GetType(MultiLineTextEditor), GetType(UITypeEditor))>
     Public Property CertReason As String
         Get
-            Return Nothing
+            Return _certReason
         End Get
         Set(ByVal value As String)
-
+            _certReason = value
         End Set
     End Property
 
@@ -573,10 +581,10 @@ Public NotInheritable Class Settings
     <Category("Document Security")>
     Public Property PermitPrint As Boolean
         Get
-            Return True
+            Return _permitPrint
         End Get
         Set(ByVal value As Boolean)
-
+            _permitPrint = value
         End Set
     End Property
 
@@ -585,10 +593,10 @@ Public NotInheritable Class Settings
     <Category("Document Security")>
     Public Property PermitModifyDocument As Boolean
         Get
-            Return True
+            Return _permitModifyDocument
         End Get
         Set(ByVal value As Boolean)
-
+            _permitModifyDocument = value
         End Set
     End Property
 
@@ -597,10 +605,10 @@ Public NotInheritable Class Settings
     <Category("Document Security")>
     Public Property PermitExtractContent As Boolean
         Get
-            Return True
+            Return _permitExtractContent
         End Get
         Set(ByVal value As Boolean)
-
+            _permitExtractContent = value
         End Set
     End Property
 
@@ -621,10 +629,10 @@ Public NotInheritable Class Settings
     <Category("Header")>
     Public Property HeaderEnabled As Boolean
         Get
-            Return True
+            Return _headerEnabled
         End Get
         Set(ByVal value As Boolean)
-
+            _headerEnabled = value
         End Set
     End Property
 
@@ -634,11 +642,11 @@ Public NotInheritable Class Settings
     <EditorAttribute(GetType(MultiLineTextEditor), GetType(UITypeEditor))> _
     Public Property HeaderText As String
         Get
-            Return Nothing
+            Return _headerString
         End Get
 
         Set(ByVal value As String)
-
+            _headerString = value
         End Set
     End Property
 
@@ -653,11 +661,11 @@ Public NotInheritable Class Settings
     <RefreshProperties(RefreshProperties.All)> _
     Public Property HeaderFontName As String
         Get
-            Return Nothing
+            Return _headerFontName
         End Get
 
         Set(ByVal value As String)
-
+            _headerFontName = value
         End Set
     End Property
 
@@ -666,11 +674,11 @@ Public NotInheritable Class Settings
     <Category(CategoryHeaderSegment)> _
     Public Property HeaderFontSize As Double
         Get
-            Return Nothing
+            Return _headerFontSize
         End Get
 
         Set(ByVal value As Double)
-
+            _headerFontSize = value
         End Set
     End Property
 
@@ -679,11 +687,11 @@ Public NotInheritable Class Settings
     <Category(CategoryHeaderSegment)> _
     Public Property HeaderAlignment As TextAlignment
         Get
-            Return Nothing
+            Return _headerAlign
         End Get
 
         Set(ByVal value As TextAlignment)
-
+            _headerAlign = value
         End Set
     End Property
 
@@ -692,11 +700,11 @@ Public NotInheritable Class Settings
     <Category(CategoryHeaderSegment)> _
     Public Property HeaderLine As Boolean
         Get
-            Return True
+            Return _headerLine
         End Get
 
         Set(ByVal value As Boolean)
-
+            _headerLine = value
         End Set
     End Property
 
@@ -705,11 +713,11 @@ Public NotInheritable Class Settings
     <Category(CategoryHeaderSegment)> _
     Public Property HeaderSpacing As Double
         Get
-            Return Nothing
+            Return _headerSpacing
         End Get
 
         Set(ByVal value As Double)
-
+            _headerSpacing = value
         End Set
     End Property
 
@@ -722,11 +730,11 @@ Public NotInheritable Class Settings
     <Category(CategoryPageNumberSegment)> _
     Public Property PageNumberPlacement As TextPlacement
         Get
-            Return Nothing
+            Return _pageNumberPlacement
         End Get
 
         Set(ByVal value As TextPlacement)
-
+            _pageNumberPlacement = value
         End Set
     End Property
 
@@ -735,11 +743,11 @@ Public NotInheritable Class Settings
     <Category(CategoryPageNumberSegment)> _
     Public Property PageNumberAlignment As TextAlignment
         Get
-            Return Nothing
+            Return _pageNumberAlignment
         End Get
 
         Set(ByVal value As TextAlignment)
-
+            _pageNumberAlignment = value
         End Set
     End Property
 
@@ -752,11 +760,11 @@ Public NotInheritable Class Settings
     <TypeConverter(GetType(PDFPageNumberFormatsList))>
     Public Property PageNumberFormat As String
         Get
-            Return Nothing
+            Return _pageNumberFormat
         End Get
 
         Set(ByVal value As String)
-
+            _pageNumberFormat = value
         End Set
     End Property
 
@@ -773,11 +781,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentDateSegment)> _
     Public Property DateFormat As Microsoft.VisualBasic.DateFormat
         Get
-            Return Nothing
+            Return _documentDateFormat
         End Get
 
         Set(ByVal value As Microsoft.VisualBasic.DateFormat)
-
+            _documentDateFormat = value
         End Set
     End Property
 
@@ -786,11 +794,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentDateSegment)> _
     Public Property DatePlacement As TextPlacement
         Get
-            Return Nothing
+            Return _documentDatePlacement
         End Get
 
         Set(ByVal value As TextPlacement)
-
+            _documentDatePlacement = value
         End Set
     End Property
 
@@ -799,11 +807,11 @@ Public NotInheritable Class Settings
     <Category(CategoryDocumentDateSegment)> _
     Public Property DateAlignment As TextAlignment
         Get
-            Return Nothing
+            Return _documentDateAlignment
         End Get
 
         Set(ByVal value As TextAlignment)
-
+            _documentDateAlignment = value
         End Set
     End Property
 
@@ -820,10 +828,10 @@ Public NotInheritable Class Settings
     <Description("Enables the Document Footer.")>
     Public Property FooterEnabled As Boolean
         Get
-            Return True
+            Return _footerEnabled
         End Get
         Set(ByVal value As Boolean)
-
+            _footerEnabled = value
         End Set
     End Property
 
@@ -833,11 +841,11 @@ Public NotInheritable Class Settings
     <EditorAttribute(GetType(MultiLineTextEditor), GetType(UITypeEditor))> _
     Public Property FooterText As String
         Get
-            Return Nothing
+            Return _footerString
         End Get
 
         Set(ByVal value As String)
-
+            _footerString = value
         End Set
     End Property
 
@@ -852,11 +860,11 @@ Public NotInheritable Class Settings
     <RefreshProperties(RefreshProperties.All)> _
     Public Property FooterFontName As String
         Get
-            Return Nothing
+            Return _footerFontName
         End Get
 
         Set(ByVal value As String)
-
+            _footerFontName = value
         End Set
     End Property
 
@@ -865,11 +873,11 @@ Public NotInheritable Class Settings
     <Category(CategoryFooterSegment)> _
     Public Property FooterFontSize As Double
         Get
-            Return Nothing
+            Return _footerFontSize
         End Get
 
         Set(ByVal value As Double)
-
+            _footerFontSize = value
         End Set
     End Property
 
@@ -878,11 +886,11 @@ Public NotInheritable Class Settings
     <Category(CategoryFooterSegment)> _
     Public Property FooterAlignment As TextAlignment
         Get
-            Return Nothing
+            Return _footerAlign
         End Get
 
         Set(ByVal value As TextAlignment)
-
+            _footerAlign = value
         End Set
     End Property
 
@@ -891,11 +899,11 @@ Public NotInheritable Class Settings
     <Category(CategoryFooterSegment)> _
     Public Property FooterLine As Boolean
         Get
-            Return True
+            Return _footerLine
         End Get
 
         Set(ByVal value As Boolean)
-
+            _footerLine = value
         End Set
     End Property
 
@@ -904,11 +912,11 @@ Public NotInheritable Class Settings
     <Category(CategoryFooterSegment)> _
     Public Property FooterSpacing As Double
         Get
-            Return Nothing
+            Return _footerSpacing
         End Get
 
         Set(ByVal value As Double)
-
+            _footerSpacing = value
         End Set
     End Property
 
