@@ -41,6 +41,13 @@ Public Class DataConnectStringHelper
 
 	End Function
 
+	Private Shared Function CreateProvidersTable() As DataTable
+		Dim table As New DataTable("Providers")
+		table.Columns.Add("SOURCES_NAME", GetType(String))
+		table.Columns.Add("SOURCES_DESCRIPTION", GetType(String))
+		Return table
+	End Function
+
 	Private Shared Function ToProviderEntry(ByVal provider) As DictionaryEntry
 
 	End Function

@@ -13,6 +13,10 @@ Imports MIROVAN.UtilityLibrary
 	Sub New()
 	End Sub
 
+	Sub New(ByVal dataSourceType As DataSourceTypes)
+		_DataSourceType = dataSourceType
+	End Sub
+
 	Shared Sub New()
 		LicenseManager.Validate(GetType(DataConnectionBase))
 	End Sub
@@ -86,6 +90,8 @@ Imports MIROVAN.UtilityLibrary
 				Return _DataConnString
 			End If
 		ElseIf IsEncryptedString(_DataConnString) = False Then
+			'A string set only through ConnectionString is the one to encrypt
+			If _DataConnString Is Nothing Then _DataConnString = ConnectionString
 			'If the value is an empty string then the
 			'function return the same value 
 			If VarType(_DataConnString) = vbString Then
@@ -107,6 +113,17 @@ Imports MIROVAN.UtilityLibrary
 			Return _DataConnString
 		End If
 
+	End Function
+
+	Private Function IsEncryptedString(ByVal value As String) As Boolean
+		'A value is taken as encrypted when it decrypts with this connection's key
+		If String.IsNullOrEmpty(value) Then Return False
+		Try
+			Call New Engineering.EasyEncryption.TripleDES(EngineClassBase.CopyRightHeader & " : " & Me.DataSourceType.ToString()).Decrypt(value)
+			Return True
+		Catch ex As Exception
+			Return False
+		End Try
 	End Function
 
 	Private Sub DecryptDataConnString()

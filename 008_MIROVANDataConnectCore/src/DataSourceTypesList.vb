@@ -41,6 +41,12 @@ Public Class DataSourceTypesList
 	End Function
 
 	Public Shared Sub LoadList()
+		'The allowed providers when a caller has set them, else every source type
+		If AllowedProviders IsNot Nothing AndAlso AllowedProviders.Length > 0 Then
+			_Values = AllowedProviders
+		Else
+			_Values = [Enum].GetValues(GetType(Core.DataSourceTypes)).Cast(Of Core.DataSourceTypes)().Where(Function(t) t <> Core.DataSourceTypes.None).ToArray()
+		End If
 	End Sub
 
 	Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
@@ -52,8 +58,7 @@ Public Class DataSourceTypesList
 	End Function
 
 	Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object) As Object
-		Return CType(
-		 DirectCast(value, String), Core.DataSourceTypes)
+		Return [Enum].Parse(GetType(Core.DataSourceTypes), DirectCast(value, String))
 	End Function
 
 	Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object

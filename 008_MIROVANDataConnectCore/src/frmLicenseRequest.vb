@@ -13,6 +13,10 @@ Partial Public Class frmLicenseRequest
 		OpenURL("mailto:dataconnect@vendor.example?Subject=License%20request%20for%20MIROVAN%20DataConnect&Body=" & Me.txtRequest.Text)
 	End Sub
 
+	Private Shared Sub OpenURL(ByVal url As String)
+		System.Diagnostics.Process.Start(url)
+	End Sub
+
 	Private Sub btnCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopy.Click
 		System.Windows.Forms.Clipboard.SetDataObject(Me.txtRequest.Text)
 	End Sub

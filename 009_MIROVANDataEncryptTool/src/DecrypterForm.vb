@@ -103,6 +103,18 @@ Partial Public Class DecrypterForm
 
 #End Region
 
+#Region "MRU File"
+
+    ''' <summary>
+    ''' Opening a recently used file loads its encrypted contents.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal fileName As String) Implements IMRUClient.OpenMRUFile
+        m_fileName = fileName
+        DataRaw = File.ReadAllText(fileName)
+    End Sub
+
+#End Region
+
 #Region "LostFocus_Highlight Interface"
 
     ''' <summary>
