@@ -225,19 +225,19 @@ Namespace Global.BorderConverters
 ''' </summary>
 Friend Class BorderPropertiesConverter: Inherits ExpandableObjectConverter
 
-    Public Overrides Function CanConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
         Return true
     End Function
 
-    Public Overrides Function CanConvertTo(e As ComponentModel.ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
         Return true
     End Function
 
-    Public Overrides Function ConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
+    Public Overrides Function ConvertFrom(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
         return nothing
     End Function
 
-    Public Overrides Function ConvertTo(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+    Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
         return nothing
     End Function
 

@@ -88,7 +88,7 @@ Namespace DataReportEngine
         <Category("String")> _
         Public Property CharMode As CharModes
 
-        <Editor(GetType(MultiLineTextEditor), GetType(System.Drawing.Design.UITypeEditor))> _
+        <Editor(GetType(ContentConvertor.MultiLineTextEditor), GetType(System.Drawing.Design.UITypeEditor))> _
         <DisplayName("Chars")> _
         <Description("The String Search Characters or Character Codes.")> _
         <Category("String")> _
@@ -103,7 +103,7 @@ Namespace DataReportEngine
         Public Property ReplaceMode As CharModes
 
         <DisplayName("Replace")> _
-        <Editor(GetType(MultiLineTextEditor), GetType(System.Drawing.Design.UITypeEditor))> _
+        <Editor(GetType(ContentConvertor.MultiLineTextEditor), GetType(System.Drawing.Design.UITypeEditor))> _
         <Category("String")> _
         <Description("The String Replace Characters or Character Codes.")> _
         Public Property Replace As String

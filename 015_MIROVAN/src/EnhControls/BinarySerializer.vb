@@ -4,7 +4,7 @@ Imports System.Runtime.Serialization
 Imports System.Security
 
 Namespace EnhControls
-    Public NotInheritable Class BinarySerializer
+    Partial Public NotInheritable Class BinarySerializer
 
         ''' <summary>
         ''' Serialization binder that resolves types from the type name. BindToName leaves the

@@ -370,7 +370,7 @@ Namespace EnhControls
         ''' blocks until the drop-down closes. Without a provider or editor service, the value comes
         ''' back as it was passed in.
         ''' </summary>
-        Overrides Function EditValue(context As ComponentModel.ITypeDescriptorContext, provider As IServiceProvider, rawValue As Object) As Object
+        Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, rawValue As Object) As Object
             Dim editSvc As System.Windows.Forms.Design.IWindowsFormsEditorService
 
             ' A new list box is made for every edit, so no state carries over between edits.
@@ -390,7 +390,7 @@ Namespace EnhControls
             Return m_listBox.EnumValue
         End Function
 
-        Overrides Function GetEditStyle(context As ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Overrides Function GetEditStyle(context As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Drawing.Design.UITypeEditorEditStyle.DropDown
         End Function
     End Class
@@ -407,7 +407,7 @@ Namespace EnhControls
         ''' rawValue must be a non-null String, and EnumType is set to the String type. The result
         ''' is StringValue as read after the drop-down closes.
         ''' </summary>
-        Overrides Function EditValue(context As ComponentModel.ITypeDescriptorContext, provider As IServiceProvider, rawValue As Object) As Object
+        Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, rawValue As Object) As Object
             Dim editSvc As System.Windows.Forms.Design.IWindowsFormsEditorService
 
             m_listBox = New FlagCheckedListBox
@@ -426,7 +426,7 @@ Namespace EnhControls
             Return m_listBox.StringValue
         End Function
 
-        Overrides Function GetEditStyle(context As ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Overrides Function GetEditStyle(context As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Drawing.Design.UITypeEditorEditStyle.DropDown
         End Function
 

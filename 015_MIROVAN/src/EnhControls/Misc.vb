@@ -9,7 +9,7 @@ Namespace EnhControls
 ''' <summary>
 ''' Shared members only; the private constructor blocks instances.
 ''' </summary>
-Public NotInheritable Class BinarySerializer
+Partial Public NotInheritable Class BinarySerializer
 
     Private Sub New()
     End Sub
