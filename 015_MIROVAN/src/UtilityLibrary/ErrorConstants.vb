@@ -19,6 +19,11 @@ Public Class ErrorConstants
     Public Const ERROR_LOG_FILE_EXTENSION As String = "_ErrorLog.txt"
 
     ''' <summary>
+    ''' The log file ErrorLog uses while ErrorControl.LogFileName is unset.
+    ''' </summary>
+    Public Const LOG_FILE_NAME_DEFAULT As String = "ErrorLog" & ERROR_LOG_FILE_EXTENSION
+
+    ''' <summary>
     ''' Each member equals its DialogResult value, so a dialog result can be cast straight to this
     ''' enum.
     ''' </summary>
@@ -28,6 +33,13 @@ Public Class ErrorConstants
         Error_Abort = DialogResult.Abort
         Error_Retry = DialogResult.Retry
         Error_Ignore = DialogResult.Ignore
+        ' The buttons of the error dialog and the error report window.
+        vbUserSelectClose = 100
+        vbUserSelectCopy = 101
+        vbUserSelectEventLog = 102
+        vbUserSelectmnuHelpTopics = 103
+        vbUserSelectPrint = 104
+        vbUserSelectSendReportViaEmail = 105
     End Enum
 
     ''' <summary>
