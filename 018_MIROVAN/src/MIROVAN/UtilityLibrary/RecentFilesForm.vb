@@ -199,7 +199,7 @@ Partial Public Class RecentFilesForm
     Private Sub PerformFind()
         ' Static keeps one search form for each dialog instance. Later Find clicks show that same
         ' form again instead of creating another.
-        Static mySearchForm As New frmSearchText
+        Static mySearchForm As Form = DirectCast(Activator.CreateInstance(Type.GetType("MIROVAN.DataAssetDesigner.frmSearchText, MIROVAN.DataAssetDesigner", True)), Form)
         mySearchForm.Show()
     End Sub
 
