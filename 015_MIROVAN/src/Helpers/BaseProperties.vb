@@ -25,6 +25,25 @@ Namespace Global.Helpers
             Return Nothing
         End Function
     End Class
+
+    ''' <summary>
+    ''' Helpers the gradient properties use to read their saved values.
+    ''' </summary>
+    Friend NotInheritable Class Functions
+        ''' <summary>
+        ''' The colour that a saved HTML colour string ("#FF0080", "Red") names.
+        ''' </summary>
+        Public Shared Function getColor(ByVal value As String) As Color
+            Return System.Drawing.ColorTranslator.FromHtml(value)
+        End Function
+    End Class
+
+    Friend NotInheritable Class Constants
+        ''' <summary>
+        ''' A linear gradient's end colour sits at the end of the brush, position 1 of [0..1].
+        ''' </summary>
+        Public Const DEFAULT__END_COLOR_POSITION As Single = 1.0F
+    End Class
 End Namespace
 Namespace EnhControls
     ''' <summary>
