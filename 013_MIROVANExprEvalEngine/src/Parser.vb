@@ -131,8 +131,8 @@ Namespace Parse
 
             If Not types.Contains(tok.Type) Then
                 Dim expected As String = String.Join(" or ", types.Select(Function(t) [Enum].GetName(GetType(TokenType), t)))
-                Dim found As String = If(tok.Type = TokenType.EOF_, "the end", "'" & tok.Text & "'")
-                m_tree.Errors.Add(New [Error]("Unexpected " & found & " found. Expected " & expected & ".", _
+                Dim found As String = If(tok.Type = TokenType.EOF_, "end of the expression", "'" & tok.Text & "'")
+                m_tree.Errors.Add(New [Error]("Unexpected " & found & ". Expected " & expected & ".", _
                     [Error].ErrorEnum.Unexpected_Token_Type_Expected, line, column, tok.StartPos, tok.Length))
             End If
             Return tok
