@@ -7,7 +7,4 @@ Public NotInheritable Class [Shared]
     Public Const URL_Dflt_Addr_Secure As String = "https://localhost"
     Public Const URL_Dflt_Addr_8080 As String = "http://localhost:8080"
     Public Const URL_Dflt_Addr_304 As String = "http://localhost:304"
-
-    Private Sub New()
-    End Sub
 End Class
