@@ -416,7 +416,7 @@ Public Class Cryptography
             Return Me.EncryptStringToFile(ReadText(IO.File.ReadAllText(sourceFilename)), destinationFilename)
         Catch EX As CryptographicException
             Throw
-        Catch ex As Security.SecurityException
+        Catch ex As System.Security.SecurityException
             Throw
         Catch ex As Exception
             Throw New IOException(ERR_CANNOT_READ_FILE, ex)

@@ -92,7 +92,7 @@ Public Class DataJSonBuilderRead
     Public Overrides Sub SetDefaults()
         MyBase.SetDefaults()
         ' The base defaults run first so that they cannot replace this scheme.
-        UriScheme = "file"
+        Scheme = "file"
     End Sub
 
     '''	<summary>
@@ -107,7 +107,7 @@ Public Class DataJSonBuilderRead
     '''	</summary>
     Public Overrides Function GetParameters() As String
         ' Text shown for this object in the designer.
-        Dim tmp As String = Description
+        Dim tmp As String = URIString
         Return tmp
     End Function
 

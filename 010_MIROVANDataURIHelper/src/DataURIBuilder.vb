@@ -126,4 +126,191 @@ Public Class DataURIBuilder : Inherits DataURIBuilderBase
     End Sub
 
 #End Region
+#Region "[ Parameters ]"
+
+    Private m_Parameter1 As String
+    Private m_Parameter2 As String
+
+    ''' <summary>
+    ''' The first parameter of the URI: the path (page/filename) that <see cref="File"/> shows.
+    ''' </summary>
+    <Browsable(False), Xml.Serialization.XmlIgnore()> _
+    Public Property Parameter1() As String
+        Get
+            Return m_Parameter1
+        End Get
+        Set(ByVal Value As String)
+            m_Parameter1 = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The second parameter of the URI, such as the Arguments of a script.
+    ''' </summary>
+    <Browsable(False), Xml.Serialization.XmlIgnore()> _
+    Public Property Parameter2() As String
+        Get
+            Return m_Parameter2
+        End Get
+        Set(ByVal Value As String)
+            m_Parameter2 = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Turns a URI string (a path, or a URI such as "file:///C:/s.vbs") into a builder whose
+    ''' Parameter1 holds the local file path. A string that names no file leaves Parameter1 Nothing.
+    ''' </summary>
+    Public Shared Function Parameter(ByVal uriString As String) As DataURIBuilder
+        Dim builder As New DataURIBuilder()
+        If Not String.IsNullOrEmpty(uriString) Then
+            builder.SetData(uriString)
+        End If
+        Return builder
+    End Function
+
+    ''' <summary>
+    ''' Fills <paramref name="uri"/> from <paramref name="value"/> through its own SetData and
+    ''' returns the same instance.
+    ''' </summary>
+    Public Overloads Shared Function Parse(ByVal value As String, ByVal uri As DataURIBuilder) As DataURIBuilder
+        uri.SetData(value)
+        Return uri
+    End Function
+
+    ''' <summary>
+    ''' Parses <paramref name="value"/> into the URI parts; a file URI or path also becomes the
+    ''' File. The column options go back to their defaults.
+    ''' </summary>
+    Public Overridable Sub SetData(ByVal value As String)
+        Me.SetDefaults()
+        Me.ParseURI(value)
+        If Me.IsParsed AndAlso Me.IsFile Then
+            Me.Parameter1 = Me.LocalPath
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Puts the column options back to their defaults.
+    ''' </summary>
+    Public Overridable Sub SetDefaults()
+        UserColumnNames(defColumnNames)
+        UserColumnNamesCasing(defNamesCasing)
+        UserColumnNamesPrefix(defNamesPrefix)
+        UserColumnsIndex(defColumnsIndex)
+    End Sub
+
+    ''' <summary>
+    ''' The column options that differ from their defaults, each written as
+    ''' paramValQ + key + paramEq + value.
+    ''' </summary>
+    Public Overridable Function GetParameters() As String
+        Dim s As String = String.Empty
+
+        If (Not defColumnNames.Equals(UserColumnNames())) Then
+            s &= paramValQ & "columnnames" & paramEq & UserColumnNames().ToString.ToLower
+        End If
+        If (Not defNamesCasing.Equals(UserColumnNamesCasing())) Then
+            s &= paramValQ & "columnnamescasing" & paramEq & UserColumnNamesCasing().ToString.ToLower
+        End If
+        If (Not defNamesPrefix.Equals(UserColumnNamesPrefix())) Then
+            s &= paramValQ & "columnnamesprefix" & paramEq & UserColumnNamesPrefix()
+        End If
+        If (Not defColumnsIndex.Equals(UserColumnsIndex())) Then
+            s &= paramValQ & "columnsindex" & paramEq & UserColumnsIndex().ToString.ToLower
+        End If
+
+        Return s
+    End Function
+
+    ''' <summary>
+    ''' The complete URI of the File: the builder's own scheme once a URI was parsed, else
+    ''' <paramref name="baseURI"/>.
+    ''' </summary>
+    Public Overloads Function GetURI(ByVal baseURI As String) As String
+        Dim theScheme As String = If(Me.IsParsed, Me.Scheme, baseURI)
+        Return Me.GetURI(theScheme, Me.File)
+    End Function
+
+    ''' <summary>
+    ''' Joins <paramref name="scheme"/> and <paramref name="filePath"/>: "file" and "C:\a.xlsx"
+    ''' give "file://C:\a.xlsx", the form BuildURI gives.
+    ''' </summary>
+    Public Overloads Function GetURI(ByVal scheme As String, ByVal filePath As String) As String
+        Return String.Concat(scheme, Uri.SchemeDelimiter, filePath)
+    End Function
+
+#End Region
+#Region "[ Data URI ]"
+
+    ''' <summary>
+    ''' A data URI is written as schemeDataURI, one separator character, then the parameters, each
+    ''' as paramValQ + key + paramEq + value. Readers split it at paramURISplit and each part at
+    ''' paramEq.
+    ''' </summary>
+    Public Const schemeDataURI As String = "data"
+    Public Const paramURISplit As String = ";"
+    Public Const paramValQ As String = ";"
+    Public Const paramEq As String = "="
+
+    ''' <summary>
+    ''' How the column names of the data are cased.
+    ''' </summary>
+    Public Enum CasingTypes
+        None
+        Lower
+        Upper
+    End Enum
+
+    Public Const defColumnNames As Boolean = True
+    Public Const defNamesCasing As CasingTypes = CasingTypes.None
+    Public Const defNamesPrefix As String = ""
+    Public Const defColumnsIndex As Boolean = True
+
+    Private m_ColumnNames As Boolean = defColumnNames
+    Private m_ColumnNamesCasing As CasingTypes = defNamesCasing
+    Private m_ColumnNamesPrefix As String = defNamesPrefix
+    Private m_ColumnsIndex As Boolean = defColumnsIndex
+
+    ''' <summary>
+    ''' Whether the first row of the data gives the column names.
+    ''' </summary>
+    Public Function UserColumnNames() As Boolean
+        Return m_ColumnNames
+    End Function
+    Public Sub UserColumnNames(ByVal value As Boolean)
+        m_ColumnNames = value
+    End Sub
+
+    ''' <summary>
+    ''' How the column names are cased.
+    ''' </summary>
+    Public Function UserColumnNamesCasing() As CasingTypes
+        Return m_ColumnNamesCasing
+    End Function
+    Public Sub UserColumnNamesCasing(ByVal value As CasingTypes)
+        m_ColumnNamesCasing = value
+    End Sub
+
+    ''' <summary>
+    ''' The text put before each column name.
+    ''' </summary>
+    Public Function UserColumnNamesPrefix() As String
+        Return m_ColumnNamesPrefix
+    End Function
+    Public Sub UserColumnNamesPrefix(ByVal value As String)
+        m_ColumnNamesPrefix = value
+    End Sub
+
+    ''' <summary>
+    ''' Whether the columns are indexed.
+    ''' </summary>
+    Public Function UserColumnsIndex() As Boolean
+        Return m_ColumnsIndex
+    End Function
+    Public Sub UserColumnsIndex(ByVal value As Boolean)
+        m_ColumnsIndex = value
+    End Sub
+
+#End Region
 End Class

@@ -493,7 +493,7 @@ Public Class DataURIBuilderBase
 
         Dim doneUri As Uri = New Uri(theBase, relativePath)
 
-        result = DataURIBuilder.FilePrefix + doneUri.LocalPath
+        result = DataURIBuilder.NewFileURI + doneUri.LocalPath
 
         ' TrimEnd removes every trailing "/", not just one.
         If result.EndsWith("/") Then

@@ -73,14 +73,14 @@ Public Class DataURIBuilderEncrypted : Inherits DataURIBuilder
     ''' <summary>
     ''' Empty hook for subclasses; their MyBase.SetDefaults calls add nothing here.
     ''' </summary>
-    Public Overridable Sub SetDefaults()
+    Public Overrides Sub SetDefaults()
     End Sub
 
     ''' <summary>
     ''' Empty hook for subclasses, which parse the string themselves; their MyBase.SetData calls
     ''' add nothing here.
     ''' </summary>
-    Public Overridable Sub SetData(ByVal Text As String)
+    Public Overrides Sub SetData(ByVal Text As String)
     End Sub
 
     Public Overrides Function GetBuilder() As String
@@ -93,7 +93,7 @@ Public Class DataURIBuilderEncrypted : Inherits DataURIBuilder
     ''' <summary>
     ''' Named Parameter List to Append to the <see cref="DataURIBuilderEncrypted.GetBuilder"/> method.
     ''' </summary>
-    Public Overridable Function GetParameters() As String
+    Public Overrides Function GetParameters() As String
         ' Subclasses return their Arguments text; here there is none, so callers must allow
         ' Nothing.
         Return Nothing

@@ -371,3 +371,114 @@ Public Class ViewPasswordWritePropertiesConverter
     End Function
 
 End Class
+
+''' <summary>
+''' Password based AES encryption for EncryptionBase and the other encryption classes. Text is
+''' returned as Base64; bytes carry their random IV in front of the cipher. An empty password uses
+''' the library's own pass phrase.
+''' </summary>
+Public NotInheritable Class DataURIEncryption
+
+    Private Const DefaultPassword As String = "MIROVAN.DataURIHelper"
+    Private Shared ReadOnly KeySalt As Byte() = System.Text.Encoding.UTF8.GetBytes("MIROVAN.DataURIEncryption")
+    Private Const KeyIterations As Integer = 1000
+    Private Const IVLength As Integer = 16
+
+    Private Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' Returns a value between 0 and 100 of how strong the password is: up to 50 for its length,
+    ''' 20 each for letters with digits, upper with lower case, and symbols or punctuation.
+    ''' </summary>
+    Public Shared Function GetPasswordQuality(ByVal Password As String) As Integer
+        If String.IsNullOrEmpty(Password) Then
+            Return 0
+        End If
+
+        Dim Score As Integer
+        Select Case Password.Length
+            Case Is < 3
+                Score = 10
+            Case Is < 6
+                Score = 20
+            Case Is < 9
+                Score = 30
+            Case Is < 15
+                Score = 40
+            Case Else
+                Score = 50
+        End Select
+
+        If Password.Any(Function(c) Char.IsDigit(c)) AndAlso Password.Any(Function(c) Char.IsLetter(c)) Then
+            Score += 20
+        End If
+        If Password.Any(Function(c) Char.IsUpper(c)) AndAlso Password.Any(Function(c) Char.IsLower(c)) Then
+            Score += 20
+        End If
+        If Password.Any(Function(c) Char.IsSymbol(c) OrElse Char.IsPunctuation(c)) Then
+            Score += 20
+        End If
+
+        Return Math.Min(Score, 100)
+    End Function
+
+    ''' <summary>
+    ''' Returns the Encrypted String data (Base64) from the plain text String data. Nothing or an
+    ''' empty string gives an empty string.
+    ''' </summary>
+    Public Shared Function EncryptData(ByVal Data As String, Optional ByVal Password As String = "") As String
+        If String.IsNullOrEmpty(Data) Then
+            Return String.Empty
+        End If
+        Return Convert.ToBase64String(EncryptData(System.Text.Encoding.UTF8.GetBytes(Data), Password))
+    End Function
+
+    ''' <summary>
+    ''' Returns the decrypted plain text String data from the encrypted (Base64) String data.
+    ''' </summary>
+    Public Shared Function DecryptData(ByVal Data As String, Optional ByVal Password As String = "") As String
+        If String.IsNullOrEmpty(Data) Then
+            Return String.Empty
+        End If
+        Return System.Text.Encoding.UTF8.GetString(DecryptData(Convert.FromBase64String(Data), Password))
+    End Function
+
+    ''' <summary>
+    ''' Returns the Encrypted byte[] data (IV, then cipher) from the plain text byte[] data.
+    ''' </summary>
+    Public Shared Function EncryptData(ByVal Data() As Byte, Optional ByVal Password As String = "") As Byte()
+        Using Cipher As Aes = CreateCipher(Password)
+            Cipher.GenerateIV()
+            Using Encryptor As ICryptoTransform = Cipher.CreateEncryptor()
+                Dim Encrypted As Byte() = Encryptor.TransformFinalBlock(Data, 0, Data.Length)
+                Return Cipher.IV.Concat(Encrypted).ToArray()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Returns the decrypted plain text byte[] data from the encrypted byte[] data. A wrong
+    ''' password throws a CryptographicException.
+    ''' </summary>
+    Public Shared Function DecryptData(ByVal Data() As Byte, Optional ByVal Password As String = "") As Byte()
+        Using Cipher As Aes = CreateCipher(Password)
+            Cipher.IV = Data.Take(IVLength).ToArray()
+            Using Decryptor As ICryptoTransform = Cipher.CreateDecryptor()
+                Return Decryptor.TransformFinalBlock(Data, IVLength, Data.Length - IVLength)
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' An AES cipher whose 256 bit key is derived from the password.
+    ''' </summary>
+    Private Shared Function CreateCipher(ByVal Password As String) As Aes
+        Dim Cipher As Aes = Aes.Create()
+        Using KeyBytes As New Rfc2898DeriveBytes(If(String.IsNullOrEmpty(Password), DefaultPassword, Password), KeySalt, KeyIterations)
+            Cipher.Key = KeyBytes.GetBytes(32)
+        End Using
+        Return Cipher
+    End Function
+
+End Class

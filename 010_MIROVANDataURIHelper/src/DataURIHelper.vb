@@ -660,6 +660,23 @@ Public Overrides Property File() As System.String
             MyBase.File = value
         End Set
     End Property
+
+    ''' <summary>
+    ''' Default of HTMLEncodingParse: the HTML text is decoded while it is parsed.
+    ''' </summary>
+    Protected Const defHTMLEncodingParse As Boolean = True
+
+    Private m_HTMLEncodingParse As Boolean = defHTMLEncodingParse
+
+    ''' <summary>
+    ''' Whether HTML encoded text (such as "&amp;") is decoded while the page is parsed.
+    ''' </summary>
+    Public Function HTMLEncodingParse() As Boolean
+        Return m_HTMLEncodingParse
+    End Function
+    Public Sub HTMLEncodingParse(ByVal value As Boolean)
+        m_HTMLEncodingParse = value
+    End Sub
 #End Region
 
 End Class
@@ -712,4 +729,40 @@ Public Overrides Property File() As System.String
 #End Region
 
 End Class
+#End Region
+
+#Region "URIHelper_Args"
+''' <summary>
+''' The separators and keys of the builder strings that DataDirToXMLBuilder writes:
+''' UriPathSeparationString, the path, then FieldSpliter + key + ValueGrouper + value for each
+''' parameter.
+''' </summary>
+Public Module URIHelper_Args
+
+    Public Const UriPathSeparationString As String = "//"
+    Public Const FieldSpliter As String = ";"
+    Public Const ValueGrouper As String = "="
+
+    Public Const FilterKey As String = "filter"
+    Public Const SearchKey As String = "search"
+    Public Const ReaderKey As String = "reader"
+
+    ''' <summary>
+    ''' The parameters run from the first field splitter to the last value grouper.
+    ''' </summary>
+    Public Const ParamsStart As Char = ";"c
+    Public Const ParamsEnd As Char = "="c
+
+    ''' <summary>
+    ''' Cuts the parameters off <paramref name="value"/>, leaving the path: "C:\d;filter=*.txt"
+    ''' becomes "C:\d".
+    ''' </summary>
+    Public Sub Cancel(ByRef value As String)
+        Dim paramsAt As Integer = value.IndexOf(FieldSpliter)
+        If paramsAt >= 0 Then
+            value = value.Substring(0, paramsAt)
+        End If
+    End Sub
+
+End Module
 #End Region

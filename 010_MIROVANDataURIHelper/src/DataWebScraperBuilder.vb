@@ -354,7 +354,7 @@ Public Class DataWebScraperBuilder
     ''' Defaults that SetData restores before it reads a string, so any key missing from the
     ''' string ends up at its default. Subclasses extend this through the override.
     ''' </summary>
-    Public Overridable Sub SetDefaults()
+    Public Overrides Sub SetDefaults()
         UserColumnNames(True)
         UserColumnNamesCasing(DataURIBuilder.CasingTypes.None)
         UserColumnNamesPrefix(String.Empty)
@@ -384,7 +384,7 @@ Public Class DataWebScraperBuilder
         ContentFilterAction = DataWebScraperBuilder.defContentFilterAction
     End Sub
 
-    Public Overridable Sub SetData(ByVal value As String)
+    Public Overrides Sub SetData(ByVal value As String)
         ' Drops the scheme and the one character after it. GetBuilder writes that character as
         ' ":".
         If (value.StartsWith(DataURIBuilder.schemeDataURI)) Then value = value.Substring(DataURIBuilder.schemeDataURI.Length + 1)
@@ -401,7 +401,7 @@ Public Class DataWebScraperBuilder
 
         Dim i As Integer, m As Integer = param.Length
         While (i < m)
-            args = param(i).Split(CChar(DataURIBuilder.paramValQ))
+            args = param(i).Split(CChar(DataURIBuilder.paramEq))
 
             Select Case (args(0))
                 Case "columnnames"
@@ -483,7 +483,7 @@ Public Class DataWebScraperBuilder
     ''' Appends to the base parameters only the values that differ from their defaults. SetData
     ''' restores the missing values through SetDefaults, so omitting them loses nothing.
     ''' </summary>
-    Public Overridable Function GetParameters() As String
+    Public Overrides Function GetParameters() As String
         Dim s As String = MyBase.GetParameters
 
         ' Each key written here must match a Case in SetData. Otherwise the value is silently

@@ -110,7 +110,7 @@ Public Class DataWebScraperBuilderFile
 
         Dim i As Integer, m As Integer = param.Length
         While (i < m)
-            args = param(i).Split(CChar(DataURIBuilder.paramValQ))
+            args = param(i).Split(CChar(DataURIBuilder.paramEq))
 
             ' Only the keys this class adds are handled. The base pass has already handled the
             ' rest.

@@ -81,7 +81,7 @@ Public Class DataXLSBuilderRead
     ''' Replaces every occurrence of "Default.xls" in the URI text with filename. A URI without
     ''' that text is returned unchanged.
     ''' </summary>
-    Public Function GetURI(ByVal filename As String) As String
+    Public Overloads Function GetURI(ByVal filename As String) As String
         Return Replace(Me.URI.ToString, defFile, filename)
     End Function
 
@@ -100,7 +100,7 @@ Public Class DataXLSBuilderRead
         Return uri
     End Function
 
-    Public Overridable Sub SetDefaults()
+    Public Overrides Sub SetDefaults()
         UserColumnNames(True)
         UserColumnNamesCasing(DataURIBuilder.CasingTypes.None)
         UserColumnNamesPrefix(String.Empty)
@@ -109,7 +109,7 @@ Public Class DataXLSBuilderRead
         Me.HasHeader = DataXLSBuilderRead.defHasHeader
     End Sub
 
-    Public Overridable Sub SetData(ByVal value As String)
+    Public Overrides Sub SetData(ByVal value As String)
         If (value.StartsWith(DataURIBuilder.schemeDataURI)) Then value = value.Substring(DataURIBuilder.schemeDataURI.Length + 1)
 
         ' Resets to defaults before parsing, so keys missing from the string do not keep
@@ -121,7 +121,7 @@ Public Class DataXLSBuilderRead
 
         Dim i As Integer, m As Integer = param.Length
         While (i < m)
-            args = param(i).Split(CChar(DataURIBuilder.paramValQ))
+            args = param(i).Split(CChar(DataURIBuilder.paramEq))
 
             ' Unknown keys are ignored. A listed key with no value separator throws when
             ' args(1) is read.

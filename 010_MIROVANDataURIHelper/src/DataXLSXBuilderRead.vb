@@ -58,7 +58,7 @@ Public Class DataXLSXBuilderRead
 		' list decides which runs. A fresh instance per call keeps callers from sharing one
 		' object.
 		Dim URI As New DataXLSXBuilderRead
-		Parse(Value, URI)
+		DataURIBuilder.Parse(Value, URI)
 		Return URI
 	End Function
 
@@ -92,9 +92,9 @@ Public Class DataXLSXBuilderRead
 	''' Get the complete URI from File properties.
 	''' </summary>
 	Public Function GetURI(ByVal FilePath As String) As String
-		' The argument is a file path, not a scheme. The scheme always comes from SchemeName, so
+		' The argument is a file path, not a scheme. The scheme always comes from Scheme, so
 		' this overload cannot build a URI with another scheme.
-		Return MyBase.GetURI(SchemeName, FilePath)
+		Return MyBase.GetURI(Scheme, FilePath)
 	End Function
 
 #End Region

@@ -59,7 +59,7 @@ Public Class DataXLSXBuilderWrite
 		' Shadows hides the inherited Parse, so this one returns DataXLSXBuilderWrite. A fresh
 		' instance per call keeps callers from sharing one object.
 		Dim URI As DataXLSXBuilderWrite = New DataXLSXBuilderWrite
-		Parse(Value, URI)
+		DataURIBuilder.Parse(Value, URI)
 		Return URI
 	End Function
 

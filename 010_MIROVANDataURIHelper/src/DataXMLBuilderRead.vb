@@ -58,7 +58,7 @@ Public Class DataXMLBuilderRead
 		' instance per call means the two-argument Parse never fills an object another caller
 		' holds.
 		Dim URI As DataXMLBuilderRead = New DataXMLBuilderRead
-		Parse(Value, URI)
+		DataURIBuilder.Parse(Value, URI)
 		Return URI
 	End Function
 
@@ -67,6 +67,7 @@ Public Class DataXMLBuilderRead
 #Region "Private Constants and Variables"
 
 	Private _schema_xsd As DataXSDBuilderRead
+	Private _schema_xsd_empty As New DataXSDBuilderRead
 	Private _data_type As XMLDataTypes
 
 #End Region

@@ -68,6 +68,12 @@ Public Class DataXMLBuilderSchema
 	Private _has_schema As Boolean
 	Private _data_type As XMLDataTypes
 
+	''' <summary>
+	''' Values of the derived builders kept by name (Varia(vrXSDFile) is the schema file builder).
+	''' </summary>
+	Protected Varia As New Hashtable
+	Protected Const vrXSDFile As String = "XSDFile"
+
 #End Region
 
 #Region "Public Properties"

@@ -58,7 +58,7 @@ Public Class DataXMLBuilderWrite
 		' instance per call means the two-argument Parse never fills an object another caller
 		' holds.
 		Dim URI As DataXMLBuilderWrite = New DataXMLBuilderWrite
-		Parse(Value, URI)
+		DataURIBuilder.Parse(Value, URI)
 		Return URI
 	End Function
 
@@ -67,6 +67,7 @@ Public Class DataXMLBuilderWrite
 #Region "Private Constants and Variables"
 
 	Private _schema_xsd As DataXSDBuilderWrite
+	Private _schema_xsd_empty As New DataXSDBuilderWrite
 	Private _is_indented As Boolean
 
 #End Region

@@ -57,7 +57,7 @@ Public Class DataXQueryBuilderRead
 		' Shadows hides the inherited Parse, so this one returns DataXQueryBuilderRead. A fresh
 		' instance per call keeps callers from sharing one object.
 		Dim URI As DataXQueryBuilderRead = New DataXQueryBuilderRead
-		Parse(Value, URI)
+		DataURIBuilder.Parse(Value, URI)
 		Return URI
 	End Function
 

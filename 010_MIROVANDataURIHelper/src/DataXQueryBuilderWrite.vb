@@ -57,7 +57,7 @@ Public Class DataXQueryBuilderWrite
 		' Shadows hides the inherited Parse, so this one returns DataXQueryBuilderWrite. A fresh
 		' instance per call keeps callers from sharing one object.
 		Dim URI As DataXQueryBuilderWrite = New DataXQueryBuilderWrite
-		Parse(Value, URI)
+		DataURIBuilder.Parse(Value, URI)
 		Return URI
 	End Function
 

@@ -26,3 +26,27 @@ Public Class FileDialogFilterAttribute
     End Sub
 
 End Class
+
+''' <summary>
+''' Defaults that go with the file dialog filters of the builders.
+''' </summary>
+Public NotInheritable Class FileDialogFilter
+
+    Private Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' The Arguments the script builders fall back to when a URI gives none they can use: the
+    ''' same empty Arguments a new script builder starts with.
+    ''' </summary>
+    Public NotInheritable Class Defaults
+
+        Private Sub New()
+        End Sub
+
+        Public Const ArgsOpen As String = ""
+        Public Const ArgsSave As String = ""
+
+    End Class
+
+End Class
