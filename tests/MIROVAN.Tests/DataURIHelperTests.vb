@@ -1,0 +1,53 @@
+Imports MIROVAN.DataURIHelper
+
+Public Class DataURIHelperTests
+    Inherits LicensedTest
+
+    <Fact>
+    Public Sub WebScraperDataURI_ReadsBackWhatItWrites()
+        Dim scraper As New DataWebScraperBuilderFile()
+        scraper.SetDefaults()
+        scraper.UserColumnNamesCasing(DataURIBuilder.CasingTypes.Upper)
+        scraper.HTMLEncodingParse(False)
+        scraper.MaxCrawlPages = 25
+        scraper.CrawlAction = DataWebScraperBuilder.CrawlActions.Content Or DataWebScraperBuilder.CrawlActions.Links
+        scraper.CrawlFilterFile = "C:\lists\filters;v2.txt"
+        scraper.MaxURLs = 7
+
+        Dim read As DataWebScraperBuilderFile = DataWebScraperBuilderFile.Parse(scraper.GetBuilder())
+
+        Assert.Equal(DataURIBuilder.CasingTypes.Upper, read.UserColumnNamesCasing())
+        Assert.False(read.HTMLEncodingParse())
+        Assert.Equal(25, read.MaxCrawlPages)
+        Assert.Equal(DataWebScraperBuilder.CrawlActions.Content Or DataWebScraperBuilder.CrawlActions.Links, read.CrawlAction)
+        Assert.Equal("C:\lists\filters;v2.txt", read.CrawlFilterFile)
+        Assert.Equal(7, read.MaxURLs)
+        Assert.True(read.UserColumnNames())
+    End Sub
+
+    <Fact>
+    Public Sub TextFile_WrittenAndReadThroughItsURI()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "DataURIHelperTests.txt")
+        IO.File.Delete(path)
+        IO.File.Delete(path & ".bak")
+
+        DataURIBuilder.WriteTextFile(New Uri(path).AbsoluteUri, "first")
+        DataURIBuilder.WriteTextFile(path, "second")
+
+        Assert.Equal("second", DataURIBuilder.ReadTextFile(path))
+        Assert.Equal("first", IO.File.ReadAllText(path & ".bak"))
+        Assert.Null(DataURIBuilder.ReadTextFile(path & ".missing"))
+    End Sub
+
+    <Fact>
+    Public Sub EncryptionBase_KeepsThePasswordOnlyEncrypted()
+        Dim secret As New EncryptionBase()
+        secret.Password = "Tr0ub4dor&3"
+
+        Assert.DoesNotContain("Tr0ub4dor", secret.EncryptedPassword)
+        Dim copy As New EncryptionBase() With {.EncryptedPassword = secret.EncryptedPassword}
+        Assert.Equal("Tr0ub4dor&3", copy.Password)
+        Assert.Equal(100, copy.Quality)
+    End Sub
+
+End Class
