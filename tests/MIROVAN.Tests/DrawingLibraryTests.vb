@@ -26,4 +26,23 @@ Public Class DrawingLibraryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Canvas_UndoesAndRedoesAnAddedShapeAndGroupsTheSelection()
+        Dim canvas As New MIROVAN.DrawingLibrary.Canvas
+        canvas.AddRect(10, 10, 100, 100, Color.Black, Color.Red, 1, True)
+        canvas.AddEllipse(120, 10, 200, 100, Color.Black, Color.Blue, 1, True)
+
+        canvas.Undo()
+        Assert.Equal(1, canvas.Count)
+        Assert.True(canvas.CanRedo)
+        canvas.Redo()
+        Assert.Equal(2, canvas.Count)
+
+        canvas.SelectAll()
+        canvas.GroupSelected()
+        Assert.Equal(1, canvas.Count)
+        Assert.True(canvas.Shapes(0).IsGroup())
+        Assert.Equal(190, canvas.Shapes(0).Width)
+    End Sub
+
 End Class
