@@ -104,6 +104,12 @@ Public Class FileCompression
 		' The returned ZipFile is still open, and the caller must dispose it.
 		Return oZ
 	End Function
+	''' <summary>
+	''' Copies the whole source stream into the target stream, from the source's current position.
+	''' </summary>
+	Private Shared Sub CopyStream(source As Stream, target As Stream)
+		source.CopyTo(target)
+	End Sub
 	Public Shared Sub Compress(fi As FileInfo)
 	End Sub
 	Public Shared Sub Decompress(fi As FileInfo)

@@ -60,6 +60,13 @@ Namespace UtilityLibrary
         End Property
 
         ''' <summary>
+        ''' Settings not yet tied to a form: FormName starts empty and nothing is captured.
+        ''' </summary>
+        Protected Sub New()
+            Me.FormName = ""
+        End Sub
+
+        ''' <summary>
         ''' This captures the form's window state, location and size at the moment of construction.
         ''' FormName starts empty.
         ''' </summary>
