@@ -45,7 +45,7 @@ Public Class ReportDataString
     ''' The String Search Characters or Character Codes.
     ''' </summary>
     ''' <remarks></remarks>
-    <Editor(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor)), DisplayName("Chars"), Category("String"), Description("The String Search Characters or Character Codes.")> _
+    <Editor(GetType(ContentConvertor.MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor)), DisplayName("Chars"), Category("String"), Description("The String Search Characters or Character Codes.")> _
     Public Property Chars() As String
 
 #End Region
@@ -67,7 +67,7 @@ Public Class ReportDataString
     ''' The String Replace Characters or Character Codes.
     ''' </summary>
     ''' <remarks></remarks>
-    <Editor(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor)), DisplayName("Replace"), Category("String"), Description("The String Replace Characters or Character Codes.")> _
+    <Editor(GetType(ContentConvertor.MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor)), DisplayName("Replace"), Category("String"), Description("The String Replace Characters or Character Codes.")> _
     Public Property Replace() As String
 
 #End Region
