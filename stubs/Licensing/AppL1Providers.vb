@@ -20,3 +20,61 @@ Namespace Global.StateMachine
     Public NotInheritable Class StateInitializer
     End Class
 End Namespace
+
+Namespace Global.LicensingModel
+    ''' <summary>
+    ''' Connection helpers that 007's ServerConnectionSource reaches through the licensing system's
+    ''' provider class. Plain stand-ins: the check reads the control's connection string, the form
+    ''' edits the options in a property grid. They grant no licence.
+    ''' </summary>
+    Partial Public Class DataStoreLicenseProvider
+
+        ''' <summary>
+        ''' True when the connection control holds a connection string; with showMessage the result
+        ''' is shown to the user.
+        ''' </summary>
+        Public Shared Function ValidateConnectionProperties(ByVal connectionControl As Object, ByVal showMessage As Boolean) As Boolean
+            Dim connectionString As Object = Nothing
+            Dim prop = connectionControl?.GetType().GetProperty("ConnectionString")
+            If prop IsNot Nothing Then connectionString = prop.GetValue(connectionControl, Nothing)
+            Dim valid As Boolean = Not String.IsNullOrEmpty(TryCast(connectionString, String))
+            If showMessage Then
+                MessageBox.Show(If(valid, "Test Connection Succeeded", "Test Connection Failed"), "Test Connection",
+                                MessageBoxButtons.OK, If(valid, MessageBoxIcon.Information, MessageBoxIcon.Warning))
+            End If
+            Return valid
+        End Function
+
+        ''' <summary>
+        ''' Shows options in a property grid (read only when readOnlyView is set); Options of the
+        ''' result is the edited object after OK and Nothing after Cancel or without options.
+        ''' </summary>
+        Public Shared Function ShowAdvancedPropertyForm(ByVal options As Object, ByVal readOnlyView As Boolean, ByVal title As String) As AdvancedPropertyFormResult
+            Dim result As New AdvancedPropertyFormResult
+            If options Is Nothing Then Return result
+            Using form As New Form(), grid As New PropertyGrid(), ok As New Button(), cancel As New Button()
+                form.Text = title
+                form.Size = New Size(420, 480)
+                form.StartPosition = FormStartPosition.CenterParent
+                grid.Dock = DockStyle.Fill
+                grid.SelectedObject = options
+                grid.Enabled = Not readOnlyView
+                ok.Text = "OK" : ok.DialogResult = DialogResult.OK : ok.Dock = DockStyle.Bottom
+                cancel.Text = "Cancel" : cancel.DialogResult = DialogResult.Cancel : cancel.Dock = DockStyle.Bottom
+                form.Controls.AddRange(New Control() {grid, ok, cancel})
+                form.AcceptButton = ok
+                form.CancelButton = cancel
+                If form.ShowDialog() = DialogResult.OK Then result.Options = options
+            End Using
+            Return result
+        End Function
+
+    End Class
+
+    ''' <summary>
+    ''' What ShowAdvancedPropertyForm hands back.
+    ''' </summary>
+    Public Class AdvancedPropertyFormResult
+        Public Property Options As Object
+    End Class
+End Namespace

@@ -31,6 +31,7 @@ Partial Class ErrorDialog
 	Public WithEvents lblContact As System.Windows.Forms.Label
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ErrorDialog))
+		Me.components = New System.ComponentModel.Container()
 		Me._designerTag = New System.Windows.Forms.ToolTip(components)
 		Me.cmdHelp = New System.Windows.Forms.Button
 		Me.cmdExpand = New System.Windows.Forms.Button

@@ -33,6 +33,7 @@ Partial Class ErrorReportForm
 	Public WithEvents lblMessage As System.Windows.Forms.Label
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ErrorReportForm))
+		Me.components = New System.ComponentModel.Container()
 		Me._designerTag = New System.Windows.Forms.ToolTip(components)
 		Me.cmdPrint = New System.Windows.Forms.Button
 		Me.cmdSendErrorReport = New System.Windows.Forms.Button

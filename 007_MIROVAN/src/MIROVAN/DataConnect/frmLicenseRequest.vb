@@ -24,7 +24,7 @@ Public Class frmLicenseRequest
         ' The request text is escaped so its line breaks and ampersands stay inside the mail body;
         ' %0A puts it on a new line.
         System.Diagnostics.Process.Start(String.Format("mailto:{0}?subject=Please License: {1} {2}&body=Replace this text with additional information you want to include.%0A{3}",
-        My.Resources.LicenseServerEmail, Environment.MachineName, My.Resources.ProductName, Uri.EscapeDataString(txtRequest.Text)))
+        Global.My.Resources.LicenseServerEmail, Environment.MachineName, Global.My.Resources.ProductName, Uri.EscapeDataString(txtRequest.Text)))
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click

@@ -4,6 +4,10 @@ Namespace MIROVAN.DataConnect.Configuration
 Public Class FormMetrics
     Inherits MIROVAN.UtilityLibrary.FormSettings
 
+    Public Sub New(ByVal form As Form)
+        MyBase.New(form)
+    End Sub
+
     Shared Sub New()
         ' A failed check throws here, so first use of FormMetrics raises
         ' TypeInitializationException, and every later use fails too.
