@@ -9,6 +9,10 @@ Namespace MIROVAN.RSSFeedEngine
     Public Class ScreenMultiCollectionEditor2
         Inherits ScreenMultiCollectionEditor
 
+        Public Sub New(ByVal type As Type)
+            MyBase.New(type)
+        End Sub
+
         ''' <summary>
         ''' Affects every instance, not just one.
         ''' </summary>
@@ -36,6 +40,16 @@ Namespace MIROVAN.RSSFeedEngine
     <LicenseProvider(GetType(FeedLicenseProvider))> _
 Public Class ScreenMultiCollectionEditor
         Inherits ScreenCollectionEditor
+
+        ''' <summary>
+        ''' The types the Add button offers, shared by every instance and by
+        ''' ScreenMultiCollectionEditor2.
+        ''' </summary>
+        Protected Shared includedTypeArray As Type()
+
+        Public Sub New(ByVal type As Type)
+            MyBase.New(type)
+        End Sub
 
 #Region "Properties"
         ''' <summary>
