@@ -141,6 +141,7 @@ Inherits ISetupBase
 
 
         Dim deviceId As New DeviceID(includeProcessorID, includeBIOSSerialNum, includeHDSerial, includeMACAddress, includeVideoControllerID)
+        Return deviceId.ToString()
     End Function
 
     Public Shared Sub ShowAbout()
