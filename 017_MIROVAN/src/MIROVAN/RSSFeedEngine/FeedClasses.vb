@@ -50,7 +50,7 @@ Public Class FeedItems
     Public Overloads Function Add(ByVal mObject As FeedItem) As FeedItem
         Dim sRec As FeedItem
 
-        sRec = Search(mObject.GUID.ToString)
+        Search(mObject.GUID.ToString, sRec)
         If sRec Is Nothing Then
             MyBase.Add(mObject)
         End If
@@ -65,12 +65,14 @@ Public Class FeedItems
 
     Default Overridable Overloads Property Item(ByVal key As Guid) As FeedItem
         Get
-            Return Search(key)
+            Dim match As FeedItem = Nothing
+            Search(key.ToString, match)
+            Return match
         End Get
         Set(ByVal value As FeedItem)
             Dim sFeedItem As FeedItem
 
-            sFeedItem = Me.Search(key)
+            Me.Search(key.ToString, sFeedItem)
             ' The entry under key is removed before value is added. If value carries a different
             ' GUID, key no longer finds it afterwards.
             Me.Remove(sFeedItem)
@@ -184,6 +186,29 @@ Public Class FeedItems
 
     '################################################################################
 
+    ''' <summary>
+    ''' Every RSS item of this collection and of the folders below it, gathered into a new T.
+    ''' </summary>
+    Public Overloads Function Search(Of T As {New, IList})() As T
+        Dim found As New T
+        For Each sO As FeedItem In Me
+            If TypeOf sO Is RSSItem Then found.Add(sO)
+            If IsNothing(sO.Children) = False Then
+                For Each child As Object In sO.Children.Search(Of T)()
+                    found.Add(child)
+                Next
+            End If
+        Next
+        Return found
+    End Function
+
+    ''' <summary>
+    ''' True when the filter is empty or equals the value (ignoring case under Option Compare Text).
+    ''' </summary>
+    Private Shared Function CheckValue(ByVal value As String, ByVal filter As String) As Boolean
+        Return filter = "" OrElse value = filter
+    End Function
+
     Public Sub MarkReadRSS(ByVal HostSite As String)
         Dim RSSItems As RSSItems
         Dim i As Integer
@@ -216,7 +241,7 @@ Public Class FeedItems
     Public Overloads Function Remove(ByVal key As Guid) As Boolean
         Dim sFeedItem As FeedItem
 
-        sFeedItem = Me.Search(key)
+        Me.Search(key.ToString, sFeedItem)
         Return Me.Remove(sFeedItem)
     End Function
 
@@ -255,7 +280,7 @@ Public Class FeedItems
         Dim sFeedItem As FeedItem
         Dim sFeedItems As FeedItems
 
-        sFeedItem = Me.Search(folder)
+        Me.Search(folder.ToString, sFeedItem)
         If TypeOf sFeedItem Is FeedFolder Then
             sFeedItems = New FeedItems
             GetCollection(CType(sFeedItem, FeedFolder), sFeedItems, nLoop)

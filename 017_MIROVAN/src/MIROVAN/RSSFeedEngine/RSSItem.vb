@@ -9,7 +9,7 @@ Namespace MIROVAN.RSSFeedEngine
 ''' </summary>
 <Serializable(), System.ComponentModel.LicenseProvider(GetType(FeedLicenseProvider))> _
 Public Class RSSItem
-    Inherits FeedItemBase
+    Inherits FeedItem
 
     ''' <summary>
     ''' An Enumeration of RSS Item Statuses
@@ -329,6 +329,30 @@ Public Class RSSItem
         Set(ByVal Value As Date)
             rrsi_DateStamp = Value
         End Set
+    End Property
+
+    ''' <summary>
+    ''' Where the item's feed is kept: the site, the path on it, the RSS file and the feed's URL
+    ''' (SearchRSS filters on them).
+    ''' </summary>
+    <System.ComponentModel.Browsable(False)> Public Property HostSite() As String
+    <System.ComponentModel.Browsable(False)> Public Property ServerPath() As String
+    <System.ComponentModel.Browsable(False)> Public Property RSSFileName() As String
+    <System.ComponentModel.Browsable(False)> Public Property RSSURL() As String
+
+    ''' <summary>
+    ''' Set when the item is marked read (MarkReadRSS), cleared when marked unread.
+    ''' </summary>
+    <System.ComponentModel.Browsable(False)> Public Property Saved() As Boolean
+
+    ''' <summary>
+    ''' The address of the item, its Link (SearchURL looks items up by it).
+    ''' </summary>
+    <System.ComponentModel.Browsable(False), System.Xml.Serialization.XmlIgnore()> _
+    Public ReadOnly Property URL() As String
+        Get
+            Return Me.Link
+        End Get
     End Property
 
     ''' <summary>

@@ -81,6 +81,25 @@ Public Class RSSItems
 
 
     ''' <summary>
+    ''' The first item whose Link is link (ignoring case), or Nothing.
+    ''' </summary>
+    Public Function GetItemByLink(ByVal link As String) As RSSItem
+        For Each SIt As RSSItem In Me.Items
+            If SIt.Link = link Then Return SIt
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Removes the first item whose Link is link; False when there is none.
+    ''' </summary>
+    Public Overloads Function Remove(ByVal link As String) As Boolean
+        Dim SIt As RSSItem = GetItemByLink(link)
+        If SIt Is Nothing Then Return False
+        Return MyBase.Remove(SIt)
+    End Function
+
+    ''' <summary>
     ''' Loads and Parses a String containing RSS Item XML
     ''' </summary>
     ''' <param name="strxml">The RSSItem XML String.</param>
