@@ -12,7 +12,7 @@ Namespace MIROVAN.UtilityLibrary
 <Serializable()>
 <System.ComponentModel.PasswordPropertyText(True)>
 <System.ComponentModel.LicenseProvider(GetType(LicensingTypes.LicenseKeyProvider))>
-<System.ComponentModel.TypeConverter(GetType(EncryptionBasePropertiesConverter))>
+<System.ComponentModel.TypeConverter(GetType(MIROVAN.DataURIHelper.EncryptionBasePropertiesConverter))>
 Public Class DataEncryption
     Inherits EncryptionBase
 
