@@ -95,7 +95,7 @@ Public Class SystemImageListManager
         If bOpenIcon Then sFlag = (sFlag Or SHGFI_OPENICON)
         If bSmall Then sFlag = (sFlag Or SHGFI_SMALLICON)
         ' Only shi.iIcon is used. The returned handle is ignored here.
-        SHGetFileInfo(item.PIDL, 0, shi, CInt(System.Runtime.InteropServices.Marshal.SizeOf(shi)), sFlag)
+        SHGetFileInfo(item.PIDL, 0UI, shi, CUInt(System.Runtime.InteropServices.Marshal.SizeOf(shi)), sFlag)
         Return shi.iIcon
 
     End Function

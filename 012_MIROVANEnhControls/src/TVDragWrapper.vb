@@ -16,7 +16,7 @@ Imports System.Runtime.InteropServices
 ''' </summary>
 <LicenseProvider(GetType(LicenseTypes.ControlLicenseProvider))> _
 Public Class TVDragWrapper
-    Implements IDropTarget, IDisposable
+    Implements ShellDll.IDropTarget, IDisposable
 
 
     ' Internal data
@@ -25,7 +25,7 @@ Public Class TVDragWrapper
     Private m_iDropIndex As Integer
     Private m_hWndTV As IntPtr
 
-    Private m_cDropIDropTarget As IDropTarget
+    Private m_cDropIDropTarget As ShellDll.IDropTarget
 
     Private m_IDropTarget As Object 'currentDropTarget
     Private m_cDragDropData As ArrayList
@@ -42,6 +42,11 @@ Public Class TVDragWrapper
     Shared Sub New()
         LicenseManager.Validate(GetType(TVDragWrapper))
     End Sub
+
+    ''' <summary>
+    ''' Ole32's call that takes a window off the drop targets; it returns 0 (S_OK) on success.
+    ''' </summary>
+    Private Declare Function RevokeDragDrop Lib "ole32.dll" (ByVal hwnd As IntPtr) As Integer
 
     ' Constructor
     Public Sub New(ByVal cTV As TreeView)
@@ -113,25 +118,25 @@ Public Class TVDragWrapper
     ''' <summary>
     ''' Returning 0 (S_OK) reports success to OLE. pdwEffect is left as passed in.
     ''' </summary>
-    Public Function DragEnter(ByVal pDataObj As IntPtr, ByVal grfKeyState As Integer, ByVal pt As POINT, ByRef pdwEffect As Integer) As Integer Implements IDropTarget.DragEnter
+    Public Function DragEnter(ByVal pDataObj As IntPtr, ByVal grfKeyState As Integer, ByVal pt As POINT, ByRef pdwEffect As Integer) As Integer Implements ShellDll.IDropTarget.DragEnter
 
         Return 0
 
     End Function
 
-    Public Function DragOver(ByVal grfKeyState As Integer, ByVal pt As POINT, ByRef pdwEffect As Integer) As Integer Implements IDropTarget.DragOver
+    Public Function DragOver(ByVal grfKeyState As Integer, ByVal pt As POINT, ByRef pdwEffect As Integer) As Integer Implements ShellDll.IDropTarget.DragOver
 
         Return 0
 
     End Function
 
-    Public Function DragLeave() As Integer Implements IDropTarget.DragLeave
+    Public Function DragLeave() As Integer Implements ShellDll.IDropTarget.DragLeave
 
         Return 0
 
     End Function
 
-    Public Function DragDrop(ByVal pDataObj As IntPtr, ByVal grfKeyState As Integer, ByVal pt As POINT, ByRef pdwEffect As Integer) As Integer Implements IDropTarget.DragDrop
+    Public Function DragDrop(ByVal pDataObj As IntPtr, ByVal grfKeyState As Integer, ByVal pt As POINT, ByRef pdwEffect As Integer) As Integer Implements ShellDll.IDropTarget.DragDrop
 
         Return 0
 
