@@ -182,6 +182,28 @@ Public Property Curved() As Boolean
         End If
     End Sub
     ''' <summary>
+    ''' The points are offsets from X, Y: each is shifted by the offset and then scaled, as the
+    ''' other shapes do. Curved draws a curve through them, Closed joins the last point to the first.
+    ''' </summary>
+    Public Overrides Sub AddGp(ByVal gp As GraphicsPath, ByVal dx As Integer, ByVal dy As Integer, ByVal zoom As Single)
+        If m_points IsNot Nothing AndAlso m_points.Count > 1 Then
+            Dim pts(m_points.Count - 1) As PointF
+            For i As Integer = 0 To m_points.Count - 1
+                pts(i) = New PointF((X + dx + m_points(i).X) * zoom, (Y + dy + m_points(i).Y) * zoom)
+            Next
+            If m_Curved AndAlso m_Closed Then
+                gp.AddClosedCurve(pts)
+            ElseIf m_Curved Then
+                gp.AddCurve(pts)
+            ElseIf m_Closed Then
+                gp.AddPolygon(pts)
+            Else
+                gp.AddLines(pts)
+            End If
+        End If
+        MyBase.AddGp(gp, dx, dy, zoom)
+    End Sub
+    ''' <summary>
     ''' The point is stored as given and the bounds are not updated.
     ''' </summary>
     Public Sub AddPoint(ByVal p As Point)

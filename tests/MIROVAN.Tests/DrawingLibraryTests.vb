@@ -45,4 +45,24 @@ Public Class DrawingLibraryTests
         Assert.Equal(190, canvas.Shapes(0).Width)
     End Sub
 
+    <Fact>
+    Public Sub ClosedPointSet_FillsThePolygonThroughItsPoints()
+        Dim points As New List(Of PointWrapper) From {New PointWrapper(0, 0), New PointWrapper(80, 0), New PointWrapper(0, 80)}
+        Dim shape As New PointSet(10, 10, 90, 90, points)
+        shape.Closed = True
+        shape.Filled = True
+        shape.FillColor = Color.Red
+        shape.Selected = False
+
+        Using bmp As New Bitmap(100, 100)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                shape.Draw(g, 0, 0, 1.0F)
+            End Using
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(25, 25).ToArgb())
+            ' The far corner of the box lies beyond the triangle's long side.
+            Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(80, 80).ToArgb())
+        End Using
+    End Sub
+
 End Class
