@@ -38,7 +38,7 @@ Partial Friend Class DataUriScraperBuilderControl
     Public Overrides Property ConnectionString As String
         Get
             ' The connection string is always the data address held by the scraper file.
-            Return GetScraperBuilderFile().DataURIString
+            Return GetScraperBuilderFile().URIString
         End Get
         Set(value As String)
 
@@ -104,19 +104,24 @@ Partial Friend Class DataUriScraperBuilderControl
 
     End Sub
 
+    Private Sub DataUriScraperBuilderControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' The last web scraper file, if one was kept, is shown when the control opens.
+        CheckForScraper()
+    End Sub
+
 #End Region
 
 
     Private Sub SetLink()
-        ' The text box and label are filled only when the file at FilePath exists on disk.
+        ' The text box and label are filled only when the file at LocalPath exists on disk.
         ' Otherwise they keep their previous text.
         Dim url As DataWebScraperBuilderFile = GetScraperBuilderFile()
         'Check to see if we have a link.
-        If (url Is Nothing OrElse Not IO.File.Exists(url.FilePath)) Then
+        If (url Is Nothing OrElse Not IO.File.Exists(url.LocalPath)) Then
             Return
         Else
-            Me.DataUriTextBox.Text = url.DataURIString
-            Me.lblDataURI.Text = url.FilePath
+            Me.DataUriTextBox.Text = url.URIString
+            Me.lblDataURI.Text = url.LocalPath
         End If
 
     End Sub

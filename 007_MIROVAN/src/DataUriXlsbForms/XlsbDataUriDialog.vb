@@ -35,11 +35,11 @@ Partial Friend Class XlsbDataUriDialog
 
     Public Overrides Property ConnectionString() As String
         Get
-            Return _DataURI.DataURI
+            Return _DataURI.File
         End Get
         Set(ByVal value As String)
             ' The builder is updated before the text box, so both hold the same path afterwards.
-            _DataURI.DataURI = value
+            _DataURI.File = value
 
             DataUriTextBox.Text = value
         End Set
@@ -53,7 +53,7 @@ Partial Friend Class XlsbDataUriDialog
 
     Public Overrides ReadOnly Property DataBase() As String
         Get
-            Return _DataURI.DataBase
+            Return IO.Path.GetFileNameWithoutExtension(_DataURI.File)
         End Get
     End Property
 

@@ -36,11 +36,11 @@ Partial Friend Class XlsxDataUriDialog
 
     Public Overrides Property ConnectionString() As String
         Get
-            Return _DataURI.DataURI
+            Return _DataURI.File
         End Get
         Set(ByVal value As String)
             ' The builder is updated before the text box, so the box shows what the builder holds.
-            _DataURI.DataURI = value
+            _DataURI.File = value
 
             DataUriTextBox.Text = value
         End Set
@@ -54,7 +54,7 @@ Partial Friend Class XlsxDataUriDialog
 
     Public Overrides ReadOnly Property DataBase() As String
         Get
-            Return _DataURI.DataBase
+            Return IO.Path.GetFileNameWithoutExtension(_DataURI.File)
         End Get
     End Property
 

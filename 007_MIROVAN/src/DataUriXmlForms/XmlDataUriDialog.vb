@@ -37,11 +37,11 @@ Partial Friend Class XmlDataUriDialog
 
     Public Overrides Property ConnectionString() As String
         Get
-            Return _DataURI.DataURI
+            Return _DataURI.File
         End Get
         Set(ByVal value As String)
             ' The builder takes the path first, and the text box then shows the same value.
-            _DataURI.DataURI = value
+            _DataURI.File = value
 
             DataUriTextBox.Text = value
         End Set
@@ -55,7 +55,7 @@ Partial Friend Class XmlDataUriDialog
 
     Public Overrides ReadOnly Property DataBase() As String
         Get
-            Return _DataURI.DataBase
+            Return IO.Path.GetFileNameWithoutExtension(_DataURI.File)
         End Get
     End Property
 
