@@ -24,4 +24,23 @@ Public Class AppTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub WebScraperBuilderControl_ReopensTheLastScraperFileWhenItLoads()
+        Dim list As String = Path.Combine(Path.GetTempPath(), "AppTests_urls_" & Guid.NewGuid().ToString("N") & ".csv")
+        File.WriteAllText(list, "http://example.org/")
+        Global.My.MySettings.Default.LastWebscraper = list
+        Try
+            Using host As New Windows.Forms.Form(), control As New DataUriScraperBuilderDesigner.DataUriScraperBuilderControl()
+                host.Controls.Add(control)
+                host.Show()
+
+                Assert.Equal(New Uri(list).AbsoluteUri, control.ConnectionString)
+                Assert.Equal(list, control.lblDataURI.Text)
+            End Using
+        Finally
+            Global.My.MySettings.Default.LastWebscraper = String.Empty
+            File.Delete(list)
+        End Try
+    End Sub
+
 End Class
