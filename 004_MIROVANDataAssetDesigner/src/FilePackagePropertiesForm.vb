@@ -107,7 +107,7 @@ Public Class FilePackagePropertiesForm
             If objFI IsNot Nothing Then
 
                 txtType.Text = objFI.Extension
-                txtSize.Text = FormatFileSize(objFI.Length)
+                txtSize.Text = Global.Utilities.FormatLength(objFI.Length)
 
                 chkReadOnly.Checked = objFI.IsReadOnly
                 chkHidden.Checked = objFI.Attributes.HasFlag(IO.FileAttributes.Hidden)
@@ -122,7 +122,7 @@ Public Class FilePackagePropertiesForm
             ElseIf FileItem IsNot Nothing Then
 
                 txtType.Text = FileItem.Extension
-                txtSize.Text = FormatFileSize(FileItem.Length)
+                txtSize.Text = Global.Utilities.FormatLength(FileItem.Length)
 
                 chkReadOnly.Checked = FileItem.ReadOnly
                 chkHidden.Checked = FileItem.Hidden

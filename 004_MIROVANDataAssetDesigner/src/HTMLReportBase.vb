@@ -80,6 +80,13 @@ Partial Public Class HTMLReportBase
 
 
 #Region "Setup"
+    ''' <summary>
+    ''' True while the control sits in a designer, where it owns no live browser to dispose.
+    ''' </summary>
+    Private Function IsDesignMode() As Boolean
+        Return Me.DesignMode OrElse System.ComponentModel.LicenseManager.UsageMode = System.ComponentModel.LicenseUsageMode.Designtime
+    End Function
+
     Public Sub InitProperties()
 
     End Sub

@@ -87,7 +87,15 @@ Namespace Global.Utilities
         ''' Long lets sizes past Integer.MaxValue, 2,147,483,647, pass without overflow.
         ''' </summary>
         Public Function FormatLength(ByVal value As Long) As String
-            Return Nothing
+            ' 512 gives "512 bytes", 1536 gives "1.5 KB", 1048576 gives "1 MB".
+            Dim units() As String = {"bytes", "KB", "MB", "GB", "TB"}
+            Dim size As Double = value
+            Dim unit As Integer = 0
+            While size >= 1024 AndAlso unit < units.Length - 1
+                size /= 1024
+                unit += 1
+            End While
+            Return size.ToString("0.##") & " " & units(unit)
         End Function
 
         Public Sub SetValue(ByVal target As Object, ByVal value As Object)

@@ -74,6 +74,22 @@ Public Class FileItem
             m_encrypted = value
         End Set
     End Property
+
+    ''' <summary>
+    ''' The file's details as the package properties dialog shows them: where it is, its name and
+    ''' kind, its encryption, size, attributes and UTC dates (Nothing where unknown).
+    ''' </summary>
+    <Browsable(False)> Public Property LocationURI As String
+    <Browsable(False)> Public Property Name As String
+    <Browsable(False)> Public Property MimeType As String
+    <Browsable(False)> Public Property Extension As String
+    <Browsable(False)> Public Property Encryption As String
+    <Browsable(False)> Public Property Length As Long
+    <Browsable(False)> Public Property [ReadOnly] As Boolean
+    <Browsable(False)> Public Property Hidden As Boolean
+    <Browsable(False)> Public Property DateCreatedUTC As Date?
+    <Browsable(False)> Public Property DateModifiedUTC As Date?
+    <Browsable(False)> Public Property DateAccessedUTC As Date?
 #End Region
 
 #Region "Public Function"

@@ -1,0 +1,6 @@
+''' <summary>
+''' What HTMLDataReportViewer's ShowWaitChange event hands its handlers.
+''' </summary>
+Public Class ShowWaitChangeEventArgs
+    Inherits EventArgs
+End Class
