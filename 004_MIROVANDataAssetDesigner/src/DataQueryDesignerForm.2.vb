@@ -546,4 +546,11 @@ Partial Public Class DataQueryDesignerForm
 
 #End Region
 
+    ''' <summary>
+    ''' Opens a file picked from the recent files list.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        Me.OpenFile(fileName)
+    End Sub
+
 End Class

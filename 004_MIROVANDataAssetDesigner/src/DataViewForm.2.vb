@@ -116,4 +116,11 @@ Partial Public Class DataViewForm
 
 #End Region
 
+    ''' <summary>
+    ''' Takes a file picked from the recent files list as the form's file.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        mFileName = fileName
+    End Sub
+
 End Class

@@ -57,4 +57,11 @@ Partial Public Class FilePackageManagerForm
     Public WithEvents EventSink As MIROVAN.DataAssetEngine.EventSink
 #End Region
 
+    ''' <summary>
+    ''' Takes a package file picked from the recent files list as the form's file.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        mFileName = fileName
+    End Sub
+
 End Class

@@ -114,9 +114,10 @@ Partial Public Class JSonQueryDesignerForm
         End Set
     End Property
 
+    Private m_FileName As String
     Public ReadOnly Property FileName() As String
         Get
-            Return Nothing
+            Return m_FileName
         End Get
     End Property
 #End Region
@@ -469,5 +470,12 @@ Partial Public Class JSonQueryDesignerForm
         End Set
     End Property
 
+
+    ''' <summary>
+    ''' Takes a file picked from the recent files list as the form's file, which FileName then reports.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        m_FileName = fileName
+    End Sub
 
 End Class

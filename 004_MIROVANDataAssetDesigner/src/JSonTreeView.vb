@@ -165,7 +165,13 @@ Partial Public Class JSonTreeView
 
     End Sub
 
+    ''' <summary>
+    ''' A plain value ends a path: it gets a node named and titled by that path, holding the value.
+    ''' </summary>
     Private Sub AddValueNodes(ByVal jValue As JToken, ByVal parentPath As String, ByVal nodes As TreeNodeCollection)
+
+        Dim node As TreeNode = nodes.Add(parentPath, parentPath)
+        node.Tag = jValue
 
     End Sub
 #End Region

@@ -52,4 +52,11 @@ Partial Public Class PasswordManagementForm
 
 #End Region
 
+    ''' <summary>
+    ''' Takes a password store file picked from the recent files list as the form's store.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        m_KeyStore = fileName
+    End Sub
+
 End Class

@@ -358,4 +358,11 @@ Partial Public Class WebscrapeDesignForm
 	Private m_sCurrentURL As String
 
 	Private m_bStopRequested As Boolean
+	''' <summary>
+	''' Takes a file picked from the recent files list as the form's file.
+	''' </summary>
+	Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+		m_sFilename = fileName
+	End Sub
+
 End Class

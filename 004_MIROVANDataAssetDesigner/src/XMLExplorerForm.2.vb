@@ -234,4 +234,12 @@ Partial Public Class XMLExplorerForm
     Private Sub CancelProcessing_Click(e As Object, as1 As System.EventArgs)
     End Sub
 
+    ''' <summary>
+    ''' Opens a document picked from the recent files list.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        m_DocumentPath = fileName
+        Me.LoadData()
+    End Sub
+
 End Class

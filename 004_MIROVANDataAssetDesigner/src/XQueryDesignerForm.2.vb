@@ -61,7 +61,7 @@ Partial Public Class XQueryDesignerForm
     ''' The property has the same name as its type. It has no initializer, so it is Nothing until a
     ''' caller assigns it.
     ''' </summary>
-    Public Property DataQueryProject As DataQueryProject
+    Public Property DataQueryProject As MIROVAN.DataAssetEngine.DataQueryProject
 
     ''' <summary>
     ''' Represents the 'source-data'.
@@ -131,5 +131,12 @@ Partial Public Class XQueryDesignerForm
     ''' assigned.
     ''' </summary>
     Public Property DataProcessing As DataProcessing
+
+    ''' <summary>
+    ''' Takes a file picked from the recent files list as the form's file.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        _FileName = fileName
+    End Sub
 
 End Class

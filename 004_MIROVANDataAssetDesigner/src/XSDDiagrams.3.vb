@@ -39,6 +39,17 @@ Partial Public Class XSDDiagrams
     ''' <summary>
     ''' Bare field holder with no checks; both fields stay Nothing until a caller assigns them.
     ''' </summary>
+    ''' <summary>
+    ''' Handlers of the RequestAnyElement event.
+    ''' </summary>
+    Public Delegate Sub RequestAnyElementEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+
+    ''' <summary>
+    ''' The area a schema element and its children take up in the diagram.
+    ''' </summary>
+    Public Class LayoutBounds
+    End Class
+
     Public Class GlobalElementType
         Public name As String
         ''' <summary>

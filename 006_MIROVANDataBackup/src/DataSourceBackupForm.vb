@@ -164,19 +164,19 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 
 #Region "Check Changed"
 
-    Public Function CheckChanged() As Boolean Implements MIROVAN.UtilityLibrary.IMRUClient.CheckChanged
+    Public Function CheckChanged() As Boolean
         Return True
     End Function
 
 #End Region
 
-    Public ReadOnly Property DataEncryption() As MIROVAN.UtilityLibrary.DataEncryption Implements MIROVAN.UtilityLibrary.IMRUClient.DataEncryption
+    Public ReadOnly Property DataEncryption() As MIROVAN.UtilityLibrary.DataEncryption
         Get
         End Get
     End Property
 
 
-    Public Property IsDirty() As Boolean Implements MIROVAN.UtilityLibrary.IMRUClient.IsDirty
+    Public Property IsDirty() As Boolean
         Get
         End Get
         Set
@@ -193,7 +193,7 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
     ''' constructor. The client decides when to actually load the metadata. For
     ''' a form, it will be in the OnLoad override procedure.
     ''' </remarks>
-    Public Sub LoadSchema() Implements MIROVAN.UtilityLibrary.IMRUClient.LoadSchema
+    Public Sub LoadSchema()
     End Sub
 
 #End Region
@@ -385,7 +385,7 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 
 #Region "Save"
 
-    Public Sub SaveData() Implements MIROVAN.UtilityLibrary.IMRUClient.SaveData
+    Public Sub SaveData()
         Dim seletedVolume As String = Me.txtBackupLocation.Text
         ' An empty location makes the DirectoryInfo constructor throw ArgumentException. A
         ' relative path is resolved against the process's current directory, so its root is the
@@ -406,7 +406,7 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
     Public Sub OpenMRUFile(ByVal FileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
     End Sub
 
-    Public Function OpenFile(ByVal FileName As String) As Boolean Implements MIROVAN.UtilityLibrary.IMRUClient.OpenFile
+    Public Function OpenFile(ByVal FileName As String) As Boolean
         Return True
     End Function
 
