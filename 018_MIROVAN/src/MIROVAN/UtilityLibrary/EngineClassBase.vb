@@ -165,6 +165,12 @@ Public MustInherit Class EngineClassBase
 #Region " Properties "
 
     ''' <summary>
+    ''' The copyright header of the engine classes; DataConnect puts it in the key that encrypts
+    ''' its connection strings.
+    ''' </summary>
+    Public Const CopyRightHeader As String = "Copyright MIROVAN"
+
+    ''' <summary>
     ''' Gets whether the Dispose() method has been called and object destroyed.
     ''' </summary>
     <Browsable(False), XmlIgnore()> _
