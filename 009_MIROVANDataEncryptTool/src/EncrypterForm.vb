@@ -161,6 +161,26 @@ Partial Public Class EncrypterForm
 
 #Region "Data Encrypt and Decrypt"
 
+    ''' <summary>
+    ''' Encrypts the text of the Data Content tab with the DataEncryption component and shows the
+    ''' cipher text on the Data Encrypted tab. A failure is kept in EncryptionError and the status.
+    ''' </summary>
+    Private Sub btnEncrypt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEncrypt.Click, DataEncryptToolStripMenu.Click
+        DataRaw = txtDataContent.Text
+        Try
+            DataEncrypted = MIROVAN.UtilityLibrary.DataEncryption.EncryptData(DataRaw)
+            EncryptionError = False
+            StatusMessage = "Data encrypted"
+        Catch ex As Exception
+            EncryptionError = True
+            StatusMessage = "Data not encrypted"
+            StatusDetails = ex.Message
+            Return
+        End Try
+        txtDataEncrypted.Text = DataEncrypted
+        tabDataView.SelectedTab = tabDataEncrypted
+    End Sub
+
 #End Region
 
 #Region "Encrypt and Decrypt files"
