@@ -1,0 +1,68 @@
+Imports System.Drawing
+Imports MIROVAN.DrawingLibrary
+
+Public Class DrawingLibraryTests
+    Inherits LicensedTest
+
+    <Fact>
+    Public Sub Ellipse_SurvivesSerializationAndDrawsItsFill()
+        Dim shape As New Ellipse(10, 10, 90, 60)
+        shape.Filled = True
+        shape.FillColor = Color.Red
+        shape.Selected = False
+
+        Dim copy As Ellipse = DirectCast(MIROVAN.DrawingLibrary.Shape.Deserialize(shape.Serialize()), Ellipse)
+        Assert.Equal(80, copy.Width)
+        Assert.Equal(50, copy.Height)
+
+        Using bmp As New Bitmap(100, 100)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                copy.Draw(g, 0, 0, 1.0F)
+            End Using
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(50, 35).ToArgb())
+            ' The box's corner lies outside the ellipse and stays unpainted.
+            Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(13, 13).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Canvas_UndoesAndRedoesAnAddedShapeAndGroupsTheSelection()
+        Dim canvas As New MIROVAN.DrawingLibrary.Canvas
+        canvas.AddRect(10, 10, 100, 100, Color.Black, Color.Red, 1, True)
+        canvas.AddEllipse(120, 10, 200, 100, Color.Black, Color.Blue, 1, True)
+
+        canvas.Undo()
+        Assert.Equal(1, canvas.Count)
+        Assert.True(canvas.CanRedo)
+        canvas.Redo()
+        Assert.Equal(2, canvas.Count)
+
+        canvas.SelectAll()
+        canvas.GroupSelected()
+        Assert.Equal(1, canvas.Count)
+        Assert.True(canvas.Shapes(0).IsGroup())
+        Assert.Equal(190, canvas.Shapes(0).Width)
+    End Sub
+
+    <Fact>
+    Public Sub ClosedPointSet_FillsThePolygonThroughItsPoints()
+        Dim points As New List(Of PointWrapper) From {New PointWrapper(0, 0), New PointWrapper(80, 0), New PointWrapper(0, 80)}
+        Dim shape As New PointSet(10, 10, 90, 90, points)
+        shape.Closed = True
+        shape.Filled = True
+        shape.FillColor = Color.Red
+        shape.Selected = False
+
+        Using bmp As New Bitmap(100, 100)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                shape.Draw(g, 0, 0, 1.0F)
+            End Using
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(25, 25).ToArgb())
+            ' The far corner of the box lies beyond the triangle's long side.
+            Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(80, 80).ToArgb())
+        End Using
+    End Sub
+
+End Class
