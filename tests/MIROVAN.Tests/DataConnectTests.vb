@@ -1,3 +1,4 @@
+Imports MIROVAN.DataConnect
 Imports MIROVAN.DataConnect.Core
 
 Public Class DataConnectTests
@@ -17,6 +18,19 @@ Public Class DataConnectTests
         Assert.Equal("Sales", loaded.Name)
         Assert.Equal(DataSourceTypes.Postgre, loaded.DataSourceType)
         Assert.Equal("Host=localhost;Database=sales;Password=secret", loaded.ConnectionString)
+    End Sub
+
+    <Fact>
+    Public Sub DataConnectDialog_TakesTheTypeAndStringChosenInItsForm()
+        Dim chosen As New DataConnectionBase(DataSourceTypes.MySQL) With {.ConnectionString = "Server=db;Database=sales"}
+        Using form As New DataConnectionForm(chosen)
+            Dim dialog As New DataConnectDialog()
+            dialog.PopulateData(form)
+
+            Assert.Equal(DataSourceTypes.MySQL, dialog.DataSourceType)
+            Assert.Equal("Server=db;Database=sales", dialog.ConnectionString)
+            Assert.Equal(DataSourceTypes.MySQL, dialog.DataConnection.DataSourceType)
+        End Using
     End Sub
 
 End Class
