@@ -142,6 +142,14 @@ Partial Public Class EncrypterForm
     ''' </summary>
     Public ReadOnly Property FileName As String
 
+    ''' <summary>
+    ''' A text handed in through DataContent (DataRaw) before the form opens is shown on the Data
+    ''' Content tab, where Encrypt reads it.
+    ''' </summary>
+    Private Sub EncrypterForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        If DataRaw IsNot Nothing Then txtDataContent.Text = DataRaw
+    End Sub
+
 #End Region
 
 #Region "File Open + Save - MRU File"
