@@ -12,7 +12,7 @@ Namespace DataReportEngine
 ''' </summary>
 <Serializable()> Public MustInherit Class BaseProperties
 
-    Private m_Enabled As Boolean
+    Private m_Enabled As Boolean = True
     ''' <summary>
     ''' NonSerialized keeps the live control out of serialization, so after deserialization this
     ''' field is Nothing.
@@ -43,10 +43,10 @@ End Sub
 <Description("Enable or disable the Shape styling."), Browsable(True), NotifyParentProperty(True), DisplayName("Enabled") _
 > Public Overridable Property Enabled As Boolean
     Get
-        Return True
+        Return m_Enabled
     End Get
     Set(value As Boolean)
-        
+        m_Enabled = value
     End Set
 End Property
 

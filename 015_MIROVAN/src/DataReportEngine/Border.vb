@@ -18,11 +18,20 @@ TypeConverterAttribute(GetType(BorderConverters.BorderPropertiesConverter))>
 Public Class Border
   Inherits BaseProperties
 
+    Private m_Gradient As Boolean
+    Private m_DashStyle As DashStyle = DashStyle.Solid
+    Private m_Style As Border3DStyle = Border3DStyle.Flat
+    Private m_Width As Integer = 1
+    Private m_Color As Color = Color.Black
+    Private m_StartColor As Color
+    Private m_EndColor As Color
+    Private m_GradientStyle As LinearGradientMode = LinearGradientMode.Horizontal
+
     ''' <summary>
     ''' Class Constructor
     ''' </summary>
     Public Sub New()
-
+        MyBase.Enabled = False
     End Sub
 
     ''' <summary>
@@ -34,7 +43,13 @@ Public Class Border
     ''' <param name="dashstyle">Border Dash Style</param>
     ''' <param name="style">Border Style</param>
     Public Sub New(ByVal thickness As Short, ByVal color As System.Drawing.Color, ByVal hasdash As Boolean, ByVal dashstyle As DashStyle, ByVal style As Border3DStyle, ByVal startColor As System.Drawing.Color, ByVal EndColor As System.Drawing.Color, ByVal gradientStyle As LinearGradientMode)
-
+        m_Width = thickness
+        m_Color = color
+        m_DashStyle = If(hasdash, dashstyle, DashStyle.Solid)
+        m_Style = style
+        m_StartColor = startColor
+        m_EndColor = EndColor
+        m_GradientStyle = gradientStyle
     End Sub
 
     ''' <summary>
@@ -47,7 +62,8 @@ Public Class Border
     ''' <param name="dashstyle">Border Dash Style</param>
     ''' <param name="style">Border Style</param>
     Public Sub New(ByVal hasborders As Boolean, ByVal thickness As Short, ByVal color As System.Drawing.Color, ByVal hasdash As Boolean, ByVal dashstyle As DashStyle, ByVal style As Border3DStyle, ByVal startColor As System.Drawing.Color, ByVal EndColor As System.Drawing.Color, ByVal gradientStyle As LinearGradientMode)
-
+        Me.New(thickness, color, hasdash, dashstyle, style, startColor, EndColor, gradientStyle)
+        MyBase.Enabled = hasborders
     End Sub
 
     ''' <summary>
@@ -59,10 +75,10 @@ Public Class Border
     <Browsable(true)>
     Public Property Gradient() As Boolean
         Get
-
+            Return m_Gradient
         End Get
         Set(ByVal value As Boolean)
-
+            m_Gradient = value
         End Set
     End Property
 
@@ -72,10 +88,10 @@ Public Class Border
      , NotifyParentProperty(true)>
     Public Property DashStyle() As DashStyle
         Get
-
+            Return m_DashStyle
         End Get
         Set(ByVal value As DashStyle)
-
+            m_DashStyle = value
         End Set
     End Property
 
@@ -84,10 +100,10 @@ Public Class Border
     NotifyParentProperty(true)>
     Public Property Style() As Border3DStyle
         Get
-
+            Return m_Style
         End Get
         Set(ByVal value As Border3DStyle)
-
+            m_Style = value
         End Set
     End Property
 
@@ -99,10 +115,10 @@ Public Class Border
     Description("The Border Width.")>
     Public Property Width() As Integer
         Get
-
+            Return m_Width
         End Get
         Set(ByVal value As Integer)
-
+            m_Width = value
         End Set
     End Property
 
@@ -116,10 +132,10 @@ Public Class Border
     NotifyParentProperty(true)> _
     Public Property Color() As Color
         Get
-
+            Return m_Color
         End Get
         Set(ByVal value As Color)
-
+            m_Color = value
         End Set
     End Property
 
@@ -130,10 +146,10 @@ Public Class Border
     <Browsable(false)> _
     Public Property ColorString() As String
         Get
-
+            Return ColorTranslator.ToHtml(m_Color)
         End Get
         Set(ByVal value As String)
-
+            m_Color = ColorTranslator.FromHtml(value)
         End Set
     End Property
 
@@ -147,20 +163,20 @@ Public Class Border
     NotifyParentProperty(true)>
     Public Property StartColor() As System.Drawing.Color
         Get
-
+            Return m_StartColor
         End Get
         Set(ByVal value As System.Drawing.Color)
-
+            m_StartColor = value
         End Set
     End Property
 
     <Browsable(false)>
     Public Property StartColorString() As String
         Get
-
+            Return ColorTranslator.ToHtml(m_StartColor)
         End Get
         Set(ByVal value As String)
-
+            m_StartColor = ColorTranslator.FromHtml(value)
         End Set
     End Property
 
@@ -174,20 +190,20 @@ Public Class Border
     DisplayName("End Color")>
     Public Property EndColor() As System.Drawing.Color
         Get
-
+            Return m_EndColor
         End Get
         Set(ByVal value As System.Drawing.Color)
-
+            m_EndColor = value
         End Set
     End Property
 
     <Browsable(false)>
     Public Property EndColorString() As String
         Get
-
+            Return ColorTranslator.ToHtml(m_EndColor)
         End Get
         Set(ByVal value As String)
-
+            m_EndColor = ColorTranslator.FromHtml(value)
         End Set
     End Property
 
@@ -201,10 +217,10 @@ Public Class Border
     DefaultValue(LinearGradientMode.Horizontal)>
     Public Property GradientStyle() As LinearGradientMode
         Get
-
+            Return m_GradientStyle
         End Get
         Set(ByVal value As LinearGradientMode)
-
+            m_GradientStyle = value
         End Set
     End Property
 
@@ -212,6 +228,36 @@ Public Class Border
     ''' Occurs whenever this object changes.  
     ''' </summary>
     Public Event PropertyChanged(ByVal sender As Object, ByVal e As PropertyChangedEventArgs)
+
+    ''' <summary>
+    ''' The colour the shape's outline is drawn in.
+    ''' </summary>
+    <Browsable(False), XmlIgnore()>
+    Public ReadOnly Property ColorBase() As Color
+        Get
+            Return m_Color
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The width of the shape's outline.
+    ''' </summary>
+    <Browsable(False), XmlIgnore()>
+    Public ReadOnly Property WidthBase() As Single
+        Get
+            Return m_Width
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Whether the shape's outline is drawn: the border is enabled and has a width.
+    ''' </summary>
+    <Browsable(False), XmlIgnore()>
+    Public ReadOnly Property StyleDataBase() As Boolean
+        Get
+            Return MyBase.Enabled AndAlso m_Width > 0
+        End Get
+    End Property
 
 End Class
 

@@ -90,6 +90,15 @@ Namespace DataReportEngine
         Circle = 1
         Hexagon = 2
         Triangle = 3
+        Square = 4
+        Ellipse = 5
+        RndRectangle = 6
+        Star = 7
+        Heart = 8
+        UpArrow = 9
+        DownArrow = 10
+        LeftArrow = 11
+        RightArrow = 12
     End Enum
 
     Public Enum URIValueTypes As Integer

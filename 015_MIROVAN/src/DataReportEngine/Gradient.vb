@@ -18,11 +18,18 @@ TypeConverterAttribute(GetType(GradientConverters.GradientPropertiesConverter))>
 Public Class Gradient
   Inherits BaseProperties
 
+    Private m_StartColor As Color
+    Private m_EndColor As Color
+    Private m_EndColorPosition As Single = 1.0F
+    Private m_Alpha As Integer = 255
+    Private m_EndAlpha As Integer = 255
+    Private m_Style As LinearGradientMode = LinearGradientMode.Horizontal
+
     ''' <summary>
     ''' Class Constructors
     ''' </summary>
     Public Sub New()
-
+        MyBase.Enabled = False
     End Sub
 
     ''' <summary>
@@ -32,7 +39,9 @@ Public Class Gradient
     ''' <param name="EndColor">Gradient End Color</param>
     ''' <param name="style">Gradient Style</param>
     Public Sub New(ByVal startColor As System.Drawing.Color, ByVal EndColor As System.Drawing.Color, ByVal style As LinearGradientMode)
-
+        m_StartColor = startColor
+        m_EndColor = EndColor
+        m_Style = style
     End Sub
 
     ''' <summary>
@@ -43,7 +52,8 @@ Public Class Gradient
     ''' <param name="EndColor">Shape End Color</param>
     ''' <param name="style">Shape Gradient Style</param>
     Public Sub New(ByVal hasgradient As Boolean, ByVal startColor As System.Drawing.Color, ByVal EndColor As System.Drawing.Color, ByVal style As LinearGradientMode)
-
+        Me.New(startColor, EndColor, style)
+        MyBase.Enabled = hasgradient
     End Sub
 
     ''' <summary>
@@ -57,10 +67,11 @@ Public Class Gradient
     Description("The Start Color of the Shape Gradient.")>
     Public Property StartColor() As System.Drawing.Color
         Get
-
+            Return m_StartColor
         End Get
         Set(ByVal value As System.Drawing.Color)
-
+            m_StartColor = value
+            OnChanged()
         End Set
     End Property
 
@@ -71,10 +82,11 @@ Public Class Gradient
     <Browsable(false)>
     Public Property StartColorString() As String
         Get
-
+            Return ColorTranslator.ToHtml(m_StartColor)
         End Get
         Set(ByVal value As String)
-
+            m_StartColor = ColorTranslator.FromHtml(value)
+            OnChanged()
         End Set
     End Property
 
@@ -86,10 +98,11 @@ Public Class Gradient
     DisplayName("End Color Position")>
     Public Property EndColorPosition() As Single
         Get
-
+            Return m_EndColorPosition
         End Get
         Set(ByVal value As Single)
-
+            m_EndColorPosition = value
+            OnChanged()
         End Set
     End Property
 
@@ -100,10 +113,11 @@ Public Class Gradient
     Description("The End Color of the Shape Gradient.")>
     Public Property EndColor() As System.Drawing.Color
         Get
-
+            Return m_EndColor
         End Get
         Set(ByVal value As System.Drawing.Color)
-
+            m_EndColor = value
+            OnChanged()
         End Set
     End Property
 
@@ -115,10 +129,11 @@ Public Class Gradient
     Category("Gradient Brush")>
     Public Overridable Property Alpha() As Integer
         Get
-
+            Return m_Alpha
         End Get
         Set(ByVal value As Integer)
-
+            m_Alpha = value
+            OnChanged()
         End Set
     End Property
 
@@ -127,10 +142,11 @@ Public Class Gradient
     DisplayName("End Alpha")>
     Public Property EndAlpha() As Integer
         Get
-
+            Return m_EndAlpha
         End Get
         Set(ByVal value As Integer)
-
+            m_EndAlpha = value
+            OnChanged()
         End Set
     End Property
 
@@ -140,10 +156,11 @@ Public Class Gradient
     <Browsable(false)>
     Public Property EndColorString() As String
         Get
-
+            Return ColorTranslator.ToHtml(m_EndColor)
         End Get
         Set(ByVal value As String)
-
+            m_EndColor = ColorTranslator.FromHtml(value)
+            OnChanged()
         End Set
     End Property
 
@@ -157,10 +174,11 @@ Public Class Gradient
     Description("The Style of the Shape Gradient.")>
     Public Property Style() As System.Drawing.Drawing2D.LinearGradientMode
         Get
-
+            Return m_Style
         End Get
         Set(ByVal value As System.Drawing.Drawing2D.LinearGradientMode)
-
+            m_Style = value
+            OnChanged()
         End Set
     End Property
 
@@ -170,8 +188,32 @@ Public Class Gradient
     Public Event PropertyChanged(ByVal sender As Object, ByVal e As PropertyChangedEventArgs)
 
     Public Sub OnChanged()
-
+        RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs(String.Empty))
     End Sub
+
+    ''' <summary>
+    ''' The brush a shape is filled with: the hatch when it is enabled, else this gradient from the
+    ''' start to the end colour (each with its alpha) across the rectangle when it is enabled, else
+    ''' the solid brush given. The shadow is drawn apart from the fill, so it does not change the
+    ''' brush.
+    ''' </summary>
+    Public Function BrushE(ByVal hatch As Hatch, ByVal rect As Rectangle, ByVal shadow As Shadow, ByVal solid As Brush) As Brush
+        If hatch IsNot Nothing AndAlso hatch.Enabled Then
+            Return New HatchBrush(hatch.Style, hatch.PenColor, hatch.BackColor)
+        End If
+        If Me.Enabled AndAlso rect.Width > 0 AndAlso rect.Height > 0 Then
+            Dim brush As New LinearGradientBrush(rect, Color.FromArgb(m_Alpha, m_StartColor), Color.FromArgb(m_EndAlpha, m_EndColor), m_Style)
+            If m_EndColorPosition > 0.0F AndAlso m_EndColorPosition < 1.0F Then
+                ' The end colour is reached at EndColorPosition and held to the far edge.
+                Dim blend As New Blend(3)
+                blend.Positions = New Single() {0.0F, m_EndColorPosition, 1.0F}
+                blend.Factors = New Single() {0.0F, 1.0F, 1.0F}
+                brush.Blend = blend
+            End If
+            Return brush
+        End If
+        Return solid
+    End Function
 
 End Class
 
