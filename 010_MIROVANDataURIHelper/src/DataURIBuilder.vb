@@ -35,6 +35,47 @@ Public Class DataURIBuilder : Inherits DataURIBuilderBase
     End Sub
 
 #End Region
+#Region ":: String and Options"
+
+    Public Sub New(uriString As String, options As URIOptions)
+        MyBase.New(uriString)
+        Me.Options = options
+    End Sub
+
+#End Region
+#End Region
+#Region "[ Options ]"
+
+    ''' <summary>
+    ''' How the data the URI names is to be opened.
+    ''' </summary>
+    <Flags()>
+    Public Enum URIOptions As Integer
+        None = 0
+        Data_Open = 1
+        File_Create = 2
+    End Enum
+
+    <Browsable(False), System.Xml.Serialization.XmlIgnore()>
+    Public Property Options As URIOptions
+
+    ''' <summary>
+    ''' The local path of the file the URI names.
+    ''' </summary>
+    <Browsable(False), System.Xml.Serialization.XmlIgnore()>
+    Public ReadOnly Property Name As String
+        Get
+            Return Me.LocalPath
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Lets go of the URI and its password view.
+    ''' </summary>
+    Public Sub Dispose()
+        Me.Clear()
+    End Sub
+
 #End Region
 #Region "[ Properties ]"
 

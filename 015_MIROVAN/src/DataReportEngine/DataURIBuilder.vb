@@ -52,6 +52,19 @@ Public Class DataURIBuilder : Inherits DataURIBuilderBase
     End Property
 
 
+    ''' <summary>
+    ''' The text of the file the URI names: reading gives the whole file, setting replaces it.
+    ''' </summary>
+    <System.ComponentModel.Browsable(False), System.Xml.Serialization.XmlIgnore()>
+    Public Property Text As String
+        Get
+            Return System.IO.File.ReadAllText(Me.Uri.LocalPath)
+        End Get
+        Set(ByVal value As String)
+            System.IO.File.WriteAllText(Me.Uri.LocalPath, value)
+        End Set
+    End Property
+
     Public Overridable Function GetBuilder() As String
 
         Return Me.Uri.ToString

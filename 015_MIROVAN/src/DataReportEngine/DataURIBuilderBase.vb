@@ -38,7 +38,7 @@ Namespace DataReportEngine
         Private serializeUri As UriBuilder
 
         <NonSerialized()> _
-        Private serializeVisPwd As ViewPassword
+        Private serializeVisPwd As DataURIHelper.ViewPassword
 
 #End Region
 
@@ -192,12 +192,12 @@ Namespace DataReportEngine
            <System.ComponentModel.Category("Security")> _
            <System.ComponentModel.DisplayName("View Password")> _
            <System.ComponentModel.Description("View the Password.")> _
-        Public ReadOnly Property ViewPassword() As ViewPassword
+        Public ReadOnly Property ViewPassword() As DataURIHelper.ViewPassword
             Get
                 ' This returns the one instance made in Clear, refreshed with the password of a
                 ' fresh ViewPassword over the current builder, so the grid keeps editing the same
                 ' object across reads.
-                Dim tmpPwd As New ViewPassword(serializeUri)
+                Dim tmpPwd As New DataURIHelper.ViewPassword(serializeUri.Password)
                 serializeVisPwd.Password = tmpPwd.Password
                 Return serializeVisPwd
             End Get
@@ -450,7 +450,7 @@ Namespace DataReportEngine
             serializeUri = New UriBuilder()
             ' This is created after the new builder so the password view wraps this builder, not
             ' the one being replaced.
-            serializeVisPwd = New ViewPassword(serializeUri)
+            serializeVisPwd = New DataURIHelper.ViewPassword(serializeUri.Password)
             m_IsParsed = False
             m_NoPath = False
         End Sub

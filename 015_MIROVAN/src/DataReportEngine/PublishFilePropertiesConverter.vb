@@ -11,8 +11,9 @@ Public Class PublishFilePropertiesConverter
 
     Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, t As Type) As Boolean
 
-        ' HTMLPage is the only source type refused. Every other type is reported as convertible.
-        If t Is GetType(HTMLPage) Then
+        ' The HTML page writer PublishFile derives from is the only source type refused. Every
+        ' other type is reported as convertible.
+        If t Is GetType(DataHTMLBuilderWrite) Then
 
             Return False
 
