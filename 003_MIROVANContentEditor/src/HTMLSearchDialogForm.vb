@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 <LicenseProvider(GetType(LicFileLicenseProvider))> _
 Partial Public Class HTMLSearchDialogForm
-    Private ReadOnly _editor As HTMLEditorControl
+    Private ReadOnly _editor As HTMLEditorBase
     ''' <summary>
     ''' Shared, so the last search text outlives each dialog and is offered again by the next one.
     ''' </summary>
@@ -16,7 +16,7 @@ Partial Public Class HTMLSearchDialogForm
         LicenseManager.Validate(GetType(HTMLSearchDialogForm))
     End Sub
 
-    Public Sub New(editor As HTMLEditorControl)
+    Public Sub New(editor As HTMLEditorBase)
         Me._editor = editor
         ' The InitializeComponent() call is required for Windows Forms designer support.
         InitializeComponent()

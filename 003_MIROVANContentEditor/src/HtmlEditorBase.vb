@@ -595,7 +595,9 @@ Partial Public Class HTMLEditorBase
 #Region "Mshtml Document Interfaces"
 
     Public Sub ShowFind()
-
+        Using oSearch As New HTMLSearchDialogForm(Me)
+            oSearch.ShowDialog(Me)
+        End Using
     End Sub
 
     Public Sub ViewHTMLSource(Optional ByVal bIsnowUseDiv As Boolean = False)

@@ -57,11 +57,7 @@
                     Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.MonthCalendar1.Location = New System.Drawing.Point(1, 1)
         Me.MonthCalendar1.Name = "MonthCalendar1"
-        Me.MonthCalendar1.SelectModeDirection = MIROVAN.UtilityLibrary.SelectMode.UpMonth
-        Me.MonthCalendar1.SelectModeTimelineType = MIROVAN.UtilityLibrary.SelectMode.Type0
-        Me.MonthCalendar1.SelectModeTimeSlice = 5
         Me.MonthCalendar1.ShowTodayCircle = False
-        Me.MonthCalendar1.ShowYearNavigation = False
         Me.MonthCalendar1.Size = New System.Drawing.Size(339, 134)
         Me.MonthCalendar1.TabIndex = 1
         '

@@ -104,11 +104,11 @@ Public Class TextComparerFilesForm
 
         ' If no radio button is checked, DiffLevel keeps its previous value.
         If Me.rbFast.Checked = True Then
-            Me.DiffLevel = DiffLevel.Fast
+            Me.DiffLevel = DiffLevel.FastImperfect
         ElseIf Me.rbMedium.Checked = True Then
             Me.DiffLevel = DiffLevel.Medium
         ElseIf Me.rbSlow.Checked = True Then
-            Me.DiffLevel = DiffLevel.Intensive
+            Me.DiffLevel = DiffLevel.SlowPerfect
         End If
 
         ' Choices are saved only after a successful check; closing via btnClose does not save
@@ -160,7 +160,7 @@ Public Class TextComparerFilesForm
 
     Private Sub TextComparerFilesForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        Me.Text = ApplicationName
+        Me.Text = ISetupBase.AppShortName
         Me.LoadData()
 
     End Sub
