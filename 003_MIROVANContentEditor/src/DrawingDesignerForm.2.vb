@@ -186,13 +186,20 @@ Partial Public Class DrawingDesignerForm
     End Sub
 
     ''' <summary>
-    ''' Publish for IMRUClient always returns True here, so every caller sees the publish as
-    ''' succeeded; the recent-documents contract expects a success result from this member.
+    ''' Always returns True, so every caller sees the publish as succeeded.
     ''' </summary>
-    Public Function DoPublish() As Boolean Implements UtilityLibrary.IMRUClient.Publish
+    Public Function DoPublish() As Boolean
         Return True
 
     End Function
+
+    ''' <summary>
+    ''' Opens a recent drawing: the file holds a serialized canvas, which the canvas control loads.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal filename As String) Implements UtilityLibrary.IMRUClient.OpenMRUFile
+        CanvasCtl.Deserialize(IO.File.ReadAllBytes(filename))
+        m_filename = filename
+    End Sub
 
     Private Sub NavigateToUri(ByVal uri As System.Uri)
 
