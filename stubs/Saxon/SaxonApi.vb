@@ -110,6 +110,10 @@ Namespace Saxon.Api
         Public Function NewXQueryCompiler() As XQueryCompiler
             Return New XQueryCompiler()
         End Function
+
+        Public Function NewXPathCompiler() As XPathCompiler
+            Return New XPathCompiler()
+        End Function
     End Class
 
     Public Class DocumentBuilder
@@ -156,6 +160,82 @@ Namespace Saxon.Api
         Public Function Evaluate() As XdmValue
             Return XPathSelector.Run(_expression, ContextItem)
         End Function
+
+        ''' <summary>Evaluates the query and writes its result to the destination.</summary>
+        Public Sub Run(destination As XmlDestination)
+            destination.Write(Evaluate())
+        End Sub
+    End Class
+
+    ''' <summary>Compiles XPath expressions (XPath 1.0 here).</summary>
+    Public Class XPathCompiler
+
+        Public Property BaseUri As String
+        Public Property XmlVersion As String
+
+        Public Function Compile(source As String) As XPathExecutable
+            Return New XPathExecutable(source)
+        End Function
+    End Class
+
+    Public Class XPathExecutable
+
+        Private ReadOnly _source As String
+
+        Friend Sub New(source As String)
+            _source = source
+        End Sub
+
+        Public Function Load() As XPathSelector
+            Return New XPathSelector(_source)
+        End Function
+    End Class
+
+    ''' <summary>Where a query's result goes: nodes are copied, atomic values written as text.</summary>
+    Public MustInherit Class XmlDestination
+
+        Friend MustOverride Sub Write(result As XdmValue)
+
+        Protected Shared Sub WriteTo(result As XdmValue, writer As XmlWriter)
+            For Each item As XdmItem In result
+                Dim node As XdmNode = TryCast(item, XdmNode)
+                If node IsNot Nothing Then
+                    writer.WriteNode(node.Navigator, True)
+                Else
+                    writer.WriteString(item.ToString())
+                End If
+            Next
+        End Sub
+    End Class
+
+    ''' <summary>Builds the result as a new DOM document.</summary>
+    Public Class DomDestination
+        Inherits XmlDestination
+
+        Public Property XmlDocument As XmlDocument
+
+        Friend Overrides Sub Write(result As XdmValue)
+            XmlDocument = New XmlDocument()
+            Using writer As XmlWriter = XmlDocument.CreateNavigator().AppendChild()
+                WriteTo(result, writer)
+            End Using
+        End Sub
+    End Class
+
+    ''' <summary>Writes the result to an XmlWriter.</summary>
+    Public Class TextWriterDestination
+        Inherits XmlDestination
+
+        Private ReadOnly _writer As XmlWriter
+
+        Public Sub New(writer As XmlWriter)
+            _writer = writer
+        End Sub
+
+        Friend Overrides Sub Write(result As XdmValue)
+            WriteTo(result, _writer)
+            _writer.Flush()
+        End Sub
     End Class
 
     ''' <summary>Runs an XPath expression against a context node.</summary>
