@@ -120,7 +120,7 @@ Namespace Global.MIROVAN.DataAssetEngine.Licensing
     End Class
 End Namespace
 
-Namespace Global.MIROVAN.DataAssetEngine.UtilityLibrary.Licensing
+Namespace Global.MIROVAN.UtilityLibrary.Licensing
     Public Class KeyedLicenseProvider
         Inherits Global.LicensingStandIn.StandInLicenseProvider
     End Class
