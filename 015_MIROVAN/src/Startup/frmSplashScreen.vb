@@ -6,5 +6,9 @@ Namespace Global.Startup
 Friend Class frmSplashScreen
     Private oSender As Object
     Private bFading As Boolean
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
 End Class
 End Namespace
