@@ -12,8 +12,15 @@ Namespace EnhControls
 
         Private m_XmlDocument As XmlDocument
 
+        ''' <summary>
+        ''' The tree that shows the structure: this control itself, under the name the derived
+        ''' views (JSonTreeView) fill it by.
+        ''' </summary>
+        Protected m_StructureTreeView As TreeView
+
         Public Sub New()
             MyBase.New()
+            m_StructureTreeView = Me
             Me.PathSeparator = "/"
             Me.HideSelection = False
         End Sub
