@@ -5,6 +5,7 @@ Imports System.Text
 ''' </summary>
 ''' <remarks></remarks>
 Public Class AppEvents
+  Implements IDisposable
   ''' <summary>
   ''' The setter is public. Code that keeps the old builder keeps appending to it after a
   ''' replacement. StringBuilder members are not thread-safe, and background threads raise schedule
@@ -52,6 +53,12 @@ Public Class AppEvents
   ''' <remarks></remarks>
   Public Shared Event RefershStore()
 
+  ''' <summary>
+  ''' Raised on the instance a window holds: a run-time error, and a change of the store's name.
+  ''' </summary>
+  Public Event RuntimeError As EventHandler
+  Public Event StoreNameChange As EventHandler
+
 #End Region
 
 
@@ -63,7 +70,8 @@ Public Class AppEvents
   ''' <param name="msg">Message to append to the log</param>
   ''' <remarks></remarks>
   Public Shared Sub OnLogUpdated(ByVal msg As String)
-
+    EventLog.AppendLine(msg)
+    RaiseEvent LogUpdated(msg)
   End Sub
 
 
@@ -72,7 +80,7 @@ Public Class AppEvents
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub OnRefreshData()
-
+    RaiseEvent RefershData()
   End Sub
 
   ''' <summary>
@@ -80,7 +88,7 @@ Public Class AppEvents
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub OnRefreshStore()
-
+    RaiseEvent RefershStore()
   End Sub
 
 
@@ -89,7 +97,7 @@ Public Class AppEvents
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub OnScheduleExecuted(ByVal data As Object)
-
+    RaiseEvent ScheduleExecuted(data)
   End Sub
 
 
@@ -97,6 +105,14 @@ Public Class AppEvents
 
 
   Public Shared Sub OnEvent(ByVal msg As String)
+    OnLogUpdated(msg)
+  End Sub
 
+  ''' <summary>
+  ''' Drops the handlers attached to this instance's events, as a window does when it closes.
+  ''' </summary>
+  Public Sub Dispose() Implements IDisposable.Dispose
+    RuntimeErrorEvent = Nothing
+    StoreNameChangeEvent = Nothing
   End Sub
 End Class

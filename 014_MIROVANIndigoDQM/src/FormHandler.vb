@@ -25,7 +25,7 @@ Public Class FormHandler
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub OnFormClosed()
-
+    RaiseEvent FormClosed()
   End Sub
 
   ''' <summary>
@@ -33,7 +33,7 @@ Public Class FormHandler
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub OnAppClosed()
-
+    RaiseEvent AppClosed()
   End Sub
 
 #End Region

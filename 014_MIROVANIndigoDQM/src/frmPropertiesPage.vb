@@ -74,6 +74,12 @@ Public Class frmPropertiesPage
 	Private m_sOriginalXML As String
 	Private m_bExternalEditing As Boolean
 	Private m_bIsClosing As Boolean
+	Private m_sOpenLocation As String
+
+	''' <summary>
+	''' The extension of the program's report pack files.
+	''' </summary>
+	Private Const extIDQM As String = "idqm"
 
 	Public Sub Initialize()
 
@@ -202,6 +208,35 @@ Public Class frmPropertiesPage
 
 	Private Sub SetSelectedReportDefinition()
 
+	End Sub
+
+	''' <summary>
+	''' Clears the properties shown: the grid is emptied and the page is no longer dirty.
+	''' </summary>
+	Private Sub DoRestart()
+		m_selectedObject = Nothing
+		Properties.SelectedObject = Nothing
+		SetIsDirty(False)
+	End Sub
+
+	''' <summary>
+	''' Reads the object shown from an XML file written for its type, and shows it in the grid.
+	''' </summary>
+	Private Sub DoConfigOpen(ByVal fileName As String)
+		If m_selectedObject Is Nothing Then Exit Sub
+		Dim serializer As New System.Xml.Serialization.XmlSerializer(m_selectedObject.GetType())
+		Using reader As New System.IO.StreamReader(fileName)
+			m_selectedObject = serializer.Deserialize(reader)
+		End Using
+		Properties.SelectedObject = m_selectedObject
+		SetIsDirty()
+	End Sub
+
+	''' <summary>
+	''' Writes an error to the program's log.
+	''' </summary>
+	Private Sub DoErrorLog(ByVal message As String, ByVal source As String)
+		AppEvents.OnLogUpdated(source & ": " & message)
 	End Sub
 
 	''' <summary>
