@@ -19,6 +19,15 @@ Public Class AppUI
   Public Shared Property ReportingDataView As frmDataAdmin
 
   ''' <summary>
+  ''' The tool windows, each kept while it is open and made anew once it has been closed.
+  ''' </summary>
+  Public Shared WithEvents SystemStatus As frmSystemStatus
+  Public Shared WithEvents DataManagementTools As frmDataManagementTools
+  Public Shared WithEvents SearchDataQueries As frmSearchDataQueries
+  Public Shared WithEvents RSSFeeds As frmFeedMain
+  Public Shared WithEvents DataMappingDesigner As frmDataMapping
+
+  ''' <summary>
   ''' Runs once, before the first use of any shared member of this class.
   ''' </summary>
   Shared Sub New()
@@ -32,7 +41,7 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowReportDesigner()
-
+    MIROVAN.DataReportDesigner.AppUI.ShowReportDesigner()
   End Sub
 
 
@@ -60,7 +69,9 @@ Public Class AppUI
   ''' <param name="frmOwner">Owner form for the encyrption tool</param>
   ''' <remarks></remarks>
   Public Shared Sub ShowEncryptionTool(Optional ByVal txtEncrypt As String = "", Optional ByVal frmOwner As Form = Nothing)
-
+    Dim encrypter As New EncrypterForm
+    encrypter.DataContent = txtEncrypt
+    encrypter.Show(frmOwner)
   End Sub
 
 
@@ -70,7 +81,8 @@ Public Class AppUI
   ''' <param name="frmOwner">Owner form for the decryption tool</param>
   ''' <remarks></remarks>
   Public Shared Sub ShowDecryptionTool(Optional ByVal frmOwner As Form = Nothing)
-
+    Dim decrypter As New DecrypterForm
+    decrypter.Show(frmOwner)
   End Sub
 
   ''' <summary>
@@ -95,7 +107,12 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowSystemStatus()
-
+    If SystemStatus Is Nothing OrElse SystemStatus.IsDisposed Then
+      SystemStatus = New frmSystemStatus
+      SystemStatus.AppEvents = New AppEvents
+    End If
+    SystemStatus.Show()
+    SystemStatus.BringToFront()
   End Sub
 
   ''' <summary>
@@ -103,7 +120,7 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowDataAdmin()
-
+    ShowDataView(False)
   End Sub
 
   ''' <summary>
@@ -111,7 +128,12 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowDataManagementTools()
-
+    If DataManagementTools Is Nothing OrElse DataManagementTools.IsDisposed Then
+      DataManagementTools = New frmDataManagementTools
+      DataManagementTools.AppEvents = New AppEvents
+    End If
+    DataManagementTools.Show()
+    DataManagementTools.BringToFront()
   End Sub
 
   ''' <summary>
@@ -119,7 +141,19 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowReportingView()
+    ShowDataView(True)
+  End Sub
 
+  ''' <summary>
+  ''' Shows the one data view of the process (the main window), in reporting mode or not.
+  ''' </summary>
+  Private Shared Sub ShowDataView(ByVal reporting As Boolean)
+    If ReportingDataView Is Nothing OrElse ReportingDataView.IsDisposed Then
+      ReportingDataView = New frmDataAdmin
+    End If
+    ReportingDataView.ReportingView = reporting
+    ReportingDataView.Show()
+    ReportingDataView.BringToFront()
   End Sub
 
   ''' <summary>
@@ -135,7 +169,11 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowSearchDataQueries()
-
+    If SearchDataQueries Is Nothing OrElse SearchDataQueries.IsDisposed Then
+      SearchDataQueries = New frmSearchDataQueries
+    End If
+    SearchDataQueries.Show()
+    SearchDataQueries.BringToFront()
   End Sub
 
   ''' <summary>
@@ -143,7 +181,12 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowRSSFeeds()
-
+    If RSSFeeds Is Nothing OrElse RSSFeeds.IsDisposed Then
+      RSSFeeds = New frmFeedMain
+      RSSFeeds.AppEvents = New AppEvents
+    End If
+    RSSFeeds.Show()
+    RSSFeeds.BringToFront()
   End Sub
 
   ''' <summary>
@@ -151,7 +194,12 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowDataMappingDesigner(Optional ByVal objname As String = "")
-
+    If DataMappingDesigner Is Nothing OrElse DataMappingDesigner.IsDisposed Then
+      DataMappingDesigner = New frmDataMapping
+    End If
+    If objname <> "" Then DataMappingDesigner.OpenMRUFile(objname)
+    DataMappingDesigner.Show()
+    DataMappingDesigner.BringToFront()
   End Sub
 
 #End Region
