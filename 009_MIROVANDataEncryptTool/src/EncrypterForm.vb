@@ -142,6 +142,14 @@ Partial Public Class EncrypterForm
     ''' </summary>
     Public ReadOnly Property FileName As String
 
+    ''' <summary>
+    ''' A text handed in through DataContent (DataRaw) before the form opens is shown on the Data
+    ''' Content tab, where Encrypt reads it.
+    ''' </summary>
+    Private Sub EncrypterForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        If DataRaw IsNot Nothing Then txtDataContent.Text = DataRaw
+    End Sub
+
 #End Region
 
 #Region "File Open + Save - MRU File"
@@ -160,6 +168,26 @@ Partial Public Class EncrypterForm
 #End Region
 
 #Region "Data Encrypt and Decrypt"
+
+    ''' <summary>
+    ''' Encrypts the text of the Data Content tab with the DataEncryption component and shows the
+    ''' cipher text on the Data Encrypted tab. A failure is kept in EncryptionError and the status.
+    ''' </summary>
+    Private Sub btnEncrypt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEncrypt.Click, DataEncryptToolStripMenu.Click
+        DataRaw = txtDataContent.Text
+        Try
+            DataEncrypted = MIROVAN.UtilityLibrary.DataEncryption.EncryptData(DataRaw)
+            EncryptionError = False
+            StatusMessage = "Data encrypted"
+        Catch ex As Exception
+            EncryptionError = True
+            StatusMessage = "Data not encrypted"
+            StatusDetails = ex.Message
+            Return
+        End Try
+        txtDataEncrypted.Text = DataEncrypted
+        tabDataView.SelectedTab = tabDataEncrypted
+    End Sub
 
 #End Region
 
