@@ -9,10 +9,9 @@ Public Class DataAssetDesignerTests
         Using view As New JSonTreeView()
             view.LoadJson("{""order"":{""id"":7,""items"":[{""sku"":""A1"",""qty"":2},{""sku"":""B2""}]},""note"":""x""}")
 
-            Dim tree As TreeView = view.Controls.OfType(Of TreeView)().Single()
             Assert.Equal(New String() {"order.id", "order.items(0).sku", "order.items(0).qty", "note"},
-                         tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
-            Assert.Equal("A1", tree.Nodes("order.items(0).sku").Tag.ToString())
+                         view.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+            Assert.Equal("A1", view.Nodes("order.items(0).sku").Tag.ToString())
         End Using
     End Sub
 
