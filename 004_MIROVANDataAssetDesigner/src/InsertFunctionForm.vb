@@ -175,6 +175,17 @@ Partial Public Class InsertFunctionForm
 
 #Region "Private Procedures"
 
+    ''' <summary>
+    ''' Lists the functions the dialog offers, by name in alphabetical order: those handed in
+    ''' through Functions, else the evaluator's default functions.
+    ''' </summary>
+    Private Sub PopulateList(ByVal list As MIROVAN.EnhControls.EnhListView)
+        Dim source As ExprEvalEngine.Functions = If(m_functions, ExprEvalEngine.Functions.Defaults)
+        list.Items.Clear()
+        For Each name As String In source.Keys.OrderBy(Function(n) n, StringComparer.OrdinalIgnoreCase)
+            list.Items.Add(name, name, 0)
+        Next
+    End Sub
 
 #End Region
 
