@@ -44,12 +44,26 @@ Public Class AppData
   ''' queued as a thread-pool work item.
   ''' </summary>
   Private Shared Sub GetStoreDatabaseName(ByVal s As Object)
-
+    Try
+      mStoreDatabaseName = DataAssetStoreConnection.DatabaseName
+    Finally
+      DirectCast(s, Threading.EventWaitHandle).Set()
+    End Try
   End Sub
 
   Private Shared Sub GetStoreDataServerName(ByVal s As Object)
-
+    Try
+      mStoreDataServerName = DataAssetStoreConnection.DataServerName
+    Finally
+      DirectCast(s, Threading.EventWaitHandle).Set()
+    End Try
   End Sub
+
+  ''' <summary>
+  ''' The names that the thread-pool calls above read, handed back by the public functions.
+  ''' </summary>
+  Private Shared mStoreDatabaseName As String
+  Private Shared mStoreDataServerName As String
 
 
   ''' <summary>
@@ -74,7 +88,11 @@ Public Class AppData
   ''' <returns>Returns the database name</returns>
   ''' <remarks></remarks>
   Public Shared Function GetStoreDatabaseName() As String
-
+    Using done As New Threading.ManualResetEvent(False)
+      Threading.ThreadPool.QueueUserWorkItem(New Threading.WaitCallback(AddressOf GetStoreDatabaseName), done)
+      done.WaitOne()
+    End Using
+    Return mStoreDatabaseName
   End Function
 
   ''' <summary>
@@ -83,7 +101,11 @@ Public Class AppData
   ''' <returns>Returns the data server name</returns>
   ''' <remarks></remarks>
   Public Shared Function GetStoreDataServerName() As String
-
+    Using done As New Threading.ManualResetEvent(False)
+      Threading.ThreadPool.QueueUserWorkItem(New Threading.WaitCallback(AddressOf GetStoreDataServerName), done)
+      done.WaitOne()
+    End Using
+    Return mStoreDataServerName
   End Function
 #End Region
 
