@@ -39,6 +39,90 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property RSSFeedStoreFile() As String
+            Get
+                Return CType(Me("RSSFeedStoreFile"),String)
+            End Get
+            Set
+                Me("RSSFeedStoreFile") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
+        Public Property ShowSplash() As Boolean
+            Get
+                Return CType(Me("ShowSplash"),Boolean)
+            End Get
+            Set
+                Me("ShowSplash") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
+        Public Property ShowTools() As Boolean
+            Get
+                Return CType(Me("ShowTools"),Boolean)
+            End Get
+            Set
+                Me("ShowTools") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ShowManager() As Boolean
+            Get
+                Return CType(Me("ShowManager"),Boolean)
+            End Get
+            Set
+                Me("ShowManager") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ReadOnlyOutput() As Boolean
+            Get
+                Return CType(Me("ReadOnlyOutput"),Boolean)
+            End Get
+            Set
+                Me("ReadOnlyOutput") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Microsoft Sans Serif")>  _
+        Public Property ReportFontFamily() As String
+            Get
+                Return CType(Me("ReportFontFamily"),String)
+            End Get
+            Set
+                Me("ReportFontFamily") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("10")>  _
+        Public Property ReportFontSize() As Single
+            Get
+                Return CType(Me("ReportFontSize"),Single)
+            End Get
+            Set
+                Me("ReportFontSize") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

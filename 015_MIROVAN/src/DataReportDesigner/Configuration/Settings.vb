@@ -41,6 +41,14 @@ Namespace DataReportDesigner.Configuration
             Return File.Exists(GetIDOutputPath() & "Settings.dat")
         End Function
 
+        ''' <summary>
+        ''' The folder the designer keeps its settings file in: the user's application data,
+        ''' under the company and application names that FormMetrics uses, ending in a separator.
+        ''' </summary>
+        Private Shared Function GetIDOutputPath() As String
+            Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "MIROVAN", "DataReportDesigner") & Path.DirectorySeparatorChar
+        End Function
+
         Public Shared Function Load() As Settings
             Dim settingsPath As String = GetIDOutputPath() & "Settings.dat"
             Return Settings.ReadFile(settingsPath)
