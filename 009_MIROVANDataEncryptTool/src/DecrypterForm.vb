@@ -61,6 +61,17 @@ Partial Public Class DecrypterForm
         ' Add any initialization after the InitializeComponent() call.
         Me.Size = New Size(800, 600)
 
+        ' Create the data encryption object
+        DataEncryption = New DataEncryption
+
+    End Sub
+
+    ''' <summary>
+    ''' An encrypted text handed in through DataRaw (or read by OpenMRUFile) before the form opens
+    ''' is shown on the Data Encrypted tab, where Decrypt reads it.
+    ''' </summary>
+    Private Sub DecrypterForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        If DataRaw IsNot Nothing Then txtDataEncrypted.Text = DataRaw
     End Sub
 
 #End Region
@@ -111,6 +122,30 @@ Partial Public Class DecrypterForm
     Public Sub OpenMRUFile(ByVal fileName As String) Implements IMRUClient.OpenMRUFile
         m_fileName = fileName
         DataRaw = File.ReadAllText(fileName)
+    End Sub
+
+#End Region
+
+#Region "Data Decrypt"
+
+    ''' <summary>
+    ''' Decrypts the text of the Data Encrypted tab with the DataEncryption component and shows the
+    ''' plain text on the Data Content tab. A failure is kept in EncryptionError and the status.
+    ''' </summary>
+    Private Sub btnDecrypt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDecrypt.Click, DataDecryptToolStripMenu.Click, TextDecryptContextMenuItem.Click
+        DataRaw = txtDataEncrypted.Text
+        Try
+            DataDecrypted = MIROVAN.UtilityLibrary.DataEncryption.DecryptData(DataRaw)
+            EncryptionError = False
+            StatusMessage = "Data decrypted"
+            txtDataContent.Text = DataDecrypted
+            tabDataView.SelectedTab = tabDataPlain
+        Catch ex As Exception
+            EncryptionError = True
+            StatusMessage = "Data not decrypted"
+            StatusDetails = ex.Message
+        End Try
+        StateStatusLabel.Text = StatusMessage
     End Sub
 
 #End Region
