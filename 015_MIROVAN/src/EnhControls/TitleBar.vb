@@ -54,10 +54,10 @@ Public Class TitleBar
 
     Public Overrides Property Cursor() As Cursor
         Get
-            Return Nothing
+            Return MyBase.Cursor
         End Get
         Set(ByVal value As System.Windows.Forms.Cursor)
-
+            MyBase.Cursor = value
         End Set
     End Property
 
@@ -69,28 +69,28 @@ Public Class TitleBar
     <Browsable(True), EditorBrowsable(EditorBrowsableState.Always), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible), Bindable(True)>
     Public Overrides Property Text As String
         Get
-            Return Nothing
+            Return MyBase.Text
         End Get
         Set(value As String)
-
+            MyBase.Text = value
         End Set
     End Property
 
     Public Overrides Property Font() As System.Drawing.Font
         Get
-            Return Nothing
+            Return MyBase.Font
         End Get
         Set(value As Font)
-
+            MyBase.Font = value
         End Set
     End Property
 
     Public Overrides Property BackColor() As Color
         Get
-
+            Return MyBase.BackColor
         End Get
         Set(value As Color)
-
+            MyBase.BackColor = value
         End Set
     End Property
 
@@ -176,10 +176,10 @@ Public Class TitleBar
 
     Public Overrides Property ForeColor() As Color
         Get
-
+            Return MyBase.ForeColor
         End Get
         Set(value As Color)
-
+            MyBase.ForeColor = value
 
         End Set
     End Property
