@@ -70,7 +70,7 @@ Public Class ISetupBase
         If Memory Then s.Append(New Microsoft.VisualBasic.Devices.ComputerInfo().TotalPhysicalMemory).Append("|")
         If NICAddress Then s.Append(MACAddress()).Append("|")
         If DiskDrive Then s.Append(SystemDrive()).Append("|")
-        If InstallDate Then s.Append(IO.Directory.GetCreationTimeUtc(Environment.SystemDirectory).ToString("s")).Append("|")
+        If InstallDate Then s.Append(IO.Directory.GetCreationTimeUtc(SystemDirectory()).ToString("s")).Append("|")
         Return s.ToString()
     End Function
 
@@ -84,10 +84,17 @@ Public Class ISetupBase
         Return ""
     End Function
 
+    ''' <summary>
+    ''' The system directory, or the current directory where the platform names none.
+    ''' </summary>
+    Private Shared Function SystemDirectory() As String
+        Dim directory As String = Environment.SystemDirectory
+        If String.IsNullOrEmpty(directory) Then directory = Environment.CurrentDirectory
+        Return directory
+    End Function
+
     Private Shared Function SystemDrive() As String
-        Dim root As String = IO.Path.GetPathRoot(Environment.SystemDirectory)
-        If String.IsNullOrEmpty(root) Then root = IO.Path.GetPathRoot(Environment.CurrentDirectory)
-        Dim drive As New IO.DriveInfo(root)
+        Dim drive As New IO.DriveInfo(IO.Path.GetPathRoot(SystemDirectory()))
         Return drive.Name & ":" & drive.TotalSize
     End Function
 
