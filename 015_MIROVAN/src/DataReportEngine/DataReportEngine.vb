@@ -25,6 +25,10 @@ Namespace DataReportEngine
     Public Enum ContentTypes As Integer
         Literal = 0
         File = 1
+        ''' <summary>
+        ''' Content from a report's shared named query (ReportChartDataPoints.HasSharedData).
+        ''' </summary>
+        [Shared] = 2
     End Enum
 
     ''' <summary>
@@ -68,6 +72,10 @@ Namespace DataReportEngine
         Left = 0
         Right = 1
         Both = 2
+        ''' <summary>
+        ''' Not placed yet (ReportConstant resets its position to it when it joins a report).
+        ''' </summary>
+        None = 3
     End Enum
 
     Public Enum SerializationMethod As Integer

@@ -799,6 +799,18 @@ Namespace DataReportEngine
 #Region "ReportCalendaring Output Methods"
 
         ''' <summary>
+        ''' The left offset, in pixels, at which the calendar is placed in its paragraph.
+        ''' </summary>
+        <Category("Report Output"), DisplayName("Left"), Description("The Left offset of the Report Calendar in its Report Paragraph, in pixels.")>
+        Public Property ActualLeft As Integer
+
+        ''' <summary>
+        ''' The top offset, in pixels, at which the calendar is placed in its paragraph.
+        ''' </summary>
+        <Category("Report Output"), DisplayName("Top"), Description("The Top offset of the Report Calendar in its Report Paragraph, in pixels.")>
+        Public Property ActualTop As Integer
+
+        ''' <summary>
         ''' Returns the Output Contents for the <see cref="ReportCalendaring">Report Calendar</see>.
         ''' </summary>
         Public Function ToOutput() As String
@@ -898,6 +910,14 @@ Namespace DataReportEngine
 #End Region
 
 #End Region
+        ''' <summary>
+        ''' Gets whether the Calendar's display rule is True; the calendar column (ReportTableColumnCalendar) overrides it
+        ''' with its own rule and calls this one for the plain case.
+        ''' </summary>
+        Public Overridable Overloads Function RuleToBoolean() As Boolean
+            Return Not Me.Hidden
+        End Function
+
     End Class
 
 #Region "Calendaring Properties Converter"

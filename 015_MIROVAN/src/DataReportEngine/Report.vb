@@ -253,6 +253,25 @@ Namespace DataReportEngine
         End Property
 
         ''' <summary>
+        ''' Whether the report is output only for the time being (a temporary build); such a report
+        ''' takes namespace changes of its sub reports at any time.
+        ''' </summary>
+        <XmlIgnore(), Browsable(False)>
+        Public Property OutputTemporary As Boolean
+
+        ''' <summary>
+        ''' Whether the report's data sources have been loaded.
+        ''' </summary>
+        <XmlIgnore(), Browsable(False)>
+        Public Property DataSourcesLoaded As Boolean
+
+        ''' <summary>
+        ''' The report's data tables by name, as the designer lists them for the column lists.
+        ''' </summary>
+        <XmlIgnore(), Browsable(False)>
+        Public Property DataTables As New ReportDataTables()
+
+        ''' <summary>
         ''' _cancelled is not NonSerialized, so binary serialization keeps it, but XmlIgnore leaves
         ''' it out of XML.
         ''' </summary>

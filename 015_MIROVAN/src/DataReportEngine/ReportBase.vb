@@ -37,13 +37,13 @@ Inherits EngineClassBase
     ''' deserialization this field is Nothing until the owner is set again.
     ''' </summary>
     <NonSerialized()> _
-    Private mReport As Report
+    Protected m_Report As Report
     ''' <summary>
     ''' The parent link points back up the element tree. NonSerialized stops one element from
     ''' dragging its ancestors into the stream, and the field reads back as Nothing.
     ''' </summary>
     <NonSerialized()> _
-    Private mParent As ReportBase
+    Protected m_Parent As ReportBase
     ''' <summary>
     ''' Typed as Object, so it may hold a value that cannot be serialized. NonSerialized keeps it
     ''' out of the stream, and it comes back as Nothing.
@@ -77,12 +77,12 @@ Inherits EngineClassBase
     ''' <param name="Owner">The Report that owns the Report Item.</param>
     Public Sub New(ByVal Owner As Report)
         ' Unlike the parameterless constructor, this one calls SetDBNullValues. The call runs
-        ' before mReport is assigned, so nothing it does to the fields can overwrite the owner
+        ' before m_Report is assigned, so nothing it does to the fields can overwrite the owner
         ' stored below.
         SetDBNullValues(Me)
         ' The owner is stored as given, with no Nothing check. The parent and context item stay
         ' unset.
-        Me.mReport = Owner
+        Me.m_Report = Owner
     End Sub
 
     ''' <summary>
@@ -90,9 +90,13 @@ Inherits EngineClassBase
     ''' </summary>
     <Browsable(False)> _
     <XmlIgnore()> _
-    Public ReadOnly Property Report As Report
+    Public Property Report As Report
         Get
+            Return m_Report
         End Get
+        Protected Set(value As Report)
+            m_Report = value
+        End Set
     End Property
 
     ''' <summary>
@@ -100,9 +104,13 @@ Inherits EngineClassBase
     ''' </summary>
     <Browsable(False)> _
     <XmlIgnore()> _
-    Public ReadOnly Property Parent As ReportBase
+    Public Property Parent As ReportBase
         Get
+            Return m_Parent
         End Get
+        Protected Set(value As ReportBase)
+            m_Parent = value
+        End Set
     End Property
 
     ''' <summary>
@@ -135,36 +143,42 @@ Inherits EngineClassBase
     ''' </summary>
     ''' <param name="nameSpace">The Namespace of the Element.</param>
     Public Overridable Sub SetNamespace(ByVal [nameSpace] As String)
+        mNamespace = [nameSpace]
     End Sub
 
     ''' <summary>
     ''' Returns the custom Report Base Namespace.
     ''' </summary>
     Public Overridable Function GetNamespace() As String
+        Return mNamespace
     End Function
 
     ''' <summary>
     ''' Sets the Report Owner for the Report Base Item.
     ''' </summary>
     Public Overridable Sub SetReport(ByVal Owner As Report)
+        m_Report = Owner
     End Sub
 
     ''' <summary>
     ''' Sets the Parent Report Base Element.
     ''' </summary>
     Public Overridable Sub SetParent(ByVal Owner As ReportBase)
+        m_Parent = Owner
     End Sub
 
     ''' <summary>
     ''' Sets the Context Item.
     ''' </summary>
     Public Overridable Sub SetContextItem(ByVal Item As Object)
+        mContextItem = Item
     End Sub
 
     ''' <summary>
     ''' Returnes the Context Item.
     ''' </summary>
     Public Overridable Function GetContextItem() As Object
+        Return mContextItem
     End Function
 
     ''' <summary>
@@ -177,6 +191,8 @@ Inherits EngineClassBase
     ''' Sets the Report Base Item Report and Parent Items.
     ''' </summary>
     Public Overridable Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
+        SetReport(Owner)
+        SetParent(Parent)
     End Sub
 
     ''' <summary>
@@ -189,6 +205,8 @@ Inherits EngineClassBase
     ''' Sets the Report, Parent ReportBase and Context Item for the Report Element.
     ''' </summary>
     Public Overridable Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
+        SetItem(Owner, Parent)
+        SetContextItem(contextItem)
     End Sub
 
     ''' <summary>
@@ -197,6 +215,25 @@ Inherits EngineClassBase
     Public Overridable Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object, ByVal contextValue As String)
     End Sub
 
+
+    ''' <summary>
+    ''' Gives each property of the item that declares a default value (DefaultValueAttribute) that
+    ''' value, so a new element starts from its documented defaults rather than from empty fields.
+    ''' </summary>
+    Protected Shared Sub SetDBNullValues(ByVal item As Object)
+        For Each prop As PropertyDescriptor In TypeDescriptor.GetProperties(item)
+            If Not prop.IsReadOnly AndAlso prop.Attributes(GetType(DefaultValueAttribute)) IsNot Nothing AndAlso prop.CanResetValue(item) Then
+                prop.ResetValue(item)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Raises PropertyChanged for the named property.
+    ''' </summary>
+    Protected Sub NotifyPropertyChanged(ByVal propertyName As String)
+        OnPropertyChanged(propertyName)
+    End Sub
 
     ''' <summary>
     ''' Determines whether the Report Base is within the Default ReportBase Namespace.

@@ -22,6 +22,25 @@ Namespace DataReportEngine
       ''' </summary>
       ''' <remarks></remarks>
       Protected m_HasErrors As Boolean
+      <NonSerialized()> Private m_Site As ISite
+      ''' <summary>
+      ''' The designer site the expression is edited in, while a designer hosts it.
+      ''' </summary>
+      <Browsable(False), XmlIgnore()> Public Property Site() As ISite
+         Get
+            Return m_Site
+         End Get
+         Set(ByVal value As ISite)
+            m_Site = value
+         End Set
+      End Property
+      ''' <summary>
+      ''' Tells the designer that hosts the expression (through its site) that the expression changed.
+      ''' </summary>
+      Protected Sub Notify()
+         Dim changes As System.ComponentModel.Design.IComponentChangeService = TryCast(m_Site.GetService(GetType(System.ComponentModel.Design.IComponentChangeService)), System.ComponentModel.Design.IComponentChangeService)
+         If changes IsNot Nothing Then changes.OnComponentChanged(Me, Nothing, Nothing, Nothing)
+      End Sub
       ''' <summary>
       ''' Specifies if the Expression is Global or Private
       ''' </summary>

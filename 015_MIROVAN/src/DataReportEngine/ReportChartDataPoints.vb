@@ -18,6 +18,30 @@ Namespace DataReportEngine
 <Editor(GetType(ReportChartDataPointsEditor), GetType(Drawing.Design.UITypeEditor))> _
 Public Class ReportChartDataPoints
     Inherits ReportItemBase
+
+    Private ReadOnly _itemID As String = Guid.NewGuid().ToString()
+
+    ''' <summary>
+    ''' The identifier this item was made with; SetItem names a copy by it.
+    ''' </summary>
+    <Browsable(False), XmlIgnore()> _
+    Public ReadOnly Property ItemID As String
+        Get
+            Return _itemID
+        End Get
+    End Property
+
+    <Category("Report Item"), DisplayName("Report Name"), Description("The Name of the Report the Data Points belong to.")> _
+    Public Property ReportName As String
+
+    <Category("Report Item"), DisplayName("Name"), Description("The Name of the Report Chart Data Points.")> _
+    Public Property Name As String
+
+    <Category("Report Item"), DisplayName("Description"), Description("The Description of the Report Chart Data Points.")> _
+    Public Property Description As String
+
+    <Category("Report Item"), DisplayName("Visible"), Description("Shows or Hides the Report Chart Data Points.")> _
+    Public Property Visible As Boolean = True
     ''' <summary>
     ''' Defines the Data Point Types.
     ''' </summary>

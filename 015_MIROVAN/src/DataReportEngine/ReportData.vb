@@ -177,15 +177,14 @@ Namespace DataReportEngine
 #Region "Methods"
 
         ''' <summary>
-        ''' Order matters here. The default schema must be loaded before DefaultSchema is read, and
-        ''' Data must be in place before OnLoadData runs. This item's Name must match a data source
-        ''' in the default schema.
+        ''' Order matters here. The data source must be loaded before its table is read, and Data
+        ''' must be in place before OnLoadData runs.
         ''' </summary>
         Private Sub ExportXMLOutput()
 
-            ReportSchemas.CheckIsLoadedDefaultSchema(Me.Report)
+            Me.LoadData()
 
-            Me.Data = CType(Report.DefaultSchema.DataSources, ReportDataSources).Item(Me.Name).Data
+            Me.Data = Me.GetDataTable()
 
             OnLoadData()
 
@@ -245,7 +244,7 @@ Namespace DataReportEngine
 
             Dim v = DiscardHTML(GetFieldValue(e, p))
 
-            v = ApplyFormat(e.FieldFormatting, e.Format, v)
+            v = ApplyFormat(e.Formatting, e.DataFormat, v)
 
             Return v
 
@@ -257,7 +256,7 @@ Namespace DataReportEngine
 
             ' The column name is handed on as the filter expression for Data.Select in
             ' GetFieldData.
-            V = GetFieldData(e.ColumnName, p)
+            V = GetFieldData(e.Name, p)
 
             Return V
 
@@ -482,6 +481,242 @@ Namespace DataReportEngine
 
 #End Region
 
+
+#Region "Data and Export"
+
+        <NonSerialized()> Private mData As DataTable
+        Private mExportFolder As String
+
+        ''' <summary>
+        ''' The data of the item: the table the export, the fields and the CSV output read.
+        ''' </summary>
+        <Browsable(False), XmlIgnore()>
+        Public Property Data() As DataTable
+            Get
+                Return mData
+            End Get
+            Set(ByVal value As DataTable)
+                mData = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' The folder the item writes its XML and CSV exports to (as Name.xml and Name.csv).
+        ''' </summary>
+        <DisplayName("Export Folder"), Description("The Folder the Data Source Item exports its XML and CSV Data to."), Category("Report Data")>
+        Public Property IO_Folder_Export() As String
+            Get
+                Return mExportFolder
+            End Get
+            Set(ByVal value As String)
+                mExportFolder = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Raised when the item's Data has been loaded.
+        ''' </summary>
+        Public Event DataLoaded As EventHandler
+
+        Protected Overridable Sub OnLoadData()
+            RaiseEvent DataLoaded(Me, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>
+        ''' Appends the Data as XML (with its schema) to the buffer and writes the buffer to the file.
+        ''' </summary>
+        Private Sub ExportXML_Data(ByVal output As System.Text.StringBuilder, ByVal file As String)
+            If Me.Data IsNot Nothing Then
+                Using writer As New IO.StringWriter(CultureInfo.InvariantCulture)
+                    Me.Data.WriteXml(writer, XmlWriteMode.WriteSchema)
+                    output.Append(writer.ToString())
+                End Using
+            End If
+            IO.File.WriteAllText(file, output.ToString())
+        End Sub
+
+        ''' <summary>
+        ''' Appends the Data in the item's CSV form (ToCSV) to the buffer and writes the buffer to the
+        ''' file. A buffer that is Nothing starts empty.
+        ''' </summary>
+        Private Sub ExportCSV_Data(ByVal output As System.Text.StringBuilder, ByVal file As String)
+            If output Is Nothing Then output = New System.Text.StringBuilder
+            If Me.Data IsNot Nothing Then output.Append(Me.ToCSV())
+            IO.File.WriteAllText(file, output.ToString())
+        End Sub
+
+        ''' <summary>
+        ''' The text without its HTML tags, with HTML entities decoded.
+        ''' </summary>
+        Private Shared Function DiscardHTML(ByVal e As String) As String
+            If String.IsNullOrEmpty(e) Then Return e
+            Return System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(e, "<[^>]*>", String.Empty))
+        End Function
+
+        ''' <summary>
+        ''' The value formatted by the column's field formatting with its data format; without a
+        ''' field formatting the value stays as it is.
+        ''' </summary>
+        Private Shared Function ApplyFormat(ByVal formatting As ReportFieldFormatting, ByVal format As String, ByVal value As String) As String
+            If formatting Is Nothing Then Return value
+            Return formatting.ToFormatted(value, format, True)
+        End Function
+
+        Private Shared Function MakeString(ByVal e As String, ByVal p As String, ByVal s As Boolean) As String
+            Return New ReportFieldFormatting().ToFormatted(e, p, s)
+        End Function
+
+        Private Shared Function MakeString(ByVal e As String, ByVal p As ReportFieldFormatting, ByVal s As ReportDataFormats, ByVal x As Boolean) As String
+            If p Is Nothing Then Return MakeString(e, s, x)
+            Return p.ToFormatted(e, s, x)
+        End Function
+
+        Private Shared Function MakeString(ByVal e As String, ByVal p As ReportFieldFormatting, ByVal s As String, ByVal x As Boolean) As String
+            If p Is Nothing Then Return MakeString(e, s, x)
+            Return p.ToFormatted(e, s, x)
+        End Function
+
+        Private Shared Function MakeString(ByVal e As String, ByVal p As ReportDataFormats, ByVal s As Boolean) As String
+            If p Is Nothing Then Return e
+            Return p.ToFormatted(e)
+        End Function
+
+        ''' <summary>
+        ''' The escapes the CSV output writes for line breaks inside a value (as ";" is written %3B).
+        ''' </summary>
+        Private NotInheritable Class Characters
+            Public Const LF As String = "%0A"
+            Public Const CR As String = "%0D"
+        End Class
+
+        ''' <summary>
+        ''' Cleans a name for a quoted CSV field: double quotes and line breaks are taken out and the
+        ''' name is trimmed.
+        ''' </summary>
+        Private NotInheritable Class TeXEngine
+            Public Shared Function CleanString(ByVal e As String) As String
+                If e Is Nothing Then Return String.Empty
+                Return e.Replace(ChrW(34), String.Empty).Replace(vbCr, String.Empty).Replace(vbLf, String.Empty).Trim()
+            End Function
+        End Class
+
+#End Region
+
+#Region "Data Statistics"
+
+        ''' <summary>
+        ''' Shows the statistic as a line series named Input.Statistic across the input series' X
+        ''' range (an existing series of that name is replaced).
+        ''' </summary>
+        Private Shared Sub AddStatisticSeries(ByVal chart As Chart, ByVal input As Series, ByVal statistic As String, ByVal value As Double)
+            If input.Points.Count = 0 Then Return
+            Dim name As String = input.Name & "." & statistic
+            If chart.Series.IndexOf(name) > -1 Then chart.Series.Remove(chart.Series(name))
+            Dim output As New Series(name)
+            output.ChartType = SeriesChartType.Line
+            output.ChartArea = input.ChartArea
+            output.Points.AddXY(input.Points.Min(Function(point) point.XValue), value)
+            output.Points.AddXY(input.Points.Max(Function(point) point.XValue), value)
+            chart.Series.Add(output)
+        End Sub
+
+        ''' <summary>
+        ''' The series that the two-sample tests compare the input with: the one after it in the
+        ''' chart; Nothing when the input is the last series.
+        ''' </summary>
+        Private Shared Function SecondSeries(ByVal chart As Chart, ByVal input As Series) As Series
+            Dim index As Integer = chart.Series.IndexOf(input)
+            If index < 0 OrElse index + 1 >= chart.Series.Count Then Return Nothing
+            Return chart.Series(index + 1)
+        End Function
+
+        ''' <summary>
+        ''' The correlation of the series' X and Y values.
+        ''' </summary>
+        Private Shared Sub ApplyCorrelation(ByVal e As Chart, ByVal p As Series)
+            Dim x As Double() = p.Points.Select(Function(point) point.XValue).ToArray()
+            Dim y As Double() = p.Points.Select(Function(point) point.YValues(0)).ToArray()
+            If x.Length < 2 Then Return
+            Dim covariance As Double = CovarianceOf(x, y)
+            Dim spread As Double = Math.Sqrt(CovarianceOf(x, x) * CovarianceOf(y, y))
+            If spread = 0 Then Return
+            AddStatisticSeries(e, p, "Correlation", covariance / spread)
+        End Sub
+
+        ''' <summary>
+        ''' The covariance of the series' X and Y values.
+        ''' </summary>
+        Private Shared Sub ApplyCovariance(ByVal e As Chart, ByVal p As Series)
+            Dim x As Double() = p.Points.Select(Function(point) point.XValue).ToArray()
+            Dim y As Double() = p.Points.Select(Function(point) point.YValues(0)).ToArray()
+            If x.Length < 2 Then Return
+            AddStatisticSeries(e, p, "Covariance", CovarianceOf(x, y))
+        End Sub
+
+        Private Shared Function CovarianceOf(ByVal x As Double(), ByVal y As Double()) As Double
+            Dim meanX As Double = x.Average()
+            Dim meanY As Double = y.Average()
+            Dim sum As Double = 0
+            For index As Integer = 0 To x.Length - 1
+                sum += (x(index) - meanX) * (y(index) - meanY)
+            Next
+            Return sum / (x.Length - 1)
+        End Function
+
+        Private Shared Sub ApplyMean(ByVal e As Chart, ByVal p As Series)
+            If p.Points.Count = 0 Then Return
+            AddStatisticSeries(e, p, "Mean", e.DataManipulator.Statistics.Mean(p.Name))
+        End Sub
+
+        Private Shared Sub ApplyMedian(ByVal e As Chart, ByVal p As Series)
+            If p.Points.Count = 0 Then Return
+            AddStatisticSeries(e, p, "Median", e.DataManipulator.Statistics.Median(p.Name))
+        End Sub
+
+        Private Shared Sub ApplyVariance(ByVal e As Chart, ByVal p As Series)
+            If p.Points.Count < 2 Then Return
+            AddStatisticSeries(e, p, "Variance", e.DataManipulator.Statistics.Variance(p.Name, True))
+        End Sub
+
+        ''' <summary>
+        ''' The F ratio of the input's and the second series' variances (at 5% probability).
+        ''' </summary>
+        Private Shared Sub ApplyFTest(ByVal e As Chart, ByVal p As Series)
+            Dim second As Series = SecondSeries(e, p)
+            If second Is Nothing Then Return
+            AddStatisticSeries(e, p, "FTest", e.DataManipulator.Statistics.FTest(0.05, p.Name, second.Name).FValue)
+        End Sub
+
+        ''' <summary>
+        ''' The Z value of the input against the second series (no hypothesized difference, the
+        ''' sample variances, 5% probability).
+        ''' </summary>
+        Private Shared Sub ApplyZTest(ByVal e As Chart, ByVal p As Series)
+            Dim second As Series = SecondSeries(e, p)
+            If second Is Nothing Then Return
+            Dim statistics = e.DataManipulator.Statistics
+            AddStatisticSeries(e, p, "ZTest", statistics.ZTest(0, statistics.Variance(p.Name, True), statistics.Variance(second.Name, True), 0.05, p.Name, second.Name).ZValue)
+        End Sub
+
+        Private Shared Sub ApplyTTestEqualVariances(ByVal e As Chart, ByVal p As Series)
+            Dim second As Series = SecondSeries(e, p)
+            If second Is Nothing Then Return
+            AddStatisticSeries(e, p, "TTestEqualVariances", e.DataManipulator.Statistics.TTestEqualVariances(0, 0.05, p.Name, second.Name).TValue)
+        End Sub
+
+        Private Shared Sub ApplyTTestPaired(ByVal e As Chart, ByVal p As Series)
+            Dim second As Series = SecondSeries(e, p)
+            If second Is Nothing Then Return
+            AddStatisticSeries(e, p, "TTestPaired", e.DataManipulator.Statistics.TTestPaired(0, 0.05, p.Name, second.Name).TValue)
+        End Sub
+
+        Private Shared Sub ApplyTTestUnequalVariances(ByVal e As Chart, ByVal p As Series)
+            Dim second As Series = SecondSeries(e, p)
+            If second Is Nothing Then Return
+            AddStatisticSeries(e, p, "TTestUnequalVariances", e.DataManipulator.Statistics.TTestUnequalVariances(0, 0.05, p.Name, second.Name).TValue)
+        End Sub
+
+#End Region
     End Class
 
     Public Class ReportDataMappingPropertiesConverter

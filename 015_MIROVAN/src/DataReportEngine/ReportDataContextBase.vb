@@ -19,6 +19,11 @@ Public Class ReportDataContextBase
 	Inherits ReportItemRuleBase
 
 	''' <summary>
+	''' What the context shows when it has errors (the data context's ErrorOption).
+	''' </summary>
+	Protected pvtErrorOption As ReportItemBase.ErrorOptions
+
+	''' <summary>
 	''' Hidden from the property grid and skipped by XmlSerializer, so the error state stays a
 	''' runtime value and never becomes part of the saved report definition.
 	''' </summary>

@@ -493,6 +493,31 @@ Namespace DataReportEngine
 			Return Nothing
 		End Function
 
+
+		''' <summary>
+		''' Whether the context is set for its namespace's (sub) report.
+		''' </summary>
+		<Browsable(False), XmlIgnore()> _
+		Public ReadOnly Property IsSet() As Boolean
+			Get
+				Return _isSet
+			End Get
+		End Property
+
+		<NonSerialized()> _
+		Private _isSet As Boolean
+
+		''' <summary>
+		''' Sets the context for (True) or takes it off (False) its namespace's report. A context that
+		''' is set drops the output it built, so its next output is built for the new namespace.
+		''' </summary>
+		Public Sub [Set](ByVal value As Boolean)
+			_isSet = value
+			If value Then
+				_output = Nothing
+				_outputText = Nothing
+			End If
+		End Sub
 	End Class
 
 	<Serializable()> _

@@ -68,6 +68,16 @@ Public Class ReportDataTable
 
     End Sub
 
+
+    ''' <summary>
+    ''' The table's columns (its TableColumns).
+    ''' </summary>
+    <Browsable(False), Xml.Serialization.XmlIgnore()> _
+    Public ReadOnly Property Columns() As ReportDataTableColumns
+        Get
+            Return Me.TableColumns
+        End Get
+    End Property
 End Class
 
 ''' <summary> 

@@ -861,5 +861,48 @@ Public Class ReportDataTableColumn : Inherits ReportDataColumn
         End Get
     End Property
 #End Region
+
+    ''' <summary>
+    ''' Whether the column aggregates its values (it has its total enabled).
+    ''' </summary>
+    <Browsable(False), XmlIgnore()> _
+    Public ReadOnly Property IsAggregate() As Boolean
+        Get
+            Return Me.TotalEnabled
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Whether the column's value is calculated rather than read from the data (it outputs a
+    ''' running total or a field global).
+    ''' </summary>
+    <Browsable(False), XmlIgnore()> _
+    Public ReadOnly Property IsCalculated() As Boolean
+        Get
+            Return Not String.IsNullOrEmpty(Me.RunningTotal) OrElse Not String.IsNullOrEmpty(Me.FieldGlobal)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Whether the column has a value total of that name.
+    ''' </summary>
+    Public Function HasValueTotal(ByVal name As String) As Boolean
+        Dim columnTotals As ReportDataTableColumnTotals = Me.Totals
+        Return columnTotals IsNot Nothing AndAlso columnTotals.Exists(Function(total) total IsNot Nothing AndAlso total.Name = name)
+    End Function
+
+    ''' <summary>
+    ''' Adds a value total of that name to the column's totals.
+    ''' </summary>
+    Public Sub AddValueTotal(ByVal name As String)
+        Dim columnTotals As ReportDataTableColumnTotals = Me.Totals
+        If columnTotals Is Nothing Then
+            columnTotals = New ReportDataTableColumnTotals()
+            Me.Totals = columnTotals
+        End If
+        Dim total As New ReportDataTableColumnTotal()
+        total.Name = name
+        columnTotals.Add(total)
+    End Sub
 End Class
 End Namespace

@@ -256,7 +256,7 @@ Namespace DataReportEngine
         Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
             If Not (p Is Nothing) Then
                 Dim MyTable As ReportDataTable = CType(p, ReportDataTable)
-                Dim MyColumn As ReportDataTableColumn = MyTable.Columns(Me.Name)
+                Dim MyColumn As ReportDataTableColumn = MyTable.TableColumns.Find(Function(column) column.Name = Me.Name)
                 If Not (MyColumn Is Nothing) Then
                     Me.RDTRDC = MyColumn
                     ' Value stylings are keyed "Total" here. The three-argument overload passes
@@ -268,7 +268,7 @@ Namespace DataReportEngine
         Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
             If Not (p Is Nothing) Then
                 Dim MyTable As ReportDataTable = CType(p, ReportDataTable)
-                Dim MyColumn As ReportDataTableColumn = MyTable.Columns(Me.Name)
+                Dim MyColumn As ReportDataTableColumn = MyTable.TableColumns.Find(Function(column) column.Name = Me.Name)
                 If Not (MyColumn Is Nothing) Then
                     Me.RDTRDC = MyColumn
                     Me.ValueStyles.SetItem(e, Me, s)

@@ -26,7 +26,15 @@ Namespace DataReportEngine
         End Sub
         Sub New(ByVal key As String)
             MyBase.New(key)
+            Me.Key = key
         End Sub
+        ''' <summary>
+        ''' The key of the field: the name it was made with, output as [Key].
+        ''' </summary>
+        <Category("Report Field"), _
+           Description("The Key of the Report Data Column Field."), _
+           DisplayName("Key")> _
+        Public Property Key() As String
 #Region "Context"
         <Category("Report Field"), _
            Description("The Context of the Report Data Table Column Field for a Query."), _
@@ -143,7 +151,7 @@ Namespace DataReportEngine
                                  "RadioButton1.Checked", _
                                  "TextBox1.Text", _
                                  "DropDownList1.SelectedItem.Value", _
-                                 "DateTimePicker1.Value").Split(ReportEngine.ChrW(124)) 'chr(124) = | 
+                                 "DateTimePicker1.Value").Split(ChrW(124)) 'chr(124) = | 
                 End If
                 Return ReportDataConstantsList.pvtConstants
             End Get
@@ -153,7 +161,7 @@ Namespace DataReportEngine
         Public Overrides Function GetStandardValues(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
             ' Each call wraps the shared Constants array, so every dropdown shows the same five
             ' entries.
-            Return New StandardValuesCollection(ReportEngine.BuildArrayList(ReportDataConstantsList.Constants, True))
+            Return New StandardValuesCollection(ReportDataConstantsList.Constants)
         End Function
         Public Overrides Function GetStandardValuesSupported(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
             Return True
@@ -226,7 +234,7 @@ Serializable()>
         Public Function GetErrorMessage() As String
             Dim errorMsg As String = Me.pvtErrorMessage
             'decodes trapped inline xslt control
-            errorMsg.DecodeInlineXSLT()
+            errorMsg = errorMsg.DecodeInlineXSLT()
             errorMsg = ReportOutputGlobal.ParseGlobals(errorMsg)
             Return errorMsg
         End Function

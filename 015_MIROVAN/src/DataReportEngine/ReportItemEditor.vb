@@ -11,6 +11,21 @@ Namespace DataReportEngine
     Public Class ReportItemEditor
         Inherits UITypeEditor
 
+        ''' <summary>
+        ''' The report the designer edits; the editors' drop-down lists read its tables.
+        ''' </summary>
+        Public Shared Property GlobalReport As Report
+
+        ''' <summary>
+        ''' The report item editor open in the designer.
+        ''' </summary>
+        Public Shared Property GlobalEditor As ReportItemEditor
+
+        ''' <summary>
+        ''' The control the editor shows for its item.
+        ''' </summary>
+        Public Property Control As ReportItemControl
+
         Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             Return Nothing

@@ -13,6 +13,11 @@ Namespace DataReportEngine
         Private _hidden As Boolean
 
         ''' <summary>
+        ''' The HTML that the item's Build writes and its ToOutput returns.
+        ''' </summary>
+        Protected strOutput As String
+
+        ''' <summary>
         ''' Defaults to False, so the output shows unless Hidden is set.
         ''' </summary>
         <Category("Report Item"), DisplayName("Hidden")> _

@@ -15,6 +15,16 @@ Namespace DataReportEngine
         Private _rule As String
         Private _ruleType As ReportCondition.RuleTypes
 
+        ''' <summary>
+        ''' The default name of a new gauge (ReportGauging).
+        ''' </summary>
+        Public Const Gauging As String = "Gauging"
+
+        ''' <summary>
+        ''' The scope name of a report-wide item (ReportGlobal's Report scope).
+        ''' </summary>
+        Public Const ReportName As String = "Report"
+
 
         ''' <summary>
         ''' RuleName, Rule and RuleType are stored separately, and setting one never changes the

@@ -274,6 +274,21 @@ Namespace DataReportEngine
 #End Region
 
 #Region " Methods "
+        ''' <summary>
+        ''' The line break the report writes between the lines of an HTML paragraph.
+        ''' </summary>
+        Public Const NewLine As String = "<br />"
+
+        ''' <summary>
+        ''' The size as a CSS style: "width: ...;" and "height: ...;" for the parts that are set.
+        ''' </summary>
+        Public Function GetStyle() As String
+            Dim style As New System.Text.StringBuilder
+            If Not String.IsNullOrEmpty(Me.Width) Then style.Append("width: " & Me.Width & ";")
+            If Not String.IsNullOrEmpty(Me.Height) Then style.Append(If(style.Length > 0, " ", "") & "height: " & Me.Height & ";")
+            Return style.ToString()
+        End Function
+
         Public Sub Clear()
 
         End Sub

@@ -53,6 +53,21 @@ Namespace DataReportEngine
             Return _BuildOptions
         End Function
 
+        ''' <summary>
+        ''' The builds (HTML and / or PDF) the item is included in, as SetBuildOption and
+        ''' GetBuildOption hold it.
+        ''' </summary>
+        <Category("Report Output"), DisplayName("Build Option"), _
+        Description("The Build Option for the Report Item. The Report Item can be Included in the HTML and / or PDF Builds.")> _
+        Public Property BuildOption As BuildOptions
+            Get
+                Return _BuildOptions
+            End Get
+            Set(ByVal value As BuildOptions)
+                _BuildOptions = value
+            End Set
+        End Property
+
         Public Function GetOutput() As String
         End Function
 

@@ -28,6 +28,46 @@ Public Class ReportParagraphing
     End Enum
 
     Private _ParagraphType As ParagraphTypes
+    Private _Namespace As String
+    Private _DataContext As ReportDataContext
+    Private _ContextSource As ReportDataSourceContext.ContextSources
+    Private _ContextName As String
+
+    ''' <summary>
+    ''' When the paragraph is rendered: always, never, or when its rule query evaluates True.
+    ''' </summary>
+    Public Enum ReportItemRuleOptions
+        Always = 0
+        Query = 1
+        Never = 2
+    End Enum
+
+    ''' <summary>
+    ''' When the paragraph is rendered (RuleToBoolean).
+    ''' </summary>
+    <Category("Report Condition"), DisplayName("Rule"), _
+    Description("Renders the Report Paragraph Always, Never or when its Rule Query is True.")> _
+    Public Property Rule As ReportItemRuleOptions
+
+    ''' <summary>
+    ''' The XQuery that decides, for the Query rule, whether the paragraph is rendered.
+    ''' </summary>
+    <Category("Report Condition"), DisplayName("Rule Query"), _
+    Editor(GetType(ReportItemRuleEditor), GetType(System.Drawing.Design.UITypeEditor)), _
+    Description("The XQuery Expression evaluated for the Query Rule; the Report Paragraph is rendered when it is True.")> _
+    Public Property RuleQuery As String
+
+    ''' <summary>
+    ''' Evaluates the rule query on the paragraph's context; True when it yields "true" (or a
+    ''' number other than 0).
+    ''' </summary>
+    Private Function RunQuery() As Boolean
+        Dim result As String = Me.EvaluateXQuery(Me.RuleQuery)
+        Dim flag As Boolean
+        If Boolean.TryParse(result, flag) Then Return flag
+        Dim number As Double
+        Return Double.TryParse(result, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, number) AndAlso number <> 0
+    End Function
 
     ''' <summary>
     ''' The Report Paragraph Type as printable Content or non-printable Information.
@@ -507,12 +547,12 @@ Public Class ReportParagraphing
         ' text-align, the justify value wins because it comes later.
         p = "<p style=""" & Me.Size.GetStyle & " text-align: justify;"">"
 
-        ' Images are written in collection order, and only if their Float is TopLeft or TopRight.
-        ' Images with any other alignment are left out of the output.
-        For Each e As ReportImage In Me.Images
-            If e.Float.Value = Drawing.ContentAlignment.TopLeft Then
+        ' Images are written in collection order, and only if their Position is Left or Right.
+        ' Images with any other position (Both) are left out of the output.
+        For Each e As ReportParagraphImage In Me.Images
+            If e.Position = OutputPositions.Left Then
                 p += e.ToOutput
-            ElseIf e.Float.Value = Drawing.ContentAlignment.TopRight Then
+            ElseIf e.Position = OutputPositions.Right Then
                 p += e.ToOutput
             End If
         Next

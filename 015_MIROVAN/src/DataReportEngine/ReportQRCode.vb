@@ -193,13 +193,13 @@ Public Class ReportQRCode
 
         ' The folder is checked before encoding. A missing folder raises a plain Exception that
         ' includes the path, and no image is produced.
-        If (IO.Directory.Exists(ReportPage.GetPath) = False) Then
+        If (IO.Directory.Exists(Me.Report.GetPath) = False) Then
 
-            Throw New Exception("Report QR Code Image Path Does Not Exist: " & ReportPage.GetPath)
+            Throw New Exception("Report QR Code Image Path Does Not Exist: " & Me.Report.GetPath)
 
         End If
 
-        Return _QRCode.ToImage
+        Return _QRCode.GetImage
 
     End Function
 
@@ -215,20 +215,21 @@ Public Class ReportQRCode
 
         _QRCode.Value = Me.ToString
 
-        If (IO.Directory.Exists(ReportPage.GetPath) = False) Then
+        If (IO.Directory.Exists(Me.Report.GetPath) = False) Then
 
-            Throw New Exception("Report QR Code Image Path Does Not Exist: " & ReportPage.GetPath)
+            Throw New Exception("Report QR Code Image Path Does Not Exist: " & Me.Report.GetPath)
 
         End If
 
-        ' The colour string goes to ToImage unchanged. Its accepted format is whatever
-        ' QRCode.ToImage(String) accepts.
-        Return _QRCode.ToImage(cr)
+        ' The colour string is read as an HTML colour (#RRGGBB or a colour name) and drawn as the
+        ' code's foreground.
+        _QRCode.PenColor = System.Drawing.ColorTranslator.FromHtml(cr)
+        Return _QRCode.GetImage
 
     End Function
 
     ''' <summary>
-    ''' Unlike GetImage, this does not check the ReportPage folder. It returns the base64 text from
+    ''' Unlike GetImage, this does not check the report's folder. It returns the base64 text from
     ''' the encoder built from Value.
     ''' </summary>
     Public Overridable Function GetBase64() As String
@@ -238,7 +239,14 @@ Public Class ReportQRCode
 
         g.Value = Me.ToString
 
-        Return g.BarcodeBase64
+        ' The code as a PNG image in base64; an empty value gives no image and an empty string.
+        Using image As System.Drawing.Image = g.GetImage
+            If image Is Nothing Then Return String.Empty
+            Using ms As New IO.MemoryStream
+                image.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
+                Return Convert.ToBase64String(ms.ToArray())
+            End Using
+        End Using
 
     End Function
 

@@ -173,7 +173,7 @@ Namespace DataReportEngine
             End If
 
             ' Without a report, the argument is also ignored and this fixed value is used instead.
-            XmlNamespace = "x"
+            MyBase.SetNamespace("x")
         End Sub
 
         ''' <summary>
@@ -195,7 +195,7 @@ Namespace DataReportEngine
         Public Function GetImage() As Image
             ' The stored text is passed on without any check here. It is whatever ContextItem last
             ' stored, which may be Nothing or non-Base64 text.
-            Return Base64ToImage(_ContextItem)
+            Return UtilityLibrary.ImageFunctions.Base64ToImage(_ContextItem)
         End Function
 
         ''' <summary>

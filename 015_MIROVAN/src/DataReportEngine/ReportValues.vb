@@ -91,6 +91,13 @@ Public Class ReportValueBase
     <XmlIgnore()> _
     Private _value As String
 
+    ''' <summary>
+    ''' Value literals with a fixed meaning: "Report" stands for the report's own value.
+    ''' </summary>
+    Public Enum ValueNames
+        Report = 0
+    End Enum
+
     <DisplayName("Expression")> _
     <Description("The Expression for the Report Value.")> _
     <Editor(GetType(ReportExpressionContentEditor), GetType(UITypeEditor))> _

@@ -269,11 +269,21 @@ Namespace DataReportEngine
         <Category("Reporting")>
         Public Property Report As Report
             Get
-                Return Nothing
+                Return m_Report
             End Get
             Set(value As Report)
+                m_Report = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' A new Reporting with the (sub) report at the location loaded.
+        ''' </summary>
+        Public Shared Function LoadFromUri(ByVal location As String) As Reporting
+            Dim loaded As New Reporting()
+            If Not String.IsNullOrEmpty(location) Then loaded.LoadSubReport(New Uri(location, UriKind.RelativeOrAbsolute))
+            Return loaded
+        End Function
 
         <Category("Document Settings")>
         <DisplayName("Report Font")>

@@ -120,15 +120,15 @@ Namespace DataReportEngine
 
                         If (Not Reporting Is Nothing) Then
 
-                            If (Reporting.DataSource IsNot Nothing) Then
+                            If (Reporting.Report IsNot Nothing) Then
 
-                                If (Reporting.DataSource.Contexts IsNot Nothing) Then
+                                If (Reporting.Report.ReportDataSourceContexts IsNot Nothing) Then
 
                                     ' After a namespace is applied, each context of the loaded sub
                                     ' report whose Namespace equals the new value is Set(True).
                                     ' Nothing contexts are skipped, and so is the whole loop when
                                     ' no sub report is loaded.
-                                    For Each ContextItem In Reporting.DataSource.Contexts
+                                    For Each ContextItem In Reporting.Report.ReportDataSourceContexts
 
                                         If (ContextItem IsNot Nothing) Then
 
@@ -424,6 +424,13 @@ Namespace DataReportEngine
         ''' <summary>
         ''' ContentFile must be set; the cache is cleared before the file reference is cleared.
         ''' </summary>
+        ''' <summary>
+        ''' Releases the loaded sub report, so the next LoadSubReport reads the file again.
+        ''' </summary>
+        Public Sub ClearCache()
+            Me._Reporting = Nothing
+        End Sub
+
         Public Sub Clear()
 
             Me.ClearCache()
@@ -668,6 +675,22 @@ Namespace DataReportEngine
 #End Region
 #End Region
 
+
+        ''' <summary>
+        ''' Forgets the file's location.
+        ''' </summary>
+        Public Sub Clear()
+            Me.DataURI = Nothing
+            Me.URI = Nothing
+        End Sub
+
+        ''' <summary>
+        ''' The file's location as text: its data URI, else its literal URI.
+        ''' </summary>
+        Public Function ToXml() As String
+            If Me.DataURI IsNot Nothing Then Return Me.DataURI.ToString()
+            Return Me.URI
+        End Function
     End Class
 
 #End Region
