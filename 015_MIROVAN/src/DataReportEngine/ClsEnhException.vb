@@ -93,6 +93,37 @@ Public Class EnhException
 
 #End Region
 
+#Region "Error File"
+    ''' <summary>
+    ''' The file the engine's exceptions are logged to: one line per error with the time, the
+    ''' error code, the module and the message (and the inner exception's message).
+    ''' </summary>
+    Public Shared ReadOnly Property ErrorFile As String
+        Get
+            Return IO.Path.Combine(IO.Path.GetTempPath(), "MIROVAN.DataReportEngine" & ErrorConstants.ERROR_LOG_FILE_EXTENSION)
+        End Get
+    End Property
+
+    Private Shared Sub WriteToErrorFile(ByVal code As Integer, ByVal ModuleName As String, ByVal ex As Exception)
+        WriteToErrorFile(code, ModuleName, If(ex Is Nothing, String.Empty, ex.Message), ex)
+    End Sub
+
+    Private Shared Sub WriteToErrorFile(ByVal ModuleName As String, ByVal msg As String)
+        WriteToErrorFile(0, ModuleName, msg, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the error to the trace listeners (EventLogging) and appends it to the error file
+    ''' (ErrorLogging).
+    ''' </summary>
+    Private Shared Sub WriteToErrorFile(ByVal code As Integer, ByVal ModuleName As String, ByVal msg As String, Optional ByVal ex As Exception = Nothing)
+        Dim separator As String = ErrorConstants.ERROR_LOG_DELIMITER
+        Dim line As String = String.Join(separator, Date.Now.ToString("s"), code.ToString(), ModuleName, msg, If(ex Is Nothing, String.Empty, ex.Message))
+        If EventLogging Then Trace.TraceError(line)
+        If ErrorLogging Then IO.File.AppendAllText(ErrorFile, line.Replace(vbCrLf, " ").Replace(vbLf, " ") & Environment.NewLine)
+    End Sub
+#End Region
+
 
     Sub New(ByVal msg As String, ByVal ex As Exception)
         MyBase.New(msg, ex)

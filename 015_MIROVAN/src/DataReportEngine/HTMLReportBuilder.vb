@@ -32,6 +32,10 @@ Public Class HTMLReportBuilder
     Private _rowCurrent As TableRow     'Paging Variable
     Private _displayHeadings As Boolean 'Paging Variable
     Private _pdfSettings As ContentConvertor.PDFDocument.Settings 'Paging Variable
+    Private tableBase As TableRow        'The Report Table Configuration
+    Private _stream As IO.FileStream      'The open Report File
+    Private _baseFile As String           'The Report File the page files are numbered after
+    Private _page As Integer              'The last page file number
 #End Region
 #Region "Properties"
     Public Property ReportFile() As String
@@ -241,7 +245,7 @@ Public Class HTMLReportBuilder
             headerBuilder.AppendFormat("<tr valign={0} class='{1}'>", rowBase.VerticalAlign, rowBase.CSSClass)
             ' Only visible columns are output, and header and body use the same filter so the
             ' cells line up.
-            For Each column As TableColumn In rowsBase.Where(Function(x) x.Visible)
+            For Each column As ReportDataTableColumn In rowsBase.Where(Function(x) x.Visible)
                 headerBuilder.AppendFormat("<th align='{0}' valign={1} class='{2}'>", column.Align, column.VerticalAlign, column.CSSClass)
                 headerBuilder.AppendLine()
                 ' A non-empty Tag replaces Heading as the header cell text.
@@ -282,7 +286,7 @@ Public Class HTMLReportBuilder
                 rowBuilder.AppendLine()
                 ' Counts rows on the current page only; it is reset at each break.
                 rowCurrent += 1
-                For Each column As TableColumn In rowsBase.Where(Function(x) x.Visible)
+                For Each column As ReportDataTableColumn In rowsBase.Where(Function(x) x.Visible)
                     rowBuilder.AppendFormat("<td align='{0}' valign={1} class='{2}'>", column.Align, column.VerticalAlign, column.CSSClass)
                     rowBuilder.AppendLine()
                     rowBuilder.AppendLine(BuildString(row, column)) 'Transform Text
@@ -298,7 +302,7 @@ Public Class HTMLReportBuilder
         tableBuilder.AppendLine(bodyBuilder.ToString())
         tableBuilder.AppendLine("</table>")
         ' The finished table is delivered through _content at the TABLEBASE marker, not returned.
-        _content = ReplaceVariable(_content, TABLEBASE, tableBuilder.ToString())
+        _content = ReplaceVariable(_content, "TABLEBASE", tableBuilder.ToString())
     End Sub
     Public Sub SaveFile(ByVal path As String)
     End Sub
@@ -314,6 +318,39 @@ Public Class HTMLReportBuilder
 
     Public Sub SavePDF(ByVal path As String, Optional ByVal sysOpen As Boolean = False)
     End Sub
+#End Region
+#Region "Private Methods"
+    ''' <summary>
+    ''' The report file in the temporary folder that a new builder writes to.
+    ''' </summary>
+    Private Shared Function GetDefaultFilename() As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "HTMLReport.html")
+    End Function
+    ''' <summary>
+    ''' The file of the next page: the report file's name numbered with the page (HTMLReport_1.html,
+    ''' HTMLReport_2.html, ...).
+    ''' </summary>
+    Private Function GetNextDefaultFile() As String
+        If _baseFile Is Nothing Then _baseFile = If(String.IsNullOrEmpty(_file), GetDefaultFilename(), _file)
+        _page += 1
+        Return IO.Path.Combine(IO.Path.GetDirectoryName(_baseFile), IO.Path.GetFileNameWithoutExtension(_baseFile) & "_" & _page.ToString() & IO.Path.GetExtension(_baseFile))
+    End Function
+    ''' <summary>
+    ''' The cell text of the data row for the column (its value in the row's column of the same
+    ''' name, HTML encoded); empty when the row has no such column.
+    ''' </summary>
+    Private Shared Function BuildString(ByVal row As DataRow, ByVal column As ReportDataTableColumn) As String
+        If row Is Nothing OrElse column Is Nothing OrElse Not row.Table.Columns.Contains(column.Name) Then Return String.Empty
+        Return System.Net.WebUtility.HtmlEncode(Convert.ToString(row(column.Name), Globalization.CultureInfo.CurrentCulture))
+    End Function
+    ''' <summary>
+    ''' The content with the variable's marker (an HTML comment of its name, &lt;!--NAME--&gt;)
+    ''' replaced by the value.
+    ''' </summary>
+    Private Shared Function ReplaceVariable(ByVal content As String, ByVal name As String, ByVal value As String) As String
+        If content Is Nothing Then Return Nothing
+        Return content.Replace("<!--" & name & "-->", value)
+    End Function
 #End Region
 End Class
 End Namespace

@@ -398,6 +398,21 @@ Public Class InetTransfer
         Return True
     End Function
 
+    ''' <summary>
+    ''' Ends the request: keeps its response (Nothing when the request failed), ends the transfer
+    ''' and releases WaitForResponse.
+    ''' </summary>
+    Private Sub URIAsyncCallbackComplete(ByVal result As IAsyncResult)
+        Dim request As WebRequest = DirectCast(result.AsyncState, WebRequest)
+        Try
+            Me.m_Response = request.EndGetResponse(result)
+        Catch ex As WebException
+            Me.m_Response = Nothing
+        End Try
+        m_isBusy = False
+        If Not m_wasCancelled AndAlso Me.m_ResetEvent IsNot Nothing Then Me.m_ResetEvent.Set()
+    End Sub
+
     Private Sub WaitForResponse()
         ' WaitOne is called without a timeout and waits indefinitely.
         Me.m_ResetEvent.WaitOne()

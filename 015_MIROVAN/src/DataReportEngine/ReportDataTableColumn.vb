@@ -862,6 +862,54 @@ Public Class ReportDataTableColumn : Inherits ReportDataColumn
     End Property
 #End Region
 
+    Private mAlign As ALIGN
+
+    ''' <summary>
+    ''' The horizontal alignment of the column's cells.
+    ''' </summary>
+    <Category("Report Column"), DisplayName("Align"), Description("The Horizontal Alignment of the Report Data Table Column.")> _
+    Public Property Align() As ALIGN
+        Get
+            Return mAlign
+        End Get
+        Set(ByVal value As ALIGN)
+            mAlign = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The vertical alignment of the column's cells.
+    ''' </summary>
+    <Category("Report Column"), DisplayName("Vertical Align"), Description("The Vertical Alignment of the Report Data Table Column.")> _
+    Public Property VerticalAlign() As VALIGN
+        Get
+            Return mVAlign
+        End Get
+        Set(ByVal value As VALIGN)
+            mVAlign = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Whether the column is shown (it is not hidden).
+    ''' </summary>
+    <Browsable(False), XmlIgnore()> _
+    Public ReadOnly Property Visible() As Boolean
+        Get
+            Return Not Me.Hidden
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The column's heading: its header text, else its name.
+    ''' </summary>
+    <Browsable(False), XmlIgnore()> _
+    Public ReadOnly Property Heading() As String
+        Get
+            Return If(String.IsNullOrEmpty(Me.HeaderText), Me.Name, Me.HeaderText)
+        End Get
+    End Property
+
     ''' <summary>
     ''' Whether the column aggregates its values (it has its total enabled).
     ''' </summary>

@@ -79,6 +79,26 @@ Namespace DataReportEngine
 
         Public Property Columns() As TableColumns
 
+        ''' <summary>
+        ''' The table's caption (its title).
+        ''' </summary>
+        Public Property Heading() As String
+
+        ''' <summary>
+        ''' The table's horizontal alignment.
+        ''' </summary>
+        Public Property HorizontalAlign() As HAlign
+
+        ''' <summary>
+        ''' The vertical alignment of the table's rows and cells.
+        ''' </summary>
+        Public Property VerticalAlign() As HTML.VALIGN
+
+        ''' <summary>
+        ''' Whether the table is printed in pages (RowsPerPage rows to a page).
+        ''' </summary>
+        Public Property PagedPrint() As Boolean
+
 #End Region
 
 #Region " Variables  "

@@ -22,7 +22,7 @@ Partial Friend Class DelimitedTextProvider
     Public Overrides Property ConnectionString() As String
         Get
             If Readfile IsNot Nothing Then
-                Return Readfile.ConnectionString
+                Return Readfile.URIString
             Else
                 Return ""
             End If
@@ -63,7 +63,7 @@ Partial Friend Class DelimitedTextProvider
     Public Overrides ReadOnly Property ServerName() As String
         Get
             If Readfile IsNot Nothing Then
-                Return Readfile.ServerName
+                Return System.IO.Path.GetDirectoryName(Readfile.File)
             Else
                 Return ""
             End If
@@ -73,7 +73,7 @@ Partial Friend Class DelimitedTextProvider
     Public Overrides ReadOnly Property DataBase() As String
         Get
             If Readfile IsNot Nothing Then
-                Return Readfile.DataBase
+                Return System.IO.Path.GetFileName(Readfile.File)
             Else
                 Return ""
             End If
@@ -105,7 +105,7 @@ Partial Friend Class DelimitedTextProvider
             Return False
         End If
 
-        If System.IO.File.Exists(Readfile.FilePath) Then
+        If System.IO.File.Exists(Readfile.File) Then
             Return True
         Else
             MessageBox.Show("The file could not be found.", "Invalid File",

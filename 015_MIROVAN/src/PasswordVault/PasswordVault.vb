@@ -379,6 +379,44 @@ Namespace PasswordVault
     Public Class DataPasswordItems
         Inherits EngineCollectionBase(Of DataPasswordBase)
 
+        <NonSerialized()> _
+        Private _syncHelper As ReaderWriterSync
+
+        ''' <summary>
+        ''' The reader/writer lock that guards walks over the collection.
+        ''' </summary>
+        Private ReadOnly Property SyncHelper As ReaderWriterSync
+            Get
+                If _syncHelper Is Nothing Then _syncHelper = New ReaderWriterSync()
+                Return _syncHelper
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' A reader/writer lock whose read lock is held until the returned object is disposed.
+        ''' </summary>
+        Private NotInheritable Class ReaderWriterSync
+            Private ReadOnly _lock As New Threading.ReaderWriterLockSlim(Threading.LockRecursionPolicy.SupportsRecursion)
+
+            Public Function AcquireReaderLock() As IDisposable
+                _lock.EnterReadLock()
+                Return New Releaser(_lock)
+            End Function
+
+            Private NotInheritable Class Releaser
+                Implements IDisposable
+                Private _lock As Threading.ReaderWriterLockSlim
+                Public Sub New(ByVal heldLock As Threading.ReaderWriterLockSlim)
+                    _lock = heldLock
+                End Sub
+                Public Sub Dispose() Implements IDisposable.Dispose
+                    If _lock Is Nothing Then Return
+                    _lock.ExitReadLock()
+                    _lock = Nothing
+                End Sub
+            End Class
+        End Class
+
         '--------------------------------------------------------------------------
         ' Adds a new DataPasswordBase object to the Collection.
         '--------------------------------------------------------------------------

@@ -749,6 +749,13 @@ Namespace DataConnect.Core
 #Region "Property - Validations"
 
         ''' <summary>
+        ''' Whether a required value is given (not empty or blank).
+        ''' </summary>
+        Private Shared Function Validate(ByVal value As String) As Boolean
+            Return Not String.IsNullOrWhiteSpace(value)
+        End Function
+
+        ''' <summary>
         ''' IsValid is computed on every read. It is neither saved to XML nor shown in the grid.
         ''' </summary>
         <XmlIgnore()> _

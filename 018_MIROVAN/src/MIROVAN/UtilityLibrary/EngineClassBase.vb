@@ -140,6 +140,15 @@ Public MustInherit Class EngineClassBase
         RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs(nameOfProp))
     End Sub
     ''' <summary>
+    ''' Stores the new value in the property's field and raises PropertyChanged for the property;
+    ''' nothing happens when the new value equals the old one.
+    ''' </summary>
+    Protected Sub SetPropertyAndNotify(Of T)(ByVal nameOfProp As String, ByRef field As T, ByVal oldValue As T, ByVal newValue As T)
+        If Object.Equals(oldValue, newValue) Then Return
+        field = newValue
+        OnPropertyChanged(nameOfProp)
+    End Sub
+    ''' <summary>
     ''' Method used to trigger the changed event for this instance, triggered by Set(ByVal value As DataType) of ProeprtyType.
     ''' </summary>
     Public Sub OnChanged()
