@@ -20,7 +20,7 @@ Public Class AppUI
     Public Shared WithEvents ReportDesigner As ReportDesignerForm
 
     Public Shared WithEvents ReportLicenseForm As ReportPropertiesForm
-    Public Shared WithEvents ReportRecentFiles As ReportRecentFilesForm
+    Public Shared WithEvents ReportRecentFiles As UtilityLibrary.RecentFilesForm
 
     Public Shared WithEvents ReportLicenseAddIn As Object
 
@@ -76,7 +76,7 @@ Public Class AppUI
 
         ' Each call opens a new, independent window; unlike the managers, no instance is kept or
         ' reused.
-        Dim viewer As New SQLEncryptionToolForm
+        Dim viewer As New DataEncryptTool.EncrypterForm
         viewer.StartPosition = FormStartPosition.CenterScreen
         viewer.Show()
         viewer.BringToFront()
@@ -84,7 +84,7 @@ Public Class AppUI
     End Sub
 
     Public Shared Sub ShowDecryptionTool(Optional reportData As Reporting = Nothing)
-        Dim viewer As New SQLDecryptionToolForm
+        Dim viewer As New DataEncryptTool.DecrypterForm
         viewer.StartPosition = FormStartPosition.CenterScreen
         viewer.Show()
         viewer.BringToFront()
@@ -107,7 +107,7 @@ Public Class AppUI
     End Sub
 
     Public Shared Sub ShowChartDesigner(Optional designXml As String = "")
-        Dim viewer As New ChartDesignerForm
+        Dim viewer As New ReportChartDesignForm
         viewer.StartPosition = FormStartPosition.CenterScreen
 
         viewer.Show()
@@ -254,7 +254,7 @@ Public Class AppUI
 
     Public Shared Sub ShowRecentReportFiles(Optional parentForm As Form = Nothing)
         If ReportRecentFiles Is Nothing OrElse ReportRecentFiles.IsDisposed Then
-            ReportRecentFiles = New ReportRecentFilesForm
+            ReportRecentFiles = New UtilityLibrary.RecentFilesForm
             ReportRecentFiles.Show(parentForm)
         Else
             ReportRecentFiles.BringToFront()
@@ -291,9 +291,9 @@ Public Class AppUI
     End Sub
 
     Public Shared Sub ShowReportManager()
-        Static ReportManager As ReportManagerForm
+        Static ReportManager As ReportManagementTools
         If ReportManager Is Nothing OrElse ReportManager.IsDisposed Then
-            ReportManager = New MIROVAN.DataReportDesigner.ReportManagerForm
+            ReportManager = New MIROVAN.DataReportDesigner.ReportManagementTools
             ReportManager.MdiParent = AppUI.ApplicationShell
             ReportManager.Show()
         Else
