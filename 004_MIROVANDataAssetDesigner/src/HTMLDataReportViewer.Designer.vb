@@ -17,6 +17,8 @@ Partial Class HTMLDataReportViewer
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me.WaitDial = New MIROVAN.EnhControls.ProgressIndicator()
+        Me.ReportBuilder1 = New HTMLDataReportBuilder(Me)
+        Me.DataConnect1 = New DataFileConnect()
         Me.SuspendLayout()
         '
         'WaitDial
@@ -31,5 +33,7 @@ Partial Class HTMLDataReportViewer
     End Sub
 
     Friend WithEvents WaitDial As MIROVAN.EnhControls.ProgressIndicator
+    Friend ReportBuilder1 As HTMLDataReportBuilder
+    Friend DataConnect1 As DataFileConnect
 
 End Class

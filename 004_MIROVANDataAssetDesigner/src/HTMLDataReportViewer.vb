@@ -194,7 +194,7 @@ Partial Public Class HTMLDataReportViewer
     ''' <summary>
     ''' No data is passed in, so this returns whatever the builder currently holds.
     ''' </summary>
-    Public Function GetHTMLReport(Optional ByVal addPageBreaks As Boolean = True, Optional ByVal bg As MIROVAN.DataReportEngine.TableRow.HAlign = MIROVAN.DataReportEngine.TableRow.HAlign.Right) As String
+    Public Function GetHTMLReport(Optional ByVal addPageBreaks As Boolean = True, Optional ByVal bg As MIROVAN.DataReportEngine.TableRow.HAlign = MIROVAN.DataReportEngine.TableRow.HAlign.Right_Justify) As String
         'Builds a report based on the passed datatable and the current row config
 
         Dim strHTML As String = ReportBuilder1.GetXMLReport(addPageBreaks, bg)
@@ -206,7 +206,7 @@ Partial Public Class HTMLDataReportViewer
     ''' Unlike BuildReport, this overload neither resets nor loads the editor; it only returns the
     ''' markup.
     ''' </summary>
-    Public Function GetHTMLReport(ByVal data As DataTable, Optional ByVal addPageBreaks As Boolean = True, Optional ByVal bg As MIROVAN.DataReportEngine.TableRow.HAlign = MIROVAN.DataReportEngine.TableRow.HAlign.Right) As String
+    Public Function GetHTMLReport(ByVal data As DataTable, Optional ByVal addPageBreaks As Boolean = True, Optional ByVal bg As MIROVAN.DataReportEngine.TableRow.HAlign = MIROVAN.DataReportEngine.TableRow.HAlign.Right_Justify) As String
         'Builds a report based on the passed datatable and the current row config
 
         Dim strHTML As String

@@ -29,7 +29,7 @@ Partial Class HTMLReportBase
         Me.BrowserCtl = New System.Windows.Forms.WebBrowser()
         Me.lblEmpty = New System.Windows.Forms.Label()
         Me.lblLoading = New System.Windows.Forms.Button()
-        Me.TextBoxCtl = New System.Windows.Forms.RichTextBox()
+        Me.TextBoxCtl = New HTMLReportTextBox()
         Me.PrintPreviewDialog = New System.Windows.Forms.PrintPreviewDialog()
         Me.PrintDocument = New System.Drawing.Printing.PrintDocument()
         Me.PageSetupDialog = New System.Windows.Forms.PageSetupDialog()
@@ -174,7 +174,7 @@ Partial Class HTMLReportBase
     Friend WithEvents BrowserCtl As System.Windows.Forms.WebBrowser
     Friend WithEvents lblEmpty As System.Windows.Forms.Label
     Protected WithEvents lblLoading As System.Windows.Forms.Button
-    Friend WithEvents TextBoxCtl As System.Windows.Forms.RichTextBox
+    Friend WithEvents TextBoxCtl As HTMLReportTextBox
     Friend WithEvents PrintPreviewDialog As System.Windows.Forms.PrintPreviewDialog
     Friend WithEvents PrintDocument As System.Drawing.Printing.PrintDocument
     Friend WithEvents PageSetupDialog As System.Windows.Forms.PageSetupDialog

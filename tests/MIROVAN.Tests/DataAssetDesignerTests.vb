@@ -15,4 +15,34 @@ Public Class DataAssetDesignerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub HTMLDataReportViewer_BuildsTheReportOfATable()
+        Dim table As New DataTable("Orders")
+        table.Columns.Add("Item")
+        table.Rows.Add("A&B")
+        Using viewer As New HTMLDataReportViewer()
+            viewer.BuildReport(table)
+
+            Assert.Contains("<th>Item</th>", viewer.HTMLContent)
+            Assert.Contains("<td>A&amp;B</td>", viewer.HTMLContent)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HTMLDataReportViewer_TakesHeadingsAndAlignmentFromTheRowConfiguration()
+        Dim table As New DataTable("Orders")
+        table.Columns.Add("Qty")
+        table.Rows.Add("3")
+        Dim config As New MIROVAN.DataReportEngine.TableRow With {.Heading = "Stock"}
+        config.AddHeaderForField("Qty", "Quantity")
+        config.AddAlignForField("Qty", MIROVAN.DataReportEngine.TableRow.HAlign.Right_Justify)
+        Using viewer As New HTMLDataReportViewer With {.TableConfig = config}
+            viewer.BuildReport(table)
+
+            Assert.Contains("<caption>Stock</caption>", viewer.HTMLContent)
+            Assert.Contains("<th align=""right"">Quantity</th>", viewer.HTMLContent)
+            Assert.Contains("<td align=""right"">3</td>", viewer.HTMLContent)
+        End Using
+    End Sub
+
 End Class

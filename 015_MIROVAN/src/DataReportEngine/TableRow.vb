@@ -23,38 +23,56 @@ Namespace DataReportEngine
 #Region " Methods  "
 
         Public Sub AddHeaderForField(ByVal sField As String, ByVal sHeader As String)
-
+            If Headers Is Nothing Then Headers = New Dictionary(Of String, String)
+            Headers(sField) = sHeader
         End Sub
 
         Public Function GetHeaderForField(ByVal sField As String) As String
-
+            If Headers Is Nothing OrElse Not Headers.ContainsKey(sField) Then Return Nothing
+            Return Headers(sField)
         End Function
 
         Public Sub AddAlignForField(ByVal sField As String, ByVal nAlign As HAlign)
-
+            If Aligns Is Nothing Then Aligns = New Dictionary(Of String, HAlign)
+            Aligns(sField) = nAlign
         End Sub
 
         ''' <summary>
         ''' Alignment is stored as HAlign but returned as String.
         ''' </summary>
         Public Function GetAlignForField(ByVal sField As String) As String
-
+            If Aligns Is Nothing OrElse Not Aligns.ContainsKey(sField) Then Return Nothing
+            Return GetAlignForTable(Aligns(sField))
         End Function
 
+        ''' <summary>
+        ''' The HTML align value of the alignment (left, right or center).
+        ''' </summary>
         Public Function GetAlignForTable(ByVal nAlign As HAlign) As String
-
+            Select Case nAlign
+                Case HAlign.Left_Justify : Return "left"
+                Case HAlign.Right_Justify : Return "right"
+                Case Else : Return "center"
+            End Select
         End Function
 
+        ''' <summary>
+        ''' Whether a header, alignment or width has been set for the field.
+        ''' </summary>
         Public Function FieldExists(ByVal sField As String) As Boolean
-
+            Return (Headers IsNot Nothing AndAlso Headers.ContainsKey(sField)) OrElse
+                   (Aligns IsNot Nothing AndAlso Aligns.ContainsKey(sField)) OrElse
+                   (Widths IsNot Nothing AndAlso Widths.ContainsKey(sField))
         End Function
 
         Public Sub AddWidthForField(ByVal sField As String, ByVal sWidth As String)
-
+            If Widths Is Nothing Then Widths = New Dictionary(Of String, String)
+            Widths(sField) = sWidth
         End Sub
 
         Public Function GetWidthForField(ByVal sField As String) As String
-
+            If Widths Is Nothing OrElse Not Widths.ContainsKey(sField) Then Return Nothing
+            Return Widths(sField)
         End Function
 
 #End Region
