@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Namespace DataReportDesigner
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class HTMLDataReportViewer
-    Inherits HTMLReportBase
+    Inherits DataAssetDesigner.HTMLReportBase
 
     ''UserControl overrides dispose to clean up the component list.
     <DebuggerNonUserCode()>

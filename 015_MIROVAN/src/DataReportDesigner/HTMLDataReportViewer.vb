@@ -7,7 +7,7 @@ Imports System.Threading
 Namespace DataReportDesigner
 <System.Drawing.ToolboxBitmap(GetType(HTMLDataReportViewer), "LoansReport.ToolboxBitmap")>
 Public Class HTMLDataReportViewer
-    Inherits HTMLReportBase
+    Inherits DataAssetDesigner.HTMLReportBase
 
     Private Const m_Validate As Boolean = True
     Private m_HasChanges As Boolean
@@ -104,7 +104,7 @@ Public Class HTMLDataReportViewer
     End Sub
 
     Public Sub LoadFile(aFile As String)
-        wdBrowser.Url = New Uri(aFile)
+        BrowserCtl.Url = New Uri(aFile)
 
     End Sub
 
@@ -120,7 +120,7 @@ Public Class HTMLDataReportViewer
     Public Sub BuildReport(ByVal aFile As String)
         Try
             ShowWait = True
-            Dim str As String = New MIROVAN.DataReportEngine.HTMLReportDesigner.HTMLReportEngine().GetHTMLReport(aFile)
+            Dim str As String = New MIROVAN.DataReportEngine.HTMLReportBuilder().GetFileContent(aFile)
             ShowWait = False
             LoadContent(str, False)
         Catch ex As Exception
@@ -167,7 +167,7 @@ Public Class HTMLDataReportViewer
         ' Nothing data gives a Nothing result.
         If aData Is Nothing Then Exit Function
 
-        Return New MIROVAN.DataReportEngine.HTMLReportDesigner.HTMLReportEngine().GetHTMLReport(aData, mTableRow, True, HorizontalAlign, CompactStyle,, True)
+        Return New MIROVAN.DataReportEngine.HTMLReportBuilder().GetHTMLReport(aData, True, HorizontalAlign)
 
 
     End Function
@@ -179,7 +179,7 @@ Public Class HTMLDataReportViewer
     ''' </summary>
     Public Function SaveContent(ByVal aFile As String) As Boolean
         Try
-            IO.File.WriteAllText(aFile, wdBrowser.Text)
+            IO.File.WriteAllText(aFile, BrowserCtl.DocumentText)
             Return True
         Catch ex As Exception
             ShowError(ex)

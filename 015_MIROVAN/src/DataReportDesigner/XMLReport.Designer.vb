@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Namespace DataReportDesigner
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class XMLReport
-    Inherits HTMLReportBase
+    Inherits DataAssetDesigner.HTMLReportBase
 
 
     'UserControl overrides dispose to clean up the component list.

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Namespace DataReportDesigner
 <System.Drawing.ToolboxBitmap(GetType(MIROVAN.DataReportDesigner.XMLReport), "LoanXMLReport.ToolboxBitmap")> _
 Partial Public Class XMLReport
-    Inherits HTMLReportBase
+    Inherits DataAssetDesigner.HTMLReportBase
 
 
 #Region "Properties"

@@ -1,5 +1,6 @@
 Imports MIROVAN.UtilityLibrary
 
+Namespace DataAssetDesigner
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class HTMLReportBase
     Inherits MIROVAN.EnhControls.ControlClassBase
@@ -68,7 +69,7 @@ Partial Class HTMLReportBase
         '
         'lblLoading
         '
-        Me.lblLoading.Image = Global.MIROVAN.DataAssetDesigner.My.Resources.Resources.Read
+        Me.lblLoading.Image = Global.MIROVAN.My.Resources.Resources.Read
         Me.lblLoading.Location = New System.Drawing.Point(0, 0)
         Me.lblLoading.Name = "lblLoading"
         Me.lblLoading.Size = New System.Drawing.Size(50, 30)
@@ -103,7 +104,7 @@ Partial Class HTMLReportBase
         '
         'TextSaveToolStripMenuItem
         '
-        Me.TextSaveToolStripMenuItem.Image = Global.MIROVAN.DataAssetDesigner.My.Resources.Resources.FileSave
+        Me.TextSaveToolStripMenuItem.Image = Global.MIROVAN.My.Resources.Resources.FileSave
         Me.TextSaveToolStripMenuItem.Name = "TextSaveToolStripMenuItem"
         Me.TextSaveToolStripMenuItem.Size = New System.Drawing.Size(217, 22)
         Me.TextSaveToolStripMenuItem.Text = "Save Report..."
@@ -126,14 +127,14 @@ Partial Class HTMLReportBase
         '
         'TextPrintToolStripMenuItem
         '
-        Me.TextPrintToolStripMenuItem.Image = Global.MIROVAN.DataAssetDesigner.My.Resources.Resources.Print
+        Me.TextPrintToolStripMenuItem.Image = Global.MIROVAN.My.Resources.Resources.Print
         Me.TextPrintToolStripMenuItem.Name = "TextPrintToolStripMenuItem"
         Me.TextPrintToolStripMenuItem.Size = New System.Drawing.Size(217, 22)
         Me.TextPrintToolStripMenuItem.Text = "Print Report..."
         '
         'TextPreviewToolStripMenuItem
         '
-        Me.TextPreviewToolStripMenuItem.Image = Global.MIROVAN.DataAssetDesigner.My.Resources.Resources.PrintPreview
+        Me.TextPreviewToolStripMenuItem.Image = Global.MIROVAN.My.Resources.Resources.PrintPreview
         Me.TextPreviewToolStripMenuItem.Name = "TextPreviewToolStripMenuItem"
         Me.TextPreviewToolStripMenuItem.Size = New System.Drawing.Size(217, 22)
         Me.TextPreviewToolStripMenuItem.Text = "Print &Preview..."
@@ -192,3 +193,4 @@ Partial Class HTMLReportBase
     Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
 
 End Class
+End Namespace

@@ -3,6 +3,7 @@ Imports MIROVAN.EnhControls
 Imports System.Drawing.Printing
 Imports MIROVAN.UtilityLibrary
 
+Namespace DataAssetDesigner
 Partial Public Class HTMLReportBase
 
 #Region "Events"
@@ -197,6 +198,21 @@ Partial Public Class HTMLReportBase
 
     End Sub
 
+    ''' <summary>
+    ''' Shows the given HTML in the browser and its text in the text view.
+    ''' </summary>
+    Public Sub LoadFromString(ByVal html As String)
+        Me.BrowserCtl.DocumentText = html
+        Me.TextBoxCtl.Text = html
+    End Sub
+
+    ''' <summary>
+    ''' Lets the text view be edited (True) or makes it read-only (False).
+    ''' </summary>
+    Public Sub SetEditMode(ByVal editMode As Boolean)
+        Me.TextBoxCtl.ReadOnly = Not editMode
+    End Sub
+
     Public Overridable Sub Clear()
 
     End Sub
@@ -256,3 +272,4 @@ Partial Public Class HTMLReportBase
 #End Region
 
 End Class
+End Namespace
