@@ -69,6 +69,25 @@ Partial Public Class ReportDesignerForm
     End Sub
 
 #End Region
+
+    ''' <summary>
+    ''' Starts a new report from the given design XML (an empty one when none is given).
+    ''' </summary>
+    Public Sub NewFile(Optional ByVal designXml As String = "")
+        Me.ReportFileName = ""
+        Me.ReportXML = designXml
+        Me.LastReportXML = designXml
+        Me.XmlReportModified = False
+    End Sub
+
+    ''' <summary>
+    ''' Opens a report file from the recent files list.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal filename As String) Implements UtilityLibrary.IMRUClient.OpenMRUFile
+        NewFile(IO.File.ReadAllText(filename))
+        Me.ReportFileName = filename
+    End Sub
+
     ''' <summary>
     ''' Allows the program to close.
     ''' </summary>
@@ -117,7 +136,7 @@ Partial Public Class ReportDesignerForm
     ''' <summary>
     ''' Used to define the collection screens within the workspace.
     ''' </summary>
-    Public WithEvents ScreenCollectionEditor As DataReportEngine.ScreenCollectionEditor
+    Public WithEvents ScreenCollectionEditor As UtilityLibrary.ScreenCollectionEditor
 
 
     ''' <summary>
@@ -125,7 +144,7 @@ Partial Public Class ReportDesignerForm
     ''' previous object and attaches them to the new one. Setting it to Nothing leaves them
     ''' unattached.
     ''' </summary>
-    Private WithEvents BaseEventSink As DataReportEngine.EngineClassBase
+    Private WithEvents BaseEventSink As UtilityLibrary.EngineClassBase
 
 End Class
 End Namespace
