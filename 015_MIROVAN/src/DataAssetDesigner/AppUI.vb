@@ -11,5 +11,11 @@ Namespace DataAssetDesigner
         ''' </summary>
         Public Shared Property ApplicationShell As Form
 
+        ''' <summary>
+        ''' Whether the program's tools window shows beside its designers: when a designer opens,
+        ''' the tools window, if there is one, is shown (True) or hidden (False).
+        ''' </summary>
+        Public Shared Property ApplicationTools As Boolean = True
+
     End Class
 End Namespace

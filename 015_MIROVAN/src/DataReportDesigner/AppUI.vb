@@ -5,17 +5,14 @@ Namespace DataReportDesigner
 ''' Shared entry points that open the designer's windows. Most keep one instance in a shared field
 ''' and reuse it until that form is disposed.
 ''' </summary>
-Public Class AppUI
+Partial Public Class AppUI
     Inherits DataAssetDesigner.AppUI
 
     Public Const AddIn_ReportLicensing As String = "MIROVAN.ReportLicensing.dll"
 
     Public Shared WithEvents ReportPublishManagement As ReportPublishManagementForm
-    Public Shared WithEvents ReportEntitlementManagement As ReportEntitlementManagementForm
     Public Shared WithEvents ReportTemplateManagement As ReportTemplateManagementForm
-    Public Shared WithEvents ReportTemplateSelection As ReportTemplateSelectionForm
     Public Shared WithEvents ReportFragmentManagement As ReportFragmentLibraryForm
-    Public Shared WithEvents ReportFragmentSelection As ReportFragmentSelectionForm
     Public Shared WithEvents ReportManagementTools As ReportManagementTools
     Public Shared WithEvents ReportDesigner As ReportDesignerForm
 
@@ -91,21 +88,6 @@ Public Class AppUI
 
     End Sub
 
-    Public Shared Sub ShowFileEncryptionTool(Optional parentForm As Form = Nothing)
-        Dim viewer As New FileEncryptionTool
-
-        ' With parentForm left as Nothing the tool is shown without an owner.
-        viewer.Show(parentForm)
-    End Sub
-
-    Public Shared Sub ShowEncryptionSettings()
-        Dim viewer As New MIROVAN.DataReportDesigner.SQLEncryptionSettings
-        viewer.StartPosition = FormStartPosition.CenterScreen
-        viewer.Show()
-        viewer.BringToFront()
-
-    End Sub
-
     Public Shared Sub ShowChartDesigner(Optional designXml As String = "")
         Dim viewer As New ReportChartDesignForm
         viewer.StartPosition = FormStartPosition.CenterScreen
@@ -141,43 +123,12 @@ Public Class AppUI
         End If
     End Sub
 
-    ''' <summary>
-    ''' parentForm and targetControl are used only when the form is created; a reused form keeps its
-    ''' original target.
-    ''' </summary>
-    Public Shared Sub ShowReportTemplateSelection(Optional parentForm As Form = Nothing, Optional targetControl As ReportDesignerForm = Nothing)
-        If ReportTemplateSelection Is Nothing OrElse ReportTemplateSelection.IsDisposed Then
-            ReportTemplateSelection = New ReportTemplateSelectionForm(parentForm, targetControl)
-            ReportTemplateSelection.Show(parentForm)
-        Else
-            ReportTemplateSelection.BringToFront()
-        End If
-    End Sub
-
     Public Shared Sub ShowReportFragmentLibrary(Optional parentForm As Form = Nothing)
         If ReportFragmentManagement Is Nothing OrElse ReportFragmentManagement.IsDisposed Then
             ReportFragmentManagement = New ReportFragmentLibraryForm
             ReportFragmentManagement.Show(parentForm)
         Else
             ReportFragmentManagement.BringToFront()
-        End If
-    End Sub
-
-    Public Shared Sub ShowReportFragmentSelection(Optional parentForm As Form = Nothing, Optional targetControl As ReportDesignerForm = Nothing)
-        If ReportFragmentSelection Is Nothing OrElse ReportFragmentSelection.IsDisposed Then
-            ReportFragmentSelection = New ReportFragmentSelectionForm(parentForm, targetControl)
-            ReportFragmentSelection.Show(parentForm)
-        Else
-            ReportFragmentSelection.BringToFront()
-        End If
-    End Sub
-
-    Public Shared Sub ShowReportEntitlementManagement(Optional parentForm As Form = Nothing)
-        If ReportEntitlementManagement Is Nothing OrElse ReportEntitlementManagement.IsDisposed Then
-            ReportEntitlementManagement = New ReportEntitlementManagementForm
-            ReportEntitlementManagement.Show(parentForm)
-        Else
-            ReportEntitlementManagement.BringToFront()
         End If
     End Sub
 
@@ -226,32 +177,6 @@ Public Class AppUI
 
     End Function
 #Region " Form Handlers "
-    Public Shared Sub CheckAutoSaveRecover()
-        ' check recover 
-        CheckDesktopRecovery()
-
-
-        Dim filePathRecover As String = IO.Path.Combine(DtsDesktop.ApplicationDataPath, DesktopController.AutoSaveRecoverTag)
-
-        ' AutoSaveAbort acts as a one-shot latch: the first call sets it, and later calls return
-        ' before prompting.
-        If DesktopController.AutoSaveAbort Then Exit Sub
-        DesktopController.AutoSaveAbort = True
-
-        Dim result As DialogResult = MessageBox.Show("The application encountered an unexpected problem and must close." & Environment.NewLine &
-                                                     "Whenever possible the application will auto-save all open files." & Environment.NewLine &
-                                                     "Would you like to recover now?",
-                                                     "Asset Recovery Manager",
-                                                     MessageBoxButtons.YesNo, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
-
-
-        ' The recovery selector opens only on Yes.
-        If result = DialogResult.Yes Then
-            DesktopController.DisplayRecoverySelector()
-        End If
-
-    End Sub
-
     Public Shared Sub ShowRecentReportFiles(Optional parentForm As Form = Nothing)
         If ReportRecentFiles Is Nothing OrElse ReportRecentFiles.IsDisposed Then
             ReportRecentFiles = New UtilityLibrary.RecentFilesForm
@@ -261,34 +186,6 @@ Public Class AppUI
         End If
     End Sub
 #End Region
-
-#Region " DTS Designer Launch Methods "
-    Public Shared Sub ShowDataTableDesigner(Optional designXml As String = "")
-        DtsDesktop.ShowDataTableDesigner(designXml)
-
-    End Sub
-
-    Public Shared Sub ShowDataSourceDesigner(Optional designXml As String = "")
-        DtsDesktop.ShowDataSourceDesigner(designXml)
-
-    End Sub
-#End Region
-    Public Shared Sub ShowRSSFeeds()
-        ' A Static local keeps the feed window across calls. It opens as an MDI child of
-        ' ApplicationShell.
-        Static FeedMain As frmFeedMain
-        If FeedMain Is Nothing OrElse FeedMain.IsDisposed Then
-            ' The feeds section is read only when a new window is created.
-            Dim feeds = MIROVAN.DataReportEngine.RSSFeedsSection.GetSection
-            FeedMain = New frmFeedMain(feeds)
-            FeedMain.MdiParent = AppUI.ApplicationShell
-            FeedMain.Show()
-        Else
-            FeedMain.BringToFront()
-        End If
-
-
-    End Sub
 
     Public Shared Sub ShowReportManager()
         Static ReportManager As ReportManagementTools

@@ -157,6 +157,18 @@ Public Class ReportManagementTools
 
     End Sub
 
+    ''' <summary>
+    ''' Shows the tools window in front (True) or hides it (False).
+    ''' </summary>
+    Public Sub DisplayTools(ByVal visible As Boolean)
+        If visible Then
+            Me.Show()
+            Me.BringToFront()
+        Else
+            Me.Hide()
+        End If
+    End Sub
+
     Public Sub LoadData()
 
         ' Select Case True takes the first case that is True, so IsHandheld is checked before

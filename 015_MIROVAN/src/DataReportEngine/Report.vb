@@ -1647,6 +1647,19 @@ Namespace DataReportEngine
 
 #End Region
 
+#Region "GetDataSourceContext"
+
+        ''' <summary>
+        ''' The data source context of the given name among the report data's contexts; Nothing
+        ''' when there is no report data or no context of that name.
+        ''' </summary>
+        Public Shared Function GetDataSourceContext(ByVal reportName As String, ByVal reportData As Reporting) As ReportDataSourceContext
+            If reportData Is Nothing OrElse reportData.ReportDataSourceContexts Is Nothing Then Return Nothing
+            Return reportData.ReportDataSourceContexts.FirstOrDefault(Function(context) context.Name = reportName)
+        End Function
+
+#End Region
+
 #Region "OnCancel"
 
         ''' <summary>
