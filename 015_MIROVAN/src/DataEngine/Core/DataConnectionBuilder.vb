@@ -85,9 +85,8 @@ Namespace DataEngine.Core
          DisplayName("Data Source Type")>
         Public Property DataSourceType As DataSourceTypes
             Get
-                ' This returns DataSource(dsType) rather than the raw field, while HasType and the
-                ' Is properties below test the raw dsType.
-                Return DataSource(dsType)
+                ' HasType and the Is properties below test this same dsType.
+                Return dsType
             End Get
             Set(ByVal kind As DataSourceTypes)
                 dsType = kind
@@ -189,7 +188,7 @@ Namespace DataEngine.Core
         <Browsable(False), XmlIgnore()>
         Public ReadOnly Property IsValid() As Boolean
             Get
-                Return DbConnValid
+                Return DbConnValid(dsType, conString)
             End Get
         End Property
 
@@ -230,10 +229,8 @@ Namespace DataEngine.Core
         ''' Gets the Data File URI from the Data Connection.
         ''' </summary>
         Public Function GetDataFileURI() As String
-            Dim uriBuilder As DataURIBuilder = New DataURIBuilder()
-
             ' New Uri throws when the Data Source value is Nothing or is not an absolute URI.
-            uriBuilder.URI = New Uri(GetDataSourceName())
+            Dim uriBuilder As DataURIBuilder = New DataURIBuilder(New Uri(GetDataSourceName()))
 
             ' The key's text is converted numerically to URIOptions, so it must hold numeric text
             ' or the conversion throws.

@@ -15,8 +15,9 @@ Namespace DataEngine.Core
     End Enum
 
     ''' <summary>
-    ''' Same names and values as MIROVAN.DataConnect.Core.DataSourceTypes, yet a distinct type;
-    ''' converting between them needs a cast through Integer.
+    ''' The names and values of MIROVAN.DataConnect.Core.DataSourceTypes, yet a distinct type;
+    ''' converting between them needs a cast through Integer. The data engine adds SQLite (a new
+    ''' data source's type) and Null_Data (no type, the same value as None).
     ''' </summary>
     Public Enum DataSourceTypes As Integer
         <Description("No Data Source Type Specified!")>
@@ -57,6 +58,10 @@ Namespace DataEngine.Core
         Web_Scraper_Single = 17
         <Description("Data Source is a File of Website / Webpage URLs for Web Scraping")>
         Web_Scraper_Multi = 18
+        <Description("Data Source is a SQLite Database")>
+        SQLite = 19
+        <Description("No Data Source Type Specified!")>
+        Null_Data = 0
     End Enum
 
     ''' <summary>

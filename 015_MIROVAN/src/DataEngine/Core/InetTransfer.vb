@@ -23,6 +23,39 @@ Public Class InetTransfer
   Inherits EngineClassBase
 
   ''' <summary>
+  ''' The transfer's token, made when the transfer is created from the time, the machine and the
+  ''' millisecond.
+  ''' </summary>
+  Private RandomText As String
+
+  ''' <summary>
+  ''' Encodes the transfer's token.
+  ''' </summary>
+  Private Shared ReadOnly sysENG As New TokenEncoder()
+
+  Private NotInheritable Class TokenEncoder
+
+    ''' <summary>
+    ''' The key the tokens are encoded with.
+    ''' </summary>
+    Public ReadOnly Property KeyPhrase As String
+      Get
+        Return GetType(InetTransfer).FullName
+      End Get
+    End Property
+
+    ''' <summary>
+    ''' The text's keyed hash (HMAC-SHA256 with the key) in base64.
+    ''' </summary>
+    Public Function Encode(ByVal text As String, ByVal key As String) As String
+      Using hmac As New System.Security.Cryptography.HMACSHA256(System.Text.Encoding.UTF8.GetBytes(key))
+        Return Convert.ToBase64String(hmac.ComputeHash(System.Text.Encoding.UTF8.GetBytes(text)))
+      End Using
+    End Function
+
+  End Class
+
+  ''' <summary>
   ''' A manual-reset event stays signalled, releasing every waiter, until Reset is called.
   ''' </summary>
   Private ResetEvent As ManualResetEvent ' Declares a ManualReset Event object.

@@ -1,0 +1,332 @@
+Imports System.ComponentModel
+Imports System.Data.Common
+Imports System.Xml.Serialization
+
+Namespace DataEngine.Core
+
+    ''' <summary>
+    ''' The base of the data engine's data classes: a record of a data source table. A class puts
+    ''' its record's values in Items (GetRowDataItems) and reads them back from its current data
+    ''' row through GetRowDataValue (SetRowDataItems); it keeps the data connection it reads the
+    ''' record through (source type, connection string, data name, setting, user, password and
+    ''' catalog) and its data source.
+    ''' </summary>
+    <Serializable()>
+    Public MustInherit Class EngineDataClassBase
+        Inherits EngineClassBase
+
+        ''' <summary>
+        ''' How a data class loads its data.
+        ''' </summary>
+        <Serializable()>
+        Public Class DataLoadOptions
+            ''' <summary>
+            ''' Whether a missing data file is passed over instead of failing the load.
+            ''' </summary>
+            Public Property IgnoreNoFileFound As Boolean
+        End Class
+
+        ''' <summary>
+        ''' The name of the data table the class's records are kept in.
+        ''' </summary>
+        Protected m_strTableName As String
+
+        ''' <summary>
+        ''' The data row of the current record.
+        ''' </summary>
+        <NonSerialized()> Protected pRowData As DataRow
+
+        ''' <summary>
+        ''' The open connection of the data source, when one is open.
+        ''' </summary>
+        <NonSerialized()> Protected clsDBConnection As DbConnection
+
+        <NonSerialized()> Private _dataSource As DataSource
+        Private ReadOnly _items As New Dictionary(Of String, Object)
+        Private _loadOptions As New DataLoadOptions
+        Private _id As Integer
+        Private _guid As String
+        Private _commandTimeout As Integer
+        Private _dataTruncate As Boolean = True
+        Private _tablePrefix As String
+        Private _dbSourceType As DataSourceTypes
+        Private _dbConnection As String
+        Private _dataName As String
+        Private _dataSetting As String
+        Private _dataUser As String
+        Private _dataPassword As String
+        Private _dataCatalog As String
+
+        Public Sub New()
+            MyBase.New()
+        End Sub
+
+#Region "Record"
+
+        <Browsable(False)>
+        Public Overridable Property ID As Integer
+            Get
+                Return _id
+            End Get
+            Set(ByVal value As Integer)
+                _id = value
+            End Set
+        End Property
+
+        <Browsable(False)>
+        Public Overridable Property GUID As String
+            Get
+                Return _guid
+            End Get
+            Set(ByVal value As String)
+                _guid = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' The record's values by name, as GetRowDataItems gives them.
+        ''' </summary>
+        <Browsable(False), XmlIgnore()>
+        Protected ReadOnly Property Items As Dictionary(Of String, Object)
+            Get
+                Return _items
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Puts the record's values in Items.
+        ''' </summary>
+        Protected Overridable Sub GetRowDataItems()
+        End Sub
+
+        ''' <summary>
+        ''' Sets the record's values from the current data row.
+        ''' </summary>
+        Protected Overridable Sub SetRowDataItems()
+        End Sub
+
+        ''' <summary>
+        ''' The value of the named column in the current data row, converted to the value's type;
+        ''' the current value when there is no row, no such column or the column is empty.
+        ''' </summary>
+        Protected Function GetRowDataValue(Of T)(ByVal name As String, ByVal current As T) As T
+            If pRowData Is Nothing OrElse Not pRowData.Table.Columns.Contains(name) Then Return current
+            Dim value As Object = pRowData(name)
+            If value Is Nothing OrElse TypeOf value Is DBNull Then Return current
+            Return DirectCast(Microsoft.VisualBasic.CompilerServices.Conversions.ChangeType(value, GetType(T)), T)
+        End Function
+
+        ''' <summary>
+        ''' Adds to the current row's table a column for each of the record's values that it does
+        ''' not have yet; False when there is no current row.
+        ''' </summary>
+        Protected Overridable Function CreateDataColumns() As Boolean
+            If pRowData Is Nothing Then Return False
+            Items.Clear()
+            GetRowDataItems()
+            For Each item As KeyValuePair(Of String, Object) In Items
+                If Not pRowData.Table.Columns.Contains(item.Key) Then
+                    pRowData.Table.Columns.Add(item.Key, If(item.Value Is Nothing, GetType(String), item.Value.GetType()))
+                End If
+            Next
+            Return True
+        End Function
+
+#End Region
+
+#Region "Loading"
+
+        <Browsable(False), XmlIgnore()>
+        Public Property LoadOptions As DataLoadOptions
+            Get
+                Return _loadOptions
+            End Get
+            Set(ByVal value As DataLoadOptions)
+                _loadOptions = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Whether the data file at the path exists.
+        ''' </summary>
+        Public Overridable Function FileExists(ByVal path As String) As Boolean
+            Return Not String.IsNullOrEmpty(path) AndAlso IO.File.Exists(path)
+        End Function
+
+        ''' <summary>
+        ''' The data source the class reads its records from.
+        ''' </summary>
+        <Browsable(False), XmlIgnore()>
+        Public Property DataSource As DataSource
+            Get
+                Return _dataSource
+            End Get
+            Set(ByVal value As DataSource)
+                _dataSource = value
+            End Set
+        End Property
+
+        Public Overridable Property CommandTimeout As Integer
+            Get
+                Return _commandTimeout
+            End Get
+            Set(ByVal value As Integer)
+                _commandTimeout = value
+            End Set
+        End Property
+
+        Public Overridable Property DataTruncate As Boolean
+            Get
+                Return _dataTruncate
+            End Get
+            Set(ByVal value As Boolean)
+                _dataTruncate = value
+            End Set
+        End Property
+
+        Public Overridable Property TablePrefix As String
+            Get
+                Return _tablePrefix
+            End Get
+            Set(ByVal value As String)
+                _tablePrefix = value
+            End Set
+        End Property
+
+#End Region
+
+#Region "Connection"
+
+        Protected Property DbSourceType As DataSourceTypes
+            Get
+                Return _dbSourceType
+            End Get
+            Set(ByVal value As DataSourceTypes)
+                _dbSourceType = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' The connection string.
+        ''' </summary>
+        Protected Property DbConnection As String
+            Get
+                Return _dbConnection
+            End Get
+            Set(ByVal value As String)
+                _dbConnection = value
+            End Set
+        End Property
+
+        Protected Property DataName As String
+            Get
+                Return _dataName
+            End Get
+            Set(ByVal value As String)
+                _dataName = value
+            End Set
+        End Property
+
+        Protected Property DataSetting As String
+            Get
+                Return _dataSetting
+            End Get
+            Set(ByVal value As String)
+                _dataSetting = value
+            End Set
+        End Property
+
+        Protected Property DataUser As String
+            Get
+                Return _dataUser
+            End Get
+            Set(ByVal value As String)
+                _dataUser = value
+            End Set
+        End Property
+
+        Protected Property DataPassword As String
+            Get
+                Return _dataPassword
+            End Get
+            Set(ByVal value As String)
+                _dataPassword = value
+            End Set
+        End Property
+
+        Protected Property DataCatalog As String
+            Get
+                Return _dataCatalog
+            End Get
+            Set(ByVal value As String)
+                _dataCatalog = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' The user of the connection string (User ID or UID), else DataUser.
+        ''' </summary>
+        Protected ReadOnly Property DBUserID As String
+            Get
+                Return If(ConnectionKey("User ID", "UID"), DataUser)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The password of the connection string (Password or PWD), else DataPassword.
+        ''' </summary>
+        Protected ReadOnly Property DBUserPassword As String
+            Get
+                Return If(ConnectionKey("Password", "PWD"), DataPassword)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Whether the connection has a type and a connection string.
+        ''' </summary>
+        Protected ReadOnly Property DbConnValid As Boolean
+            Get
+                Return Engine.DbConnValid(DbSourceType, DbConnection)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The name of the connection's data source type.
+        ''' </summary>
+        Protected Function GetDBTypeName() As String
+            Return [Enum].GetName(GetType(DataSourceTypes), DbSourceType)
+        End Function
+
+        ''' <summary>
+        ''' Sets the connection's type and, when one is given, its connection string; an open
+        ''' connection is let go.
+        ''' </summary>
+        Protected Sub SetDBConnection(ByVal type As DataSourceTypes, Optional ByVal connectionString As String = Nothing)
+            DbSourceType = type
+            If connectionString IsNot Nothing Then DbConnection = connectionString
+            clsDBConnection = Nothing
+        End Sub
+
+        ''' <summary>
+        ''' The value of the first of the keys that the connection string holds, or Nothing.
+        ''' </summary>
+        Private Function ConnectionKey(ByVal ParamArray keys() As String) As String
+            If String.IsNullOrEmpty(DbConnection) Then Return Nothing
+            Dim builder As New DbConnectionStringBuilder()
+            Try
+                builder.ConnectionString = DbConnection
+            Catch ex As ArgumentException
+                Return Nothing
+            End Try
+            Dim value As Object = Nothing
+            For Each key As String In keys
+                If builder.TryGetValue(key, value) Then Return Convert.ToString(value)
+            Next
+            Return Nothing
+        End Function
+
+#End Region
+
+    End Class
+
+End Namespace
