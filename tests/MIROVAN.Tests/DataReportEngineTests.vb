@@ -30,4 +30,41 @@ Public Class DataReportEngineTests
         Assert.Equal("", XPath.Evaluate(XPathExpression.Compile("/report/row[@region='East']"), ReportData()))
     End Sub
 
+    Private Shared Function SalesData() As DataSet
+        Dim sales As New DataTable("Sales")
+        sales.Columns.Add("Region", GetType(String))
+        sales.Columns.Add("Amount", GetType(Integer))
+        For Each row In {New Object() {"North", 15}, New Object() {"South", 3}, New Object() {"East", 40}, New Object() {"West", 9}}
+            sales.Rows.Add(row)
+        Next
+        Dim data As New DataSet()
+        data.Tables.Add(sales)
+        Return data
+    End Function
+
+    ''' <summary>
+    ''' A report's data set filter picks its table from the data, then filters, sorts and limits
+    ''' the rows the report shows.
+    ''' </summary>
+    <Fact>
+    Public Sub DataSetFilter_FiltersSortsAndLimitsTheReportTable()
+        Dim filter As New DataSetFilter With {.TableName = "Sales", .SelectFilter = "Amount > 5", .SortOrder = "Amount DESC", .RowLimit = 2}
+
+        Dim shown As DataTable = filter.GetDataTable(SalesData())
+
+        Assert.Equal({"East", "North"}, shown.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Region"))).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' A row limit of -1 stands for no rows at all; 0 for no limit.
+    ''' </summary>
+    <Fact>
+    Public Sub DataSetFilter_RowLimitMinusOneShowsNoRows()
+        Dim filter As New DataSetFilter With {.TableName = "Sales", .RowLimit = -1}
+        Assert.Equal(0, filter.GetDataTable(SalesData()).Rows.Count)
+
+        filter.RowLimit = 0
+        Assert.Equal(4, filter.GetDataTable(SalesData()).Rows.Count)
+    End Sub
+
 End Class

@@ -8,12 +8,13 @@ Namespace DataReportEngine
     Public Module TableExtensions
 
         ''' <summary>
-        ''' A new table with the same columns that holds the first count rows of the table. A count
-        ''' of 0 or less, or one at least as large as the table, gives the table itself.
+        ''' A new table with the same columns that holds the first count rows of the table (a
+        ''' filter's row limit). A count of 0 (no limit), or one at least as large as the table,
+        ''' gives the table itself; a negative count (-1) gives no rows.
         ''' </summary>
         <Extension()>
         Public Function GetDataTable(ByVal table As DataTable, ByVal count As Integer) As DataTable
-            If count <= 0 OrElse count >= table.Rows.Count Then Return table
+            If count = 0 OrElse count >= table.Rows.Count Then Return table
             Dim limited As DataTable = table.Clone()
             For index As Integer = 0 To count - 1
                 limited.ImportRow(table.Rows(index))
