@@ -15,7 +15,7 @@ Public Class ListViewClassBass
     ''' Shown in place of the list while loading. IsLoading reads and writes only this button's
     ''' visibility; ShowList is what brings the list back.
     ''' </summary>
-    Protected WithEvents lblLoading As Button
+    Protected WithEvents lblLoading As System.Windows.Forms.Button
     Protected WithEvents lsvItems As System.Windows.Forms.ListView
 
     ''' <summary>
