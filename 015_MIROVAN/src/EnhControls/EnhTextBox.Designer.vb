@@ -15,7 +15,7 @@ Partial Class EnhTextBox
 	'NOTE: The following procedure is required by the Windows Form Designer
 	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
-    Friend WithEvents cmdButton As Button
+    Friend WithEvents cmdButton As System.Windows.Forms.Button
 	<System.Diagnostics.DebuggerStepThrough()> _
 	Private Sub InitializeComponent()
 		Me.components = New System.ComponentModel.Container()
