@@ -12,7 +12,7 @@ Imports System.ComponentModel
 ''' </summary>
 <Serializable(), LicenseProvider(GetType(MIROVAN.Security.MirovanLicenseProvider)), Editor(GetType(DataFormattingEditor), GetType(System.Drawing.Design.UITypeEditor)), TypeConverter(GetType(DataColumnFormatPropertiesConverter))> Public Class DataColumnFormat
 
-    Inherits BaseDataFormat
+    Inherits DataReportEngine.ReportBaseDataFormat
 
     Private m_Enabled As Boolean
 

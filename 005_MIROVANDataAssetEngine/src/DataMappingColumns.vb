@@ -15,4 +15,13 @@ Public Class DataMappingColumns
     Public Sub New()
     End Sub
 
+    ''' <summary>
+    ''' Columns of the given Data Mapping.
+    ''' </summary>
+    Public Sub New(ByVal Mapping As DataMapping)
+        m_Mapping = Mapping
+    End Sub
+
+    <NonSerialized()> Private m_Mapping As DataMapping
+
 End Class

@@ -14,7 +14,7 @@ Imports MIROVAN.UtilityLibrary
 <Serializable()> _
 <XmlType(TypeName:="DataTableDistinctColumn")> _
 <XmlRoot("DataTableDistinctColumn")> _
-Public Class DataTableDistinctColumn : Inherits BaseDataFormat
+Public Class DataTableDistinctColumn : Inherits DataReportEngine.ReportBaseDataFormat
 
 #Region " Private Members "
 

@@ -11,6 +11,15 @@ Imports MIROVAN.DataReportEngine.ReportSharedQuery
 <LicenseProvider(GetType(LicenseProviderGeneralPublicV3))>
 Public Class QueryList
 
+    ''' <summary>
+    ''' The kinds of query an entry holds; MIROVANData entries are read by index.
+    ''' </summary>
+    Public Enum QueryTypes
+        MIROVANData = 0
+        SQL = 1
+        XPath = 2
+    End Enum
+
     Private FIndex As Integer
     Private FName As String
     Private FQuery As String
