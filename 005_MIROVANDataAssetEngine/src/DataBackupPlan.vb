@@ -566,7 +566,7 @@ Imports MIROVAN.SqlDatabase
     ''' Entries are always written as events under the module name DataBackupPlan. The log
     ''' object is disposed after each write, so every call creates and releases its own.
     ''' </summary>
-    Public Sub WriteLog(Optional ByVal msg_Command As String = "", Optional ByVal msg_Text As String = "", Optional ByVal msg_LogLevel As DataCommandLog.LogLevels = Common.DataCommandLog.LogLevels.Log_Information)
+    Public Sub WriteLog(Optional ByVal msg_Command As String = "", Optional ByVal msg_Text As String = "", Optional ByVal msg_LogLevel As DataCommandLog.LogLevels = DataCommandLog.LogLevels.Log_Information)
 
         ' - Make Sure Command is not Blank !!!
         If msg_Command = "" Then

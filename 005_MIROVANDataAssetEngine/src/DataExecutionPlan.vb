@@ -22,6 +22,16 @@ Imports MIROVAN.DirReader
 Imports MIROVAN.DataEngine.Pro.Core
 Imports System.Drawing.Design
 Imports System.Security.Permissions
+Imports FileDialogFilterAttribute = MIROVAN.DataReportEngine.FileDialogFilterAttribute
+Imports SaveFileAttribute = MIROVAN.DataReportEngine.SaveFileAttribute
+Imports UIFilenameEditor = MIROVAN.DataReportEngine.UIFilenameEditor
+Imports DataURIBuilder = MIROVAN.DataReportEngine.DataURIBuilder
+Imports MultiLineTextEditor = MIROVAN.ContentConvertor.MultiLineTextEditor
+Imports ScreenCollectionEditor = MIROVAN.ContentConvertor.ScreenCollectionEditor
+Imports MaxLengthAttribute = MIROVAN.ContentConvertor.MaxLengthAttribute
+Imports SizeAttribute = MIROVAN.ContentConvertor.SizeAttribute
+Imports TitleAttribute = MIROVAN.ContentConvertor.TitleAttribute
+Imports BaseNameAttribute = MIROVAN.ContentConvertor.BaseNameAttribute
 
 ''' <summary>
 ''' DataExecutionPlan class

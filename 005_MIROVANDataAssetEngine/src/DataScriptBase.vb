@@ -24,6 +24,7 @@ Imports MIROVAN.UtilityLibrary
 Imports MIROVAN.DataEngine.Core
 Imports MIROVAN.DataConnect.Core
 Imports MIROVAN.DataURIHelper
+Imports FlagEnumUIEditor = MIROVAN.UtilityLibrary.FlagEnumUIEditor
 
 #Region " Data Script Base "
 
@@ -601,7 +602,7 @@ End Class
 LicenseProvider(GetType(MIROVAN.LicenseProvider))> _
 Public Class DataSourceBase
 
-    Inherits DataSourceConnection
+    Inherits DataEngine.Core.DataSourceConnection
 
     ''' <summary>
     ''' Kept as a plain string, with no GUID format check in the setter.

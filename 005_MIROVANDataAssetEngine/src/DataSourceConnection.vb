@@ -24,6 +24,8 @@ Imports MIROVAN.DataConnect.Core
 Imports MIROVAN.DataURIHelper
 Imports MIROVAN.DataReportEngine
 Imports MIROVAN.ContentConvertor
+Imports FileDialogFilterAttribute = MIROVAN.DataReportEngine.FileDialogFilterAttribute
+Imports UIFilenameEditor = MIROVAN.DataReportEngine.UIFilenameEditor
 
 
 ''' <summary>
@@ -557,20 +559,20 @@ Public Class DataSourceMapping
 #End Region
 
 #Region "Data Map Field Value"
-	Private Function GetMappedValue(ByVal Column As DataReportEngine.DataMappingColumn) As String
+	Private Function GetMappedValue(ByVal Column As DataMappingColumn) As String
 		Return Nothing
 	End Function
 	Private Sub ProcessRows(ByVal DataRows As List(Of DataRow))
 	End Sub
 	Private Sub ProcessRow(ByVal Row As DataRow)
 	End Sub
-	Private Function FormatField(ByVal Column As DataReportEngine.DataMappingColumn, ByVal FieldValue As String) As String
+	Private Function FormatField(ByVal Column As DataMappingColumn, ByVal FieldValue As String) As String
 		Return Nothing
 	End Function
-	Public Function GetFieldFormatted(ByVal Column As DataReportEngine.DataMappingColumn, ByVal FieldValue As String) As String
+	Public Function GetFieldFormatted(ByVal Column As DataMappingColumn, ByVal FieldValue As String) As String
 		Return Nothing
 	End Function
-	Public Function GetFieldValue(ByVal Column As DataReportEngine.DataMappingColumn, ByVal FieldValue As String) As String
+	Public Function GetFieldValue(ByVal Column As DataMappingColumn, ByVal FieldValue As String) As String
 		Return Nothing
 	End Function
 #End Region
@@ -616,7 +618,7 @@ Public Class DataSourceMapping
 	''' omitted.
 	''' </summary>
 	Shared Sub ApplyDataManipulator(ByVal cht As System.Windows.Forms.DataVisualization.Charting.Chart, _
-			ByVal dm As DataReportEngine.DataManipulator, Optional ByVal Options As String = "")
+			ByVal dm As DataManipulator, Optional ByVal Options As String = "")
 	End Sub
 #End Region
 

@@ -176,7 +176,7 @@ Imports MIROVAN.DataAssetEngine.Configuration
 
         End Get
     End Property
-    <Category("File Package"), Description("The Language of the File Package."), DisplayName("Language"), System.ComponentModel.TypeConverter(GetType(LanguagesList))>
+    <Category("File Package"), Description("The Language of the File Package."), DisplayName("Language"), System.ComponentModel.TypeConverter(GetType(DataReportEngine.LanguagesList))>
     Public Property Language As String
         Set(value As String)
         End Set
@@ -184,7 +184,7 @@ Imports MIROVAN.DataAssetEngine.Configuration
 
         End Get
     End Property
-    <Category("File Package"), DisplayName("Region"), Description("The Region of the File Package."), System.ComponentModel.TypeConverter(GetType(RegionsList))>
+    <Category("File Package"), DisplayName("Region"), Description("The Region of the File Package."), System.ComponentModel.TypeConverter(GetType(DataReportEngine.RegionsList))>
     Public Property Region As String
         Set(value As String)
         End Set
