@@ -3,6 +3,7 @@ Imports MIROVAN.EnhControls
 Imports System.Drawing.Printing
 Imports MIROVAN.UtilityLibrary
 
+Namespace DataAssetDesigner
 Partial Public Class HTMLReportBase
 
 #Region "Events"
@@ -284,6 +285,22 @@ Partial Public Class HTMLReportBase
         If Me.lblEmpty.Visible Then Me.lblEmpty.BringToFront()
     End Sub
 
+    ''' <summary>
+    ''' Shows the given HTML in the browser and its text in the text view.
+    ''' </summary>
+    Public Sub LoadFromString(ByVal html As String)
+        m_ReportText = If(html, String.Empty)
+        Me.BrowserCtl.DocumentText = html
+        Me.TextBoxCtl.Text = html
+    End Sub
+
+    ''' <summary>
+    ''' Lets the text view be edited (True) or makes it read-only (False).
+    ''' </summary>
+    Public Sub SetEditMode(ByVal editMode As Boolean)
+        Me.TextBoxCtl.ReadOnly = Not editMode
+    End Sub
+
     Public Overridable Sub Clear()
         Me.Reset()
     End Sub
@@ -439,3 +456,5 @@ Public Class HTMLReportTextBox
     End Function
 
 End Class
+
+End Namespace
