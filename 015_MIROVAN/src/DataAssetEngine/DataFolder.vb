@@ -14,7 +14,7 @@ Namespace DataAssetEngine
 
 #Region " FolderTypes Enumeration "
         ''' <summary>
-        ''' Members take the values 0 to 4 in declaration order. Data_Query_Folder is 0, so it is
+        ''' Members take the values 0 to 5 in declaration order. Data_Query_Folder is 0, so it is
         ''' both the value of an unassigned FolderTypes and the default argument of SelectFolders
         ''' and LoadFolders. Inserting a member before it would change both.
         ''' </summary>
@@ -24,6 +24,7 @@ Namespace DataAssetEngine
             Data_Report_Folder
             Data_Execution_Plan_Folder
             Data_Output_Folder
+            DataAsset
         End Enum
 #End Region
 
