@@ -10,6 +10,19 @@ Namespace Global.MIROVAN.EnhControls
     End Class
 
     ''' <summary>
+    ''' A row of an EnhListView, drawn in the list's own colours.
+    ''' </summary>
+    Public Class EnhListViewItem
+        Inherits ListViewItem
+
+        Public Sub New(ByVal list As EnhListView)
+            MyBase.New()
+            Me.ForeColor = list.ListForeColor
+            Me.BackColor = list.ListBackColor
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' A detail column of an EnhListView row.
     ''' </summary>
     Public Class EnhListViewSubItem

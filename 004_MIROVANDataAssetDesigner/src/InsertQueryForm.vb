@@ -42,9 +42,9 @@ Public Class InsertQueryForm
     ''' ItemActivate fires on double-click (or Enter), and both confirm through the same routine as
     ''' OK.
     ''' </summary>
-    Private Sub lsvItems_DoubleClick(sender As Object, e As EventArgs) Handles lsvItems.ItemActivate
+    Private Sub lsvItems_DoubleClick(ID As Integer) Handles lsvItems.ItemActivate
         'Call the add tool button click event
-        Call InsertItemToolStripMenuItem_Click(sender, e)
+        Call InsertItemToolStripMenuItem_Click(Me.lsvItems, EventArgs.Empty)
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
@@ -91,7 +91,7 @@ Public Class InsertQueryForm
         Call UpdateItems()
     End Sub
 
-    Private Sub InsertItemToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub InsertItemToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InsertItemToolStripMenuItem.Click
         'Add the selected user command
         If Me.lsvItems.SelectedItems.Count > 0 Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK

@@ -91,6 +91,15 @@ Public Class QueryList
         End Set
     End Property
 
+    ''' <summary>
+    ''' The entry's index (its sort order), as the lists that show the entries key them.
+    ''' </summary>
+    Public ReadOnly Property Key As Integer
+        Get
+            Return Me.FIndex
+        End Get
+    End Property
+
     Public Property Query As String
         Get
             Return Me.FQuery

@@ -45,4 +45,25 @@ Public Class DataAssetDesignerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub frmSearchText_SelectsTheNextRowHoldingTheWord()
+        Using list As New MIROVAN.EnhControls.EnhListView(), find As New frmSearchText()
+            list.Items.Add("Totals")
+            list.Items.Add("Counts")
+            list.Items.Add("Subtotals")
+            find.lsvItems = list
+            find.FindText = "TOT"
+
+            find.Search()
+            Assert.True(list.Items(0).Selected)
+            find.Search()
+            Assert.False(list.Items(0).Selected)
+            Assert.True(list.Items(2).Selected)
+
+            find.IgnoreCase = False
+            find.Search()
+            Assert.True(list.Items(2).Selected)
+        End Using
+    End Sub
+
 End Class

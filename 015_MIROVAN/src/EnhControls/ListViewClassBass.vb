@@ -315,6 +315,64 @@ Public Class ListViewClassBass
         End Set
     End Property
 
+    Private m_ColumnAutoResizeStyle As ColumnHeaderAutoResizeStyle = ColumnHeaderAutoResizeStyle.None
+
+    ''' <summary>
+    ''' How the columns fit themselves to what AppendListViewItem adds (None leaves their widths).
+    ''' </summary>
+    Public Property ColumnAutoResizeStyle() As ColumnHeaderAutoResizeStyle
+        Get
+            Return m_ColumnAutoResizeStyle
+        End Get
+        Set(ByVal Value As ColumnHeaderAutoResizeStyle)
+            m_ColumnAutoResizeStyle = Value
+        End Set
+    End Property
+
+    Private m_ItemsSmallImageIndexKey As String
+
+    ''' <summary>
+    ''' The image key that the list's rows show; setting it gives it to every row in the list.
+    ''' </summary>
+    Public Property ItemsSmallImageIndexKey() As String
+        Get
+            Return m_ItemsSmallImageIndexKey
+        End Get
+        Set(ByVal Value As String)
+            m_ItemsSmallImageIndexKey = Value
+            If Value Is Nothing Then Exit Property
+            For Each item As ListViewItem In lsvItems.Items
+                item.ImageKey = Value
+            Next
+        End Set
+    End Property
+
+    Public Property HoverSelection() As Boolean
+        Get
+            Return lsvItems.HoverSelection
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.HoverSelection = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Empties the list's rows, before it is set up again.
+    ''' </summary>
+    Public Sub ClearEvents()
+        lsvItems.Items.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' Adds a row of the given cell texts (the first is the item's text) and fits the columns as
+    ''' ColumnAutoResizeStyle says.
+    ''' </summary>
+    Public Function AppendListViewItem(ByVal cells As String()) As ListViewItem
+        Dim item As ListViewItem = lsvItems.Items.Add(New ListViewItem(cells))
+        If m_ColumnAutoResizeStyle <> ColumnHeaderAutoResizeStyle.None Then lsvItems.AutoResizeColumns(m_ColumnAutoResizeStyle)
+        Return item
+    End Function
+
     Public Property UseCompatibleStateImageBehavior() As Boolean
         Get
             Return lsvItems.UseCompatibleStateImageBehavior
