@@ -7,15 +7,15 @@ Public Class OptionsExecution
     End Sub
 
     ''' <summary>
-    ''' Copies checkbox states into the globals; the designer checks all three boxes, so untouched
+    ''' Copies checkbox states into the settings; the designer checks all three boxes, so untouched
     ''' boxes set every flag True.
     ''' </summary>
     Public Sub LoadSettings()
 
 
-        gEnableDataCommandAutoExecute = chkEnableDataCommandAutoExecute.Checked
-        gEnableExecutionPlanAutoExecute = chkEnableExecutionPlanAutoExecute.Checked
-        gEnableDataGridAutoScheduling = chkScheduleUpdateViews.Checked
+        Settings.EnableDataCommandAutoExecute = chkEnableDataCommandAutoExecute.Checked
+        Settings.EnableExecutionPlanAutoExecute = chkEnableExecutionPlanAutoExecute.Checked
+        Settings.ScheduleUpdateViews = chkScheduleUpdateViews.Checked
 
 
     End Sub

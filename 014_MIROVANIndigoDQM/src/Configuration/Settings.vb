@@ -537,7 +537,7 @@ Namespace Configuration
 
             bReadOnlyOutput = True
             ' New data sources default to SQL Server.
-            iDefaultDataSourceType = DataSourceTypes.MSSqlServer
+            iDefaultDataSourceType = DataSourceTypes.Microsoft_SQL_Server
 
 #If APPLE_GTK Then
             ' The first matching symbol wins, so a build that defines both APPLE_GTK and UNIX gets
@@ -571,7 +571,7 @@ Namespace Configuration
             ' Replaces any existing PDF and store objects with new ones. References taken before
             ' this call keep the old objects and no longer reflect this instance.
             oPDFSettings = New PDFDocument.Settings
-            oPDFSettings.SetDefaults()
+            PDFDocument.Settings.SetDefaults(oPDFSettings)
 
             oSettingsStore = New SettingsStore
             oSettingsStore.SetDefaults()

@@ -42,6 +42,14 @@ Public Class SettingsBase
             m_SharedSettingsFilePath = value
         End Set
     End Property
+    ''' <summary>
+    ''' The settings object that loading and saving work on (a derived settings class sets it to
+    ''' itself before calling the base Load or Save).
+    ''' </summary>
+    <Browsable(False), _
+    XmlIgnore()> _
+    Public Property Configuration() As SettingsBase
+
     <Browsable(False), _
         XmlIgnore()> _
     Public ReadOnly Property EXESettingsFilePath() As String
