@@ -91,7 +91,9 @@ Public Class AppUI
   ''' <param name="frmOwner">Owner form for the decryption tool</param>
   ''' <remarks></remarks>
   Public Shared Sub ShowFileEncryptionTool(Optional ByVal frmOwner As Form = Nothing)
-
+    ' The encryption tool works on data files (its File menu and FileName).
+    Dim encrypter As New EncrypterForm
+    encrypter.Show(frmOwner)
   End Sub
 
   ''' <summary>
@@ -99,7 +101,10 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowEncryptionSettings()
-
+    ' The data encryption scheme's properties (password source and location, kept for the whole
+    ' process) in the encryption properties dialog.
+    Dim scheme As New MIROVAN.UtilityLibrary.DataEncryption
+    MIROVAN.UtilityLibrary.UI.ShowEncryptionProperties(scheme)
   End Sub
 
   ''' <summary>

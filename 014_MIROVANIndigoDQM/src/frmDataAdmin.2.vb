@@ -184,6 +184,70 @@ Partial Public Class frmDataAdmin
 
 #End Region
 
+#Region " Windows Opened From The Menus "
+
+    ''' <summary>
+    ''' The menu items and tool bar buttons that name one of the program's windows open it through
+    ''' AppUI, which keeps one instance of each.
+    ''' </summary>
+    Private Sub ShowReportDesigner_Click(sender As Object, e As System.EventArgs) Handles ToolsReportDesignerMenu.Click
+        AppUI.ShowReportDesigner()
+    End Sub
+
+    Private Sub ShowRTFEditor_Click(sender As Object, e As System.EventArgs) Handles ToolsRtfEditorMenu.Click
+        AppUI.ShowRTFEditor()
+    End Sub
+
+    Private Sub ShowHTMLEditor_Click(sender As Object, e As System.EventArgs) Handles ToolsHtmlEditorMenu.Click
+        AppUI.ShowHTMLEditor()
+    End Sub
+
+    Private Sub ShowEncryptionTool_Click(sender As Object, e As System.EventArgs) Handles SecurityEncryptionToolMenu.Click, EncryptDataToolStripButton.Click
+        AppUI.ShowEncryptionTool(, Me)
+    End Sub
+
+    Private Sub ShowDecryptionTool_Click(sender As Object, e As System.EventArgs) Handles SecurityDecryptionToolMenu.Click
+        AppUI.ShowDecryptionTool(Me)
+    End Sub
+
+    Private Sub ShowFileEncryptionTool_Click(sender As Object, e As System.EventArgs) Handles SecurityFileEncryptionToolMenu.Click
+        AppUI.ShowFileEncryptionTool(Me)
+    End Sub
+
+    Private Sub ShowEncryptionSettings_Click(sender As Object, e As System.EventArgs) Handles SecurityAesSettingsMenu.Click
+        AppUI.ShowEncryptionSettings()
+    End Sub
+
+    Private Sub ShowSystemStatus_Click(sender As Object, e As System.EventArgs) Handles FileSystemStatusMenu.Click, SystemStatusToolStripButton.Click
+        AppUI.ShowSystemStatus()
+    End Sub
+
+    Private Sub ShowDataManagementTools_Click(sender As Object, e As System.EventArgs) Handles ToolsDataConsoleMenu.Click, DataConsoleToolStripButton.Click
+        AppUI.ShowDataManagementTools()
+    End Sub
+
+    Private Sub ShowReportingView_Click(sender As Object, e As System.EventArgs) Handles ViewReportingModeMenu.Click, ReportingViewToolStripButton.Click
+        AppUI.ShowReportingView()
+    End Sub
+
+    Private Sub ShowExecutionSchedules_Click(sender As Object, e As System.EventArgs) Handles ViewExecutionSchedulesMenu.Click
+        AppUI.ShowExecutionSchedules()
+    End Sub
+
+    Private Sub ShowSearchDataQueries_Click(sender As Object, e As System.EventArgs) Handles SearchDataQueriesMenu.Click, SearchDataQueriesToolStripButton.Click
+        AppUI.ShowSearchDataQueries()
+    End Sub
+
+    Private Sub ShowRSSFeeds_Click(sender As Object, e As System.EventArgs) Handles RssFeedsMenu.Click
+        AppUI.ShowRSSFeeds()
+    End Sub
+
+    Private Sub CloseForm_Click(sender As Object, e As System.EventArgs) Handles FileCloseMenu.Click, FileExitMenu.Click, ExitToolStripButton.Click
+        CloseForm()
+    End Sub
+
+#End Region
+
 #Region " Menu & Layout Routines "
 
     Private Sub InitializeMenus2()
@@ -239,12 +303,12 @@ Partial Public Class frmDataAdmin
 
     ''' <summary>
     ''' The default of False is compiled into each caller, so changing it here leaves callers in
-    ''' other assemblies passing the old value until they are rebuilt. RefreshRecords runs on
+    ''' other assemblies passing the old value until they are rebuilt. RefreshData runs on
     ''' every call.
     ''' </summary>
     Public Sub LoadDataQueries(Optional e As Boolean = False)
 
-        RefreshRecords()
+        RefreshData()
 
     End Sub
 

@@ -136,7 +136,7 @@ Partial Public Class frmDataManagementTools
 
         ' The lookup key is the two menu captions joined together, so renaming either menu item's
         ' Text changes which source directory the dialog opens in.
-        Dim result = frm.ShowFileDialog(True, GetSourceDirectory(mnuFileExportDataStore.Text & ToolsItemDataStoreSource.Text))
+        Dim result = Me.ShowFileDialog(True, GetSourceDirectory(mnuFileExportDataStore.Text & ToolsItemDataStoreSource.Text))
         ' Only OK reloads the list; Cancel or any other result leaves the current items as they
         ' are.
         Select Case result.Equals(DialogResult.OK)
@@ -385,6 +385,110 @@ Partial Public Class frmDataManagementTools
     Private Sub FinishSave(sender As Object, e As EventArgs)
 
     End Sub
+
+#End Region
+
+#Region " File Dialogs, File Menu and Tool Tips "
+
+    ''' <summary>
+    ''' The folder that each kind of file dialog last opened in, by the key its caller names it by.
+    ''' </summary>
+    Private Shared ReadOnly SourceDirectories As New Dictionary(Of String, String)
+    Private SourceDirectoryKey As String
+    Private mFileName As String
+
+    ''' <summary>
+    ''' Shows or removes the tool tips of the window's controls, as the ToolTips setting says.
+    ''' </summary>
+    Private ReadOnly objUI As New FormToolTips
+
+    ''' <summary>
+    ''' The folder the file dialog named by key last opened in; the Personal folder the first time.
+    ''' The next ShowFileDialog remembers the folder chosen under this key.
+    ''' </summary>
+    Private Function GetSourceDirectory(ByVal key As String) As String
+        Dim folder As String = Nothing
+        SourceDirectoryKey = key
+        If Not SourceDirectories.TryGetValue(key, folder) Then
+            folder = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        End If
+        Return folder
+    End Function
+
+    ''' <summary>
+    ''' Asks for a file to open (or a name to save under) in folder. On OK the file is the window's
+    ''' file and its folder is remembered for the next dialog of the same kind.
+    ''' </summary>
+    Private Function ShowFileDialog(ByVal open As Boolean, ByVal folder As String) As DialogResult
+        Using dialog As FileDialog = If(open, CType(New OpenFileDialog, FileDialog), New SaveFileDialog)
+            dialog.InitialDirectory = folder
+            dialog.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
+            Dim result As DialogResult = dialog.ShowDialog(Me)
+            If result = DialogResult.OK Then
+                mFileName = dialog.FileName
+                If SourceDirectoryKey IsNot Nothing Then
+                    SourceDirectories(SourceDirectoryKey) = IO.Path.GetDirectoryName(dialog.FileName)
+                End If
+                LoadAppFileMenuItems()
+            End If
+            Return result
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The File menu's items that depend on an open file: Close only while one is open.
+    ''' </summary>
+    Private Sub LoadAppFileMenuItems()
+        mnuFileClose.Enabled = Not String.IsNullOrEmpty(mFileName)
+    End Sub
+
+    ''' <summary>
+    ''' One tool tip per control. SetToolTips gives a control its tip (its own text) with the delays
+    ''' given, or removes it.
+    ''' </summary>
+    Private NotInheritable Class FormToolTips
+
+        Private ReadOnly Tips As New Dictionary(Of Control, ToolTip)
+
+        Public Sub SetToolTips(ByVal target As Control,
+                               Optional ByVal initialDelay As Integer = 500,
+                               Optional ByVal autoPopDelay As Integer = 5000,
+                               Optional ByVal reshowDelay As Integer = 100,
+                               Optional ByVal remove As Boolean = False,
+                               Optional ByVal isBalloon As Boolean = False,
+                               Optional ByVal toolTipTitle As String = "",
+                               Optional ByVal toolTipIcon As ToolTipIcon = ToolTipIcon.None,
+                               Optional ByVal backColor As Color = Nothing,
+                               Optional ByVal foreColor As Color = Nothing,
+                               Optional ByVal showAlways As Boolean = True)
+            Dim tip As ToolTip = Nothing
+            If remove Then
+                If Tips.TryGetValue(target, tip) Then
+                    tip.RemoveAll()
+                    tip.Dispose()
+                    Tips.Remove(target)
+                End If
+                If TypeOf target Is ListView Then DirectCast(target, ListView).ShowItemToolTips = False
+                Return
+            End If
+            If Not Tips.TryGetValue(target, tip) Then
+                tip = New ToolTip
+                Tips.Add(target, tip)
+            End If
+            tip.InitialDelay = initialDelay
+            tip.AutoPopDelay = autoPopDelay
+            tip.ReshowDelay = reshowDelay
+            tip.IsBalloon = isBalloon
+            tip.ToolTipTitle = toolTipTitle
+            tip.ToolTipIcon = toolTipIcon
+            If Not backColor.IsEmpty Then tip.BackColor = backColor
+            If Not foreColor.IsEmpty Then tip.ForeColor = foreColor
+            tip.ShowAlways = showAlways
+            tip.SetToolTip(target, target.Text)
+            If TypeOf target Is ListView Then DirectCast(target, ListView).ShowItemToolTips = True
+        End Sub
+
+    End Class
 
 #End Region
 

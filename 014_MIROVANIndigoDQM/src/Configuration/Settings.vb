@@ -65,6 +65,10 @@ Namespace Configuration
 
         Private bReadOnlyOutput As Boolean
         ''' <summary>
+        ''' Whether the windows show their tool tips (vbTrue) or not (vbFalse).
+        ''' </summary>
+        Private iToolTips As TriState
+        ''' <summary>
         ''' Holds the enum's zero value until SetDefaults or a load assigns it.
         ''' </summary>
         Private iDefaultDataSourceType As DataSourceTypes
@@ -325,6 +329,15 @@ Namespace Configuration
         End Property
 
         ' ##############################################################################
+        Public Property ToolTips() As TriState
+            Get
+                Return iToolTips
+            End Get
+            Set(ByVal Value As TriState)
+                iToolTips = Value
+            End Set
+        End Property
+
         Public Property ReadOnlyOutput() As Boolean
             Get
                 Return bReadOnlyOutput
@@ -536,6 +549,7 @@ Namespace Configuration
             bShowReportView = True
 
             bReadOnlyOutput = True
+            iToolTips = TriState.True
             ' New data sources default to SQL Server.
             iDefaultDataSourceType = DataSourceTypes.Microsoft_SQL_Server
 
