@@ -179,6 +179,9 @@ Public Class EnhListView
 
 
     End Sub
+    Public Overloads Sub Sort()
+        ListView.Sort()
+    End Sub
     Public Overloads Sub Sort(ByVal sortOrder As System.Windows.Forms.SortOrder)
 
 

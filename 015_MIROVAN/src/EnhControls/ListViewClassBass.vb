@@ -421,6 +421,52 @@ Public Class ListViewClassBass
         End Set
     End Property
 
+    Public Property AutoArrange() As Boolean
+        Get
+            Return lsvItems.AutoArrange
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.AutoArrange = Value
+        End Set
+    End Property
+
+    Public Property ShowItemToolTips() As Boolean
+        Get
+            Return lsvItems.ShowItemToolTips
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.ShowItemToolTips = Value
+        End Set
+    End Property
+
+    Public Property Sorting() As SortOrder
+        Get
+            Return lsvItems.Sorting
+        End Get
+        Set(ByVal Value As SortOrder)
+            lsvItems.Sorting = Value
+        End Set
+    End Property
+
+    Public Property ListViewItemSorter() As IComparer
+        Get
+            Return lsvItems.ListViewItemSorter
+        End Get
+        Set(ByVal Value As IComparer)
+            lsvItems.ListViewItemSorter = Value
+        End Set
+    End Property
+
+    Public ReadOnly Property TopItem() As ListViewItem
+        Get
+            Return lsvItems.TopItem
+        End Get
+    End Property
+
+    Public Function GetItemRect(ByVal index As Integer) As Rectangle
+        Return lsvItems.GetItemRect(index)
+    End Function
+
     Public ReadOnly Property Columns() As System.Windows.Forms.ListView.ColumnHeaderCollection
         Get
             Return lsvItems.Columns
