@@ -447,19 +447,19 @@ Public Class DataCommandLog
     ''' reaches callers once they are rebuilt. The same holds for the other SelectBy methods and for
     ''' the defaults of Search.
     ''' </summary>
-    Public Function SelectByDataCommand(ByVal dataCommandQueryID As Integer, Optional ByVal sortOrder As MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder = MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder.Ascending) As Boolean
+    Public Function SelectByDataCommand(ByVal dataCommandQueryID As Integer, Optional ByVal sortOrder As MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder = MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder.Sort_Row_Asc) As Boolean
         Return True
     End Function
 
-    Public Function SelectByServerName(ByVal serverName As String, Optional ByVal sortOrder As MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder = MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder.Ascending) As Boolean
+    Public Function SelectByServerName(ByVal serverName As String, Optional ByVal sortOrder As MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder = MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder.Sort_Row_Asc) As Boolean
         Return True
     End Function
 
-    Public Function SelectByDataSourceName(ByVal dataSourceName As String, Optional ByVal sortOrder As MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder = MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder.Ascending) As Boolean
+    Public Function SelectByDataSourceName(ByVal dataSourceName As String, Optional ByVal sortOrder As MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder = MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder.Sort_Row_Asc) As Boolean
         Return True
     End Function
 
-    Public Function SelectByDataFolder(ByVal dataFolderGUID As String, Optional ByVal sortOrder As MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder = MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder.Ascending) As Boolean
+    Public Function SelectByDataFolder(ByVal dataFolderGUID As String, Optional ByVal sortOrder As MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder = MIROVAN.DataEngine.Core.DataSource.DataRowSortOrder.Sort_Row_Asc) As Boolean
         Return True
     End Function
 

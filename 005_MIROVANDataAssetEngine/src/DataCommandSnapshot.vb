@@ -41,7 +41,7 @@ Public Class DataCommandSnapshot
     Protected Overrides Sub SetRowDataItems()
     End Sub
 
-    Public Function SelectSnapshots(commandid As Integer, Optional sortorder As DataSource.DataRowSortOrder = DataSource.DataRowSortOrder.Descending) As Boolean
+    Public Function SelectSnapshots(commandid As Integer, Optional sortorder As DataSource.DataRowSortOrder = DataSource.DataRowSortOrder.Sort_Row_Desc) As Boolean
         Return True
     End Function
     Public Function LoadSnapshot(snapshotid As Integer) As Boolean

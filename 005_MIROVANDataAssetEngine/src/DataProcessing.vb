@@ -19,6 +19,9 @@ Imports MIROVAN.DataConnect.Core
 Imports MIROVAN.DataEngine.Core
 Imports MIROVAN.DataReportEngine
 Imports MIROVAN.DataURIHelper
+Imports DataSourceTypes = MIROVAN.DataEngine.Core.DataSourceTypes
+Imports DataCSV = MIROVAN.DataEngine.Core.DataCSV
+Imports InetTransfer = MIROVAN.DataEngine.Core.InetTransfer
 
 ''' <summary>
 ''' This Class Abstraction is at the Core of the Project for 

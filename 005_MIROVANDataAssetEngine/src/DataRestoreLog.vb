@@ -227,7 +227,7 @@ Public Class DataRestoreLog
 
   ''' <summary>Select all the Data Command Logs by a specified Data Restore Log ID.</summary>
   ''' <returns>Returns a Boolean true value if successful.</returns>
-  Public Function SelectByDataBackupLog(ByVal ID As Integer, Optional ByVal SortOrder As DataEngine.Core.DataSource.DataRowSortOrder = DataSource.DataRowSortOrder.Descending) As Boolean
+  Public Function SelectByDataBackupLog(ByVal ID As Integer, Optional ByVal SortOrder As DataEngine.Core.DataSource.DataRowSortOrder = DataSource.DataRowSortOrder.Sort_Row_Desc) As Boolean
 
     Return True
 
@@ -235,7 +235,7 @@ Public Class DataRestoreLog
 
   ''' <summary>Select all the Data Command Logs for a specified Data Folder GUID.</summary>
   ''' <returns>Returns a Boolean true value if successful.</returns>
-  Public Function SelectByDataFolder(ByVal GUID As String, Optional ByVal SortOrder As DataEngine.Core.DataSource.DataRowSortOrder = DataSource.DataRowSortOrder.Descending) As Boolean
+  Public Function SelectByDataFolder(ByVal GUID As String, Optional ByVal SortOrder As DataEngine.Core.DataSource.DataRowSortOrder = DataSource.DataRowSortOrder.Sort_Row_Desc) As Boolean
 
     Return True
 

@@ -23,6 +23,7 @@ Imports Newtonsoft.Json
 Imports ClosedXML
 Imports MIROVAN.ExprEvalEngine
 Imports MIROVAN.UtilityLibrary
+Imports InetTransfer = MIROVAN.DataEngine.Core.InetTransfer
 ''' <summary>
 ''' Inherits DataSet, so tables, relations, and DataSet XML reading and writing come with it. The
 ''' connection, adapter, command, and stream fields are extra state the base class knows nothing

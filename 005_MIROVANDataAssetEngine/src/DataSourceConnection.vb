@@ -24,6 +24,7 @@ Imports MIROVAN.DataConnect.Core
 Imports MIROVAN.DataURIHelper
 Imports MIROVAN.DataReportEngine
 Imports MIROVAN.ContentConvertor
+Imports DataSourceTypes = MIROVAN.DataEngine.Core.DataSourceTypes
 Imports FileDialogFilterAttribute = MIROVAN.DataReportEngine.FileDialogFilterAttribute
 Imports UIFilenameEditor = MIROVAN.DataReportEngine.UIFilenameEditor
 

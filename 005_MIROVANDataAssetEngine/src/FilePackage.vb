@@ -7,6 +7,7 @@ Imports MIROVAN.DataEngine.Core
 Imports MIROVAN.UtilityLibrary
 Imports MIROVAN.DataURIHelper
 Imports MIROVAN.DataAssetEngine.Configuration
+Imports InetTransfer = MIROVAN.DataEngine.Core.InetTransfer
 
 <Serializable()> <LicenseProvider(GetType(CLicenseProvider))> Partial Public Class FilePackage
     Inherits EngineClassBase

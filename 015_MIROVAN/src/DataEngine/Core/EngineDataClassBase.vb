@@ -327,6 +327,22 @@ Namespace DataEngine.Core
 
 #End Region
 
+#Region "Execution"
+
+        ''' <summary>
+        ''' The command text the class executes against its data source.
+        ''' </summary>
+        Public Overridable Property CommandText As String
+
+        ''' <summary>
+        ''' Stops the current execution: the open connection of the data source is closed.
+        ''' </summary>
+        Public Overridable Sub CancelExecute()
+            If clsDBConnection IsNot Nothing Then clsDBConnection.Close()
+        End Sub
+
+#End Region
+
     End Class
 
 End Namespace
