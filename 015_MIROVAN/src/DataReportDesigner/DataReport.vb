@@ -574,7 +574,7 @@ Namespace DataReportDesigner
         Description("The Location to the shared Report Fragment File."), _
         RefreshProperties(RefreshProperties.All), _
         FileDialogFilter("XML files (*.xml)|*.xml|All files (*.*)|*.*"), _
-        Editor(GetType(MIROVAN.DataReportEngine.ContentFilenameEditor), GetType(System.Drawing.Design.UITypeEditor))> _
+        Editor(GetType(MIROVAN.ContentConvertor.ContentFilenameEditor), GetType(System.Drawing.Design.UITypeEditor))> _
         Public Property FileURI() As DataURIBuilder
             Get
                 ' FileURI carries XmlIgnore, so it never reaches the XML. A location held only

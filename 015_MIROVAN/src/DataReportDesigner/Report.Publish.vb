@@ -42,7 +42,7 @@ Public Class ReportPublish
    Private _PublishEnabled As Boolean
    Private _PublishLogging As Boolean
    Private _PublishLocation As PublishLocations
-   Private _PublishFile As ReportPublishFile
+   Private _PublishFile As DataReportEngine.PublishFile
    Private _CreatedBy As String
    Private _ModifiedBy As String
    Private _CreatedDate As DateTime
@@ -203,7 +203,7 @@ Public Class ReportPublish
    End Property
 
    <XmlIgnore()> _
-   <Editor(GetType(ContentFilenameEditor), GetType(System.Drawing.Design.UITypeEditor))> _
+   <Editor(GetType(ContentConvertor.ContentFilenameEditor), GetType(System.Drawing.Design.UITypeEditor))> _
    <FileDialogFilter("DRS files (*.drs)|*.drs|DRT files (*.drt)|*.drt|XML files (*.xml)|*.xml|All files (*.*)|*.*")> _
    <Category("Report Publish")> _
    <DisplayName("Report File")> _
@@ -286,13 +286,13 @@ Public Class ReportPublish
    <Category("Report Publish")> _
    <DisplayName("Publish URI")> _
    <Description("The Location to Publish the Report Output as a Location File URI.")> _
-   <Editor(GetType(ReportPublishFileEditor), GetType(System.Drawing.Design.UITypeEditor))> _
+   <Editor(GetType(DataReportEngine.PublishFileEditor), GetType(System.Drawing.Design.UITypeEditor))> _
    <RefreshProperties(RefreshProperties.All)> _
-   Public Property PublishFile() As ReportPublishFile
+   Public Property PublishFile() As DataReportEngine.PublishFile
       Get
          Return Me._PublishFile
       End Get
-      Set(ByVal value As ReportPublishFile)
+      Set(ByVal value As DataReportEngine.PublishFile)
          Me._PublishFile = value
       End Set
    End Property
@@ -360,8 +360,8 @@ Public Class ReportPublish
    <Category("Report Publish")> _
    <DisplayName("Publish Logs")> _
    <Description("The Report Publish Logs.")> _
-   <Title("Report Publish Logs")> _
-   <Global.MIROVAN.DataReportEngine.NoCopy(True)> _
+   <UtilityLibrary.Title("Report Publish Logs")> _
+   <Global.MIROVAN.UtilityLibrary.NoCopy(True)> _
    Public Property Logs() As PublishLogs
       Get
          Return Me._Logs

@@ -71,7 +71,7 @@ Partial Public Class ReportChartDesignForm
     ''' </summary>
     Public ReadOnly Property Series As DataVisualization.Charting.SeriesCollection
         Get
-            Return ReportChartControl.Series
+            Return DataChart.Series
         End Get
     End Property
 
@@ -151,12 +151,12 @@ Partial Public Class ReportChartDesignForm
 
     ''' <summary>
     ''' Only the window caption is updated here. When no ReportChart is assigned, the caption is
-    ''' left as it was rather than cleared. Example: a Charty.name of "Sales" gives the caption
+    ''' left as it was rather than cleared. Example: a chart named "Sales" gives the caption
     ''' "Sales - Report Chart".
     ''' </summary>
     Public Sub LoadChart()
         If Not (Me.ReportChart Is Nothing) Then
-            Me.Text = String.Format("{0} - Report Chart", Me.ReportChart.Charty.name)
+            Me.Text = String.Format("{0} - Report Chart", Me.ReportChart.Name)
         End If
     End Sub
 

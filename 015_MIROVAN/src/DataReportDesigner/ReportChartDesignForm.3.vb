@@ -5,6 +5,20 @@ Partial Public Class ReportChartDesignForm
     Inherits Form
     Implements IMRUClient
 
+    ''' <summary>
+    ''' Starts a new chart from the given design XML (an empty one when none is given).
+    ''' </summary>
+    Public Sub NewFile(Optional ByVal designXml As String = "")
+        Me.ChartXML = designXml
+    End Sub
+
+    ''' <summary>
+    ''' Opens a chart design file from the recent files list.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal filename As String) Implements IMRUClient.OpenMRUFile
+        NewFile(IO.File.ReadAllText(filename))
+    End Sub
+
     Private Sub CloseButton_Click(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub

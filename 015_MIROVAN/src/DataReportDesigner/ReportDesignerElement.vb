@@ -11,7 +11,8 @@ Public Class ReportDesignerElement
     End Sub
 
     Public Sub New(ByVal argDR As DataEngine.Core.DataSource)
-        MyBase.New(argDR)
+        MyBase.New()
+        Me.DataSource = argDR
 
     End Sub
 

@@ -334,7 +334,7 @@ Namespace DataReportDesigner
         <Category("Report Entitlement"),
         DisplayName("License File"),
         Description("The Location to the shared License Entitlement File."),
-        Editor(GetType(ContentFilenameEditor), GetType(System.Drawing.Design.UITypeEditor)),
+        Editor(GetType(ContentConvertor.ContentFilenameEditor), GetType(System.Drawing.Design.UITypeEditor)),
         FileDialogFilter("XML files (*.xml)|*.xml|All files (*.*)|*.*"),
         RefreshProperties(RefreshProperties.All),
         XmlIgnore()>
@@ -425,7 +425,7 @@ Namespace DataReportDesigner
         <Category("Report Entitlement"),
         DisplayName("License Logs"),
         Description("The Report License Logs."),
-        Title("Report License Logs"),
+        UtilityLibrary.Title("Report License Logs"),
         NoCopy(True)>
         Public Property Logs As LicenseLogs
             Get

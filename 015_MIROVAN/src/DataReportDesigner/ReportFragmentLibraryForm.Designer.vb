@@ -299,7 +299,7 @@ Partial Class ReportFragmentLibraryForm
         Me.TitleBar.ShowBorders = False
         Me.TitleBar.Size = New System.Drawing.Size(105, 19)
         Me.TitleBar.TabIndex = 1
-        Me.TitleBar.Title = "Store Folders"
+        Me.TitleBar.Text = "Store Folders"
         '
         'MainMenu1
         '
@@ -1030,6 +1030,7 @@ Partial Class ReportFragmentLibraryForm
     Friend WithEvents ToolStripStatusLabel3 As ToolStripStatusLabel
     Friend WithEvents DeleteToolStripButton As ToolStripButton
     Friend WithEvents TitleBar As EnhControls.TitleBar
+    Friend WithEvents mnuFileSaveAs As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator10 As ToolStripSeparator
     Friend WithEvents ExportListContextMenuItem As ToolStripMenuItem
     Public WithEvents ToolStripSeparator11 As ToolStripSeparator

@@ -202,7 +202,7 @@ Partial Public Class ReportFragmentLibraryForm
 
 #Region "List Events"
 
-    Private Sub lsvItems_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvItems.SelectedIndexChanged
+    Private Sub lsvItems_ItemSelectionChanged(ByVal ID As Integer) Handles lsvItems.SelectedIndexChanged
     End Sub
 
 #End Region

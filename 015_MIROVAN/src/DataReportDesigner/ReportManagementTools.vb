@@ -63,7 +63,7 @@ Public Class ReportManagementTools
         ElseIf IsTablet = True Then
             Exit Sub
         End If
-        If Settings.UsingStartMenu = True Then
+        If AppUI.Settings.UsingStartMenu = True Then
             ' Cancel is set before the guards below, so while the start menu is in use every close
             ' request is refused, even one that arrives after the form is already hidden.
             e.Cancel = True
@@ -155,6 +155,13 @@ Public Class ReportManagementTools
 
     Public Sub RefreshData()
 
+    End Sub
+
+    ''' <summary>
+    ''' On a phone the tools window leaves the screen when it closes.
+    ''' </summary>
+    Private Sub ClosePhone()
+        Me.Hide()
     End Sub
 
     ''' <summary>

@@ -176,7 +176,7 @@ Public Class ReportPropertiesForm
     Private Sub SetIsSaved()
         If mobjEngineClass Is Nothing Then Exit Sub
 
-        booSaved = mobjEngineClass.IsSaved
+        booSaved = Not mobjEngineClass.IsDirty
     End Sub
 
 #End Region
@@ -185,7 +185,7 @@ Public Class ReportPropertiesForm
 
     Public Sub LoadData()
         If mobjEngineClass Is Nothing Then
-            SelectedFile = DisplayFileOpenDialog(Properties, BinariseData:=True, DefaultExtensionType:=mobjEngineClass.Extension)
+            SelectedFile = DisplayFileOpenDialog(Properties, BinariseData:=True, DefaultExtensionType:=mobjEngineClass.TypeClassName)
         Else
             SelectedFile = DisplayFileOpenDialog(Properties, BinariseData:=True, DefaultExtensionType:=mobjEngineClass.GetType.Name)
         End If
@@ -193,7 +193,7 @@ Public Class ReportPropertiesForm
         ' The load also runs with no file chosen when booLoading is set.
         If (String.IsNullOrEmpty(SelectedFile) = False) OrElse (booLoading = True) Then
             'Make sure to pass as binary
-            mobjEngineClass.Deserialise(BinaryDataToDataClass(ContextData, SelectedFile))
+            mobjEngineClass.Deserialize(BinaryDataToDataClass(ContextData, SelectedFile))
 
             Initialize()
 
@@ -325,7 +325,7 @@ Public Class ReportPropertiesForm
         RefreshImage()
     End Sub
 
-    Private Sub LoadImageAttributes(e As ImageAttributes)
+    Private Sub LoadImageAttributes(e As DataReportEngine.ImageAttributes)
 
     End Sub
 
@@ -367,7 +367,7 @@ Public Class ReportPropertiesForm
 
         ' Replaces the designer value of 298.
         SplitContainer1.SplitterDistance = 180
-        btnDesigner.FlatStyle = FlatStyle.Popup
+        btnDesigner.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         btnDesigner.FlatAppearance.BorderSize = 1
         btnDesigner.FlatAppearance.BorderColor = Color.White
 

@@ -247,7 +247,7 @@ Namespace DataReportDesigner
         <Category("Report Template")>
         <DisplayName("Report File")>
         <Xml.Serialization.XmlIgnore()>
-        <EditorAttribute(GetType(ContentFilenameEditor), GetType(UITypeEditor))>
+        <EditorAttribute(GetType(ContentConvertor.ContentFilenameEditor), GetType(UITypeEditor))>
         <FileDialogFilter("DRS files (*.drs)|*.drs|DRT files (*.drt)|*.drt|XML files (*.xml)|*.xml|All files (*.*)|*.*")>
         Public Property FileURI() As DataURIBuilder
             Get

@@ -374,6 +374,51 @@ Public Class ListViewClassBass
         End Set
     End Property
 
+    Public Property AllowColumnReorder() As Boolean
+        Get
+            Return lsvItems.AllowColumnReorder
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.AllowColumnReorder = Value
+        End Set
+    End Property
+
+    Public Property GridLines() As Boolean
+        Get
+            Return lsvItems.GridLines
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.GridLines = Value
+        End Set
+    End Property
+
+    Public Property LabelEdit() As Boolean
+        Get
+            Return lsvItems.LabelEdit
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.LabelEdit = Value
+        End Set
+    End Property
+
+    Public Property ShowItemToolTips() As Boolean
+        Get
+            Return lsvItems.ShowItemToolTips
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.ShowItemToolTips = Value
+        End Set
+    End Property
+
+    Public Property TileSize() As Size
+        Get
+            Return lsvItems.TileSize
+        End Get
+        Set(ByVal Value As Size)
+            lsvItems.TileSize = Value
+        End Set
+    End Property
+
     Public Property View() As View
         Get
             Return lsvItems.View

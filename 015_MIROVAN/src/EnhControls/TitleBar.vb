@@ -161,6 +161,30 @@ Public Class TitleBar
     End Property
 
     ''' <summary>
+    ''' Whether the title bar paints through a second buffer, without flicker.
+    ''' </summary>
+    Public Shadows Property DoubleBuffered As Boolean
+        Get
+            Return MyBase.DoubleBuffered
+        End Get
+        Set(ByVal value As Boolean)
+            MyBase.DoubleBuffered = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Whether the title bar has a border: a single line (True) or none (False).
+    ''' </summary>
+    Public Property ShowBorders As Boolean
+        Get
+            Return MyBase.BorderStyle <> System.Windows.Forms.BorderStyle.None
+        End Get
+        Set(ByVal value As Boolean)
+            MyBase.BorderStyle = If(value, System.Windows.Forms.BorderStyle.FixedSingle, System.Windows.Forms.BorderStyle.None)
+        End Set
+    End Property
+
+    ''' <summary>
     ''' This has neither Overrides nor Shadows, so it implicitly shadows Control.Enabled. Code
     ''' holding the control through a Control reference reads and sets the base property, not this
     ''' one.

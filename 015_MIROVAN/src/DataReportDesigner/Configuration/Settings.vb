@@ -24,6 +24,13 @@ Namespace DataReportDesigner.Configuration
         Public Property ReportFontSize As Single
         Public Property PDFSettings As ContentConvertor.PDFDocument.Settings
 
+        ''' <summary>
+        ''' True while the program runs from its tray menu: closing a tools window then only hides it.
+        ''' Not written to the settings file.
+        ''' </summary>
+        <XmlIgnore()>
+        Public Property UsingStartMenu As Boolean
+
 #End Region
 
 #Region " Events "
