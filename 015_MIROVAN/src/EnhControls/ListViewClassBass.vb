@@ -432,6 +432,51 @@ Public Class ListViewClassBass
         End Set
     End Property
 
+    Public Property AllowColumnReorder() As Boolean
+        Get
+            Return lsvItems.AllowColumnReorder
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.AllowColumnReorder = Value
+        End Set
+    End Property
+
+    Public Property GridLines() As Boolean
+        Get
+            Return lsvItems.GridLines
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.GridLines = Value
+        End Set
+    End Property
+
+    Public Property LabelEdit() As Boolean
+        Get
+            Return lsvItems.LabelEdit
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.LabelEdit = Value
+        End Set
+    End Property
+
+    Public Property ShowItemToolTips() As Boolean
+        Get
+            Return lsvItems.ShowItemToolTips
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.ShowItemToolTips = Value
+        End Set
+    End Property
+
+    Public Property TileSize() As Size
+        Get
+            Return lsvItems.TileSize
+        End Get
+        Set(ByVal Value As Size)
+            lsvItems.TileSize = Value
+        End Set
+    End Property
+
     Public Property View() As View
         Get
             Return lsvItems.View
@@ -478,6 +523,52 @@ Public Class ListViewClassBass
             lsvItems.SmallImageList = Value
         End Set
     End Property
+
+    Public Property AutoArrange() As Boolean
+        Get
+            Return lsvItems.AutoArrange
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.AutoArrange = Value
+        End Set
+    End Property
+
+    Public Property ShowItemToolTips() As Boolean
+        Get
+            Return lsvItems.ShowItemToolTips
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.ShowItemToolTips = Value
+        End Set
+    End Property
+
+    Public Property Sorting() As SortOrder
+        Get
+            Return lsvItems.Sorting
+        End Get
+        Set(ByVal Value As SortOrder)
+            lsvItems.Sorting = Value
+        End Set
+    End Property
+
+    Public Property ListViewItemSorter() As IComparer
+        Get
+            Return lsvItems.ListViewItemSorter
+        End Get
+        Set(ByVal Value As IComparer)
+            lsvItems.ListViewItemSorter = Value
+        End Set
+    End Property
+
+    Public ReadOnly Property TopItem() As ListViewItem
+        Get
+            Return lsvItems.TopItem
+        End Get
+    End Property
+
+    Public Function GetItemRect(ByVal index As Integer) As Rectangle
+        Return lsvItems.GetItemRect(index)
+    End Function
 
     Public ReadOnly Property Columns() As System.Windows.Forms.ListView.ColumnHeaderCollection
         Get
