@@ -475,15 +475,6 @@ Public Class ListViewClassBass
         End Set
     End Property
 
-    Public Property ShowItemToolTips() As Boolean
-        Get
-            Return lsvItems.ShowItemToolTips
-        End Get
-        Set(ByVal Value As Boolean)
-            lsvItems.ShowItemToolTips = Value
-        End Set
-    End Property
-
     Public Property Sorting() As SortOrder
         Get
             Return lsvItems.Sorting
