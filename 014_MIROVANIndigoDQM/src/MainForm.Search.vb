@@ -52,7 +52,7 @@ Partial Public Class frmSearchDataQueries
     Private Sub InitializeForm()
         Call UpdateToolStrip()
         Call UpdateDataStoreConnection()
-        Me.lsvItems.ImageList = Me.SmallIcons
+        Me.lsvItems.SmallImageList = Me.SmallIcons
 
 
         Me.optSearchAnd.Enabled = True
@@ -287,7 +287,7 @@ Partial Public Class frmSearchDataQueries
     Private Sub lsvItems_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsvItems.GotFocus
     End Sub
 
-    Private Sub lsvItems_ItemCheck(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsvItems.ItemCheck
+    Private Sub lsvItems_ItemCheck(ByVal ID As Integer) Handles lsvItems.ItemCheck
         Me.txtReference.SelectionStart = 0
         Me.txtReference.SelectionLength = Len(Me.txtReference.Text)
     End Sub
@@ -358,7 +358,7 @@ Partial Public Class frmSearchDataQueries
     Private Sub lblDate_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblDate.VisibleChanged
     End Sub
 
-    Private Sub lsvItems_AfterLabelEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsvItems.AfterLabelEdit
+    Private Sub lsvItems_AfterLabelEdit(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
     Private Sub lsvItems_BackgroundImageChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsvItems.BackgroundImageChanged

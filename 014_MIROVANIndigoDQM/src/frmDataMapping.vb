@@ -121,7 +121,7 @@ Public Class frmDataMapping
         'set forms to be a control of the active mdi that was
         'set in startup
 
-        Me.MdiParent = frmMain
+        Me.MdiParent = AppUI.ApplicationShell
         Me.ControlBox = True
         Me.ShowInTaskbar = False
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
@@ -265,5 +265,35 @@ Public Class frmDataMapping
         Me.mstrLoadedFile = fileName
 
     End Sub
+
+#Region " Menu and Tool Bar Setup "
+
+    ''' <summary>
+    ''' The data functions (filter, clear filters, distinct, XQuery, auto-generate) work on the
+    ''' data table, so they are enabled only while one is set.
+    ''' </summary>
+    Private Sub SetupFunctionMenu()
+        Dim hasTable As Boolean = Me.DataTable IsNot Nothing
+        Me.DataFilterToolStripMenuItem.Enabled = hasTable
+        Me.mnuDataClearFilters.Enabled = hasTable
+        Me.mnuDataDistinct.Enabled = hasTable
+        Me.mnuDataOpenXQuery.Enabled = hasTable
+        Me.FilterDesignerToolStripMenuItem.Enabled = hasTable
+        Me.mnuToolsAutoGenerate.Enabled = hasTable
+    End Sub
+
+    ''' <summary>
+    ''' The tool bar's buttons follow the menu items they stand for.
+    ''' </summary>
+    Private Sub SetupToolStrip()
+        Me.DataFilterToolStripButton.Enabled = Me.DataFilterToolStripMenuItem.Enabled
+        Me.ClearFilterToolStripButton.Enabled = Me.mnuDataClearFilters.Enabled
+        Me.DistinctToolStripButton.Enabled = Me.mnuDataDistinct.Enabled
+        Me.XQueryDesignerToolStripButton.Enabled = Me.mnuDataOpenXQuery.Enabled
+        Me.FilterDesignerToolStripButton.Enabled = Me.FilterDesignerToolStripMenuItem.Enabled
+        Me.AutoGenerateToolStripButton.Enabled = Me.mnuToolsAutoGenerate.Enabled
+    End Sub
+
+#End Region
 
 End Class

@@ -173,11 +173,11 @@ Partial Public Class frmFeedMain
     End Sub
 
     ''' <summary>
-    ''' The folder is asked of the engine on every call and not cached here. If the engine's
-    ''' folder changes, the next call sees the new path.
+    ''' The program's folder under the system's temporary folder, worked out on every call and not
+    ''' cached here.
     ''' </summary>
     Private Function GetAppTempFolder() As String
-        Return AppContext.Eng.getAppTempFolder()
+        Return IO.Path.Combine(IO.Path.GetTempPath(), My.Application.Info.AssemblyName)
     End Function
 
     Private Sub AddFeedItemNodes(ByVal parentNode As TreeNode, ByVal feed As FeedItems, Optional ByVal isNewFeed As Boolean = False, Optional ByVal item As FeedItem = Nothing)
