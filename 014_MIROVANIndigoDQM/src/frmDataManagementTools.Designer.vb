@@ -154,8 +154,177 @@ eh:
         Me.NewMDBDataStoreToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SuspendLayout()
         '
+        'Menus, tool bar, list context menu and status bar
+        '
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuViewMain, Me.mnuTools, Me.mnuSecurity, Me.mnuManagement, Me.mnuHelp})
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileOpen, Me.mnuFileClose, Me.mnuFileImportSeparator, Me.mnuFileExportDataStore, Me.mnuFileImportDataStore, Me.ToolStripSeparator5, Me.ToolStripMenuBackupDataStore, Me.ToolStripMenuRestoreDataStore, Me._mnuToolsItem_9, Me.SystemStatusToolStripMenuItem, Me.SystemReportToolStripMenuItem, Me._mnuFileItem_13, Me.mnuFileExit})
+        Me.mnuViewMain.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuViewLargeIcons, Me.mnuListDetails, Me._mnuView_12, Me.mnuViewHideStatusBar, Me.ToolStripSeparator2, Me.mnuViewRefresh})
+        Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsReportingViewToolStripMenuItem, Me.ToolsDataAdminToolStripMenuItem, Me.ToolsDataAdminToolStripSeparator, Me.ToolsItemDataStores, Me.ToolsItemDataStoreSource, Me.NewMDBDataStoreToolStripMenuItem, Me.ToolStripSeparator44, Me.ToolsItemQueryDesigner, Me.ToolsItemXQueryDesigner, Me.ToolsItemJSonQueryDesigner, Me.ToolsItemWebScrapingDesigner, Me.BackupToolStripSeparator, Me.ToolsItemReportDesigner, Me.ToolsItemReportExplorer, Me.ToolsItemReportViewer, Me.ToolStripSeparator47, Me.ToolsItemContentEditor, Me.ToolsItemHTMLEditor, Me.ToolsItemRTFEditor, Me.ToolsItemTextEditor, Me.ToolsItemUtilityTextEditor, Me.ToolsItemXMLEditor, Me.ToolsItemXSLEditor, Me.ToolsItemXSDEditor, Me.ToolsItemCSVEditor, Me.ToolsItemJSonEditor, Me.ToolsItemScriptEditor, Me.ToolsItemPythonEditor, Me.ToolsItemExpressionEditor, Me.ToolsItemDataSheetsEditor, Me.ToolsItemDataViewEditor, Me.ToolStripSeparator1, Me.ToolsItemXMLExplorer, Me.ToolsItemDataTreeView, Me.ToolsItemXSDDiagrams, Me.ToolsItemBase64Image, Me.ToolsItemDrawingDesigner, Me.ToolsItemTextComparer, Me.ToolsItemTextCleaner, Me.ToolsItemPDFViewer, Me.ToolsItemDigitalStopwatch, Me.ToolsItemDataFiltering, Me.ToolStripSeparator3, Me.RSSFeedsToolStripMenuItem, Me._mnuToolsErrorLog, Me.ToolStripSeparator15, Me.ToolsItemSettingsAndOptions})
+        Me.mnuSecurity.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuSecurityEncryptionTool, Me.mnuSecurityDecryptionTool, Me.mnuSecurityFileEncryptionTool, Me.ToolStripSeparator10, Me.mnuSecurityAESSettings})
+        Me.mnuManagement.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuManagementFilePackage, Me.mnuManagementPassword})
+        Me.mnuHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHelpContents, Me.mnuHelpIndex, Me.mnuHelpSearch, Me._mnuHelpItem_4, Me.mnuHelpReadMe, Me.mnuHelpTechSupport, Me.mnuHelpMIROVAN, Me._mnuHelpItem_8, Me.mnuHelpHardwareID, Me.mnuHelpLicenseInfo, Me.ToolStripSeparator8, Me.mnuHelpAbout})
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenItemToolStripButton, Me.OpenToolStripSeparator, Me.LargeIconsToolStripButton, Me.DetailsIconsToolStripButton, Me.ViewToolStripSeparator, Me.RefreshToolStripButton, Me.SystemToolStripSeparator, Me.SystemStatusToolStripButton, Me.SystemReportToolStripButton, Me.SettingsToolStripSeparator, Me.OptionsToolStripButton, Me.ExitToolStripButton})
+        Me.ListContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenListContextMenuItem, Me.TreeContextMenuItem6, Me.RefreshListContextMenuItem, Me.TreeContextMenuItem9, Me.ListContextMenuItem12})
+        Me.StatusBarStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemsCountToolStripStatusLabel, Me.StoreNameToolStripStatusLabel, Me.ComputerNameToolStripStatusLabel})
+        Me.mnuFile.Text = "&File"
+        Me.mnuFileExit.Text = "E&xit"
+        Me.mnuViewMain.Text = "&View"
+        Me.mnuViewHideStatusBar.Text = "Status Bar"
+        Me.mnuViewRefresh.Text = "&Refresh"
+        Me.mnuHelp.Text = "&Help"
+        Me.mnuHelpContents.Text = "&Contents"
+        Me.mnuHelpIndex.Text = "&Index"
+        Me.mnuHelpSearch.Text = "&Search"
+        Me.mnuHelpReadMe.Text = "Read Me"
+        Me.mnuHelpTechSupport.Text = "Technical Support"
+        Me.mnuHelpMIROVAN.Text = "MIROVAN on the Web"
+        Me.mnuHelpHardwareID.Text = "Hardware ID"
+        Me.mnuHelpLicenseInfo.Text = "License Information"
+        Me.mnuHelpAbout.Text = "&About"
+        Me.RefreshToolStripButton.Text = "Refresh"
+        Me.RefreshToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ExitToolStripButton.Text = "Exit"
+        Me.ExitToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.RefreshListContextMenuItem.Text = "Refresh"
+        Me.OpenListContextMenuItem.Text = "Open"
+        Me.ListContextMenuItem12.Text = "Export to Excel..."
+        Me.mnuFileOpen.Text = "&Open..."
+        Me.LargeIconsToolStripButton.Text = "Icons"
+        Me.LargeIconsToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.DetailsIconsToolStripButton.Text = "Details"
+        Me.DetailsIconsToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.mnuFileClose.Text = "&Close"
+        Me.mnuViewLargeIcons.Text = "Large Icons"
+        Me.mnuListDetails.Text = "Details"
+        Me.OptionsToolStripButton.Text = "Options"
+        Me.OptionsToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.mnuTools.Text = "&Tools"
+        Me.ToolsReportingViewToolStripMenuItem.Text = "Reporting View"
+        Me.ToolsDataAdminToolStripMenuItem.Text = "Data Administration"
+        Me.ToolsItemQueryDesigner.Text = "Query Designer"
+        Me.ToolsItemXQueryDesigner.Text = "XQuery Designer"
+        Me.ToolsItemReportViewer.Text = "Report Viewer"
+        Me.ToolsItemContentEditor.Text = "Content Editor"
+        Me.ToolsItemHTMLEditor.Text = "HTML Editor"
+        Me.ToolsItemTextEditor.Text = "Text Editor"
+        Me.ToolsItemXMLEditor.Text = "XML Editor"
+        Me.ToolsItemXSLEditor.Text = "XSL Editor"
+        Me.ToolsItemScriptEditor.Text = "Script Editor"
+        Me.ToolsItemExpressionEditor.Text = "Expression Editor"
+        Me.ToolsItemSettingsAndOptions.Text = "Settings && Options..."
+        Me._mnuToolsErrorLog.Text = "Error Log"
+        Me.SystemStatusToolStripButton.Text = "System Status"
+        Me.SystemStatusToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.OpenItemToolStripButton.Text = "Open"
+        Me.OpenItemToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolsItemReportDesigner.Text = "Report Designer"
+        Me.mnuFileExportDataStore.Text = "Export Data Store..."
+        Me.mnuFileImportDataStore.Text = "Import Data Store..."
+        Me.ToolStripMenuBackupDataStore.Text = "Backup Data Store..."
+        Me.ToolStripMenuRestoreDataStore.Text = "Restore Data Store..."
+        Me.SystemStatusToolStripMenuItem.Text = "System Status"
+        Me.SystemReportToolStripMenuItem.Text = "System Report"
+        Me.SystemReportToolStripButton.Text = "System Report"
+        Me.SystemReportToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolsItemPythonEditor.Text = "Python Editor"
+        Me.ToolsItemDataFiltering.Text = "Data Filtering"
+        Me.ToolsItemDataTreeView.Text = "Data Tree View"
+        Me.ToolsItemXSDEditor.Text = "XSD Editor"
+        Me.ToolsItemCSVEditor.Text = "CSV Editor"
+        Me.ToolsItemBase64Image.Text = "Base64 Image"
+        Me.ToolsItemDataViewEditor.Text = "Data View Editor"
+        Me.ToolsItemJSonEditor.Text = "JSON Editor"
+        Me.ToolsItemRTFEditor.Text = "RTF Editor"
+        Me.ToolsItemXSDDiagrams.Text = "XSD Diagrams"
+        Me.mnuSecurity.Text = "&Security"
+        Me.mnuSecurityEncryptionTool.Text = "Encryption Tool"
+        Me.mnuSecurityDecryptionTool.Text = "Decryption Tool"
+        Me.mnuSecurityAESSettings.Text = "AES Encryption Settings..."
+        Me.ToolsItemDrawingDesigner.Text = "Drawing Designer"
+        Me.ToolsItemTextComparer.Text = "Text Comparer"
+        Me.ToolsItemJSonQueryDesigner.Text = "JSON Query Designer"
+        Me.ToolsItemReportExplorer.Text = "Report Explorer"
+        Me.ToolsItemXMLExplorer.Text = "XML Explorer"
+        Me.ToolsItemDigitalStopwatch.Text = "Digital Stopwatch"
+        Me.mnuSecurityFileEncryptionTool.Text = "File Encryption Tool"
+        Me.ToolsItemWebScrapingDesigner.Text = "Web Scraping Designer"
+        Me.ToolsItemDataSheetsEditor.Text = "Data Sheets Editor"
+        Me.ToolsItemTextCleaner.Text = "Text Cleaner"
+        Me.ToolsItemPDFViewer.Text = "PDF Viewer"
+        Me.mnuManagement.Text = "&Management"
+        Me.mnuManagementFilePackage.Text = "File Packages"
+        Me.mnuManagementPassword.Text = "Passwords"
+        Me.ToolsItemUtilityTextEditor.Text = "Utility Text Editor"
+        Me.RSSFeedsToolStripMenuItem.Text = "RSS Feeds"
+        Me.ToolsItemDataStoreSource.Text = "Data Store Source..."
+        Me.ToolsItemDataStores.Text = "Data Stores..."
+        Me.NewMDBDataStoreToolStripMenuItem.Text = "New MDB Data Store..."
+        Me.MainMenu1.Name = "MainMenu1"
+        Me.ToolStrip.Name = "ToolStrip"
+        Me.ToolStrip.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ToolStrip.CanOverflow = False
+        Me.StatusBarStrip.Name = "StatusBarStrip"
+        Me.ItemsCountToolStripStatusLabel.Text = "0 Items"
+        Me.StoreNameToolStripStatusLabel.Spring = True
+        Me.StoreNameToolStripStatusLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.ComputerNameToolStripStatusLabel.Text = System.Environment.MachineName
+        Me.mnuViewHideStatusBar.Checked = True
+        Me.mnuListDetails.Checked = True
+        '
+        'TitleBar1
+        '
+        Me.TitleBar1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.TitleBar1.Name = "TitleBar1"
+        Me.TitleBar1.Size = New System.Drawing.Size(640, 26)
+        Me.TitleBar1.Text = "Data Management Tools"
+        '
+        'lsvItems
+        '
+        Me.lsvItems.ContextMenuStrip = Me.ListContextMenu
+        Me.lsvItems.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lsvItems.Name = "lsvItems"
+        Me.lsvItems.SmallImageList = Me.SmallIcons
+        Me.lsvItems.LargeImageList = Me.LargeIcons
+        Me.lsvItems.View = System.Windows.Forms.View.Details
+        '
+        'The item description below the list, its rule and the Always Show choice
+        '
+        Me.lblHR.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lblHR.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.lblHR.Name = "lblHR"
+        Me.lblHR.Size = New System.Drawing.Size(640, 2)
+        Me.lblDescription.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.lblDescription.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.lblDescription.FlatAppearance.BorderSize = 0
+        Me.lblDescription.Name = "lblDescription"
+        Me.lblDescription.Size = New System.Drawing.Size(640, 40)
+        Me.lblDescription.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.chkAlwaysShow.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.chkAlwaysShow.Name = "chkAlwaysShow"
+        Me.chkAlwaysShow.Size = New System.Drawing.Size(640, 22)
+        Me.chkAlwaysShow.Text = "Always show the data management tools"
+        Me.SmallIcons.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
+        Me.SmallIcons.ImageSize = New System.Drawing.Size(16, 16)
+        Me.LargeIcons.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
+        Me.LargeIcons.ImageSize = New System.Drawing.Size(32, 32)
+        '
         'frmDataManagementTools
         '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(640, 480)
+        Me.Controls.Add(Me.lsvItems)
+        Me.Controls.Add(Me.lblDescription)
+        Me.Controls.Add(Me.lblHR)
+        Me.Controls.Add(Me.chkAlwaysShow)
+        Me.Controls.Add(Me.TitleBar1)
+        Me.Controls.Add(Me.ToolStrip)
+        Me.Controls.Add(Me.StatusBarStrip)
+        Me.Controls.Add(Me.MainMenu1)
+        Me.MainMenuStrip = Me.MainMenu1
+        Me.KeyPreview = True
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Data Management Tools"
         Me.Name = "frmDataManagementTools"
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -257,7 +257,7 @@ Partial Public Class frmDataManagementTools
     End Sub
 
     Private Sub LayoutDataToTables(sender As Object, ac As System.EventArgs) Handles ToolsItemReportDesigner.Click
-
+        AppUI.ShowReportDesigner()
     End Sub
 
     Private Sub ShowReportViewer(sender As Object, ac As System.EventArgs) Handles ToolsItemReportViewer.Click
@@ -335,8 +335,8 @@ Partial Public Class frmDataManagementTools
 
 #End Region
 
-    Private Sub ShowSystemStatus(ByVal sender As Object, ByVal ac As System.EventArgs)
-
+    Private Sub ShowSystemStatus(ByVal sender As Object, ByVal ac As System.EventArgs) Handles SystemStatusToolStripMenuItem.Click, SystemStatusToolStripButton.Click
+        AppUI.ShowSystemStatus()
     End Sub
 
 
@@ -345,7 +345,7 @@ Partial Public Class frmDataManagementTools
     End Sub
 
     Private Sub ViewAESEncryptionSettings(ByVal sender As Object, ByVal ac As EventArgs) Handles mnuSecurityAESSettings.Click
-
+        AppUI.ShowEncryptionSettings()
     End Sub
 
     Private Sub ToolsItemDataTreeView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemDataTreeView.Click
@@ -384,6 +384,49 @@ Partial Public Class frmDataManagementTools
 
     Private Sub FinishSave(sender As Object, e As EventArgs)
 
+    End Sub
+
+#End Region
+
+#Region " Windows Opened From The Menus "
+
+    ''' <summary>
+    ''' The menu items that name one of the program's windows open it through AppUI.
+    ''' </summary>
+    Private Sub ShowReportingView(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsReportingViewToolStripMenuItem.Click
+        AppUI.ShowReportingView()
+    End Sub
+
+    Private Sub ShowDataAdmin(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsDataAdminToolStripMenuItem.Click
+        AppUI.ShowDataAdmin()
+    End Sub
+
+    Private Sub ShowRSSFeeds(ByVal sender As Object, ByVal ac As System.EventArgs) Handles RSSFeedsToolStripMenuItem.Click
+        AppUI.ShowRSSFeeds()
+    End Sub
+
+    Private Sub ShowHTMLEditor(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemHTMLEditor.Click
+        AppUI.ShowHTMLEditor()
+    End Sub
+
+    Private Sub ShowRTFEditor(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemRTFEditor.Click
+        AppUI.ShowRTFEditor()
+    End Sub
+
+    Private Sub ShowEncryptionTool(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuSecurityEncryptionTool.Click
+        AppUI.ShowEncryptionTool(, Me)
+    End Sub
+
+    Private Sub ShowDecryptionTool(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuSecurityDecryptionTool.Click
+        AppUI.ShowDecryptionTool(Me)
+    End Sub
+
+    Private Sub ShowFileEncryptionTool(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuSecurityFileEncryptionTool.Click
+        AppUI.ShowFileEncryptionTool(Me)
+    End Sub
+
+    Private Sub CloseWindow(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
+        Me.Close()
     End Sub
 
 #End Region
