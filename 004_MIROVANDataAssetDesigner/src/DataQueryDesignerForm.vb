@@ -23,6 +23,2355 @@ Partial Public Class DataQueryDesignerForm
     ''' that disposes it has to test for Nothing first.
     ''' </summary>
     Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.splitContainer1 = New SplitContainer()
+        Me.pnlOKCancel = New System.Windows.Forms.Panel()
+        Me.lblStatus = New System.Windows.Forms.Label()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.btnOK = New System.Windows.Forms.Button()
+        Me._imgList = New System.Windows.Forms.ImageList(Me.components)
+        Me._mnuTree = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me._mnuHideThisTable = New System.Windows.Forms.ToolStripMenuItem()
+        Me._mnuShowAllTables = New System.Windows.Forms.ToolStripMenuItem()
+        Me.toolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.TreeContextMenuProperties = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MainMenu1 = New System.Windows.Forms.MenuStrip()
+        Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileOpen = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileSaveAs = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFilePreviewReport = New System.Windows.Forms.ToolStripMenuItem()
+        Me._mnuFileItem_13 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileExit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewMain = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewRefresh = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelp = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelpContents = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelpIndex = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelpSearch = New System.Windows.Forms.ToolStripMenuItem()
+        Me._mnuHelpItem_4 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuHelpReadMe = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelpTechSupport = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelpMIROVAN = New System.Windows.Forms.ToolStripMenuItem()
+        Me._mnuHelpItem_8 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuHelpHardwareID = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHelpLicenseInfo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuHelpAbout = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnOpenDataSource = New System.Windows.Forms.ToolStripButton()
+        Me._btnProperties = New System.Windows.Forms.ToolStripButton()
+        Me.ConnectionToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnCheckSql = New System.Windows.Forms.ToolStripButton()
+        Me._btnViewResults = New System.Windows.Forms.ToolStripButton()
+        Me.PropertiesToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.DeleteToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me._toolStrip = New System.Windows.Forms.ToolStrip()
+        Me.mnuEdit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditCopy = New System.Windows.Forms.ToolStripMenuItem()
+        Me._mnuEditItem_3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuEditSelectAll = New System.Windows.Forms.ToolStripMenuItem()
+        Me._mnuEditItem_5 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuEditFind = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SaveXSDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExitToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.RefreshToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.QueryContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.QuerySaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.QueryCopyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator16 = New System.Windows.Forms.ToolStripSeparator()
+        Me.QuerySelectToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator17 = New System.Windows.Forms.ToolStripSeparator()
+        Me.QueryPrintToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.QueryPreviewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator18 = New System.Windows.Forms.ToolStripSeparator()
+        Me.QueryCancelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
+        Me.QueryCutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.QueryUndoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.QueryRedoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator()
+        Me.PasteItemToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
+        Me.OpenToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.SaveToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.btnExecute = New System.Windows.Forms.ToolStripButton()
+        Me.QueryPasteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PageSetupDialog1 = New System.Windows.Forms.PageSetupDialog()
+        Me.mnuFilePrint = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFilePageSetup = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PrintToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.HelpProvider1 = New System.Windows.Forms.HelpProvider()
+        Me._mnuView_1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator10 = New System.Windows.Forms.ToolStripSeparator()
+        Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
+        Me.ShowLineNumbersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ConnectToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileOpenDataSource = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileCloseDataSource = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnCloseDataSource = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripStatusConnected = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.SplitContainer2 = New System.Windows.Forms.SplitContainer()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.CancelToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.QueryExecuteToolStripMenuRun = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator11 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuEditUndo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditRedo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditUndoSeperator = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuEditCut = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditPaste = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SplitContainer3 = New System.Windows.Forms.SplitContainer()
+        Me.XMLContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.XMLContextMenuSave = New System.Windows.Forms.ToolStripMenuItem()
+        Me.XMLContextMenuCopy = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator12 = New System.Windows.Forms.ToolStripSeparator()
+        Me.XMLContextMenuSelectAll = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator13 = New System.Windows.Forms.ToolStripSeparator()
+        Me.XMLContextMenuPrint = New System.Windows.Forms.ToolStripMenuItem()
+        Me.XMLContextMenuPrintPreview = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripMenuItem7 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SmallIcons = New System.Windows.Forms.ImageList(Me.components)
+        Me.mnuFileSave = New System.Windows.Forms.ToolStripMenuItem()
+        Me.newToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataGridContextMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.DataGridContextMenuSave = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataGridContextMenuCopy = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator29 = New System.Windows.Forms.ToolStripSeparator()
+        Me.DataGridContextMenuSelectAll = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator30 = New System.Windows.Forms.ToolStripSeparator()
+        Me.DataGridContextMenuPrint = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataGridContextMenuPrintPreview = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator31 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripMenuItem12 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SplitContainer4 = New System.Windows.Forms.SplitContainer()
+        Me.tabOutput = New System.Windows.Forms.TabControl()
+        Me.tabDataView = New System.Windows.Forms.TabPage()
+        Me.tabResults = New System.Windows.Forms.TabControl()
+        Me.tabDataResults = New System.Windows.Forms.TabPage()
+        Me.DataSetResultsGrid = New System.Windows.Forms.DataGrid()
+        Me.tabXMLResults = New System.Windows.Forms.TabPage()
+        Me.XMLResultsTableLayoutPanel = New System.Windows.Forms.TableLayoutPanel()
+        Me.XmlDataResults = New ICSharpCode.XmlEditor.XmlEditorControl()
+        Me.tabMessageLog = New System.Windows.Forms.TabPage()
+        Me.ResultsStatusStrip = New System.Windows.Forms.StatusStrip()
+        Me.ToolStripStatus = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.TextContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.TextSaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TextCopyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator15 = New System.Windows.Forms.ToolStripSeparator()
+        Me.TextSelectToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator19 = New System.Windows.Forms.ToolStripSeparator()
+        Me.TextPrintToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TextPreviewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator20 = New System.Windows.Forms.ToolStripSeparator()
+        Me.CancelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ResultsStripRowCount = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.SaveToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnStopExecute = New System.Windows.Forms.ToolStripButton()
+        Me.ExecuteToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.WaitDial1 = New MIROVAN.EnhControls.WaitDial()
+        Me.ToolStripSeparator23 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuData = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataToolStripMenuExecute = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataToolStripMenuStop = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator27 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator24 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuDataSend = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDataSendQuery = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDataSendResults = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ResultTableLayoutPanel = New System.Windows.Forms.TableLayoutPanel()
+        Me.lblHR = New System.Windows.Forms.Label()
+        Me.DataTableResultsGrid = New ADGV.AdvancedDataGridView()
+        Me.bindingSource = New System.Windows.Forms.BindingSource(Me.components)
+        Me.ToolStripSeparator25 = New System.Windows.Forms.ToolStripSeparator()
+        Me.SplitContainer6 = New System.Windows.Forms.SplitContainer()
+        Me.DataSchemaTableLayoutPanel = New System.Windows.Forms.TableLayoutPanel()
+        Me.lblDataSource = New System.Windows.Forms.Label()
+        Me.DataSchemaPropertyGrid = New System.Windows.Forms.PropertyGrid()
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.lblDataTableProperties = New System.Windows.Forms.Label()
+        Me.DataTablePropertyGrid = New System.Windows.Forms.PropertyGrid()
+        Me.SchemaTreeTableLayoutPanel = New System.Windows.Forms.TableLayoutPanel()
+        Me.OpenXMLTableLayoutPanel = New System.Windows.Forms.TableLayoutPanel()
+        Me.btnXQuery = New System.Windows.Forms.Button()
+        Me.btnOpenXML = New System.Windows.Forms.Button()
+        Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
+        Me.mnuFileRecentSeperator = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileRecent = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ReloadToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.mnuViewReload = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tabQueryView = New System.Windows.Forms.TabControl()
+        Me.tabCommand = New System.Windows.Forms.TabPage()
+        Me.txtCommandText = New MIROVAN.ContentEditor.TextEditorControlWrapper()
+        Me.tabSchema = New System.Windows.Forms.TabPage()
+        Me.XmlDataSchema = New ICSharpCode.XmlEditor.XmlEditorControl()
+        Me.SchemaContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.SaveSchemaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CopySchemaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator26 = New System.Windows.Forms.ToolStripSeparator()
+        Me.SelectAllSchemaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator28 = New System.Windows.Forms.ToolStripSeparator()
+        Me.PrintSchemaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PreviewSchemaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator32 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripMenuItem8 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RefreshSchemaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator33 = New System.Windows.Forms.ToolStripSeparator()
+        Me.RefreshTreeContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator34 = New System.Windows.Forms.ToolStripSeparator()
+        Me.AutoSizeGridToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AutoSizeColumnHeaderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AutoSizeCellWidthToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator35 = New System.Windows.Forms.ToolStripSeparator()
+        Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.UndoToolStripButton = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RedoToolStripButton = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UndoRedoToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.CutToolStripButton = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CopyToolStripButton = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PasteToolStripButton = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CutCopyToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.FindToolStripButton = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FindToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.QueryFindToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator38 = New System.Windows.Forms.ToolStripSeparator()
+        Me.PrintToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuToolsMain = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsItemSettingsAndOptions = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ClearToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.ClearResultToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.txtMessageLog = New MIROVAN.ContentEditor.TextEditorControlWrapper()
+        Me.XQueryOpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator39 = New System.Windows.Forms.ToolStripSeparator()
+        Me.XMLOpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.XMLViewOpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsItemXQueryDesigner = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PasteSelectedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PasteSelectedToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.SELECTToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.INSERTToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UPDATEToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DELETEToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CopyXPathXMLTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CopySelectedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tabJSonResults = New System.Windows.Forms.TabPage()
+        Me.JSonResultsTableLayoutPanel = New System.Windows.Forms.TableLayoutPanel()
+        Me.btnOpenJson = New System.Windows.Forms.Button()
+        Me.JSonDataResults = New MIROVAN.EnhControls.TextReport()
+        Me.TextOpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tabSchemaView = New System.Windows.Forms.TabControl()
+        Me.tabTables = New System.Windows.Forms.TabPage()
+        Me.trvSchema = New System.Windows.Forms.TreeView()
+        Me.tabXML = New System.Windows.Forms.TabPage()
+        Me.XmlDataTree = New MIROVAN.EnhControls.XMLTreeView()
+        Me.imgTreeList = New System.Windows.Forms.ImageList(Me.components)
+        Me.XMLTreeViewContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.InsertXPathXMLTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.XPathToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InsertSelectedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.XPathToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator40 = New System.Windows.Forms.ToolStripSeparator()
+        Me.RefreshXMLTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator41 = New System.Windows.Forms.ToolStripSeparator()
+        Me.PropertiesXMLTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator42 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FileNameStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.SnippetToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InsertSnippetToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.QuerySnippetContextMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator43 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ProgressBar1 = New System.Windows.Forms.ToolStripProgressBar()
+        Me.mnuFileClose = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InsertToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuEditDelete = New System.Windows.Forms.ToolStripMenuItem()
+        Me.QueryDeleteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditReplace = New System.Windows.Forms.ToolStripMenuItem()
+        Me.QueryReplaceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.DataFilterToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.ClearFilterToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuDataFilters = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDataClearFilters = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator9 = New System.Windows.Forms.ToolStripSeparator()
+        Me.DataGridContextMenuDataFilter = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataGridContextMenuClearFilter = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tabDiagram = New System.Windows.Forms.TabPage()
+        Me.tlpDiagram = New System.Windows.Forms.TableLayoutPanel()
+        Me.XsdDiagramCtl = New XSDDiagramCtl()
+        Me.pnlXPath = New System.Windows.Forms.Panel()
+        Me.btnCopyXPath = New System.Windows.Forms.Button()
+        Me.txtXPath = New System.Windows.Forms.TextBox()
+        Me.lblXPath = New System.Windows.Forms.Label()
+        Me.DiagramContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.DiagramExpandToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.expandOneLevelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator21 = New System.Windows.Forms.ToolStripSeparator()
+        Me.CopyXPathToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DiagramOpenXSDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.saveDiagramToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator22 = New System.Windows.Forms.ToolStripSeparator()
+        Me.DiagramPrintToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DiagramPrintPreviewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator36 = New System.Windows.Forms.ToolStripSeparator()
+        Me.DiagramFindToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator37 = New System.Windows.Forms.ToolStripSeparator()
+        Me.DiagramRefreshToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator44 = New System.Windows.Forms.ToolStripSeparator()
+        Me.DiagramCancelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ShowDataToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ShowDataXMLToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewDataXSD = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator45 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuDataSchemaDiagram = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator46 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolsItemDataNamespace = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator47 = New System.Windows.Forms.ToolStripSeparator()
+        Me.DataTreeContextMenuOpen = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator48 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuDataExport = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileExportResults = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileExportXML = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileExportCSV = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileExportJSon = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileExportXLSX = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileExportGrid = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileExportGridXML = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileExportGridCSV = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileExportGridJson = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileExportGridXLSX = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DiagramZoomInStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DiagramZoomOutStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator49 = New System.Windows.Forms.ToolStripSeparator()
+        Me.FilterDesignerToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.mnuDataFilterDesigner = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tlpTitleBar = New System.Windows.Forms.TableLayoutPanel()
+        Me.TitleBar1 = New System.Windows.Forms.Label()
+        Me.lblDataView = New System.Windows.Forms.Label()
+        Me.FindTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator50 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator51 = New System.Windows.Forms.ToolStripSeparator()
+        Me.FindXMLTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GUIDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator52 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileOpenProject = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileSaveProject = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileSaveProjectAs = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileCloseProject = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FieldToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OperatorToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InsertOperatorContextMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InsertFieldContextMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FieldToolStripMenuButton = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator53 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolsItemProjectEditorDesigner = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ConstantToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExpressionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InsertExpressionContextMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExpressionToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.splitContainer1.SuspendLayout()
+        Me.pnlOKCancel.SuspendLayout()
+        Me._mnuTree.SuspendLayout()
+        Me.MainMenu1.SuspendLayout()
+        Me._toolStrip.SuspendLayout()
+        Me.QueryContextMenuStrip.SuspendLayout()
+        Me.StatusStrip1.SuspendLayout()
+        Me.SplitContainer2.SuspendLayout()
+        Me.SplitContainer3.SuspendLayout()
+        Me.XMLContextMenuStrip.SuspendLayout()
+        Me.DataGridContextMenu.SuspendLayout()
+        Me.SplitContainer4.SuspendLayout()
+        Me.tabOutput.SuspendLayout()
+        Me.tabDataView.SuspendLayout()
+        Me.tabResults.SuspendLayout()
+        Me.tabDataResults.SuspendLayout()
+        Me.tabXMLResults.SuspendLayout()
+        Me.XMLResultsTableLayoutPanel.SuspendLayout()
+        Me.tabMessageLog.SuspendLayout()
+        Me.ResultsStatusStrip.SuspendLayout()
+        Me.TextContextMenuStrip.SuspendLayout()
+        Me.ResultTableLayoutPanel.SuspendLayout()
+        Me.SplitContainer6.SuspendLayout()
+        Me.DataSchemaTableLayoutPanel.SuspendLayout()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.SchemaTreeTableLayoutPanel.SuspendLayout()
+        Me.OpenXMLTableLayoutPanel.SuspendLayout()
+        Me.tabQueryView.SuspendLayout()
+        Me.tabCommand.SuspendLayout()
+        Me.tabSchema.SuspendLayout()
+        Me.SchemaContextMenuStrip.SuspendLayout()
+        Me.tabJSonResults.SuspendLayout()
+        Me.JSonResultsTableLayoutPanel.SuspendLayout()
+        Me.tabSchemaView.SuspendLayout()
+        Me.tabTables.SuspendLayout()
+        Me.tabXML.SuspendLayout()
+        Me.XMLTreeViewContextMenuStrip.SuspendLayout()
+        Me.tabDiagram.SuspendLayout()
+        Me.tlpDiagram.SuspendLayout()
+        Me.pnlXPath.SuspendLayout()
+        Me.DiagramContextMenuStrip.SuspendLayout()
+        Me.tlpTitleBar.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'splitContainer1
+        '
+        Me.splitContainer1.Panel1.Controls.Add(Me.tabSchemaView)
+        Me.splitContainer1.Panel2.Controls.Add(Me.SplitContainer3)
+        Me.splitContainer1.Name = "splitContainer1"
+        Me.splitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.splitContainer1.Size = New System.Drawing.Size(1000, 540)
+        Me.splitContainer1.SplitterDistance = 300
+        '
+        'pnlOKCancel
+        '
+        Me.pnlOKCancel.Controls.Add(Me.lblStatus)
+        Me.pnlOKCancel.Controls.Add(Me.WaitDial1)
+        Me.pnlOKCancel.Controls.Add(Me.btnOK)
+        Me.pnlOKCancel.Controls.Add(Me.btnCancel)
+        Me.pnlOKCancel.Name = "pnlOKCancel"
+        Me.pnlOKCancel.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlOKCancel.Height = 32
+        Me.pnlOKCancel.Padding = New System.Windows.Forms.Padding(3)
+        '
+        'lblStatus
+        '
+        Me.lblStatus.Name = "lblStatus"
+        Me.lblStatus.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblStatus.AutoSize = True
+        Me.lblStatus.AutoSize = False
+        Me.lblStatus.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblStatus.Text = ""
+        '
+        'btnCancel
+        '
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btnCancel.Text = "Cancel"
+        '
+        'btnOK
+        '
+        Me.btnOK.Name = "btnOK"
+        Me.btnOK.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btnOK.Text = "OK"
+        '
+        '_imgList
+        '
+        '
+        '_mnuTree
+        '
+        Me._mnuTree.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me._mnuHideThisTable, Me._mnuShowAllTables, Me.toolStripMenuItem1, Me.DataTreeContextMenuOpen, Me.FindTreeViewContextMenu, Me.ToolStripSeparator50, Me.RefreshTreeContextMenu, Me.ToolStripSeparator34, Me.TreeContextMenuProperties, Me.ToolStripSeparator1, Me.CancelToolStripMenuItem1})
+        Me._mnuTree.Name = "_mnuTree"
+        '
+        '_mnuHideThisTable
+        '
+        Me._mnuHideThisTable.Name = "_mnuHideThisTable"
+        Me._mnuHideThisTable.Text = "Hide This Table"
+        '
+        '_mnuShowAllTables
+        '
+        Me._mnuShowAllTables.Name = "_mnuShowAllTables"
+        Me._mnuShowAllTables.Text = "Show All Tables"
+        '
+        'toolStripMenuItem1
+        '
+        Me.toolStripMenuItem1.Name = "toolStripMenuItem1"
+        '
+        'TreeContextMenuProperties
+        '
+        Me.TreeContextMenuProperties.Name = "TreeContextMenuProperties"
+        Me.TreeContextMenuProperties.Text = "Tree Context Menu Properties"
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuEdit, Me.mnuViewMain, Me.mnuData, Me.mnuToolsMain, Me.mnuHelp})
+        Me.MainMenu1.Name = "MainMenu1"
+        Me.MainMenu1.Dock = System.Windows.Forms.DockStyle.Top
+        '
+        'mnuFile
+        '
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.newToolStripMenuItem, Me.mnuFileOpen, Me.mnuFileSave, Me.mnuFileSaveAs, Me.mnuFileClose, Me.ToolStripSeparator52, Me.mnuFileOpenProject, Me.mnuFileSaveProject, Me.mnuFileSaveProjectAs, Me.mnuFileCloseProject, Me.ToolStripSeparator53, Me.mnuFileOpenDataSource, Me.mnuFileCloseDataSource, Me.ConnectToolStripSeparator, Me.mnuFileExportResults, Me.mnuFileExportGrid, Me.ToolStripSeparator3, Me.mnuFilePageSetup, Me.mnuFilePrint, Me.mnuFilePreviewReport, Me.mnuFileRecentSeperator, Me.mnuFileRecent, Me._mnuFileItem_13, Me.mnuFileExit})
+        Me.mnuFile.Name = "mnuFile"
+        Me.mnuFile.Text = "File"
+        '
+        'mnuFileOpen
+        '
+        Me.mnuFileOpen.Name = "mnuFileOpen"
+        Me.mnuFileOpen.Text = "Open"
+        '
+        'mnuFileSaveAs
+        '
+        Me.mnuFileSaveAs.Name = "mnuFileSaveAs"
+        Me.mnuFileSaveAs.Text = "Save As"
+        '
+        'ToolStripSeparator3
+        '
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        '
+        'mnuFilePreviewReport
+        '
+        Me.mnuFilePreviewReport.Name = "mnuFilePreviewReport"
+        Me.mnuFilePreviewReport.Text = "Preview Report"
+        '
+        '_mnuFileItem_13
+        '
+        Me._mnuFileItem_13.Name = "_mnuFileItem_13"
+        '
+        'mnuFileExit
+        '
+        Me.mnuFileExit.Name = "mnuFileExit"
+        Me.mnuFileExit.Text = "Exit"
+        '
+        'mnuViewMain
+        '
+        Me.mnuViewMain.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me._mnuView_1, Me.ShowDataToolStripMenuItem, Me.ShowDataXMLToolStripMenuItem, Me.mnuViewDataXSD, Me.ToolStripSeparator10, Me.ShowLineNumbersToolStripMenuItem, Me.ToolStripSeparator38, Me.ToolStripSeparator45, Me.mnuViewReload, Me.mnuViewRefresh})
+        Me.mnuViewMain.Name = "mnuViewMain"
+        Me.mnuViewMain.Text = "View"
+        '
+        'mnuViewRefresh
+        '
+        Me.mnuViewRefresh.Name = "mnuViewRefresh"
+        Me.mnuViewRefresh.Text = "View Refresh"
+        '
+        'mnuHelp
+        '
+        Me.mnuHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHelpContents, Me.mnuHelpIndex, Me.mnuHelpSearch, Me._mnuHelpItem_4, Me.mnuHelpReadMe, Me.mnuHelpTechSupport, Me.mnuHelpMIROVAN, Me._mnuHelpItem_8, Me.mnuHelpHardwareID, Me.mnuHelpLicenseInfo, Me.ToolStripSeparator8, Me.mnuHelpAbout})
+        Me.mnuHelp.Name = "mnuHelp"
+        Me.mnuHelp.Text = "Help"
+        '
+        'mnuHelpContents
+        '
+        Me.mnuHelpContents.Name = "mnuHelpContents"
+        Me.mnuHelpContents.Text = "Contents"
+        '
+        'mnuHelpIndex
+        '
+        Me.mnuHelpIndex.Name = "mnuHelpIndex"
+        Me.mnuHelpIndex.Text = "Index"
+        '
+        'mnuHelpSearch
+        '
+        Me.mnuHelpSearch.Name = "mnuHelpSearch"
+        Me.mnuHelpSearch.Text = "Search"
+        '
+        '_mnuHelpItem_4
+        '
+        Me._mnuHelpItem_4.Name = "_mnuHelpItem_4"
+        '
+        'mnuHelpReadMe
+        '
+        Me.mnuHelpReadMe.Name = "mnuHelpReadMe"
+        Me.mnuHelpReadMe.Text = "Read Me"
+        '
+        'mnuHelpTechSupport
+        '
+        Me.mnuHelpTechSupport.Name = "mnuHelpTechSupport"
+        Me.mnuHelpTechSupport.Text = "Tech Support"
+        '
+        'mnuHelpMIROVAN
+        '
+        Me.mnuHelpMIROVAN.Name = "mnuHelpMIROVAN"
+        Me.mnuHelpMIROVAN.Text = "MIROVAN"
+        '
+        '_mnuHelpItem_8
+        '
+        Me._mnuHelpItem_8.Name = "_mnuHelpItem_8"
+        '
+        'mnuHelpHardwareID
+        '
+        Me.mnuHelpHardwareID.Name = "mnuHelpHardwareID"
+        Me.mnuHelpHardwareID.Text = "Hardware ID"
+        '
+        'mnuHelpLicenseInfo
+        '
+        Me.mnuHelpLicenseInfo.Name = "mnuHelpLicenseInfo"
+        Me.mnuHelpLicenseInfo.Text = "License Info"
+        '
+        'ToolStripSeparator8
+        '
+        Me.ToolStripSeparator8.Name = "ToolStripSeparator8"
+        '
+        'mnuHelpAbout
+        '
+        Me.mnuHelpAbout.Name = "mnuHelpAbout"
+        Me.mnuHelpAbout.Text = "About"
+        '
+        'btnOpenDataSource
+        '
+        Me.btnOpenDataSource.Name = "btnOpenDataSource"
+        Me.btnOpenDataSource.Text = "Open Data Source"
+        Me.btnOpenDataSource.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        '_btnProperties
+        '
+        Me._btnProperties.Name = "_btnProperties"
+        Me._btnProperties.Text = "Properties"
+        Me._btnProperties.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'ConnectionToolStripSeparator
+        '
+        Me.ConnectionToolStripSeparator.Name = "ConnectionToolStripSeparator"
+        '
+        'btnCheckSql
+        '
+        Me.btnCheckSql.Name = "btnCheckSql"
+        Me.btnCheckSql.Text = "Check SQL"
+        Me.btnCheckSql.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        '_btnViewResults
+        '
+        Me._btnViewResults.Name = "_btnViewResults"
+        Me._btnViewResults.Text = "View Results"
+        Me._btnViewResults.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'PropertiesToolStripSeparator
+        '
+        Me.PropertiesToolStripSeparator.Name = "PropertiesToolStripSeparator"
+        '
+        'DeleteToolStripButton
+        '
+        Me.DeleteToolStripButton.Name = "DeleteToolStripButton"
+        Me.DeleteToolStripButton.Text = "Delete"
+        Me.DeleteToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        '_toolStrip
+        '
+        Me._toolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.OpenToolStripButton, Me.SaveToolStripButton, Me.SaveToolStripSeparator, Me.btnOpenDataSource, Me.btnCloseDataSource, Me.ConnectionToolStripSeparator, Me.UndoToolStripButton, Me.RedoToolStripButton, Me.UndoRedoToolStripSeparator, Me.CutToolStripButton, Me.CopyToolStripButton, Me.PasteToolStripButton, Me.DeleteToolStripButton, Me.CutCopyToolStripSeparator, Me.FieldToolStripMenuButton, Me.SnippetToolStripMenuItem, Me.InsertToolStripSeparator, Me.FindToolStripButton, Me.FindToolStripSeparator, Me.btnCheckSql, Me.btnExecute, Me.btnStopExecute, Me.ClearToolStripButton, Me.ExecuteToolStripSeparator, Me.DataFilterToolStripButton, Me.ClearFilterToolStripButton, Me.FilterDesignerToolStripButton, Me.ToolStripSeparator9, Me._btnViewResults, Me._btnProperties, Me.PropertiesToolStripSeparator, Me.ReloadToolStripButton, Me.RefreshToolStripButton, Me.ToolStripSeparator49, Me.PrintToolStripButton, Me.PrintToolStripSeparator, Me.ExitToolStripButton})
+        Me._toolStrip.Name = "_toolStrip"
+        Me._toolStrip.Dock = System.Windows.Forms.DockStyle.Top
+        Me._toolStrip.ImageList = Me.SmallIcons
+        '
+        'mnuEdit
+        '
+        Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEditUndo, Me.mnuEditRedo, Me.mnuEditUndoSeperator, Me.mnuEditCut, Me.mnuEditCopy, Me.mnuEditPaste, Me.mnuEditDelete, Me._mnuEditItem_3, Me.mnuEditSelectAll, Me._mnuEditItem_5, Me.mnuEditFind, Me.mnuEditReplace, Me.ToolStripSeparator2, Me.InsertSnippetToolStripMenuItem, Me.FieldToolStripMenuItem, Me.OperatorToolStripMenuItem, Me.ExpressionToolStripMenuItem, Me.ConstantToolStripMenuItem, Me.ExpressionToolStripSeparator, Me.GUIDToolStripMenuItem})
+        Me.mnuEdit.Name = "mnuEdit"
+        Me.mnuEdit.Text = "Edit"
+        '
+        'mnuEditCopy
+        '
+        Me.mnuEditCopy.Name = "mnuEditCopy"
+        Me.mnuEditCopy.Text = "Copy"
+        '
+        '_mnuEditItem_3
+        '
+        Me._mnuEditItem_3.Name = "_mnuEditItem_3"
+        '
+        'mnuEditSelectAll
+        '
+        Me.mnuEditSelectAll.Name = "mnuEditSelectAll"
+        Me.mnuEditSelectAll.Text = "Select All"
+        '
+        '_mnuEditItem_5
+        '
+        Me._mnuEditItem_5.Name = "_mnuEditItem_5"
+        '
+        'mnuEditFind
+        '
+        Me.mnuEditFind.Name = "mnuEditFind"
+        Me.mnuEditFind.Text = "Find"
+        '
+        'SaveXSDToolStripMenuItem
+        '
+        Me.SaveXSDToolStripMenuItem.Name = "SaveXSDToolStripMenuItem"
+        Me.SaveXSDToolStripMenuItem.Text = "Save XSD"
+        '
+        'ExitToolStripButton
+        '
+        Me.ExitToolStripButton.Name = "ExitToolStripButton"
+        Me.ExitToolStripButton.Text = "Exit"
+        Me.ExitToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'RefreshToolStripButton
+        '
+        Me.RefreshToolStripButton.Name = "RefreshToolStripButton"
+        Me.RefreshToolStripButton.Text = "Refresh"
+        Me.RefreshToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'QueryContextMenuStrip
+        '
+        Me.QueryContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.QueryUndoToolStripMenuItem, Me.QueryRedoToolStripMenuItem, Me.ToolStripSeparator5, Me.QueryCutToolStripMenuItem, Me.QueryCopyToolStripMenuItem, Me.QueryPasteToolStripMenuItem, Me.QueryDeleteToolStripMenuItem, Me.PasteItemToolStripMenuItem, Me.PasteSelectedToolStripMenuItem, Me.PasteSelectedToolStripSeparator, Me.QuerySelectToolStripMenuItem, Me.QueryFindToolStripMenuItem, Me.QueryReplaceToolStripMenuItem, Me.ToolStripSeparator6, Me.QuerySnippetContextMenuItem, Me.InsertFieldContextMenuItem, Me.InsertOperatorContextMenuItem, Me.InsertExpressionContextMenuItem, Me.ToolStripSeparator11, Me.QueryExecuteToolStripMenuRun, Me.ToolStripSeparator7, Me.QuerySaveToolStripMenuItem, Me.ToolStripSeparator16, Me.QueryPrintToolStripMenuItem, Me.QueryPreviewToolStripMenuItem, Me.ToolStripSeparator17, Me.ToolStripSeparator18, Me.QueryCancelToolStripMenuItem})
+        Me.QueryContextMenuStrip.Name = "QueryContextMenuStrip"
+        '
+        'QuerySaveToolStripMenuItem
+        '
+        Me.QuerySaveToolStripMenuItem.Name = "QuerySaveToolStripMenuItem"
+        Me.QuerySaveToolStripMenuItem.Text = "Save"
+        '
+        'QueryCopyToolStripMenuItem
+        '
+        Me.QueryCopyToolStripMenuItem.Name = "QueryCopyToolStripMenuItem"
+        Me.QueryCopyToolStripMenuItem.Text = "Copy"
+        '
+        'ToolStripSeparator16
+        '
+        Me.ToolStripSeparator16.Name = "ToolStripSeparator16"
+        '
+        'QuerySelectToolStripMenuItem
+        '
+        Me.QuerySelectToolStripMenuItem.Name = "QuerySelectToolStripMenuItem"
+        Me.QuerySelectToolStripMenuItem.Text = "Select"
+        '
+        'ToolStripSeparator17
+        '
+        Me.ToolStripSeparator17.Name = "ToolStripSeparator17"
+        '
+        'QueryPrintToolStripMenuItem
+        '
+        Me.QueryPrintToolStripMenuItem.Name = "QueryPrintToolStripMenuItem"
+        Me.QueryPrintToolStripMenuItem.Text = "Print"
+        '
+        'QueryPreviewToolStripMenuItem
+        '
+        Me.QueryPreviewToolStripMenuItem.Name = "QueryPreviewToolStripMenuItem"
+        Me.QueryPreviewToolStripMenuItem.Text = "Preview"
+        '
+        'ToolStripSeparator18
+        '
+        Me.ToolStripSeparator18.Name = "ToolStripSeparator18"
+        '
+        'QueryCancelToolStripMenuItem
+        '
+        Me.QueryCancelToolStripMenuItem.Name = "QueryCancelToolStripMenuItem"
+        Me.QueryCancelToolStripMenuItem.Text = "Cancel"
+        '
+        'ToolStripSeparator5
+        '
+        Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
+        '
+        'QueryCutToolStripMenuItem
+        '
+        Me.QueryCutToolStripMenuItem.Name = "QueryCutToolStripMenuItem"
+        Me.QueryCutToolStripMenuItem.Text = "Cut"
+        '
+        'QueryUndoToolStripMenuItem
+        '
+        Me.QueryUndoToolStripMenuItem.Name = "QueryUndoToolStripMenuItem"
+        Me.QueryUndoToolStripMenuItem.Text = "Undo"
+        '
+        'QueryRedoToolStripMenuItem
+        '
+        Me.QueryRedoToolStripMenuItem.Name = "QueryRedoToolStripMenuItem"
+        Me.QueryRedoToolStripMenuItem.Text = "Redo"
+        '
+        'ToolStripSeparator6
+        '
+        Me.ToolStripSeparator6.Name = "ToolStripSeparator6"
+        '
+        'PasteItemToolStripMenuItem
+        '
+        Me.PasteItemToolStripMenuItem.Name = "PasteItemToolStripMenuItem"
+        Me.PasteItemToolStripMenuItem.Text = "Paste Item"
+        '
+        'ToolStripSeparator7
+        '
+        Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
+        '
+        'OpenToolStripButton
+        '
+        Me.OpenToolStripButton.Name = "OpenToolStripButton"
+        Me.OpenToolStripButton.Text = "Open"
+        Me.OpenToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'SaveToolStripButton
+        '
+        Me.SaveToolStripButton.Name = "SaveToolStripButton"
+        Me.SaveToolStripButton.Text = "Save"
+        Me.SaveToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'btnExecute
+        '
+        Me.btnExecute.Name = "btnExecute"
+        Me.btnExecute.Text = "Execute"
+        Me.btnExecute.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'QueryPasteToolStripMenuItem
+        '
+        Me.QueryPasteToolStripMenuItem.Name = "QueryPasteToolStripMenuItem"
+        Me.QueryPasteToolStripMenuItem.Text = "Paste"
+        '
+        'PageSetupDialog1
+        '
+        '
+        'mnuFilePrint
+        '
+        Me.mnuFilePrint.Name = "mnuFilePrint"
+        Me.mnuFilePrint.Text = "Print"
+        '
+        'mnuFilePageSetup
+        '
+        Me.mnuFilePageSetup.Name = "mnuFilePageSetup"
+        Me.mnuFilePageSetup.Text = "Page Setup"
+        '
+        'PrintToolStripButton
+        '
+        Me.PrintToolStripButton.Name = "PrintToolStripButton"
+        Me.PrintToolStripButton.Text = "Print"
+        Me.PrintToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'HelpProvider1
+        '
+        '
+        '_mnuView_1
+        '
+        Me._mnuView_1.Name = "_mnuView_1"
+        Me._mnuView_1.Text = "Tables"
+        '
+        'ToolStripSeparator10
+        '
+        Me.ToolStripSeparator10.Name = "ToolStripSeparator10"
+        '
+        'StatusStrip1
+        '
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusConnected, Me.FileNameStatusLabel, Me.ToolStripStatusLabel1, Me.ProgressBar1})
+        Me.StatusStrip1.Name = "StatusStrip1"
+        Me.StatusStrip1.Dock = System.Windows.Forms.DockStyle.Bottom
+        '
+        'ShowLineNumbersToolStripMenuItem
+        '
+        Me.ShowLineNumbersToolStripMenuItem.Name = "ShowLineNumbersToolStripMenuItem"
+        Me.ShowLineNumbersToolStripMenuItem.Text = "Show Line Numbers"
+        '
+        'ConnectToolStripSeparator
+        '
+        Me.ConnectToolStripSeparator.Name = "ConnectToolStripSeparator"
+        '
+        'mnuFileOpenDataSource
+        '
+        Me.mnuFileOpenDataSource.Name = "mnuFileOpenDataSource"
+        Me.mnuFileOpenDataSource.Text = "Open Data Source"
+        '
+        'mnuFileCloseDataSource
+        '
+        Me.mnuFileCloseDataSource.Name = "mnuFileCloseDataSource"
+        Me.mnuFileCloseDataSource.Text = "Close Data Source"
+        '
+        'btnCloseDataSource
+        '
+        Me.btnCloseDataSource.Name = "btnCloseDataSource"
+        Me.btnCloseDataSource.Text = "Close Data Source"
+        Me.btnCloseDataSource.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'ToolStripStatusConnected
+        '
+        Me.ToolStripStatusConnected.Name = "ToolStripStatusConnected"
+        Me.ToolStripStatusConnected.Text = "Not connected"
+        '
+        'SplitContainer2
+        '
+        Me.SplitContainer2.Panel1.Controls.Add(Me.DataSchemaTableLayoutPanel)
+        Me.SplitContainer2.Panel2.Controls.Add(Me.TableLayoutPanel1)
+        Me.SplitContainer2.Name = "SplitContainer2"
+        Me.SplitContainer2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer2.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.SplitContainer2.Size = New System.Drawing.Size(296, 216)
+        Me.SplitContainer2.SplitterDistance = 108
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        '
+        'CancelToolStripMenuItem1
+        '
+        Me.CancelToolStripMenuItem1.Name = "CancelToolStripMenuItem1"
+        Me.CancelToolStripMenuItem1.Text = "Cancel"
+        '
+        'QueryExecuteToolStripMenuRun
+        '
+        Me.QueryExecuteToolStripMenuRun.Name = "QueryExecuteToolStripMenuRun"
+        Me.QueryExecuteToolStripMenuRun.Text = "Execute"
+        '
+        'ToolStripSeparator11
+        '
+        Me.ToolStripSeparator11.Name = "ToolStripSeparator11"
+        '
+        'mnuEditUndo
+        '
+        Me.mnuEditUndo.Name = "mnuEditUndo"
+        Me.mnuEditUndo.Text = "Undo"
+        '
+        'mnuEditRedo
+        '
+        Me.mnuEditRedo.Name = "mnuEditRedo"
+        Me.mnuEditRedo.Text = "Redo"
+        '
+        'mnuEditUndoSeperator
+        '
+        Me.mnuEditUndoSeperator.Name = "mnuEditUndoSeperator"
+        '
+        'mnuEditCut
+        '
+        Me.mnuEditCut.Name = "mnuEditCut"
+        Me.mnuEditCut.Text = "Cut"
+        '
+        'mnuEditPaste
+        '
+        Me.mnuEditPaste.Name = "mnuEditPaste"
+        Me.mnuEditPaste.Text = "Paste"
+        '
+        'SplitContainer3
+        '
+        Me.SplitContainer3.Panel1.Controls.Add(Me.tabQueryView)
+        Me.SplitContainer3.Panel2.Controls.Add(Me.tabOutput)
+        Me.SplitContainer3.Panel2.Controls.Add(Me.ResultsStatusStrip)
+        Me.SplitContainer3.Name = "SplitContainer3"
+        Me.SplitContainer3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer3.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.SplitContainer3.Size = New System.Drawing.Size(696, 540)
+        Me.SplitContainer3.SplitterDistance = 260
+        '
+        'XMLContextMenuStrip
+        '
+        Me.XMLContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XMLOpenToolStripMenuItem, Me.XQueryOpenToolStripMenuItem, Me.ToolStripSeparator39, Me.XMLContextMenuSave, Me.XMLContextMenuCopy, Me.ToolStripSeparator12, Me.XMLContextMenuSelectAll, Me.ToolStripSeparator13, Me.XMLContextMenuPrint, Me.XMLContextMenuPrintPreview, Me.ToolStripSeparator14, Me.ToolStripMenuItem7})
+        Me.XMLContextMenuStrip.Name = "XMLContextMenuStrip"
+        '
+        'XMLContextMenuSave
+        '
+        Me.XMLContextMenuSave.Name = "XMLContextMenuSave"
+        Me.XMLContextMenuSave.Text = "Context Menu Save"
+        '
+        'XMLContextMenuCopy
+        '
+        Me.XMLContextMenuCopy.Name = "XMLContextMenuCopy"
+        Me.XMLContextMenuCopy.Text = "Context Menu Copy"
+        '
+        'ToolStripSeparator12
+        '
+        Me.ToolStripSeparator12.Name = "ToolStripSeparator12"
+        '
+        'XMLContextMenuSelectAll
+        '
+        Me.XMLContextMenuSelectAll.Name = "XMLContextMenuSelectAll"
+        Me.XMLContextMenuSelectAll.Text = "Context Menu Select All"
+        '
+        'ToolStripSeparator13
+        '
+        Me.ToolStripSeparator13.Name = "ToolStripSeparator13"
+        '
+        'XMLContextMenuPrint
+        '
+        Me.XMLContextMenuPrint.Name = "XMLContextMenuPrint"
+        Me.XMLContextMenuPrint.Text = "Context Menu Print"
+        '
+        'XMLContextMenuPrintPreview
+        '
+        Me.XMLContextMenuPrintPreview.Name = "XMLContextMenuPrintPreview"
+        Me.XMLContextMenuPrintPreview.Text = "Context Menu Print Preview"
+        '
+        'ToolStripSeparator14
+        '
+        Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
+        '
+        'ToolStripMenuItem7
+        '
+        Me.ToolStripMenuItem7.Name = "ToolStripMenuItem7"
+        Me.ToolStripMenuItem7.Text = "Cancel"
+        '
+        'SmallIcons
+        '
+        '
+        'mnuFileSave
+        '
+        Me.mnuFileSave.Name = "mnuFileSave"
+        Me.mnuFileSave.Text = "Save"
+        '
+        'newToolStripMenuItem
+        '
+        Me.newToolStripMenuItem.Name = "newToolStripMenuItem"
+        Me.newToolStripMenuItem.Text = "New"
+        '
+        'DataGridContextMenu
+        '
+        Me.DataGridContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DataGridContextMenuDataFilter, Me.DataGridContextMenuClearFilter, Me.ToolStripSeparator25, Me.AutoSizeGridToolStripMenuItem, Me.ToolStripSeparator35, Me.DataGridContextMenuSave, Me.DataGridContextMenuCopy, Me.ToolStripSeparator29, Me.DataGridContextMenuSelectAll, Me.ToolStripSeparator30, Me.DataGridContextMenuPrint, Me.DataGridContextMenuPrintPreview, Me.ToolStripSeparator31, Me.ToolStripMenuItem12})
+        Me.DataGridContextMenu.Name = "DataGridContextMenu"
+        '
+        'DataGridContextMenuSave
+        '
+        Me.DataGridContextMenuSave.Name = "DataGridContextMenuSave"
+        Me.DataGridContextMenuSave.Text = "Save"
+        '
+        'DataGridContextMenuCopy
+        '
+        Me.DataGridContextMenuCopy.Name = "DataGridContextMenuCopy"
+        Me.DataGridContextMenuCopy.Text = "Copy"
+        '
+        'ToolStripSeparator29
+        '
+        Me.ToolStripSeparator29.Name = "ToolStripSeparator29"
+        '
+        'DataGridContextMenuSelectAll
+        '
+        Me.DataGridContextMenuSelectAll.Name = "DataGridContextMenuSelectAll"
+        Me.DataGridContextMenuSelectAll.Text = "Select All"
+        '
+        'ToolStripSeparator30
+        '
+        Me.ToolStripSeparator30.Name = "ToolStripSeparator30"
+        '
+        'DataGridContextMenuPrint
+        '
+        Me.DataGridContextMenuPrint.Name = "DataGridContextMenuPrint"
+        Me.DataGridContextMenuPrint.Text = "Print"
+        '
+        'DataGridContextMenuPrintPreview
+        '
+        Me.DataGridContextMenuPrintPreview.Name = "DataGridContextMenuPrintPreview"
+        Me.DataGridContextMenuPrintPreview.Text = "Print Preview"
+        '
+        'ToolStripSeparator31
+        '
+        Me.ToolStripSeparator31.Name = "ToolStripSeparator31"
+        '
+        'ToolStripMenuItem12
+        '
+        Me.ToolStripMenuItem12.Name = "ToolStripMenuItem12"
+        Me.ToolStripMenuItem12.Text = "Cancel"
+        '
+        'SplitContainer4
+        '
+        Me.SplitContainer4.Panel1.Controls.Add(Me.ResultTableLayoutPanel)
+        Me.SplitContainer4.Panel2.Controls.Add(Me.DataSetResultsGrid)
+        Me.SplitContainer4.Name = "SplitContainer4"
+        Me.SplitContainer4.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer4.Panel2Collapsed = True
+        '
+        'tabOutput
+        '
+        Me.tabOutput.Controls.Add(Me.tabDataView)
+        Me.tabOutput.Controls.Add(Me.tabMessageLog)
+        Me.tabOutput.Name = "tabOutput"
+        Me.tabOutput.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'tabDataView
+        '
+        Me.tabDataView.Controls.Add(Me.tabResults)
+        Me.tabDataView.Controls.Add(Me.lblDataView)
+        Me.tabDataView.Name = "tabDataView"
+        Me.tabDataView.Text = "Data View"
+        Me.tabDataView.UseVisualStyleBackColor = True
+        '
+        'tabResults
+        '
+        Me.tabResults.Controls.Add(Me.tabDataResults)
+        Me.tabResults.Controls.Add(Me.tabXMLResults)
+        Me.tabResults.Controls.Add(Me.tabJSonResults)
+        Me.tabResults.Name = "tabResults"
+        Me.tabResults.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'tabDataResults
+        '
+        Me.tabDataResults.Controls.Add(Me.SplitContainer4)
+        Me.tabDataResults.Name = "tabDataResults"
+        Me.tabDataResults.Text = "Data Results"
+        Me.tabDataResults.UseVisualStyleBackColor = True
+        '
+        'DataSetResultsGrid
+        '
+        Me.DataSetResultsGrid.Name = "DataSetResultsGrid"
+        Me.DataSetResultsGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'tabXMLResults
+        '
+        Me.tabXMLResults.Controls.Add(Me.XMLResultsTableLayoutPanel)
+        Me.tabXMLResults.Name = "tabXMLResults"
+        Me.tabXMLResults.Text = "XML Results"
+        Me.tabXMLResults.UseVisualStyleBackColor = True
+        '
+        'XMLResultsTableLayoutPanel
+        '
+        Me.XMLResultsTableLayoutPanel.Controls.Add(Me.XmlDataResults)
+        Me.XMLResultsTableLayoutPanel.Name = "XMLResultsTableLayoutPanel"
+        Me.XMLResultsTableLayoutPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XMLResultsTableLayoutPanel.ColumnCount = 1
+        Me.XMLResultsTableLayoutPanel.RowCount = 1
+        '
+        'XmlDataResults
+        '
+        Me.XmlDataResults.Name = "XmlDataResults"
+        Me.XmlDataResults.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XmlDataResults.ContextMenuStrip = Me.XMLContextMenuStrip
+        '
+        'tabMessageLog
+        '
+        Me.tabMessageLog.Controls.Add(Me.txtMessageLog)
+        Me.tabMessageLog.Name = "tabMessageLog"
+        Me.tabMessageLog.Text = "Message Log"
+        Me.tabMessageLog.UseVisualStyleBackColor = True
+        '
+        'ResultsStatusStrip
+        '
+        Me.ResultsStatusStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatus, Me.ResultsStripRowCount})
+        Me.ResultsStatusStrip.Name = "ResultsStatusStrip"
+        Me.ResultsStatusStrip.Dock = System.Windows.Forms.DockStyle.Bottom
+        '
+        'ToolStripStatus
+        '
+        Me.ToolStripStatus.Name = "ToolStripStatus"
+        Me.ToolStripStatus.Text = "Ready"
+        '
+        'TextContextMenuStrip
+        '
+        Me.TextContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TextOpenToolStripMenuItem, Me.TextSaveToolStripMenuItem, Me.TextCopyToolStripMenuItem, Me.ToolStripSeparator15, Me.TextSelectToolStripMenuItem, Me.ToolStripSeparator19, Me.TextPrintToolStripMenuItem, Me.TextPreviewToolStripMenuItem, Me.ToolStripSeparator20, Me.CancelToolStripMenuItem})
+        Me.TextContextMenuStrip.Name = "TextContextMenuStrip"
+        '
+        'TextSaveToolStripMenuItem
+        '
+        Me.TextSaveToolStripMenuItem.Name = "TextSaveToolStripMenuItem"
+        Me.TextSaveToolStripMenuItem.Text = "Save"
+        '
+        'TextCopyToolStripMenuItem
+        '
+        Me.TextCopyToolStripMenuItem.Name = "TextCopyToolStripMenuItem"
+        Me.TextCopyToolStripMenuItem.Text = "Copy"
+        '
+        'ToolStripSeparator15
+        '
+        Me.ToolStripSeparator15.Name = "ToolStripSeparator15"
+        '
+        'TextSelectToolStripMenuItem
+        '
+        Me.TextSelectToolStripMenuItem.Name = "TextSelectToolStripMenuItem"
+        Me.TextSelectToolStripMenuItem.Text = "Select"
+        '
+        'ToolStripSeparator19
+        '
+        Me.ToolStripSeparator19.Name = "ToolStripSeparator19"
+        '
+        'TextPrintToolStripMenuItem
+        '
+        Me.TextPrintToolStripMenuItem.Name = "TextPrintToolStripMenuItem"
+        Me.TextPrintToolStripMenuItem.Text = "Print"
+        '
+        'TextPreviewToolStripMenuItem
+        '
+        Me.TextPreviewToolStripMenuItem.Name = "TextPreviewToolStripMenuItem"
+        Me.TextPreviewToolStripMenuItem.Text = "Preview"
+        '
+        'ToolStripSeparator20
+        '
+        Me.ToolStripSeparator20.Name = "ToolStripSeparator20"
+        '
+        'CancelToolStripMenuItem
+        '
+        Me.CancelToolStripMenuItem.Name = "CancelToolStripMenuItem"
+        Me.CancelToolStripMenuItem.Text = "Cancel"
+        '
+        'ResultsStripRowCount
+        '
+        Me.ResultsStripRowCount.Name = "ResultsStripRowCount"
+        Me.ResultsStripRowCount.Text = "Rows: 0"
+        '
+        'ToolStripStatusLabel1
+        '
+        Me.ToolStripStatusLabel1.Name = "ToolStripStatusLabel1"
+        Me.ToolStripStatusLabel1.Text = "Tool Strip"
+        '
+        'SaveToolStripSeparator
+        '
+        Me.SaveToolStripSeparator.Name = "SaveToolStripSeparator"
+        '
+        'btnStopExecute
+        '
+        Me.btnStopExecute.Name = "btnStopExecute"
+        Me.btnStopExecute.Text = "Stop"
+        Me.btnStopExecute.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'ExecuteToolStripSeparator
+        '
+        Me.ExecuteToolStripSeparator.Name = "ExecuteToolStripSeparator"
+        '
+        'WaitDial1
+        '
+        Me.WaitDial1.Name = "WaitDial1"
+        Me.WaitDial1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.WaitDial1.Width = 26
+        Me.WaitDial1.Visible = False
+        '
+        'ToolStripSeparator23
+        '
+        Me.ToolStripSeparator23.Name = "ToolStripSeparator23"
+        '
+        'mnuData
+        '
+        Me.mnuData.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DataToolStripMenuExecute, Me.DataToolStripMenuStop, Me.ToolStripSeparator27, Me.ClearResultToolStripMenuItem, Me.ToolStripSeparator4, Me.mnuDataFilterDesigner, Me.mnuDataFilters, Me.mnuDataClearFilters, Me.ToolStripSeparator24, Me.mnuDataSchemaDiagram, Me.SaveXSDToolStripMenuItem, Me.ToolStripSeparator46, Me.mnuDataExport, Me.ToolStripSeparator23, Me.mnuDataSend})
+        Me.mnuData.Name = "mnuData"
+        Me.mnuData.Text = "Data"
+        '
+        'DataToolStripMenuExecute
+        '
+        Me.DataToolStripMenuExecute.Name = "DataToolStripMenuExecute"
+        Me.DataToolStripMenuExecute.Text = "Data Tool Strip Menu Execute"
+        '
+        'DataToolStripMenuStop
+        '
+        Me.DataToolStripMenuStop.Name = "DataToolStripMenuStop"
+        Me.DataToolStripMenuStop.Text = "Data Tool Strip Menu Stop"
+        '
+        'ToolStripSeparator27
+        '
+        Me.ToolStripSeparator27.Name = "ToolStripSeparator27"
+        '
+        'ToolStripSeparator24
+        '
+        Me.ToolStripSeparator24.Name = "ToolStripSeparator24"
+        '
+        'mnuDataSend
+        '
+        Me.mnuDataSend.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDataSendQuery, Me.mnuDataSendResults})
+        Me.mnuDataSend.Name = "mnuDataSend"
+        Me.mnuDataSend.Text = "Send"
+        '
+        'mnuDataSendQuery
+        '
+        Me.mnuDataSendQuery.Name = "mnuDataSendQuery"
+        Me.mnuDataSendQuery.Text = "Query"
+        '
+        'mnuDataSendResults
+        '
+        Me.mnuDataSendResults.Name = "mnuDataSendResults"
+        Me.mnuDataSendResults.Text = "Results"
+        '
+        'ResultTableLayoutPanel
+        '
+        Me.ResultTableLayoutPanel.Controls.Add(Me.DataTableResultsGrid)
+        Me.ResultTableLayoutPanel.Name = "ResultTableLayoutPanel"
+        Me.ResultTableLayoutPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ResultTableLayoutPanel.ColumnCount = 1
+        Me.ResultTableLayoutPanel.RowCount = 1
+        '
+        'lblHR
+        '
+        Me.lblHR.Name = "lblHR"
+        Me.lblHR.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblHR.AutoSize = True
+        Me.lblHR.AutoSize = False
+        Me.lblHR.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lblHR.Text = ""
+        '
+        'DataTableResultsGrid
+        '
+        Me.DataTableResultsGrid.Name = "DataTableResultsGrid"
+        Me.DataTableResultsGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataTableResultsGrid.ContextMenuStrip = Me.DataGridContextMenu
+        Me.DataTableResultsGrid.DataSource = Me.bindingSource
+        '
+        'bindingSource
+        '
+        '
+        'ToolStripSeparator25
+        '
+        Me.ToolStripSeparator25.Name = "ToolStripSeparator25"
+        '
+        'SplitContainer6
+        '
+        Me.SplitContainer6.Panel1.Controls.Add(Me.SchemaTreeTableLayoutPanel)
+        Me.SplitContainer6.Panel2.Controls.Add(Me.SplitContainer2)
+        Me.SplitContainer6.Name = "SplitContainer6"
+        Me.SplitContainer6.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer6.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.SplitContainer6.Size = New System.Drawing.Size(296, 500)
+        Me.SplitContainer6.SplitterDistance = 280
+        '
+        'DataSchemaTableLayoutPanel
+        '
+        Me.DataSchemaTableLayoutPanel.Controls.Add(Me.lblDataSource)
+        Me.DataSchemaTableLayoutPanel.Controls.Add(Me.DataSchemaPropertyGrid)
+        Me.DataSchemaTableLayoutPanel.Name = "DataSchemaTableLayoutPanel"
+        Me.DataSchemaTableLayoutPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataSchemaTableLayoutPanel.ColumnCount = 1
+        Me.DataSchemaTableLayoutPanel.RowCount = 2
+        Me.DataSchemaTableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.DataSchemaTableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        '
+        'lblDataSource
+        '
+        Me.lblDataSource.Name = "lblDataSource"
+        Me.lblDataSource.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblDataSource.Text = "Data Source"
+        Me.lblDataSource.AutoSize = True
+        '
+        'DataSchemaPropertyGrid
+        '
+        Me.DataSchemaPropertyGrid.Name = "DataSchemaPropertyGrid"
+        Me.DataSchemaPropertyGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.Controls.Add(Me.lblDataTableProperties)
+        Me.TableLayoutPanel1.Controls.Add(Me.DataTablePropertyGrid)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel1.ColumnCount = 1
+        Me.TableLayoutPanel1.RowCount = 2
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        '
+        'lblDataTableProperties
+        '
+        Me.lblDataTableProperties.Name = "lblDataTableProperties"
+        Me.lblDataTableProperties.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblDataTableProperties.Text = "Data Table"
+        Me.lblDataTableProperties.AutoSize = True
+        '
+        'DataTablePropertyGrid
+        '
+        Me.DataTablePropertyGrid.Name = "DataTablePropertyGrid"
+        Me.DataTablePropertyGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'SchemaTreeTableLayoutPanel
+        '
+        Me.SchemaTreeTableLayoutPanel.Controls.Add(Me.trvSchema)
+        Me.SchemaTreeTableLayoutPanel.Controls.Add(Me.OpenXMLTableLayoutPanel)
+        Me.SchemaTreeTableLayoutPanel.Name = "SchemaTreeTableLayoutPanel"
+        Me.SchemaTreeTableLayoutPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SchemaTreeTableLayoutPanel.ColumnCount = 1
+        Me.SchemaTreeTableLayoutPanel.RowCount = 2
+        Me.SchemaTreeTableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.SchemaTreeTableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 32.0!))
+        '
+        'OpenXMLTableLayoutPanel
+        '
+        Me.OpenXMLTableLayoutPanel.Controls.Add(Me.btnXQuery)
+        Me.OpenXMLTableLayoutPanel.Controls.Add(Me.btnOpenXML)
+        Me.OpenXMLTableLayoutPanel.Name = "OpenXMLTableLayoutPanel"
+        Me.OpenXMLTableLayoutPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.OpenXMLTableLayoutPanel.ColumnCount = 2
+        Me.OpenXMLTableLayoutPanel.RowCount = 1
+        Me.OpenXMLTableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.OpenXMLTableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        '
+        'btnXQuery
+        '
+        Me.btnXQuery.Name = "btnXQuery"
+        Me.btnXQuery.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.btnXQuery.Text = "XQuery"
+        '
+        'btnOpenXML
+        '
+        Me.btnOpenXML.Name = "btnOpenXML"
+        Me.btnOpenXML.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.btnOpenXML.Text = "Open XML"
+        '
+        'BackgroundWorker1
+        '
+        '
+        'mnuFileRecentSeperator
+        '
+        Me.mnuFileRecentSeperator.Name = "mnuFileRecentSeperator"
+        '
+        'mnuFileRecent
+        '
+        Me.mnuFileRecent.Name = "mnuFileRecent"
+        Me.mnuFileRecent.Text = "Recent"
+        '
+        'ReloadToolStripButton
+        '
+        Me.ReloadToolStripButton.Name = "ReloadToolStripButton"
+        Me.ReloadToolStripButton.Text = "Reload"
+        Me.ReloadToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'mnuViewReload
+        '
+        Me.mnuViewReload.Name = "mnuViewReload"
+        Me.mnuViewReload.Text = "View Reload"
+        '
+        'tabQueryView
+        '
+        Me.tabQueryView.Controls.Add(Me.tabCommand)
+        Me.tabQueryView.Controls.Add(Me.tabSchema)
+        Me.tabQueryView.Name = "tabQueryView"
+        Me.tabQueryView.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'tabCommand
+        '
+        Me.tabCommand.Controls.Add(Me.txtCommandText)
+        Me.tabCommand.Name = "tabCommand"
+        Me.tabCommand.Text = "Command"
+        Me.tabCommand.UseVisualStyleBackColor = True
+        '
+        'txtCommandText
+        '
+        Me.txtCommandText.Name = "txtCommandText"
+        Me.txtCommandText.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.txtCommandText.ContextMenuStrip = Me.QueryContextMenuStrip
+        '
+        'tabSchema
+        '
+        Me.tabSchema.Controls.Add(Me.XmlDataSchema)
+        Me.tabSchema.Name = "tabSchema"
+        Me.tabSchema.Text = "Schema"
+        Me.tabSchema.UseVisualStyleBackColor = True
+        '
+        'XmlDataSchema
+        '
+        Me.XmlDataSchema.Name = "XmlDataSchema"
+        Me.XmlDataSchema.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XmlDataSchema.ContextMenuStrip = Me.SchemaContextMenuStrip
+        '
+        'SchemaContextMenuStrip
+        '
+        Me.SchemaContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XMLViewOpenToolStripMenuItem, Me.RefreshSchemaToolStripMenuItem, Me.ToolStripSeparator33, Me.SaveSchemaToolStripMenuItem, Me.CopySchemaToolStripMenuItem, Me.ToolStripSeparator26, Me.SelectAllSchemaToolStripMenuItem, Me.ToolStripSeparator28, Me.PrintSchemaToolStripMenuItem, Me.PreviewSchemaToolStripMenuItem, Me.ToolStripSeparator32, Me.ToolStripMenuItem8})
+        Me.SchemaContextMenuStrip.Name = "SchemaContextMenuStrip"
+        '
+        'SaveSchemaToolStripMenuItem
+        '
+        Me.SaveSchemaToolStripMenuItem.Name = "SaveSchemaToolStripMenuItem"
+        Me.SaveSchemaToolStripMenuItem.Text = "Save Schema"
+        '
+        'CopySchemaToolStripMenuItem
+        '
+        Me.CopySchemaToolStripMenuItem.Name = "CopySchemaToolStripMenuItem"
+        Me.CopySchemaToolStripMenuItem.Text = "Copy Schema"
+        '
+        'ToolStripSeparator26
+        '
+        Me.ToolStripSeparator26.Name = "ToolStripSeparator26"
+        '
+        'SelectAllSchemaToolStripMenuItem
+        '
+        Me.SelectAllSchemaToolStripMenuItem.Name = "SelectAllSchemaToolStripMenuItem"
+        Me.SelectAllSchemaToolStripMenuItem.Text = "Select All Schema"
+        '
+        'ToolStripSeparator28
+        '
+        Me.ToolStripSeparator28.Name = "ToolStripSeparator28"
+        '
+        'PrintSchemaToolStripMenuItem
+        '
+        Me.PrintSchemaToolStripMenuItem.Name = "PrintSchemaToolStripMenuItem"
+        Me.PrintSchemaToolStripMenuItem.Text = "Print Schema"
+        '
+        'PreviewSchemaToolStripMenuItem
+        '
+        Me.PreviewSchemaToolStripMenuItem.Name = "PreviewSchemaToolStripMenuItem"
+        Me.PreviewSchemaToolStripMenuItem.Text = "Preview Schema"
+        '
+        'ToolStripSeparator32
+        '
+        Me.ToolStripSeparator32.Name = "ToolStripSeparator32"
+        '
+        'ToolStripMenuItem8
+        '
+        Me.ToolStripMenuItem8.Name = "ToolStripMenuItem8"
+        Me.ToolStripMenuItem8.Text = "Cancel"
+        '
+        'RefreshSchemaToolStripMenuItem
+        '
+        Me.RefreshSchemaToolStripMenuItem.Name = "RefreshSchemaToolStripMenuItem"
+        Me.RefreshSchemaToolStripMenuItem.Text = "Refresh Schema"
+        '
+        'ToolStripSeparator33
+        '
+        Me.ToolStripSeparator33.Name = "ToolStripSeparator33"
+        '
+        'RefreshTreeContextMenu
+        '
+        Me.RefreshTreeContextMenu.Name = "RefreshTreeContextMenu"
+        Me.RefreshTreeContextMenu.Text = "Refresh Tree"
+        '
+        'ToolStripSeparator34
+        '
+        Me.ToolStripSeparator34.Name = "ToolStripSeparator34"
+        '
+        'AutoSizeGridToolStripMenuItem
+        '
+        Me.AutoSizeGridToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AutoSizeColumnHeaderToolStripMenuItem, Me.AutoSizeCellWidthToolStripMenuItem})
+        Me.AutoSizeGridToolStripMenuItem.Name = "AutoSizeGridToolStripMenuItem"
+        Me.AutoSizeGridToolStripMenuItem.Text = "Auto Size Grid"
+        '
+        'AutoSizeColumnHeaderToolStripMenuItem
+        '
+        Me.AutoSizeColumnHeaderToolStripMenuItem.Name = "AutoSizeColumnHeaderToolStripMenuItem"
+        Me.AutoSizeColumnHeaderToolStripMenuItem.Text = "Auto Size Column Header"
+        '
+        'AutoSizeCellWidthToolStripMenuItem
+        '
+        Me.AutoSizeCellWidthToolStripMenuItem.Name = "AutoSizeCellWidthToolStripMenuItem"
+        Me.AutoSizeCellWidthToolStripMenuItem.Text = "Auto Size Cell Width"
+        '
+        'ToolStripSeparator35
+        '
+        Me.ToolStripSeparator35.Name = "ToolStripSeparator35"
+        '
+        'NewToolStripButton
+        '
+        Me.NewToolStripButton.Name = "NewToolStripButton"
+        Me.NewToolStripButton.Text = "New"
+        Me.NewToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'UndoToolStripButton
+        '
+        Me.UndoToolStripButton.Name = "UndoToolStripButton"
+        Me.UndoToolStripButton.Text = "Undo"
+        '
+        'RedoToolStripButton
+        '
+        Me.RedoToolStripButton.Name = "RedoToolStripButton"
+        Me.RedoToolStripButton.Text = "Redo"
+        '
+        'UndoRedoToolStripSeparator
+        '
+        Me.UndoRedoToolStripSeparator.Name = "UndoRedoToolStripSeparator"
+        '
+        'CutToolStripButton
+        '
+        Me.CutToolStripButton.Name = "CutToolStripButton"
+        Me.CutToolStripButton.Text = "Cut"
+        '
+        'CopyToolStripButton
+        '
+        Me.CopyToolStripButton.Name = "CopyToolStripButton"
+        Me.CopyToolStripButton.Text = "Copy"
+        '
+        'PasteToolStripButton
+        '
+        Me.PasteToolStripButton.Name = "PasteToolStripButton"
+        Me.PasteToolStripButton.Text = "Paste"
+        '
+        'CutCopyToolStripSeparator
+        '
+        Me.CutCopyToolStripSeparator.Name = "CutCopyToolStripSeparator"
+        '
+        'FindToolStripButton
+        '
+        Me.FindToolStripButton.Name = "FindToolStripButton"
+        Me.FindToolStripButton.Text = "Find"
+        '
+        'FindToolStripSeparator
+        '
+        Me.FindToolStripSeparator.Name = "FindToolStripSeparator"
+        '
+        'QueryFindToolStripMenuItem
+        '
+        Me.QueryFindToolStripMenuItem.Name = "QueryFindToolStripMenuItem"
+        Me.QueryFindToolStripMenuItem.Text = "Find"
+        '
+        'ToolStripSeparator38
+        '
+        Me.ToolStripSeparator38.Name = "ToolStripSeparator38"
+        '
+        'PrintToolStripSeparator
+        '
+        Me.PrintToolStripSeparator.Name = "PrintToolStripSeparator"
+        '
+        'mnuToolsMain
+        '
+        Me.mnuToolsMain.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsItemXQueryDesigner, Me.ToolsItemProjectEditorDesigner, Me.ToolStripSeparator47, Me.ToolsItemDataNamespace, Me.ToolStripSeparator48, Me.ToolsItemSettingsAndOptions})
+        Me.mnuToolsMain.Name = "mnuToolsMain"
+        Me.mnuToolsMain.Text = "Tools"
+        '
+        'ToolsItemSettingsAndOptions
+        '
+        Me.ToolsItemSettingsAndOptions.Name = "ToolsItemSettingsAndOptions"
+        Me.ToolsItemSettingsAndOptions.Text = "Settings And Options"
+        '
+        'ClearToolStripButton
+        '
+        Me.ClearToolStripButton.Name = "ClearToolStripButton"
+        Me.ClearToolStripButton.Text = "Clear"
+        Me.ClearToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'ClearResultToolStripMenuItem
+        '
+        Me.ClearResultToolStripMenuItem.Name = "ClearResultToolStripMenuItem"
+        Me.ClearResultToolStripMenuItem.Text = "Clear Result"
+        '
+        'txtMessageLog
+        '
+        Me.txtMessageLog.Name = "txtMessageLog"
+        Me.txtMessageLog.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.txtMessageLog.ContextMenuStrip = Me.TextContextMenuStrip
+        '
+        'XQueryOpenToolStripMenuItem
+        '
+        Me.XQueryOpenToolStripMenuItem.Name = "XQueryOpenToolStripMenuItem"
+        Me.XQueryOpenToolStripMenuItem.Text = "XQuery Open"
+        '
+        'ToolStripSeparator39
+        '
+        Me.ToolStripSeparator39.Name = "ToolStripSeparator39"
+        '
+        'XMLOpenToolStripMenuItem
+        '
+        Me.XMLOpenToolStripMenuItem.Name = "XMLOpenToolStripMenuItem"
+        Me.XMLOpenToolStripMenuItem.Text = "Open"
+        '
+        'XMLViewOpenToolStripMenuItem
+        '
+        Me.XMLViewOpenToolStripMenuItem.Name = "XMLViewOpenToolStripMenuItem"
+        Me.XMLViewOpenToolStripMenuItem.Text = "XML View Open"
+        '
+        'ToolsItemXQueryDesigner
+        '
+        Me.ToolsItemXQueryDesigner.Name = "ToolsItemXQueryDesigner"
+        Me.ToolsItemXQueryDesigner.Text = "XQuery Designer"
+        '
+        'PasteSelectedToolStripMenuItem
+        '
+        Me.PasteSelectedToolStripMenuItem.Name = "PasteSelectedToolStripMenuItem"
+        Me.PasteSelectedToolStripMenuItem.Text = "Paste Selected"
+        '
+        'PasteSelectedToolStripSeparator
+        '
+        Me.PasteSelectedToolStripSeparator.Name = "PasteSelectedToolStripSeparator"
+        '
+        'SELECTToolStripMenuItem
+        '
+        Me.SELECTToolStripMenuItem.Name = "SELECTToolStripMenuItem"
+        Me.SELECTToolStripMenuItem.Text = "SELECT"
+        '
+        'INSERTToolStripMenuItem
+        '
+        Me.INSERTToolStripMenuItem.Name = "INSERTToolStripMenuItem"
+        Me.INSERTToolStripMenuItem.Text = "INSERT"
+        '
+        'UPDATEToolStripMenuItem
+        '
+        Me.UPDATEToolStripMenuItem.Name = "UPDATEToolStripMenuItem"
+        Me.UPDATEToolStripMenuItem.Text = "UPDATE"
+        '
+        'DELETEToolStripMenuItem
+        '
+        Me.DELETEToolStripMenuItem.Name = "DELETEToolStripMenuItem"
+        Me.DELETEToolStripMenuItem.Text = "DELETE"
+        '
+        'CopyXPathXMLTreeViewContextMenu
+        '
+        Me.CopyXPathXMLTreeViewContextMenu.Name = "CopyXPathXMLTreeViewContextMenu"
+        Me.CopyXPathXMLTreeViewContextMenu.Text = "Copy XPath XML"
+        '
+        'CopySelectedToolStripMenuItem
+        '
+        Me.CopySelectedToolStripMenuItem.Name = "CopySelectedToolStripMenuItem"
+        Me.CopySelectedToolStripMenuItem.Text = "Copy Selected"
+        '
+        'tabJSonResults
+        '
+        Me.tabJSonResults.Controls.Add(Me.JSonResultsTableLayoutPanel)
+        Me.tabJSonResults.Name = "tabJSonResults"
+        Me.tabJSonResults.Text = "JSon Results"
+        Me.tabJSonResults.UseVisualStyleBackColor = True
+        '
+        'JSonResultsTableLayoutPanel
+        '
+        Me.JSonResultsTableLayoutPanel.Controls.Add(Me.JSonDataResults)
+        Me.JSonResultsTableLayoutPanel.Controls.Add(Me.btnOpenJson)
+        Me.JSonResultsTableLayoutPanel.Name = "JSonResultsTableLayoutPanel"
+        Me.JSonResultsTableLayoutPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JSonResultsTableLayoutPanel.ColumnCount = 1
+        Me.JSonResultsTableLayoutPanel.RowCount = 2
+        Me.JSonResultsTableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.JSonResultsTableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 30.0!))
+        '
+        'btnOpenJson
+        '
+        Me.btnOpenJson.Name = "btnOpenJson"
+        Me.btnOpenJson.Text = "Open"
+        '
+        'JSonDataResults
+        '
+        Me.JSonDataResults.Name = "JSonDataResults"
+        Me.JSonDataResults.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'TextOpenToolStripMenuItem
+        '
+        Me.TextOpenToolStripMenuItem.Name = "TextOpenToolStripMenuItem"
+        Me.TextOpenToolStripMenuItem.Text = "Open"
+        '
+        'tabSchemaView
+        '
+        Me.tabSchemaView.Controls.Add(Me.tabTables)
+        Me.tabSchemaView.Controls.Add(Me.tabXML)
+        Me.tabSchemaView.Controls.Add(Me.tabDiagram)
+        Me.tabSchemaView.Name = "tabSchemaView"
+        Me.tabSchemaView.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'tabTables
+        '
+        Me.tabTables.Controls.Add(Me.SplitContainer6)
+        Me.tabTables.Name = "tabTables"
+        Me.tabTables.Text = "Tables"
+        Me.tabTables.UseVisualStyleBackColor = True
+        '
+        'trvSchema
+        '
+        Me.trvSchema.Name = "trvSchema"
+        Me.trvSchema.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.trvSchema.ContextMenuStrip = Me._mnuTree
+        Me.trvSchema.ImageList = Me._imgList
+        '
+        'tabXML
+        '
+        Me.tabXML.Controls.Add(Me.XmlDataTree)
+        Me.tabXML.Controls.Add(Me.pnlXPath)
+        Me.tabXML.Name = "tabXML"
+        Me.tabXML.Text = "XML"
+        Me.tabXML.UseVisualStyleBackColor = True
+        '
+        'XmlDataTree
+        '
+        Me.XmlDataTree.Name = "XmlDataTree"
+        Me.XmlDataTree.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XmlDataTree.ContextMenuStrip = Me.XMLTreeViewContextMenuStrip
+        Me.XmlDataTree.ImageList = Me.imgTreeList
+        '
+        'imgTreeList
+        '
+        '
+        'XMLTreeViewContextMenuStrip
+        '
+        Me.XMLTreeViewContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyXPathXMLTreeViewContextMenu, Me.XPathToolStripMenuItem, Me.XPathToolStripMenuItem1, Me.CopySelectedToolStripMenuItem, Me.ToolStripMenuItem2, Me.ToolStripMenuItem3, Me.ToolStripSeparator40, Me.InsertXPathXMLTreeViewContextMenu, Me.InsertSelectedToolStripMenuItem, Me.ToolStripMenuItem4, Me.ToolStripSeparator51, Me.FindXMLTreeViewContextMenu, Me.ToolStripSeparator43, Me.RefreshXMLTreeViewContextMenu, Me.ToolStripSeparator41, Me.PropertiesXMLTreeViewContextMenu, Me.ToolStripSeparator42, Me.ToolStripMenuItem5})
+        Me.XMLTreeViewContextMenuStrip.Name = "XMLTreeViewContextMenuStrip"
+        '
+        'InsertXPathXMLTreeViewContextMenu
+        '
+        Me.InsertXPathXMLTreeViewContextMenu.Name = "InsertXPathXMLTreeViewContextMenu"
+        Me.InsertXPathXMLTreeViewContextMenu.Text = "Insert XPath XML"
+        '
+        'XPathToolStripMenuItem
+        '
+        Me.XPathToolStripMenuItem.Name = "XPathToolStripMenuItem"
+        Me.XPathToolStripMenuItem.Text = "Copy XPath Query"
+        '
+        'InsertSelectedToolStripMenuItem
+        '
+        Me.InsertSelectedToolStripMenuItem.Name = "InsertSelectedToolStripMenuItem"
+        Me.InsertSelectedToolStripMenuItem.Text = "Insert Selected"
+        '
+        'ToolStripMenuItem2
+        '
+        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
+        Me.ToolStripMenuItem2.Text = "Copy Node XML"
+        '
+        'XPathToolStripMenuItem1
+        '
+        Me.XPathToolStripMenuItem1.Name = "XPathToolStripMenuItem1"
+        Me.XPathToolStripMenuItem1.Text = "Copy XPath Value"
+        '
+        'ToolStripMenuItem3
+        '
+        Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
+        Me.ToolStripMenuItem3.Text = "Copy Node Text"
+        '
+        'ToolStripSeparator40
+        '
+        Me.ToolStripSeparator40.Name = "ToolStripSeparator40"
+        '
+        'RefreshXMLTreeViewContextMenu
+        '
+        Me.RefreshXMLTreeViewContextMenu.Name = "RefreshXMLTreeViewContextMenu"
+        Me.RefreshXMLTreeViewContextMenu.Text = "Refresh XML"
+        '
+        'ToolStripSeparator41
+        '
+        Me.ToolStripSeparator41.Name = "ToolStripSeparator41"
+        '
+        'PropertiesXMLTreeViewContextMenu
+        '
+        Me.PropertiesXMLTreeViewContextMenu.Name = "PropertiesXMLTreeViewContextMenu"
+        Me.PropertiesXMLTreeViewContextMenu.Text = "Properties XML"
+        '
+        'ToolStripSeparator42
+        '
+        Me.ToolStripSeparator42.Name = "ToolStripSeparator42"
+        '
+        'ToolStripMenuItem5
+        '
+        Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
+        Me.ToolStripMenuItem5.Text = "Cancel"
+        '
+        'FileNameStatusLabel
+        '
+        Me.FileNameStatusLabel.Name = "FileNameStatusLabel"
+        Me.FileNameStatusLabel.Text = "File Name"
+        '
+        'SnippetToolStripMenuItem
+        '
+        Me.SnippetToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SELECTToolStripMenuItem, Me.INSERTToolStripMenuItem, Me.UPDATEToolStripMenuItem, Me.DELETEToolStripMenuItem})
+        Me.SnippetToolStripMenuItem.Name = "SnippetToolStripMenuItem"
+        Me.SnippetToolStripMenuItem.Text = "Snippet"
+        '
+        'ToolStripMenuItem4
+        '
+        Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
+        Me.ToolStripMenuItem4.Text = "Insert Node XML"
+        '
+        'InsertSnippetToolStripMenuItem
+        '
+        Me.InsertSnippetToolStripMenuItem.Name = "InsertSnippetToolStripMenuItem"
+        Me.InsertSnippetToolStripMenuItem.Text = "Insert Snippet"
+        '
+        'QuerySnippetContextMenuItem
+        '
+        Me.QuerySnippetContextMenuItem.Name = "QuerySnippetContextMenuItem"
+        Me.QuerySnippetContextMenuItem.Text = "Snippet"
+        '
+        'ToolStripSeparator43
+        '
+        Me.ToolStripSeparator43.Name = "ToolStripSeparator43"
+        '
+        'ProgressBar1
+        '
+        Me.ProgressBar1.Name = "ProgressBar1"
+        '
+        'mnuFileClose
+        '
+        Me.mnuFileClose.Name = "mnuFileClose"
+        Me.mnuFileClose.Text = "Close"
+        '
+        'InsertToolStripSeparator
+        '
+        Me.InsertToolStripSeparator.Name = "InsertToolStripSeparator"
+        '
+        'mnuEditDelete
+        '
+        Me.mnuEditDelete.Name = "mnuEditDelete"
+        Me.mnuEditDelete.Text = "Delete"
+        '
+        'QueryDeleteToolStripMenuItem
+        '
+        Me.QueryDeleteToolStripMenuItem.Name = "QueryDeleteToolStripMenuItem"
+        Me.QueryDeleteToolStripMenuItem.Text = "Delete"
+        '
+        'mnuEditReplace
+        '
+        Me.mnuEditReplace.Name = "mnuEditReplace"
+        Me.mnuEditReplace.Text = "Replace"
+        '
+        'QueryReplaceToolStripMenuItem
+        '
+        Me.QueryReplaceToolStripMenuItem.Name = "QueryReplaceToolStripMenuItem"
+        Me.QueryReplaceToolStripMenuItem.Text = "Replace"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        '
+        'DataFilterToolStripButton
+        '
+        Me.DataFilterToolStripButton.Name = "DataFilterToolStripButton"
+        Me.DataFilterToolStripButton.Text = "Filter"
+        Me.DataFilterToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'ClearFilterToolStripButton
+        '
+        Me.ClearFilterToolStripButton.Name = "ClearFilterToolStripButton"
+        Me.ClearFilterToolStripButton.Text = "Clear Filter"
+        Me.ClearFilterToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'ToolStripSeparator4
+        '
+        Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
+        '
+        'mnuDataFilters
+        '
+        Me.mnuDataFilters.Name = "mnuDataFilters"
+        Me.mnuDataFilters.Text = "Filters"
+        '
+        'mnuDataClearFilters
+        '
+        Me.mnuDataClearFilters.Name = "mnuDataClearFilters"
+        Me.mnuDataClearFilters.Text = "Clear Filters"
+        '
+        'ToolStripSeparator9
+        '
+        Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
+        '
+        'DataGridContextMenuDataFilter
+        '
+        Me.DataGridContextMenuDataFilter.Name = "DataGridContextMenuDataFilter"
+        Me.DataGridContextMenuDataFilter.Text = "Data Filter"
+        '
+        'DataGridContextMenuClearFilter
+        '
+        Me.DataGridContextMenuClearFilter.Name = "DataGridContextMenuClearFilter"
+        Me.DataGridContextMenuClearFilter.Text = "Clear Filter"
+        '
+        'tabDiagram
+        '
+        Me.tabDiagram.Controls.Add(Me.tlpDiagram)
+        Me.tabDiagram.Name = "tabDiagram"
+        Me.tabDiagram.Text = "Diagram"
+        Me.tabDiagram.UseVisualStyleBackColor = True
+        '
+        'tlpDiagram
+        '
+        Me.tlpDiagram.Controls.Add(Me.XsdDiagramCtl)
+        Me.tlpDiagram.Name = "tlpDiagram"
+        Me.tlpDiagram.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tlpDiagram.ColumnCount = 1
+        Me.tlpDiagram.RowCount = 1
+        '
+        'XsdDiagramCtl
+        '
+        Me.XsdDiagramCtl.Name = "XsdDiagramCtl"
+        Me.XsdDiagramCtl.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XsdDiagramCtl.ContextMenuStrip = Me.DiagramContextMenuStrip
+        '
+        'pnlXPath
+        '
+        Me.pnlXPath.Controls.Add(Me.txtXPath)
+        Me.pnlXPath.Controls.Add(Me.lblXPath)
+        Me.pnlXPath.Controls.Add(Me.btnCopyXPath)
+        Me.pnlXPath.Name = "pnlXPath"
+        Me.pnlXPath.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlXPath.Height = 30
+        Me.pnlXPath.Padding = New System.Windows.Forms.Padding(3)
+        '
+        'btnCopyXPath
+        '
+        Me.btnCopyXPath.Name = "btnCopyXPath"
+        Me.btnCopyXPath.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btnCopyXPath.Text = "Copy"
+        '
+        'txtXPath
+        '
+        Me.txtXPath.Name = "txtXPath"
+        Me.txtXPath.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'lblXPath
+        '
+        Me.lblXPath.Name = "lblXPath"
+        Me.lblXPath.Dock = System.Windows.Forms.DockStyle.Left
+        Me.lblXPath.Text = "XPath:"
+        Me.lblXPath.AutoSize = True
+        Me.lblXPath.AutoSize = False
+        Me.lblXPath.Width = 45
+        Me.lblXPath.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'DiagramContextMenuStrip
+        '
+        Me.DiagramContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DiagramOpenXSDToolStripMenuItem, Me.ToolStripSeparator21, Me.DiagramExpandToolStripMenuItem, Me.expandOneLevelToolStripMenuItem, Me.DiagramZoomInStripMenuItem, Me.DiagramZoomOutStripMenuItem, Me.ToolStripSeparator36, Me.CopyXPathToolStripMenuItem, Me.saveDiagramToolStripMenuItem, Me.ToolStripSeparator22, Me.DiagramPrintToolStripMenuItem, Me.DiagramPrintPreviewToolStripMenuItem, Me.ToolStripSeparator37, Me.DiagramFindToolStripMenuItem, Me.DiagramRefreshToolStripMenuItem, Me.ToolStripSeparator44, Me.DiagramCancelToolStripMenuItem})
+        Me.DiagramContextMenuStrip.Name = "DiagramContextMenuStrip"
+        '
+        'DiagramExpandToolStripMenuItem
+        '
+        Me.DiagramExpandToolStripMenuItem.Name = "DiagramExpandToolStripMenuItem"
+        Me.DiagramExpandToolStripMenuItem.Text = "Expand"
+        '
+        'expandOneLevelToolStripMenuItem
+        '
+        Me.expandOneLevelToolStripMenuItem.Name = "expandOneLevelToolStripMenuItem"
+        Me.expandOneLevelToolStripMenuItem.Text = "Expand One Level"
+        '
+        'ToolStripSeparator21
+        '
+        Me.ToolStripSeparator21.Name = "ToolStripSeparator21"
+        '
+        'CopyXPathToolStripMenuItem
+        '
+        Me.CopyXPathToolStripMenuItem.Name = "CopyXPathToolStripMenuItem"
+        Me.CopyXPathToolStripMenuItem.Text = "Copy XPath"
+        '
+        'DiagramOpenXSDToolStripMenuItem
+        '
+        Me.DiagramOpenXSDToolStripMenuItem.Name = "DiagramOpenXSDToolStripMenuItem"
+        Me.DiagramOpenXSDToolStripMenuItem.Text = "Open XSD"
+        '
+        'saveDiagramToolStripMenuItem
+        '
+        Me.saveDiagramToolStripMenuItem.Name = "saveDiagramToolStripMenuItem"
+        Me.saveDiagramToolStripMenuItem.Text = "Save Diagram"
+        '
+        'ToolStripSeparator22
+        '
+        Me.ToolStripSeparator22.Name = "ToolStripSeparator22"
+        '
+        'DiagramPrintToolStripMenuItem
+        '
+        Me.DiagramPrintToolStripMenuItem.Name = "DiagramPrintToolStripMenuItem"
+        Me.DiagramPrintToolStripMenuItem.Text = "Print"
+        '
+        'DiagramPrintPreviewToolStripMenuItem
+        '
+        Me.DiagramPrintPreviewToolStripMenuItem.Name = "DiagramPrintPreviewToolStripMenuItem"
+        Me.DiagramPrintPreviewToolStripMenuItem.Text = "Print Preview"
+        '
+        'ToolStripSeparator36
+        '
+        Me.ToolStripSeparator36.Name = "ToolStripSeparator36"
+        '
+        'DiagramFindToolStripMenuItem
+        '
+        Me.DiagramFindToolStripMenuItem.Name = "DiagramFindToolStripMenuItem"
+        Me.DiagramFindToolStripMenuItem.Text = "Find"
+        '
+        'ToolStripSeparator37
+        '
+        Me.ToolStripSeparator37.Name = "ToolStripSeparator37"
+        '
+        'DiagramRefreshToolStripMenuItem
+        '
+        Me.DiagramRefreshToolStripMenuItem.Name = "DiagramRefreshToolStripMenuItem"
+        Me.DiagramRefreshToolStripMenuItem.Text = "Refresh"
+        '
+        'ToolStripSeparator44
+        '
+        Me.ToolStripSeparator44.Name = "ToolStripSeparator44"
+        '
+        'DiagramCancelToolStripMenuItem
+        '
+        Me.DiagramCancelToolStripMenuItem.Name = "DiagramCancelToolStripMenuItem"
+        Me.DiagramCancelToolStripMenuItem.Text = "Cancel"
+        '
+        'ShowDataToolStripMenuItem
+        '
+        Me.ShowDataToolStripMenuItem.Name = "ShowDataToolStripMenuItem"
+        Me.ShowDataToolStripMenuItem.Text = "Show Data"
+        '
+        'ShowDataXMLToolStripMenuItem
+        '
+        Me.ShowDataXMLToolStripMenuItem.Name = "ShowDataXMLToolStripMenuItem"
+        Me.ShowDataXMLToolStripMenuItem.Text = "Show Data XML"
+        '
+        'mnuViewDataXSD
+        '
+        Me.mnuViewDataXSD.Name = "mnuViewDataXSD"
+        Me.mnuViewDataXSD.Text = "View Data XSD"
+        '
+        'ToolStripSeparator45
+        '
+        Me.ToolStripSeparator45.Name = "ToolStripSeparator45"
+        '
+        'mnuDataSchemaDiagram
+        '
+        Me.mnuDataSchemaDiagram.Name = "mnuDataSchemaDiagram"
+        Me.mnuDataSchemaDiagram.Text = "Schema Diagram"
+        '
+        'ToolStripSeparator46
+        '
+        Me.ToolStripSeparator46.Name = "ToolStripSeparator46"
+        '
+        'ToolsItemDataNamespace
+        '
+        Me.ToolsItemDataNamespace.Name = "ToolsItemDataNamespace"
+        Me.ToolsItemDataNamespace.Text = "Data Namespace"
+        '
+        'ToolStripSeparator47
+        '
+        Me.ToolStripSeparator47.Name = "ToolStripSeparator47"
+        '
+        'DataTreeContextMenuOpen
+        '
+        Me.DataTreeContextMenuOpen.Name = "DataTreeContextMenuOpen"
+        Me.DataTreeContextMenuOpen.Text = "Data Tree Context Menu Open"
+        '
+        'ToolStripSeparator48
+        '
+        Me.ToolStripSeparator48.Name = "ToolStripSeparator48"
+        '
+        'mnuDataExport
+        '
+        Me.mnuDataExport.Name = "mnuDataExport"
+        Me.mnuDataExport.Text = "Export"
+        '
+        'mnuFileExportResults
+        '
+        Me.mnuFileExportResults.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileExportXML, Me.mnuFileExportCSV, Me.mnuFileExportJSon, Me.mnuFileExportXLSX})
+        Me.mnuFileExportResults.Name = "mnuFileExportResults"
+        Me.mnuFileExportResults.Text = "Export Results"
+        '
+        'mnuFileExportXML
+        '
+        Me.mnuFileExportXML.Name = "mnuFileExportXML"
+        Me.mnuFileExportXML.Text = "File Export XML"
+        '
+        'mnuFileExportCSV
+        '
+        Me.mnuFileExportCSV.Name = "mnuFileExportCSV"
+        Me.mnuFileExportCSV.Text = "File Export CSV"
+        '
+        'mnuFileExportJSon
+        '
+        Me.mnuFileExportJSon.Name = "mnuFileExportJSon"
+        Me.mnuFileExportJSon.Text = "File Export JSon"
+        '
+        'mnuFileExportXLSX
+        '
+        Me.mnuFileExportXLSX.Name = "mnuFileExportXLSX"
+        Me.mnuFileExportXLSX.Text = "File Export XLSX"
+        '
+        'mnuFileExportGrid
+        '
+        Me.mnuFileExportGrid.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileExportGridXML, Me.mnuFileExportGridCSV, Me.mnuFileExportGridJson, Me.mnuFileExportGridXLSX})
+        Me.mnuFileExportGrid.Name = "mnuFileExportGrid"
+        Me.mnuFileExportGrid.Text = "Export Grid"
+        '
+        'mnuFileExportGridXML
+        '
+        Me.mnuFileExportGridXML.Name = "mnuFileExportGridXML"
+        Me.mnuFileExportGridXML.Text = "XML"
+        '
+        'mnuFileExportGridCSV
+        '
+        Me.mnuFileExportGridCSV.Name = "mnuFileExportGridCSV"
+        Me.mnuFileExportGridCSV.Text = "CSV"
+        '
+        'mnuFileExportGridJson
+        '
+        Me.mnuFileExportGridJson.Name = "mnuFileExportGridJson"
+        Me.mnuFileExportGridJson.Text = "Json"
+        '
+        'mnuFileExportGridXLSX
+        '
+        Me.mnuFileExportGridXLSX.Name = "mnuFileExportGridXLSX"
+        Me.mnuFileExportGridXLSX.Text = "XLSX"
+        '
+        'DiagramZoomInStripMenuItem
+        '
+        Me.DiagramZoomInStripMenuItem.Name = "DiagramZoomInStripMenuItem"
+        Me.DiagramZoomInStripMenuItem.Text = "Zoom In"
+        '
+        'DiagramZoomOutStripMenuItem
+        '
+        Me.DiagramZoomOutStripMenuItem.Name = "DiagramZoomOutStripMenuItem"
+        Me.DiagramZoomOutStripMenuItem.Text = "Zoom Out"
+        '
+        'ToolStripSeparator49
+        '
+        Me.ToolStripSeparator49.Name = "ToolStripSeparator49"
+        '
+        'FilterDesignerToolStripButton
+        '
+        Me.FilterDesignerToolStripButton.Name = "FilterDesignerToolStripButton"
+        Me.FilterDesignerToolStripButton.Text = "Filter Designer"
+        Me.FilterDesignerToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        '
+        'mnuDataFilterDesigner
+        '
+        Me.mnuDataFilterDesigner.Name = "mnuDataFilterDesigner"
+        Me.mnuDataFilterDesigner.Text = "Filter Designer"
+        '
+        'tlpTitleBar
+        '
+        Me.tlpTitleBar.Controls.Add(Me.TitleBar1)
+        Me.tlpTitleBar.Controls.Add(Me.lblHR)
+        Me.tlpTitleBar.Name = "tlpTitleBar"
+        Me.tlpTitleBar.Dock = System.Windows.Forms.DockStyle.Top
+        Me.tlpTitleBar.ColumnCount = 1
+        Me.tlpTitleBar.RowCount = 2
+        Me.tlpTitleBar.Height = 30
+        Me.tlpTitleBar.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.tlpTitleBar.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 2.0!))
+        '
+        'TitleBar1
+        '
+        Me.TitleBar1.Name = "TitleBar1"
+        Me.TitleBar1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TitleBar1.AutoSize = True
+        Me.TitleBar1.AutoSize = False
+        Me.TitleBar1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.TitleBar1.Text = "Data Query Designer"
+        '
+        'lblDataView
+        '
+        Me.lblDataView.Name = "lblDataView"
+        Me.lblDataView.Dock = System.Windows.Forms.DockStyle.Top
+        Me.lblDataView.Text = "Data View"
+        Me.lblDataView.AutoSize = True
+        Me.lblDataView.AutoSize = False
+        Me.lblDataView.Height = 20
+        Me.lblDataView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'FindTreeViewContextMenu
+        '
+        Me.FindTreeViewContextMenu.Name = "FindTreeViewContextMenu"
+        Me.FindTreeViewContextMenu.Text = "Find"
+        '
+        'ToolStripSeparator50
+        '
+        Me.ToolStripSeparator50.Name = "ToolStripSeparator50"
+        '
+        'ToolStripSeparator51
+        '
+        Me.ToolStripSeparator51.Name = "ToolStripSeparator51"
+        '
+        'FindXMLTreeViewContextMenu
+        '
+        Me.FindXMLTreeViewContextMenu.Name = "FindXMLTreeViewContextMenu"
+        Me.FindXMLTreeViewContextMenu.Text = "Find XML"
+        '
+        'GUIDToolStripMenuItem
+        '
+        Me.GUIDToolStripMenuItem.Name = "GUIDToolStripMenuItem"
+        Me.GUIDToolStripMenuItem.Text = "GUID"
+        '
+        'ToolStripSeparator52
+        '
+        Me.ToolStripSeparator52.Name = "ToolStripSeparator52"
+        '
+        'mnuFileOpenProject
+        '
+        Me.mnuFileOpenProject.Name = "mnuFileOpenProject"
+        Me.mnuFileOpenProject.Text = "Open Project"
+        '
+        'mnuFileSaveProject
+        '
+        Me.mnuFileSaveProject.Name = "mnuFileSaveProject"
+        Me.mnuFileSaveProject.Text = "Save Project"
+        '
+        'mnuFileSaveProjectAs
+        '
+        Me.mnuFileSaveProjectAs.Name = "mnuFileSaveProjectAs"
+        Me.mnuFileSaveProjectAs.Text = "Save Project As"
+        '
+        'mnuFileCloseProject
+        '
+        Me.mnuFileCloseProject.Name = "mnuFileCloseProject"
+        Me.mnuFileCloseProject.Text = "Close Project"
+        '
+        'FieldToolStripMenuItem
+        '
+        Me.FieldToolStripMenuItem.Name = "FieldToolStripMenuItem"
+        Me.FieldToolStripMenuItem.Text = "Field"
+        '
+        'OperatorToolStripMenuItem
+        '
+        Me.OperatorToolStripMenuItem.Name = "OperatorToolStripMenuItem"
+        Me.OperatorToolStripMenuItem.Text = "Operator"
+        '
+        'InsertOperatorContextMenuItem
+        '
+        Me.InsertOperatorContextMenuItem.Name = "InsertOperatorContextMenuItem"
+        Me.InsertOperatorContextMenuItem.Text = "Insert Operator"
+        '
+        'InsertFieldContextMenuItem
+        '
+        Me.InsertFieldContextMenuItem.Name = "InsertFieldContextMenuItem"
+        Me.InsertFieldContextMenuItem.Text = "Insert Field"
+        '
+        'FieldToolStripMenuButton
+        '
+        Me.FieldToolStripMenuButton.Name = "FieldToolStripMenuButton"
+        Me.FieldToolStripMenuButton.Text = "Field"
+        '
+        'ToolStripSeparator53
+        '
+        Me.ToolStripSeparator53.Name = "ToolStripSeparator53"
+        '
+        'ToolsItemProjectEditorDesigner
+        '
+        Me.ToolsItemProjectEditorDesigner.Name = "ToolsItemProjectEditorDesigner"
+        Me.ToolsItemProjectEditorDesigner.Text = "Project Editor Designer"
+        '
+        'ConstantToolStripMenuItem
+        '
+        Me.ConstantToolStripMenuItem.Name = "ConstantToolStripMenuItem"
+        Me.ConstantToolStripMenuItem.Text = "Constant"
+        '
+        'ExpressionToolStripMenuItem
+        '
+        Me.ExpressionToolStripMenuItem.Name = "ExpressionToolStripMenuItem"
+        Me.ExpressionToolStripMenuItem.Text = "Expression"
+        '
+        'InsertExpressionContextMenuItem
+        '
+        Me.InsertExpressionContextMenuItem.Name = "InsertExpressionContextMenuItem"
+        Me.InsertExpressionContextMenuItem.Text = "Insert Expression"
+        '
+        'ExpressionToolStripSeparator
+        '
+        Me.ExpressionToolStripSeparator.Name = "ExpressionToolStripSeparator"
+        Me.tabTables.Location = New System.Drawing.Point(6, 6)
+        Me.tabTables.Size = New System.Drawing.Size(200, 100)
+        Me.tabXML.Location = New System.Drawing.Point(212, 6)
+        Me.tabXML.Size = New System.Drawing.Size(200, 100)
+        Me.tabDiagram.Location = New System.Drawing.Point(418, 6)
+        Me.tabDiagram.Size = New System.Drawing.Size(200, 100)
+        Me.tabCommand.Location = New System.Drawing.Point(6, 6)
+        Me.tabCommand.Size = New System.Drawing.Size(200, 100)
+        Me.tabSchema.Location = New System.Drawing.Point(212, 6)
+        Me.tabSchema.Size = New System.Drawing.Size(200, 100)
+        Me.tabDataView.Location = New System.Drawing.Point(6, 6)
+        Me.tabDataView.Size = New System.Drawing.Size(200, 100)
+        Me.tabMessageLog.Location = New System.Drawing.Point(212, 6)
+        Me.tabMessageLog.Size = New System.Drawing.Size(200, 100)
+        Me.tabDataResults.Location = New System.Drawing.Point(6, 6)
+        Me.tabDataResults.Size = New System.Drawing.Size(200, 100)
+        Me.tabXMLResults.Location = New System.Drawing.Point(212, 6)
+        Me.tabXMLResults.Size = New System.Drawing.Size(200, 100)
+        Me.tabJSonResults.Location = New System.Drawing.Point(418, 6)
+        Me.tabJSonResults.Size = New System.Drawing.Size(200, 100)
+        Me.btnOpenJson.Location = New System.Drawing.Point(6, 6)
+        Me.btnOpenJson.Size = New System.Drawing.Size(75, 23)
+        '
+        'Form
+        '
+        Me.ClientSize = New System.Drawing.Size(1000, 700)
+        Me.Controls.Add(Me.splitContainer1)
+        Me.Controls.Add(Me.tlpTitleBar)
+        Me.Controls.Add(Me._toolStrip)
+        Me.Controls.Add(Me.MainMenu1)
+        Me.Controls.Add(Me.pnlOKCancel)
+        Me.Controls.Add(Me.StatusStrip1)
+        Me.MainMenuStrip = Me.MainMenu1
+        Me.Name = "DataQueryDesignerForm"
+        Me.Text = "Data Query Designer"
+        Me.tlpTitleBar.ResumeLayout(False)
+        Me.DiagramContextMenuStrip.ResumeLayout(False)
+        Me.DiagramContextMenuStrip.PerformLayout()
+        Me.pnlXPath.ResumeLayout(False)
+        Me.tlpDiagram.ResumeLayout(False)
+        Me.tabDiagram.ResumeLayout(False)
+        Me.XMLTreeViewContextMenuStrip.ResumeLayout(False)
+        Me.XMLTreeViewContextMenuStrip.PerformLayout()
+        Me.tabXML.ResumeLayout(False)
+        Me.tabTables.ResumeLayout(False)
+        Me.tabSchemaView.ResumeLayout(False)
+        Me.JSonResultsTableLayoutPanel.ResumeLayout(False)
+        Me.tabJSonResults.ResumeLayout(False)
+        Me.SchemaContextMenuStrip.ResumeLayout(False)
+        Me.SchemaContextMenuStrip.PerformLayout()
+        Me.tabSchema.ResumeLayout(False)
+        Me.tabCommand.ResumeLayout(False)
+        Me.tabQueryView.ResumeLayout(False)
+        Me.OpenXMLTableLayoutPanel.ResumeLayout(False)
+        Me.SchemaTreeTableLayoutPanel.ResumeLayout(False)
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.DataSchemaTableLayoutPanel.ResumeLayout(False)
+        Me.SplitContainer6.ResumeLayout(False)
+        Me.ResultTableLayoutPanel.ResumeLayout(False)
+        Me.TextContextMenuStrip.ResumeLayout(False)
+        Me.TextContextMenuStrip.PerformLayout()
+        Me.ResultsStatusStrip.ResumeLayout(False)
+        Me.ResultsStatusStrip.PerformLayout()
+        Me.tabMessageLog.ResumeLayout(False)
+        Me.XMLResultsTableLayoutPanel.ResumeLayout(False)
+        Me.tabXMLResults.ResumeLayout(False)
+        Me.tabDataResults.ResumeLayout(False)
+        Me.tabResults.ResumeLayout(False)
+        Me.tabDataView.ResumeLayout(False)
+        Me.tabOutput.ResumeLayout(False)
+        Me.SplitContainer4.ResumeLayout(False)
+        Me.DataGridContextMenu.ResumeLayout(False)
+        Me.DataGridContextMenu.PerformLayout()
+        Me.XMLContextMenuStrip.ResumeLayout(False)
+        Me.XMLContextMenuStrip.PerformLayout()
+        Me.SplitContainer3.ResumeLayout(False)
+        Me.SplitContainer2.ResumeLayout(False)
+        Me.StatusStrip1.ResumeLayout(False)
+        Me.StatusStrip1.PerformLayout()
+        Me.QueryContextMenuStrip.ResumeLayout(False)
+        Me.QueryContextMenuStrip.PerformLayout()
+        Me._toolStrip.ResumeLayout(False)
+        Me._toolStrip.PerformLayout()
+        Me.MainMenu1.ResumeLayout(False)
+        Me.MainMenu1.PerformLayout()
+        Me._mnuTree.ResumeLayout(False)
+        Me._mnuTree.PerformLayout()
+        Me.pnlOKCancel.ResumeLayout(False)
+        Me.splitContainer1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+
     ''' <summary>
     ''' Every control field below is declared WithEvents, so a Handles clause follows whatever
     ''' object the field holds at the moment. Assigning a new object moves the handlers to it, and
