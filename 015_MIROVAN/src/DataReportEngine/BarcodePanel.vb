@@ -63,9 +63,10 @@ Public Class BarcodePanel
     <Browsable(True)>
     Overrides Property Text() As String
         Get
-            Return Nothing
+            Return MyBase.Text
         End Get
         Set(ByVal value As String)
+            MyBase.Text = value
         End Set
     End Property
 

@@ -693,7 +693,7 @@ Category("Behavior"), Bindable(True),
         UpdateTime()
         Me.Invalidate()
     End Sub
-    Private Sub OnLinePainting(sender As Object, e As PaintEventArgs) Handles _hourHand.ElementPainting, _minuteHand.ElementPainting, _secondHand.ElementPainting
+    Private Sub OnLinePainting(sender As Object, e As PaintEventArgs) Handles _hourHand.Painting, _minuteHand.Painting, _secondHand.Painting
         Dim _line As Hand = TryCast(sender, Hand)
     End Sub
 
@@ -714,7 +714,7 @@ Category("Behavior"), Bindable(True),
 #Region "Painting"
 
 
-    Private Sub OnSmallMarkerPainting(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles _hourHand.ElementPainting
+    Private Sub OnSmallMarkerPainting(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles _hourHand.Painting
         If TypeOf (sender) Is Hand Then
             Dim _marker As Hand = TryCast(sender, Hand)
 
