@@ -11,6 +11,15 @@ Imports MIROVAN.DataReportEngine.ReportSharedQuery
 <LicenseProvider(GetType(LicenseProviderGeneralPublicV3))>
 Public Class QueryList
 
+    ''' <summary>
+    ''' The kinds of query an entry holds; MIROVANData entries are read by index.
+    ''' </summary>
+    Public Enum QueryTypes
+        MIROVANData = 0
+        SQL = 1
+        XPath = 2
+    End Enum
+
     Private FIndex As Integer
     Private FName As String
     Private FQuery As String
@@ -80,6 +89,15 @@ Public Class QueryList
             Me.FName = value
             Return
         End Set
+    End Property
+
+    ''' <summary>
+    ''' The entry's index (its sort order), as the lists that show the entries key them.
+    ''' </summary>
+    Public ReadOnly Property Key As Integer
+        Get
+            Return Me.FIndex
+        End Get
     End Property
 
     Public Property Query As String

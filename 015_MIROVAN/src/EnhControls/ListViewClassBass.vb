@@ -315,6 +315,64 @@ Public Class ListViewClassBass
         End Set
     End Property
 
+    Private m_ColumnAutoResizeStyle As ColumnHeaderAutoResizeStyle = ColumnHeaderAutoResizeStyle.None
+
+    ''' <summary>
+    ''' How the columns fit themselves to what AppendListViewItem adds (None leaves their widths).
+    ''' </summary>
+    Public Property ColumnAutoResizeStyle() As ColumnHeaderAutoResizeStyle
+        Get
+            Return m_ColumnAutoResizeStyle
+        End Get
+        Set(ByVal Value As ColumnHeaderAutoResizeStyle)
+            m_ColumnAutoResizeStyle = Value
+        End Set
+    End Property
+
+    Private m_ItemsSmallImageIndexKey As String
+
+    ''' <summary>
+    ''' The image key that the list's rows show; setting it gives it to every row in the list.
+    ''' </summary>
+    Public Property ItemsSmallImageIndexKey() As String
+        Get
+            Return m_ItemsSmallImageIndexKey
+        End Get
+        Set(ByVal Value As String)
+            m_ItemsSmallImageIndexKey = Value
+            If Value Is Nothing Then Exit Property
+            For Each item As ListViewItem In lsvItems.Items
+                item.ImageKey = Value
+            Next
+        End Set
+    End Property
+
+    Public Property HoverSelection() As Boolean
+        Get
+            Return lsvItems.HoverSelection
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.HoverSelection = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Empties the list's rows, before it is set up again.
+    ''' </summary>
+    Public Sub ClearEvents()
+        lsvItems.Items.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' Adds a row of the given cell texts (the first is the item's text) and fits the columns as
+    ''' ColumnAutoResizeStyle says.
+    ''' </summary>
+    Public Function AppendListViewItem(ByVal cells As String()) As ListViewItem
+        Dim item As ListViewItem = lsvItems.Items.Add(New ListViewItem(cells))
+        If m_ColumnAutoResizeStyle <> ColumnHeaderAutoResizeStyle.None Then lsvItems.AutoResizeColumns(m_ColumnAutoResizeStyle)
+        Return item
+    End Function
+
     Public Property UseCompatibleStateImageBehavior() As Boolean
         Get
             Return lsvItems.UseCompatibleStateImageBehavior
@@ -374,6 +432,51 @@ Public Class ListViewClassBass
         End Set
     End Property
 
+    Public Property AllowColumnReorder() As Boolean
+        Get
+            Return lsvItems.AllowColumnReorder
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.AllowColumnReorder = Value
+        End Set
+    End Property
+
+    Public Property GridLines() As Boolean
+        Get
+            Return lsvItems.GridLines
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.GridLines = Value
+        End Set
+    End Property
+
+    Public Property LabelEdit() As Boolean
+        Get
+            Return lsvItems.LabelEdit
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.LabelEdit = Value
+        End Set
+    End Property
+
+    Public Property ShowItemToolTips() As Boolean
+        Get
+            Return lsvItems.ShowItemToolTips
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.ShowItemToolTips = Value
+        End Set
+    End Property
+
+    Public Property TileSize() As Size
+        Get
+            Return lsvItems.TileSize
+        End Get
+        Set(ByVal Value As Size)
+            lsvItems.TileSize = Value
+        End Set
+    End Property
+
     Public Property View() As View
         Get
             Return lsvItems.View
@@ -420,6 +523,43 @@ Public Class ListViewClassBass
             lsvItems.SmallImageList = Value
         End Set
     End Property
+
+    Public Property AutoArrange() As Boolean
+        Get
+            Return lsvItems.AutoArrange
+        End Get
+        Set(ByVal Value As Boolean)
+            lsvItems.AutoArrange = Value
+        End Set
+    End Property
+
+    Public Property Sorting() As SortOrder
+        Get
+            Return lsvItems.Sorting
+        End Get
+        Set(ByVal Value As SortOrder)
+            lsvItems.Sorting = Value
+        End Set
+    End Property
+
+    Public Property ListViewItemSorter() As IComparer
+        Get
+            Return lsvItems.ListViewItemSorter
+        End Get
+        Set(ByVal Value As IComparer)
+            lsvItems.ListViewItemSorter = Value
+        End Set
+    End Property
+
+    Public ReadOnly Property TopItem() As ListViewItem
+        Get
+            Return lsvItems.TopItem
+        End Get
+    End Property
+
+    Public Function GetItemRect(ByVal index As Integer) As Rectangle
+        Return lsvItems.GetItemRect(index)
+    End Function
 
     Public ReadOnly Property Columns() As System.Windows.Forms.ListView.ColumnHeaderCollection
         Get
