@@ -1494,6 +1494,39 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
 
 #End Region
 
+    ''' <summary>
+    ''' The key of the plan's schedule.
+    ''' </summary>
+    <Browsable(False), XmlIgnore()>
+    Public ReadOnly Property DataScheduleID As String
+        Get
+            Return Me.DataSchedule.ItemKey
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Whether the plan runs on its schedule.
+    ''' </summary>
+    <Browsable(False), XmlIgnore()>
+    Public ReadOnly Property HasScheduled As Boolean
+        Get
+            Return Me.DataSchedule.Enabled
+        End Get
+    End Property
+
+    <NonSerialized()> Private _Connections As DataSourceConnections
+
+    ''' <summary>
+    ''' The data source connections the plan's queries have open.
+    ''' </summary>
+    <Browsable(False), XmlIgnore()>
+    Public ReadOnly Property Connections As DataSourceConnections
+        Get
+            If _Connections Is Nothing Then _Connections = New DataSourceConnections
+            Return _Connections
+        End Get
+    End Property
+
     <DisplayName("Scheduling"),
      [Category]("Data Plan"),
      Description("Data Scheduling for Automatically running Execution Plans."),
@@ -1739,7 +1772,7 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
     ''' </summary>
     Protected Overrides Sub GetRowDataItems()
 
-        With Me.DataRowItems
+        With Me.Items
 
             .Item("ID") = Me._ID
             .Item("GUID") = Me._GUID
@@ -1870,7 +1903,7 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
     ''' </summary>
     Protected Overrides Sub SetRowDataItems()
 
-        With Me.DataRowItems
+        With Me.Items
 
             Me._ID = .Item("ID")
             Me._GUID = .Item("GUID")
@@ -2164,6 +2197,15 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
     End Function
 
     ''' <summary>
+    ''' The object kept as XML text in the record's field; Nothing when the field holds none.
+    ''' </summary>
+    Private Function GetDataField(ByVal FieldName As String, ByVal FieldType As Type) As Object
+        Dim FieldText As String = TryCast(Me.Items(FieldName), String)
+        If (FieldText Is Nothing) OrElse Not FieldText.TrimStart().StartsWith("<") Then Return Nothing
+        Return FromXml(FieldType, FieldText)
+    End Function
+
+    ''' <summary>
     ''' GetDataReaderNamespace
     ''' </summary>
     Private Function GetDataReaderNamespace() As String
@@ -2410,7 +2452,7 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
                     ' then PlanName. For example, text "Opening" and plan "Sales" give
                     ' "Opening Sales".
                     If CurrentStatus Is ExecuteStatus.Opening_Data_Plan Then
-                        StatusText = CurrentStatus.Text & " " & Me.PlanName
+                        StatusText = CurrentStatus.Status & " " & Me.PlanName
                     End If
 
                     ' Start-type statuses mark the plan as executing and blank the finish
@@ -2436,7 +2478,7 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
                     ' Updates the Execution State
                     _ExecutingState = False
 
-                    StatusText = CurrentStatus.Text
+                    StatusText = CurrentStatus.Status
                     StatusIcon = CurrentStatus.Icon
                 End If
 

@@ -87,6 +87,98 @@ Public Class DataExecutionPlanItems
     End Sub
 
     ''' <summary>
+    ''' The steps of the given execution plan, kept in its data folder.
+    ''' </summary>
+    Sub New(ByVal Plan As DataExecutionPlan)
+
+        MyBase.New()
+        mPlan = Plan
+
+    End Sub
+
+    <NonSerialized()> Private mPlan As DataExecutionPlan
+
+    ''' <summary>
+    ''' The step selected for editing.
+    ''' </summary>
+    <Xml.Serialization.XmlIgnore()> Public Property SelectedItem As DataExecutionPlanItem
+
+    ''' <summary>
+    ''' The report settings an older saved layout kept with the steps.
+    ''' </summary>
+    <Xml.Serialization.XmlIgnore()> Public Property DataReporting As DataQuery
+
+    ''' <summary>
+    ''' The data filter settings an older saved layout kept with the steps.
+    ''' </summary>
+    <Xml.Serialization.XmlIgnore()> Public Property DataFilters As DataQuery
+
+    ''' <summary>
+    ''' Numbers the steps again in their list order, from 1.
+    ''' </summary>
+    Public Sub RestoreIDs()
+
+        For Index As Integer = 0 To Me.Count - 1
+            Me(Index).ExecutionOrder = Index + 1
+        Next
+
+    End Sub
+
+    ''' <summary>
+    ''' The steps as Base64 binary text, as the plan's record keeps them.
+    ''' </summary>
+    Public Function ToBinary() As String
+
+        Return ItemsPersistence.ToBinary(Me.ToArray())
+
+    End Function
+
+    ''' <summary>
+    ''' Replaces the steps with those of the binary text; False when the text holds none.
+    ''' </summary>
+    Public Function LoadBinary(ByVal Text As String) As Boolean
+
+        If String.IsNullOrEmpty(Text) Then Return False
+        Dim Loaded As DataExecutionPlanItem() = TryCast(ItemsPersistence.FromBinary(Text), DataExecutionPlanItem())
+        If Loaded Is Nothing Then Return False
+        Me.Clear()
+        Me.AddRange(Loaded)
+        Return True
+
+    End Function
+
+    ''' <summary>
+    ''' Writes the steps to the data folder of their plan.
+    ''' </summary>
+    Public Sub SaveData()
+
+        IO.File.WriteAllText(DataFile(mPlan.GUID, "DataExecutionPlanItems"), ToXml(Me))
+
+    End Sub
+
+    ''' <summary>
+    ''' Reads the steps from the data folder of the plan with the given GUID; False when it holds
+    ''' none.
+    ''' </summary>
+    Public Function LoadData(ByVal DataGUID As String) As Boolean
+
+        Dim File As String = DataFile(DataGUID, "DataExecutionPlanItems")
+        If Not IO.File.Exists(File) Then Return False
+        Return LoadXml(Me, IO.File.ReadAllText(File))
+
+    End Function
+
+    ''' <summary>
+    ''' Drops the steps and the selection.
+    ''' </summary>
+    Public Sub Dispose()
+
+        Me.SelectedItem = Nothing
+        Me.Clear()
+
+    End Sub
+
+    ''' <summary>
     ''' Counts only the steps with IsEnabled set, in any order; ExecutionOrder is not looked at.
     ''' An empty collection gives 0.
     ''' </summary>
@@ -94,7 +186,7 @@ Public Class DataExecutionPlanItems
 
         Dim EnabledCount As Integer = 0
 
-        For Each item In Me
+        For Each item As DataExecutionPlanItem In Me
 
             If item.IsEnabled = True Then
 

@@ -18,6 +18,49 @@ Public Class DataExecutionPlans
 
     End Sub
 
+    ''' <summary>
+    ''' Whether a plan has the given key (its GUID).
+    ''' </summary>
+    Public Function ContainsKey(ByVal Key As String) As Boolean
+
+        Return Me.Exists(Function(Plan) String.Equals(Plan.GUID, Key, StringComparison.OrdinalIgnoreCase))
+
+    End Function
+    Public Function ContainsKey(ByVal Key As System.Guid) As Boolean
+
+        Return Me.ContainsKey(Key.ToString())
+
+    End Function
+    ''' <summary>
+    ''' The plan with the given key (its GUID), or Nothing.
+    ''' </summary>
+    Default Public Overloads ReadOnly Property Item(ByVal Key As String) As DataExecutionPlan
+        Get
+            Return Me.Find(Function(Plan) String.Equals(Plan.GUID, Key, StringComparison.OrdinalIgnoreCase))
+        End Get
+    End Property
+    Default Public Overloads ReadOnly Property Item(ByVal Key As System.Guid) As DataExecutionPlan
+        Get
+            Return Me.Item(Key.ToString())
+        End Get
+    End Property
+    ''' <summary>
+    ''' The plans.
+    ''' </summary>
+    Public ReadOnly Property Values As IEnumerable(Of DataExecutionPlan)
+        Get
+            Return Me
+        End Get
+    End Property
+    ''' <summary>
+    ''' The result data of the plans that have some.
+    ''' </summary>
+    Public Function GetResultData() As List(Of DataClass)
+
+        Return (From Plan In Me Where Plan.ResultData IsNot Nothing Select Plan.ResultData).ToList()
+
+    End Function
+
     Public Overloads Sub Clear()
         MyBase.Clear()
 
@@ -29,7 +72,7 @@ Public Class DataExecutionPlans
     Public Sub ClearResults()
 
         For Each Plan In Me
-            Plan.ClearResults()
+            Plan.ClearResult()
         Next
 
     End Sub
@@ -106,7 +149,7 @@ Public Class DataExecutionPlans
 
         For Each Plan In Me.Values
 
-            Dim Err As Boolean = Plan.Connections.CloseAll()
+            Dim Err As Boolean = Plan.Connections.CloseConnections()
 
         Next
 

@@ -913,6 +913,20 @@ Public Class DataOutput
 
     End Sub
 
+    ''' <summary>
+    ''' The text encrypted (AES) with the engine's data encryption password.
+    ''' </summary>
+    Private Function Encrypt(ByVal Text As String) As String
+        Return StringEncryption.AES_Encrypt(Text, DataEncryption.GetPassword())
+    End Function
+
+    ''' <summary>
+    ''' The text decrypted (AES) with the engine's data encryption password.
+    ''' </summary>
+    Private Function Decrypt(ByVal Text As String) As String
+        Return StringEncryption.AES_Decrypt(Text, DataEncryption.GetPassword())
+    End Function
+
 #End Region
 
 

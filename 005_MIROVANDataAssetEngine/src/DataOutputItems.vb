@@ -79,6 +79,49 @@ Public Class DataOutputItems
     End Sub
 
     ''' <summary>
+    ''' The output items of the given execution plan, kept in its data folder.
+    ''' </summary>
+    Public Sub New(ByVal Plan As DataExecutionPlan)
+        MyBase.New()
+        m_Plan = Plan
+    End Sub
+
+    <NonSerialized()> Private m_Plan As DataExecutionPlan
+    Private m_Log As New DataOutputLog
+
+    ''' <summary>
+    ''' How the plan's run is shown and logged.
+    ''' </summary>
+    Public Property Log As DataOutputLog
+        Get
+            Return m_Log
+        End Get
+        Set(ByVal value As DataOutputLog)
+            m_Log = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Writes the items to the data folder of their plan.
+    ''' </summary>
+    Public Sub SaveData()
+        IO.File.WriteAllText(DataFile(m_Plan.GUID, "DataOutputItems"), ToXml(Me))
+    End Sub
+
+    ''' <summary>
+    ''' Reads the items from the data folder of the plan with the given GUID; False when it holds
+    ''' none.
+    ''' </summary>
+    Public Function LoadData(ByVal DataGUID As String) As Boolean
+        Dim file As String = DataFile(DataGUID, "DataOutputItems")
+        If Not IO.File.Exists(file) Then Return False
+        Dim loaded As DataOutputItems = DirectCast(FromXml(GetType(DataOutputItems), IO.File.ReadAllText(file)), DataOutputItems)
+        Me.Clear()
+        Me.AddRange(loaded)
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Counts only items with Enabled set. An empty collection, or one with every item switched
     ''' off, returns 0.
     ''' </summary>
@@ -87,4 +130,20 @@ Public Class DataOutputItems
         Return _EnabledItemsCount.Count
     End Function
 
+End Class
+
+''' <summary>
+''' Which controls show a plan's run.
+''' </summary>
+Public Enum ShowControlOptions
+    Progress_Status_Label = 0
+    None = 1
+End Enum
+
+''' <summary>
+''' How a plan's run is shown: by default its progress goes to the status label.
+''' </summary>
+<Serializable>
+Public Class DataOutputLog
+    Public Property ShowControls As ShowControlOptions
 End Class

@@ -238,6 +238,33 @@ End Class
         LicenseManager.Validate(GetType(DataScheduleBase))
     End Sub
 
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    ''' <summary>
+    ''' The schedule of the given execution plan.
+    ''' </summary>
+    Public Sub New(ByVal Plan As DataExecutionPlan)
+        MyBase.New()
+        m_DataExecutionPlan = Plan
+    End Sub
+
+    <NonSerialized()> Private m_DataExecutionPlan As DataExecutionPlan
+
+    ''' <summary>
+    ''' The execution plan the schedule belongs to.
+    ''' </summary>
+    <Browsable(False), XmlIgnore()>
+    Public Property DataExecutionPlan As DataExecutionPlan
+        Get
+            Return m_DataExecutionPlan
+        End Get
+        Set(value As DataExecutionPlan)
+            m_DataExecutionPlan = value
+        End Set
+    End Property
+
 #End Region
 
 #Region " Class Properties "

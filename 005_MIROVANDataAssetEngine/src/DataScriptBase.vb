@@ -95,6 +95,33 @@ Public Class DataScriptBase
         LicenseManager.Validate(GetType(DataScriptBase))
     End Sub
 
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    ''' <summary>
+    ''' The script of the given execution plan.
+    ''' </summary>
+    Public Sub New(ByVal Plan As DataExecutionPlan)
+        MyBase.New()
+        m_DataExecutionPlan = Plan
+    End Sub
+
+    <NonSerialized()> Private m_DataExecutionPlan As DataExecutionPlan
+
+    ''' <summary>
+    ''' The execution plan the script belongs to.
+    ''' </summary>
+    <Browsable(False), XmlIgnore()>
+    Public Property DataExecutionPlan As DataExecutionPlan
+        Get
+            Return m_DataExecutionPlan
+        End Get
+        Set(value As DataExecutionPlan)
+            m_DataExecutionPlan = value
+        End Set
+    End Property
+
 #Region " Data Elements: Events, Methods and Properties "
     '-----------------------------
     ' Data Methods and Properties

@@ -98,6 +98,30 @@ Public Class DataSetDistincts
         LicenseManager.Validate(GetType(DataSetDistincts))
     End Sub
 
+    ''' <summary>
+    ''' The data distincts of the given execution plan.
+    ''' </summary>
+    Public Sub New(ByVal Plan As DataExecutionPlan)
+        MyBase.New()
+        m_Plan = Plan
+    End Sub
+
+    <NonSerialized()> Private m_Plan As DataExecutionPlan
+
+    ''' <summary>
+    ''' The distincts as XML text, as the plan's record keeps them.
+    ''' </summary>
+    Public Overrides Function ToString() As String
+        Return ToXml(Me)
+    End Function
+
+    ''' <summary>
+    ''' Replaces the distincts with those of the XML text.
+    ''' </summary>
+    Public Sub LoadString(ByVal Text As String)
+        LoadXml(Me, Text)
+    End Sub
+
 #End Region
 
 #Region "Contains"

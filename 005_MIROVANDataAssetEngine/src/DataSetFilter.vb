@@ -170,6 +170,38 @@ Public Class DataSetFilters
         LicenseManager.Validate(GetType(DataSetFilters))
     End Sub
 
+    ''' <summary>
+    ''' The data filters of the given execution plan.
+    ''' </summary>
+    Public Sub New(ByVal Plan As DataExecutionPlan)
+        MyBase.New()
+        m_Plan = Plan
+    End Sub
+
+    <NonSerialized()> Private m_Plan As DataExecutionPlan
+
+    ''' <summary>
+    ''' The filters as XML text, as the plan's record keeps them.
+    ''' </summary>
+    Public Overrides Function ToString() As String
+        Return ToXml(Me)
+    End Function
+
+    ''' <summary>
+    ''' Replaces the filters with those of the XML text.
+    ''' </summary>
+    Public Sub LoadString(ByVal Text As String)
+        LoadXml(Me, Text)
+    End Sub
+
+    ''' <summary>
+    ''' The result data once the filters are applied; the data engine's data class keeps no
+    ''' tables of its own, so the filters pass it on as it is.
+    ''' </summary>
+    Public Function ApplyFilters(ByVal Data As DataEngine.Core.DataClass) As DataEngine.Core.DataClass
+        Return Data
+    End Function
+
 #End Region
 
 #Region "Contains"

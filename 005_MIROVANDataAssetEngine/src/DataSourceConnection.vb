@@ -473,6 +473,30 @@ Public Class DataSourceMapping
 	Sub New()
 		MyBase.New()
 	End Sub
+	''' <summary>
+	''' The data mapping of the given execution plan.
+	''' </summary>
+	Sub New(ByVal Plan As DataExecutionPlan)
+		MyBase.New()
+		_plan = Plan
+	End Sub
+
+	<NonSerialized()> Private _plan As DataExecutionPlan
+
+	''' <summary>
+	''' The mapping as XML text, as the plan's record keeps it.
+	''' </summary>
+	Public Overrides Function ToString() As String
+		Return ItemsPersistence.ToXml(Me)
+	End Function
+
+	''' <summary>
+	''' Takes the settings of the mapping that the XML text holds.
+	''' </summary>
+	Public Sub LoadString(ByVal Text As String)
+		Dim Loaded As DataSourceMapping = DirectCast(FromXml(GetType(DataSourceMapping), Text), DataSourceMapping)
+		If Loaded IsNot Nothing Then Loaded.CopyProperties(Me)
+	End Sub
 #End Region
 
 #Region "Data Source Mapping"

@@ -14,17 +14,6 @@ Public Class ExecuteProgressEventArgs
         m_Progress = Progress
     End Sub
 
-    ''' <summary>
-    ''' A backup plan's status: its status text, the command it runs and its progress.
-    ''' </summary>
-    Public Sub New(ByVal Status As DataBackupPlan.ExecuteStatus)
-        If (Status IsNot Nothing) Then
-            m_ExecuteStatus = Status.StatusText
-            m_Message = Status.CommandName
-            m_Progress = Status.Progress
-        End If
-    End Sub
-
     Public ReadOnly Property ExecuteStatus As String
         Get
             Return m_ExecuteStatus

@@ -107,6 +107,65 @@ Namespace DataAssetEngine
         Public Sub New(ByVal e As String)
             Me.GUID = (e)
         End Sub
+
+        '*******************************************************************************
+        'The named statuses of a run, found by their text
+        '*******************************************************************************
+        Private Shared ReadOnly m_Named As New List(Of ExecuteStatus)
+
+        Public Shared ReadOnly Ready As ExecuteStatus = Named("Ready", "Ready", StatusCodes.OK)
+        Public Shared ReadOnly Starting As ExecuteStatus = Named("Starting", "Executing", StatusCodes.Information)
+        Public Shared ReadOnly Executing As ExecuteStatus = Named("Executing", "Executing", StatusCodes.Information)
+        Public Shared ReadOnly Completed As ExecuteStatus = Named("Completed", "Completed", StatusCodes.OK)
+        Public Shared ReadOnly [Error] As ExecuteStatus = Named("Error", "Error", StatusCodes.Error)
+        Public Shared ReadOnly Opening_Data_Plan As ExecuteStatus = Named("Opening", "Executing", StatusCodes.Information)
+        Public Shared ReadOnly Saving_Data_Plan As ExecuteStatus = Named("Saving", "Executing", StatusCodes.Information)
+        Public Shared ReadOnly Checking_Data_Plan As ExecuteStatus = Named("Checking", "Executing", StatusCodes.Information)
+        Public Shared ReadOnly Testing_Data_Plan As ExecuteStatus = Named("Testing", "Executing", StatusCodes.Information)
+        Public Shared ReadOnly Executing_Data_Plan As ExecuteStatus = Named("Executing Data Plan", "Executing", StatusCodes.Information)
+        Public Shared ReadOnly Schedule_Running As ExecuteStatus = Named("Schedule Running", "Executing", StatusCodes.Information)
+        Public Shared ReadOnly Finished_Execute As ExecuteStatus = Named("Finished", "Completed", StatusCodes.OK)
+        Public Shared ReadOnly Finished_Execute_With_Error As ExecuteStatus = Named("Finished With Error", "Error", StatusCodes.Error)
+
+        Private Shared Function Named(ByVal text As String, ByVal icon As String, ByVal code As StatusCodes) As ExecuteStatus
+            Dim status As New ExecuteStatus() With {.Status = text, .Icon = icon, .Code = code}
+            m_Named.Add(status)
+            Return status
+        End Function
+
+        ''' <summary>
+        ''' The name of the icon that shows the status.
+        ''' </summary>
+        Public Property Icon As String
+
+        ''' <summary>
+        ''' The named status with the given text (case aside), or Nothing.
+        ''' </summary>
+        Public Shared Function GetExecuteStatus(ByVal text As String) As ExecuteStatus
+            Return m_Named.Find(Function(x) String.Equals(x.Status, text, StringComparison.OrdinalIgnoreCase))
+        End Function
+
+        ''' <summary>
+        ''' A status text as a status: the named status of that text, or a new one.
+        ''' </summary>
+        Public Shared Widening Operator CType(ByVal text As String) As ExecuteStatus
+            Dim status As ExecuteStatus = GetExecuteStatus(text)
+            If status Is Nothing Then status = New ExecuteStatus() With {.Status = text}
+            Return status
+        End Operator
+
+        ''' <summary>
+        ''' Two statuses are the same when their texts are (case aside).
+        ''' </summary>
+        Public Shared Operator =(ByVal a As ExecuteStatus, ByVal b As ExecuteStatus) As Boolean
+            If a Is b Then Return True
+            If a Is Nothing OrElse b Is Nothing Then Return False
+            Return String.Equals(a.Status, b.Status, StringComparison.OrdinalIgnoreCase)
+        End Operator
+
+        Public Shared Operator <>(ByVal a As ExecuteStatus, ByVal b As ExecuteStatus) As Boolean
+            Return Not (a = b)
+        End Operator
     End Class
 
 End Namespace

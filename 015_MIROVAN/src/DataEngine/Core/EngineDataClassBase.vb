@@ -44,8 +44,8 @@ Namespace DataEngine.Core
         <NonSerialized()> Private _dataSource As DataSource
         Private ReadOnly _items As New Dictionary(Of String, Object)
         Private _loadOptions As New DataLoadOptions
-        Private _id As Integer
-        Private _guid As String
+        Protected _ID As Integer
+        Protected _GUID As String
         Private _commandTimeout As Integer
         Private _dataTruncate As Boolean = True
         Private _tablePrefix As String
@@ -324,6 +324,93 @@ Namespace DataEngine.Core
             Next
             Return Nothing
         End Function
+
+#End Region
+
+#Region "Record loading"
+
+        ''' <summary>
+        ''' A record read from the XML of a data set (its first table's first row).
+        ''' </summary>
+        Public Sub New(ByVal xml As String)
+            MyClass.New()
+            Dim data As New DataSet()
+            data.ReadXml(New IO.StringReader(xml))
+            Import(data)
+        End Sub
+
+        ''' <summary>
+        ''' A record read from a data set (its first table's first row).
+        ''' </summary>
+        Public Sub New(ByVal data As DataSet)
+            MyClass.New()
+            Import(data)
+        End Sub
+
+        ''' <summary>
+        ''' The record with the given ID.
+        ''' </summary>
+        Public Sub New(ByVal id As Integer)
+            MyClass.New()
+            LoadFromDMS(id)
+        End Sub
+
+        ''' <summary>
+        ''' The record with the given GUID.
+        ''' </summary>
+        Public Sub New(ByVal guid As Guid)
+            MyClass.New()
+            LoadFromDMS(guid)
+        End Sub
+
+        ''' <summary>
+        ''' Makes the first row of the data set's first table the current record: its values go
+        ''' into Items and SetRowDataItems reads them. False when the data set holds no row.
+        ''' </summary>
+        Public Overridable Function Import(ByVal data As DataSet) As Boolean
+            If data Is Nothing OrElse data.Tables.Count = 0 OrElse data.Tables(0).Rows.Count = 0 Then Return False
+            Return LoadRow(data.Tables(0).Rows(0))
+        End Function
+
+        ''' <summary>
+        ''' Makes the row of the current record's table with the given ID the current record.
+        ''' </summary>
+        Public Function LoadFromDMS(ByVal id As Integer) As Boolean
+            Return LoadRow("ID", id)
+        End Function
+
+        ''' <summary>
+        ''' Makes the row of the current record's table with the given GUID the current record.
+        ''' </summary>
+        Public Function LoadFromDMS(ByVal guid As Guid) As Boolean
+            Return LoadRow("GUID", guid.ToString())
+        End Function
+
+        Private Function LoadRow(ByVal column As String, ByVal value As Object) As Boolean
+            If pRowData Is Nothing OrElse Not pRowData.Table.Columns.Contains(column) Then Return False
+            For Each row As DataRow In pRowData.Table.Rows
+                If row.RowState <> DataRowState.Deleted AndAlso Object.Equals(Convert.ToString(row(column)), Convert.ToString(value)) Then Return LoadRow(row)
+            Next
+            Return False
+        End Function
+
+        Private Function LoadRow(ByVal row As DataRow) As Boolean
+            pRowData = row
+            Items.Clear()
+            For Each column As DataColumn In row.Table.Columns
+                Items(column.ColumnName) = If(TypeOf row(column) Is DBNull, Nothing, row(column))
+            Next
+            SetRowDataItems()
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' Drops the current record: its values and its row.
+        ''' </summary>
+        Public Overridable Sub Clear()
+            Items.Clear()
+            pRowData = Nothing
+        End Sub
 
 #End Region
 
