@@ -289,6 +289,7 @@ Partial Public Class HTMLReportBase
     ''' Shows the given HTML in the browser and its text in the text view.
     ''' </summary>
     Public Sub LoadFromString(ByVal html As String)
+        m_ReportText = If(html, String.Empty)
         Me.BrowserCtl.DocumentText = html
         Me.TextBoxCtl.Text = html
     End Sub
@@ -455,4 +456,5 @@ Public Class HTMLReportTextBox
     End Function
 
 End Class
+
 End Namespace
