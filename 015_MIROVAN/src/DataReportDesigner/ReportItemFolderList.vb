@@ -80,7 +80,8 @@ Public Class ReportItemFolderList
     Public Overloads Property SelectedGUID() As String '
 
         Get
-
+            If SelectedNode Is Nothing Then Return ""
+            Return SelectedNode.Name
         End Get
         Set(ByVal Value As String)
 
@@ -91,7 +92,8 @@ Public Class ReportItemFolderList
     Public Overloads Property SelectedIndex() As Integer '
 
         Get
-
+            If SelectedNode Is Nothing Then Return -1
+            Return SelectedNode.Index
         End Get
         Set(ByVal Value As Integer)
 
@@ -101,7 +103,8 @@ Public Class ReportItemFolderList
 
     Public Overloads Property SelectedLevel() As Integer
         Get
-
+            If SelectedNode Is Nothing Then Return 0
+            Return SelectedNode.Level
         End Get
         Set(ByVal Value As Integer)
 
@@ -190,7 +193,7 @@ Public Class ReportItemFolderList
 
     Public ReadOnly Property SelectedNode() As TreeNode
         Get
-
+            Return FolderTree.SelectedNode
         End Get
     End Property
 
@@ -202,13 +205,15 @@ Public Class ReportItemFolderList
 
     Public ReadOnly Property SelectedText() As String
         Get
-
+            If SelectedNode Is Nothing Then Return ""
+            Return SelectedNode.Text
         End Get
     End Property
 
     Public ReadOnly Property SelectedID() As Integer
         Get
-
+            If SelectedNode Is Nothing Then Return 0
+            Return CInt(Val(SelectedNode.Tag))
         End Get
     End Property
 

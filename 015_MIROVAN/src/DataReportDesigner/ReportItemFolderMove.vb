@@ -172,11 +172,11 @@ Public Class ReportItemFolderMove
 
     End Sub
 
-    Private Sub FolderSelect1_SelectedFolderChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FolderSelect1.SelectedFolderChanged
+    Private Sub FolderSelect1_SelectedFolderChanged() Handles FolderSelect1.Selected
 
     End Sub
 
-    Private Sub FolderSelect1_FolderDoubleClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles FolderSelect1.FolderDoubleClicked
+    Private Sub FolderSelect1_FolderDoubleClicked(ByVal node As TreeNode) Handles FolderSelect1.NodeDblClicked
 
     End Sub
 

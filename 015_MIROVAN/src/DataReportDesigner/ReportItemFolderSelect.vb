@@ -144,11 +144,11 @@ Public Class ReportItemFolderSelect
         ' This value is not final, because the FormClosing handler overwrites mblnCancel.
         mblnCancel = False
 
-        Me.FolderSelected = Me.FolderSelect1.SelectedFolder
-        Me.FolderGUID = Me.FolderSelect1.SelectedFolderGUID
-        Me.FolderIndex = Me.FolderSelect1.SelectedFolderIndex
-        Me.FolderID = Me.FolderSelect1.SelectedFolderID
-        Me.FolderLevel = Me.FolderSelect1.SelectedFolderLevel
+        Me.FolderSelected = Me.FolderSelect1.SelectedText
+        Me.FolderGUID = Me.FolderSelect1.SelectedGUID
+        Me.FolderIndex = Me.FolderSelect1.SelectedIndex
+        Me.FolderID = Me.FolderSelect1.SelectedID
+        Me.FolderLevel = Me.FolderSelect1.SelectedLevel
 
         Me.Close()
 
@@ -173,11 +173,11 @@ Public Class ReportItemFolderSelect
 
     End Sub
 
-    Private Sub FolderSelect1_SelectedFolderChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FolderSelect1.SelectedFolderChanged
+    Private Sub FolderSelect1_SelectedFolderChanged() Handles FolderSelect1.Selected
 
     End Sub
 
-    Private Sub FolderSelect1_FolderDoubleClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles FolderSelect1.FolderDoubleClicked
+    Private Sub FolderSelect1_FolderDoubleClicked(ByVal node As TreeNode) Handles FolderSelect1.NodeDblClicked
 
     End Sub
 
