@@ -241,12 +241,12 @@ Partial Class frmSearchDataQueries
         Me.lsvItems.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lsvItems.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lsvItems.FullRowSelect = True
-        Me.lsvItems.ListView.GridLines = True
+        Me.lsvItems.GridLines = True
         Me.lsvItems.LargeImageList = Me.SmallIcons
         Me.lsvItems.Location = New System.Drawing.Point(0, 49)
         Me.lsvItems.MultiSelect = False
         Me.lsvItems.Name = "lsvItems"
-        Me.lsvItems.ListView.ShowItemToolTips = True
+        Me.lsvItems.ShowItemToolTips = True
         Me.lsvItems.Size = New System.Drawing.Size(992, 620)
         Me.lsvItems.SmallImageList = Me.SmallIcons
         Me.lsvItems.TabIndex = 17

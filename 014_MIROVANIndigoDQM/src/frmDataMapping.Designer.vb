@@ -328,7 +328,7 @@ Partial Class frmDataMapping
         '
         'lsvDataColumns
         '
-        Me.lsvDataColumns.ListView.AllowColumnReorder = True
+        Me.lsvDataColumns.AllowColumnReorder = True
         Me.lsvDataColumns.CheckBoxes = True
         Me.lsvDataColumns.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1})
         Me.lsvDataColumns.Location = New System.Drawing.Point(252, 300)
