@@ -428,4 +428,12 @@ Public Class frmDataOutput
     Private Sub cboDataDestination_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDataDestination.SelectedIndexChanged
         WriteDebug("frmDataOutput.cboDataDestination_SelectedIndexChanged")
     End Sub
+
+    ''' <summary>
+    ''' Writes the trace line of a step of the dialog (the member that ran) to the debug output.
+    ''' </summary>
+    Private Shared Sub WriteDebug(ByVal message As String)
+        Debug.WriteLine(message, "frmDataOutput")
+    End Sub
+
 End Class
