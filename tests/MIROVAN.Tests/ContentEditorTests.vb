@@ -61,9 +61,9 @@ Public Class ContentEditorTests
             txtMessageLog.Text &= "1 row returned." & vbCrLf
 
             Dim shown As String = txtMessageLog.Controls(0).Text
+            Assert.Equal(shown, txtMessageLog.Text)
             Assert.Contains("Connected.", shown)
             Assert.Contains("1 row returned.", shown)
-            Assert.Equal(shown, txtMessageLog.Document.TextContent)
             Assert.DoesNotContain("SELECT", txtMessageLog.Text)
             Assert.Equal("SELECT 1", txtCommandText.Text)
         End Using
