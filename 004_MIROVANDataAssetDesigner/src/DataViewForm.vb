@@ -254,6 +254,12 @@ Implements IMRUClient
         Me.RefreshDataToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExecuteContextMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExecuteToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator9 = New System.Windows.Forms.ToolStripSeparator()
+        Me.OpenTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpenDataXMLTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SaveDataXMLTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator13 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuDataExecuteSeparator = New System.Windows.Forms.ToolStripSeparator()
         Me.MainMenu1.SuspendLayout()
         Me.StatusBarStrip.SuspendLayout()
         Me.DataGridContextMenu.SuspendLayout()
@@ -521,7 +527,7 @@ Implements IMRUClient
         '
         'mnuData
         '
-        Me.mnuData.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDataExecute, Me.mnuDataFilterSeparator, Me.mnuDataFilters, Me.mnuDataClearFilters, Me.ToolStripSeparator14, Me.mnuDataOpenXQuery, Me.mnuDataExportSeparator, Me.mnuDataExport})
+        Me.mnuData.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDataExecute, Me.mnuDataExecuteSeparator, Me.mnuDataFilterSeparator, Me.mnuDataFilters, Me.mnuDataClearFilters, Me.ToolStripSeparator14, Me.mnuDataOpenXQuery, Me.mnuDataExportSeparator, Me.mnuDataExport})
         Me.mnuData.Name = "mnuData"
         Me.mnuData.Text = "Data"
         '
@@ -916,7 +922,7 @@ Implements IMRUClient
         '
         'XMLDataTreeContextMenuStrip
         '
-        Me.XMLDataTreeContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyDataTreeViewContextMenu, Me.CopyXPathToolStripMenuItem, Me.CopySelectedTextToolStripMenuItem, Me.CopyNodeXMLToolStripMenuItem, Me.ToolStripSeparator49, Me.FindXMLTreeViewContextMenu, Me.ToolStripSeparator50, Me.ExpandXMLTreeViewContextMenu, Me.ExpandAllXMLTreeViewContextMenu, Me.ToolStripSeparator51, Me.CollapseXMLTreeViewContextMenu, Me.CollapseAllXMLTreeViewContextMenu, Me.ToolStripSeparator52, Me.OpenDataTreeViewContextMenu, Me.OpenXMLTreeViewContextMenu, Me.OpenXQueryTreeViewContextMenu, Me.ToolStripSeparator12, Me.SaveTreeViewContextMenu, Me.ToolStripSeparator36, Me.PrintXMLTreeViewContextMenu, Me.PrintPreviewXMLTreeViewContextMenu, Me.ToolStripSeparator53, Me.RefreshXMLTreeViewContextMenu, Me.ToolStripMenuItem2})
+        Me.XMLDataTreeContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyDataTreeViewContextMenu, Me.CopyXPathToolStripMenuItem, Me.CopySelectedTextToolStripMenuItem, Me.CopyNodeXMLToolStripMenuItem, Me.ToolStripSeparator49, Me.FindXMLTreeViewContextMenu, Me.ToolStripSeparator50, Me.ExpandXMLTreeViewContextMenu, Me.ExpandAllXMLTreeViewContextMenu, Me.ToolStripSeparator51, Me.CollapseXMLTreeViewContextMenu, Me.CollapseAllXMLTreeViewContextMenu, Me.ToolStripSeparator52, Me.OpenTreeViewContextMenu, Me.ToolStripSeparator12, Me.SaveTreeViewContextMenu, Me.ToolStripSeparator36, Me.PrintXMLTreeViewContextMenu, Me.PrintPreviewXMLTreeViewContextMenu, Me.ToolStripSeparator53, Me.RefreshXMLTreeViewContextMenu, Me.ToolStripSeparator9, Me.ToolStripSeparator13, Me.ToolStripMenuItem2})
         Me.XMLDataTreeContextMenuStrip.Name = "XMLDataTreeContextMenuStrip"
         '
         'CopyDataTreeViewContextMenu
@@ -1296,7 +1302,7 @@ Implements IMRUClient
         '
         'SaveTreeViewContextMenu
         '
-        Me.SaveTreeViewContextMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SaveDataTreeViewContextMenu, Me.SaveXMLTreeViewContextMenu, Me.SaveXQueryTreeViewContextMenu})
+        Me.SaveTreeViewContextMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SaveDataTreeViewContextMenu, Me.SaveXMLTreeViewContextMenu, Me.SaveXQueryTreeViewContextMenu, Me.SaveDataXMLTreeViewContextMenu})
         Me.SaveTreeViewContextMenu.Name = "SaveTreeViewContextMenu"
         Me.SaveTreeViewContextMenu.Text = "Save"
         '
@@ -1338,6 +1344,34 @@ Implements IMRUClient
         'ExecuteToolStripSeparator
         '
         Me.ExecuteToolStripSeparator.Name = "ExecuteToolStripSeparator"
+        '
+        'ToolStripSeparator9
+        '
+        Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
+        '
+        'OpenTreeViewContextMenu
+        '
+        Me.OpenTreeViewContextMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenDataTreeViewContextMenu, Me.OpenXMLTreeViewContextMenu, Me.OpenXQueryTreeViewContextMenu, Me.OpenDataXMLTreeViewContextMenu})
+        Me.OpenTreeViewContextMenu.Name = "OpenTreeViewContextMenu"
+        Me.OpenTreeViewContextMenu.Text = "Open"
+        '
+        'OpenDataXMLTreeViewContextMenu
+        '
+        Me.OpenDataXMLTreeViewContextMenu.Name = "OpenDataXMLTreeViewContextMenu"
+        Me.OpenDataXMLTreeViewContextMenu.Text = "Open Data XML"
+        '
+        'SaveDataXMLTreeViewContextMenu
+        '
+        Me.SaveDataXMLTreeViewContextMenu.Name = "SaveDataXMLTreeViewContextMenu"
+        Me.SaveDataXMLTreeViewContextMenu.Text = "Save Data XML"
+        '
+        'ToolStripSeparator13
+        '
+        Me.ToolStripSeparator13.Name = "ToolStripSeparator13"
+        '
+        'mnuDataExecuteSeparator
+        '
+        Me.mnuDataExecuteSeparator.Name = "mnuDataExecuteSeparator"
         Me.tabTree.Location = New System.Drawing.Point(6, 6)
         Me.tabTree.Size = New System.Drawing.Size(200, 100)
         Me.tabDiagram.Location = New System.Drawing.Point(212, 6)

@@ -298,6 +298,16 @@ Partial Public Class JSonQueryDesignerForm
         Me.TitleBar1 = New System.Windows.Forms.Label()
         Me.ShowDataJSonToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GUIDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.saveDiagramToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CopyXPathToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator22 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator27 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator36 = New System.Windows.Forms.ToolStripSeparator()
+        Me.OpenDataTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpenJSonTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator37 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator46 = New System.Windows.Forms.ToolStripSeparator()
         Me.splitContainer1.SuspendLayout()
         Me.pnlOKCancel.SuspendLayout()
         Me.DataTableContextMenuStrip.SuspendLayout()
@@ -1115,7 +1125,7 @@ Partial Public Class JSonQueryDesignerForm
         '
         'XMLTreeViewContextMenuStrip
         '
-        Me.XMLTreeViewContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyXPathXMLTreeViewContextMenu, Me.XPathToolStripMenuItem1, Me.CopySelectedToolStripMenuItem, Me.CopyNodeJSonToolStripMenuItem, Me.ToolStripSeparator25, Me.InsertXPathXMLTreeViewContextMenu, Me.ToolStripSeparator39, Me.FindXMLTreeViewContextMenu, Me.ToolStripSeparator42, Me.ExpandXMLTreeViewContextMenu, Me.ExpandAllXMLTreeViewContextMenu, Me.ToolStripSeparator44, Me.CollapseXMLTreeViewContextMenu, Me.CollapseAllXMLTreeViewContextMenu, Me.ToolStripSeparator45, Me.PrintXMLTreeViewContextMenu, Me.PrintPreviewXMLTreeViewContextMenu, Me.ToolStripSeparator30, Me.RefreshXMLTreeViewContextMenu, Me.ToolStripSeparator29, Me.ToolStripMenuItem5})
+        Me.XMLTreeViewContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyXPathXMLTreeViewContextMenu, Me.XPathToolStripMenuItem1, Me.CopySelectedToolStripMenuItem, Me.CopyNodeJSonToolStripMenuItem, Me.ToolStripSeparator25, Me.InsertXPathXMLTreeViewContextMenu, Me.ToolStripSeparator27, Me.OpenDataTreeViewContextMenu, Me.OpenJSonTreeViewContextMenu, Me.ToolStripSeparator46, Me.ToolStripSeparator39, Me.FindXMLTreeViewContextMenu, Me.ToolStripSeparator42, Me.ExpandXMLTreeViewContextMenu, Me.ExpandAllXMLTreeViewContextMenu, Me.ToolStripSeparator44, Me.CollapseXMLTreeViewContextMenu, Me.CollapseAllXMLTreeViewContextMenu, Me.ToolStripSeparator45, Me.PrintXMLTreeViewContextMenu, Me.PrintPreviewXMLTreeViewContextMenu, Me.ToolStripSeparator30, Me.RefreshXMLTreeViewContextMenu, Me.ToolStripSeparator29, Me.ToolStripMenuItem5})
         Me.XMLTreeViewContextMenuStrip.Name = "XMLTreeViewContextMenuStrip"
         '
         'CopyXPathXMLTreeViewContextMenu
@@ -1608,7 +1618,7 @@ Partial Public Class JSonQueryDesignerForm
         '
         'DiagramContextMenuStrip
         '
-        Me.DiagramContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DiagramOpenXSDToolStripMenuItem, Me.ToolStripSeparator21, Me.DiagramExpandToolStripMenuItem, Me.expandOneLevelToolStripMenuItem, Me.ToolStripSeparator4, Me.DiagramZoomInStripMenuItem, Me.DiagramZoomOutStripMenuItem, Me.toolStripMenuItem3, Me.DiagramPrintToolStripMenuItem, Me.DiagramPrintPreviewToolStripMenuItem, Me.ToolStripSeparator41, Me.DiagramFindToolStripMenuItem, Me.DiagramRefreshToolStripMenuItem, Me.ToolStripSeparator9, Me.DiagramCancelToolStripMenuItem})
+        Me.DiagramContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DiagramOpenXSDToolStripMenuItem, Me.ToolStripSeparator2, Me.ToolStripSeparator21, Me.DiagramExpandToolStripMenuItem, Me.expandOneLevelToolStripMenuItem, Me.ToolStripSeparator4, Me.DiagramZoomInStripMenuItem, Me.DiagramZoomOutStripMenuItem, Me.toolStripMenuItem3, Me.CopyXPathToolStripMenuItem, Me.saveDiagramToolStripMenuItem, Me.ToolStripSeparator22, Me.ToolStripSeparator36, Me.DiagramPrintToolStripMenuItem, Me.DiagramPrintPreviewToolStripMenuItem, Me.ToolStripSeparator41, Me.DiagramFindToolStripMenuItem, Me.ToolStripSeparator37, Me.DiagramRefreshToolStripMenuItem, Me.ToolStripSeparator9, Me.DiagramCancelToolStripMenuItem})
         Me.DiagramContextMenuStrip.Name = "DiagramContextMenuStrip"
         '
         'DiagramOpenXSDToolStripMenuItem
@@ -1796,6 +1806,50 @@ Partial Public Class JSonQueryDesignerForm
         '
         Me.GUIDToolStripMenuItem.Name = "GUIDToolStripMenuItem"
         Me.GUIDToolStripMenuItem.Text = "GUID"
+        '
+        'saveDiagramToolStripMenuItem
+        '
+        Me.saveDiagramToolStripMenuItem.Name = "saveDiagramToolStripMenuItem"
+        Me.saveDiagramToolStripMenuItem.Text = "Save Diagram"
+        '
+        'CopyXPathToolStripMenuItem
+        '
+        Me.CopyXPathToolStripMenuItem.Name = "CopyXPathToolStripMenuItem"
+        Me.CopyXPathToolStripMenuItem.Text = "Copy XPath"
+        '
+        'ToolStripSeparator22
+        '
+        Me.ToolStripSeparator22.Name = "ToolStripSeparator22"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        '
+        'ToolStripSeparator27
+        '
+        Me.ToolStripSeparator27.Name = "ToolStripSeparator27"
+        '
+        'ToolStripSeparator36
+        '
+        Me.ToolStripSeparator36.Name = "ToolStripSeparator36"
+        '
+        'OpenDataTreeViewContextMenu
+        '
+        Me.OpenDataTreeViewContextMenu.Name = "OpenDataTreeViewContextMenu"
+        Me.OpenDataTreeViewContextMenu.Text = "Open Data"
+        '
+        'OpenJSonTreeViewContextMenu
+        '
+        Me.OpenJSonTreeViewContextMenu.Name = "OpenJSonTreeViewContextMenu"
+        Me.OpenJSonTreeViewContextMenu.Text = "Open JSon"
+        '
+        'ToolStripSeparator37
+        '
+        Me.ToolStripSeparator37.Name = "ToolStripSeparator37"
+        '
+        'ToolStripSeparator46
+        '
+        Me.ToolStripSeparator46.Name = "ToolStripSeparator46"
         Me.tabXML.Location = New System.Drawing.Point(6, 6)
         Me.tabXML.Size = New System.Drawing.Size(200, 100)
         Me.tabTables.Location = New System.Drawing.Point(212, 6)

@@ -252,6 +252,15 @@ Partial Public Class XMLExplorerForm
         Me.lblHR = New System.Windows.Forms.Label()
         Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
         Me.GUIDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDataExportCSV = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDataExportXLSX = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator()
+        Me.FindToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ReplaceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.pnlOKCancel = New System.Windows.Forms.Panel()
+        Me._lblStatus = New System.Windows.Forms.Label()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.btnOK = New System.Windows.Forms.Button()
         Me.MainMenu1.SuspendLayout()
         Me.StatusBarStrip.SuspendLayout()
         Me.pnlStatus.SuspendLayout()
@@ -267,6 +276,7 @@ Partial Public Class XMLExplorerForm
         Me.tabDiagram.SuspendLayout()
         Me.TableLayoutPanel2.SuspendLayout()
         Me.TextContextMenuStrip.SuspendLayout()
+        Me.pnlOKCancel.SuspendLayout()
         Me.SuspendLayout()
         '
         'MainMenu1
@@ -1276,7 +1286,7 @@ Partial Public Class XMLExplorerForm
         '
         'mnuDataExport
         '
-        Me.mnuDataExport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDataExportXML, Me.mnuDataExportJSon})
+        Me.mnuDataExport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDataExportXML, Me.mnuDataExportCSV, Me.mnuDataExportXLSX, Me.mnuDataExportJSon})
         Me.mnuDataExport.Name = "mnuDataExport"
         Me.mnuDataExport.Text = "Data Export"
         '
@@ -1300,7 +1310,7 @@ Partial Public Class XMLExplorerForm
         '
         'TextContextMenuStrip
         '
-        Me.TextContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UndoToolStripMenuItem, Me.RedoToolStripMenuItem, Me.UndoToolStripSeparator, Me.TextCutToolStripMenuItem, Me.TextCopyToolStripMenuItem, Me.PasteToolStripMenuItem, Me.DeleteToolStripMenuItem, Me.ToolStripSeparator16, Me.TextSelectToolStripMenuItem, Me.ToolStripSeparator17, Me.TextSaveToolStripMenuItem, Me.ToolStripSeparator15, Me.TextPrintToolStripMenuItem, Me.TextPreviewToolStripMenuItem, Me.ToolStripSeparator18, Me.ToolStripSeparator19, Me.CancelToolStripMenuItem})
+        Me.TextContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UndoToolStripMenuItem, Me.RedoToolStripMenuItem, Me.UndoToolStripSeparator, Me.TextCutToolStripMenuItem, Me.TextCopyToolStripMenuItem, Me.PasteToolStripMenuItem, Me.DeleteToolStripMenuItem, Me.ToolStripSeparator16, Me.TextSelectToolStripMenuItem, Me.ToolStripSeparator14, Me.FindToolStripMenuItem, Me.ReplaceToolStripMenuItem, Me.ToolStripSeparator17, Me.TextSaveToolStripMenuItem, Me.ToolStripSeparator15, Me.TextPrintToolStripMenuItem, Me.TextPreviewToolStripMenuItem, Me.ToolStripSeparator18, Me.ToolStripSeparator19, Me.CancelToolStripMenuItem})
         Me.TextContextMenuStrip.Name = "TextContextMenuStrip"
         '
         'TextSaveToolStripMenuItem
@@ -1403,6 +1413,61 @@ Partial Public Class XMLExplorerForm
         '
         Me.GUIDToolStripMenuItem.Name = "GUIDToolStripMenuItem"
         Me.GUIDToolStripMenuItem.Text = "GUID"
+        '
+        'mnuDataExportCSV
+        '
+        Me.mnuDataExportCSV.Name = "mnuDataExportCSV"
+        Me.mnuDataExportCSV.Text = "CSV"
+        '
+        'mnuDataExportXLSX
+        '
+        Me.mnuDataExportXLSX.Name = "mnuDataExportXLSX"
+        Me.mnuDataExportXLSX.Text = "XLSX"
+        '
+        'ToolStripSeparator14
+        '
+        Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
+        '
+        'FindToolStripMenuItem
+        '
+        Me.FindToolStripMenuItem.Name = "FindToolStripMenuItem"
+        Me.FindToolStripMenuItem.Text = "Find..."
+        '
+        'ReplaceToolStripMenuItem
+        '
+        Me.ReplaceToolStripMenuItem.Name = "ReplaceToolStripMenuItem"
+        Me.ReplaceToolStripMenuItem.Text = "Replace..."
+        '
+        'pnlOKCancel
+        '
+        Me.pnlOKCancel.Controls.Add(Me._lblStatus)
+        Me.pnlOKCancel.Controls.Add(Me.btnOK)
+        Me.pnlOKCancel.Controls.Add(Me.btnCancel)
+        Me.pnlOKCancel.Name = "pnlOKCancel"
+        Me.pnlOKCancel.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlOKCancel.Height = 32
+        Me.pnlOKCancel.Padding = New System.Windows.Forms.Padding(3)
+        '
+        '_lblStatus
+        '
+        Me._lblStatus.Name = "_lblStatus"
+        Me._lblStatus.Dock = System.Windows.Forms.DockStyle.Fill
+        Me._lblStatus.AutoSize = True
+        Me._lblStatus.AutoSize = False
+        Me._lblStatus.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me._lblStatus.Text = ""
+        '
+        'btnCancel
+        '
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btnCancel.Text = "Cancel"
+        '
+        'btnOK
+        '
+        Me.btnOK.Name = "btnOK"
+        Me.btnOK.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btnOK.Text = "OK"
         Me.tabTree.Location = New System.Drawing.Point(6, 6)
         Me.tabTree.Size = New System.Drawing.Size(200, 100)
         Me.tabDiagram.Location = New System.Drawing.Point(212, 6)
@@ -1416,10 +1481,12 @@ Partial Public Class XMLExplorerForm
         Me.Controls.Add(Me.ToolStrip)
         Me.Controls.Add(Me.MainMenu1)
         Me.Controls.Add(Me.pnlStatus)
+        Me.Controls.Add(Me.pnlOKCancel)
         Me.Controls.Add(Me.StatusBarStrip)
         Me.MainMenuStrip = Me.MainMenu1
         Me.Name = "XMLExplorerForm"
         Me.Text = "XML Explorer"
+        Me.pnlOKCancel.ResumeLayout(False)
         Me.TextContextMenuStrip.ResumeLayout(False)
         Me.TextContextMenuStrip.PerformLayout()
         Me.TableLayoutPanel2.ResumeLayout(False)

@@ -341,6 +341,23 @@ Partial Public Class XQueryDesignerForm
         Me.InsertExpressionContextMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ConstantToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExpressionToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator9 = New System.Windows.Forms.ToolStripSeparator()
+        Me.expandOneLevelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator21 = New System.Windows.Forms.ToolStripSeparator()
+        Me.saveDiagramToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CopyXPathToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator22 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator27 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator36 = New System.Windows.Forms.ToolStripSeparator()
+        Me.OpenDataTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpenXMLTreeViewContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator37 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator46 = New System.Windows.Forms.ToolStripSeparator()
+        Me.DataToolStripMenuStop = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator48 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator49 = New System.Windows.Forms.ToolStripSeparator()
         Me.splitContainer1.SuspendLayout()
         Me.pnlOKCancel.SuspendLayout()
         Me.DataTableContextMenuStrip.SuspendLayout()
@@ -590,7 +607,7 @@ Partial Public Class XQueryDesignerForm
         '
         '_toolStrip
         '
-        Me._toolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.OpenToolStripButton, Me.SaveToolStripButton, Me.SaveToolStripSeparator, Me.btnOpenDataSource, Me.btnCloseDataSource, Me.ConnectionToolStripSeparator, Me.UndoToolStripButton, Me.RedoToolStripButton, Me.UndoRedoToolStripSeparator, Me.CutToolStripButton, Me.CopyToolStripButton, Me.PasteToolStripButton, Me.DeleteToolStripButton, Me.CutCopyToolStripSeparator, Me.FunctionToolStripMenuButton, Me.FieldToolStripMenuButton, Me.InsertXPathToolStripButton, Me.SnippetToolStripMenuItem, Me.InsertToolStripSeparator, Me.FindToolStripButton, Me.FindToolStripSeparator, Me.btnCheckXQuery, Me.btnExecute, Me.btnStopExecute, Me.ClearToolStripButton, Me.ExecuteToolStripSeparator, Me.RefreshToolStripButton, Me.RefreshToolStripSeparator, Me.PrintToolStripButton, Me.PrintPreviewToolStripButton, Me.PrintToolStripSeparator, Me.ExitToolStripButton})
+        Me._toolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.OpenToolStripButton, Me.SaveToolStripButton, Me.SaveToolStripSeparator, Me.btnOpenDataSource, Me.btnCloseDataSource, Me.ConnectionToolStripSeparator, Me.UndoToolStripButton, Me.RedoToolStripButton, Me.UndoRedoToolStripSeparator, Me.CutToolStripButton, Me.CopyToolStripButton, Me.PasteToolStripButton, Me.DeleteToolStripButton, Me.CutCopyToolStripSeparator, Me.FunctionToolStripMenuButton, Me.FieldToolStripMenuButton, Me.InsertXPathToolStripButton, Me.SnippetToolStripMenuItem, Me.InsertToolStripSeparator, Me.FindToolStripButton, Me.FindToolStripSeparator, Me.btnCheckXQuery, Me.btnExecute, Me.btnStopExecute, Me.ClearToolStripButton, Me.ExecuteToolStripSeparator, Me.RefreshToolStripButton, Me.RefreshToolStripSeparator, Me.ToolStripSeparator49, Me.PrintToolStripButton, Me.PrintPreviewToolStripButton, Me.PrintToolStripSeparator, Me.ExitToolStripButton})
         Me._toolStrip.Name = "_toolStrip"
         Me._toolStrip.Dock = System.Windows.Forms.DockStyle.Top
         Me._toolStrip.ImageList = Me.SmallIcons
@@ -994,7 +1011,7 @@ Partial Public Class XQueryDesignerForm
         '
         'mnuData
         '
-        Me.mnuData.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DataToolStripMenuExecute, Me.ClearResultToolStripMenuItem, Me.ToolStripSeparator24, Me.mnuDataSchemaDiagram, Me.SaveXSDToolStripMenuItem, Me.ToolStripSeparator23, Me.mnuDataSend})
+        Me.mnuData.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DataToolStripMenuExecute, Me.DataToolStripMenuStop, Me.ToolStripSeparator48, Me.ClearResultToolStripMenuItem, Me.ToolStripSeparator24, Me.mnuDataSchemaDiagram, Me.SaveXSDToolStripMenuItem, Me.ToolStripSeparator23, Me.mnuDataSend})
         Me.mnuData.Name = "mnuData"
         Me.mnuData.Text = "Data"
         '
@@ -1161,7 +1178,7 @@ Partial Public Class XQueryDesignerForm
         '
         'XMLTreeViewContextMenuStrip
         '
-        Me.XMLTreeViewContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyXPathXMLTreeViewContextMenu, Me.XPathToolStripMenuItem, Me.XPathToolStripMenuItem1, Me.CopySelectedToolStripMenuItem, Me.CopyNodeXMLToolStripMenuItem, Me.ToolStripSeparator25, Me.InsertXPathXMLTreeViewContextMenu, Me.OpenXQueryToolStripMenuItem, Me.ToolStripSeparator39, Me.FindXMLTreeViewContextMenu, Me.ToolStripSeparator42, Me.ExpandXMLTreeViewContextMenu, Me.ExpandAllXMLTreeViewContextMenu, Me.ToolStripSeparator44, Me.CollapseXMLTreeViewContextMenu, Me.CollapseAllXMLTreeViewContextMenu, Me.ToolStripSeparator45, Me.PrintXMLTreeViewContextMenu, Me.PrintPreviewXMLTreeViewContextMenu, Me.ToolStripSeparator30, Me.RefreshXMLTreeViewContextMenu, Me.ToolStripSeparator29, Me.ToolStripMenuItem5})
+        Me.XMLTreeViewContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyXPathXMLTreeViewContextMenu, Me.XPathToolStripMenuItem, Me.XPathToolStripMenuItem1, Me.CopySelectedToolStripMenuItem, Me.CopyNodeXMLToolStripMenuItem, Me.ToolStripSeparator25, Me.InsertXPathXMLTreeViewContextMenu, Me.ToolStripSeparator27, Me.OpenDataTreeViewContextMenu, Me.OpenXMLTreeViewContextMenu, Me.OpenXQueryToolStripMenuItem, Me.ToolStripSeparator46, Me.ToolStripSeparator39, Me.FindXMLTreeViewContextMenu, Me.ToolStripSeparator42, Me.ExpandXMLTreeViewContextMenu, Me.ExpandAllXMLTreeViewContextMenu, Me.ToolStripSeparator44, Me.CollapseXMLTreeViewContextMenu, Me.CollapseAllXMLTreeViewContextMenu, Me.ToolStripSeparator45, Me.PrintXMLTreeViewContextMenu, Me.PrintPreviewXMLTreeViewContextMenu, Me.ToolStripSeparator30, Me.RefreshXMLTreeViewContextMenu, Me.ToolStripSeparator29, Me.ToolStripMenuItem5})
         Me.XMLTreeViewContextMenuStrip.Name = "XMLTreeViewContextMenuStrip"
         '
         'CopyXPathXMLTreeViewContextMenu
@@ -1717,7 +1734,7 @@ Partial Public Class XQueryDesignerForm
         '
         'DiagramContextMenuStrip
         '
-        Me.DiagramContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DiagramOpenXSDToolStripMenuItem, Me.DiagramExpandToolStripMenuItem, Me.DiagramZoomInStripMenuItem, Me.DiagramZoomOutStripMenuItem, Me.toolStripMenuItem3, Me.DiagramPrintToolStripMenuItem, Me.DiagramPrintPreviewToolStripMenuItem, Me.ToolStripSeparator41, Me.DiagramFindToolStripMenuItem, Me.DiagramRefreshToolStripMenuItem, Me.ToolStripSeparator50, Me.DiagramCancelToolStripMenuItem})
+        Me.DiagramContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DiagramOpenXSDToolStripMenuItem, Me.ToolStripSeparator21, Me.DiagramExpandToolStripMenuItem, Me.expandOneLevelToolStripMenuItem, Me.ToolStripSeparator4, Me.DiagramZoomInStripMenuItem, Me.DiagramZoomOutStripMenuItem, Me.toolStripMenuItem3, Me.CopyXPathToolStripMenuItem, Me.saveDiagramToolStripMenuItem, Me.ToolStripSeparator2, Me.ToolStripSeparator22, Me.ToolStripSeparator36, Me.DiagramPrintToolStripMenuItem, Me.DiagramPrintPreviewToolStripMenuItem, Me.ToolStripSeparator41, Me.DiagramFindToolStripMenuItem, Me.ToolStripSeparator37, Me.DiagramRefreshToolStripMenuItem, Me.ToolStripSeparator9, Me.ToolStripSeparator50, Me.DiagramCancelToolStripMenuItem})
         Me.DiagramContextMenuStrip.Name = "DiagramContextMenuStrip"
         '
         'DiagramOpenXSDToolStripMenuItem
@@ -1947,6 +1964,80 @@ Partial Public Class XQueryDesignerForm
         'ExpressionToolStripSeparator
         '
         Me.ExpressionToolStripSeparator.Name = "ExpressionToolStripSeparator"
+        '
+        'ToolStripSeparator4
+        '
+        Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
+        '
+        'ToolStripSeparator9
+        '
+        Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
+        '
+        'expandOneLevelToolStripMenuItem
+        '
+        Me.expandOneLevelToolStripMenuItem.Name = "expandOneLevelToolStripMenuItem"
+        Me.expandOneLevelToolStripMenuItem.Text = "Expand One Level"
+        '
+        'ToolStripSeparator21
+        '
+        Me.ToolStripSeparator21.Name = "ToolStripSeparator21"
+        '
+        'saveDiagramToolStripMenuItem
+        '
+        Me.saveDiagramToolStripMenuItem.Name = "saveDiagramToolStripMenuItem"
+        Me.saveDiagramToolStripMenuItem.Text = "Save Diagram"
+        '
+        'CopyXPathToolStripMenuItem
+        '
+        Me.CopyXPathToolStripMenuItem.Name = "CopyXPathToolStripMenuItem"
+        Me.CopyXPathToolStripMenuItem.Text = "Copy XPath"
+        '
+        'ToolStripSeparator22
+        '
+        Me.ToolStripSeparator22.Name = "ToolStripSeparator22"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        '
+        'ToolStripSeparator27
+        '
+        Me.ToolStripSeparator27.Name = "ToolStripSeparator27"
+        '
+        'ToolStripSeparator36
+        '
+        Me.ToolStripSeparator36.Name = "ToolStripSeparator36"
+        '
+        'OpenDataTreeViewContextMenu
+        '
+        Me.OpenDataTreeViewContextMenu.Name = "OpenDataTreeViewContextMenu"
+        Me.OpenDataTreeViewContextMenu.Text = "Open Data"
+        '
+        'OpenXMLTreeViewContextMenu
+        '
+        Me.OpenXMLTreeViewContextMenu.Name = "OpenXMLTreeViewContextMenu"
+        Me.OpenXMLTreeViewContextMenu.Text = "Open XML"
+        '
+        'ToolStripSeparator37
+        '
+        Me.ToolStripSeparator37.Name = "ToolStripSeparator37"
+        '
+        'ToolStripSeparator46
+        '
+        Me.ToolStripSeparator46.Name = "ToolStripSeparator46"
+        '
+        'DataToolStripMenuStop
+        '
+        Me.DataToolStripMenuStop.Name = "DataToolStripMenuStop"
+        Me.DataToolStripMenuStop.Text = "Data Tool Strip Menu Stop"
+        '
+        'ToolStripSeparator48
+        '
+        Me.ToolStripSeparator48.Name = "ToolStripSeparator48"
+        '
+        'ToolStripSeparator49
+        '
+        Me.ToolStripSeparator49.Name = "ToolStripSeparator49"
         Me.tabXML.Location = New System.Drawing.Point(6, 6)
         Me.tabXML.Size = New System.Drawing.Size(200, 100)
         Me.tabTables.Location = New System.Drawing.Point(212, 6)
