@@ -357,6 +357,16 @@ Public Class ListViewClassBass
     End Property
 
     ''' <summary>
+    ''' Sets the list up for rows added by hand (unbound columns): a details view selecting whole
+    ''' rows, under the columns it has, or one Name column when it has none.
+    ''' </summary>
+    Public Sub LoadColumns()
+        lsvItems.View = View.Details
+        lsvItems.FullRowSelect = True
+        If lsvItems.Columns.Count = 0 Then lsvItems.Columns.Add("Name", -2, HorizontalAlignment.Left)
+    End Sub
+
+    ''' <summary>
     ''' Empties the list's rows, before it is set up again.
     ''' </summary>
     Public Sub ClearEvents()
