@@ -245,10 +245,10 @@ Partial Public Class DataQueryDesignerForm
         Get
             ' The command text lives on the current project, not on the form. It needs a project
             ' to be set, the same as DataFilters.
-            Return DataQuery_ProjectEditor.Project.DataCommand
+            Return DataQuery_ProjectEditor.Project.QueryText
         End Get
         Set(value As String)
-            DataQuery_ProjectEditor.Project.DataCommand = value
+            DataQuery_ProjectEditor.Project.QueryText = value
         End Set
     End Property
 

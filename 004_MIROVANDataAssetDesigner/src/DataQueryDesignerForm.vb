@@ -208,6 +208,13 @@ Partial Public Class DataQueryDesignerForm
         Me.tabQueryView = New System.Windows.Forms.TabControl()
         Me.tabCommand = New System.Windows.Forms.TabPage()
         Me.txtCommandText = New MIROVAN.ContentEditor.TextEditorControlWrapper()
+        Me.DataQuery_ProjectEditor = New DataQueryProjectEditor()
+        Me.DataQuery_SchemaEditor = New DataQuerySchemaEditor()
+        Me.DataQuery_DataViewer = New DataQueryDataViewer()
+        Me.DataQuery_BuilderEditor = New DataQueryBuilderEditor()
+        Me.RowTitleFolderNameLabel = New System.Windows.Forms.Label()
+        Me.FileNameTextBox = New System.Windows.Forms.TextBox()
+        Me.DataSourceNameTextBox = New System.Windows.Forms.TextBox()
         Me.tabSchema = New System.Windows.Forms.TabPage()
         Me.XmlDataSchema = New ICSharpCode.XmlEditor.XmlEditorControl()
         Me.SchemaContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
@@ -434,6 +441,9 @@ Partial Public Class DataQueryDesignerForm
         'pnlOKCancel
         '
         Me.pnlOKCancel.Controls.Add(Me.lblStatus)
+        Me.pnlOKCancel.Controls.Add(Me.DataSourceNameTextBox)
+        Me.pnlOKCancel.Controls.Add(Me.FileNameTextBox)
+        Me.pnlOKCancel.Controls.Add(Me.RowTitleFolderNameLabel)
         Me.pnlOKCancel.Controls.Add(Me.WaitDial1)
         Me.pnlOKCancel.Controls.Add(Me.btnOK)
         Me.pnlOKCancel.Controls.Add(Me.btnCancel)
@@ -1171,7 +1181,7 @@ Partial Public Class DataQueryDesignerForm
         'ToolStripStatusLabel1
         '
         Me.ToolStripStatusLabel1.Name = "ToolStripStatusLabel1"
-        Me.ToolStripStatusLabel1.Text = "Tool Strip"
+        Me.ToolStripStatusLabel1.Text = ""
         '
         'SaveToolStripSeparator
         '
@@ -1402,9 +1412,57 @@ Partial Public Class DataQueryDesignerForm
         Me.txtCommandText.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtCommandText.ContextMenuStrip = Me.QueryContextMenuStrip
         '
+        'DataQuery_ProjectEditor
+        '
+        Me.DataQuery_ProjectEditor.Name = "DataQuery_ProjectEditor"
+        Me.DataQuery_ProjectEditor.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'DataQuery_SchemaEditor
+        '
+        Me.DataQuery_SchemaEditor.Name = "DataQuery_SchemaEditor"
+        Me.DataQuery_SchemaEditor.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'DataQuery_DataViewer
+        '
+        Me.DataQuery_DataViewer.Name = "DataQuery_DataViewer"
+        Me.DataQuery_DataViewer.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'DataQuery_BuilderEditor
+        '
+        Me.DataQuery_BuilderEditor.Name = "DataQuery_BuilderEditor"
+        Me.DataQuery_BuilderEditor.Dock = System.Windows.Forms.DockStyle.Fill
+        '
+        'RowTitleFolderNameLabel
+        '
+        Me.RowTitleFolderNameLabel.Name = "RowTitleFolderNameLabel"
+        Me.RowTitleFolderNameLabel.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RowTitleFolderNameLabel.AutoSize = True
+        Me.RowTitleFolderNameLabel.AutoSize = False
+        Me.RowTitleFolderNameLabel.Width = 120
+        Me.RowTitleFolderNameLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.RowTitleFolderNameLabel.Text = ""
+        '
+        'FileNameTextBox
+        '
+        Me.FileNameTextBox.Name = "FileNameTextBox"
+        Me.FileNameTextBox.Dock = System.Windows.Forms.DockStyle.Left
+        Me.FileNameTextBox.Width = 200
+        Me.FileNameTextBox.ReadOnly = True
+        '
+        'DataSourceNameTextBox
+        '
+        Me.DataSourceNameTextBox.Name = "DataSourceNameTextBox"
+        Me.DataSourceNameTextBox.Dock = System.Windows.Forms.DockStyle.Left
+        Me.DataSourceNameTextBox.Width = 160
+        Me.DataSourceNameTextBox.ReadOnly = True
+        '
         'tabSchema
         '
         Me.tabSchema.Controls.Add(Me.XmlDataSchema)
+        Me.tabSchema.Controls.Add(Me.DataQuery_ProjectEditor)
+        Me.tabSchema.Controls.Add(Me.DataQuery_SchemaEditor)
+        Me.tabSchema.Controls.Add(Me.DataQuery_BuilderEditor)
+        Me.tabSchema.Controls.Add(Me.DataQuery_DataViewer)
         Me.tabSchema.Name = "tabSchema"
         Me.tabSchema.Text = "Schema"
         Me.tabSchema.UseVisualStyleBackColor = True
@@ -2585,6 +2643,20 @@ Partial Public Class DataQueryDesignerForm
     ''' raised it through its sender.
     ''' </summary>
     Friend WithEvents txtCommandText As MIROVAN.ContentEditor.TextEditorControlWrapper
+    ''' <summary>
+    ''' The project, schema, data and builder editors that the form's .2 half reads and writes,
+    ''' stacked in the schema tab; the project's file and data source names and its status.
+    ''' </summary>
+    Friend WithEvents DataQuery_ProjectEditor As DataQueryProjectEditor
+    Friend WithEvents DataQuery_SchemaEditor As DataQuerySchemaEditor
+    Friend WithEvents DataQuery_DataViewer As DataQueryDataViewer
+    Friend WithEvents DataQuery_BuilderEditor As DataQueryBuilderEditor
+    Friend WithEvents RowTitleFolderNameLabel As System.Windows.Forms.Label
+    Friend WithEvents FileNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DataSourceNameTextBox As System.Windows.Forms.TextBox
+    Private ProjectStatus As Integer
+    Private delegate_ProjectStatus As Integer
+    Private DataQueryFileMRU As New MIROVAN.UtilityLibrary.MRUFileManager()
     Friend WithEvents tabSchema As System.Windows.Forms.TabPage
     Private WithEvents XmlDataSchema As ICSharpCode.XmlEditor.XmlEditorControl
     Private WithEvents SchemaContextMenuStrip As System.Windows.Forms.ContextMenuStrip

@@ -40,49 +40,55 @@ End Enum
 
 Public Property NamespaceURI() As String
    Get
-      Return Nothing
+      Return m_NamespaceURI
    End Get
    Set(ByVal value As String)
+      m_NamespaceURI = value
    End Set
 End Property
 
 Public Property NamespacePrefix() As String
    Get
-      Return Nothing
+      Return m_NamespacePrefix
    End Get
    Set(ByVal value As String)
+      m_NamespacePrefix = value
    End Set
 End Property
 
 Public Property DataSourceType() As Integer
    Get
-      Return 0
+      Return m_DataSourceType
    End Get
    Set(ByVal value As Integer)
+      m_DataSourceType = value
    End Set
 End Property
 
 Public Property ConnectionString() As String
    Get
-      Return Nothing
+      Return m_ConnectionString
    End Get
    Set(ByVal value As String)
+      m_ConnectionString = value
    End Set
 End Property
 
 Public Property QueryType() As QueryTypes
    Get
-      Return Nothing
+      Return m_QueryType
    End Get
    Set(ByVal value As QueryTypes)
+      m_QueryType = value
    End Set
 End Property
 
 Public Property QueryText() As String
    Get
-      Return Nothing
+      Return m_QueryText
    End Get
    Set(ByVal value As String)
+      m_QueryText = value
    End Set
 End Property
 

@@ -24,6 +24,11 @@ Namespace MIROVAN.UtilityLibrary
     Partial Public Class MRUFileManager
 
         ''' <summary>
+        ''' The file the owner has open ("" while it has none).
+        ''' </summary>
+        Public Property CurrentFile As String = ""
+
+        ''' <summary>
         ''' The recent files that still exist, newest first.
         ''' </summary>
         Public ReadOnly Property Items As List(Of MRUFileItem)
