@@ -9,7 +9,7 @@ Partial Class HTMLReportBase
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            If IsDesignMode() = False Then
+            If disposing AndAlso IsDesignMode() = False Then
                 Me.BrowserCtl.Dispose()
             End If
         Finally
