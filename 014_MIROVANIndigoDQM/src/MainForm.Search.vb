@@ -148,9 +148,9 @@ Partial Public Class frmSearchDataQueries
 
         Dim structFile As System.IO.FileInfo
 
-        ' FileInfo only parses the path and does not need the file to exist. An empty or null file
+        ' FileInfo only parses the path and does not need the file to exist. An empty or null command file
         ' name throws here instead.
-        structFile = New System.IO.FileInfo(dataCmdQuery.FileName())
+        structFile = New System.IO.FileInfo(dataCmdQuery.CommandFile)
 
         ' Shows only the last part of the path, so "C:\Queries\daily.sql" appears as "daily.sql".
         ' Two queries with the same file name in different folders look the same in the list.

@@ -120,11 +120,11 @@ Public Class frmDataOutput
     End Sub
 
     ''' <summary>
-    ''' Raised by FolderSelect1.FolderChanged. The node passed in e is not read; the path comes from
+    ''' Raised by FolderSelect1.NodeClick. The node passed in e is not read; the path comes from
     ''' SelectedNode, so the label shows whatever node the list reports as selected when the event
     ''' fires.
     ''' </summary>
-    Private Sub BrowseForFolder(ByVal e As TreeNode) Handles FolderSelect1.FolderChanged
+    Private Sub BrowseForFolder(ByVal e As TreeNode) Handles FolderSelect1.NodeClick
         WriteDebug("frmDataOutput.BrowseForFolder")
         Me.lblLocation.Text = Me.FolderSelect1.GetFolderPath(Me.FolderSelect1.SelectedNode)
         mbIsChanged = True
