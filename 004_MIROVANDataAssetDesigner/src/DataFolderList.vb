@@ -235,6 +235,15 @@ Partial Public Class DataFolderList
     End Property
 
     ''' <summary>
+    ''' The folder path of the node: its text after its parents' from the root down (the data output
+    ''' dialog shows it as the output's location). Empty for no node.
+    ''' </summary>
+    Public Function GetFolderPath(ByVal node As TreeNode) As String
+        If node Is Nothing Then Return String.Empty
+        Return node.FullPath
+    End Function
+
+    ''' <summary>
     ''' Returns the currently selected Tree Node ImageKey
     ''' </summary>
     Public ReadOnly Property SelectedImageKey() As String
