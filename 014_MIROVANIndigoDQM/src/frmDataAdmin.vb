@@ -2197,7 +2197,7 @@ Partial Public Class frmDataAdmin
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1180, 740)
+        Me.ClientSize = New System.Drawing.Size(1000, 700)
         Me.Controls.Add(Me.MainSplitContainer)
         Me.Controls.Add(Me.TitleBarPanel)
         Me.Controls.Add(Me.MainToolStrip)
