@@ -38,7 +38,7 @@ Namespace DataReportDesigner
         ''' </summary>
         Public Sub New(ByVal DataSource As DataSource)
             MyBase.New()
-            _DataSource = DataSource
+            Me.DataSource = DataSource
         End Sub
 
         ''' <summary>
@@ -387,7 +387,7 @@ Namespace DataReportDesigner
             MyBase.New()
             ' Keeps the given DataSource in the inherited _DataSource field. The parameterless
             ' constructor does not assign it.
-            _DataSource = DataSource
+            Me.DataSource = DataSource
         End Sub
 
         <Browsable(False)> Public Property FolderGUID() As String

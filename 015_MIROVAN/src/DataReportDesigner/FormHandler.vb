@@ -20,6 +20,24 @@ Public Class FormHandler
        
     End Sub
 
+    ''' <summary>
+    ''' Opens the report designer; with showTools the report manager (the tools window) opens
+    ''' beside it.
+    ''' </summary>
+    Public Shared Sub OpenReportDesigner(ByVal showTools As Boolean)
+        AppUI.ShowReportDesigner()
+        If showTools Then AppUI.ShowTools()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the report manager (the tools window); with showDesigner the report designer opens
+    ''' too.
+    ''' </summary>
+    Public Shared Sub OpenReports(ByVal showDesigner As Boolean)
+        AppUI.ShowTools()
+        If showDesigner Then AppUI.ShowReportDesigner()
+    End Sub
+
     
 End Class
 End Namespace

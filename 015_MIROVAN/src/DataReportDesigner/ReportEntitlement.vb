@@ -553,7 +553,7 @@ Namespace DataReportDesigner
             Me._LicenseFileName = CStr(MyBase._DataRow.Item("LicenseFile"))
             ' The file name string is converted to a DataURIBuilder so the grid's License File
             ' editor opens on the same location as the stored LicenseFile value.
-            Me._LicenseFileURI = Me._LicenseFileName
+            Me._LicenseFileURI = New DataURIBuilder(Me._LicenseFileName)
             Me._LicenseText = CStr(MyBase._DataRow.Item("LicenseText"))
 
 

@@ -145,7 +145,7 @@ Partial Public Class ReportFragmentLibraryForm
             RefreshListView()
             ' The first flag is true for either the store file node or a folder node. The second
             ' flag is true only for a folder.
-            RefreshListItems((TypeOf trvFolders.SelectedNode.Tag Is FragmentStoreFile Or _
+            RefreshListItems((TypeOf trvFolders.SelectedNode.Tag Is MIROVAN.DataEngine.Core.DataSource Or _
                              TypeOf trvFolders.SelectedNode.Tag Is ReportFragmentFolder), _
                              TypeOf trvFolders.SelectedNode.Tag Is ReportFragmentFolder)
         End If
@@ -210,6 +210,26 @@ Partial Public Class ReportFragmentLibraryForm
 #Region "Form Load "
 
     Private Sub RefreshTree(Optional ByVal TreeNode As TreeNode = Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Empties the list before it is filled for another folder.
+    ''' </summary>
+    Private Sub RefreshListView()
+        lsvItems.Items.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' Lists what the selected tree node holds: with hasItems, the store or folder's sub folders,
+    ''' each under its name and tree image; a folder (isFolder) is marked current in the list.
+    ''' </summary>
+    Private Sub RefreshListItems(ByVal hasItems As Boolean, ByVal isFolder As Boolean)
+        If Not hasItems OrElse trvFolders.SelectedNode Is Nothing Then Exit Sub
+        For Each child As TreeNode In trvFolders.SelectedNode.Nodes
+            Dim item As ListViewItem = lsvItems.Items.Add(child.Text, child.ImageIndex)
+            item.Tag = child.Tag
+        Next
+        If isFolder AndAlso lsvItems.Items.Count > 0 Then m_nCurrList = 0
     End Sub
 
     Public Sub ShowFindDialog()

@@ -26,7 +26,7 @@ Public Class ReportTemplateForm
     ''' Any change to the notes box's dirty state marks the form dirty, including one that would
     ''' clear it.
     ''' </summary>
-    Private Sub Notes_IsDirty(e As Object, p As EventArgs) Handles txtNotes.IsDirtyChanged
+    Private Sub Notes_IsDirty(e As Object, p As EventArgs) Handles txtNotes.ModifiedChanged
         IsDirty = True
     End Sub
     Private Sub Notes_TextChanged(e As Object, p As EventArgs) Handles txtNotes.TextChanged
@@ -312,7 +312,7 @@ Public Class ReportTemplateForm
         ' Maximizing in Shown applies after the form is first displayed.
         Me.WindowState = FormWindowState.Maximized
     End Sub
-    Private Sub FolderSelect1_FolderChanged(sender As Object, e As EventArgs) Handles FolderSelect1.TreeNodeChanged
+    Private Sub FolderSelect1_FolderChanged() Handles FolderSelect1.Selected
 
     End Sub
 

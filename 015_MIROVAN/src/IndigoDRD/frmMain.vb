@@ -69,8 +69,7 @@ Public Class frmMain
     End Sub
 
     Private Sub ReportDesignerPopupMenuItem_Click(sender As Object, e As EventArgs) Handles ReportDesignerPopupMenuItem.Click
-        ' FormHandler is never assigned in this class. It must be set before the menu is used, or
-        ' this call throws a NullReferenceException.
+        ' OpenReportDesigner is Shared, so the call goes to the class and needs no FormHandler object.
         Me.FormHandler.OpenReportDesigner(False)
     End Sub
 
