@@ -94,6 +94,10 @@ Public Class ReportFolderList
     Public Property Expanded As Boolean
     Public Property ExpandedHeight As Integer
     Public Property ExpandFolders As Boolean
+    ''' <summary>
+    ''' Whether the list offers to make a new folder.
+    ''' </summary>
+    Public Property AllowNew As Boolean
     Public ReadOnly Property IsSelected As Boolean
 
     Public ReadOnly Property SelectedNode As TreeNode

@@ -20,7 +20,7 @@ Public Class ReportFolderMove
     Private _FolderIndex As Integer = 0
     ''' <summary>
     ''' Starts as Nothing. It must be assigned before ShowChildNodes runs, because that method reads
-    ''' DefaultDB from it.
+    ''' its Name from it.
     ''' </summary>
     Private _DataSource As DataSource = Nothing
 
@@ -152,6 +152,14 @@ Public Class ReportFolderMove
     End Sub
 #Region " Procedures "
 
+    ''' <summary>
+    ''' Loads the folders of the data source into the folder list.
+    ''' </summary>
+    Private Sub GetData()
+        Me.FolderSelect1.DataSource = Me.DataSource
+        Me.FolderSelect1.LoadData()
+    End Sub
+
     Public Sub SetData()
 
     End Sub
@@ -200,7 +208,7 @@ Public Class ReportFolderMove
     End Sub
     ''' <summary>
     ''' Index 0 and 1 nodes take the parent's colour and are pruned. The node whose Tag equals
-    ''' DefaultDB keeps its children only when it has none or one; with 3 children it ends with 0.
+    ''' data source's Name keeps its children only when it has none or one; with 3 children it ends with 0.
     ''' Any other such node loses all of its children. Other nodes turn gray and are walked
     ''' unchanged.
     ''' </summary>
@@ -211,9 +219,9 @@ Public Class ReportFolderMove
                     Select Case nd.ImageIndex
                         Case 0, 1
                             If nd.ForeColor <> e.ForeColor Then nd.ForeColor = e.ForeColor
-                            ' Tag is compared with DefaultDB on every visit, so a Nothing
+                            ' Tag is compared with the data source's Name on every visit, so a Nothing
                             ' DataSource throws here.
-                            If nd.Tag = Me.DataSource.DefaultDB Then
+                            If nd.Tag = Me.DataSource.Name Then
                                 If nd.Nodes.Count <> 1 Then
                                     If nd.Nodes.Count > 1 Then
                                         nd.Nodes.Clear()

@@ -22,7 +22,7 @@ Public Class ReportFolderSelect
     Private _FolderIndex As Integer = 0
     ''' <summary>
     ''' Starts as Nothing. It must be assigned before ShowChildNodes runs, because that method reads
-    ''' DefaultDB from it.
+    ''' its Name from it.
     ''' </summary>
     Private _DataSource As DataSource = Nothing
 
@@ -157,6 +157,14 @@ Public Class ReportFolderSelect
 
 #Region " Procedures "
 
+    ''' <summary>
+    ''' Loads the folders of the data source into the folder list.
+    ''' </summary>
+    Private Sub GetData()
+        Me.FolderSelect1.DataSource = Me.DataSource
+        Me.FolderSelect1.LoadData()
+    End Sub
+
     Public Sub SetData()
 
     End Sub
@@ -205,7 +213,7 @@ Public Class ReportFolderSelect
     End Sub
     ''' <summary>
     ''' Index 0 and 1 nodes take the parent's colour and are pruned. The node whose Tag equals
-    ''' DefaultDB keeps its children only when it has none or one, and any other such node loses all
+    ''' data source's Name keeps its children only when it has none or one, and any other such node loses all
     ''' of them. Other nodes turn black.
     ''' </summary>
     Private Sub ShowChildNodes(ByVal e As TreeNode)
@@ -215,9 +223,9 @@ Public Class ReportFolderSelect
                     Select Case nd.ImageIndex
                         Case 0, 1
                             If nd.ForeColor <> e.ForeColor Then nd.ForeColor = e.ForeColor
-                            ' Tag is compared with DefaultDB on every visit, so a Nothing
+                            ' Tag is compared with the data source's Name on every visit, so a Nothing
                             ' DataSource throws here.
-                            If nd.Tag = Me.DataSource.DefaultDB Then
+                            If nd.Tag = Me.DataSource.Name Then
                                 If nd.Nodes.Count <> 1 Then
                                     If nd.Nodes.Count > 1 Then
                                         nd.Nodes.Clear()
