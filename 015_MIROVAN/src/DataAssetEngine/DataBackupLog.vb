@@ -338,6 +338,23 @@ Namespace DataAssetEngine
 #Region "   Get Row Data Items "
 
         ''' <summary>
+        ''' The data row of the log's record, the data class's current row.
+        ''' </summary>
+        Private ReadOnly Property DataRow As System.Data.DataRow
+            Get
+                Return pRowData
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The value itself, or the default in its place when it is Nothing or empty (DBNull).
+        ''' </summary>
+        Private Shared Function Value(ByVal item As Object, ByVal [default] As Object) As Object
+            If item Is Nothing OrElse TypeOf item Is DBNull Then Return [default]
+            Return item
+        End Function
+
+        ''' <summary>
         ''' Reads columns by position, not by name. A column added or moved in the table must be
         ''' matched here and in SetRowDataItems, or values land in the wrong properties.
         ''' </summary>
@@ -391,31 +408,31 @@ Namespace DataAssetEngine
         Protected Overrides Sub SetRowDataItems()
 
             With Me
-                DataRow.Columns(0).DefaultValue = Value(.DataBackupID, 0)
-                DataRow.Columns(1).DefaultValue = Value(.DataFolderGUID, "")
-                DataRow.Columns(2).DefaultValue = Value(.PlanName, "")
-                DataRow.Columns(3).DefaultValue = Value(.Location, "")
+                DataRow.Table.Columns(0).DefaultValue = Value(.DataBackupID, 0)
+                DataRow.Table.Columns(1).DefaultValue = Value(.DataFolderGUID, "")
+                DataRow.Table.Columns(2).DefaultValue = Value(.PlanName, "")
+                DataRow.Table.Columns(3).DefaultValue = Value(.Location, "")
 
-                DataRow.Columns(4).DefaultValue = Value(.DataSourceType, 0)
-                DataRow.Columns(5).DefaultValue = Value(.DataSourceName, "")
-                DataRow.Columns(6).DefaultValue = Value(.DataServerName, "")
+                DataRow.Table.Columns(4).DefaultValue = Value(.DataSourceType, 0)
+                DataRow.Table.Columns(5).DefaultValue = Value(.DataSourceName, "")
+                DataRow.Table.Columns(6).DefaultValue = Value(.DataServerName, "")
 
-                DataRow.Columns(7).DefaultValue = Value(.ServerIPAddress, "")
-                DataRow.Columns(8).DefaultValue = Value(.DatabaseName, "")
+                DataRow.Table.Columns(7).DefaultValue = Value(.ServerIPAddress, "")
+                DataRow.Table.Columns(8).DefaultValue = Value(.DatabaseName, "")
 
-                DataRow.Columns(9).DefaultValue = Value(.LocalComputer, "")
-                DataRow.Columns(10).DefaultValue = Value(.LocalIPAddress, "")
+                DataRow.Table.Columns(9).DefaultValue = Value(.LocalComputer, "")
+                DataRow.Table.Columns(10).DefaultValue = Value(.LocalIPAddress, "")
 
-                DataRow.Columns(11).DefaultValue = Value(.Details, "")
-                DataRow.Columns(12).DefaultValue = Value(.Message, "")
-                DataRow.Columns(13).DefaultValue = Value(.LogLevel, 0)
-                DataRow.Columns(14).DefaultValue = Value(.Notes, "")
-                DataRow.Columns(15).DefaultValue = Value(.ExecutedBy, "")
+                DataRow.Table.Columns(11).DefaultValue = Value(.Details, "")
+                DataRow.Table.Columns(12).DefaultValue = Value(.Message, "")
+                DataRow.Table.Columns(13).DefaultValue = Value(.LogLevel, 0)
+                DataRow.Table.Columns(14).DefaultValue = Value(.Notes, "")
+                DataRow.Table.Columns(15).DefaultValue = Value(.ExecutedBy, "")
 
                 ' The times are written as they are, without Value. An unset time goes in as
                 ' Date's default.
-                DataRow.Columns(16).DefaultValue = Me.ExecutionStart()
-                DataRow.Columns(17).DefaultValue = Me.ExecutionFinish()
+                DataRow.Table.Columns(16).DefaultValue = Me.ExecutionStart()
+                DataRow.Table.Columns(17).DefaultValue = Me.ExecutionFinish()
 
             End With
 
