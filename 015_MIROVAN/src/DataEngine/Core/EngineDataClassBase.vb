@@ -428,6 +428,86 @@ Namespace DataEngine.Core
             If clsDBConnection IsNot Nothing Then clsDBConnection.Close()
         End Sub
 
+        ''' <summary>
+        ''' A parameter of the given name and value made on the open connection's provider
+        ''' (Nothing, a database null); Nothing when the class has no connection.
+        ''' </summary>
+        Protected Function CreateDBParameter(ByVal name As String, ByVal value As Object) As DbParameter
+            If clsDBConnection Is Nothing Then Return Nothing
+            Using command As DbCommand = clsDBConnection.CreateCommand()
+                Dim parameter As DbParameter = command.CreateParameter()
+                parameter.ParameterName = name
+                parameter.Value = If(value, DBNull.Value)
+                Return parameter
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' Runs the SELECT with its parameter over the connection and keeps the rows it reads,
+        ''' reversed for Sort_Row_Desc; the first of them becomes the current record. False when
+        ''' there is no connection or no row.
+        ''' </summary>
+        Protected Function SelectImpl(ByVal sql As String, ByVal parameter As DbParameter, ByVal sortOrder As DataSource.DataRowSortOrder) As Boolean
+            If clsDBConnection Is Nothing Then Return False
+            Dim read As New DataTable(If(m_strTableName, ""))
+            Using command As DbCommand = CreateDBCommand(sql, parameter)
+                Dim opened As Boolean = OpenDBConnection()
+                Try
+                    Using reader As DbDataReader = command.ExecuteReader()
+                        read.Load(reader)
+                    End Using
+                Finally
+                    If opened Then clsDBConnection.Close()
+                End Try
+            End Using
+            Dim rows As DataTable = read
+            If sortOrder = DataSource.DataRowSortOrder.Sort_Row_Desc Then
+                rows = read.Clone()
+                For index As Integer = read.Rows.Count - 1 To 0 Step -1
+                    rows.ImportRow(read.Rows(index))
+                Next
+                rows.AcceptChanges()
+            End If
+            Clear()
+            If rows.Rows.Count = 0 Then Return False
+            Return LoadRow(rows.Rows(0))
+        End Function
+
+        ''' <summary>
+        ''' Runs the DELETE with its parameter over the connection; count gets the rows deleted.
+        ''' False when there is no connection.
+        ''' </summary>
+        Protected Function DeleteImpl(ByVal sql As String, ByVal parameter As DbParameter, ByRef count As Integer) As Boolean
+            count = 0
+            If clsDBConnection Is Nothing Then Return False
+            Using command As DbCommand = CreateDBCommand(sql, parameter)
+                Dim opened As Boolean = OpenDBConnection()
+                Try
+                    count = command.ExecuteNonQuery()
+                Finally
+                    If opened Then clsDBConnection.Close()
+                End Try
+            End Using
+            Return True
+        End Function
+
+        Private Function CreateDBCommand(ByVal sql As String, ByVal parameter As DbParameter) As DbCommand
+            Dim command As DbCommand = clsDBConnection.CreateCommand()
+            command.CommandText = sql
+            If CommandTimeout > 0 Then command.CommandTimeout = CommandTimeout
+            If parameter IsNot Nothing Then command.Parameters.Add(parameter)
+            Return command
+        End Function
+
+        ''' <summary>
+        ''' Opens the connection when it is not open; True when this call opened it.
+        ''' </summary>
+        Private Function OpenDBConnection() As Boolean
+            If clsDBConnection.State = ConnectionState.Open Then Return False
+            clsDBConnection.Open()
+            Return True
+        End Function
+
 #End Region
 
     End Class
