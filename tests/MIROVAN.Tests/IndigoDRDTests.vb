@@ -65,4 +65,30 @@ Public Class IndigoDRDTests
         End Function
     End Class
 
+    ''' <summary>
+    ''' The build log details form's Down and Up buttons move the current log entry one row lower
+    ''' and back up in the log form's data set, with its values, and the current position follows it.
+    ''' </summary>
+    <Fact>
+    Public Sub BuildLogDetails_DownAndUpMoveTheCurrentEntry()
+        Using log As New ReportBuildLogForm(), details As New ReportBuildLogDetailsForm()
+            For Each n As String In New String() {"a", "b", "c"}
+                log.ReportDataSet.Tables(0).Rows.Add(New Object() {Guid.NewGuid.ToString(), n, "", ""})
+            Next
+            details.LogForm = log
+            log.BindingSourceReportInfo.Position = 0
+            details.Show()
+            details.cmdDown.PerformClick()
+            Dim names As New List(Of String)
+            For Each row As System.Data.DataRow In log.ReportDataSet.Tables(0).Rows
+                names.Add(CStr(row("Name")))
+            Next
+            Assert.Equal(New String() {"b", "a", "c"}, names.ToArray())
+            Assert.Equal("a", CStr(CType(log.BindingSourceReportInfo.Current, System.Data.DataRowView)("Name")))
+            details.cmdUp.PerformClick()
+            Assert.Equal("a", CStr(log.ReportDataSet.Tables(0).Rows(0)("Name")))
+            Assert.Equal(0, log.BindingSourceReportInfo.Position)
+        End Using
+    End Sub
+
 End Class

@@ -33,11 +33,13 @@ Partial Class ReportBuildLogDetailsForm
     Public WithEvents _tabDetails_TabPage0 As System.Windows.Forms.TabPage
     Public WithEvents tabDetails As System.Windows.Forms.TabControl
     Public WithEvents ShapeContainer1 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Public WithEvents UserControlFastCode11 As UserControlFastCode1
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ReportBuildLogDetailsForm))
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.UserControlFastCode11 = New UserControlFastCode1()
         Me.cmdOK = New System.Windows.Forms.Button()
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.lblDateStamp = New System.Windows.Forms.Label()
@@ -334,6 +336,13 @@ Partial Class ReportBuildLogDetailsForm
         Me._tabDetails_TabPage0.Controls.Add(Me.txtDetails)
         Me._tabDetails_TabPage0.Controls.Add(Me.txtName)
         Me._tabDetails_TabPage0.Controls.Add(Me.picIcon)
+        Me._tabDetails_TabPage0.Controls.Add(Me.UserControlFastCode11)
+        '
+        'UserControlFastCode11
+        '
+        Me.UserControlFastCode11.Location = New System.Drawing.Point(16, 352)
+        Me.UserControlFastCode11.Name = "UserControlFastCode11"
+        Me.UserControlFastCode11.Size = New System.Drawing.Size(440, 64)
         Me._tabDetails_TabPage0.Location = New System.Drawing.Point(4, 22)
         Me._tabDetails_TabPage0.Name = "_tabDetails_TabPage0"
         Me._tabDetails_TabPage0.Padding = New System.Windows.Forms.Padding(3)

@@ -8,6 +8,16 @@ Public Class ReportBuildLogDetailsForm
 
     Private bIsDirty As Boolean
 
+    ' Column order of the log form's Tables(0): GUID, Name, Number, Details, DateStamp, Status.
+    Private Const nameColumn As Integer = 1
+    Private Const ResNumberColumn As Integer = 2
+    Private Const DetailsColumn As Integer = 3
+    Private Const DateStampColumn As Integer = 4
+    Private Const statusColumn As Integer = 5
+
+    ' Set while the form is closing (and the close was not cancelled).
+    Private IsClosing As Boolean
+
     ''' <summary>
     ''' Keeps always on top the child window.
     ''' </summary>
@@ -27,6 +37,7 @@ Public Class ReportBuildLogDetailsForm
     Public Property LogForm() As ReportBuildLogForm
         Set(value As ReportBuildLogForm)
             pForm = value
+            If value IsNot Nothing Then UserControlFastCode11.GridDataDetails.DataSource = value.BindingSourceReportInfo
         End Set
         Get
             Return pForm
@@ -81,9 +92,14 @@ Public Class ReportBuildLogDetailsForm
         If LogForm.BindingSourceReportInfo.Position <> LogForm.ReportDataSet.Tables(0).Rows.Count - 1 Then
             Dim Row As DataRow = LogForm.ReportDataSet.Tables(0).Rows(LogForm.BindingSourceReportInfo.Position)
             Dim Row2 As DataRow = LogForm.ReportDataSet.Tables(0).Rows(LogForm.BindingSourceReportInfo.Position + 1)
+            ' Remove clears a row's values, so they are kept and put back once it is reinserted. The
+            ' binding source shifts Position as rows go and come, so the index is taken beforehand.
+            Dim Values As Object() = Row2.ItemArray
+            Dim Index As Integer = LogForm.BindingSourceReportInfo.Position
             LogForm.ReportDataSet.Tables(0).Rows.Remove(Row2)
-            LogForm.ReportDataSet.Tables(0).Rows.InsertAt(Row2, LogForm.BindingSourceReportInfo.Position)
-            LogForm.BindingSourceReportInfo.Position = LogForm.BindingSourceReportInfo.Position + 1
+            LogForm.ReportDataSet.Tables(0).Rows.InsertAt(Row2, Index)
+            Row2.ItemArray = Values
+            LogForm.BindingSourceReportInfo.Position = Index + 1
         End If
 
         Call UpdateNavButtons()
@@ -113,9 +129,14 @@ Public Class ReportBuildLogDetailsForm
         If LogForm.BindingSourceReportInfo.Position <> 0 Then
             Dim Row As DataRow = LogForm.ReportDataSet.Tables(0).Rows(LogForm.BindingSourceReportInfo.Position)
             Dim Row2 As DataRow = LogForm.ReportDataSet.Tables(0).Rows(LogForm.BindingSourceReportInfo.Position - 1)
+            ' Remove clears a row's values, so they are kept and put back once it is reinserted. The
+            ' binding source shifts Position as rows go and come, so the index is taken beforehand.
+            Dim Values As Object() = Row2.ItemArray
+            Dim Index As Integer = LogForm.BindingSourceReportInfo.Position
             LogForm.ReportDataSet.Tables(0).Rows.Remove(Row2)
-            LogForm.ReportDataSet.Tables(0).Rows.InsertAt(Row2, LogForm.BindingSourceReportInfo.Position)
-            LogForm.BindingSourceReportInfo.Position = LogForm.BindingSourceReportInfo.Position - 1
+            LogForm.ReportDataSet.Tables(0).Rows.InsertAt(Row2, Index)
+            Row2.ItemArray = Values
+            LogForm.BindingSourceReportInfo.Position = Index - 1
         End If
         Call UpdateNavButtons()
     End Sub
@@ -147,6 +168,14 @@ Public Class ReportBuildLogDetailsForm
         LogForm.rptInfoForm = Nothing
 
 
+    End Sub
+
+    Private Sub ReportInfoForm_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        IsClosing = Not eventArgs.Cancel
+    End Sub
+
+    Private Sub ShowMessage(ByVal text As String, ByVal icon As MessageBoxIcon)
+        MessageBox.Show(Me, text, Me.Text, MessageBoxButtons.OK, icon)
     End Sub
 
     Private Sub ReportInfoForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load

@@ -23,6 +23,23 @@ Public Class ReportBuildLogForm
         Warning
     End Enum
 
+    ''' <summary>
+    ''' Log entries edited by ReportBuildLogDetailsForm (rptInfoForm); Tables(0) columns are GUID,
+    ''' Name, Number, Details, DateStamp and Status, walked through BindingSourceReportInfo.
+    ''' </summary>
+    Friend ReportDataSet As DataSet = NewReportDataSet()
+    Friend WithEvents BindingSourceReportInfo As New BindingSource(ReportDataSet, "ReportInfo")
+    Friend rptInfoForm As ReportBuildLogDetailsForm
+
+    Private Shared Function NewReportDataSet() As DataSet
+        Dim ds As New DataSet("ReportBuildLog")
+        Dim tbl As DataTable = ds.Tables.Add("ReportInfo")
+        For Each col As String In New String() {"GUID", "Name", "Number", "Details", "DateStamp", "Status"}
+            tbl.Columns.Add(col, GetType(String))
+        Next
+        Return ds
+    End Function
+
     Private _Report As Report
     ''' <summary>
     ''' Report object
