@@ -1,3 +1,4 @@
+Imports System.Windows.Forms
 Imports MIROVAN.IndigoDQM
 
 Public Class IndigoDQMTests
@@ -15,6 +16,47 @@ Public Class IndigoDQMTests
             Assert.EndsWith("Schedule 7 executed" & Environment.NewLine, AppEvents.EventLog.ToString())
         Finally
             RemoveHandler AppEvents.LogUpdated, listener
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The start (My.Application's OnCreateMainForm) opens the data view through AppUI and keeps it
+    ''' as the main window; the reporting view is the same window in reporting mode.
+    ''' </summary>
+    <Fact>
+    Public Sub TheStartOpensTheDataAdminWindowWhichTheReportingViewReuses()
+        AppUI.ShowDataAdmin()
+        Dim main As frmDataAdmin = AppUI.ReportingDataView
+        Try
+            Assert.NotNull(main)
+            Assert.True(main.Visible)
+            Assert.False(main.ReportingView)
+
+            AppUI.ShowReportingView()
+
+            Assert.Same(main, AppUI.ReportingDataView)
+            Assert.True(main.ReportingView)
+        Finally
+            main.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The main window's File > System Status opens the status window through AppUI.
+    ''' </summary>
+    <Fact>
+    Public Sub TheMainWindowsSystemStatusMenuOpensTheStatusWindow()
+        AppUI.ShowDataAdmin()
+        Dim main As Form = AppUI.ReportingDataView
+        Try
+            Dim fileMenu = DirectCast(main.MainMenuStrip.Items("FileMenu"), ToolStripMenuItem)
+            fileMenu.DropDownItems("FileSystemStatusMenu").PerformClick()
+
+            Assert.NotNull(AppUI.SystemStatus)
+            Assert.True(AppUI.SystemStatus.Visible)
+        Finally
+            If AppUI.SystemStatus IsNot Nothing Then AppUI.SystemStatus.Close()
+            main.Close()
         End Try
     End Sub
 
