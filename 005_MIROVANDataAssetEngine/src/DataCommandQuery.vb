@@ -118,10 +118,10 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)> _
         Public Property ExecuteState As ExecuteStatus
             Get
-                Return Nothing
+                Return m_value
             End Get
             Set(value As ExecuteStatus)
-
+                m_value = value
             End Set
         End Property
 
@@ -131,9 +131,10 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public Property ResultData As Object
             Get
-                Return Nothing
+                Return m_resultsdata
             End Get
             Set(value As Object)
+                m_resultsdata = value
             End Set
         End Property
 
@@ -151,9 +152,10 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public Property ResultSource As DataEngine.Core.DataSource
             Get
-                Return Nothing
+                Return m_resultsDSC
             End Get
             Set(value As DataEngine.Core.DataSource)
+                m_resultsDSC = value
             End Set
         End Property
 
@@ -172,9 +174,10 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public Property DataRaw As String
             Get
-                Return Nothing
+                Return m_initial
             End Get
             Set(value As String)
+                m_initial = value
             End Set
         End Property
 
@@ -182,7 +185,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public ReadOnly Property HasResultXSD As Boolean
             Get
-                Return True
+                Return Not String.IsNullOrEmpty(m_schemaresults)
             End Get
         End Property
 
@@ -211,7 +214,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public ReadOnly Property StatusMessage As String
             Get
-                Return Nothing
+                Return If(m_message Is Nothing, Nothing, m_message.ToString)
             End Get
         End Property
 
@@ -220,7 +223,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public ReadOnly Property HasError As Boolean
             Get
-                Return True
+                Return m_value IsNot Nothing AndAlso m_value.Code = ExecuteStatus.StatusCodes.Error
             End Get
         End Property
 
@@ -228,7 +231,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public ReadOnly Property HasWarning As Boolean
             Get
-                Return True
+                Return Not String.IsNullOrEmpty(m_warning)
             End Get
         End Property
 
@@ -236,7 +239,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public ReadOnly Property ExecuteError As String
             Get
-                Return Nothing
+                Return If(HasError, m_value.Details, Nothing)
             End Get
         End Property
 
@@ -254,7 +257,7 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public ReadOnly Property ResultDataType() As MIROVAN.DataEngine.Core.DataSourceTypes
             Get
-                Return Nothing
+                Return m_datasource
             End Get
         End Property
 
@@ -265,7 +268,8 @@ Imports SXS = System.Xml.Serialization
 
 
         Public Overrides Sub CancelExecute()
-
+            m_cancelled = True
+            If m_resultsDSC IsNot Nothing Then m_resultsDSC.Close()
         End Sub
 
 #Region "Constructor"
@@ -288,6 +292,8 @@ Imports SXS = System.Xml.Serialization
         Public Sub New(ByVal e As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal p As String)
             MyBase.New()
 
+            m_datasource = e
+            Me.ConnectionString = p
             Initialize()
         End Sub
 
@@ -320,7 +326,7 @@ Imports SXS = System.Xml.Serialization
         <SCS.ReadOnly(True)>
         Public ReadOnly Property ResultConnection As System.Data.Common.DbConnection
             Get
-                Return Nothing
+                Return If(m_resultsDSC Is Nothing, Nothing, m_resultsDSC.DBConnection)
             End Get
         End Property
 
@@ -339,7 +345,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Description("The Connection Time of the Data Command Query Data Source.")>
         Public ReadOnly Property ConnectionTime As System.DateTime
             Get
-                Return Nothing
+                Return If(m_resultsDSC Is Nothing, Nothing, m_resultsDSC.ConnectionTime)
             End Get
         End Property
 
@@ -355,7 +361,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.DisplayName("Connection State")>
         Public ReadOnly Property ConnectionState As String
             Get
-                Return Nothing
+                Return If(m_resultsDSC Is Nothing, System.Data.ConnectionState.Closed, m_resultsDSC.ConnectionState).ToString
             End Get
         End Property
 
@@ -363,7 +369,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Cancelled As Boolean
             Get
-                Return True
+                Return m_cancelled
             End Get
         End Property
 
@@ -374,7 +380,7 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public ReadOnly Property HasExecuted As Boolean
             Get
-                Return True
+                Return m_Finish <> Nothing
             End Get
         End Property
 
@@ -409,7 +415,7 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public ReadOnly Property StartTime As String
             Get
-                Return Nothing
+                Return If(m_start = Nothing, "", CStr(m_start))
             End Get
         End Property
 
@@ -421,7 +427,7 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public ReadOnly Property FinishTime As String
             Get
-                Return Nothing
+                Return If(m_Finish = Nothing, "", CStr(m_Finish))
             End Get
         End Property
 
@@ -438,7 +444,7 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public ReadOnly Property ElapsedTime As System.TimeSpan
             Get
-                Return Nothing
+                Return m_elapsed
             End Get
         End Property
 
@@ -450,7 +456,9 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public ReadOnly Property ResultRows As Integer
             Get
-                Return 0
+                Dim ds As DataSet = TryCast(m_resultsdata, DataSet)
+                If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return 0
+                Return ds.Tables(0).Rows.Count
             End Get
         End Property
 
@@ -459,7 +467,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public ReadOnly Property ResultXML As String
             Get
-                Return Nothing
+                Return m_xmlresults
             End Get
         End Property
 
@@ -467,7 +475,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public ReadOnly Property ResultXSD As String
             Get
-                Return Nothing
+                Return m_schemaresults
             End Get
         End Property
 
@@ -476,7 +484,7 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public ReadOnly Property ResultJSon As String
             Get
-                Return Nothing
+                Return m_jsonresults
             End Get
         End Property
 
@@ -484,12 +492,13 @@ Imports SXS = System.Xml.Serialization
         <System.ComponentModel.Browsable(False)>
         Public ReadOnly Property ResultCSV As String
             Get
-                Return Nothing
+                Return m_csvresults
             End Get
         End Property
 
         Public Sub Initialize()
-
+            m_message = New System.Text.StringBuilder
+            m_value = ExecuteStatus.Ready
         End Sub
 
 #End Region
@@ -506,19 +515,33 @@ Imports SXS = System.Xml.Serialization
         End Sub
 
         Public Sub Clear()
-
+            ClearResult()
+            ClearExecute()
         End Sub
 
         Public Sub ClearResult()
-
+            m_resultsdata = Nothing
+            m_initial = Nothing
+            ClearResultStrings()
         End Sub
 
         Public Sub ClearResultStrings()
-
+            m_xmlresults = Nothing
+            m_schemaresults = Nothing
+            m_jsonresults = Nothing
+            m_csvresults = Nothing
+            m_xqueryresults = Nothing
+            m_xsltresults = Nothing
         End Sub
 
         Public Sub ClearExecute()
-
+            m_cancelled = False
+            m_warning = Nothing
+            m_start = Nothing
+            m_Finish = Nothing
+            m_elapsed = TimeSpan.Zero
+            m_message = New System.Text.StringBuilder
+            m_value = ExecuteStatus.Ready
         End Sub
 
         Public Sub ClearFilters()
@@ -532,25 +555,37 @@ Imports SXS = System.Xml.Serialization
 
         Public Function Validate() As Boolean
 
-            Return True
+            Return Check()
         End Function
 
         Public Overrides Function GetDataName() As String
 
-            Return Nothing
-
+            Return QueryName
         End Function
 
         Public Function GetServerName() As String
 
-            Return Nothing
-
+            Return If(m_resultsDSC Is Nothing, Nothing, m_resultsDSC.Location)
         End Function
 
         Public Function Check(Optional ByVal e As String = "") As Boolean
+            ' The command (the given one, else the query's own) must be there, and on a file
+            ' source it must read as a SELECT or an XPath expression.
+            Dim command As String = If(String.IsNullOrEmpty(e), GetDataCommand(), e)
+            Try
+                If String.IsNullOrWhiteSpace(command) Then Throw New ArgumentException("The Data Command Text is empty.")
+                If DataProcessing.IsDataFile(m_datasource) OrElse m_datasource = DataEngine.Core.DataSourceTypes.Dir_To_XML Then
+                    If command.TrimStart.StartsWith("/") Then
+                        System.Xml.XPath.XPathExpression.Compile(command.Trim)
+                    ElseIf Not m_SelectCommand.IsMatch(command) Then
+                        Throw New ArgumentException("The Data Command is not a valid SELECT or XPath expression: " & command)
+                    End If
+                End If
+            Catch ex As Exception
+                DoDataSetError(ex)
+                Return False
+            End Try
             Return True
-
-
         End Function
 
 #End Region
@@ -559,8 +594,11 @@ Imports SXS = System.Xml.Serialization
 
         Public Function Test(Optional ByVal e As Boolean = False) As Boolean
 
-            Return True
-
+            ' The query's data source is opened and closed again.
+            ClearExecute()
+            Dim opened As Boolean = DoLoadDataSource()
+            If opened Then m_resultsDSC.Close()
+            Return opened
         End Function
 
         Private Sub GetDataConnection()
@@ -570,12 +608,20 @@ Imports SXS = System.Xml.Serialization
         Public Function LoadDataConnection() As Boolean
 
 
-            Return True
+            Return DoLoadDataSource()
         End Function
 
 
         Private Function LoadDataObject(Optional ByVal e As Boolean = False) As Boolean
 
+            ' The data file of the query's source is read into a data set.
+            Dim processing As New DataProcessing
+            If Not processing.TryLoadDataFile(m_datasource, ConnectionString) Then
+                DoDataSetError(processing.Exception)
+                Return False
+            End If
+            m_initial = processing.DataRaw
+            m_resultsdata = processing.DataResult
             Return True
         End Function
 
@@ -610,10 +656,65 @@ Imports SXS = System.Xml.Serialization
 
         Private Function GetQuery(ByVal e As String) As String
 
-            Return Nothing
-
+            Return If(e, String.Empty).Trim.TrimEnd(";"c)
         End Function
 
+
+        ''' <summary>
+        ''' A SELECT on a file source: columns (or *, DISTINCT), FROM the table (the file's name), WHERE
+        ''' and ORDER BY in the data column expression syntax.
+        ''' </summary>
+        Private Shared ReadOnly m_SelectCommand As New System.Text.RegularExpressions.Regex(
+            "^\s*SELECT\s+(?<distinct>DISTINCT\s+)?(?<columns>.+?)\s+FROM\s+(?<from>\S+)(?:\s+WHERE\s+(?<where>.+?))?(?:\s+ORDER\s+BY\s+(?<order>.+?))?\s*;?\s*$",
+            System.Text.RegularExpressions.RegexOptions.IgnoreCase Or System.Text.RegularExpressions.RegexOptions.Singleline)
+
+        ''' <summary>
+        ''' The rows of the data set that the command selects: an XPath expression (starting with /)
+        ''' over its XML, or a SELECT on one of its tables.
+        ''' </summary>
+        Friend Shared Function SelectDataCommand(ByVal e As DataSet, ByVal p As String) As DataSet
+            Dim command As String = If(p, String.Empty).Trim.TrimEnd(";"c)
+            If command.StartsWith("/") Then
+                Dim xml As New System.Xml.XmlDocument
+                xml.LoadXml(e.GetXml)
+                Dim found As New System.Text.StringBuilder("<Results>")
+                For Each node As System.Xml.XmlNode In xml.SelectNodes(command)
+                    found.Append(If(TypeOf node Is System.Xml.XmlElement, node.OuterXml, "<Value>" & System.Security.SecurityElement.Escape(node.Value) & "</Value>"))
+                Next
+                found.Append("</Results>")
+                Dim results As New DataSet("Results")
+                results.ReadXml(New IO.StringReader(found.ToString))
+                Return results
+            End If
+            Dim m As System.Text.RegularExpressions.Match = m_SelectCommand.Match(command)
+            If Not m.Success Then Throw New ArgumentException("The Data Command is not a valid SELECT or XPath expression: " & command)
+            Dim name As String = IO.Path.GetFileNameWithoutExtension(m.Groups("from").Value.Trim("[]`'""".ToCharArray))
+            Dim table As DataTable = If(e.Tables.Contains(name), e.Tables(name), If(e.Tables.Count > 0, e.Tables(0), Nothing))
+            If table Is Nothing Then Throw New ArgumentException("The Data Source holds no table " & name)
+            Dim view As New DataView(table, m.Groups("where").Value, m.Groups("order").Value, DataViewRowState.CurrentRows)
+            Dim columns As New List(Of String)
+            If m.Groups("columns").Value.Trim = "*" Then
+                For Each column As DataColumn In table.Columns
+                    columns.Add(column.ColumnName)
+                Next
+            Else
+                For Each column As String In m.Groups("columns").Value.Split(","c)
+                    columns.Add(column.Trim.Trim("[]`""".ToCharArray))
+                Next
+            End If
+            Dim result As New DataSet(e.DataSetName)
+            result.Tables.Add(view.ToTable(table.TableName, m.Groups("distinct").Success, columns.ToArray))
+            Return result
+        End Function
+
+        ''' <summary>
+        ''' The file an output is written to: the location itself, or for a directory the query's name
+        ''' with the extension in it.
+        ''' </summary>
+        Private Function GetOutputPath(ByVal e As DataQuery.SaveResultOptions, ByVal p As String, ByVal s As String) As String
+            If e = DataQuery.SaveResultOptions.Data_Output_Directory Then Return IO.Path.Combine(p, If(String.IsNullOrEmpty(QueryName), "DataCommandQuery", QueryName) & s)
+            Return p
+        End Function
 
         Public Function GetDataNamespace() As DataNamespace
 
@@ -625,14 +726,13 @@ Imports SXS = System.Xml.Serialization
 
         Public Function GetDataCommand() As String
 
-            Return Nothing
-
+            Return CommandText
         End Function
 
         Public Function PutDataCommand(ByVal e As String) As Boolean
 
+            CommandText = e
             Return True
-
         End Function
 
         Public Function GetXQuery() As String
@@ -672,8 +772,7 @@ Imports SXS = System.Xml.Serialization
 
         Public Function GetDataRaw() As String
 
-            Return Nothing
-
+            Return m_initial
         End Function
 
         Private Sub DoSetResultXMLType()
@@ -686,13 +785,16 @@ Imports SXS = System.Xml.Serialization
 
         Public Function GetResultXSD() As String
 
-            Return Nothing
-
+            Return m_schemaresults
         End Function
 
 
         Private Function GetResultDataXML() As String
-            Return Nothing
+            Dim ds As DataSet = TryCast(m_resultsdata, DataSet)
+            If ds Is Nothing Then Return Nothing
+            If Not String.IsNullOrEmpty(ResultDataName) Then ds.DataSetName = ResultDataName
+            If OmitXMLDeclaration Then Return ds.GetXml
+            Return "<?xml version=""1.0"" encoding=""utf-8""?>" & ControlChars.NewLine & ds.GetXml
         End Function
 
         Private Function GetExportOptions() As Boolean
@@ -704,6 +806,13 @@ Imports SXS = System.Xml.Serialization
         End Function
 
         Private Function DoLoadResult(ByVal e As Boolean) As Boolean
+            ' The result set as XML, its schema, JSon and CSV.
+            Dim ds As DataSet = TryCast(m_resultsdata, DataSet)
+            If ds Is Nothing Then Return False
+            m_xmlresults = GetResultDataXML()
+            m_schemaresults = ds.GetXmlSchema
+            m_jsonresults = Newtonsoft.Json.JsonConvert.SerializeObject(ds, Newtonsoft.Json.Formatting.Indented)
+            m_csvresults = If(ds.Tables.Count = 0, "", DataEngine.Core.DataCSV.XMLToCSV(ds.GetXml))
             Return True
         End Function
 
@@ -726,34 +835,74 @@ Imports SXS = System.Xml.Serialization
 
 
         Public Function Execute(Optional ByVal e As Boolean = False, Optional ByVal p As Boolean = False) As Boolean
-            Return True
-
+            ' The command is checked, the source opened and the command run on it; the result
+            ' becomes ResultData (a data set) with its XML, XSD, JSon and CSV, and an error is
+            ' kept in ExecuteError.
+            ClearResult()
+            ClearExecute()
+            m_start = Now
+            m_value = ExecuteStatus.Executing
+            OnExecute("Executing " & GetDataName())
+            Try
+                If Check() AndAlso DoLoadDataSource() Then DoExecuteCommand()
+            Catch ex As Exception
+                DoDataSetError(ex)
+            End Try
+            m_Finish = Now
+            m_elapsed = m_Finish - m_start
+            If Not HasError Then
+                DoLoadResult(e)
+                m_value = ExecuteStatus.Completed
+                UpdateExecuteStatus("Completed: " & ResultRows & " Rows")
+            End If
+            ExecutedCount += 1
+            LastExecutedDate = m_Finish
+            RaiseEvent Executed(Me, New System.ComponentModel.PropertyChangedEventArgs("Executed"))
+            Return Not HasError
         End Function
 
 
         Private Sub DoExecuteCommand()
-
+            Dim command As String = GetQuery(GetDataCommand())
+            If m_resultsDSC.IsDataBase Then
+                ' SQL runs on the database over its open connection.
+                Dim dal As New DataEngine.Core.DataAccessLayer(m_resultsDSC.DBConnection.CreateCommand())
+                dal.DataSourceType = m_datasource
+                dal.TableName = If(String.IsNullOrEmpty(ResultTableName), "Table", ResultTableName)
+                dal.CommandTimeout = CommandTimeout
+                Try
+                    m_resultsdata = dal.ExecuteDataSet(command)
+                Finally
+                    m_resultsDSC.Close()
+                End Try
+            ElseIf LoadDataObject() Then
+                m_resultsdata = SelectDataCommand(DirectCast(m_resultsdata, DataSet), command)
+            End If
         End Sub
 
         Private Function DoLoadDataSource() As Boolean
 
-            Return True
-
+            m_resultsDSC = New DataEngine.Core.DataSource(m_datasource, ConnectionString)
+            If m_resultsDSC.Open() Then Return True
+            DoDataSetError(New InvalidOperationException("The Data Source could not be opened: " & If(m_resultsDSC.IsDataBase, m_resultsDSC.Location & " " & m_resultsDSC.Name, ConnectionString)))
+            Return False
         End Function
 
 
         Public Sub UpdateExecuteStatus(ByVal e As String)
-
-
+            If m_message Is Nothing Then m_message = New System.Text.StringBuilder
+            m_message.AppendLine(e)
+            RaiseEvent ExecuteProgress(Me, New System.ComponentModel.PropertyChangedEventArgs(e))
         End Sub
 
         Public Sub OnExecute(ByVal e As String)
-
+            UpdateExecuteStatus(e)
         End Sub
 
         Private Sub DoDataSetError(ByVal e As Exception)
-
-
+            Dim message As String = If(e Is Nothing, "Unknown Error", e.Message)
+            m_value = New ExecuteStatus() With {.Status = "Error", .Icon = "Error", .Code = ExecuteStatus.StatusCodes.Error, .Details = message, .Timestamp = Now}
+            UpdateExecuteStatus("Error: " & message)
         End Sub
 
         Private Sub DoRenameSource()
@@ -767,7 +916,7 @@ Imports SXS = System.Xml.Serialization
         End Sub
 
         Public Function HasOutputData() As Boolean
-            Return True
+            Return SaveResultXML OrElse SaveResultJSon OrElse SaveResultCSV
         End Function
 
         Private Sub DoReportResult()
@@ -775,23 +924,22 @@ Imports SXS = System.Xml.Serialization
         End Sub
 
         Public Sub WriteDataOutputs(Optional ByVal e As Boolean = False)
-
-
+            If SaveResultXML Then WriteResultDataXML()
+            If SaveResultJSon Then WriteResultDataJSon()
+            If SaveResultCSV Then WriteResultDataCSV()
         End Sub
 
         Public Sub WriteResultDataXML()
-
-
+            IO.File.WriteAllText(GetOutputPath(SaveResultXMLOption, SaveResultXMLLocation, ".xml"), m_xmlresults)
+            If SaveResultXSD Then IO.File.WriteAllText(IO.Path.ChangeExtension(GetOutputPath(SaveResultXMLOption, SaveResultXMLLocation, ".xml"), ".xsd"), m_schemaresults)
         End Sub
 
         Public Sub WriteResultDataJSon()
-
-
+            IO.File.WriteAllText(GetOutputPath(SaveResultJSonOption, SaveResultJSonLocation, ".json"), m_jsonresults)
         End Sub
 
         Public Sub WriteResultDataCSV()
-
-
+            IO.File.WriteAllText(GetOutputPath(SaveResultCSVOption, SaveResultCSVLocation, ".csv"), m_csvresults)
         End Sub
 
         Public Function GetRSSReportURI() As DataReportEngine.DataURIBuilder

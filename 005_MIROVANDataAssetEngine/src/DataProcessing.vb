@@ -93,6 +93,7 @@ Public Class DataProcessing
 
         m_IsBusy = False
         m_HasError = False
+        ExecuteState = ExecuteStatus.Ready
     End Sub
 
 #End Region
@@ -160,26 +161,32 @@ Public Class DataProcessing
             Dim _NewLineDeclaration = If(OmitXMLDeclaration Or (DataResult Is Nothing), String.Empty, ControlChars.NewLine)
             Dim _NewLineRootElementConcat = If(OmitXMLDeclaration Or (DataResult Is Nothing), String.Empty, ControlChars.NewLine)
 
-            Return "0"
+            If DataResult Is Nothing Then Return String.Empty
+            Dim _XML As String = If(TypeOf DataResult Is DataSet, DirectCast(DataResult, DataSet).GetXml, Convert.ToString(DataResult))
+            If RemoveXMLNamespace Then _XML = System.Text.RegularExpressions.Regex.Replace(_XML, "\s+xmlns(:\w+)?=""[^""]*""", "")
+            If OmitXMLDeclaration Then Return _XML
+            Return "<?xml version=""1.0"" encoding=""utf-8""?>" & _NewLineDeclaration & _XML
         End Get
     End Property
 
     Public ReadOnly Property DataXSD As String
         Get
-            Return "0"
+            If TypeOf DataResult Is DataSet Then Return DirectCast(DataResult, DataSet).GetXmlSchema
+            Return String.Empty
         End Get
     End Property
 
     Public ReadOnly Property DataJSon As String
         Get
-            Return "0"
+            If DataResult Is Nothing Then Return String.Empty
+            Return Newtonsoft.Json.JsonConvert.SerializeObject(DataResult, Newtonsoft.Json.Formatting.Indented)
         End Get
     End Property
 
     <Browsable(False)> <XmlIgnore>
     Public ReadOnly Property Cancelled As Boolean
         Get
-            Return True
+            Return m_Cancelled
         End Get
     End Property
 
@@ -322,7 +329,7 @@ Public Class DataProcessing
 #Region "  Methods : DataProcessor "
 
     Public Sub Cancel()
-        Return
+        m_Cancelled = True
     End Sub
 
     Public Sub Clear()
@@ -341,6 +348,7 @@ Public Class DataProcessing
     End Sub
 
     Public Sub SetBusy(Optional ByVal Busy As Boolean = True)
+        m_IsBusy = Busy
     End Sub
 
 #Region "Dispose "
@@ -370,7 +378,83 @@ Public Class DataProcessing
                                     ByRef DataSourceConnection As Object) As Boolean
         Dim _DataImportBase = DataImportBase.NewDataImportBase(DataSourceType, DataSourceURI)
 
-        Return True
+        ' The file is read into a data set by its type: CSV, XML, JSon (as XML), XLS/XLSX (one
+        ' table per sheet, the first row its column names) or a directory listing (Dir_To_XML).
+        Clear()
+        m_HasError = False
+        m_HasLoaded = False
+        m_Cancelled = False
+        m_ExecuteException = Nothing
+        m_ExecuteStatusMessage = Nothing
+        m_DataResultRaw = Nothing
+        m_ExecuteStartTime = Now
+        ExecuteState = ExecuteStatus.Starting
+        SetBusy(True)
+        Try
+            Dim _DataSet As New DataSet
+            Select Case _DataImportBase.DataSourceType
+                Case DataSourceTypes.CSV
+                    m_CSV = New DataCSV(_DataImportBase.DataSourceURI)
+                    _DataSet = m_CSV.DataSet
+                    DataRaw = m_CSV.CSV
+                Case DataSourceTypes.XML
+                    DataRaw = IO.File.ReadAllText(_DataImportBase.DataSourceURI)
+                    _DataSet.ReadXml(New IO.StringReader(DataRaw))
+                Case DataSourceTypes.JSon
+                    DataRaw = IO.File.ReadAllText(_DataImportBase.DataSourceURI)
+                    _DataSet.ReadXml(New IO.StringReader(DataConvertor.JSon.GetXMLData(DataRaw)))
+                Case DataSourceTypes.XLS, DataSourceTypes.XLSX
+                    Using _Stream = IO.File.Open(_DataImportBase.DataSourceURI, IO.FileMode.Open, IO.FileAccess.Read)
+                        Using _Reader = ExcelReaderFactory.CreateReader(_Stream)
+                            Do
+                                Dim _Table As New DataTable(_Reader.Name)
+                                While _Reader.Read()
+                                    If _Table.Columns.Count = 0 Then
+                                        For _Index As Integer = 0 To _Reader.FieldCount - 1
+                                            Dim _Name = Convert.ToString(_Reader.GetValue(_Index))
+                                            _Table.Columns.Add(If(_Name = "" OrElse _Table.Columns.Contains(_Name), "Column" & (_Index + 1), _Name))
+                                        Next
+                                    Else
+                                        Dim _Values(_Table.Columns.Count - 1) As Object
+                                        For _Index As Integer = 0 To Math.Min(_Reader.FieldCount, _Table.Columns.Count) - 1
+                                            _Values(_Index) = If(_Reader.GetValue(_Index) Is Nothing, DBNull.Value, CObj(Convert.ToString(_Reader.GetValue(_Index))))
+                                        Next
+                                        _Table.Rows.Add(_Values)
+                                    End If
+                                End While
+                                _DataSet.Tables.Add(_Table)
+                            Loop While _Reader.NextResult()
+                        End Using
+                    End Using
+                Case DataSourceTypes.Dir_To_XML
+                    If Not IO.Directory.Exists(_DataImportBase.DataSourceURI) Then Throw New IO.DirectoryNotFoundException("The Directory was not found: " & _DataImportBase.DataSourceURI)
+                    Dim _Table As New DataTable("File")
+                    _Table.Columns.Add("Name") : _Table.Columns.Add("Path") : _Table.Columns.Add("Length", GetType(Long)) : _Table.Columns.Add("Modified", GetType(Date))
+                    For Each _File As IO.FileInfo In New IO.DirectoryInfo(_DataImportBase.DataSourceURI).GetFiles("*", IO.SearchOption.AllDirectories)
+                        _Table.Rows.Add(_File.Name, _File.FullName, _File.Length, _File.LastWriteTime)
+                    Next
+                    _DataSet.DataSetName = "Directory"
+                    _DataSet.Tables.Add(_Table)
+                    DataRaw = _DataSet.GetXml
+                Case Else
+                    Throw New NotSupportedException("The Data Source Type " & _DataImportBase.DataSourceType.ToString & " is not a Data File.")
+            End Select
+            _DataSet.AcceptChanges()
+            DataResult = _DataSet
+            m_HasLoaded = True
+            m_HasExecuted = True
+            ExecuteState = ExecuteStatus.Completed
+        Catch ex As Exception
+            m_HasError = True
+            m_ExecuteException = ex
+            m_ExecuteStatusMessage = ex.Message
+            ExecuteState = ExecuteStatus.Error
+        End Try
+        m_ExecuteFinishTime = Now
+        SetBusy(False)
+        DataSourceConnection = m_ConnectionInfo
+
+        Return Not m_HasError
     End Function
 
 #Region "Data Repositoy Functions "
@@ -383,7 +467,7 @@ Public Class DataProcessing
             Dim _XMLInput As String = ds.GetXml
 
 
-            Return ""
+            Return GetInferredXSD(_XMLInput)
 
         Catch ex As Exception
             Return Nothing
@@ -405,7 +489,27 @@ Public Class DataProcessing
 
     Public Function TryLoadData(ByVal DataSourceURI As String, ByVal DataCommandText As String,
                                 ByRef DataSourceConnection As Object) As Boolean
-        Return True
+        ' The type follows the file's extension (a directory is listed as Dir_To_XML); the
+        ' command, when given, selects from the data loaded (SELECT ... FROM ... or an XPath).
+        Dim _Type As DataSourceTypes
+        Select Case IO.Path.GetExtension(DataSourceURI).ToLowerInvariant
+            Case ".csv", ".txt" : _Type = DataSourceTypes.CSV
+            Case ".json" : _Type = DataSourceTypes.JSon
+            Case ".xlsx" : _Type = DataSourceTypes.XLSX
+            Case ".xls" : _Type = DataSourceTypes.XLS
+            Case Else : _Type = If(IO.Directory.Exists(DataSourceURI), DataSourceTypes.Dir_To_XML, DataSourceTypes.XML)
+        End Select
+        If Not TryLoadDataFile(_Type, DataSourceURI, DataSourceConnection) Then Return False
+        If String.IsNullOrEmpty(DataCommandText) Then Return True
+        Try
+            DataResult = DataCommandQuery.SelectDataCommand(DirectCast(DataResult, DataSet), DataCommandText)
+        Catch ex As Exception
+            m_HasError = True
+            m_ExecuteException = ex
+            m_ExecuteStatusMessage = ex.Message
+            ExecuteState = ExecuteStatus.Error
+        End Try
+        Return Not m_HasError
     End Function
 
     Public Function TryLoadData(ByVal DataSourceType As DataSourceConnection.DataRawTypes, ByVal DataSourceURI As String) As Boolean
@@ -417,7 +521,14 @@ Public Class DataProcessing
 
     Public Function TryLoadData(ByVal DataSourceType As DataSourceConnection.DataRawTypes, ByVal DataSourceURI As String,
                                 ByRef DataSourceConnection As Object) As Boolean
-        Return True
+        Select Case DataSourceType
+            Case DataSourceConnection.DataRawTypes.CSV
+                Return TryLoadDataFile(DataSourceTypes.CSV, DataSourceURI, DataSourceConnection)
+            Case DataSourceConnection.DataRawTypes.JSon
+                Return TryLoadDataFile(DataSourceTypes.JSon, DataSourceURI, DataSourceConnection)
+            Case Else
+                Return TryLoadDataFile(DataSourceTypes.XML, DataSourceURI, DataSourceConnection)
+        End Select
     End Function
 
 #End Region
@@ -426,14 +537,16 @@ Public Class DataProcessing
 
     Public Shared Function IsDataFile(ByVal DataSourceType As DataSourceTypes) As Boolean
 
-        Return True
-
+        Select Case DataSourceType
+            Case DataSourceTypes.XML, DataSourceTypes.CSV, DataSourceTypes.XLS, DataSourceTypes.XLSX, DataSourceTypes.JSon
+                Return True
+        End Select
+        Return False
     End Function
 
     Public Shared Function IsWebService(ByVal DataSourceType As DataSourceTypes) As Boolean
 
-        Return True
-
+        Return DataSourceType = DataSourceTypes.Web_Service_XML OrElse DataSourceType = DataSourceTypes.Web_Service_JSon
     End Function
 
 #End Region
@@ -441,11 +554,13 @@ Public Class DataProcessing
 #Region "  Data Point XSD Methods  "
 
     Public Function GetDataXML() As String
-        Return Nothing
+        Return DataXML
     End Function
 
     Public Shared Function GetInferredXSD(ByVal xml As String) As String
-        Return ("TODO Inferred XSD implement")
+        Dim _DataSet As New DataSet
+        _DataSet.InferXmlSchema(New IO.StringReader(xml), Nothing)
+        Return _DataSet.GetXmlSchema
     End Function
 
     Public Sub UpdateExecuteStatus(ByVal ExecutionName As String)
@@ -468,15 +583,14 @@ Public Class DataProcessing
 
         Dim _OutputDataFormatTable As DataTable = DirectCast(DataTable.Copy, DataTable)
 
-        ' Each relation is looked up by name in the copy and set to non-nested. When the table
-        ' is written as XML, child rows then appear as separate elements instead of nested
-        ' inside their parent rows.
-        For Each _DataRelation In DataSet.Relations
-            _OutputDataFormatTable.ChildRelations(_DataRelation.RelationName).Nested = False
+        ' Each relation of the table in its own set is set to non-nested. When the table is
+        ' written as XML, child rows then appear as separate elements instead of nested inside
+        ' their parent rows; the copy returned holds the table's rows.
+        For Each _DataRelation As DataRelation In DataSet.Relations
+            If _DataRelation.ParentTable Is DataTable Then _DataRelation.Nested = False
         Next
 
         Return _OutputDataFormatTable
-
     End Function
 
 #End Region

@@ -117,6 +117,7 @@ Public Class DataQuery : Inherits DataSourceBase
     ''' these fields; it reads and writes the public properties instead.
     ''' </summary>
     Private _BaseID As String
+    Private _QueryName As String
     Private _DataSchedule As DataScheduleBase
     Private _DataScript As DataScriptBase
     Private _DataSourceInstance As DataQuery.DataSourceInstances
@@ -249,9 +250,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <Browsable(False)>
     Public Property DataOutputItems As DataOutputItems
         Get
-            Return Nothing
+            Return _DataOutputItems
         End Get
         Set(ByVal e As DataOutputItems)
+            _DataOutputItems = e
         End Set
     End Property
 
@@ -265,9 +267,10 @@ Public Class DataQuery : Inherits DataSourceBase
     DescriptionAttribute("Data Scheduling for Automatically running Data Command Queries.")>
     Public Property DataSchedule As DataScheduleBase
         Get
-            Return Nothing
+            Return _DataSchedule
         End Get
         Set(ByVal e As DataScheduleBase)
+            _DataSchedule = e
         End Set
     End Property
 
@@ -277,27 +280,30 @@ Public Class DataQuery : Inherits DataSourceBase
     TypeConverterAttribute(GetType(ExpandableObjectConverter))>
     Public Property DataScript As DataScriptBase
         Get
-            Return Nothing
+            Return _DataScript
         End Get
         Set(ByVal e As DataScriptBase)
+            _DataScript = e
         End Set
     End Property
 
     <CategoryAttribute("Data XQuery"), DisplayName("XQuery Engine"), DescriptionAttribute("Gets or sets the XQuery Engine to be used for the Data Command Query.")>
     Public Property XQueryEngine As XQueryProcessor.XQueryEngines
         Get
-            Return Nothing
+            Return _XQueryEngine
         End Get
         Set(ByVal e As XQueryProcessor.XQueryEngines)
+            _XQueryEngine = e
         End Set
     End Property
 
     <CategoryAttribute("Data Source"), DisplayName("Instance"), DescriptionAttribute("Gets or sets the Data Source Connection Instance to be used for the Data Command Query.")>
     Public Property DataSourceInstance As DataQuery.DataSourceInstances
         Get
-            Return Nothing
+            Return _DataSourceInstance
         End Get
         Set(ByVal e As DataQuery.DataSourceInstances)
+            _DataSourceInstance = e
         End Set
     End Property
 
@@ -307,9 +313,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <Browsable(False)>
     Public Property DataSourceConnectionGUID As String
         Get
-            Return Nothing
+            Return _DataSourceConnectionGUID
         End Get
         Set(ByVal e As String)
+            _DataSourceConnectionGUID = e
         End Set
     End Property
 
@@ -321,9 +328,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <XmlAttribute, CategoryAttribute("Data Query"), DescriptionAttribute("The ID of the Data Command Query."), BrowsableAttribute(True), ReadOnlyAttribute(True), DisplayName("ID")>
     Public Overrides Property ID As Integer
         Get
-            Return 0
+            Return _ID
         End Get
         Set(ByVal e As Integer)
+            _ID = e
         End Set
     End Property
 
@@ -334,9 +342,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <XmlAttribute, CategoryAttribute("Data Query"), DescriptionAttribute("The GUID of the Data Command Query."), BrowsableAttribute(True), ReadOnlyAttribute(True), DisplayName("GUID")>
     Public Overrides Property GUID As String
         Get
-            Return Nothing
+            Return _GUID
         End Get
         Set(ByVal e As String)
+            _GUID = e
         End Set
     End Property
 
@@ -347,63 +356,70 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Query"), DescriptionAttribute("The Name of the Data Command Query."), DisplayName("Name")>
     Public Property QueryName As String
         Get
-            Return Nothing
+            Return _QueryName
         End Get
         Set(ByVal e As String)
+            _QueryName = e
         End Set
     End Property
 
     <CategoryAttribute("Data Query"), DescriptionAttribute("The Description of the Data Command Query."), EditorAttribute(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor)), MaxLength(255)>
     Public Overrides Property Description As String
         Get
-            Return Nothing
+            Return MyBase.Description
         End Get
         Set(ByVal e As String)
+            MyBase.Description = e
         End Set
     End Property
 
     <CategoryAttribute("Data Query"), DescriptionAttribute("The Reference for the Data Command Query.")>
     Public Overrides Property Reference As String
         Get
-            Return Nothing
+            Return MyBase.Reference
         End Get
         Set(ByVal e As String)
+            MyBase.Reference = e
         End Set
     End Property
 
     <CategoryAttribute("Data Query"), DescriptionAttribute("The Notes for the Data Command Query."), EditorAttribute(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor))>
     Public Overrides Property Notes As String
         Get
-            Return Nothing
+            Return MyBase.Notes
         End Get
         Set(ByVal e As String)
+            MyBase.Notes = e
         End Set
     End Property
 
     <CategoryAttribute("Data Command"), DisplayName("Command Source"), DescriptionAttribute("The Command Source for the Data Command Query."), BrowsableAttribute(True)>
     Public Property CommandSource As DataStore.ResourceSources
         Get
-            Return Nothing
+            Return _CommandSource
         End Get
         Set(ByVal e As DataStore.ResourceSources)
+            _CommandSource = e
         End Set
     End Property
 
     <CategoryAttribute("Data Command"), DisplayName("Command Encrypted"), DescriptionAttribute("The Data Command Text or File is Encrypted.")>
     Public Property CommandEncrypted As Boolean
         Get
-            Return True
+            Return _CommandEncrypted
         End Get
         Set(ByVal e As Boolean)
+            _CommandEncrypted = e
         End Set
     End Property
 
     <CategoryAttribute("Data Command"), DisplayName("Command Text"), DescriptionAttribute("The Data Command Text to Execute against the Data Source."), EditorAttribute(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor)), BrowsableAttribute(True)>
     Public Overrides Property CommandText As String
         Get
-            Return Nothing
+            Return _CommandText
         End Get
         Set(ByVal e As String)
+            _CommandText = e
         End Set
     End Property
 
@@ -415,225 +431,250 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Command"), DisplayName("Command File"), DescriptionAttribute("The Location of the Data Command File to Execute against the Data Source."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("SQL files (*.sql)|*.sql|XQ files (*.xq)|*.xq|All files (*.*)|*.*"), BrowsableAttribute(True)>
     Public Property CommandFile As String
         Get
-            Return Nothing
+            Return _CommandFile
         End Get
         Set(ByVal e As String)
+            _CommandFile = e
         End Set
     End Property
 
     <CategoryAttribute("Data Filtering"), DisplayName("Enabled"), DescriptionAttribute("Enables the Data Filters for Filtering and Sorting Result Data.")>
     Public Property DataFiltersEnabled As Boolean
         Get
-            Return True
+            Return _DataFiltersEnabled
         End Get
         Set(ByVal e As Boolean)
+            _DataFiltersEnabled = e
         End Set
     End Property
 
     <CategoryAttribute("Data Filtering"), DisplayName("Source"), DescriptionAttribute("The Source for the Data Filters."), BrowsableAttribute(True)>
     Public Property DataFiltersSource As DataStore.ResourceSources
         Get
-            Return Nothing
+            Return _DataFiltersSource
         End Get
         Set(ByVal e As DataStore.ResourceSources)
+            _DataFiltersSource = e
         End Set
     End Property
 
     <CategoryAttribute("Data Filtering"), DisplayName("File"), DescriptionAttribute("The Location of the Data Filters File."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("XML files (*.xml)|*.xml|All files (*.*)|*.*"), BrowsableAttribute(True)>
     Public Property DataFiltersFile As String
         Get
-            Return Nothing
+            Return _DataFiltersFile
         End Get
         Set(ByVal e As String)
+            _DataFiltersFile = e
         End Set
     End Property
 
     <CategoryAttribute("Data Filtering"), DisplayName("Filter"), DescriptionAttribute("The Data Filter for Filtering and Sorting Result Data."), BaseNameAttribute("TableName"), TitleAttribute("Data Filter"), SizeAttribute(650, 550), EditorAttribute(GetType(ScreenCollectionEditor), GetType(Drawing.Design.UITypeEditor))>
     Public Property DataFilters As DataSetFilters
         Get
-            Return Nothing
+            Return _DataFilters
         End Get
         Set(ByVal e As DataSetFilters)
+            _DataFilters = e
         End Set
     End Property
 
     <CategoryAttribute("Data Filtering"), DisplayName("Distinct"), DescriptionAttribute("The Data Distinct options for the Result Data."), BaseNameAttribute("TableName"), TitleAttribute("Data Distinct"), SizeAttribute(650, 550), EditorAttribute(GetType(ScreenCollectionEditor), GetType(Drawing.Design.UITypeEditor))>
     Public Property DataDistincts As DataSetDistincts
         Get
-            Return Nothing
+            Return _DataDistincts
         End Get
         Set(ByVal e As DataSetDistincts)
+            _DataDistincts = e
         End Set
     End Property
 
     <CategoryAttribute("Data XQuery"), DisplayName("XQuery Enabled"), DescriptionAttribute("The Data XQuery Text or File is Enabled.")>
     Public Property XQueryEnabled As Boolean
         Get
-            Return True
+            Return _XQueryEnabled
         End Get
         Set(ByVal e As Boolean)
+            _XQueryEnabled = e
         End Set
     End Property
 
     <CategoryAttribute("Data XQuery"), DisplayName("XQuery Source"), DescriptionAttribute("The XQuery Source for the Data XQuery."), BrowsableAttribute(True)>
     Public Property XQuerySource As DataStore.ResourceSources
         Get
-            Return Nothing
+            Return _XQuerySource
         End Get
         Set(ByVal e As DataStore.ResourceSources)
+            _XQuerySource = e
         End Set
     End Property
 
     <CategoryAttribute("Data XQuery"), DisplayName("XQuery Encrypted"), DescriptionAttribute("The Data XQuery Text or File is Encrypted.")>
     Public Property XQueryEncrypted As Boolean
         Get
-            Return True
+            Return _XQueryEncrypted
         End Get
         Set(ByVal e As Boolean)
+            _XQueryEncrypted = e
         End Set
     End Property
 
     <CategoryAttribute("Data XQuery"), DisplayName("XQuery Text"), DescriptionAttribute("The Data XQuery Text to Execute."), EditorAttribute(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor)), BrowsableAttribute(True)>
     Public Property XQueryText As String
         Get
-            Return Nothing
+            Return _XQueryText
         End Get
         Set(ByVal e As String)
+            _XQueryText = e
         End Set
     End Property
 
     <CategoryAttribute("Data XQuery"), DisplayName("XQuery File"), DescriptionAttribute("The Location of the Data XQuery File to Execute."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("XQ files (*.xq)|*.xq|All files (*.*)|*.*"), BrowsableAttribute(True)>
     Public Property XQueryFile As String
         Get
-            Return Nothing
+            Return _XQueryFile
         End Get
         Set(ByVal e As String)
+            _XQueryFile = e
         End Set
     End Property
 
     <CategoryAttribute("Data XQuery"), DisplayName("XQuery Schema Option"), DescriptionAttribute("The XQuery Schema Option for the Data Command Query. The XQuery Schema Option can Read the existing Schema for the Data Command Query or Infer a new Schema from the XQuery Result."), BrowsableAttribute(True)>
     Public Property XQuerySchemaOption As DataQuery.SchemaOptions
         Get
-            Return Nothing
+            Return _XQuerySchemaOption
         End Get
         Set(ByVal e As DataQuery.SchemaOptions)
+            _XQuerySchemaOption = e
         End Set
     End Property
 
     <CategoryAttribute("Python Script"), DisplayName("Python Enabled"), DescriptionAttribute("The Python Script Text or File is Enabled.")>
     Public Property PythonEnabled As Boolean
         Get
-            Return True
+            Return _PythonEnabled
         End Get
         Set(ByVal e As Boolean)
+            _PythonEnabled = e
         End Set
     End Property
 
     <CategoryAttribute("Python Script"), DisplayName("Python Source"), DescriptionAttribute("The Source for the Python Script.")>
     Public Property PythonSource As DataStore.ResourceSources
         Get
-            Return Nothing
+            Return _PythonSource
         End Get
         Set(ByVal e As DataStore.ResourceSources)
+            _PythonSource = e
         End Set
     End Property
 
     <CategoryAttribute("Python Script"), DisplayName("Python Encrypted"), DescriptionAttribute("The Python Script Text or File is Encrypted.")>
     Public Property PythonEncrypted As Boolean
         Get
-            Return True
+            Return _PythonEncrypted
         End Get
         Set(ByVal e As Boolean)
+            _PythonEncrypted = e
         End Set
     End Property
 
     <CategoryAttribute("Python Script"), DisplayName("Python Text"), DescriptionAttribute("The Python Script Text to Execute."), EditorAttribute(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor))>
     Public Property PythonText As String
         Get
-            Return Nothing
+            Return _PythonText
         End Get
         Set(ByVal e As String)
+            _PythonText = e
         End Set
     End Property
 
     <CategoryAttribute("Python Script"), DisplayName("Python File"), DescriptionAttribute("The Location of the Python Script File to Execute."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("PY files (*.py)|*.py|All files (*.*)|*.*")>
     Public Property PythonFile As String
         Get
-            Return Nothing
+            Return _PythonFile
         End Get
         Set(ByVal e As String)
+            _PythonFile = e
         End Set
     End Property
 
     <CategoryAttribute("Python Script"), DisplayName("Python Execute When"), DescriptionAttribute("When to Execute the Python Script either After or Before the XQuery / XSLT.")>
     Public Property PythonExecuteWhen As DataScriptBase.ExecuteWhens
         Get
-            Return Nothing
+            Return _PythonExecuteWhen
         End Get
         Set(ByVal e As DataScriptBase.ExecuteWhens)
+            _PythonExecuteWhen = e
         End Set
     End Property
 
     <CategoryAttribute("Python Script"), DisplayName("Python Data Option"), DescriptionAttribute("The Python Data Option can Update, Merge or Ignore the Data from the Python Result Output.")>
     Public Property PythonDataOption As DataQuery.DataOptions
         Get
-            Return Nothing
+            Return _PythonDataOption
         End Get
         Set(ByVal e As DataQuery.DataOptions)
+            _PythonDataOption = e
         End Set
     End Property
 
     <CategoryAttribute("Python Script"), DisplayName("Python Schema Option"), DescriptionAttribute("The Python Schema Option can Read the existing Schema or Infer a new Schema from the Python Result Output.")>
     Public Property PythonSchemaOption As DataQuery.SchemaOptions
         Get
-            Return Nothing
+            Return _PythonSchemaOption
         End Get
         Set(ByVal e As DataQuery.SchemaOptions)
+            _PythonSchemaOption = e
         End Set
     End Property
 
     <CategoryAttribute("Data Filtering"), DisplayName("Select Prompt"), DescriptionAttribute("The Option to display a Select Filter Expression prompt to apply additional Filtering to the Result Data upon Execution. The Prompt will only be Displayed on User Execution.")>
     Public Property EnableFilterExpressionPrompt As Boolean
         Get
-            Return True
+            Return _EnableFilterExpressionPrompt
         End Get
         Set(ByVal e As Boolean)
+            _EnableFilterExpressionPrompt = e
         End Set
     End Property
 
     <CategoryAttribute("Data Results"), DisplayName("Data Name"), DescriptionAttribute("The Name of the Result Data Executed against the Command Data Source.")>
     Public Property ResultDataName As String
         Get
-            Return Nothing
+            Return _ResultDataName
         End Get
         Set(ByVal e As String)
+            _ResultDataName = e
         End Set
     End Property
 
     <CategoryAttribute("Data Results"), DisplayName("Table Name"), DescriptionAttribute("The Name of the Result Table Executed against the Command Data Source.")>
     Public Property ResultTableName As String
         Get
-            Return Nothing
+            Return _ResultTableName
         End Get
         Set(ByVal e As String)
+            _ResultTableName = e
         End Set
     End Property
 
     <CategoryAttribute("Data Namespace"), DisplayName("Namespace Prefix"), DescriptionAttribute("The Namespace Prefix for the Data Command Query as used for XQueries.")>
     Public Property NamespacePrefix As String
         Get
-            Return Nothing
+            Return _NamespacePrefix
         End Get
         Set(ByVal e As String)
+            _NamespacePrefix = e
         End Set
     End Property
 
     <CategoryAttribute("Data Namespace"), DisplayName("Namespace URI"), DescriptionAttribute("The Namespace URI for the Data Command Query as used for XQueries.")>
     Public Property NamespaceURI As String
         Get
-            Return Nothing
+            Return _NamespaceURI
         End Get
         Set(ByVal e As String)
+            _NamespaceURI = e
         End Set
     End Property
 
@@ -642,36 +683,40 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Result XML"), DisplayName("Omit XML Declaration"), DescriptionAttribute("Enables the Option to Omit the XML Declaration from the Result XML Output.")>
     Public Property OmitXMLDeclaration As Boolean
         Get
-            Return True
+            Return _OmitXMLDeclaration
         End Get
         Set(ByVal e As Boolean)
+            _OmitXMLDeclaration = e
         End Set
     End Property
 
     <CategoryAttribute("Data Result XML"), DisplayName("Remove XML Namespace"), DescriptionAttribute("Enables the Option to Remove the XML Namespace from the Result XML Output.")>
     Public Property RemoveXMLNamespace As Boolean
         Get
-            Return True
+            Return _RemoveXMLNamespace
         End Get
         Set(ByVal e As Boolean)
+            _RemoveXMLNamespace = e
         End Set
     End Property
 
     <CategoryAttribute("Data Output XML"), DisplayName("Save Result XML"), DescriptionAttribute("Enables the Option to Save the Data Query Result Data to an XML File.")>
     Public Property SaveResultXML As Boolean
         Get
-            Return True
+            Return _SaveResultXML
         End Get
         Set(ByVal e As Boolean)
+            _SaveResultXML = e
         End Set
     End Property
 
     <CategoryAttribute("Data Output XML"), DisplayName("Save Result XSD"), DescriptionAttribute("Enables the Option to Save the Data Query Result Data Schema to an XSD File.")>
     Public Property SaveResultXSD As Boolean
         Get
-            Return True
+            Return _SaveResultXSD
         End Get
         Set(ByVal e As Boolean)
+            _SaveResultXSD = e
         End Set
     End Property
 
@@ -682,9 +727,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Output XML"), DisplayName("Save Result XML Option"), DescriptionAttribute("The Save Result Option to Save the Data Query Result Data to a XML File with a fixed File Name or a Directory with Auto File Name.")>
     Public Property SaveResultXMLOption As DataQuery.SaveResultOptions
         Get
-            Return Nothing
+            Return _SaveResultXMLOption
         End Get
         Set(ByVal e As DataQuery.SaveResultOptions)
+            _SaveResultXMLOption = e
         End Set
     End Property
 
@@ -694,9 +740,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Output XML"), DisplayName("Save Result XML Location"), DescriptionAttribute("The Location of the File Name or Path to Save the XML Result Data of the Executed Data Command Query."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("XML files (*.xml)|*.xml|All files (*.*)|*.*"), SaveFile>
     Public Property SaveResultXMLLocation As String
         Get
-            Return Nothing
+            Return _SaveResultXMLLocation
         End Get
         Set(ByVal e As String)
+            _SaveResultXMLLocation = e
         End Set
     End Property
 
@@ -707,18 +754,20 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Output JSon"), DisplayName("Save Result JSon"), DescriptionAttribute("Enables the Option to Save the Data Query Result Data to a JSon File.")>
     Public Property SaveResultJSon As Boolean
         Get
-            Return True
+            Return _SaveResultJSon
         End Get
         Set(ByVal e As Boolean)
+            _SaveResultJSon = e
         End Set
     End Property
 
     <CategoryAttribute("Data Output JSon"), DisplayName("Save Result JSon Option"), DescriptionAttribute("The Save Result Option to Save the Data Query Result Data to a JSon File with a fixed File Name or a Directory with Auto File Name.")>
     Public Property SaveResultJSonOption As DataQuery.SaveResultOptions
         Get
-            Return Nothing
+            Return _SaveResultJSonOption
         End Get
         Set(ByVal e As DataQuery.SaveResultOptions)
+            _SaveResultJSonOption = e
         End Set
     End Property
 
@@ -728,9 +777,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Output JSon"), DisplayName("Save Result JSon Location"), DescriptionAttribute("The Location of the File Name or Path to Save the JSon Result Data of the Executed Data Command Query."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("JSon files (*.json)|*.json|All files (*.*)|*.*"), SaveFile>
     Public Property SaveResultJSonLocation As String
         Get
-            Return Nothing
+            Return _SaveResultJSonLocation
         End Get
         Set(ByVal e As String)
+            _SaveResultJSonLocation = e
         End Set
     End Property
 
@@ -741,9 +791,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Result CSV"), DisplayName("Result CSV With Header"), DescriptionAttribute("Enables the Column Header on the Data Results CSV.")>
     Public Property ResultCSVWithHeader As Boolean
         Get
-            Return True
+            Return _ResultCSVWithHeader
         End Get
         Set(ByVal e As Boolean)
+            _ResultCSVWithHeader = e
         End Set
     End Property
 
@@ -754,18 +805,20 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Result CSV"), DisplayName("Result CSV Separator"), DescriptionAttribute("The Separator for CSV Result Data.")>
     Public Property ResultCSVSeparator As Char
         Get
-            Return Nothing
+            Return _ResultCSVSeparator
         End Get
         Set(ByVal e As Char)
+            _ResultCSVSeparator = e
         End Set
     End Property
 
     <CategoryAttribute("Data Result CSV"), DisplayName("Result CSV Tab Delimited"), DescriptionAttribute("The CSV Result Data is Tab Delimited.")>
     Public Property ResultCSVTabDelimited As Boolean
         Get
-            Return True
+            Return _ResultCSVTabDelimited
         End Get
         Set(ByVal e As Boolean)
+            _ResultCSVTabDelimited = e
         End Set
     End Property
 
@@ -775,9 +828,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Result CSV"), DisplayName("Result CSV Text Qualifier"), DescriptionAttribute("The Text Qualifier for CSV Result Data.")>
     Public Property ResultCSVTextQualifier As Char
         Get
-            Return Nothing
+            Return _ResultCSVTextQualifier
         End Get
         Set(ByVal e As Char)
+            _ResultCSVTextQualifier = e
         End Set
     End Property
 
@@ -788,27 +842,30 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Output CSV"), DisplayName("Save Result XLSX"), DescriptionAttribute("Enables the Option to Save the Data Query Result Data to a XLSX File.")>
     Public Property SaveResultXLSX As Boolean
         Get
-            Return True
+            Return _SaveResultXLSX
         End Get
         Set(ByVal e As Boolean)
+            _SaveResultXLSX = e
         End Set
     End Property
 
     <CategoryAttribute("Data Output CSV"), DisplayName("Save Result CSV"), DescriptionAttribute("Enables the Option to Save the Data Query Result Data to a CSV File.")>
     Public Property SaveResultCSV As Boolean
         Get
-            Return True
+            Return _SaveResultCSV
         End Get
         Set(ByVal e As Boolean)
+            _SaveResultCSV = e
         End Set
     End Property
 
     <CategoryAttribute("Data Output CSV"), DisplayName("Save Result CSV Option"), DescriptionAttribute("The Save Result Option to Save the Data Query Result Data to a CSV File with a fixed File Name or a Directory with Auto File Name.")>
     Public Property SaveResultCSVOption As DataQuery.SaveResultOptions
         Get
-            Return Nothing
+            Return _SaveResultCSVOption
         End Get
         Set(ByVal e As DataQuery.SaveResultOptions)
+            _SaveResultCSVOption = e
         End Set
     End Property
 
@@ -819,9 +876,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Output CSV"), DisplayName("Save Result CSV / XLSX Location"), DescriptionAttribute("The Location of the File Name or Path to Save the CSV / XLSX Result Data of the Executed Data Command Query."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("CSV files (*.csv)|*.csv|All files (*.*)|*.*"), SaveFile()>
     Public Property SaveResultCSVLocation As String
         Get
-            Return Nothing
+            Return _SaveResultCSVLocation
         End Get
         Set(ByVal e As String)
+            _SaveResultCSVLocation = e
         End Set
     End Property
 
@@ -854,9 +912,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Reports"), DisplayName("Enable HTML Report"), DescriptionAttribute("Enables the HTML Report for the Executed Data Command Result Data.")>
     Public Property EnableHTMLReport As Boolean
         Get
-            Return True
+            Return _EnableHTMLReport
         End Get
         Set(ByVal e As Boolean)
+            _EnableHTMLReport = e
         End Set
     End Property
 
@@ -867,9 +926,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Reports"), DisplayName("Enable RSS Report"), DescriptionAttribute("Enables the RSS Report for the Executed Data Command Result Data.")>
     Public Property EnableRSSReport As Boolean
         Get
-            Return True
+            Return _EnableRSSReport
         End Get
         Set(ByVal e As Boolean)
+            _EnableRSSReport = e
         End Set
     End Property
 
@@ -880,54 +940,60 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data XSLT"), DisplayName("XSLT Enabled"), DescriptionAttribute("Enables the XSLT for the Executed Data Command Result Data.")>
     Public Property XSLTEnabled As Boolean
         Get
-            Return True
+            Return _XSLTEnabled
         End Get
         Set(ByVal e As Boolean)
+            _XSLTEnabled = e
         End Set
     End Property
 
     <CategoryAttribute("Data XSLT"), DisplayName("XSLT Encrypted"), DescriptionAttribute("The XSLT is Encrypted.")>
     Public Property XSLTEncrypted As Boolean
         Get
-            Return True
+            Return _XSLTEncrypted
         End Get
         Set(ByVal e As Boolean)
+            _XSLTEncrypted = e
         End Set
     End Property
 
     <CategoryAttribute("Data XSLT"), DisplayName("XSLT Source"), DescriptionAttribute("The XSLT Source for the Data Command.")>
     Public Property XSLTSource As DataStore.ResourceSources
         Get
-            Return Nothing
+            Return _XSLTSource
         End Get
         Set(ByVal e As DataStore.ResourceSources)
+            _XSLTSource = e
         End Set
     End Property
 
     <CategoryAttribute("Data XSLT"), DisplayName("XSLT Text"), DescriptionAttribute("The Embedded Text XSLT to be used for the Data Command Query."), EditorAttribute(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor))>
     Public Property XSLTText As String
         Get
-            Return Nothing
+            Return _XSLTText
         End Get
         Set(ByVal e As String)
+            _XSLTText = e
         End Set
     End Property
 
     <CategoryAttribute("Data XSLT"), DisplayName("XSLT File"), DescriptionAttribute("The Location of the XSLT File to be used for the Data Command Query."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("XSLT files (*.xslt)|*.xslt|All files (*.*)|*.*")>
     Public Property XSLTFile As String
         Get
-            Return Nothing
+            Return _XSLTFile
         End Get
         Set(ByVal e As String)
+            _XSLTFile = e
         End Set
     End Property
 
     <CategoryAttribute("Data XSLT"), DisplayName("XSLT Execute When"), DescriptionAttribute("When to Execute the Data XSLT.")>
     Public Property XSLTExecuteWhen As DataScriptBase.ExecuteWhens
         Get
-            Return Nothing
+            Return _XSLTExecuteWhen
         End Get
         Set(ByVal e As DataScriptBase.ExecuteWhens)
+            _XSLTExecuteWhen = e
         End Set
     End Property
 
@@ -938,36 +1004,40 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Report HTML"), DisplayName("Report Option"), DescriptionAttribute("The HTML Report Option for the Data Command.")>
     Public Property HTMLReportOption As DataQuery.HTMLReportOptions
         Get
-            Return Nothing
+            Return _HTMLReportOption
         End Get
         Set(ByVal e As DataQuery.HTMLReportOptions)
+            _HTMLReportOption = e
         End Set
     End Property
 
     <CategoryAttribute("Data Report HTML"), DisplayName("Report Text"), DescriptionAttribute("The Report Embedded Text RDL XML or XSLT to be used for the Data Command Query."), EditorAttribute(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor))>
     Public Property HTMLReportText As String
         Get
-            Return Nothing
+            Return _HTMLReportText
         End Get
         Set(ByVal e As String)
+            _HTMLReportText = e
         End Set
     End Property
 
     <CategoryAttribute("Data Report HTML"), DisplayName("Report File"), DescriptionAttribute("The Location of the Report File to be used for the Data Command Query."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("DRS files (*.drs)|*.drs|All files (*.*)|*.*")>
     Public Property HTMLReportFile As String
         Get
-            Return Nothing
+            Return _HTMLReportFile
         End Get
         Set(ByVal e As String)
+            _HTMLReportFile = e
         End Set
     End Property
 
     <CategoryAttribute("Data Output HTML"), DisplayName("Save HTML Report"), DescriptionAttribute("Enables the Option to Save the HTML Report for the Executed Data Command Result Data.")>
     Public Property SaveHTMLReport As Boolean
         Get
-            Return True
+            Return _SaveHTMLReport
         End Get
         Set(ByVal e As Boolean)
+            _SaveHTMLReport = e
         End Set
     End Property
 
@@ -977,27 +1047,30 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Output HTML"), DisplayName("Save HTML Report Option"), DescriptionAttribute("The Save HTML Report Option to Save with a fixed File Name or to a Directory with Auto File Name.")>
     Public Property SaveHTMLReportOption As DataQuery.SaveResultOptions
         Get
-            Return Nothing
+            Return _SaveHTMLReportOption
         End Get
         Set(ByVal e As DataQuery.SaveResultOptions)
+            _SaveHTMLReportOption = e
         End Set
     End Property
 
     <CategoryAttribute("Data Output HTML"), DisplayName("Save HTML Report Location"), DescriptionAttribute("Location of the File Name or Path to Save the HTML Report of the Executed Data Command Query."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("HTML files (*.html)|*.html|All files (*.*)|*.*"), SaveFile>
     Public Property SaveHTMLReportLocation As String
         Get
-            Return Nothing
+            Return _SaveHTMLReportLocation
         End Get
         Set(ByVal e As String)
+            _SaveHTMLReportLocation = e
         End Set
     End Property
 
     <CategoryAttribute("Data Output HTML"), DisplayName("Save PDF Report"), DescriptionAttribute("Enables the Option to Save a PDF copy of the HTML Report for the Executed Data Command Result Data.")>
     Public Property SaveHTMLReportToPDF As Boolean
         Get
-            Return True
+            Return _SaveHTMLReportToPDF
         End Get
         Set(ByVal e As Boolean)
+            _SaveHTMLReportToPDF = e
         End Set
     End Property
 
@@ -1008,18 +1081,20 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Output RSS"), DisplayName("Save RSS Feed"), DescriptionAttribute("Enables the Option to Save an RSS Feed for the Executed Data Command Result Data.")>
     Public Property SaveRSSFeed As Boolean
         Get
-            Return True
+            Return _SaveRSSFeed
         End Get
         Set(ByVal e As Boolean)
+            _SaveRSSFeed = e
         End Set
     End Property
 
     <CategoryAttribute("Data Output RSS"), DisplayName("Save RSS Feed with XSLT"), DescriptionAttribute("Enables the Option to Save the RSS Feed with a default XSL Transform thus formatting the Feed.")>
     Public Property SaveRSSFeedWithXSLT As Boolean
         Get
-            Return True
+            Return _SaveRSSFeedWithXSLT
         End Get
         Set(ByVal e As Boolean)
+            _SaveRSSFeedWithXSLT = e
         End Set
     End Property
 
@@ -1029,18 +1104,20 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Output RSS"), DisplayName("Save RSS Feed Option"), DescriptionAttribute("The Save RSS Feed Option to Save with a fixed File Name or to a Directory with Auto File Name.")>
     Public Property SaveRSSFeedOption As DataQuery.SaveResultOptions
         Get
-            Return Nothing
+            Return _SaveRSSFeedOption
         End Get
         Set(ByVal e As DataQuery.SaveResultOptions)
+            _SaveRSSFeedOption = e
         End Set
     End Property
 
     <CategoryAttribute("Data Output RSS"), DisplayName("Save RSS Feed Location"), DescriptionAttribute("Location of the File Name or Path to Save the RSS Feed of the Executed Data Command Query."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("RSS files (*.rss)|*.rss|All files (*.*)|*.*"), SaveFile>
     Public Property SaveRSSFeedLocation As String
         Get
-            Return Nothing
+            Return _SaveRSSFeedLocation
         End Get
         Set(ByVal e As String)
+            _SaveRSSFeedLocation = e
         End Set
     End Property
 
@@ -1052,72 +1129,80 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Report"), DisplayName("Report Instance"), DescriptionAttribute("Gets or sets the Data Report Instance to be used for the Data Command.")>
     Public Property ReportInstance As DataQuery.ReportInstances
         Get
-            Return Nothing
+            Return _ReportInstance
         End Get
         Set(ByVal e As DataQuery.ReportInstances)
+            _ReportInstance = e
         End Set
     End Property
 
     <CategoryAttribute("Data Report"), DisplayName("Report Type"), DescriptionAttribute("The Report Type to Execute against the Data Command.")>
     Public Property ReportType As DataReport.ReportTypes
         Get
-            Return Nothing
+            Return _ReportType
         End Get
         Set(ByVal e As DataReport.ReportTypes)
+            _ReportType = e
         End Set
     End Property
 
     <CategoryAttribute("Data Report"), DisplayName("Report File"), DescriptionAttribute("The Location to the Report File."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("DRS files (*.drs)|*.drs|XML files (*.xml)|*.xml|All files (*.*)|*.*")>
     Public Property ReportFile As String
         Get
-            Return Nothing
+            Return _ReportFile
         End Get
         Set(ByVal e As String)
+            _ReportFile = e
         End Set
     End Property
 
     <Browsable(False)>
     Public Property DataReportGUID As String
         Get
-            Return Nothing
+            Return _DataReportGUID
         End Get
         Set(ByVal e As String)
+            _DataReportGUID = e
         End Set
     End Property
 
     <CategoryAttribute("Data Migration"), DisplayName("Enabled"), DescriptionAttribute("Enables or Disables the option to Migrate Result Data to another Data Source.")>
     Public Property DataMigrationEnabled As Boolean
         Get
-            Return True
+            Return _DataMigrationEnabled
         End Get
         Set(ByVal e As Boolean)
+            _DataMigrationEnabled = e
         End Set
     End Property
 
     <CategoryAttribute("Data Migration"), DisplayName("Destination Instance"), DescriptionAttribute("Gets or sets the Data Destination Instance for Migration.")>
     Public Property DataDestinationInstance As DataQuery.DataSourceInstances
         Get
-            Return Nothing
+            Return _DataDestinationInstance
         End Get
         Set(ByVal e As DataQuery.DataSourceInstances)
+            _DataDestinationInstance = e
         End Set
     End Property
 
     <CategoryAttribute("Data Migration"), DisplayName("Destination Type"), DescriptionAttribute("Gets or sets the Data Destination Type.")>
     Public Property DataDestinationType As MIROVAN.DataEngine.Core.DataSourceTypes
         Get
-            Return Nothing
+            Return _DataDestinationType
         End Get
         Set(ByVal e As MIROVAN.DataEngine.Core.DataSourceTypes)
+            _DataDestinationType = e
         End Set
     End Property
 
     <CategoryAttribute("Data Migration"), DisplayName("Encrypt Connection String"), DescriptionAttribute("Gets or sets the option to Encrypt the Connection String for Security.")>
     Public Property EncryptDataDestinationConnectionString As Boolean
         Get
-            Return True
+            Return _EncryptDataDestinationConnectionString
         End Get
         Set(ByVal e As Boolean)
+            _EncryptDataDestinationConnectionString = e
         End Set
     End Property
 
@@ -1129,9 +1214,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Migration"), DisplayName("Connection String"), DescriptionAttribute("Gets or sets the Connection String associated with the Data Destination."), EditorAttribute(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor)), XmlIgnore()>
     Public Property DataDestinationConnectionString As String
         Get
-            Return Nothing
+            Return _DataDestinationConnectionString
         End Get
         Set(ByVal e As String)
+            _DataDestinationConnectionString = e
         End Set
     End Property
 
@@ -1142,9 +1228,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <XmlElement("DataDestinationConnectionString"), Browsable(False)>
     Public Property DestinationConnectionText As String
         Get
-            Return Nothing
+            Return _DestinationConnectionText
         End Get
         Set(ByVal e As String)
+            _DestinationConnectionText = e
         End Set
     End Property
 
@@ -1155,126 +1242,140 @@ Public Class DataQuery : Inherits DataSourceBase
     <Browsable(False)>
     Public Property DataDestinationConnectionGUID As String
         Get
-            Return Nothing
+            Return _DataDestinationConnectionGUID
         End Get
         Set(ByVal e As String)
+            _DataDestinationConnectionGUID = e
         End Set
     End Property
 
     <CategoryAttribute("Data Migration"), DisplayName("Destination Table Name"), DescriptionAttribute("Gets or sets the Data Table Name used for mapping the Result Data in the Migration.")>
     Public Property DataDestinationTableName As String
         Get
-            Return Nothing
+            Return _DataDestinationTableName
         End Get
         Set(ByVal e As String)
+            _DataDestinationTableName = e
         End Set
     End Property
 
     <CategoryAttribute("Data Migration"), DisplayName("Display Warning"), DescriptionAttribute("Gets or sets the option to display a Warning Dialog before attempting Data Migration.")>
     Public Property EnableDataMigrationWarning As Boolean
         Get
-            Return True
+            Return _EnableDataMigrationWarning
         End Get
         Set(ByVal e As Boolean)
+            _EnableDataMigrationWarning = e
         End Set
     End Property
 
     <CategoryAttribute("Data Migration"), DisplayName("Enable Log"), DescriptionAttribute("Gets or sets the option to Enable the Data Execution Log for the Data Migration.")>
     Public Property EnableDataMigrationLog As Boolean
         Get
-            Return True
+            Return _EnableDataMigrationLog
         End Get
         Set(ByVal e As Boolean)
+            _EnableDataMigrationLog = e
         End Set
     End Property
 
     <CategoryAttribute("Execution Options"), DisplayName("Add Execution Data"), DescriptionAttribute("The option to Add Execution Data to the Data Command Query Result Outputs.")>
     Public Property AddExecutionData As Boolean
         Get
-            Return True
+            Return _AddExecutionData
         End Get
         Set(ByVal e As Boolean)
+            _AddExecutionData = e
         End Set
     End Property
 
     <CategoryAttribute("Execution Options"), DisplayName("Enable Auto Execute"), DescriptionAttribute("The option to Automatically Execute the Data Command Query on Selection.")>
     Public Property EnableAutoExecute As Boolean
         Get
-            Return True
+            Return _EnableAutoExecute
         End Get
         Set(ByVal e As Boolean)
+            _EnableAutoExecute = e
         End Set
     End Property
 
     <CategoryAttribute("Script / Process"), DisplayName("Enabled"), DescriptionAttribute("Enables the option to Execute a Script or Process.")>
     Public Property ExecuteScript As Boolean
         Get
-            Return True
+            Return _ExecuteScript
         End Get
         Set(ByVal e As Boolean)
+            _ExecuteScript = e
         End Set
     End Property
 
     <CategoryAttribute("Script / Process"), DisplayName("File"), DescriptionAttribute("The Location of the Script or Process File to Execute."), EditorAttribute(GetType(UIFilenameEditor), GetType(Drawing.Design.UITypeEditor)), FileDialogFilter("VBS files (*.vbs)|*.vbs|PY files (*.py)|*.py|Java files (*.jar)|*.jar|All files (*.*)|*.*")>
     Public Property ScriptFile As String
         Get
-            Return Nothing
+            Return _ScriptFile
         End Get
         Set(ByVal e As String)
+            _ScriptFile = e
         End Set
     End Property
 
     <CategoryAttribute("Script / Process"), DisplayName("Arguments"), DescriptionAttribute("The Script or Process Arguments."), EditorAttribute(GetType(MultiLineTextEditor), GetType(Drawing.Design.UITypeEditor))>
     Public Property ScriptArguments As String
         Get
-            Return Nothing
+            Return _ScriptArguments
         End Get
         Set(ByVal e As String)
+            _ScriptArguments = e
         End Set
     End Property
 
     <CategoryAttribute("Script / Process"), DisplayName("Wait until Finished"), DescriptionAttribute("The option to Wait until the Script or Process has finished Executing.")>
     Public Property ScriptWait As Boolean
         Get
-            Return True
+            Return _ScriptWait
         End Get
         Set(ByVal e As Boolean)
+            _ScriptWait = e
         End Set
     End Property
 
     <CategoryAttribute("Data Command"), DisplayName("Data Mapping"), DescriptionAttribute("Gets or sets the Data Mapping for the Data Command Query.")>
     Public Property DataMapping As DataSourceMapping
         Get
-            Return Nothing
+            Return _DataMapping
         End Get
         Set(ByVal e As DataSourceMapping)
+            _DataMapping = e
         End Set
     End Property
 
     <CategoryAttribute("Data Security"), DisplayName("Enable Security"), DescriptionAttribute("Enables the Security options for the User Manager Security Module.")>
     Public Property EnableSecurity As Boolean
         Get
-            Return True
+            Return _EnableSecurity
         End Get
         Set(ByVal e As Boolean)
+            _EnableSecurity = e
         End Set
     End Property
 
     <CategoryAttribute("Data Security"), DisplayName("Is Hidden"), DescriptionAttribute("Gets or sets the option to Hide the Data Command Query from the User View.")>
     Public Property IsHidden As Boolean
         Get
-            Return True
+            Return _IsHidden
         End Get
         Set(ByVal e As Boolean)
+            _IsHidden = e
         End Set
     End Property
 
     <CategoryAttribute("Data Security"), DisplayName("Disable Execution"), DescriptionAttribute("Gets or sets the option to Disable Execution of the Data Command Query.")>
     Public Property DisableExecution As Boolean
         Get
-            Return True
+            Return _DisableExecution
         End Get
         Set(ByVal e As Boolean)
+            _DisableExecution = e
         End Set
     End Property
 
@@ -1285,9 +1386,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <CategoryAttribute("Data Security"), DisplayName("Security Protocol"), DescriptionAttribute("The Security Protocol for Data over a secure Internet connection.")>
     Public Property SecurityProtocol As DataQuery.SecurityProtocols
         Get
-            Return Nothing
+            Return _SecurityProtocol
         End Get
         Set(ByVal e As DataQuery.SecurityProtocols)
+            _SecurityProtocol = e
         End Set
     End Property
 
@@ -1298,9 +1400,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <ReadOnlyAttribute(True), DisplayName("Last Executed By"), DescriptionAttribute("The User Name of the Last Executer of the Data Command Query."), CategoryAttribute("Execution Details")>
     Public Property LastExecutedBy As String
         Get
-            Return Nothing
+            Return _LastExecutedBy
         End Get
         Set(ByVal e As String)
+            _LastExecutedBy = e
         End Set
     End Property
 
@@ -1310,9 +1413,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <ReadOnlyAttribute(True), DisplayName("Last Executed Date"), DescriptionAttribute("The Last Executed Date of the Data Command Query."), CategoryAttribute("Execution Details")>
     Public Property LastExecutedDate As Date
         Get
-            Return Nothing
+            Return _LastExecutedDate
         End Get
         Set(ByVal e As Date)
+            _LastExecutedDate = e
         End Set
     End Property
 
@@ -1322,9 +1426,10 @@ Public Class DataQuery : Inherits DataSourceBase
     <ReadOnlyAttribute(True), DisplayName("Executed Count"), DescriptionAttribute("The Total Number of Executions."), CategoryAttribute("Execution Details")>
     Public Property ExecutedCount As Integer
         Get
-            Return 0
+            Return _ExecutedCount
         End Get
         Set(ByVal e As Integer)
+            _ExecutedCount = e
         End Set
     End Property
 

@@ -33,7 +33,7 @@ Public NotInheritable Class JSon
 
     Public Shared Function Indent(
       ByVal json As String) As String
-        Return Nothing
+        Return Newtonsoft.Json.Linq.JToken.Parse(json).ToString(Newtonsoft.Json.Formatting.Indented)
     End Function
 
 #End Region
@@ -42,12 +42,14 @@ Public NotInheritable Class JSon
 
     Public Shared Function XmlToJSON(
       ByVal xmlString As String) As String
-        Return Nothing
+        Dim xml As New System.Xml.XmlDocument
+        xml.LoadXml(xmlString)
+        Return XmlToJSON(xml)
     End Function
 
     Public Shared Function XmlToJSON(
       ByVal xml As System.Xml.XmlDocument) As String
-        Return Nothing
+        Return Newtonsoft.Json.JsonConvert.SerializeXmlNode(xml, Newtonsoft.Json.Formatting.Indented, True)
     End Function
 
 #End Region
@@ -71,7 +73,7 @@ Public NotInheritable Class JSon
 
     Public Shared Function JsonToXmlString(
      ByVal json As String) As String
-        Return Nothing
+        Return JSonToXML(json).OuterXml
     End Function
 
     ''' <summary>
@@ -81,12 +83,14 @@ Public NotInheritable Class JSon
     Public Shared Function JSonToXML(
      ByVal json As String,
      ByVal hasHeaders As Boolean) As String
-        Return Nothing
+        Return JSonToXML(json).OuterXml
     End Function
 
     Public Shared Function JSonToXML(
      ByVal json As String) As System.Xml.XmlDocument
-        Return Nothing
+        ' The data goes under one root element; the items of a top-level array become Item elements.
+        If json.Trim.StartsWith("[") Then json = "{""Item"":" & json & "}"
+        Return Newtonsoft.Json.JsonConvert.DeserializeXmlNode(json, "root")
     End Function
 
     ''' <summary>
@@ -97,12 +101,19 @@ Public NotInheritable Class JSon
         ByVal data As String,
         Optional ByVal RootElementName As String = "root",
         Optional ByVal IncludeDataSetSchema As Boolean = False) As String
-        Return Nothing
+        If data.Trim.StartsWith("[") Then data = "{""Item"":" & data & "}"
+        Dim xml As System.Xml.XmlDocument = Newtonsoft.Json.JsonConvert.DeserializeXmlNode(data, RootElementName)
+        If Not IncludeDataSetSchema Then Return xml.OuterXml
+        Dim ds As New DataSet
+        ds.ReadXml(New System.IO.StringReader(xml.OuterXml))
+        Dim text As New System.IO.StringWriter
+        ds.WriteXml(text, XmlWriteMode.WriteSchema)
+        Return text.ToString
     End Function
 
     Public Shared Function GetJsonData(
     ByVal data As String) As String
-        Return Nothing
+        Return XmlToJSON(data)
     End Function
 
 #End Region

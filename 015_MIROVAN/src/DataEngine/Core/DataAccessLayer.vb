@@ -62,6 +62,9 @@ Namespace DataEngine.Core
         ''' </param>
         Public Sub New(ByVal DbCommand As System.Data.Common.DbCommand)
 
+            Me.DataCommand = DbCommand
+            If Not DbCommand Is Nothing Then Me.m_DBConnection = DbCommand.Connection
+
         End Sub
 
         ''' <summary>
@@ -97,6 +100,7 @@ Namespace DataEngine.Core
         ''' </param>
         Public Sub New(ByVal DataSourceType As DataSourceTypes, ByVal ConnectionString As String)
 
+            Me.DataSourceType = DataSourceType
             Me.ConnectionString = ConnectionString
 
         End Sub
@@ -366,7 +370,8 @@ Namespace DataEngine.Core
         ''' </summary>
         Public Function ExecuteReader() As System.Data.IDataReader
 
-            Return Nothing
+            Me.Open()
+            Return Me.m_DataCommand.ExecuteReader()
 
         End Function
 
@@ -376,7 +381,8 @@ Namespace DataEngine.Core
         ''' <param name="sqlStatement">Specifies the Command Text to Execute.</param>
         Public Function ExecuteReader(ByVal sqlStatement As String) As System.Data.IDataReader
 
-            Return Nothing
+            Me.CommandText = sqlStatement
+            Return Me.ExecuteReader()
 
         End Function
 
@@ -385,13 +391,15 @@ Namespace DataEngine.Core
         ''' </summary>
         Public Function ExecuteScalar() As Object
 
-            Return Nothing
+            Me.Open()
+            Return Me.m_DataCommand.ExecuteScalar()
 
         End Function
 
         Public Function ExecuteScalar(ByVal sqlStatement As String) As Object
 
-            Return Nothing
+            Me.CommandText = sqlStatement
+            Return Me.ExecuteScalar()
 
         End Function
 
@@ -556,13 +564,16 @@ Namespace DataEngine.Core
         ''' </summary>
         Public Function ExecuteNonQuery() As Integer
 
-            Return Nothing
+            Me.Open()
+            Me.m_RowsAffected = Me.m_DataCommand.ExecuteNonQuery()
+            Return Me.m_RowsAffected
 
         End Function
 
         Public Function ExecuteNonQuery(ByVal sqlStatement As String) As Integer
 
-            Return Nothing
+            Me.CommandText = sqlStatement
+            Return Me.ExecuteNonQuery()
 
         End Function
 
@@ -571,7 +582,25 @@ Namespace DataEngine.Core
         ''' </summary>
         Public Function ExecuteDataSet() As Data.DataSet
 
-            Return Nothing
+            Dim ds As New Data.DataSet
+            Dim dt As New Data.DataTable(If(String.IsNullOrEmpty(Me.m_TableName), "Table", Me.m_TableName))
+            Me.m_RowsRead = 0
+            Using dr As System.Data.IDataReader = Me.ExecuteReader()
+                ' The reader's columns become the table's columns; rows stop at RowLimit when it is set.
+                For i As Integer = 0 To dr.FieldCount - 1
+                    dt.Columns.Add(dr.GetName(i), dr.GetFieldType(i))
+                Next
+                While dr.Read() AndAlso Not Me.m_ReadCancelled AndAlso (Me.m_RowLimit <= 0 OrElse Me.m_RowsRead < Me.m_RowLimit)
+                    Dim values(dr.FieldCount - 1) As Object
+                    dr.GetValues(values)
+                    dt.Rows.Add(values)
+                    Me.m_RowsRead += 1
+                End While
+                Me.m_RowsAffected = dr.RecordsAffected
+            End Using
+            ds.Tables.Add(dt)
+            ds.AcceptChanges()
+            Return ds
 
         End Function
 
@@ -581,7 +610,8 @@ Namespace DataEngine.Core
         ''' <param name="sqlStatement">Specifies the Command Text to Execute.</param>
         Public Function ExecuteDataSet(ByVal sqlStatement As String) As Data.DataSet
 
-            Return Nothing
+            Me.CommandText = sqlStatement
+            Return Me.ExecuteDataSet()
 
         End Function
 
@@ -596,6 +626,12 @@ Namespace DataEngine.Core
         ''' <param name="value">Specifies the Value of the Parameter to be added to the Collection. Use DBNull.Value to indicate a null value.</param>
         Public Sub AddParameter(ByVal parameterName As String, ByVal value As Object)
 
+            Me.Open()
+            Dim p As System.Data.Common.DbParameter = Me.m_DataCommand.CreateParameter()
+            p.ParameterName = parameterName
+            p.Value = If(value Is Nothing, DBNull.Value, value)
+            Me.m_DataCommand.Parameters.Add(p)
+
         End Sub
 
         ''' <summary>
@@ -603,6 +639,9 @@ Namespace DataEngine.Core
         ''' </summary>
         ''' <param name="value">Specifies the new IDbDataParameter to add to the Parameters collection.</param>
         Public Sub AddParameter(ByVal value As System.Data.IDataParameter)
+
+            Me.Open()
+            Me.m_DataCommand.Parameters.Add(value)
 
         End Sub
 
@@ -615,9 +654,17 @@ Namespace DataEngine.Core
         ''' </summary>
         Public Sub Open()
 
+            If Me.m_DBConnection Is Nothing Then Me.SetConnectionInstance()
+            If Me.m_DBConnection.State <> ConnectionState.Open Then Me.m_DBConnection.Open()
+            If Me.m_DataCommand Is Nothing Then Me.SetProviderInstance()
+            If Not String.IsNullOrEmpty(Me.m_CommandText) Then Me.m_DataCommand.CommandText = Me.m_CommandText
+            If Me.m_CommandTimeout > 0 Then Me.m_DataCommand.CommandTimeout = Me.m_CommandTimeout
+
         End Sub
 
         Private Sub SetProviderInstance()
+
+            Me.m_DataCommand = Me.m_DBConnection.CreateCommand()
 
         End Sub
 
@@ -625,6 +672,17 @@ Namespace DataEngine.Core
         ''' Creates a new instance of the Connection.
         ''' </summary>
         Private Sub SetConnectionInstance()
+
+            Select Case Me.m_DataSourceType
+                Case DataSourceTypes.Postgre
+                    Me.m_DBConnection = New Npgsql.NpgsqlConnection(Me.m_ConnectionString)
+                Case DataSourceTypes.MySQL
+                    Me.m_DBConnection = New MySql.Data.MySqlClient.MySqlConnection(Me.m_ConnectionString)
+                Case DataSourceTypes.Microsoft_SQL_Server
+                    Me.m_DBConnection = New SqlConnection(Me.m_ConnectionString)
+                Case Else
+                    Throw New NotSupportedException("The Data Source Type " & Me.m_DataSourceType.ToString & " has no Database Provider.")
+            End Select
 
         End Sub
 
@@ -648,6 +706,8 @@ Namespace DataEngine.Core
         ''' </summary>
         Public Overloads Sub Close()
 
+            If Not Me.m_DBConnection Is Nothing Then Me.m_DBConnection.Close()
+
         End Sub
 
         ''' <summary>
@@ -656,7 +716,7 @@ Namespace DataEngine.Core
         ''' <param name="sqlStatement">Specifies the Command Text to Execute against the given Data Source.</param>
         Public Function ExecuteAsync(ByVal sqlStatement As String) As DataSet
 
-            Return Nothing
+            Return Me.ExecuteDataSet(sqlStatement)
 
         End Function
 
@@ -673,7 +733,7 @@ Namespace DataEngine.Core
         ''' </remarks>
         Public Function ExecuteAsync() As DataSet
 
-            Return Nothing
+            Return Me.ExecuteDataSet()
 
         End Function
 

@@ -180,7 +180,7 @@ Public Class DataCSV : Implements IDisposable
 	<XmlIgnore()>
 	Public ReadOnly Property CSV As String
 		Get
-			Return Nothing
+			Return _CSV
 		End Get
 	End Property
 
@@ -193,7 +193,7 @@ Public Class DataCSV : Implements IDisposable
 	<XmlIgnore()>
 	Public ReadOnly Property RowCount As Integer
 		Get
-			Return 0
+			Return If(DataTable Is Nothing, 0, DataTable.Rows.Count)
 		End Get
 	End Property
 
@@ -206,7 +206,7 @@ Public Class DataCSV : Implements IDisposable
 	<Browsable(False)>
 	Public ReadOnly Property Data As String()
 		Get
-			Return Nothing
+			Return _Data
 		End Get
 	End Property
 
@@ -220,9 +220,10 @@ Public Class DataCSV : Implements IDisposable
 	<Category("Data CSV")>
 	Public Property Header As Boolean
 		Get
-			Return True
+			Return _Header
 		End Get
 		Set(ByVal value As Boolean)
+			_Header = value
 		End Set
 	End Property
 
@@ -236,9 +237,10 @@ Public Class DataCSV : Implements IDisposable
 	<Category("Data CSV")>
 	Public Property Separator As Char
 		Get
-			Return ChrW(0)
+			Return _Separator
 		End Get
 		Set(ByVal value As Char)
+			_Separator = value
 		End Set
 	End Property
 
@@ -252,9 +254,10 @@ Public Class DataCSV : Implements IDisposable
 	<Category("Data CSV")>
 	Public Property TextQualifier As Char
 		Get
-			Return ChrW(0)
+			Return _Text_Qualifier
 		End Get
 		Set(ByVal value As Char)
+			_Text_Qualifier = value
 		End Set
 	End Property
 
@@ -267,9 +270,10 @@ Public Class DataCSV : Implements IDisposable
 	<Browsable(False)>
 	Public Property Truncate As Boolean
 		Get
-			Return True
+			Return _Truncate
 		End Get
 		Set(ByVal value As Boolean)
+			_Truncate = value
 		End Set
 	End Property
 
@@ -283,9 +287,10 @@ Public Class DataCSV : Implements IDisposable
 	<Description("The Name of the Data Set for the CSV Data.")>
 	Public Property DataName As String
 		Get
-			Return Nothing
+			Return _DataName
 		End Get
 		Set(ByVal value As String)
+			_DataName = value
 		End Set
 	End Property
 
@@ -299,9 +304,10 @@ Public Class DataCSV : Implements IDisposable
 	<Description("The Name of the Data Table for the CSV Data.")>
 	Public Property TableName As String
 		Get
-			Return Nothing
+			Return _TableName
 		End Get
 		Set(ByVal value As String)
+			_TableName = value
 		End Set
 	End Property
 
@@ -314,9 +320,10 @@ Public Class DataCSV : Implements IDisposable
 	<Browsable(False)>
 	Public Property DataSet As DataSet
 		Get
-			Return Nothing
+			Return _Data_Set
 		End Get
 		Set(ByVal value As DataSet)
+			_Data_Set = value
 		End Set
 	End Property
 
@@ -329,7 +336,8 @@ Public Class DataCSV : Implements IDisposable
 		Get
 			' Unlike DataSet, this property has no Browsable(False) or XmlIgnore attribute, so a
 			' property grid lists it. DataRows is the same.
-			Return Nothing
+			If _Data_Set Is Nothing OrElse _Data_Set.Tables.Count = 0 Then Return Nothing
+			Return _Data_Set.Tables(0)
 		End Get
 	End Property
 
@@ -340,7 +348,7 @@ Public Class DataCSV : Implements IDisposable
 	''' ----------------------------------------------------------------------------------
 	Public ReadOnly Property DataRows As DataRowCollection
 		Get
-			Return Nothing
+			Return If(DataTable Is Nothing, Nothing, DataTable.Rows)
 		End Get
 	End Property
 
@@ -350,6 +358,9 @@ Public Class DataCSV : Implements IDisposable
 	''' </summary>
 	''' ----------------------------------------------------------------------------------
 	Public Sub Clear()
+		_CSV = Nothing
+		_Data = Nothing
+		_Data_Set = New DataSet
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -358,6 +369,7 @@ Public Class DataCSV : Implements IDisposable
 	''' </summary>
 	''' ----------------------------------------------------------------------------------
 	Public Overloads Sub Load(ByVal File_Path As String)
+		Pre_Process(File_Path)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -367,6 +379,8 @@ Public Class DataCSV : Implements IDisposable
 	''' <param name="Separator">The Separator Character.</param>
 	''' ----------------------------------------------------------------------------------
 	Public Overloads Sub Load(ByVal File_Path As String, ByVal Separator As Char)
+		_Separator = Separator
+		Pre_Process(File_Path)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -377,6 +391,9 @@ Public Class DataCSV : Implements IDisposable
 	''' <param name="Truncate">Variable is used to Truncate the Data. If True all the Data will be Truncated. If False Data not in a Header will be Trimmed.</param>
 	''' ----------------------------------------------------------------------------------
 	Public Overloads Sub Load(ByVal File_Path As String, ByVal Separator As Char, ByVal Truncate As Boolean)
+		_Separator = Separator
+		_Truncate = Truncate
+		Pre_Process(File_Path)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -387,6 +404,9 @@ Public Class DataCSV : Implements IDisposable
 	''' <param name="Text_Qualifier">The Text Qualifier.</param>
 	''' ----------------------------------------------------------------------------------
 	Public Overloads Sub Load(ByVal File_Path As String, ByVal Separator As Char, ByVal Text_Qualifier As Char)
+		_Separator = Separator
+		_Text_Qualifier = Text_Qualifier
+		Pre_Process(File_Path)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -398,6 +418,10 @@ Public Class DataCSV : Implements IDisposable
 	''' <param name="Truncate">Variable is used to Truncate the Data. If True all the Data will be Truncated. If False Data not in a Header will be Trimmed.</param>
 	''' ----------------------------------------------------------------------------------
 	Public Overloads Sub Load(ByVal File_Path As String, ByVal Separator As Char, ByVal Text_Qualifier As Char, ByVal Truncate As Boolean)
+		_Separator = Separator
+		_Text_Qualifier = Text_Qualifier
+		_Truncate = Truncate
+		Pre_Process(File_Path)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -407,6 +431,8 @@ Public Class DataCSV : Implements IDisposable
 	''' <param name="Header">Removes the Top Line of the CSV (The Column Names).</param>
 	''' ----------------------------------------------------------------------------------
 	Public Overloads Sub Load(ByVal File_Path As String, ByVal Header As Boolean)
+		_Header = Header
+		Pre_Process(File_Path)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -415,6 +441,7 @@ Public Class DataCSV : Implements IDisposable
 	''' </summary>
 	''' ----------------------------------------------------------------------------------
 	Public Sub LoadFile(ByVal File_Path As String)
+		Load(File_Path)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -424,6 +451,7 @@ Public Class DataCSV : Implements IDisposable
 	''' <param name="Header">Removes the Top Line of the CSV (The Column Names).</param>
 	''' ----------------------------------------------------------------------------------
 	Public Sub LoadFile(ByVal File_Path As String, ByVal Header As Boolean)
+		Load(File_Path, Header)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -433,6 +461,7 @@ Public Class DataCSV : Implements IDisposable
 	''' <param name="Separator">The Separator Character.</param>
 	''' ----------------------------------------------------------------------------------
 	Public Sub LoadFile(ByVal File_Path As String, ByVal Separator As Char)
+		Load(File_Path, Separator)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -443,6 +472,7 @@ Public Class DataCSV : Implements IDisposable
 	''' <param name="Truncate">Variable is used to Truncate the Data. If True all the Data will be Truncated. If False Data not in a Header will be Trimmed.</param>
 	''' ----------------------------------------------------------------------------------
 	Public Sub LoadFile(ByVal File_Path As String, ByVal Separator As Char, ByVal Truncate As Boolean)
+		Load(File_Path, Separator, Truncate)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -453,6 +483,7 @@ Public Class DataCSV : Implements IDisposable
 	''' <param name="Text_Qualifier">The Text Qualifier.</param>
 	''' ----------------------------------------------------------------------------------
 	Public Sub LoadFile(ByVal File_Path As String, ByVal Separator As Char, ByVal Text_Qualifier As Char)
+		Load(File_Path, Separator, Text_Qualifier)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -465,6 +496,7 @@ Public Class DataCSV : Implements IDisposable
 	''' ----------------------------------------------------------------------------------
 	Public Sub LoadFile(ByVal File_Path As String, ByVal Separator As Char, ByVal Text_Qualifier As Char,
 												  ByVal Truncate As Boolean)
+		Load(File_Path, Separator, Text_Qualifier, Truncate)
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -473,7 +505,7 @@ Public Class DataCSV : Implements IDisposable
 	''' </summary>
 	''' ----------------------------------------------------------------------------------
 	Public Function GetXML() As String
-		Return Nothing
+		Return If(_Data_Set Is Nothing, Nothing, _Data_Set.GetXml())
 	End Function
 
 	''' ----------------------------------------------------------------------------------
@@ -482,7 +514,25 @@ Public Class DataCSV : Implements IDisposable
 	''' </summary>
 	''' ----------------------------------------------------------------------------------
 	Public Function GetCSV(Optional ByVal Dont_Register_Trace As Boolean = False, Optional ByVal Ignore_Items As String = "") As String
-		Return Nothing
+		If DataTable Is Nothing Then Return Nothing
+		Dim ignored As New List(Of String)(Ignore_Items.Split(New Char() {","c, ";"c}, StringSplitOptions.RemoveEmptyEntries))
+		Dim columns As New List(Of DataColumn)
+		For Each column As DataColumn In DataTable.Columns
+			If Not ignored.Contains(column.ColumnName) Then columns.Add(column)
+		Next
+		Dim text As New System.Text.StringBuilder
+		Dim quote As Func(Of Object, String) = Function(value)
+												   Dim s As String = If(value Is Nothing OrElse TypeOf value Is DBNull, "", Convert.ToString(value))
+												   If s.IndexOf(_Separator) >= 0 OrElse s.IndexOf(_Text_Qualifier) >= 0 OrElse s.IndexOfAny(New Char() {ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+													   s = _Text_Qualifier & s.Replace(_Text_Qualifier, _Text_Qualifier & _Text_Qualifier) & _Text_Qualifier
+												   End If
+												   Return s
+											   End Function
+		If _Header Then text.AppendLine(String.Join(_Separator, columns.Select(Function(c) quote(c.ColumnName))))
+		For Each row As DataRow In DataTable.Rows
+			text.AppendLine(String.Join(_Separator, columns.Select(Function(c) quote(row(c)))))
+		Next
+		Return text.ToString
 	End Function
 
 	''' ----------------------------------------------------------------------------------
@@ -492,6 +542,38 @@ Public Class DataCSV : Implements IDisposable
 	''' <param name="File_Path">The Local or Remote Path of the Data File.</param>
 	''' ----------------------------------------------------------------------------------
 	Private Sub Pre_Process(ByVal File_Path As String)
+		' Reads the file and parses its records (quoted fields may hold separators and line breaks)
+		' into one table named after the file, its columns from the header row or Column1..n.
+		Clear()
+		_CSV = IO.File.ReadAllText(File_Path)
+		_Data = _CSV.Split(New String() {ControlChars.CrLf, ControlChars.Lf}, StringSplitOptions.None)
+		Dim table As New DataTable(If(String.IsNullOrEmpty(_TableName), IO.Path.GetFileNameWithoutExtension(File_Path), _TableName))
+		Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(New IO.StringReader(_CSV))
+			parser.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
+			parser.SetDelimiters(_Separator.ToString)
+			parser.HasFieldsEnclosedInQuotes = True
+			parser.TrimWhiteSpace = _Truncate
+			Dim first As Boolean = True
+			While Not parser.EndOfData
+				Dim fields As String() = parser.ReadFields()
+				If fields Is Nothing Then Continue While
+				If first Then
+					For index As Integer = 0 To fields.Length - 1
+						table.Columns.Add(If(_Header AndAlso fields(index) <> "" AndAlso Not table.Columns.Contains(fields(index)), fields(index), "Column" & (index + 1)))
+					Next
+					first = False
+					If _Header Then Continue While
+				End If
+				Dim row As DataRow = table.NewRow
+				For index As Integer = 0 To Math.Min(fields.Length, table.Columns.Count) - 1
+					row(index) = fields(index)
+				Next
+				table.Rows.Add(row)
+			End While
+		End Using
+		If Not String.IsNullOrEmpty(_DataName) Then _Data_Set.DataSetName = _DataName
+		_Data_Set.Tables.Add(table)
+		_Data_Set.AcceptChanges()
 	End Sub
 
 	''' ----------------------------------------------------------------------------------
@@ -564,7 +646,9 @@ Public Class DataCSV : Implements IDisposable
 	Public Shared Function XMLToCSV(ByVal XML_Text As String, Optional ByVal Ignore_Items As String = "") As String
 		' This is Shared, like Transpose, so it can be called without building or loading a
 		' DataCSV instance.
-		Return Nothing
+		Dim csv As New DataCSV
+		csv.DataSet.ReadXml(New IO.StringReader(XML_Text))
+		Return csv.GetCSV(False, Ignore_Items)
 	End Function
 End Class
 End Namespace

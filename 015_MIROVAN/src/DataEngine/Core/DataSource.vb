@@ -48,11 +48,13 @@ Public Class DataSource
     End Sub
 
     Public Sub New(ByVal e As DataSourceTypes)
-        '
+        _type = e
+        _connection = New DataSourceConnection(e)
     End Sub
 
     Public Sub New(ByVal e As DataSourceTypes, ByVal p As String)
-        '
+        MyClass.New(e)
+        Me.ConnectionString = p
     End Sub
 
     ''' <summary>
@@ -72,7 +74,7 @@ Public Class DataSource
 	<System.ComponentModel.Browsable(False)> _
 	Public ReadOnly Property Connection() As DataSourceConnection
         Get
-     		Return Nothing
+            Return _connection
         End Get
     End Property
 
@@ -116,7 +118,7 @@ Public Class DataSource
     <System.ComponentModel.Browsable(False)> _
     Public ReadOnly Property DBConnection() As DbConnection
         Get
-            Return Nothing
+            Return _dbConnection
         End Get
     End Property
 
@@ -148,10 +150,10 @@ Public Class DataSource
 	<System.ComponentModel.Description("Gets or sets the Data Source Type.")> _
 	Public Property Type() As DataSourceTypes
 		Get
-			Return Nothing
+			Return _type
 	    End Get
 	    Set(ByVal value As DataSourceTypes)
-			'
+			_type = value
 	    End Set
     End Property
 
@@ -164,10 +166,10 @@ Public Class DataSource
 	<System.ComponentModel.Category("Data Source")> _
 	Public Property ConnectionString() As String 
 		Get 
-			Return Nothing
+			Return _connection.ConnectionString
 		End Get
 		Set 
-			'
+			_connection.ConnectionString = value
 		End Set
 	End Property
 
@@ -236,7 +238,7 @@ Public Class DataSource
     <System.ComponentModel.Browsable(False)> _
     Public ReadOnly Property DataPath() As String
         Get
-			Return Nothing
+			Return If(IsDataBase, Nothing, ConnectionString)
 		End Get
     End Property
 
@@ -248,7 +250,12 @@ Public Class DataSource
     <System.ComponentModel.Browsable(False)> _
     Public ReadOnly Property IsDataBase() As Boolean
         Get
-            Return True
+            Select Case _type
+                Case DataSourceTypes.Microsoft_SQL_Server, DataSourceTypes.Microsoft_Access, DataSourceTypes.OleDB, DataSourceTypes.ODBC,
+                     DataSourceTypes.MySQL, DataSourceTypes.Oracle, DataSourceTypes.Postgre, DataSourceTypes.Firebird, DataSourceTypes.SQLite
+                    Return True
+            End Select
+            Return False
         End Get
     End Property
 
@@ -260,7 +267,11 @@ Public Class DataSource
     <System.ComponentModel.Browsable(False)> _
     Public ReadOnly Property IsDataFile() As Boolean
         Get
-            Return True
+            Select Case _type
+                Case DataSourceTypes.XML, DataSourceTypes.CSV, DataSourceTypes.XLS, DataSourceTypes.XLSX, DataSourceTypes.JSon
+                    Return True
+            End Select
+            Return False
         End Get
     End Property
 
@@ -275,7 +286,8 @@ Public Class DataSource
     <System.ComponentModel.DisplayName("Location")> _
     Public ReadOnly Property Location() As String
         Get
-			Return Nothing
+			If Not IsDataBase Then Return IO.Path.GetDirectoryName(ConnectionString)
+			Return ConnectionKey("Server", "Host", "Data Source")
 		End Get
     End Property
 
@@ -286,7 +298,8 @@ Public Class DataSource
 	<System.ComponentModel.Category("Data Source")> _
 	Public ReadOnly Property Name() As String
 		Get 
-			Return Nothing
+			If Not IsDataBase Then Return IO.Path.GetFileName(ConnectionString)
+			Return ConnectionKey("Database", "Initial Catalog")
 		End Get
     End Property
 
@@ -340,7 +353,7 @@ Public Class DataSource
     <System.ComponentModel.Browsable(False)> _
     Public ReadOnly Property IsInitialized() As Boolean			
 		Get 
-			Return True
+			Return _isInitialized
 		End Get
     End Property
 
@@ -352,7 +365,7 @@ Public Class DataSource
     <System.ComponentModel.Browsable(False)> _
     Public ReadOnly Property IsOpen() As Boolean
 		Get 
-			Return True
+			Return _isInitialized AndAlso (_dbConnection Is Nothing OrElse _dbConnection.State = Data.ConnectionState.Open)
 		End Get
     End Property
 
@@ -360,7 +373,7 @@ Public Class DataSource
     <System.ComponentModel.Browsable(False)> _
     Public ReadOnly Property IsClosed() As Boolean
 		Get 
-			Return True
+			Return Not IsOpen
 		End Get
     End Property
 
@@ -371,7 +384,7 @@ Public Class DataSource
     <System.ComponentModel.Browsable(False)> _
     Public ReadOnly Property ConnectionState() As ConnectionState
 		Get
-			Return Nothing
+			Return If(IsOpen, Data.ConnectionState.Open, Data.ConnectionState.Closed)
 		End Get
     End Property
 
@@ -385,7 +398,7 @@ Public Class DataSource
     <System.ComponentModel.Description("The Connection Time of the Data Connection.")> _
     Public ReadOnly Property ConnectionTime() As Date
         Get
-			Return Nothing
+			Return _connectionTime
 		End Get
     End Property
 
@@ -444,25 +457,27 @@ Public Class DataSource
 	''' It may also be used to build the path of the target file to initialize against.
 	''' </remarks>
 	Public Function Initialize(ByVal e As String) As Boolean
-	    Return True
+	    Me.ConnectionString = e
+	    Return Not String.IsNullOrEmpty(e)
 	End Function
 
 	''' <summary>
 	''' This overload takes the source type explicitly instead of keeping the current Type.
 	''' </summary>
 	Public Function Initialize(ByVal e As DataSourceTypes, ByVal p As String) As Boolean
-		Return True 
+		_type = e
+		Return Initialize(p)
 	End Function
 
     Public Function Open(ByVal e As String) As Boolean
-        Return True
+        Return Initialize(e) AndAlso Open()
     End Function
 
     ''' <summary>
     ''' This mirrors Initialize(DataSourceTypes, String) but opens instead of only initializing.
     ''' </summary>
     Public Function Open(ByVal e As DataSourceTypes, ByVal p As String) As Boolean
-		Return True
+		Return Initialize(e, p) AndAlso Open()
 	End Function
 
 #Region "   OLEDB   "
@@ -508,7 +523,25 @@ Public Class DataSource
     ''' This overload takes no connection string and works from what the instance already holds.
     ''' </summary>
     Public Function Open() As Boolean
-        Return True
+        ' A database opens its connection; a file or directory source is open when it exists.
+        Try
+            If IsDataBase Then
+                Dim dal As New DataAccessLayer(_type, ConnectionString)
+                dal.Open()
+                _dbConnection = dal.DBConnection
+                _isInitialized = True
+            ElseIf _type = DataSourceTypes.Dir_To_XML Then
+                _isInitialized = IO.Directory.Exists(ConnectionString)
+            ElseIf IsDataFile Then
+                _isInitialized = IO.File.Exists(ConnectionString)
+            Else
+                _isInitialized = Not String.IsNullOrEmpty(ConnectionString)
+            End If
+        Catch ex As Exception
+            _isInitialized = False
+        End Try
+        If _isInitialized Then SetConnectionTime(Now)
+        Return _isInitialized
     End Function
 
     ''' <summary>
@@ -519,7 +552,7 @@ Public Class DataSource
     End Function
 
     Public Function InitializeXML(ByVal e As String) As Boolean
-        Return True
+        Return Initialize(DataSourceTypes.XML, e)
     End Function
 
     Public Function InitializeJSon() As Boolean
@@ -527,7 +560,7 @@ Public Class DataSource
     End Function
 
     Public Function InitializeJSon(ByVal e As String) As Boolean
-        Return True
+        Return Initialize(DataSourceTypes.JSon, e)
     End Function
 
     Public Function InitializeDirToXML() As Boolean
@@ -535,7 +568,7 @@ Public Class DataSource
     End Function
 
     Public Function InitializeDirToXML(ByVal e As String) As Boolean
-        Return True
+        Return Initialize(DataSourceTypes.Dir_To_XML, e)
     End Function
 
     Public Function InitializeWebServiceXML() As Boolean
@@ -559,7 +592,7 @@ Public Class DataSource
     End Function
 
     Public Function InitializeCSV(ByVal e As String) As Boolean
-        Return True
+        Return Initialize(DataSourceTypes.CSV, e)
     End Function
 
     Public Function InitializeXLS() As Boolean
@@ -567,7 +600,7 @@ Public Class DataSource
     End Function
 
     Public Function InitializeXLS(ByVal e As String) As Boolean
-        Return True
+        Return Initialize(DataSourceTypes.XLS, e)
     End Function
 
     Public Function InitializeXLSX() As Boolean
@@ -575,7 +608,7 @@ Public Class DataSource
     End Function
 
     Public Function InitializeXLSX(ByVal e As String) As Boolean
-        Return True
+        Return Initialize(DataSourceTypes.XLSX, e)
     End Function
 
     Public Function InitializeWebScraperURL() As Boolean
@@ -610,7 +643,7 @@ Public Class DataSource
     ''' It may also be used to build the path of the target file to initialize against.
     ''' </remarks>
     Public Function OpenXML(ByVal e As String) As Boolean
-        Return True
+        Return Open(DataSourceTypes.XML, e)
     End Function
 
     ''' <summary>
@@ -627,7 +660,7 @@ Public Class DataSource
     ''' It may also be used to build the path of the target file to initialize against.
     ''' </remarks>
     Public Function OpenCSV(ByVal e As String) As Boolean
-        Return True
+        Return Open(DataSourceTypes.CSV, e)
     End Function
 
     ''' <summary>
@@ -644,7 +677,7 @@ Public Class DataSource
     ''' It may also be used to build the path of the target file to initialize against.
     ''' </remarks>
     Public Function OpenJSon(ByVal e As String) As Boolean
-        Return True
+        Return Open(DataSourceTypes.JSon, e)
     End Function
 
     ''' <summary>
@@ -661,7 +694,7 @@ Public Class DataSource
     ''' It may also be used to build the path of the target directory to initialize against.
     ''' </remarks>
     Public Function OpenDirToXML(ByVal e As String) As Boolean
-        Return True
+        Return Open(DataSourceTypes.Dir_To_XML, e)
     End Function
 
     ''' <summary>
@@ -739,7 +772,7 @@ Public Class DataSource
 	''' callers can only read ConnectionTime.
 	''' </summary>
 	Protected Friend Sub SetConnectionTime(ByVal e As Date)
-		'
+		_connectionTime = e
 	End Sub
 
 	''' <summary>
@@ -750,7 +783,9 @@ Public Class DataSource
 	End Sub
 
 	Public Sub Close()
-		'
+		If _dbConnection IsNot Nothing Then _dbConnection.Close()
+		_dbConnection = Nothing
+		_isInitialized = False
 	End Sub
 
 	''' <summary>
@@ -783,7 +818,7 @@ Public Class DataSource
 	End Sub
 
 	Public Sub CloseIfOpen()
-		'
+		If IsOpen Then Close()
 	End Sub
 
     ''' <summary>
@@ -792,6 +827,23 @@ Public Class DataSource
     Public Overrides Function ShallowClone() As EngineClassBase
         Return Nothing
 	End Function
+
+    ''' <summary>
+    ''' The value of the first of the keys that a database connection string holds, or Nothing.
+    ''' </summary>
+    Private Function ConnectionKey(ByVal ParamArray keys() As String) As String
+        Dim builder As New DbConnectionStringBuilder()
+        Dim value As Object = Nothing
+        Try
+            builder.ConnectionString = ConnectionString
+        Catch ex As ArgumentException
+            Return Nothing
+        End Try
+        For Each key As String In keys
+            If builder.TryGetValue(key, value) Then Return Convert.ToString(value)
+        Next
+        Return Nothing
+    End Function
 
 #Region "Private Data"
 
@@ -818,6 +870,7 @@ Public Class DataSource
 	Private _isInitialized As Boolean
 	Private _isAuthorised As Boolean
 	Private _alwaysClose As Boolean
+	Private _type As DataSourceTypes
 	''' <summary>
 	''' There is one dictionary per AppDomain, shared by all instances. String keys compare
 	''' ordinally and case-sensitively by default. Dictionary does not support concurrent writers,
@@ -847,11 +900,11 @@ Public Class DataSourceConnection
 	End Sub
 
     Public Sub New(ByVal e As DataSourceTypes)
-		'
+		MyBase.New(e)
 	End Sub
 
     Public Sub New(ByVal e As DataSourceTypes, ByVal p As String)
-		'
+		MyBase.New(e, p)
 	End Sub
 
 #Region "   Properties  "
