@@ -496,6 +496,19 @@ Imports SXS = System.Xml.Serialization
             End Get
         End Property
 
+        ''' <summary>
+        ''' The query's row values add its source type to those of DataQuery.
+        ''' </summary>
+        Protected Overrides Sub GetRowDataItems()
+            MyBase.GetRowDataItems()
+            Items(NameOf(ResultDataType)) = m_datasource
+        End Sub
+
+        Protected Overrides Sub SetRowDataItems()
+            MyBase.SetRowDataItems()
+            m_datasource = GetRowDataValue(NameOf(ResultDataType), m_datasource)
+        End Sub
+
         Public Sub Initialize()
             m_message = New System.Text.StringBuilder
             m_value = ExecuteStatus.Ready

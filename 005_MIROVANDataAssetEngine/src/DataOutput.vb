@@ -883,14 +883,90 @@ Public Class DataOutput
     ''' The override is required by EngineDataClassBase and does no row mapping in this class.
     ''' </summary>
     Protected Overrides Sub GetRowDataItems()
-
+        Items(NameOf(DataFolderGUID)) = DataFolderGUID
+        Items(NameOf(ID)) = ID
+        Items(NameOf(GUID)) = GUID
+        Items(NameOf(OutputName)) = OutputName
+        Items(NameOf(Description)) = Description
+        Items(NameOf(Reference)) = Reference
+        Items(NameOf(Notes)) = Notes
+        Items(NameOf(SaveResultXML)) = SaveResultXML
+        Items(NameOf(SaveResultXSD)) = SaveResultXSD
+        Items(NameOf(SaveResultXMLOption)) = SaveResultXMLOption
+        Items(NameOf(SaveResultXMLLocation)) = SaveResultXMLLocation
+        Items(NameOf(SaveResultJSon)) = SaveResultJSon
+        Items(NameOf(SaveResultJSonOption)) = SaveResultJSonOption
+        Items(NameOf(SaveResultJSonLocation)) = SaveResultJSonLocation
+        Items(NameOf(SaveResultCSV)) = SaveResultCSV
+        Items(NameOf(SaveResultCSVTableName)) = SaveResultCSVTableName
+        Items(NameOf(SaveResultCSVOption)) = SaveResultCSVOption
+        Items(NameOf(SaveResultCSVLocation)) = SaveResultCSVLocation
+        Items(NameOf(SaveResultXLSX)) = SaveResultXLSX
+        Items(NameOf(SaveResultXLSXOption)) = SaveResultXLSXOption
+        Items(NameOf(SaveResultXLSXLocation)) = SaveResultXLSXLocation
+        Items(NameOf(SaveRSSFeed)) = SaveRSSFeed
+        Items(NameOf(SaveRSSFeedWithXSLT)) = SaveRSSFeedWithXSLT
+        Items(NameOf(SaveRSSFeedOption)) = SaveRSSFeedOption
+        Items(NameOf(SaveRSSFeedLocation)) = SaveRSSFeedLocation
+        Items(NameOf(SaveHTMLReport)) = SaveHTMLReport
+        Items(NameOf(SaveHTMLReportOption)) = SaveHTMLReportOption
+        Items(NameOf(SaveHTMLReportLocation)) = SaveHTMLReportLocation
+        Items(NameOf(SaveHTMLReportToPDF)) = SaveHTMLReportToPDF
+        Items(NameOf(DataMigrationEnabled)) = DataMigrationEnabled
+        Items(NameOf(DataDestinationInstance)) = DataDestinationInstance
+        Items(NameOf(DataDestinationType)) = DataDestinationType
+        Items(NameOf(EncryptDataDestinationConnectionString)) = EncryptDataDestinationConnectionString
+        Items(NameOf(DataDestinationConnectionString)) = DataDestinationConnectionString
+        Items(NameOf(DestinationConnectionText)) = DestinationConnectionText
+        Items(NameOf(DataDestinationConnectionGUID)) = DataDestinationConnectionGUID
+        Items(NameOf(DataDestinationTableName)) = DataDestinationTableName
+        Items(NameOf(EnableDataMigrationWarning)) = EnableDataMigrationWarning
+        Items(NameOf(EnableDataMigrationLog)) = EnableDataMigrationLog
     End Sub
 
     ''' <summary>
     ''' This is left empty in the same way as GetRowDataItems.
     ''' </summary>
     Protected Overrides Sub SetRowDataItems()
-
+        DataFolderGUID = GetRowDataValue(NameOf(DataFolderGUID), DataFolderGUID)
+        ID = GetRowDataValue(NameOf(ID), ID)
+        GUID = GetRowDataValue(NameOf(GUID), GUID)
+        OutputName = GetRowDataValue(NameOf(OutputName), OutputName)
+        Description = GetRowDataValue(NameOf(Description), Description)
+        Reference = GetRowDataValue(NameOf(Reference), Reference)
+        Notes = GetRowDataValue(NameOf(Notes), Notes)
+        SaveResultXML = GetRowDataValue(NameOf(SaveResultXML), SaveResultXML)
+        SaveResultXSD = GetRowDataValue(NameOf(SaveResultXSD), SaveResultXSD)
+        SaveResultXMLOption = GetRowDataValue(NameOf(SaveResultXMLOption), SaveResultXMLOption)
+        SaveResultXMLLocation = GetRowDataValue(NameOf(SaveResultXMLLocation), SaveResultXMLLocation)
+        SaveResultJSon = GetRowDataValue(NameOf(SaveResultJSon), SaveResultJSon)
+        SaveResultJSonOption = GetRowDataValue(NameOf(SaveResultJSonOption), SaveResultJSonOption)
+        SaveResultJSonLocation = GetRowDataValue(NameOf(SaveResultJSonLocation), SaveResultJSonLocation)
+        SaveResultCSV = GetRowDataValue(NameOf(SaveResultCSV), SaveResultCSV)
+        SaveResultCSVTableName = GetRowDataValue(NameOf(SaveResultCSVTableName), SaveResultCSVTableName)
+        SaveResultCSVOption = GetRowDataValue(NameOf(SaveResultCSVOption), SaveResultCSVOption)
+        SaveResultCSVLocation = GetRowDataValue(NameOf(SaveResultCSVLocation), SaveResultCSVLocation)
+        SaveResultXLSX = GetRowDataValue(NameOf(SaveResultXLSX), SaveResultXLSX)
+        SaveResultXLSXOption = GetRowDataValue(NameOf(SaveResultXLSXOption), SaveResultXLSXOption)
+        SaveResultXLSXLocation = GetRowDataValue(NameOf(SaveResultXLSXLocation), SaveResultXLSXLocation)
+        SaveRSSFeed = GetRowDataValue(NameOf(SaveRSSFeed), SaveRSSFeed)
+        SaveRSSFeedWithXSLT = GetRowDataValue(NameOf(SaveRSSFeedWithXSLT), SaveRSSFeedWithXSLT)
+        SaveRSSFeedOption = GetRowDataValue(NameOf(SaveRSSFeedOption), SaveRSSFeedOption)
+        SaveRSSFeedLocation = GetRowDataValue(NameOf(SaveRSSFeedLocation), SaveRSSFeedLocation)
+        SaveHTMLReport = GetRowDataValue(NameOf(SaveHTMLReport), SaveHTMLReport)
+        SaveHTMLReportOption = GetRowDataValue(NameOf(SaveHTMLReportOption), SaveHTMLReportOption)
+        SaveHTMLReportLocation = GetRowDataValue(NameOf(SaveHTMLReportLocation), SaveHTMLReportLocation)
+        SaveHTMLReportToPDF = GetRowDataValue(NameOf(SaveHTMLReportToPDF), SaveHTMLReportToPDF)
+        DataMigrationEnabled = GetRowDataValue(NameOf(DataMigrationEnabled), DataMigrationEnabled)
+        DataDestinationInstance = GetRowDataValue(NameOf(DataDestinationInstance), DataDestinationInstance)
+        DataDestinationType = GetRowDataValue(NameOf(DataDestinationType), DataDestinationType)
+        EncryptDataDestinationConnectionString = GetRowDataValue(NameOf(EncryptDataDestinationConnectionString), EncryptDataDestinationConnectionString)
+        DataDestinationConnectionString = GetRowDataValue(NameOf(DataDestinationConnectionString), DataDestinationConnectionString)
+        DestinationConnectionText = GetRowDataValue(NameOf(DestinationConnectionText), DestinationConnectionText)
+        DataDestinationConnectionGUID = GetRowDataValue(NameOf(DataDestinationConnectionGUID), DataDestinationConnectionGUID)
+        DataDestinationTableName = GetRowDataValue(NameOf(DataDestinationTableName), DataDestinationTableName)
+        EnableDataMigrationWarning = GetRowDataValue(NameOf(EnableDataMigrationWarning), EnableDataMigrationWarning)
+        EnableDataMigrationLog = GetRowDataValue(NameOf(EnableDataMigrationLog), EnableDataMigrationLog)
     End Sub
 
 #End Region

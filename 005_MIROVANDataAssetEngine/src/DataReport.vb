@@ -226,12 +226,50 @@ Public Class DataReport
 
   ''' <summary>Gets details for the Data Report.</summary>
   Protected Overrides Sub GetRowDataItems()
-
+    Items(NameOf(DataFolderGUID)) = DataFolderGUID
+    Items(NameOf(ID)) = ID
+    Items(NameOf(GUID)) = GUID
+    Items(NameOf(ReportName)) = ReportName
+    Items(NameOf(Description)) = Description
+    Items(NameOf(Reference)) = Reference
+    Items(NameOf(Notes)) = Notes
+    Items(NameOf(ReportEnabled)) = ReportEnabled
+    Items(NameOf(ReportType)) = ReportType
+    Items(NameOf(ReportSource)) = ReportSource
+    Items(NameOf(ReportFile)) = ReportFile
+    Items(NameOf(ReportText)) = ReportText
+    Items(NameOf(SaveReport)) = SaveReport
+    Items(NameOf(SaveReportToPDF)) = SaveReportToPDF
+    Items(NameOf(SaveReportOption)) = SaveReportOption
+    Items(NameOf(SaveReportLocation)) = SaveReportLocation
+    Items(NameOf(CreatedBy)) = CreatedBy
+    Items(NameOf(ModifiedBy)) = ModifiedBy
+    Items(NameOf(CreatedDate)) = CreatedDate
+    Items(NameOf(ModifiedDate)) = ModifiedDate
   End Sub
 
   ''' <summary>Sets the Data Report Row Data Items.</summary>
   Protected Overrides Sub SetRowDataItems()
-
+    DataFolderGUID = GetRowDataValue(NameOf(DataFolderGUID), DataFolderGUID)
+    ID = GetRowDataValue(NameOf(ID), ID)
+    GUID = GetRowDataValue(NameOf(GUID), GUID)
+    ReportName = GetRowDataValue(NameOf(ReportName), ReportName)
+    Description = GetRowDataValue(NameOf(Description), Description)
+    Reference = GetRowDataValue(NameOf(Reference), Reference)
+    Notes = GetRowDataValue(NameOf(Notes), Notes)
+    ReportEnabled = GetRowDataValue(NameOf(ReportEnabled), ReportEnabled)
+    ReportType = GetRowDataValue(NameOf(ReportType), ReportType)
+    ReportSource = GetRowDataValue(NameOf(ReportSource), ReportSource)
+    ReportFile = GetRowDataValue(NameOf(ReportFile), ReportFile)
+    ReportText = GetRowDataValue(NameOf(ReportText), ReportText)
+    SaveReport = GetRowDataValue(NameOf(SaveReport), SaveReport)
+    SaveReportToPDF = GetRowDataValue(NameOf(SaveReportToPDF), SaveReportToPDF)
+    SaveReportOption = GetRowDataValue(NameOf(SaveReportOption), SaveReportOption)
+    SaveReportLocation = GetRowDataValue(NameOf(SaveReportLocation), SaveReportLocation)
+    CreatedBy = GetRowDataValue(NameOf(CreatedBy), CreatedBy)
+    ModifiedBy = GetRowDataValue(NameOf(ModifiedBy), ModifiedBy)
+    CreatedDate = GetRowDataValue(NameOf(CreatedDate), CreatedDate)
+    ModifiedDate = GetRowDataValue(NameOf(ModifiedDate), ModifiedDate)
   End Sub
 
 #End Region

@@ -119,12 +119,32 @@ Imports MIROVAN.DirectoryReader
 #Region " Class Procedures "
 
     Protected Overrides Sub GetRowDataItems()
-
+        Items(NameOf(ID)) = ID
+        Items(NameOf(GUID)) = GUID
+        Items(NameOf(Name)) = Name
+        Items(NameOf(Description)) = Description
+        Items(NameOf(DataFolderGUID)) = DataFolderGUID
+        ' The schedule's settings are kept as their XML.
+        If Schedule IsNot Nothing Then
+            Using writer As New IO.StringWriter
+                Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(DataScheduleBase))
+                serializer.Serialize(writer, Schedule)
+                Items(NameOf(Schedule)) = writer.ToString()
+            End Using
+        End If
     End Sub
 
 
     Protected Overrides Sub SetRowDataItems()
-
+        ID = GetRowDataValue(NameOf(ID), ID)
+        GUID = GetRowDataValue(NameOf(GUID), GUID)
+        Name = GetRowDataValue(NameOf(Name), Name)
+        Description = GetRowDataValue(NameOf(Description), Description)
+        DataFolderGUID = GetRowDataValue(NameOf(DataFolderGUID), DataFolderGUID)
+        Dim scheduleXML As String = GetRowDataValue(Of String)(NameOf(Schedule), Nothing)
+        If Not String.IsNullOrEmpty(scheduleXML) Then
+            Schedule = DirectCast(New System.Xml.Serialization.XmlSerializer(GetType(DataScheduleBase)).Deserialize(New IO.StringReader(scheduleXML)), DataScheduleBase)
+        End If
     End Sub
 
 

@@ -789,14 +789,31 @@ Public Class DataSourceBase
     ''' Gets the Data Row Data Items.
     ''' </summary>
     Protected Overrides Sub GetRowDataItems()
-
+        MyBase.GetRowDataItems()
+        Items(NameOf(ConnectionString)) = ConnectionString
+        Items(NameOf(DataFolderGUID)) = DataFolderGUID
+        Items(NameOf(Description)) = Description
+        Items(NameOf(Reference)) = Reference
+        Items(NameOf(Notes)) = Notes
+        Items(NameOf(CreatedBy)) = CreatedBy
+        Items(NameOf(ModifiedBy)) = ModifiedBy
+        Items(NameOf(CreatedDate)) = CreatedDate
+        Items(NameOf(ModifiedDate)) = ModifiedDate
     End Sub
 
     ''' <summary>
     ''' Sets the Data Row Data Items.
     ''' </summary>
     Protected Overrides Sub SetRowDataItems()
-
+        MyBase.SetRowDataItems()
+        DataFolderGUID = GetRowDataValue(NameOf(DataFolderGUID), DataFolderGUID)
+        Description = GetRowDataValue(NameOf(Description), Description)
+        Reference = GetRowDataValue(NameOf(Reference), Reference)
+        Notes = GetRowDataValue(NameOf(Notes), Notes)
+        CreatedBy = GetRowDataValue(NameOf(CreatedBy), CreatedBy)
+        ModifiedBy = GetRowDataValue(NameOf(ModifiedBy), ModifiedBy)
+        CreatedDate = GetRowDataValue(NameOf(CreatedDate), CreatedDate)
+        ModifiedDate = GetRowDataValue(NameOf(ModifiedDate), ModifiedDate)
     End Sub
 
 End Class

@@ -54,9 +54,12 @@ Public Class DataSourceConnection
 	End Sub
 	Sub New(ByVal vType As DataSourceTypes)
 		MyBase.New()
+		SetDBConnection(vType)
 	End Sub
 	Sub New(ByVal vType As DataSourceTypes, ByVal vDBA As String)
 		MyBase.New()
+		SetDBConnection(vType, vDBA)
+		ConnectionString = vDBA
 	End Sub
 #End Region
 
@@ -398,8 +401,16 @@ Public Class DataSourceConnection
 
 #Region "Data Row"
 	Protected Overrides Sub GetRowDataItems()
+		MyBase.GetRowDataItems()
+		Items(NameOf(ID)) = ID
+		Items(NameOf(GUID)) = GUID
 	End Sub
 	Protected Overrides Sub SetRowDataItems()
+		MyBase.SetRowDataItems()
+		ID = GetRowDataValue(NameOf(ID), ID)
+		GUID = GetRowDataValue(NameOf(GUID), GUID)
+		' The source's type is kept by its name.
+		DbSourceType = CType([Enum].Parse(GetType(DataEngine.Core.DataSourceTypes), GetRowDataValue(NameOf(DataSourceType), GetDBTypeName())), DataEngine.Core.DataSourceTypes)
 	End Sub
 #End Region
 

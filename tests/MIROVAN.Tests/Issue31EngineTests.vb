@@ -143,4 +143,77 @@ Public Class Issue31EngineTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A new empty database on the server for a store, and its connection string (no pooling, so
+    ''' the database can be dropped after).
+    ''' </summary>
+    Private Shared Function CreateStoreDatabase(ByVal type As DataSourceTypes, ByVal connection As String, ByVal name As String) As String
+        Dim dal As New DataAccessLayer(type, connection)
+        dal.ExecuteNonQuery("CREATE DATABASE " & name)
+        dal.Close()
+        Return connection.Replace("Database=mirovan", "Database=" & name) & ";Pooling=false"
+    End Function
+
+    <Theory>
+    <InlineData(DataSourceTypes.Postgre, PostgreConnection)>
+    <InlineData(DataSourceTypes.MySQL, MariaDBConnection)>
+    Public Sub DataStore_MakesItsTablesThenSavesLoadsAndDeletesItsItems(ByVal type As DataSourceTypes, ByVal connection As String)
+        Dim name As String = "store_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim storeConnection As String = CreateStoreDatabase(type, connection, name)
+        Try
+            DataStore.Open(type, storeConnection)
+            Dim store As New DataStoreScheduling
+            Assert.True(store.Load())
+            Assert.Equal(0, store.DataQueryCount)
+            Assert.False(store.HasChanged())
+            Assert.Equal(0, store.GetActiveSchedulesCount())
+
+            store.DataCommandQueries.Add(New DataCommandQuery(DataSourceTypes.CSV, "/data/orders.csv") With {.QueryName = "orders", .CommandText = "SELECT * FROM orders"})
+            store.DataCommandQueries.Add(New DataCommandQuery(DataSourceTypes.Postgre, PostgreConnection) With {.QueryName = "people", .CommandText = "SELECT 1", .SaveResultXMLOption = DataQuery.SaveResultOptions.Data_Output_Directory})
+            store.DataReports.Add(New DataReport() With {.ReportName = "sales"})
+            store.DataQueryFolders.Add(New DataFolder() With {.FolderName = "Month", .FolderType = DataFolder.FolderTypes.Data_Query_Folder})
+            store.DataSchedules.Add(New DataSchedule() With {.Name = "nightly", .Schedule = New DataScheduleBase() With {.Enabled = True}})
+            Assert.True(store.HasDataCommandQueriesChanged())
+            store.Save()
+            Assert.False(store.HasChanged())
+
+            Dim loaded As New DataStoreScheduling
+            Assert.True(loaded.Load())
+            Assert.Equal({"orders", "people"}, loaded.DataCommandQueries.Select(Function(q) q.QueryName).ToArray())
+            Dim people As DataCommandQuery = loaded.DataCommandQueries(1)
+            Assert.Equal(DataSourceTypes.Postgre, people.ResultDataType)
+            Assert.Equal("SELECT 1", people.CommandText)
+            Assert.Equal(PostgreConnection, people.ConnectionString)
+            Assert.Equal(DataQuery.SaveResultOptions.Data_Output_Directory, people.SaveResultXMLOption)
+            Assert.Equal("sales", loaded.DataReports.Single().ReportName)
+            Assert.Equal("Month", loaded.DataQueryFolders.Single().FolderName)
+            Assert.Equal(1, loaded.GetActiveSchedulesCount())
+
+            Assert.False(loaded.DeleteDataCommandQuery("nope"))
+            Assert.True(loaded.DeleteDataCommandQuery("orders"))
+            Dim after As New DataStoreScheduling
+            Assert.True(after.Load())
+            Assert.Equal("people", after.DataCommandQueries.Single().QueryName)
+
+            Dim file As String = Path.Combine(m_Folder, "store.xml")
+            after.SaveXML(file)
+            Dim saved As New DataSet
+            saved.ReadXml(file)
+            Assert.Equal("people", saved.Tables("data_command_queries").Rows(0)("item_name"))
+        Finally
+            DataStore.Open(DataSourceTypes.None, Nothing)
+            Dim dal As New DataAccessLayer(type, connection)
+            dal.ExecuteNonQuery("DROP DATABASE " & name)
+            dal.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DataStore_ReportsAStoreItCannotReach()
+        Dim store As New DataStore With {.DataSourceType = MIROVAN.DataConnect.Core.DataSourceTypes.Postgre, .ConnectionString = "Host=127.0.0.1;Port=5432;Username=mirovan;Password=wrong;Database=mirovan;Pooling=false"}
+        Assert.False(store.Load())
+        Assert.False(store.LoadedDataCommandQueries)
+        Assert.Equal(0, store.DataQueryCount)
+    End Sub
+
 End Class

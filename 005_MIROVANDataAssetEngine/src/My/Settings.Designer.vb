@@ -63,6 +63,32 @@ Namespace My
                 Me("Upgraded") = value
             End Set
         End Property
+        
+        '''<summary>The server kind of the data asset store's database (Postgre or MySQL).</summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Postgre")>  _
+        Public Property DataStoreType() As String
+            Get
+                Return CType(Me("DataStoreType"),String)
+            End Get
+            Set
+                Me("DataStoreType") = value
+            End Set
+        End Property
+        
+        '''<summary>The connection string of the data asset store's database.</summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Host=127.0.0.1;Port=5432;Username=mirovan;Password=mirovan;Database=mirovan")>  _
+        Public Property DataStoreConnectionString() As String
+            Get
+                Return CType(Me("DataStoreConnectionString"),String)
+            End Get
+            Set
+                Me("DataStoreConnectionString") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

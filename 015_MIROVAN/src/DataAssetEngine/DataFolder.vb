@@ -69,39 +69,40 @@ Namespace DataAssetEngine
         <ComponentModel.Browsable(False)> _
         Public Property ParentGUID() As String
             Get
-                Return Nothing
+                Return m_strParentGUID
             End Get
             Set(ByVal Value As String)
+                m_strParentGUID = Value
             End Set
         End Property
 
         <ComponentModel.Browsable(False)> _
         Public Property ParentIndex() As Integer
             Get
-                Return Nothing
+                Return m_intParentIndex
             End Get
             Set(ByVal Value As Integer)
-
+                m_intParentIndex = Value
             End Set
         End Property
 
         <ComponentModel.Browsable(False)> _
         Public Property ParentLevel() As Integer
             Get
-                Return Nothing
+                Return m_intParentLevel
             End Get
             Set(ByVal Value As Integer)
-
+                m_intParentLevel = Value
             End Set
         End Property
 
         <ComponentModel.Browsable(False)> _
         Public Property FolderType() As FolderTypes
             Get
-                Return Nothing
+                Return m_enumFolderType
             End Get
             Set(ByVal Value As FolderTypes)
-
+                m_enumFolderType = Value
             End Set
         End Property
 
@@ -118,10 +119,10 @@ Namespace DataAssetEngine
         <ComponentModel.DisplayName("ID")> _
         Public Overrides Property ID() As Integer
             Get
-                Return Nothing
+                Return _ID
             End Get
             Set(ByVal Value As Integer)
-
+                _ID = Value
             End Set
         End Property
 
@@ -136,10 +137,10 @@ Namespace DataAssetEngine
         <Xml.Serialization.XmlAttribute()> _
         Public Overrides Property GUID() As String
             Get
-                Return Nothing
+                Return _GUID
             End Get
             Set(ByVal Value As String)
-
+                _GUID = Value
             End Set
         End Property
 
@@ -148,10 +149,10 @@ Namespace DataAssetEngine
         <System.ComponentModel.Category("Data Folder")> _
         Public Property FolderName() As String
             Get
-                Return Nothing
+                Return m_strFolderName
             End Get
             Set(ByVal Value As String)
-
+                m_strFolderName = Value
             End Set
         End Property
 
@@ -166,10 +167,10 @@ Namespace DataAssetEngine
         <MIROVAN.UtilityLibrary.MaxLength(255)> _
         Public Property Description() As String
             Get
-                Return Nothing
+                Return m_strDescription
             End Get
             Set(ByVal Value As String)
-
+                m_strDescription = Value
             End Set
         End Property
 
@@ -177,10 +178,10 @@ Namespace DataAssetEngine
         <System.ComponentModel.Category("Data Folder")> _
         Public Property Reference() As String
             Get
-                Return Nothing
+                Return m_strReference
             End Get
             Set(ByVal Value As String)
-
+                m_strReference = Value
             End Set
         End Property
 
@@ -189,10 +190,10 @@ Namespace DataAssetEngine
         <DisplayName("Is Hidden")> _
         Public Property IsHidden() As Boolean
             Get
-                Return True
+                Return m_blnIsHidden
             End Get
             Set(ByVal Value As Boolean)
-
+                m_blnIsHidden = Value
             End Set
         End Property
 
@@ -202,10 +203,10 @@ Namespace DataAssetEngine
         <ComponentModel.DisplayName("Notes")> _
         Public Property Notes() As String
             Get
-                Return Nothing
+                Return m_strNotes
             End Get
             Set(ByVal Value As String)
-
+                m_strNotes = Value
             End Set
         End Property
 
@@ -245,10 +246,10 @@ Namespace DataAssetEngine
         <System.ComponentModel.Category("Time Stamps")> _
         Public Property CreatedDate() As DateTime
             Get
-                Return Nothing
+                Return m_dteCreatedDate
             End Get
             Set(ByVal Value As DateTime)
-
+                m_dteCreatedDate = Value
             End Set
         End Property
 
@@ -258,21 +259,49 @@ Namespace DataAssetEngine
         <System.ComponentModel.DisplayName("Modified Date")> _
         Public Property ModifiedDate() As DateTime
             Get
-                Return Nothing
+                Return m_dteModifiedDate
             End Get
             Set(ByVal Value As DateTime)
-
+                m_dteModifiedDate = Value
             End Set
         End Property
 #End Region
 
 #Region " Protected Methods "
         Protected Overrides Sub GetRowDataItems()
-
+            Items(NameOf(ParentGUID)) = ParentGUID
+            Items(NameOf(ParentIndex)) = ParentIndex
+            Items(NameOf(ParentLevel)) = ParentLevel
+            Items(NameOf(FolderType)) = FolderType
+            Items(NameOf(ID)) = ID
+            Items(NameOf(GUID)) = GUID
+            Items(NameOf(FolderName)) = FolderName
+            Items(NameOf(Description)) = Description
+            Items(NameOf(Reference)) = Reference
+            Items(NameOf(IsHidden)) = IsHidden
+            Items(NameOf(Notes)) = Notes
+            Items(NameOf(CreatedBy)) = CreatedBy
+            Items(NameOf(ModifiedBy)) = ModifiedBy
+            Items(NameOf(CreatedDate)) = CreatedDate
+            Items(NameOf(ModifiedDate)) = ModifiedDate
         End Sub
 
         Protected Overrides Sub SetRowDataItems()
-
+            ParentGUID = GetRowDataValue(NameOf(ParentGUID), ParentGUID)
+            ParentIndex = GetRowDataValue(NameOf(ParentIndex), ParentIndex)
+            ParentLevel = GetRowDataValue(NameOf(ParentLevel), ParentLevel)
+            FolderType = GetRowDataValue(NameOf(FolderType), FolderType)
+            ID = GetRowDataValue(NameOf(ID), ID)
+            GUID = GetRowDataValue(NameOf(GUID), GUID)
+            FolderName = GetRowDataValue(NameOf(FolderName), FolderName)
+            Description = GetRowDataValue(NameOf(Description), Description)
+            Reference = GetRowDataValue(NameOf(Reference), Reference)
+            IsHidden = GetRowDataValue(NameOf(IsHidden), IsHidden)
+            Notes = GetRowDataValue(NameOf(Notes), Notes)
+            CreatedBy = GetRowDataValue(NameOf(CreatedBy), CreatedBy)
+            ModifiedBy = GetRowDataValue(NameOf(ModifiedBy), ModifiedBy)
+            CreatedDate = GetRowDataValue(NameOf(CreatedDate), CreatedDate)
+            ModifiedDate = GetRowDataValue(NameOf(ModifiedDate), ModifiedDate)
         End Sub
 
         Protected Overrides Function CreateDataColumns() As Boolean

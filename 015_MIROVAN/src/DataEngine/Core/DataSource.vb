@@ -976,14 +976,14 @@ Public Class DataSourceConnection
 	''' This overrides the base hook for reading row data items.
 	''' </summary>
 	Protected Overrides Sub GetRowDataItems()
-		'
+		MyBase.GetRowDataItems()
 	End Sub
 
 	''' <summary>
 	''' This overrides the base hook for writing row data items.
 	''' </summary>
 	Protected Overrides Sub SetRowDataItems()
-		'
+		MyBase.SetRowDataItems()
 	End Sub
 
 #End Region

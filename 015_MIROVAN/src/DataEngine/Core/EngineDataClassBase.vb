@@ -373,6 +373,29 @@ Namespace DataEngine.Core
         End Function
 
         ''' <summary>
+        ''' The record as a data set, the counterpart of Import: one table (the record's table name,
+        ''' else its class name) with one row of the values GetRowDataItems gives; an enumeration
+        ''' value is kept as its number, a character as text.
+        ''' </summary>
+        Public Overridable Function Export() As DataSet
+            Items.Clear()
+            GetRowDataItems()
+            Dim table As New DataTable(If(String.IsNullOrEmpty(m_strTableName), Me.GetType().Name, m_strTableName))
+            Dim values As New List(Of Object)
+            For Each item As KeyValuePair(Of String, Object) In Items
+                Dim value As Object = item.Value
+                If TypeOf value Is [Enum] Then value = Convert.ToInt32(value)
+                If TypeOf value Is Char Then value = value.ToString()
+                table.Columns.Add(item.Key, If(value Is Nothing, GetType(String), value.GetType()))
+                values.Add(If(value, DBNull.Value))
+            Next
+            table.Rows.Add(values.ToArray())
+            Dim data As New DataSet("Data")
+            data.Tables.Add(table)
+            Return data
+        End Function
+
+        ''' <summary>
         ''' Makes the row of the current record's table with the given ID the current record.
         ''' </summary>
         Public Function LoadFromDMS(ByVal id As Integer) As Boolean
