@@ -90,12 +90,12 @@ Public Class DataWebSpider
     End Function
 
     Public Shared Function ExtractLinks(html As String, Optional exclude As String = "") As List(Of String)
-        ' Only group 1 is read, so single-quoted and unquoted href values leave it empty and are
-        ' skipped. Only double-quoted links are returned.
+        ' Groups 1, 2 and 3 hold double-quoted, single-quoted and unquoted href values; only one of
+        ' them matches, so their joined text is the link.
         Dim matchesHref As MatchCollection = Regex.Matches(html, "href=""([^""]*)""|href=\'([^\']*)\'|href=([^\s>]*)\s")
         Dim result As New List(Of String)
         For Each match As Match In matchesHref
-            Dim detected As String = match.Groups(1).Value
+            Dim detected As String = match.Groups(1).Value & match.Groups(2).Value & match.Groups(3).Value
             If String.IsNullOrEmpty(detected) OrElse detected.StartsWith("javascript:") Then
                 Continue For
             ElseIf exclude.Length > 0 AndAlso detected.StartsWith(exclude) Then
@@ -111,7 +111,7 @@ Public Class DataWebSpider
     Public Shared Function GetBody(html As String) As String
         ' Tag strip
         Dim pattern As String = "\<.+?\>"
-        Dim result As String = Regex.Replace(html, pattern, vbNullString)
+        Dim result As String = Regex.Replace(html, pattern, String.Empty)
 
         ' Replace Windows line breaks with Unix style ones
         result = result.Replace(vbCr, vbLf)

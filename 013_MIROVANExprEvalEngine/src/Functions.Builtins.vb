@@ -28,6 +28,19 @@ Partial Public Class Functions
     End Sub
 
     ''' <summary>
+    ''' Adds each public shared function of a [Function] library class that takes the argument
+    ''' array, under its own name, where the set holds no function of that name yet.
+    ''' </summary>
+    Public Sub AddLibrary(ByVal library As Type)
+        For Each method As Reflection.MethodInfo In library.GetMethods(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly)
+            Dim parameters() As Reflection.ParameterInfo = method.GetParameters()
+            If parameters.Length <> 1 OrElse parameters(0).ParameterType IsNot GetType(Object()) OrElse Me.ContainsKey(method.Name) Then Continue For
+            Dim routine As [Delegate] = [Delegate].CreateDelegate(GetType(Func(Of ,)).MakeGenericType(GetType(Object()), method.ReturnType), method)
+            Me.Add(method.Name, New FunctionDelegate(method.Name, routine, 0, -1))
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Copies every function of this set into target, replacing those of the same names.
     ''' </summary>
     Public Sub CopyTo(ByVal target As Functions)

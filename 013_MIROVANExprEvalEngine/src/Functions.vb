@@ -294,6 +294,15 @@ Imports Newtonsoft.Json
 
             Me.Add("zero", AddressOf XmlZero)
 
+            ' The [Function] library classes' functions, under their own names where no routine
+            ' above has the name; then the lower-case names the list offers for them.
+            For Each library As Type In New Type() {GetType([Function].String), GetType([Function].Finance), GetType([Function].Date), GetType([Function].Trigonometric), GetType([Function].Statistic)}
+                Me.AddLibrary(library)
+            Next
+            Me.Add("len", AddressOf StringLength)
+            Me.Add("max", AddressOf LinqMax)
+            Me.Add("mid", Me("Mid"))
+
         End Sub
 
     End Class

@@ -36,7 +36,9 @@ Public Class [Date]
     Public Shared Function MonthName(ByVal args() As Object) As Object
         If args.Length <> 1 Then _
             Throw New Exception("Bad input to [MonthName]")
-        ' "MMMM" uses the current culture, so the month name follows the thread's language.
+        ' A month number (1 to 12) gives its name; a date gives its month's name. "MMMM" uses the
+        ' current culture, so the month name follows the thread's language.
+        If Not TypeOf args(0) Is Date AndAlso IsNumeric(args(0)) Then Return DateTimeFormatInfo.CurrentInfo.GetMonthName(CInt(args(0)))
         Return (CDate(args(0)).ToString("MMMM"))
     End Function
 

@@ -130,9 +130,9 @@ Partial Public Class ExpressionEvaluator
                     Case "/"
                         operands.Push(w / w1)
                     Case "&"
-                        ' The operands are joined with a colon: "a" & "b" gives "a:b", and 1 & 2
-                        ' gives "1:2".
-                        operands.Push(w & ":" & w1)
+                        ' The operands are joined as text: "a" & "b" gives "ab", and 1 & 2
+                        ' gives "12".
+                        operands.Push(w & w1)
                     Case "="
                         ' Object.Equals needs matching types, so 1 = "1" is False (a Double
                         ' against a String), while two Nothing operands compare equal.
