@@ -1,5 +1,6 @@
 Imports MIROVAN.ExprEvalEngine
 Imports MIROVAN.ExprEvalEngine.Parse
+Imports System.Windows.Forms
 
 ''' <summary>
 ''' Issue 35: the expression engine's library functions, its web-page helpers, and the utility
@@ -55,6 +56,32 @@ Public Class Issue35ExprUtilityTests
         Assert.Equal("{""r"":{""i"":""1""}}", CStr([Function].XML.XMLToJSon(New Object() {"<r><i>1</i></r>"})))
         Assert.Equal(1000.0, CDbl([Function].Finance.SLN(New Object() {5000, 0, 5})), 6)
         Assert.Equal("February", CStr([Function].Date.MonthName(New Object() {New Date(2024, 2, 29)})))
+    End Sub
+
+    <Fact>
+    Public Sub XQueryDesigner_InsertFunctionPutsThePickedFunctionIntoTheCommandText()
+        Using designer As New MIROVAN.DataAssetDesigner.XQueryDesignerForm()
+            designer.Show()
+            Dim commandText As Control = designer.Controls.Find("txtCommandText", True).First()
+            commandText.Text = "x := "
+            Dim menu As ToolStripMenuItem = DirectCast(GetType(MIROVAN.DataAssetDesigner.XQueryDesignerForm).GetField("_InsertFunctionToolStripMenuItem", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(designer), ToolStripMenuItem)
+            Dim offered As Integer = 0
+            Dim timer As New Timer() With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       Dim dialog As Form = Application.OpenForms.OfType(Of MIROVAN.DataAssetDesigner.InsertFunctionForm)().FirstOrDefault()
+                                       If dialog Is Nothing Then Return
+                                       timer.Stop()
+                                       Dim list As MIROVAN.EnhControls.EnhListView = DirectCast(dialog.Controls.Find("lsvItems", True).First(), MIROVAN.EnhControls.EnhListView)
+                                       offered = list.Items.Count
+                                       list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "mid").Selected = True
+                                       DirectCast(DirectCast(dialog.Controls.Find("_toolStrip", True).First(), ToolStrip).Items("btnInsert"), ToolStripButton).PerformClick()
+                                   End Sub
+            timer.Start()
+            menu.PerformClick()
+            timer.Dispose()
+            Assert.Equal(Functions.Defaults.Count, offered)
+            Assert.Equal("x := mid", commandText.Text)
+        End Using
     End Sub
 
     <Fact>
