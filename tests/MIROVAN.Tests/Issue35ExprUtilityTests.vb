@@ -93,6 +93,84 @@ Public Class Issue35ExprUtilityTests
         Assert.Equal("", DataWebSpider.GetBody(""))
     End Sub
 
+    Private Shared Function TempFolder() As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i35-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    <Fact>
+    Public Sub FileCompression_ZipsAndExtractsFilesAndGzipsOne()
+        Dim folder As String = TempFolder()
+        Dim a As String = IO.Path.Combine(folder, "a.txt")
+        Dim b As String = IO.Path.Combine(folder, "b.txt")
+        IO.File.WriteAllText(a, "alpha")
+        IO.File.WriteAllText(b, "beta beta")
+        Dim zip As String = IO.Path.Combine(folder, "both.zip")
+        MIROVAN.UtilityLibrary.FileCompression.ZipFiles(zip, a, b)
+        Dim target As String = IO.Path.Combine(folder, "out")
+        MIROVAN.UtilityLibrary.FileCompression.ExtractFiles(zip, target).Dispose()
+        Assert.Equal("alpha", IO.File.ReadAllText(IO.Path.Combine(target, "a.txt")))
+        Assert.Equal("beta beta", IO.File.ReadAllText(IO.Path.Combine(target, "b.txt")))
+        MIROVAN.UtilityLibrary.FileCompression.Compress(New IO.FileInfo(b))
+        IO.File.Delete(b)
+        MIROVAN.UtilityLibrary.FileCompression.Decompress(New IO.FileInfo(b & ".gz"))
+        Assert.Equal("beta beta", IO.File.ReadAllText(b))
+        Assert.Throws(Of IO.FileNotFoundException)(Sub() MIROVAN.UtilityLibrary.FileCompression.ExtractFiles(IO.Path.Combine(folder, "none.zip"), target))
+    End Sub
+
+    <Fact>
+    Public Sub RtfWriter_WritesADocumentWithFormattingAndEscapedText()
+        Dim writer As New MIROVAN.UtilityLibrary.RtfWriter()
+        writer.StartDoc()
+        writer.SetBold()
+        writer.WriteDoc("Hello")
+        writer.SetBold(False)
+        writer.SetFont("Courier New")
+        writer.WriteDoc("a {b} \ c")
+        Dim rtf As String = writer.EndDoc()
+        Assert.Equal("{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}{\f1 Courier New;}}\fs20 \b Hello\par" & vbCrLf & "\b0 \f1 a \{b\} \\ c\par" & vbCrLf & "}", rtf)
+        Assert.Equal("{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}}\fs20 line1\par" & vbCrLf & "line2}", writer.GetRTFFromTXT("line1" & vbCrLf & "line2"))
+        Dim box As New RichTextBox()
+        box.Rtf = rtf
+        Assert.Equal("Hello" & vbLf & "a {b} \ c", box.Text.TrimEnd(ControlChars.Lf))
+    End Sub
+
+    <Fact>
+    Public Sub TextDifference_ReportsTheLinesKeptDeletedAndAdded()
+        Dim folder As String = TempFolder()
+        Dim left As String = IO.Path.Combine(folder, "left.txt")
+        Dim right As String = IO.Path.Combine(folder, "right.txt")
+        IO.File.WriteAllLines(left, New String() {"one", "two", "three"})
+        IO.File.WriteAllLines(right, New String() {"one", "TWO", "four", "three"})
+        Dim diff As New MIROVAN.UtilityLibrary.TextDifference()
+        Assert.Equal(New Object() {"  one", "  two", "+ four", "  three"}, diff.CompareFiles(left, right).ToArray())
+        Assert.Equal(New Object() {"  one", "- two", "+ TWO", "+ four", "  three"}, diff.CompareFiles(left, right, CompareMethod.Binary).ToArray())
+        Assert.Equal(New Object() {"  one", "- two", "+ TWO", "+ four", "  three"}, diff.DiffReport().ToArray())
+        Assert.Throws(Of IO.FileNotFoundException)(Function() diff.CompareFiles(left, IO.Path.Combine(folder, "none.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub StringFunctions_FixPadTrimMatchAndParse()
+        Assert.Equal("abc  ", MIROVAN.UtilityLibrary.StringFunctions.FixLength("abc", 5))
+        Assert.Equal("ab", MIROVAN.UtilityLibrary.StringFunctions.FixLength("abc", 2))
+        Assert.True(MIROVAN.UtilityLibrary.StringFunctions.StrLike("abc", "a*"))
+        Assert.False(MIROVAN.UtilityLibrary.StringFunctions.StrLike("abc", "b*"))
+        Assert.Equal("a b", MIROVAN.UtilityLibrary.StringFunctions.TrimComplete("  a  " & vbTab & " b  "))
+        Assert.Equal("007", MIROVAN.UtilityLibrary.StringFunctions.PadTrim("7", 3, "0", 1))
+        Assert.True(MIROVAN.UtilityLibrary.StringFunctions.StrEquals("ABC", "abc"))
+        Assert.False(MIROVAN.UtilityLibrary.StringFunctions.StrEquals("ABC", "abc", CompareMethod.Binary))
+        Assert.Equal("ab", MIROVAN.UtilityLibrary.StringFunctions.StripNulls("ab" & ControlChars.NullChar & "cd"))
+        Assert.Equal("12-34-56", MIROVAN.UtilityLibrary.StringFunctions.InsertCharIntoString("123456", "-", 2))
+        Assert.Equal("x", MIROVAN.UtilityLibrary.StringFunctions.LTrimChop("ababx", "ab"))
+        Dim functions As New MIROVAN.UtilityLibrary.StringFunctions()
+        Dim query = functions.ParseQueryString(New Uri("http://example.org/a?name=Ann&x=1%202"))
+        Assert.Equal("Ann", query("name"))
+        Assert.Equal("1 2", query("x"))
+        Assert.Equal(4, functions.NthIndexOf("a,b,c,d", ",", 2))
+        Assert.Equal(0, functions.NthIndexOf("a,b", ",", 3))
+    End Sub
+
     <Fact>
     Public Sub UtilityExpressionEvaluator_JoinsTextWithAmpersand()
         Dim evaluator As New MIROVAN.UtilityLibrary.ExpressionEvaluator()

@@ -12,7 +12,7 @@ Public Class FileCompression
 	''' Close runs in Finally, so a failed add still closes the package.
 	''' </summary>
 	Public Shared Sub ZipFiles(oFileStream As Stream, Files As List(Of String), Optional CompressionType As Integer = 0)
-		Dim pkg = ZipPackage.Open(oFileStream, FileMode.Create, FileAccess.Write)
+		Dim pkg = ZipPackage.Open(oFileStream, FileMode.Create, FileAccess.ReadWrite)
 
 		Try
 			Dim oFile As String
@@ -25,7 +25,7 @@ Public Class FileCompression
 		End Try
 	End Sub
 	Public Shared Sub ZipFiles(FileName As String, ParamArray Files As String())
-		Dim pkg = ZipPackage.Open(FileName, FileMode.Create, FileAccess.Write)
+		Dim pkg = ZipPackage.Open(FileName, FileMode.Create, FileAccess.ReadWrite)
 
 		Try
 			Dim oFile As String
@@ -38,7 +38,7 @@ Public Class FileCompression
 		End Try
 	End Sub
 	Public Shared Sub ZipFiles(FileName As String, Files As List(Of String), Optional CompressionType As Integer = 0)
-		Dim pkg = ZipPackage.Open(FileName, FileMode.Create, FileAccess.Write)
+		Dim pkg = ZipPackage.Open(FileName, FileMode.Create, FileAccess.ReadWrite)
 
 		Try
 			Dim oFile As String
@@ -110,9 +110,24 @@ Public Class FileCompression
 	Private Shared Sub CopyStream(source As Stream, target As Stream)
 		source.CopyTo(target)
 	End Sub
+	''' <summary>
+	''' Writes the file gzip-compressed beside it, with ".gz" added to its name; a hidden file or one
+	''' already ending in ".gz" is left as it is.
+	''' </summary>
 	Public Shared Sub Compress(fi As FileInfo)
+		If (fi.Attributes And FileAttributes.Hidden) = FileAttributes.Hidden OrElse fi.Extension = ".gz" Then Return
+		Using inFile As FileStream = fi.OpenRead(), outFile As FileStream = File.Create(fi.FullName & ".gz"), gzip As New Compression.GZipStream(outFile, Compression.CompressionMode.Compress)
+			CopyStream(inFile, gzip)
+		End Using
 	End Sub
+	''' <summary>
+	''' Writes the gzip file's content beside it, under its name without the ".gz" extension.
+	''' </summary>
 	Public Shared Sub Decompress(fi As FileInfo)
+		Dim origName As String = fi.FullName.Remove(fi.FullName.Length - fi.Extension.Length)
+		Using inFile As FileStream = fi.OpenRead(), gzip As New Compression.GZipStream(inFile, Compression.CompressionMode.Decompress), outFile As FileStream = File.Create(origName)
+			CopyStream(gzip, outFile)
+		End Using
 	End Sub
 End Class
 End Namespace

@@ -22,7 +22,7 @@ Namespace UtilityLibrary
         End Sub
 
         Public Sub New(filename As String)
-
+			Me.Load(filename)
 		End Sub
 
 #End Region
@@ -31,11 +31,17 @@ Namespace UtilityLibrary
 
 		Public Sub Load(filename As String)
 			Me.Filename = filename
-
+			' One TextLine a line of the file; the length counts the lines' characters.
+			Me._Lines = New ArrayList()
+			Me._TotalLength = 0
+			For Each line As String In IO.File.ReadAllLines(filename)
+				Me._Lines.Add(New TextLine(line))
+				Me._TotalLength += line.Length
+			Next
 		End Sub
 
 		Public Overrides Function Count() As Integer
-
+			Return If(Me._Lines Is Nothing, 0, Me._Lines.Count)
 		End Function
 
 		Public ReadOnly Property Length() As Integer
@@ -50,7 +56,7 @@ Namespace UtilityLibrary
 		''' <param name="Index">Line number to Return.</param>
 		''' <returns>TextLine</returns>
 		Public Overrides Function GetByIndex(Index As Integer) As IComparable
-
+			Return DirectCast(Me._Lines(Index), TextLine)
 		End Function
 
 		''' <summary>

@@ -46,7 +46,7 @@ Namespace UtilityLibrary
 #Region "Methods"
 
 		Public Function CompareTo(ByVal obj As Object) As Integer Implements System.IComparable.CompareTo
-
+			Return String.CompareOrdinal(Me._Line, DirectCast(obj, TextLine)._Line)
 		End Function
 
 #End Region

@@ -383,7 +383,7 @@ Public Class TextDifference
     Dim mBuff As ArrayList
     Dim mLevel As DiffLevel
     Dim mBP As DiffInternals.DiffStateTable
-
+    Dim mIgnoreCase As Boolean
     Private Function setBP(ByVal iPos As Integer, ByVal iOffset As Integer, ByVal iValue As Integer) As Integer
 
         Return 0
@@ -394,25 +394,88 @@ Public Class TextDifference
 
     End Sub
 
+    ''' <summary>
+    ''' Adds the report lines of a span: items found on both sides ("  "), only on the left ("- ",
+    ''' deleted) or only on the right ("+ ", added).
+    ''' </summary>
     Private Sub addDiff(ByVal iLeftId As Integer, ByVal iLeftLen As Integer, ByVal iRightId As Integer, ByVal iRightLen As Integer)
-
+        If iLeftLen > 0 AndAlso iRightLen > 0 Then
+            For i As Integer = 0 To iLeftLen - 1
+                mBuff.Add("  " & ItemText(mTxtL.GetByIndex(iLeftId + i)))
+            Next
+            Return
+        End If
+        For i As Integer = 0 To iLeftLen - 1
+            mBuff.Add("- " & ItemText(mTxtL.GetByIndex(iLeftId + i)))
+        Next
+        For i As Integer = 0 To iRightLen - 1
+            mBuff.Add("+ " & ItemText(mTxtR.GetByIndex(iRightId + i)))
+        Next
     End Sub
 
+    Private Shared Function ItemText(ByVal item As IComparable) As String
+        If TypeOf item Is TextLine Then Return DirectCast(item, TextLine).Line
+        Return Convert.ToString(item)
+    End Function
+
+    Private Function ItemsMatch(ByVal iLeft As Integer, ByVal iRight As Integer) As Boolean
+        Dim left As IComparable = mTxtL.GetByIndex(iLeft)
+        Dim right As IComparable = mTxtR.GetByIndex(iRight)
+        If mIgnoreCase Then Return String.Equals(ItemText(left), ItemText(right), StringComparison.OrdinalIgnoreCase)
+        Return left.CompareTo(right) = 0
+    End Function
+
+    ''' <summary>
+    ''' Compares the lists by their longest common run of items (every level finds the full one),
+    ''' fills the report, and returns the share of items that match: 1 for equal lists.
+    ''' </summary>
     Public Overloads Function Compare(ByVal textLeft As IDiffList, ByVal textRight As IDiffList, ByVal iLevel As DiffLevel) As Double
-
-        Return Nothing
-
+        mTxtL = textLeft
+        mTxtR = textRight
+        mLevel = iLevel
+        mBuff = New ArrayList()
+        Dim n As Integer = textLeft.Count()
+        Dim m As Integer = textRight.Count()
+        If n + m = 0 Then Return 1
+        ' common(i, j): the length of the longest common run of items from left i and right j on.
+        Dim common(n, m) As Integer
+        For i As Integer = n - 1 To 0 Step -1
+            For j As Integer = m - 1 To 0 Step -1
+                common(i, j) = If(ItemsMatch(i, j), common(i + 1, j + 1) + 1, Math.Max(common(i + 1, j), common(i, j + 1)))
+            Next
+        Next
+        Dim l As Integer = 0
+        Dim r As Integer = 0
+        While l < n OrElse r < m
+            If l < n AndAlso r < m AndAlso ItemsMatch(l, r) Then
+                addDiff(l, 1, r, 1)
+                l += 1
+                r += 1
+            ElseIf r >= m OrElse (l < n AndAlso common(l + 1, r) >= common(l, r + 1)) Then
+                addDiff(l, 1, r, 0)
+                l += 1
+            Else
+                addDiff(l, 0, r, 1)
+                r += 1
+            End If
+        End While
+        Return 2 * common(0, 0) / (n + m)
     End Function
 
     Public Overloads Function Compare(ByVal textLeft As IDiffList, ByVal textRight As IDiffList) As Double
 
-        Return 0
+        Return Compare(textLeft, textRight, DiffLevel.FastImperfect)
 
     End Function
 
+    ''' <summary>
+    ''' Compares two text files line by line (CompareMethod.Text ignores case) and returns the report.
+    ''' </summary>
     Public Overloads Function CompareFiles(ByVal pFName1 As String, ByVal pFName2 As String, Optional ByVal iMode As CompareMethod = CompareMethod.Text) As ArrayList
 
-        Return Nothing
+        mIgnoreCase = (iMode = CompareMethod.Text)
+        Compare(New TextFile(pFName1), New TextFile(pFName2))
+        Return DiffReport()
 
     End Function
 
@@ -424,7 +487,7 @@ Public Class TextDifference
 
     Public Function DiffReport() As ArrayList
 
-        Return Nothing
+        Return mBuff
 
     End Function
 
