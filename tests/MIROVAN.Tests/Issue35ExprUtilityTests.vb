@@ -172,6 +172,74 @@ Public Class Issue35ExprUtilityTests
     End Sub
 
     <Fact>
+    Public Sub XSLTransformer_TransformsAndReportsABadStylesheetAsXmlError()
+        Dim xslt As String = "<xsl:stylesheet version=""1.0"" xmlns:xsl=""http://www.w3.org/1999/XSL/Transform""><xsl:output method=""text""/><xsl:template match=""/""><xsl:for-each select=""r/i""><xsl:value-of select="".""/>;</xsl:for-each></xsl:template></xsl:stylesheet>"
+        Assert.Equal("1;2;", New MIROVAN.UtilityLibrary.XSLTransformer("<r><i>1</i><i>2</i></r>", xslt).Transform())
+        Assert.Throws(Of Xml.XmlException)(Function() New MIROVAN.UtilityLibrary.XSLTransformer("<r/>", "<nope").Transform())
+    End Sub
+
+    <Fact>
+    Public Sub WordWrapAndTextToHtml_BreakLinesAndEscapeMarkup()
+        Assert.Equal("The quick" & vbCrLf & "brown fox" & vbCrLf & "jumps over" & vbCrLf & "the lazy" & vbCrLf & "dog.", MIROVAN.UtilityLibrary.WordWrapper.Wrap("The quick brown fox jumps over the lazy dog.", 10))
+        Assert.Equal("abcd|efgh|ij x", MIROVAN.UtilityLibrary.WordWrapper.Wrap("abcdefghij x", 4, "|"))
+        Assert.Equal("<p id=""p0"">a &lt; b</p>" & Environment.NewLine & "<p id=""p7"">second line</p>" & Environment.NewLine, New MIROVAN.UtilityLibrary.TextToHTML().ToHtml("a < b" & vbCrLf & "second line"))
+    End Sub
+
+    <Fact>
+    Public Sub Downloader_GetsTextOverHttpAndChecksUrls()
+        Dim port As Integer = 0
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        port = DirectCast(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim prefix As String = "http://127.0.0.1:" & port & "/"
+        Using listener As New Net.HttpListener()
+            listener.Prefixes.Add(prefix)
+            listener.Start()
+            Dim serving As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub()
+                                                                               Do While listener.IsListening
+                                                                                   Dim context As Net.HttpListenerContext
+                                                                                   Try
+                                                                                       context = listener.GetContext()
+                                                                                   Catch
+                                                                                       Exit Do
+                                                                                   End Try
+                                                                                   If context.Request.Url.AbsolutePath = "/feed.xml" Then
+                                                                                       Dim body() As Byte = Text.Encoding.UTF8.GetBytes("<rss><item>Q1 é</item></rss>")
+                                                                                       context.Response.ContentType = "text/xml; charset=utf-8"
+                                                                                       context.Response.OutputStream.Write(body, 0, body.Length)
+                                                                                   Else
+                                                                                       context.Response.StatusCode = 404
+                                                                                   End If
+                                                                                   context.Response.Close()
+                                                                               Loop
+                                                                           End Sub)
+            Dim downloader As New MIROVAN.UtilityLibrary.Downloader()
+            Assert.Equal("<rss><item>Q1 é</item></rss>", downloader.GetString(prefix & "feed.xml"))
+            Assert.Equal("<rss><item>Q1 é</item></rss>", downloader.LoadXML(New Uri(prefix & "feed.xml"), "test", False))
+            Assert.False(downloader.IsDownloading)
+            Assert.True(downloader.CheckURL(prefix & "feed.xml"))
+            Assert.False(downloader.CheckURL(prefix & "missing.xml"))
+            Assert.False(downloader.CheckURL("nota url"))
+            listener.Stop()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DataEncryption_PasswordFromTheStoreEncryptsTheEnginesText()
+        Dim kept As String = MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionStorePassword
+        Try
+            MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionStorePassword = "store secret"
+            Assert.Equal("store secret", MIROVAN.UtilityLibrary.DataEncryption.GetPassword())
+            Dim secret As String = MIROVAN.UtilityLibrary.StringEncryption.AES_Encrypt("Server=db;Pwd=1", MIROVAN.UtilityLibrary.DataEncryption.GetPassword())
+            Assert.Equal("Server=db;Pwd=1", MIROVAN.UtilityLibrary.StringEncryption.AES_Decrypt(secret, "store secret"))
+            Assert.Equal("", MIROVAN.UtilityLibrary.StringEncryption.AES_Decrypt(secret, "other"))
+        Finally
+            MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionStorePassword = kept
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UtilityExpressionEvaluator_JoinsTextWithAmpersand()
         Dim evaluator As New MIROVAN.UtilityLibrary.ExpressionEvaluator()
         Assert.Equal("abcd", evaluator.Evaluate("""ab"" & ""cd"""))

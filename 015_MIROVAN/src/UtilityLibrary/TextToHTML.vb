@@ -79,7 +79,7 @@ Namespace UtilityLibrary
                 Loop
 
                 ' Add the Line to output.
-                Result.Append(Text.Substring(Terminator, Index - Terminator))
+                Result.Append(System.Net.WebUtility.HtmlEncode(Text.Substring(Terminator, Index - Terminator)))
                 Result.AppendLine("</p>")
 
                 ' Move to Next Character to determine if it is a "CRLF".

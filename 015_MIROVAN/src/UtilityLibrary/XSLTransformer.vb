@@ -50,7 +50,9 @@ Namespace UtilityLibrary
             ' With no resolver, the stylesheet reader does not fetch external DTDs or entities it
             ' references.
             xrd0.XmlResolver = Nothing
-            xsltTransform.Load(xrd0)
+            ' The stylesheet is read whole first, so malformed XML ends in its own XmlException (with line
+            ' and position) before the XSLT compiler sees it.
+            xsltTransform.Load(New XPathDocument(xrd0))
             Dim settings As XmlReaderSettings = New XmlReaderSettings()
             ' Fragment conformance accepts input with several top-level elements, or bare text,
             ' instead of a single root.

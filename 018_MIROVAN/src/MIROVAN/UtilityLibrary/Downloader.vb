@@ -327,7 +327,18 @@ Partial Public Class Downloader
     ''' <returns>Boolean</returns>
     ''' <remarks>http://www.codeproject.com/Articles/2731/Checking-URLs-using-VB-and-ASP-NET</remarks>
     Public Function CheckURL(URL As String) As Boolean
-        Return True
+        ' The URL exists when a request for it (HEAD for HTTP) gets a response; a malformed URL, a
+        ' refused connection or an error status (404, 500, ...) gives False.
+        Try
+            Dim request As WebRequest = WebRequest.Create(URL)
+            If TypeOf request Is HttpWebRequest Then request.Method = "HEAD"
+            request.Credentials = CredentialCache.DefaultCredentials
+            Using response As WebResponse = request.GetResponse()
+                Return True
+            End Using
+        Catch ex As Exception When TypeOf ex Is WebException OrElse TypeOf ex Is UriFormatException OrElse TypeOf ex Is NotSupportedException OrElse TypeOf ex Is IOException
+            Return False
+        End Try
     End Function
 
 #End Region
@@ -429,7 +440,22 @@ Partial Public Class Downloader
                                       Optional ByVal Async As Boolean = True) As String
         ' Every download path ends here. GetString, GetXML, DownloadText, DownloadXML and the
         ' string overloads all pass through this overload, each with its own Session label.
-        Return ""
+        ' Async waits at most AsyncTimeOut seconds (BeginDownloadString); otherwise the request
+        ' waits for its response.
+        If Async Then Return CStr(Me.BeginDownloadString(Uri))
+        Dim state As New WebRequestState
+        state.Request = WebRequest.Create(Uri)
+        state.Request.Credentials = CredentialCache.DefaultCredentials
+        Me.Download = state
+        Me.IsDownloading = True
+        Try
+            state.Response = state.Request.GetResponse()
+            state.IsCompleted = True
+            Return Me.DataRead(state.Response)
+        Finally
+            state.Dispose()
+            Me.CloseDownload()
+        End Try
     End Function
 
 #End Region
