@@ -232,7 +232,7 @@ Namespace DataReportEngine
         ''' </summary>
         <XmlIgnore(), Browsable(False)> Public ReadOnly Property Reporting() As Reporting
             Get
-                Return Nothing
+                Return _reporting
             End Get
         End Property
 
@@ -325,9 +325,10 @@ Namespace DataReportEngine
          DisplayName("Name"), Category("Report")>
         Public Property Name() As String
             Get
-                Return Nothing
+                Return _name
             End Get
             Set(ByVal Value As String)
+                _name = Value
             End Set
         End Property
 
@@ -336,9 +337,10 @@ Namespace DataReportEngine
          DisplayName("Title"), Category("Report")>
         Public Property Title() As String
             Get
-                Return Nothing
+                Return _title
             End Get
             Set(ByVal Value As String)
+                _title = Value
             End Set
         End Property
 
@@ -881,7 +883,8 @@ Namespace DataReportEngine
          XmlIgnore()>
         Public ReadOnly Property Log() As ReportBuildLog
             Get
-                Return Nothing
+                If _buildlog Is Nothing Then _buildlog = New ReportBuildLog()
+                Return _buildlog
             End Get
         End Property
 
@@ -1467,9 +1470,11 @@ Namespace DataReportEngine
          XmlIgnore>
         Public Property DataXML() As String
             Get
-                Return Nothing
+                Return _xml
             End Get
             Set(ByVal value As String)
+                _xml = value
+                _xdmdata = Nothing
             End Set
         End Property
 
@@ -1490,9 +1495,10 @@ Namespace DataReportEngine
         <Browsable(False), XmlIgnore()>
         Public Overloads Property DataSource() As Object
             Get
-                Return Nothing
+                Return _datasource
             End Get
             Set(ByVal value As Object)
+                _datasource = value
             End Set
         End Property
 
@@ -1502,7 +1508,8 @@ Namespace DataReportEngine
         ''' </summary>
         <XmlIgnore(), Browsable(False)> Public ReadOnly Property DataXDM() As XdmNode
             Get
-                Return Nothing
+                If _xdmdata Is Nothing Then LoadXDM()
+                Return _xdmdata
             End Get
         End Property
 
@@ -1688,7 +1695,11 @@ Namespace DataReportEngine
         ''' </summary>
         Public Overloads Function LoadXDM() As XdmNode
 
-            Return Nothing
+            If String.IsNullOrEmpty(_xml) Then Return Nothing
+            Dim doc As New XmlDocument()
+            doc.LoadXml(_xml)
+            _xdmdata = New Processor().NewDocumentBuilder().Build(doc)
+            Return _xdmdata
 
         End Function
 
@@ -1701,6 +1712,24 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The Report Data.</param>
         Public Overloads Sub LoadData(ByVal e As Object)
+
+            _datasource = e
+            If TypeOf e Is DataTable AndAlso DirectCast(e, DataTable).DataSet Is Nothing Then
+                Dim data As New DataSet()
+                data.Tables.Add(DirectCast(e, DataTable).Copy())
+                _datasource = data
+            End If
+            If TypeOf _datasource Is DataSet Then
+                Me.DataXML = DirectCast(_datasource, DataSet).GetXml()
+            ElseIf TypeOf e Is DataTable Then
+                Me.DataXML = DirectCast(e, DataTable).DataSet.GetXml()
+            ElseIf TypeOf e Is XmlDocument Then
+                Me.DataXML = DirectCast(e, XmlDocument).OuterXml
+            ElseIf e IsNot Nothing Then
+                Me.DataXML = e.ToString()
+            End If
+            Log.Write("LoadData", ReportBuildItem.BuildStatuses.Success, "Report data loaded.")
+            RaiseEvent DataLoaded()
 
         End Sub
 
@@ -1856,7 +1885,7 @@ Namespace DataReportEngine
         <XmlIgnore(), Browsable(False)>
         Public ReadOnly Property HasData() As Boolean
             Get
-                Return True
+                Return Not String.IsNullOrEmpty(_xml)
             End Get
         End Property
 
@@ -1866,7 +1895,7 @@ Namespace DataReportEngine
         ''' <returns>The Report Data XML as String.</returns>
         Public Function GetDataXML() As String
 
-            Return Nothing
+            Return _xml
 
         End Function
 
@@ -2146,7 +2175,7 @@ Namespace DataReportEngine
                                                 Optional ByVal x As String = "",
                                                 Optional ByVal y As String = "") As Boolean
 
-            Return True
+            Return RuleToBoolean(e, p, s, x, DirectCast(Me.DataXDM, XdmItem))
         End Function
 
         ''' <summary>
@@ -2161,7 +2190,9 @@ Namespace DataReportEngine
                                                              ByVal x As String,
                                                              ByVal y As XdmItem) As Boolean
 
-            Return True
+            If String.IsNullOrEmpty(e) OrElse s = ReportCondition.RuleTypes.None Then Return True
+            If y Is Nothing Then Throw New InvalidOperationException("The rule needs report data: " & e)
+            Return CBool(DirectCast(EvaluateXPath("boolean(" & e & ")", y, x).First(), XdmAtomicValue).Value())
 
         End Function
 
@@ -2208,13 +2239,19 @@ Namespace DataReportEngine
         ''' <param name="e">The XQuery / XPath Expression.</param>
         Public Function EvaluateExpression(ByVal e As String) As String
 
-            Return Nothing
+            If Me.DataXDM Is Nothing Then Return Nothing
+            Return GetValue(EvaluateXPath(e, Me.DataXDM)).ToString()
 
         End Function
 
         Private Function GetValue(ByVal e As XdmValue) As StringBuilder
 
-            Return Nothing
+            Dim value As New StringBuilder()
+            For Each item As XdmItem In e
+                Dim node As XdmNode = TryCast(item, XdmNode)
+                value.Append(If(node IsNot Nothing, node.StringValue, item.ToString()))
+            Next
+            Return value
 
         End Function
 
@@ -2228,7 +2265,9 @@ Namespace DataReportEngine
                                         ByVal p As XdmItem,
                                         Optional ByVal s As String = "",
                                         Optional ByVal x As String = "") As XdmValue
-            Return Nothing
+            Dim selector As XPathSelector = New Processor().NewXPathCompiler().Compile(e).Load()
+            selector.ContextItem = p
+            Return selector.Evaluate()
         End Function
 
         ''' <summary>

@@ -133,10 +133,10 @@ Namespace DataReportEngine
     Description("The Report Items for the Container."), XmlArrayItem(GetType(ReportBase))>
     Public Overridable Overloads Property ReportItems() As ReportItems
       Get
-
+        Return mReportItems
       End Get
       Set(ByVal e As ReportItems)
-
+        mReportItems = e
       End Set
     End Property
 

@@ -31,15 +31,16 @@ Namespace DataReportEngine
         ''' </summary>
         Public Sub Write(ByVal Name As String, ByVal Status As ReportBuildItem.BuildStatuses, _
                          ByVal Text As String, Optional ByVal Details As String = "")
-
+            Me.Add((Me.Count + 1).ToString("00000") & " " & Name, New ReportBuildItem With {.Name = Name, .Status = Status,
+                   .Details = Text & If(String.IsNullOrEmpty(Details), "", Environment.NewLine & Details), .TimeStamp = Date.Now})
         End Sub
 
         Public Overrides Function ToString() As String
-
+            Return String.Join(Environment.NewLine, Me.Values.Select(Function(i) i.TimeStamp.ToString("s") & " " & i.Status.ToString() & " " & i.Name & ": " & i.Details))
         End Function
 
         Public Function GetErrorCount() As Long
-
+            Return Me.Values.LongCount(Function(i) i.Status = ReportBuildItem.BuildStatuses.Error)
         End Function
 
 #End Region

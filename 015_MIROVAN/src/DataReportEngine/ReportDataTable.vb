@@ -32,7 +32,7 @@ Public Class ReportDataTable
     ''' <param name="Report"></param>
     ''' <remarks></remarks>
     Public Overloads Overrides Sub SetReport(ByVal Report As Report)
-
+        MyBase.SetReport(Report)
     End Sub
 
     ''' <summary> 
@@ -41,7 +41,7 @@ Public Class ReportDataTable
     ''' <param name="Container"></param>
     ''' <remarks></remarks>
     Public Overloads Overrides Sub SetParent(ByVal Container As ReportBase)
-
+        MyBase.SetParent(Container)
     End Sub
 
     ''' <summary> 

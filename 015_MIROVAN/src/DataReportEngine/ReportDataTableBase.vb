@@ -186,7 +186,9 @@ Public Class ReportDataTableBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Function GetDataTable() As DataTable
-
+        If Me.Report Is Nothing Then Return Nothing
+        _DataTable = GetDataTable(TryCast(Me.Report.DataSource, DataSet), Me.TableName)
+        Return _DataTable
     End Function
 
 #End Region
@@ -198,7 +200,7 @@ Public Class ReportDataTableBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Function LoadDataRows(Optional ByVal Tag As String = "") As List(Of DataRow)
-
+        Return GetDataRows(Tag)
     End Function
 
     ''' <summary> 
@@ -206,7 +208,9 @@ Public Class ReportDataTableBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Function GetDataRows(Optional ByVal Tag As String = "") As List(Of DataRow)
-
+        Dim table As DataTable = GetDataTable()
+        If table Is Nothing Then Return New List(Of DataRow)
+        Return table.Rows.Cast(Of DataRow)().ToList()
     End Function
 
 #End Region
@@ -238,7 +242,10 @@ Public Class ReportDataTableBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Shared Function GetDataTable(ByVal DataSet As DataSet, ByVal TableName As String) As DataTable
-
+        If DataSet Is Nothing OrElse DataSet.Tables.Count = 0 Then Return Nothing
+        If String.IsNullOrEmpty(TableName) Then Return DataSet.Tables(0)
+        If DataSet.Tables.Contains(TableName) Then Return DataSet.Tables(TableName)
+        Return Nothing
     End Function
 
     ''' <summary> 
@@ -283,7 +290,7 @@ Public Class ReportDataTableBase
     ''' <param name="Report"></param>
     ''' <remarks></remarks>
     Public Overrides Sub SetReport(ByVal Report As Report)
-
+        MyBase.SetReport(Report)
     End Sub
 
 #End Region
@@ -295,7 +302,7 @@ Public Class ReportDataTableBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Overrides Sub SetParent(ByVal Parents As ReportBase)
-
+        MyBase.SetParent(Parents)
     End Sub
 
 #End Region

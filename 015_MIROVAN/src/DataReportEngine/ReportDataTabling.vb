@@ -202,11 +202,25 @@ Namespace DataReportEngine
         End Function
 
         Public Overloads Function ToOutput() As String
-            Return Nothing
+            Return ToOutput(GetDataRows())
         End Function
 
         Public Overloads Function ToOutput(DataRows As List(Of DataRow)) As String
-            Return Nothing
+            Dim table As DataTable = If(Me.DataTable, GetDataTable())
+            If table Is Nothing Then Return "<p class=""ReportError"">No data table " & System.Web.HttpUtility.HtmlEncode(Me.TableName) & "</p>"
+            Dim html As New System.Text.StringBuilder("<table class=""ReportDataTable"">" & Environment.NewLine & "<tr>")
+            For Each column As DataColumn In table.Columns
+                html.Append("<th>" & System.Web.HttpUtility.HtmlEncode(column.ColumnName) & "</th>")
+            Next
+            html.Append("</tr>" & Environment.NewLine)
+            For Each row As DataRow In DataRows
+                html.Append("<tr>")
+                For Each column As DataColumn In table.Columns
+                    html.Append("<td>" & System.Web.HttpUtility.HtmlEncode(Convert.ToString(row(column))) & "</td>")
+                Next
+                html.Append("</tr>" & Environment.NewLine)
+            Next
+            Return html.Append("</table>").ToString()
         End Function
 
         Public Overloads Function ToCSV() As String
@@ -413,9 +427,11 @@ Namespace DataReportEngine
         End Sub
 
         Public Overrides Sub SetReport(e As Report)
+            MyBase.SetReport(e)
         End Sub
 
         Public Overrides Sub SetParent(e As ReportBase)
+            MyBase.SetParent(e)
         End Sub
 
         Public Overrides Sub SetNamespace(e As String)

@@ -211,18 +211,16 @@ Namespace DataReportEngine
 #Region "Setting Methods"
 
         ''' <summary>
-        ''' These overrides have empty bodies and do not call MyBase, so the inherited handling is
-        ''' replaced, not extended. RowStyling and AltRowStyling are not given the report, parent or
-        ''' namespace here.
+        ''' RowStyling and AltRowStyling are not given the report, parent or namespace here.
         ''' </summary>
         Public Overrides Sub SetReport(e As Report)
-
+            MyBase.SetReport(e)
 
         End Sub
 
 
         Public Overrides Sub SetParent(ByVal e As ReportBase)
-
+            MyBase.SetParent(e)
         End Sub
 
         Public Overrides Sub SetNamespace(ByVal e As String)

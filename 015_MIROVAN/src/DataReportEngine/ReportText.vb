@@ -88,11 +88,10 @@ Namespace DataReportEngine
          DisplayName("Text Type")>
         Public Property TextType As TextTypes
             Get
-                ' The property is an enum, so Nothing becomes TextTypes.Plain, the member with
-                ' value 0.
-                Return Nothing
+                Return sTextType
             End Get
             Set(value As TextTypes)
+                sTextType = value
             End Set
         End Property
 
@@ -138,9 +137,10 @@ Namespace DataReportEngine
         <Editor(GetType(ContentEditor), GetType(System.Drawing.Design.UITypeEditor))>
         Public Overridable Property Content As String
             Get
-                Return Nothing
+                Return sReportText
             End Get
             Set(value As String)
+                sReportText = value
             End Set
         End Property
 

@@ -78,6 +78,7 @@ Namespace DataReportEngine
         Private m_ReportFont As String
         Private m_ReportFolders As ReportItemFolders
         Private m_ReportSections As ReportSections
+        Private m_RDL As XmlDocument
 
 #End Region
 
@@ -93,37 +94,41 @@ Namespace DataReportEngine
 
         Public Sub New(XML As String)
             InitializeProperties()
-
+            LoadReport(XML)
         End Sub
 
         Public Sub New(XML As XmlDocument)
             InitializeProperties()
-
+            LoadReport(XML)
         End Sub
 
         Public Sub New(XML As XmlDocument, XSLTURI As Uri)
             InitializeProperties()
-
+            LoadReport(XML)
         End Sub
 
         Public Sub New(XML As String, DataSource As Object)
             InitializeProperties()
-
+            LoadReport(XML)
+            LoadData(DataSource)
         End Sub
 
         Public Sub New(XSLTURI As Uri)
             InitializeProperties()
-
+            LoadReport(XSLTURI)
         End Sub
 
         Public Sub New(XSLTURI As Uri, DataSource As Object)
             InitializeProperties()
-
+            LoadReport(XSLTURI)
+            LoadData(DataSource)
         End Sub
 
 
         Private Sub InitializeProperties()
-
+            m_Report = New Report(Me)
+            m_ReportSections = New ReportSections()
+            bodyHTML = New StringBuilder()
         End Sub
 
 #End Region
@@ -227,7 +232,7 @@ Namespace DataReportEngine
         <XmlIgnore>
         Public ReadOnly Property Output As StringBuilder
             Get
-                Return Nothing
+                Return bodyHTML
             End Get
         End Property
 
@@ -508,9 +513,10 @@ Namespace DataReportEngine
         <Description("The Report Sections for the Report.")>
         Public Property ReportSections As ReportSections
             Get
-                Return Nothing
+                Return m_ReportSections
             End Get
             Set(value As ReportSections)
+                m_ReportSections = value
             End Set
         End Property
 
@@ -591,19 +597,20 @@ Namespace DataReportEngine
         End Sub
 
         Public Sub LoadData(value As Object)
-
+            m_IsBuilt = False
+            m_Report.LoadData(value)
         End Sub
 
         Public Sub LoadData(value As DataSet)
-
+            LoadData(CObj(value))
         End Sub
 
         Public Sub LoadData(value As XmlDocument)
-
+            LoadData(CObj(value))
         End Sub
 
         Public Function LoadReport(value As Uri) As Boolean
-            Return True
+            Return LoadReport(If(value.IsFile, value.LocalPath, value.ToString()))
         End Function
 
         Public Function LoadSubReport(value As Uri) As Boolean
@@ -615,12 +622,79 @@ Namespace DataReportEngine
         End Function
 
         Public Function LoadReport(value As String) As Boolean
-            Return True
+            Dim definition As New XmlDocument()
+            Try
+                If value.TrimStart().StartsWith("<") Then definition.LoadXml(value) Else definition.Load(value)
+            Catch ex As Exception When TypeOf ex Is XmlException OrElse TypeOf ex Is IO.IOException
+                m_Report.Log.Write("LoadReport", ReportBuildItem.BuildStatuses.Error, "The report definition could not be read.", ex.Message)
+                Return False
+            End Try
+            Return LoadReport(definition)
         End Function
 
         Public Function LoadReport(value As XmlDocument) As Boolean
+            Dim root As XmlElement = value.DocumentElement
+            If root Is Nothing OrElse root.LocalName <> "Reporting" Then
+                m_Report.Log.Write("LoadReport", ReportBuildItem.BuildStatuses.Error, "The report definition has no Reporting element.")
+                Return False
+            End If
+            m_RDL = value
+            m_ReportSections = New ReportSections()
+            Dim details As XmlElement = root("Report")
+            If details IsNot Nothing Then ReadProperties(details, m_Report)
+            For Each element As XmlElement In root.SelectNodes("ReportSections/*")
+                Dim section As ReportSection = CType(ReadItem(element, Nothing), ReportSection)
+                If section IsNot Nothing Then m_ReportSections.Add(section)
+            Next
+            m_IsLoaded = True
+            m_IsBuilt = False
+            m_Report.Log.Write("LoadReport", ReportBuildItem.BuildStatuses.Success, "Report definition loaded with " & m_ReportSections.Count & " section(s).")
             Return True
         End Function
+
+        ''' <summary>
+        ''' Creates the report element an element of the definition names (by its element name or
+        ''' xsi:type), with its simple properties and its report items.
+        ''' </summary>
+        Private Function ReadItem(element As XmlElement, parent As ReportBase) As ReportBase
+            Dim typeName As String = element.GetAttribute("type", "http://www.w3.org/2001/XMLSchema-instance")
+            If String.IsNullOrEmpty(typeName) Then typeName = element.LocalName
+            Dim itemType As Type = GetType(ReportBase).Assembly.GetType("MIROVAN.DataReportEngine." & typeName)
+            If itemType Is Nothing OrElse Not GetType(ReportBase).IsAssignableFrom(itemType) Then
+                m_Report.Log.Write(typeName, ReportBuildItem.BuildStatuses.Warning, "Unknown report item type skipped.")
+                Return Nothing
+            End If
+            Dim item As ReportBase = CType(Activator.CreateInstance(itemType), ReportBase)
+            ReadProperties(element, item)
+            item.SetReport(m_Report)
+            item.SetParent(parent)
+            Dim container As ReportContainer = TryCast(item, ReportContainer)
+            If container IsNot Nothing Then
+                container.ReportItems = New ReportItems()
+                For Each child As XmlElement In element.SelectNodes("ReportItems/*")
+                    Dim childItem As ReportBase = ReadItem(child, container)
+                    If childItem IsNot Nothing Then container.ReportItems.Add(childItem)
+                Next
+            End If
+            Return item
+        End Function
+
+        ''' <summary>
+        ''' Sets each simple (text, number, Boolean, enum) property that a child element names.
+        ''' </summary>
+        Private Sub ReadProperties(element As XmlElement, target As Object)
+            Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(target)
+            For Each child As XmlElement In element.ChildNodes.OfType(Of XmlElement)()
+                Dim prop As PropertyDescriptor = properties.Find(child.LocalName, False)
+                If prop Is Nothing OrElse prop.IsReadOnly OrElse child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element Then Continue For
+                Dim converter As TypeConverter = TypeDescriptor.GetConverter(prop.PropertyType)
+                If prop.PropertyType Is GetType(String) Then
+                    prop.SetValue(target, child.InnerText)
+                ElseIf converter.CanConvertFrom(GetType(String)) Then
+                    prop.SetValue(target, converter.ConvertFromInvariantString(child.InnerText))
+                End If
+            Next
+        End Sub
 
         Public Function LoadSubReport(value As String) As Boolean
             Return True
@@ -636,16 +710,17 @@ Namespace DataReportEngine
         End Sub
 
         Public Function GetRDL() As String
-            Return Nothing
+            Return If(m_RDL Is Nothing, Nothing, m_RDL.OuterXml)
         End Function
 
         Public Function SetRDL(rdl As String) As Reporting
-            Return Nothing
+            LoadReport(rdl)
+            Return Me
         End Function
 
 
         Public Function GetDataXML() As String
-            Return Nothing
+            Return m_Report.GetDataXML()
         End Function
 
         Public Function ValidateLicense(value As String) As Boolean
@@ -838,15 +913,20 @@ Namespace DataReportEngine
 
 #Region "Sections Outputs"
         Public Function ToOutput() As String
-            Return Nothing
+            Return GetHTML(True)
         End Function
 
         Public Function ToOutput(PDF As Boolean, Optional MIROVAN As Boolean = False) As String
-            Return Nothing
+            Return GetHTML(True)
         End Function
 
         Public Sub Build(Optional ByVal MIROVAN As Boolean = False)
-
+            bodyHTML = New StringBuilder()
+            For Each section As ReportSection In m_ReportSections
+                bodyHTML.Append(BuildSection(section))
+            Next
+            m_IsBuilt = True
+            m_Report.Log.Write("Build", ReportBuildItem.BuildStatuses.Success, "Report built: " & m_ReportSections.Count & " section(s).")
         End Sub
 
         Public Sub BuildBody(Optional ByVal MIROVAN As Boolean = False)
@@ -886,7 +966,7 @@ Namespace DataReportEngine
         End Function
 
         Public Function GetBodyTag() As String
-            Return Nothing
+            Return "<body>"
         End Function
 
         Public Function GetFooter() As String
@@ -1000,8 +1080,26 @@ Namespace DataReportEngine
 
 
         Public Function BuildSection(section As ReportSection) As String
-            Return Nothing
-
+            Dim html As New StringBuilder("<div class=""ReportSection"">" & Environment.NewLine)
+            If section.ReportItems IsNot Nothing Then
+                For Each item As ReportBase In section.ReportItems
+                    Try
+                        If TypeOf item Is ReportDataTabling Then
+                            html.Append(DirectCast(item, ReportDataTabling).ToOutput())
+                        ElseIf TypeOf item Is ReportText Then
+                            html.Append(WriteContent(DirectCast(item, ReportText)))
+                        Else
+                            m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Warning, "The report item has no HTML output.")
+                            Continue For
+                        End If
+                        html.Append(Environment.NewLine)
+                        m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Success, "Report item built.")
+                    Catch ex As Exception
+                        m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Error, "The report item could not be built.", ex.Message)
+                    End Try
+                Next
+            End If
+            Return html.Append("</div>" & Environment.NewLine).ToString()
         End Function
 
 #End Region
@@ -1092,7 +1190,12 @@ Namespace DataReportEngine
 
 #Region "Content"
         Public Function GetHTML(Optional full As Boolean = True) As String
-            Return Nothing
+            If Not m_IsBuilt Then Build()
+            If Not full Then Return bodyHTML.ToString()
+            Return "<!DOCTYPE html>" & Environment.NewLine & "<html><head><meta charset=""utf-8""/><title>" &
+                System.Web.HttpUtility.HtmlEncode(If(m_Report.Title, m_Report.Name)) & "</title>" & Environment.NewLine &
+                "<style>" & GetCSS(full) & "</style></head>" & Environment.NewLine & GetBodyTag() & Environment.NewLine &
+                bodyHTML.ToString() & GetFooter() & "</body></html>"
         End Function
 #End Region
 
@@ -1130,8 +1233,9 @@ Namespace DataReportEngine
             Return Nothing
         End Function
 
-        Public Shared Function WriteContent(value As ReportParagraphing) As String
-            Return Nothing
+        Public Shared Function WriteContent(value As ReportText) As String
+            If value.TextType = ReportText.TextTypes.HTML Then Return value.Content
+            Return "<p>" & System.Web.HttpUtility.HtmlEncode(value.Content).Replace(vbLf, "<br/>") & "</p>"
         End Function
 
         Public Sub WriteParagraph(value As ReportParagraphing)
@@ -1151,7 +1255,7 @@ Namespace DataReportEngine
         End Function
 
         Public Function GetCSS(Optional full As Boolean = False) As String
-            Return Nothing
+            Return "table.ReportDataTable { border-collapse: collapse; } table.ReportDataTable th, table.ReportDataTable td { border: 1px solid #999; padding: 2px 6px; }"
         End Function
 
         Private Function GetIndentation(level As Integer) As String

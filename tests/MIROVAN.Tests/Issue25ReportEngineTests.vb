@@ -1,0 +1,82 @@
+Imports System.Data
+Imports System.IO
+Imports MIROVAN.DataReportEngine
+
+''' <summary>
+''' The report engine as its callers use it: a report definition and a data set in, the report
+''' out as HTML, a file, PDF and DOCX.
+''' </summary>
+Public Class Issue25ReportEngineTests
+    Inherits LicensedTest
+
+    Private Const Definition As String =
+        "<Reporting><Report><Name>Sales</Name><Title>Sales by region</Title></Report>" &
+        "<ReportSections><ReportSection><ReportItems>" &
+        "<ReportParagraph><Content>Quarter &lt;one&gt; sales</Content></ReportParagraph>" &
+        "<ReportDataTable><TableName>Sales</TableName></ReportDataTable>" &
+        "<ReportDataTable><TableName>Staff</TableName></ReportDataTable>" &
+        "</ReportItems></ReportSection></ReportSections></Reporting>"
+
+    Private Shared Function Data() As DataSet
+        Dim sales As New DataTable("Sales")
+        sales.Columns.Add("Region", GetType(String))
+        sales.Columns.Add("Amount", GetType(Decimal))
+        sales.Rows.Add("North", 15.5D)
+        sales.Rows.Add("South", 3D)
+        sales.Rows.Add("East", 40D)
+        Dim staff As New DataTable("Staff")
+        staff.Columns.Add("Name", GetType(String))
+        staff.Columns.Add("Region", GetType(String))
+        staff.Rows.Add("Ada", "North")
+        staff.Rows.Add("Bo", "East")
+        Dim result As New DataSet()
+        result.Tables.Add(sales)
+        result.Tables.Add(staff)
+        Return result
+    End Function
+
+    Private Shared Function BuiltReport() As Reporting
+        Dim reporting As New Reporting()
+        Assert.True(reporting.LoadReport(Definition))
+        reporting.LoadData(Data())
+        reporting.Build()
+        Return reporting
+    End Function
+
+    ''' <summary>
+    ''' Build a report: the definition's text and both data tables come out as HTML, in order.
+    ''' </summary>
+    <Fact>
+    Public Sub LoadReportLoadDataBuild_GivesTheHTMLOfTextAndDataTables()
+        Dim reporting As Reporting = BuiltReport()
+
+        Dim html As String = reporting.GetHTML()
+
+        Assert.Contains("<title>Sales by region</title>", html)
+        Assert.Contains("<p>Quarter &lt;one&gt; sales</p>", html)
+        Assert.Contains("<tr><th>Region</th><th>Amount</th></tr>", html)
+        Assert.Contains("<tr><td>North</td><td>15.5</td></tr>", html)
+        Assert.Contains("<tr><td>Bo</td><td>East</td></tr>", html)
+        Assert.True(html.IndexOf("Quarter") < html.IndexOf("North") AndAlso html.IndexOf("<th>Amount") < html.IndexOf("<th>Name"))
+        Assert.Equal(html, reporting.ToOutput())
+        Assert.DoesNotContain("<html>", reporting.GetHTML(False))
+        Assert.Equal("Sales", reporting.Report.Name)
+    End Sub
+
+    ''' <summary>
+    ''' A definition that isn't XML is refused and logged; a table the data lacks is logged as
+    ''' missing in the output, while the rest of the report still builds.
+    ''' </summary>
+    <Fact>
+    Public Sub LoadReport_RefusesBrokenDefinitionAndMarksMissingTable()
+        Dim broken As New Reporting()
+        Assert.False(broken.LoadReport("<Reporting><ReportSections>"))
+        Assert.True(broken.Report.Log.HasErrors)
+
+        Dim reporting As New Reporting(Definition.Replace("<TableName>Staff</TableName>", "<TableName>Stock</TableName>"), Data())
+        Dim html As String = reporting.GetHTML()
+        Assert.Contains("No data table Stock", html)
+        Assert.Contains("<td>South</td>", html)
+    End Sub
+
+End Class
