@@ -169,33 +169,27 @@ Public Class NumberFormat
         LicenseManager.Validate(GetType(NumberFormat))
     End Sub
 
-    ''' <summary>
-    ''' The getter always returns 0 and the setter discards the value, so a value set through code
-    ''' or a property grid is not kept.
-    ''' </summary>
     <Category("Number Format"), _
         DisplayName("Decimal Places"), _
         Description("The Number of Decimal Places for the Number Format.")> _
     Public Property DecimalPlaces As Integer
         Get
-            Return 0
+            Return _decimalPlaces
         End Get
         Set(ByVal value As Integer)
+            _decimalPlaces = value
         End Set
     End Property
 
-    ''' <summary>
-    ''' Nothing converts to TriState value 0, which is TriState.False. This getter and the other
-    ''' TriState getters therefore always report False, never UseDefault.
-    ''' </summary>
     <Category("Number Format"), _
         DisplayName("Leading Digit"), _
         Description("The Leading Digit for the Number Format.")> _
     Public Property LeadingDigit As TriState
         Get
-            Return Nothing
+            Return _leadingDigit
         End Get
         Set(ByVal value As TriState)
+            _leadingDigit = value
         End Set
     End Property
 
@@ -204,9 +198,10 @@ Public Class NumberFormat
         Description("The option to place negative values within parentheses.")> _
     Public Property UseParensForNegative As TriState
         Get
-            Return Nothing
+            Return _useParensForNegative
         End Get
         Set(ByVal value As TriState)
+            _useParensForNegative = value
         End Set
     End Property
 
@@ -215,23 +210,22 @@ Public Class NumberFormat
         Description("The option to group numbers using the group delimiter specified in the locale settings.")> _
     Public Property GroupDigits As TriState
         Get
-            Return Nothing
+            Return _groupDigits
         End Get
         Set(ByVal value As TriState)
+            _groupDigits = value
         End Set
     End Property
 
-    ''' <summary>
-    ''' Nothing converts to 0, so the getter always reports Notations.Fixed.
-    ''' </summary>
     <Category("Number Format"), _
         DisplayName("Notation"), _
         Description("The Number Notation as Fixed, Scientific or Auto.")> _
     Public Property Notation As Notations
         Get
-            Return Nothing
+            Return _notation
         End Get
         Set(ByVal value As Notations)
+            _notation = value
         End Set
     End Property
 
@@ -240,20 +234,24 @@ Public Class NumberFormat
         Description("Enables or disables the Number Format as a Percentage.")> _
     Public Property IsPercent As Boolean
         Get
-            ' Always True, so every reader sees the format as a percentage whatever was set.
-            Return True
+            Return blnPercent
         End Get
 
         Set(ByVal value As Boolean)
+            blnPercent = value
         End Set
     End Property
 
     ''' <summary>
-    ''' Returns Nothing for any input, including an empty string, so callers must handle a null
-    ''' result.
+    ''' The number as text in this format; text that is no number comes back as it is.
     ''' </summary>
     Public Overridable Function Format(ByVal [String] As String) As String
-        Return Nothing
+        If Not IsNumeric([String]) Then Return [String]
+        Dim value As Double = CDbl([String])
+        If blnPercent Then Return FormatPercent(value, _decimalPlaces, _leadingDigit, _useParensForNegative, _groupDigits)
+        If _notation = Notations.Scientific Then Return value.ToString(If(_decimalPlaces > 0, "0." & New String("0"c, _decimalPlaces), "0") & "E+00")
+        If _notation = Notations.Auto Then Return value.ToString("G")
+        Return FormatNumber(value, _decimalPlaces, _leadingDigit, _useParensForNegative, _groupDigits)
     End Function
 
 End Class

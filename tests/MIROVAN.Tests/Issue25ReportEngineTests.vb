@@ -79,4 +79,42 @@ Public Class Issue25ReportEngineTests
         Assert.Contains("<td>South</td>", html)
     End Sub
 
+    ''' <summary>
+    ''' Report data and expressions: the report's data as XML, an XPath expression over it, and
+    ''' rules that hold and fail.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportData_EvaluatesExpressionsAndRules()
+        Dim report As New Report(New Reporting())
+        report.LoadData(Data())
+
+        Assert.Contains("<Amount>15.5</Amount>", report.GetDataXML())
+        Assert.Equal("3", report.EvaluateExpression("count(//Amount)"))
+        Assert.Equal("58.5", report.EvaluateExpression("sum(//Sales/Amount)"))
+        Assert.False(report.RuleToBoolean("1=2", ""))
+        Assert.True(report.RuleToBoolean("//Staff[Name='Bo']/Region = 'East'", ""))
+        Assert.False(report.RuleToBoolean("count(//Staff) > 2", ""))
+        Assert.Equal("42", report.EvaluatePython("6*7", ""))
+    End Sub
+
+    ''' <summary>
+    ''' Format a report number: places, grouping, percent and parentheses; text that is no number
+    ''' stays as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportNumberFormat_FormatsPlacesGroupingPercentAndParens()
+        Dim format As New ReportNumberFormat()
+        Assert.Equal("1234568", format.Format("1234567.891"))
+        format.DecimalPlaces = 2
+        format.GroupDigits = TriState.True
+        Assert.Equal("1,234,567.89", format.Format("1234567.891"))
+        format.DecimalPlaces = 1
+        format.IsPercent = True
+        Assert.Equal("25.6%", format.Format("0.256"))
+        format.IsPercent = False
+        format.UseParensForNegative = TriState.True
+        Assert.Equal("(42.5)", format.Format("-42.5"))
+        Assert.Equal("abc", format.Format("abc"))
+    End Sub
+
 End Class

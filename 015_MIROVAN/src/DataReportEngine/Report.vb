@@ -1696,9 +1696,7 @@ Namespace DataReportEngine
         Public Overloads Function LoadXDM() As XdmNode
 
             If String.IsNullOrEmpty(_xml) Then Return Nothing
-            Dim doc As New XmlDocument()
-            doc.LoadXml(_xml)
-            _xdmdata = New Processor().NewDocumentBuilder().Build(doc)
+            _xdmdata = LoadXDM(_xml)
             Return _xdmdata
 
         End Function
@@ -1713,23 +1711,20 @@ Namespace DataReportEngine
         ''' <param name="e">The Report Data.</param>
         Public Overloads Sub LoadData(ByVal e As Object)
 
-            _datasource = e
-            If TypeOf e Is DataTable AndAlso DirectCast(e, DataTable).DataSet Is Nothing Then
-                Dim data As New DataSet()
-                data.Tables.Add(DirectCast(e, DataTable).Copy())
-                _datasource = data
-            End If
-            If TypeOf _datasource Is DataSet Then
-                Me.DataXML = DirectCast(_datasource, DataSet).GetXml()
+            If TypeOf e Is DataSet Then
+                LoadData(DirectCast(e, DataSet))
             ElseIf TypeOf e Is DataTable Then
-                Me.DataXML = DirectCast(e, DataTable).DataSet.GetXml()
+                Dim table As DataTable = DirectCast(e, DataTable)
+                If table.DataSet Is Nothing Then
+                    Dim data As New DataSet()
+                    data.Tables.Add(table)
+                End If
+                LoadData(table.DataSet)
             ElseIf TypeOf e Is XmlDocument Then
-                Me.DataXML = DirectCast(e, XmlDocument).OuterXml
+                LoadData(DirectCast(e, XmlDocument))
             ElseIf e IsNot Nothing Then
-                Me.DataXML = e.ToString()
+                LoadData(e.ToString())
             End If
-            Log.Write("LoadData", ReportBuildItem.BuildStatuses.Success, "Report data loaded.")
-            RaiseEvent DataLoaded()
 
         End Sub
 
@@ -1799,9 +1794,14 @@ Namespace DataReportEngine
         ''' <param name="e">The Location of the File.</param>
         Public Overloads Sub LoadData(ByVal e As String)
 
+            LoadXMLDocument(e)
+
         End Sub
 
         Private Sub LoadXMLDocument(ByVal e As String, Optional ByVal p As String = "")
+            Dim doc As New XmlDocument()
+            If e.TrimStart().StartsWith("<") Then doc.LoadXml(e) Else doc.Load(e)
+            LoadData(doc)
         End Sub
 
         ''' <summary>
@@ -1844,6 +1844,11 @@ Namespace DataReportEngine
         ''' <param name="e">The DataSet.</param>
         Public Overloads Sub LoadData(ByVal e As DataSet)
 
+            _datasource = e
+            Me.DataXML = e.GetXml()
+            Log.Write("LoadData", ReportBuildItem.BuildStatuses.Success, "Report data loaded: " & e.Tables.Count & " table(s).")
+            RaiseEvent DataLoaded()
+
         End Sub
 
         ''' <summary>
@@ -1851,6 +1856,13 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The XML Document.</param>
         Public Overloads Sub LoadData(ByVal e As XmlDocument)
+
+            Dim data As New DataSet()
+            data.ReadXml(New XmlNodeReader(e))
+            _datasource = data
+            Me.DataXML = e.OuterXml
+            Log.Write("LoadData", ReportBuildItem.BuildStatuses.Success, "Report data loaded from XML.")
+            RaiseEvent DataLoaded()
 
         End Sub
 
@@ -1869,7 +1881,9 @@ Namespace DataReportEngine
         ''' </summary>
         Public Overloads Function LoadXDM(ByVal e As String) As XdmNode
 
-            Return Nothing
+            Dim doc As New XmlDocument()
+            doc.LoadXml(e)
+            Return New Processor().NewDocumentBuilder().Build(doc)
         End Function
 
 #End Region
@@ -2191,7 +2205,8 @@ Namespace DataReportEngine
                                                              ByVal y As XdmItem) As Boolean
 
             If String.IsNullOrEmpty(e) OrElse s = ReportCondition.RuleTypes.None Then Return True
-            If y Is Nothing Then Throw New InvalidOperationException("The rule needs report data: " & e)
+            If y Is Nothing Then y = New Processor().NewDocumentBuilder().Build(New XmlDocument())
+            If s = ReportCondition.RuleTypes.Python Then Return CBool(EvaluatePython(e, p, y))
             Return CBool(DirectCast(EvaluateXPath("boolean(" & e & ")", y, x).First(), XdmAtomicValue).Value())
 
         End Function
@@ -2213,7 +2228,7 @@ Namespace DataReportEngine
                                        ByVal x As String,
                                        Optional ByVal y As String = "") As String
 
-            Return Nothing
+            Return GetValue(EvaluateXQuery(e, s, x)).ToString()
 
         End Function
 
@@ -2229,7 +2244,7 @@ Namespace DataReportEngine
                                         Optional ByVal y As String = "",
                                         Optional ByVal [as] As Boolean = False) As String
 
-            Return Nothing
+            Return GetValue(EvaluateXQuery(e, s, x)).ToString()
 
         End Function
 
@@ -2277,7 +2292,7 @@ Namespace DataReportEngine
                                        ByVal p As XdmItem,
                                        ByVal s As ReportNamespace) As XdmValue
 
-            Return Nothing
+            Return EvaluateXQuery(e, p, "")
 
         End Function
 
@@ -2289,7 +2304,9 @@ Namespace DataReportEngine
                                        Optional ByVal s As String = "",
                                        Optional ByVal x As String = "") As XdmValue
 
-            Return Nothing
+            Dim evaluator As XQueryEvaluator = New Processor().NewXQueryCompiler().Compile(e).Load()
+            evaluator.ContextItem = p
+            Return evaluator.Evaluate()
 
         End Function
 
@@ -2307,7 +2324,7 @@ Namespace DataReportEngine
                               ByVal p As XdmItem,
                               Optional ByVal s As ReportNamespace = Nothing) As String
 
-            Return Nothing
+            Return EvaluatePython(e, "", p, s)
 
         End Function
 
@@ -2320,7 +2337,7 @@ Namespace DataReportEngine
                               ByVal s As String,
                               ByVal x As String) As String
 
-            Return Nothing
+            Return EvaluatePython(e, s, p)
         End Function
 
         ''' <summary>
@@ -2331,7 +2348,7 @@ Namespace DataReportEngine
                               ByVal p As String,
                               Optional ByVal s As ReportNamespace = Nothing) As String
 
-            Return Nothing
+            Return EvaluatePython(e, p, DirectCast(Me.DataXDM, XdmItem), s)
 
         End Function
 
@@ -2348,7 +2365,12 @@ Namespace DataReportEngine
                                         Optional ByVal y As String = "",
                                         Optional ByVal [as] As Boolean = False) As String
 
-            Return Nothing
+            Using host As New PythonScriptHost()
+                host.RegisterVariable("context", If(s Is Nothing, Nothing, s.ToString()))
+                host.RegisterVariable("data", _xml)
+                Dim result As Object = host.Execute(e)
+                Return If(result IsNot Nothing, Convert.ToString(result, Globalization.CultureInfo.InvariantCulture), host.GetOutput())
+            End Using
 
         End Function
 

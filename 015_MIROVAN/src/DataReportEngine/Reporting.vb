@@ -589,7 +589,8 @@ Namespace DataReportEngine
         End Sub
 
         Public Sub LoadData(value As String)
-
+            m_IsBuilt = False
+            m_Report.LoadData(value)
         End Sub
 
         Public Sub LoadData(value As String, format As String)
