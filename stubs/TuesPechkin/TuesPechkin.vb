@@ -1,7 +1,8 @@
 ' Stand-in for TuesPechkin (a .NET wrapper over the native wkhtmltopdf renderer), which can't be
 ' had here. It keeps the document and settings classes the callers build and hands the HTML on
 ' to HtmlRenderer.PdfSharp, a managed HTML-to-PDF renderer over PDFsharp. The deployment and
-' toolset classes only carry the chain the callers construct; nothing native is loaded.
+' toolset classes only carry the chain the callers construct; nothing native is loaded. PDFsharp's
+' own font lookup reads fonts through Windows GDI, so fonts are read from the font files instead.
 Imports TheArtOfDev.HtmlRenderer.PdfSharp
 
 Namespace TuesPechkin
@@ -136,6 +137,7 @@ Namespace TuesPechkin
                 End If
             Next
             SyncLock _lock
+                If PdfSharp.Fonts.GlobalFontSettings.FontResolver Is Nothing Then PdfSharp.Fonts.GlobalFontSettings.FontResolver = New FileFontResolver()
                 Dim config As New PdfGenerateConfig With {.PageSize = PdfSharp.PageSize.A4}
                 If doc.GlobalSettings.Orientation = GlobalSettings.PaperOrientation.Landscape Then
                     config.PageOrientation = PdfSharp.PageOrientation.Landscape
@@ -150,6 +152,45 @@ Namespace TuesPechkin
                     End Using
                 End Using
             End SyncLock
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' Finds a font face among the TrueType files of the system's font folders by its file name
+    ''' (family, then Bold/Italic/Oblique); a family that isn't there falls back to DejaVu Sans or
+    ''' the first font found, with bold and italic simulated.
+    ''' </summary>
+    Friend Class FileFontResolver
+        Implements PdfSharp.Fonts.IFontResolver
+
+        Private ReadOnly _files As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+
+        Public Sub New()
+            For Each folder As String In {Environment.GetFolderPath(Environment.SpecialFolder.Fonts), "/usr/share/fonts", "/usr/local/share/fonts"}
+                If String.IsNullOrEmpty(folder) OrElse Not IO.Directory.Exists(folder) Then Continue For
+                For Each file As String In IO.Directory.GetFiles(folder, "*.ttf", IO.SearchOption.AllDirectories)
+                    Dim key As String = IO.Path.GetFileNameWithoutExtension(file).Replace("-", "").Replace(" ", "").ToLowerInvariant()
+                    If Not _files.ContainsKey(key) Then _files.Add(key, file)
+                Next
+            Next
+        End Sub
+
+        Public Function ResolveTypeface(familyName As String, isBold As Boolean, isItalic As Boolean) As PdfSharp.Fonts.FontResolverInfo Implements PdfSharp.Fonts.IFontResolver.ResolveTypeface
+            Dim suffixes As String() = If(isBold AndAlso isItalic, {"bolditalic", "boldoblique", "bi"}, If(isBold, {"bold", "bd", "b"}, If(isItalic, {"italic", "oblique", "i"}, {"", "regular", "book"})))
+            For Each family As String In {familyName.Replace(" ", "").ToLowerInvariant(), "dejavusans"}
+                For Each suffix As String In suffixes
+                    If _files.ContainsKey(family & suffix) Then Return New PdfSharp.Fonts.FontResolverInfo(family & suffix)
+                Next
+                For Each suffix As String In {"", "regular", "book"}
+                    If _files.ContainsKey(family & suffix) Then Return New PdfSharp.Fonts.FontResolverInfo(family & suffix, isBold, isItalic)
+                Next
+            Next
+            If _files.Count = 0 Then Return Nothing
+            Return New PdfSharp.Fonts.FontResolverInfo(_files.Keys.First(), isBold, isItalic)
+        End Function
+
+        Public Function GetFont(faceName As String) As Byte() Implements PdfSharp.Fonts.IFontResolver.GetFont
+            Return IO.File.ReadAllBytes(_files(faceName))
         End Function
     End Class
 

@@ -117,4 +117,38 @@ Public Class Issue25ReportEngineTests
         Assert.Equal("abc", format.Format("abc"))
     End Sub
 
+    ''' <summary>
+    ''' Report output to file, PDF and DOCX: the built report is written as an HTML file, rendered
+    ''' to a PDF and turned into a Word document holding its text and tables.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportOutput_SavesHTMLAndMakesPDFAndDocX()
+        Dim reporting As Reporting = BuiltReport()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "i25-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            Dim file As String = Path.Combine(folder, "sales.html")
+            Assert.True(reporting.SaveHTML(file))
+            Assert.Equal(reporting.GetHTML(), IO.File.ReadAllText(file))
+            Assert.Equal(file, reporting.GetOutputFileName())
+
+            Dim pdf As Byte() = reporting.GetPDF()
+            Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(pdf, 0, 4))
+            Assert.True(reporting.GetPDFPageCount(pdf) >= 1)
+            reporting.SavePDF(Path.Combine(folder, "sales.pdf"), True)
+            Assert.True(IO.File.Exists(Path.Combine(folder, "sales.pdf")))
+
+            Using word As DocumentFormat.OpenXml.Packaging.WordprocessingDocument = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(New MemoryStream(reporting.GetDocX()), False)
+                Dim body As DocumentFormat.OpenXml.Wordprocessing.Body = word.MainDocumentPart.Document.Body
+                Assert.Contains("Quarter <one> sales", body.InnerText)
+                Dim tables = body.Elements(Of DocumentFormat.OpenXml.Wordprocessing.Table)().ToList()
+                Assert.Equal(2, tables.Count)
+                Assert.Equal(4, tables(0).Elements(Of DocumentFormat.OpenXml.Wordprocessing.TableRow)().Count())
+                Assert.Equal("South3", tables(0).Elements(Of DocumentFormat.OpenXml.Wordprocessing.TableRow)().ElementAt(2).InnerText)
+            End Using
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
 End Class

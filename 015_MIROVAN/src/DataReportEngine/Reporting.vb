@@ -907,7 +907,7 @@ Namespace DataReportEngine
 
 #Region "Outputs"
         Public Function GetOutputFileName() As String
-            Return Nothing
+            Return m_OutputFileName
         End Function
 
 #End Region
@@ -978,7 +978,10 @@ Namespace DataReportEngine
 #Region "Sections"
 #Region "PDF"
         Public Function BuildPDF() As HtmlToPdfDocument
-            Return Nothing
+            Dim pdfDocument As New HtmlToPdfDocument()
+            pdfDocument.GlobalSettings.DocumentTitle = If(m_Report.Title, m_Report.Name)
+            pdfDocument.Objects.Add(New ObjectSettings With {.HtmlText = GetHTML(True)})
+            Return pdfDocument
         End Function
 
 
@@ -1025,7 +1028,7 @@ Namespace DataReportEngine
         End Sub
 
         Public Function GetPDF() As Byte()
-            Return Nothing
+            Return GetPDF(BuildPDF())
         End Function
 
         Public Function GetPDF(base As ReportSectionBase) As Byte()
@@ -1033,11 +1036,16 @@ Namespace DataReportEngine
         End Function
 
         Public Function GetPDFPageCount(PDF As Byte()) As Integer
-            Return 0
+            Using document As PdfSharp.Pdf.PdfDocument = PdfSharp.Pdf.IO.PdfReader.Open(New IO.MemoryStream(PDF), PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+                Return document.PageCount
+            End Using
         End Function
 
         Public Function GetPDF(pdfDocument As HtmlToPdfDocument) As Byte()
-            Return Nothing
+            Dim pdf As Byte() = ConvertPDF(pdfDocument)
+            m_PageCount = GetPDFPageCount(pdf)
+            m_Report.Log.Write("PDF", ReportBuildItem.BuildStatuses.Success, "PDF built: " & m_PageCount & " page(s).")
+            Return pdf
         End Function
 
         Private Function GetConvertResult(settings As ObjectSettings) As Byte()
@@ -1146,6 +1154,9 @@ Namespace DataReportEngine
         End Function
 
         Public Function SaveHTML(name As String) As Boolean
+            SaveHTML(GetHTML(True), name)
+            m_OutputFileName = name
+            m_Report.Log.Write("SaveHTML", ReportBuildItem.BuildStatuses.Success, "Report saved to " & name)
             Return True
         End Function
 
@@ -1164,7 +1175,7 @@ Namespace DataReportEngine
         End Function
 
         Public Shared Sub SaveHTML(value As String, name As String)
-
+            IO.File.WriteAllText(name, value, New UTF8Encoding(False))
         End Sub
 
 
@@ -1203,7 +1214,7 @@ Namespace DataReportEngine
 #Region "Doc X"
 
         Public Sub SaveDocX(name As String)
-
+            IO.File.WriteAllBytes(name, GetDocX())
         End Sub
 
         Public Sub SaveDocX(value As PublishFile)
@@ -1216,7 +1227,7 @@ Namespace DataReportEngine
         End Function
 
         Public Function GetDocX() As Byte()
-            Return Nothing
+            Return HTMLtoDOCX.GetDocX(GetHTML(True))
         End Function
 
 #End Region
@@ -1271,7 +1282,8 @@ Namespace DataReportEngine
         End Sub
 
         Public Sub SavePDF(filename As String, Optional pdfonly As Boolean = False)
-
+            IO.File.WriteAllBytes(filename, GetPDF())
+            If Not pdfonly Then SaveHTML(IO.Path.ChangeExtension(filename, ".html"))
         End Sub
 
         Public Shared Function GetPDFSettings(ByVal value As String) As Settings
@@ -1280,7 +1292,7 @@ Namespace DataReportEngine
 
 
         Public Function ConvertPDF(ByVal pdfDocument As HtmlToPdfDocument) As Byte()
-            Return Nothing
+            Return New ThreadSafeConverter(New PdfToolset(New WinAnyCPUEmbeddedDeployment(New TempFolderDeployment()))).Convert(pdfDocument)
         End Function
 
         Private Sub TransformXmlBeforeInsertIntoTemplate()
