@@ -151,4 +151,29 @@ Public Class Issue25ReportEngineTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Report items to HTML: a data table with its own columns shows those columns under their
+    ''' header texts; the HTML report builder writes a table per data table with its headings.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItems_DataTableColumnsAndHTMLReportBuilder()
+        Dim reporting As New Reporting(
+            "<Reporting><ReportSections><ReportSection><ReportItems><ReportDataTable><TableName>Sales</TableName>" &
+            "<TableColumns><ReportDataTableColumn><Name>Amount</Name><HeaderText>Total</HeaderText></ReportDataTableColumn>" &
+            "<ReportDataTableColumn><Name>Region</Name></ReportDataTableColumn></TableColumns>" &
+            "</ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>", Data())
+        Dim table As ReportDataTable = DirectCast(reporting.ReportSections(0).ReportItems.First(), ReportDataTable)
+        Assert.Equal("<table class=""ReportDataTable"">" & Environment.NewLine & "<tr><th>Total</th><th>Region</th></tr>" & Environment.NewLine &
+                     "<tr><td>15.5</td><td>North</td></tr>" & Environment.NewLine & "<tr><td>3</td><td>South</td></tr>" & Environment.NewLine &
+                     "<tr><td>40</td><td>East</td></tr>" & Environment.NewLine & "</table>", table.ToOutput())
+
+        Dim builder As New HTMLReportBuilder()
+        Dim html As String = builder.GetHTMLReport(Data())
+        Dim headings As String() = System.Text.RegularExpressions.Regex.Matches(html, "<th[^>]*>\s*(\w+)\s*</th>").Cast(Of System.Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value).ToArray()
+        Assert.Equal({"Region", "Amount", "Name", "Region"}, headings)
+        Assert.Equal(2, System.Text.RegularExpressions.Regex.Matches(html, "<table ").Count)
+        Assert.Matches("<td [^>]*>\s*Bo\s*</td>", html)
+        Assert.Contains("title='Staff'", html)
+    End Sub
+
 End Class

@@ -251,11 +251,10 @@ Namespace DataReportEngine
 		Category("Report Column")> _
 		Public Overrides Property Name() As String
 			Get
-
-				Return Nothing
-
+			    Return cnm
 			End Get
 			Set(ByVal value As String)
+			    cnm = value
 			End Set
 		End Property
 
@@ -391,9 +390,10 @@ Namespace DataReportEngine
 		Category("Report Column Header")> _
 		Public Property HeaderText() As String
 			Get
-				Return Nothing
+			    Return htx
 			End Get
 			Set(ByVal value As String)
+			    htx = value
 			End Set
 		End Property
 

@@ -210,6 +210,8 @@ Public Class HTMLReportBuilder
     Public Sub WriteLine(ByVal text As String)
     End Sub
     Public Sub LoadData(Optional ByVal data As System.Data.DataTable = Nothing)
+        If data IsNot Nothing Then _data = data
+        _loaded = _data IsNot Nothing
     End Sub
     Public Sub BuildReport(ByVal tableBase As TableRow, ByVal rowsBase As TableRows, Optional ByVal ShowHeaders As Boolean = True)
     End Sub
@@ -299,6 +301,7 @@ Public Class HTMLReportBuilder
         ' The wrapper is built after the loop, so bodyBuilder already holds every row.
         tableBuilder.AppendFormat("<table title='{0}' align='{1}' valign={2} class='{3}'>", rowBase.Heading, rowBase.HorizontalAlign, rowBase.VerticalAlign, rowBase.CSSClass)
         tableBuilder.AppendLine()
+        tableBuilder.AppendLine(headerBuilder.ToString())
         tableBuilder.AppendLine(bodyBuilder.ToString())
         tableBuilder.AppendLine("</table>")
         ' The finished table is delivered through _content at the TABLEBASE marker, not returned.
@@ -307,13 +310,28 @@ Public Class HTMLReportBuilder
     Public Sub SaveFile(ByVal path As String)
     End Sub
     Public Function GetHTMLReport(Optional ByVal ShowHeaders As Boolean = True, Optional ByVal Alignment As TableRow.HAlign = TableRow.HAlign.Center) As String
-        GetHTMLReport = ""
+        GetHTMLReport = GetHTMLReport(_data, ShowHeaders, Alignment)
     End Function
     Public Function GetHTMLReport(ByVal data As DataSet, Optional ByVal showHeaders As Boolean = True, Optional ByVal objAlignment As TableRow.HAlign = TableRow.HAlign.Center) As String
-        GetHTMLReport = ""
+        GetHTMLReport = String.Concat(data.Tables.Cast(Of System.Data.DataTable)().Select(Function(table) GetHTMLReport(table, showHeaders, objAlignment)))
     End Function
     Public Function GetHTMLReport(ByVal data As System.Data.DataTable, Optional ByVal showHeaders As Boolean = True, Optional ByVal objAlignment As TableRow.HAlign = TableRow.HAlign.Center) As String
-        GetHTMLReport = ""
+        LoadData(data)
+        Dim rowBase As TableRow = If(tableBase, New TableRow())
+        rowBase.HorizontalAlign = objAlignment
+        If String.IsNullOrEmpty(rowBase.Heading) Then rowBase.Heading = If(_title, _data.TableName)
+        Dim columns As TableColumns = rowBase.Columns
+        If columns Is Nothing Then
+            columns = New TableColumns()
+            For Each dataColumn As System.Data.DataColumn In _data.Columns
+                Dim column As New ReportDataTableColumn With {.Name = dataColumn.ColumnName}
+                If rowBase.GetHeaderForField(dataColumn.ColumnName) IsNot Nothing Then column.HeaderText = rowBase.GetHeaderForField(dataColumn.ColumnName)
+                columns.Add(column)
+            Next
+        End If
+        _content = "<!--TABLEBASE-->"
+        LoadTableBase(rowBase, columns, showHeaders)
+        GetHTMLReport = _content
     End Function
 
     Public Sub SavePDF(ByVal path As String, Optional ByVal sysOpen As Boolean = False)

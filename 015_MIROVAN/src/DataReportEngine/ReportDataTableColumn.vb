@@ -59,10 +59,10 @@ Public Class ReportDataTableColumn : Inherits ReportDataColumn
     <TypeConverter(GetType(ReportDataTableColumnsList))> _
     Public Overrides Property Name() As String
         Get
-
+            Return MyBase.Name
         End Get
         Set(ByVal value As String)
-
+            MyBase.Name = value
         End Set
     End Property
     ''' <summary>

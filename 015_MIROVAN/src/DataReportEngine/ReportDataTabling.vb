@@ -71,7 +71,7 @@ Namespace DataReportEngine
         End Sub
 
         Public Function HasColumns() As Boolean
-            Return True
+            Return Me.TableColumns IsNot Nothing AndAlso Me.TableColumns.Count > 0
         End Function
 
 #End Region
@@ -208,15 +208,21 @@ Namespace DataReportEngine
         Public Overloads Function ToOutput(DataRows As List(Of DataRow)) As String
             Dim table As DataTable = If(Me.DataTable, GetDataTable())
             If table Is Nothing Then Return "<p class=""ReportError"">No data table " & System.Web.HttpUtility.HtmlEncode(Me.TableName) & "</p>"
+            Dim columns As List(Of ReportDataTableColumn)
+            If HasColumns() Then
+                columns = Me.TableColumns.Where(Function(c) c.Visible).ToList()
+            Else
+                columns = table.Columns.Cast(Of DataColumn)().Select(Function(c) New ReportDataTableColumn With {.Name = c.ColumnName}).ToList()
+            End If
             Dim html As New System.Text.StringBuilder("<table class=""ReportDataTable"">" & Environment.NewLine & "<tr>")
-            For Each column As DataColumn In table.Columns
-                html.Append("<th>" & System.Web.HttpUtility.HtmlEncode(column.ColumnName) & "</th>")
+            For Each column As ReportDataTableColumn In columns
+                html.Append(BuildHeaderCell(column))
             Next
             html.Append("</tr>" & Environment.NewLine)
             For Each row As DataRow In DataRows
                 html.Append("<tr>")
-                For Each column As DataColumn In table.Columns
-                    html.Append("<td>" & System.Web.HttpUtility.HtmlEncode(Convert.ToString(row(column))) & "</td>")
+                For Each column As ReportDataTableColumn In columns
+                    html.Append(BuildCell(column, If(table.Columns.Contains(column.Name), Convert.ToString(row(column.Name)), "")))
                 Next
                 html.Append("</tr>" & Environment.NewLine)
             Next
@@ -379,11 +385,11 @@ Namespace DataReportEngine
         End Function
 
         Private Function BuildHeaderCell(e As ReportDataTableColumn) As String
-            Return Nothing
+            Return "<th>" & System.Web.HttpUtility.HtmlEncode(e.Heading) & "</th>"
         End Function
 
         Private Function BuildCell(e As ReportDataTableColumn, p As String) As String
-            Return Nothing
+            Return "<td>" & System.Web.HttpUtility.HtmlEncode(p) & "</td>"
         End Function
 
         Private Function BuildListCell(e As ReportDataTableColumn, p As String) As String

@@ -681,13 +681,24 @@ Namespace DataReportEngine
         End Function
 
         ''' <summary>
-        ''' Sets each simple (text, number, Boolean, enum) property that a child element names.
+        ''' Sets each simple (text, number, Boolean, enum) property that a child element names, and
+        ''' each list of report elements (such as a table's columns) from the elements it holds.
         ''' </summary>
         Private Sub ReadProperties(element As XmlElement, target As Object)
             Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(target)
             For Each child As XmlElement In element.ChildNodes.OfType(Of XmlElement)()
                 Dim prop As PropertyDescriptor = properties.Find(child.LocalName, False)
-                If prop Is Nothing OrElse prop.IsReadOnly OrElse child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element Then Continue For
+                If prop Is Nothing OrElse prop.IsReadOnly OrElse child.LocalName = "ReportItems" Then Continue For
+                If child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element Then
+                    If Not GetType(IList).IsAssignableFrom(prop.PropertyType) OrElse prop.PropertyType.IsAbstract Then Continue For
+                    Dim list As IList = CType(Activator.CreateInstance(prop.PropertyType), IList)
+                    For Each listElement As XmlElement In child.ChildNodes.OfType(Of XmlElement)()
+                        Dim listItem As ReportBase = ReadItem(listElement, TryCast(target, ReportBase))
+                        If listItem IsNot Nothing Then list.Add(listItem)
+                    Next
+                    prop.SetValue(target, list)
+                    Continue For
+                End If
                 Dim converter As TypeConverter = TypeDescriptor.GetConverter(prop.PropertyType)
                 If prop.PropertyType Is GetType(String) Then
                     prop.SetValue(target, child.InnerText)
