@@ -100,4 +100,14 @@ Imports MIROVAN.DataConnect
         Return False
     End Function
 
+    ''' <summary>
+    ''' Ends a test: raises ConnectionTested and, when the test failed, tells the user why.
+    ''' </summary>
+    Protected Function TestResult(ByVal failure As Exception) As Boolean
+        RaiseEvent ConnectionTested()
+        If failure Is Nothing Then Return True
+        MessageBox.Show(Me, TestFailedMessage & Environment.NewLine & failure.Message, TestConnectionCaption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Return False
+    End Function
+
 End Class

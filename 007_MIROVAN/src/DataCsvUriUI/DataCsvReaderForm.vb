@@ -64,18 +64,30 @@ Friend Class DataCsvReaderForm
     <Browsable(False)>
     Public Overrides ReadOnly Property IsValid() As Boolean
         Get
-            Return True
+            Return Me.DataUriTextBox.Text.Trim().Length > 0
         End Get
     End Property
 
     Public Overrides Function TestConnection() As Boolean
-        Return True
+        Try
+            ' The file is opened and its first line read.
+            Using reader As New StreamReader(Me.DataUriTextBox.Text)
+                reader.ReadLine()
+            End Using
+        Catch ex As Exception
+            Return TestResult(ex)
+        End Try
+        Return TestResult(Nothing)
     End Function
 
     Public Overrides Sub ShowAdvancedProperties()
+        Me.UpdateBuilder()
+        LicensingModel.DataStoreLicenseProvider.ShowAdvancedPropertyForm(_DataURIBuilder, False, Me.DefaultTitle)
     End Sub
 
     Private Sub UpdateBuilder()
+        If _DataURIBuilder Is Nothing Then _DataURIBuilder = New DataCSVBuilderRead()
+        _DataURIBuilder.File = Me.DataUriTextBox.Text
     End Sub
 
 End Class

@@ -63,18 +63,28 @@ Friend Class DataDirToXmlForm
     <Browsable(False)>
     Public Overrides ReadOnly Property IsValid() As Boolean
         Get
-            Return True
+            Return Me.DataUriTextBox.Text.Trim().Length > 0
         End Get
     End Property
 
     Public Overrides Function TestConnection() As Boolean
-        Return True
+        Try
+            ' The directory is listed.
+            Directory.GetFileSystemEntries(Me.DataUriTextBox.Text)
+        Catch ex As Exception
+            Return TestResult(ex)
+        End Try
+        Return TestResult(Nothing)
     End Function
 
     Public Overrides Sub ShowAdvancedProperties()
+        Me.UpdateBuilder()
+        LicensingModel.DataStoreLicenseProvider.ShowAdvancedPropertyForm(_DataURIBuilder, False, Me.DefaultTitle)
     End Sub
 
     Private Sub UpdateBuilder()
+        If _DataURIBuilder Is Nothing Then _DataURIBuilder = New DataDirToXMLBuilder()
+        _DataURIBuilder.Path = Me.DataUriTextBox.Text
     End Sub
 End Class
 End Namespace

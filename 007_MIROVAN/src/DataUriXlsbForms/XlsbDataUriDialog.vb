@@ -7,9 +7,9 @@ Partial Friend Class XlsbDataUriDialog
     Inherits ConnectionTestControl
 
     ''' <summary>
-    ''' Nothing until SetBuilder is called. ConnectionString and DataBase both read through it.
+    ''' The control's own builder until SetBuilder passes another. ConnectionString and DataBase both read through it.
     ''' </summary>
-    Private _DataURI As MIROVAN.DataURIHelper.DataXLSBuilderRead
+    Private _DataURI As New MIROVAN.DataURIHelper.DataXLSBuilderRead
 
     Shared Sub New()
         ' Validated once per type. An exception here surfaces as a TypeInitializationException on
@@ -70,11 +70,19 @@ Partial Friend Class XlsbDataUriDialog
 #Region "Methods"
 
     Public Overrides Function TestConnection() As Boolean
-        Return True
+        Try
+            ' The workbook is opened and its first row read.
+            Using stream As IO.Stream = IO.File.OpenRead(_DataURI.File), reader As ExcelDataReader.IExcelDataReader = ExcelDataReader.ExcelReaderFactory.CreateReader(stream)
+                reader.Read()
+            End Using
+        Catch ex As Exception
+            Return TestResult(ex)
+        End Try
+        Return TestResult(Nothing)
     End Function
 
     Public Overrides Sub ShowAdvancedProperties()
-
+        LicensingModel.DataStoreLicenseProvider.ShowAdvancedPropertyForm(_DataURI, False, Me.DefaultTitle)
     End Sub
 
 #End Region
@@ -92,7 +100,7 @@ Partial Friend Class XlsbDataUriDialog
         End Using
     End Sub
 
-    Private Sub DataUriTextBox_TextChanged(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub DataUriTextBox_TextChanged(ByVal sender As System.Object, ByVal e As EventArgs) Handles DataUriTextBox.TextChanged
         ConnectionString = DataUriTextBox.Text
     End Sub
 

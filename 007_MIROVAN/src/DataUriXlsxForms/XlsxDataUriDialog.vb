@@ -6,10 +6,9 @@ Partial Friend Class XlsxDataUriDialog
     Inherits ConnectionTestControl
 
     ''' <summary>
-    ''' Set through SetBuilder before ConnectionString or DataBase is used. Until then it is
-    ''' Nothing.
+    ''' The control's own builder until SetBuilder passes another.
     ''' </summary>
-    Private _DataURI As MIROVAN.DataURIHelper.DataXLSXBuilderRead
+    Private _DataURI As New MIROVAN.DataURIHelper.DataXLSXBuilderRead
 
     Shared Sub New()
         ' Runs once, before the first instance or shared member is used. A failed validation
@@ -70,12 +69,19 @@ Partial Friend Class XlsxDataUriDialog
 #Region "Methods"
 
     Public Overrides Function TestConnection() As Boolean
-        ' Reports success every time. No attempt is made to open the workbook.
-        Return True
+        Try
+            ' The workbook is opened and its first row read.
+            Using stream As IO.Stream = IO.File.OpenRead(_DataURI.File), reader As ExcelDataReader.IExcelDataReader = ExcelDataReader.ExcelReaderFactory.CreateReader(stream)
+                reader.Read()
+            End Using
+        Catch ex As Exception
+            Return TestResult(ex)
+        End Try
+        Return TestResult(Nothing)
     End Function
 
     Public Overrides Sub ShowAdvancedProperties()
-
+        LicensingModel.DataStoreLicenseProvider.ShowAdvancedPropertyForm(_DataURI, False, Me.DefaultTitle)
     End Sub
 
 #End Region
@@ -93,7 +99,7 @@ Partial Friend Class XlsxDataUriDialog
         End Using
     End Sub
 
-    Private Sub DataUriTextBox_TextChanged(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub DataUriTextBox_TextChanged(ByVal sender As System.Object, ByVal e As EventArgs) Handles DataUriTextBox.TextChanged
         ConnectionString = DataUriTextBox.Text
     End Sub
 

@@ -6,10 +6,10 @@ Partial Friend Class XmlDataUriDialog
     Inherits ConnectionTestControl
 
     ''' <summary>
-    ''' Holds the builder passed to SetBuilder. It stays Nothing until then, and ConnectionString
-    ''' and DataBase read through it without a check.
+    ''' Holds the control's own builder until SetBuilder passes another; ConnectionString and
+    ''' DataBase read through it.
     ''' </summary>
-    Private _DataURI As MIROVAN.DataURIHelper.DataXMLBuilderRead
+    Private _DataURI As New MIROVAN.DataURIHelper.DataXMLBuilderRead
 
     Shared Sub New()
         ' Runs once per type before first use. If validation throws, the type cannot be created
@@ -71,10 +71,17 @@ Partial Friend Class XmlDataUriDialog
     '* METHODS
     '****************************************************************
     Public Overrides Function TestConnection() As Boolean
-        Return True
+        Try
+            ' The file is loaded as an XML document.
+            Call New System.Xml.XmlDocument().Load(_DataURI.File)
+        Catch ex As Exception
+            Return TestResult(ex)
+        End Try
+        Return TestResult(Nothing)
     End Function
 
     Public Overrides Sub ShowAdvancedProperties()
+        LicensingModel.DataStoreLicenseProvider.ShowAdvancedPropertyForm(_DataURI, False, Me.DefaultTitle)
     End Sub
     '****************************************************************
     '* DESIGNER
@@ -91,7 +98,7 @@ Partial Friend Class XmlDataUriDialog
         End With
     End Sub
 
-    Private Sub DataUriTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataUriTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataUriTextBox.TextChanged
         ConnectionString = DataUriTextBox.Text
     End Sub
 End Class

@@ -216,6 +216,35 @@ Namespace MIROVAN.DataConnect
   End Sub
 
   Public Sub TestConnection()
+    ' Opens the connection (or finds the file or folder) the dialog describes and tells the user
+    ' whether that worked, or why not.
+    Dim connection As System.Data.IDbConnection = Nothing
+    Try
+      Select Case _DataSourceType
+        Case DataSourceTypes.MySQL
+          connection = New MySql.Data.MySqlClient.MySqlConnection(_ConnectionString)
+        Case DataSourceTypes.Postgre
+          connection = New Npgsql.NpgsqlConnection(_ConnectionString)
+        Case DataSourceTypes.Microsoft_SQL_Server
+          connection = New System.Data.SqlClient.SqlConnection(_ConnectionString)
+        Case DataSourceTypes.Microsoft_Access, DataSourceTypes.OleDB
+          connection = New System.Data.OleDb.OleDbConnection(_ConnectionString)
+        Case DataSourceTypes.ODBC
+          connection = New System.Data.Odbc.OdbcConnection(_ConnectionString)
+        Case DataSourceTypes.Dir_To_XML
+          If Not IO.Directory.Exists(_ConnectionString) Then Throw New IO.DirectoryNotFoundException("Could not find directory """ & _ConnectionString & """.")
+        Case DataSourceTypes.XML, DataSourceTypes.CSV, DataSourceTypes.XLS, DataSourceTypes.XLSX, DataSourceTypes.JSon
+          If Not IO.File.Exists(_ConnectionString) Then Throw New IO.FileNotFoundException("Could not find file """ & _ConnectionString & """.")
+        Case Else
+          Throw New NotSupportedException("No test for " & _DataSourceType.ToString() & " data sources.")
+      End Select
+      If connection IsNot Nothing Then connection.Open()
+      MessageBox.Show("Test Connection Succeeded :-)", "Test Connection", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    Catch ex As Exception
+      MessageBox.Show("Test Connection Failed! :-(" & Environment.NewLine & ex.Message, "Test Connection", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+    Finally
+      If connection IsNot Nothing Then connection.Dispose()
+    End Try
   End Sub
 
   Public Function ShowDialog(ByVal owner As System.Windows.Forms.IWin32Window) As DialogResult
