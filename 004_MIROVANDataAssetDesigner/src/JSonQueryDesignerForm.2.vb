@@ -108,9 +108,10 @@ Partial Public Class JSonQueryDesignerForm
 
     Public Property CommandText() As String
         Get
-            Return Nothing
+            Return txtCommandText.Text
         End Get
         Set(ByVal value As String)
+            txtCommandText.Text = value
         End Set
     End Property
 
@@ -160,10 +161,62 @@ Partial Public Class JSonQueryDesignerForm
     End Sub
 
     Private Function ValidateQuery() As Boolean
-        Return True
+        If String.IsNullOrWhiteSpace(CommandText) Then
+            ErrorMessage = "There is no query to execute."
+        ElseIf String.IsNullOrEmpty(DataXML) Then
+            ErrorMessage = "There is no data to query."
+        Else
+            Return True
+        End If
+        ExecuteError = True
+        Return False
     End Function
 
     Private Sub ClearResults()
+        ResultXML = Nothing
+        JSonDataResults.Text = ""
+        ExecuteError = False
+        ErrorMessage = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Runs the query over the XML form of the data and shows the result as JSON.
+    ''' </summary>
+    Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click
+        ClearResults()
+        If ValidateQuery() Then
+            Try
+                Dim count As Integer = 0
+                ResultXML = DataAssetEngine.XQueryProcessor.Evaluate(CommandText, DataXML, count)
+                ShowResultXML()
+                StatusMessage = String.Format("{0} item(s) returned.", count)
+            Catch ex As Exception
+                ExecuteError = True
+                ErrorMessage = ex.Message
+            End Try
+        End If
+        If ExecuteError Then StatusMessage = "Error: " & ErrorMessage
+        lblStatus.Text = StatusMessage
+        txtMessageLog.Text &= StatusMessage & vbCrLf
+    End Sub
+
+    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click
+        Using dlg As New OpenFileDialog With {.Filter = "JSON files (*.json)|*.json|XML files (*.xml)|*.xml|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            If dlg.FileName.EndsWith(".xml", StringComparison.OrdinalIgnoreCase) Then
+                DataXML = System.IO.File.ReadAllText(dlg.FileName)
+                DataJSon = Nothing
+            Else
+                DataJSon = System.IO.File.ReadAllText(dlg.FileName)
+                DataXML = Nothing
+            End If
+            LoadTreeView()
+            ToolStripStatusConnected.Text = dlg.FileName
+        End Using
+    End Sub
+
+    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
+        Me.Close()
     End Sub
 
     Private Function filterFieldTreeData(ByVal filter As String) As String
@@ -240,6 +293,9 @@ Partial Public Class JSonQueryDesignerForm
     End Sub
 
     Private Sub ShowResultXML()
+        Dim doc As New System.Xml.XmlDocument()
+        doc.LoadXml("<result>" & ResultXML & "</result>")
+        JSonDataResults.Text = Newtonsoft.Json.JsonConvert.SerializeXmlNode(doc, Newtonsoft.Json.Formatting.Indented)
     End Sub
 
     Private Sub CopyXPath()
@@ -274,18 +330,34 @@ Partial Public Class JSonQueryDesignerForm
     End Function
 
     Private Sub PopulateTreeView(Optional ByVal sourceString As String = "")
-
+        If String.IsNullOrEmpty(sourceString) Then
+            JSonDataTree.Nodes.Clear()
+        Else
+            JSonDataTree.LoadJson(sourceString)
+        End If
     End Sub
 
+    ''' <summary>
+    ''' Fills the tree from the JSON data, making the JSON from the XML data or the XML the
+    ''' queries run over from the JSON, whichever is missing.
+    ''' </summary>
     Private Sub LoadTreeView()
-
+        If String.IsNullOrEmpty(DataJSon) AndAlso Not String.IsNullOrEmpty(DataXML) Then
+            Dim doc As New System.Xml.XmlDocument()
+            doc.LoadXml(DataXML)
+            DataJSon = Newtonsoft.Json.JsonConvert.SerializeXmlNode(doc.DocumentElement, Newtonsoft.Json.Formatting.Indented)
+        ElseIf String.IsNullOrEmpty(DataXML) AndAlso Not String.IsNullOrEmpty(DataJSon) Then
+            DataXML = Newtonsoft.Json.JsonConvert.DeserializeXmlNode(DataJSon, "root").OuterXml
+        End If
+        PopulateTreeView(DataJSon)
     End Sub
 
     Private Sub ValidateXML()
 
     End Sub
 
-    Private Sub JSonQueryDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub JSonQueryDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        LoadTreeView()
     End Sub
 
     Private Sub JSonQueryDesignerForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
@@ -346,11 +418,13 @@ Partial Public Class JSonQueryDesignerForm
     End Property
 
 
+    Private m_DataXML As String
     Public Property DataXML As String
         Get
-            Return Nothing
+            Return m_DataXML
         End Get
         Set(ByVal value As String)
+            m_DataXML = value
         End Set
     End Property
 
@@ -364,20 +438,24 @@ Partial Public Class JSonQueryDesignerForm
     End Property
 
 
+    Private m_DataJSon As String
     Public Property DataJSon As String
         Get
-            Return Nothing
+            Return m_DataJSon
         End Get
         Set(ByVal value As String)
+            m_DataJSon = value
         End Set
     End Property
 
 
+    Private m_ResultXML As String
     Public Property ResultXML As String
         Get
-            Return Nothing
+            Return m_ResultXML
         End Get
         Set(ByVal value As String)
+            m_ResultXML = value
         End Set
     End Property
 
@@ -391,29 +469,35 @@ Partial Public Class JSonQueryDesignerForm
     End Property
 
 
+    Private m_StatusMessage As String
     Public Property StatusMessage As String
         Get
-            Return Nothing
+            Return m_StatusMessage
         End Get
         Set(ByVal value As String)
+            m_StatusMessage = value
         End Set
     End Property
 
 
+    Private m_ExecuteError As Boolean
     Public Property ExecuteError As Boolean
         Get
-            Return True
+            Return m_ExecuteError
         End Get
         Set(ByVal value As Boolean)
+            m_ExecuteError = value
         End Set
     End Property
 
 
+    Private m_ErrorMessage As String
     Public Property ErrorMessage As String
         Get
-            Return Nothing
+            Return m_ErrorMessage
         End Get
         Set(ByVal value As String)
+            m_ErrorMessage = value
         End Set
     End Property
 

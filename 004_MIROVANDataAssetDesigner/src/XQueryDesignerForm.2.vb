@@ -139,4 +139,95 @@ Partial Public Class XQueryDesignerForm
         _FileName = fileName
     End Sub
 
+    ''' <summary>
+    ''' Shows the source XML in the data tree when the window opens.
+    ''' </summary>
+    Private Sub XQueryDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        LoadDataTree()
+    End Sub
+
+    Private Sub LoadDataTree()
+        If String.IsNullOrEmpty(DataXML) Then
+            XmlDataTree.XmlDocument = Nothing
+            Return
+        End If
+        Dim doc As New System.Xml.XmlDocument()
+        doc.LoadXml(DataXML)
+        XmlDataTree.XmlDocument = doc
+    End Sub
+
+    ''' <summary>
+    ''' Runs the query of the command editor over the source XML and shows the result; an error
+    ''' goes to the status and the message log.
+    ''' </summary>
+    Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click, QueryExecuteContextMenuItem.Click
+        ExecuteError = False
+        ErrorMessage = Nothing
+        Try
+            Dim count As Integer = 0
+            ResultXML = MIROVAN.DataAssetEngine.XQueryProcessor.Evaluate(txtCommandText.Text, DataXML, count)
+            XmlDataResults.Text = ResultXML
+            StatusMessage = String.Format("{0} item(s) returned.", count)
+        Catch ex As Exception
+            ExecuteError = True
+            ErrorMessage = ex.Message
+            StatusMessage = "Error: " & ex.Message
+        End Try
+        lblStatus.Text = StatusMessage
+        txtMessageLog.Text &= StatusMessage & vbCrLf
+    End Sub
+
+    ''' <summary>
+    ''' Opens an XML file as the source data.
+    ''' </summary>
+    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click
+        Using dlg As New OpenFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            DataXML = System.IO.File.ReadAllText(dlg.FileName)
+            LoadDataTree()
+            ToolStripStatusConnected.Text = dlg.FileName
+        End Using
+    End Sub
+
+    Private Sub mnuFileCloseDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseDataSource.Click, btnCloseDataSource.Click
+        DataXML = Nothing
+        LoadDataTree()
+        ToolStripStatusConnected.Text = "Not connected"
+    End Sub
+
+    ''' <summary>
+    ''' Opens a query file into the command editor.
+    ''' </summary>
+    Private Sub mnuFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click
+        Using dlg As New OpenFileDialog With {.Filter = "XQuery files (*.xq;*.xquery)|*.xq;*.xquery|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            txtCommandText.Text = System.IO.File.ReadAllText(dlg.FileName)
+            _FileName = dlg.FileName
+        End Using
+    End Sub
+
+    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click, mnuFileSaveAs.Click
+        If String.IsNullOrEmpty(_FileName) OrElse sender Is mnuFileSaveAs Then
+            Using dlg As New SaveFileDialog With {.Filter = "XQuery files (*.xq)|*.xq|All files (*.*)|*.*"}
+                If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+                _FileName = dlg.FileName
+            End Using
+        End If
+        System.IO.File.WriteAllText(_FileName, txtCommandText.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Saves the result of the last run as XML.
+    ''' </summary>
+    Private Sub mnuFileExportXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExportXML.Click, mnuFileExportResults.Click
+        Using dlg As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            System.IO.File.WriteAllText(dlg.FileName, ResultXML)
+        End Using
+    End Sub
+
+    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
+        Me.Close()
+    End Sub
+
 End Class

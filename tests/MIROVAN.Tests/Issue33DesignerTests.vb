@@ -1,0 +1,58 @@
+Imports System.Windows.Forms
+Imports MIROVAN.DataAssetDesigner
+
+Public Class Issue33DesignerTests
+    Inherits LicensedTest
+
+    Private Const OrdersXml As String = "<orders><order><item>A1</item><qty>2</qty></order><order><item>B2</item><qty>5</qty></order></orders>"
+
+    <Fact>
+    Public Sub XQueryDesigner_ShowsTheDataAndRunsTheQueryOfItsEditor()
+        Using designer As New XQueryDesignerForm With {.DataXML = OrdersXml}
+            designer.Show()
+            Assert.Equal("orders", designer.XmlDataTree.Nodes(0).Text)
+            Assert.Equal(2, designer.XmlDataTree.Nodes(0).Nodes.Count)
+
+            designer.txtCommandText.Text = "sum(//qty)"
+            designer.btnExecute.PerformClick()
+            Assert.Equal("7", designer.ResultXML)
+            Assert.Equal("7", designer.XmlDataResults.Text)
+            Assert.False(designer.ExecuteError)
+
+            designer.txtCommandText.Text = "//["
+            designer.btnExecute.PerformClick()
+            Assert.True(designer.ExecuteError)
+            Assert.StartsWith("Error:", designer.lblStatus.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JSonQueryDesigner_ShowsXmlDataAsJsonAndTheResultAsJson()
+        Using designer As New JSonQueryDesignerForm With {.DataXML = OrdersXml}
+            designer.Show()
+            Assert.Contains("orders.order(0).item", designer.JSonDataTree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+
+            designer.CommandText = "//item"
+            designer.btnExecute.PerformClick()
+            Assert.False(designer.ExecuteError)
+            Dim result = Newtonsoft.Json.Linq.JObject.Parse(designer.JSonDataResults.Text)
+            Assert.Equal(New String() {"A1", "B2"}, result("result")("item").Select(Function(t) t.ToString()).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JSonQueryDesigner_QueriesJsonDataThroughItsXmlForm()
+        Using designer As New JSonQueryDesignerForm With {.DataJSon = "{""order"":[{""qty"":2},{""qty"":5}]}"}
+            designer.Show()
+            designer.CommandText = "count(//order)"
+            designer.btnExecute.PerformClick()
+            Assert.Equal("2", designer.ResultXML)
+
+            designer.CommandText = ""
+            designer.btnExecute.PerformClick()
+            Assert.True(designer.ExecuteError)
+            Assert.Equal("There is no query to execute.", designer.ErrorMessage)
+        End Using
+    End Sub
+
+End Class
