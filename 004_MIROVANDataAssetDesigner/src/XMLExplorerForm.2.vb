@@ -1,3 +1,5 @@
+Imports System.Xml
+Imports System.Xml.Schema
 Imports System.Drawing.Printing
 
 Partial Public Class XMLExplorerForm
@@ -81,6 +83,8 @@ Partial Public Class XMLExplorerForm
     ''' validator.
     ''' </summary>
     Private Sub XMLValidationEventHandler(e As Object, as1 As System.Xml.Schema.ValidationEventArgs)
+        m_CtpIsValid = False
+        m_LastError = String.Format("Line {0}, position {1}: {2}", as1.Exception.LineNumber, as1.Exception.LinePosition, as1.Message)
     End Sub
 
     ''' <summary>
@@ -143,13 +147,53 @@ Partial Public Class XMLExplorerForm
     Private Sub StopProcessing()
     End Sub
 
+    ''' <summary>
+    ''' Infers the schema of the data when none was given, and lists its elements.
+    ''' </summary>
     Private Sub LoadSchema()
+        trvSchema.Nodes.Clear()
+        If String.IsNullOrEmpty(DataXML) Then Return
+        If String.IsNullOrEmpty(DataXSD) Then
+            Dim schemas As XmlSchemaSet = New XmlSchemaInference().InferSchema(XmlReader.Create(New IO.StringReader(DataXML)))
+            For Each schema As XmlSchema In schemas.Schemas()
+                Using writer As New IO.StringWriter()
+                    schema.Write(writer)
+                    DataXSD = writer.ToString()
+                End Using
+            Next
+        End If
+        m_CtpSchema = XmlSchema.Read(New IO.StringReader(DataXSD), Nothing)
+        For Each element As XmlSchemaElement In m_CtpSchema.Items.OfType(Of XmlSchemaElement)()
+            trvSchema.Nodes.Add(element.Name)
+        Next
     End Sub
 
     Private Sub LoadXml()
+        Dim doc As New XmlDocument()
+        doc.LoadXml(DataXML)
+        XmlDataTree.XmlDocument = doc
+        XmlEditor.Text = DataXML
     End Sub
 
+    ''' <summary>
+    ''' Checks the text of the editor against the schema of the data.
+    ''' </summary>
     Private Sub ValidateXml()
+        m_CtpIsValid = True
+        m_LastError = Nothing
+        Try
+            Dim settings As New XmlReaderSettings With {.ValidationType = ValidationType.Schema}
+            settings.Schemas.Add(XmlSchema.Read(New IO.StringReader(DataXSD), Nothing))
+            AddHandler settings.ValidationEventHandler, AddressOf XMLValidationEventHandler
+            Using reader As XmlReader = XmlReader.Create(New IO.StringReader(XmlEditor.Text), settings)
+                While reader.Read()
+                End While
+            End Using
+        Catch ex As XmlException
+            m_CtpIsValid = False
+            m_LastError = ex.Message
+        End Try
+        _lblStatus.Text = If(m_CtpIsValid, "The document is valid.", m_LastError)
     End Sub
 
     Private Sub ShowDiagram()
@@ -159,9 +203,22 @@ Partial Public Class XMLExplorerForm
     End Sub
 
     Public Sub RefreshData()
+        DataXML = XmlEditor.Text
+        LoadXml()
     End Sub
 
+    ''' <summary>
+    ''' Loads the document of the path, or the data given, into the tree, the editor and the schema.
+    ''' </summary>
     Public Sub LoadData()
+        If Not String.IsNullOrEmpty(m_DocumentPath) Then
+            DataXML = IO.File.ReadAllText(m_DocumentPath)
+            DataXSD = Nothing
+            FileNameStatusLabel.Text = m_DocumentPath
+        End If
+        If String.IsNullOrEmpty(DataXML) Then Return
+        LoadXml()
+        LoadSchema()
     End Sub
 
     Private Sub UpdateTitle()
@@ -195,6 +252,85 @@ Partial Public Class XMLExplorerForm
     End Sub
 
     Private Sub SaveData()
+        If String.IsNullOrEmpty(m_DocumentPath) Then
+            Using dlg As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
+                If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+                m_DocumentPath = dlg.FileName
+            End Using
+        End If
+        IO.File.WriteAllText(m_DocumentPath, XmlEditor.Text)
+        FileNameStatusLabel.Text = m_DocumentPath
+    End Sub
+
+    Private Sub XMLExplorerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        LoadData()
+    End Sub
+
+    Private Sub mnuFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click, mnuFileOpenDataSource.Click, btnOpenDataSource.Click
+        Using dlg As New OpenFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            m_DocumentPath = dlg.FileName
+        End Using
+        LoadData()
+    End Sub
+
+    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click
+        SaveData()
+    End Sub
+
+    Private Sub mnuFileSaveAs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveAs.Click
+        m_DocumentPath = Nothing
+        SaveData()
+    End Sub
+
+    Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click
+        RefreshData()
+    End Sub
+
+    Private Sub mnuFormatValidate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFormatValidate.Click, ValidateToolStripButton.Click
+        ValidateXml()
+    End Sub
+
+    ''' <summary>
+    ''' Exports the data of the editor as XML, JSON, or CSV of its first table.
+    ''' </summary>
+    Private Sub mnuDataExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExportXML.Click, SaveXMLToolStripMenuItem.Click, mnuDataExportJSon.Click, SaveJSonToolStripMenuItem.Click, mnuDataExportCSV.Click, SaveCSVToolStripMenuItem.Click
+        Dim json As Boolean = sender Is mnuDataExportJSon OrElse sender Is SaveJSonToolStripMenuItem
+        Dim csv As Boolean = sender Is mnuDataExportCSV OrElse sender Is SaveCSVToolStripMenuItem
+        Using dlg As New SaveFileDialog With {.Filter = If(json, "JSON files (*.json)|*.json", If(csv, "CSV files (*.csv)|*.csv", "XML files (*.xml)|*.xml"))}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            ExportData(dlg.FileName)
+        End Using
+    End Sub
+
+    Friend Sub ExportData(ByVal fileName As String)
+        Select Case IO.Path.GetExtension(fileName).ToLowerInvariant()
+            Case ".json"
+                Dim doc As New XmlDocument()
+                doc.LoadXml(XmlEditor.Text)
+                IO.File.WriteAllText(fileName, Newtonsoft.Json.JsonConvert.SerializeXmlNode(doc.DocumentElement, Newtonsoft.Json.Formatting.Indented))
+            Case ".csv"
+                Dim ds As New DataSet()
+                ds.ReadXml(New IO.StringReader(XmlEditor.Text))
+                Dim table As DataTable = ds.Tables(0)
+                Dim lines As New List(Of String)
+                lines.Add(String.Join(",", table.Columns.Cast(Of DataColumn)().Select(Function(c) CsvField(c.ColumnName))))
+                For Each row As DataRow In table.Rows
+                    lines.Add(String.Join(",", row.ItemArray.Select(Function(v) CsvField(Convert.ToString(v)))))
+                Next
+                IO.File.WriteAllLines(fileName, lines)
+            Case Else
+                IO.File.WriteAllText(fileName, XmlEditor.Text)
+        End Select
+    End Sub
+
+    Private Shared Function CsvField(ByVal value As String) As String
+        If value.IndexOfAny({","c, ControlChars.Quote, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return value
+        Return ControlChars.Quote & value.Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote
+    End Function
+
+    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
+        Me.Close()
     End Sub
 
 #End Region

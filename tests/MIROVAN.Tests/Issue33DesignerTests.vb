@@ -55,4 +55,30 @@ Public Class Issue33DesignerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub XMLExplorer_LoadsValidatesAndExportsAFile()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim path As String = IO.Path.Combine(folder, "orders.xml")
+        IO.File.WriteAllText(path, OrdersXml.Replace("B2", "B,2"))
+        Using explorer As New XMLExplorerForm()
+            explorer.Show()
+            explorer.OpenMRUFile(path)
+            Assert.Equal("orders", explorer.XmlDataTree.Nodes(0).Text)
+            Assert.Equal("orders", explorer.trvSchema.Nodes(0).Text)
+            Dim status As Control = explorer.Controls.Find("_lblStatus", True)(0)
+
+            explorer.ValidateToolStripButton.PerformClick()
+            Assert.Equal("The document is valid.", status.Text)
+
+            explorer.ExportData(IO.Path.Combine(folder, "orders.csv"))
+            Assert.Equal(New String() {"item,qty", "A1,2", """B,2"",5"}, IO.File.ReadAllLines(IO.Path.Combine(folder, "orders.csv")))
+
+            explorer.XmlEditor.Text = OrdersXml.Replace("<qty>5</qty>", "<weight>5</weight>")
+            explorer.ValidateToolStripButton.PerformClick()
+            Assert.StartsWith("Line 1", status.Text)
+        End Using
+        IO.Directory.Delete(folder, True)
+    End Sub
+
 End Class
