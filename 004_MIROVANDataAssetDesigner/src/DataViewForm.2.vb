@@ -123,4 +123,104 @@ Partial Public Class DataViewForm
         mFileName = fileName
     End Sub
 
+    Private Sub DataViewForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        LoadData()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the data set given (DataSource, or else DataXML) in the grid and the data tree.
+    ''' </summary>
+    Private Sub LoadData()
+        Dim ds As DataSet = TryCast(DataSource, DataSet)
+        If ds Is Nothing AndAlso Not String.IsNullOrEmpty(DataXML) Then
+            ds = New DataSet()
+            ds.ReadXml(New IO.StringReader(DataXML))
+            DataSource = ds
+        End If
+        If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return
+        bindingSource.DataSource = ds
+        bindingSource.DataMember = ds.Tables(0).TableName
+        DataTableResultsGrid.DataSource = Nothing
+        DataTableResultsGrid.DataSource = bindingSource
+        DataTableResultsGrid.ReadOnly = Not EnableEditing
+        DataNameToolStripStatusLabel.Text = If(DataName, ds.DataSetName)
+        Dim doc As New Xml.XmlDocument()
+        doc.LoadXml(ds.GetXml())
+        XmlDataTree.XmlDocument = doc
+        UpdateItemsCount()
+    End Sub
+
+    Private Sub UpdateItemsCount()
+        ItemsCountToolStripStatusLabel.Text = String.Format("{0} item(s)", bindingSource.Count)
+        lblDataFilter.Text = If(String.IsNullOrEmpty(bindingSource.Filter), "", "Filter: " & bindingSource.Filter)
+    End Sub
+
+    ''' <summary>
+    ''' Shows only the rows whose column holds the value of the data tree's selected text node (a
+    ''' leaf under its element's node).
+    ''' </summary>
+    Private Sub FilterTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FilterTreeViewContextMenu.Click
+        Dim node As TreeNode = XmlDataTree.SelectedNode
+        If node Is Nothing OrElse node.Parent Is Nothing OrElse node.Nodes.Count > 0 Then Return
+        Dim table As DataTable = DirectCast(DataSource, DataSet).Tables(bindingSource.DataMember)
+        Dim column As String = node.Parent.Text
+        If Not table.Columns.Contains(column) Then
+            lblDataFilter.Text = String.Format("The table {0} has no column {1}.", table.TableName, column)
+            Return
+        End If
+        bindingSource.Filter = String.Format("[{0}] = '{1}'", column, node.Text.Replace("'", "''"))
+        UpdateItemsCount()
+    End Sub
+
+    Private Sub ClearFilters_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearFilterTreeViewContextMenu.Click, ClearFiltersToolStripButton.Click, mnuDataClearFilters.Click
+        bindingSource.RemoveFilter()
+        UpdateItemsCount()
+    End Sub
+
+    Private Sub DataGridContextMenuAddRow_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DataGridContextMenuAddRow.Click
+        bindingSource.AddNew()
+        UpdateItemsCount()
+    End Sub
+
+    Private Sub DataGridContextMenuDeleteRow_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DataGridContextMenuDeleteRow.Click
+        If bindingSource.Current IsNot Nothing Then bindingSource.RemoveCurrent()
+        UpdateItemsCount()
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the edits: the data set's XML becomes the form's DataXML.
+    ''' </summary>
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+        bindingSource.EndEdit()
+        Dim ds As DataSet = TryCast(DataSource, DataSet)
+        If ds IsNot Nothing Then
+            ds.AcceptChanges()
+            DataXML = ds.GetXml()
+        End If
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Exports the table shown through the export dialog, in the format of the item clicked.
+    ''' </summary>
+    Private Sub mnuDataExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExportXML.Click, DataGridContextMenuExportXML.Click, SaveXMLToolStripMenuItem.Click, mnuDataExportCSV.Click, DataGridContextMenuExportCSV.Click, SaveCSVToolStripMenuItem.Click, mnuDataExportJSon.Click, DataGridContextMenuExportJSon.Click, SaveJSonToolStripMenuItem.Click, mnuDataExportXLSX.Click, DataGridContextMenuExportXLSX.Click, SaveXLSToolStripMenuItem.Click
+        If TypeOf DataSource IsNot DataSet Then Return
+        DataExportForm = New DataExportForm With {.DataSet = DirectCast(DataSource, DataSet), .TableName = bindingSource.DataMember}
+        If sender Is mnuDataExportCSV OrElse sender Is DataGridContextMenuExportCSV OrElse sender Is SaveCSVToolStripMenuItem Then
+            DataExportForm.ExportFormat = "CSV"
+        ElseIf sender Is mnuDataExportJSon OrElse sender Is DataGridContextMenuExportJSon OrElse sender Is SaveJSonToolStripMenuItem Then
+            DataExportForm.ExportFormat = "JSON"
+        ElseIf sender Is mnuDataExportXLSX OrElse sender Is DataGridContextMenuExportXLSX OrElse sender Is SaveXLSToolStripMenuItem Then
+            DataExportForm.ExportFormat = "XLSX"
+        Else
+            DataExportForm.ExportFormat = "XML"
+        End If
+        DataExportForm.ShowDialog(Me)
+    End Sub
+
 End Class

@@ -292,42 +292,23 @@ Partial Public Class XMLExplorerForm
     End Sub
 
     ''' <summary>
-    ''' Exports the data of the editor as XML, JSON, or CSV of its first table.
+    ''' Exports the data of the editor through the export dialog, in the format of the item clicked.
     ''' </summary>
-    Private Sub mnuDataExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExportXML.Click, SaveXMLToolStripMenuItem.Click, mnuDataExportJSon.Click, SaveJSonToolStripMenuItem.Click, mnuDataExportCSV.Click, SaveCSVToolStripMenuItem.Click
-        Dim json As Boolean = sender Is mnuDataExportJSon OrElse sender Is SaveJSonToolStripMenuItem
-        Dim csv As Boolean = sender Is mnuDataExportCSV OrElse sender Is SaveCSVToolStripMenuItem
-        Using dlg As New SaveFileDialog With {.Filter = If(json, "JSON files (*.json)|*.json", If(csv, "CSV files (*.csv)|*.csv", "XML files (*.xml)|*.xml"))}
-            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-            ExportData(dlg.FileName)
-        End Using
+    Private Sub mnuDataExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExportXML.Click, SaveXMLToolStripMenuItem.Click, mnuDataExportJSon.Click, SaveJSonToolStripMenuItem.Click, mnuDataExportCSV.Click, SaveCSVToolStripMenuItem.Click, mnuDataExportXLSX.Click, SaveXLSToolStripMenuItem.Click
+        Dim ds As New DataSet()
+        ds.ReadXml(New IO.StringReader(XmlEditor.Text))
+        DataExportForm = New DataExportForm With {.DataSet = ds}
+        If sender Is mnuDataExportJSon OrElse sender Is SaveJSonToolStripMenuItem Then
+            DataExportForm.ExportFormat = "JSON"
+        ElseIf sender Is mnuDataExportCSV OrElse sender Is SaveCSVToolStripMenuItem Then
+            DataExportForm.ExportFormat = "CSV"
+        ElseIf sender Is mnuDataExportXLSX OrElse sender Is SaveXLSToolStripMenuItem Then
+            DataExportForm.ExportFormat = "XLSX"
+        Else
+            DataExportForm.ExportFormat = "XML"
+        End If
+        DataExportForm.ShowDialog(Me)
     End Sub
-
-    Friend Sub ExportData(ByVal fileName As String)
-        Select Case IO.Path.GetExtension(fileName).ToLowerInvariant()
-            Case ".json"
-                Dim doc As New XmlDocument()
-                doc.LoadXml(XmlEditor.Text)
-                IO.File.WriteAllText(fileName, Newtonsoft.Json.JsonConvert.SerializeXmlNode(doc.DocumentElement, Newtonsoft.Json.Formatting.Indented))
-            Case ".csv"
-                Dim ds As New DataSet()
-                ds.ReadXml(New IO.StringReader(XmlEditor.Text))
-                Dim table As DataTable = ds.Tables(0)
-                Dim lines As New List(Of String)
-                lines.Add(String.Join(",", table.Columns.Cast(Of DataColumn)().Select(Function(c) CsvField(c.ColumnName))))
-                For Each row As DataRow In table.Rows
-                    lines.Add(String.Join(",", row.ItemArray.Select(Function(v) CsvField(Convert.ToString(v)))))
-                Next
-                IO.File.WriteAllLines(fileName, lines)
-            Case Else
-                IO.File.WriteAllText(fileName, XmlEditor.Text)
-        End Select
-    End Sub
-
-    Private Shared Function CsvField(ByVal value As String) As String
-        If value.IndexOfAny({","c, ControlChars.Quote, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return value
-        Return ControlChars.Quote & value.Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote
-    End Function
 
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
         Me.Close()

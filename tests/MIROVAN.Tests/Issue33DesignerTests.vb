@@ -71,14 +71,60 @@ Public Class Issue33DesignerTests
             explorer.ValidateToolStripButton.PerformClick()
             Assert.Equal("The document is valid.", status.Text)
 
-            explorer.ExportData(IO.Path.Combine(folder, "orders.csv"))
-            Assert.Equal(New String() {"item,qty", "A1,2", """B,2"",5"}, IO.File.ReadAllLines(IO.Path.Combine(folder, "orders.csv")))
+            ExportThroughDialog(explorer, explorer.mnuDataExportJSon, IO.Path.Combine(folder, "orders.json"))
+            Dim rows = Newtonsoft.Json.Linq.JArray.Parse(IO.File.ReadAllText(IO.Path.Combine(folder, "orders.json")))
+            Assert.Equal("B,2", rows(1)("item").ToString())
 
             explorer.XmlEditor.Text = OrdersXml.Replace("<qty>5</qty>", "<weight>5</weight>")
             explorer.ValidateToolStripButton.PerformClick()
             Assert.StartsWith("Line 1", status.Text)
         End Using
         IO.Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub DataView_ShowsFiltersEditsAndExportsTheDataSet()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Using view As New DataViewForm With {.DataXML = OrdersXml.Replace("B2", "B,2")}
+            view.Show()
+            Assert.Equal(2, view.bindingSource.Count)
+
+            view.XmlDataTree.SelectedNode = view.XmlDataTree.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+            view.FilterTreeViewContextMenu.PerformClick()
+            Assert.Equal(1, view.bindingSource.Count)
+            Assert.Equal("1 item(s)", view.ItemsCountToolStripStatusLabel.Text)
+            view.ClearFiltersToolStripButton.PerformClick()
+            Assert.Equal(2, view.bindingSource.Count)
+
+            ExportThroughDialog(view, view.mnuDataExportCSV, IO.Path.Combine(folder, "orders.csv"))
+            Assert.Equal(New String() {"item,qty", "A1,2", """B,2"",5"}, IO.File.ReadAllLines(IO.Path.Combine(folder, "orders.csv")))
+            ExportThroughDialog(view, view.mnuDataExportXLSX, IO.Path.Combine(folder, "orders.xlsx"))
+            Using book As New ClosedXML.Excel.XLWorkbook(IO.Path.Combine(folder, "orders.xlsx"))
+                Assert.Equal("B,2", book.Worksheet(1).Cell(3, 1).GetString())
+            End Using
+
+            view.DataTableResultsGrid.Rows(0).Cells(1).Value = "9"
+            view.DataGridContextMenuAddRow.PerformClick()
+            DirectCast(view.bindingSource.Current, DataRowView)("item") = "C3"
+            view.btnOK.PerformClick()
+            Assert.Contains("<qty>9</qty>", view.DataXML)
+            Assert.Contains("<item>C3</item>", view.DataXML)
+        End Using
+        IO.Directory.Delete(folder, True)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks an export item and answers the export dialog it opens: the file name, then OK.
+    ''' </summary>
+    Private Shared Sub ExportThroughDialog(ByVal owner As Form, ByVal item As ToolStripItem, ByVal fileName As String)
+        owner.BeginInvoke(New MethodInvoker(
+            Sub()
+                Dim dialog As DataExportForm = Application.OpenForms.OfType(Of DataExportForm)().Single()
+                dialog.FileName = fileName
+                dialog.btnOK.PerformClick()
+            End Sub))
+        item.PerformClick()
     End Sub
 
 End Class
