@@ -226,6 +226,28 @@ Partial Public Class XQueryDesignerForm
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Adds the function picked in the Insert Function window to the end of the query.
+    ''' </summary>
+    Private Sub InsertFunctionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertFunctionToolStripMenuItem.Click, FunctionToolStripMenuButton.Click, QueryFunctionContextMenuItem.Click
+        Using dlg As New InsertFunctionForm()
+            If dlg.ShowDialog(Me) = DialogResult.OK AndAlso Not String.IsNullOrEmpty(dlg.SelectedFunction) Then
+                txtCommandText.Text &= dlg.SelectedFunction & "()"
+            End If
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Adds the query picked from the designer's Queries in the Insert Query window to the query.
+    ''' </summary>
+    Private Sub InsertXQueryToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertXQueryToolStripMenuItem.Click
+        Using dlg As New InsertQueryForm With {.Queries = Queries, .QueryType = InsertQueryForm.QueryTypes.XQuery}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            Dim picked As QueryList = Queries.FirstOrDefault(Function(q) CStr(q.Key) = dlg.SelectedItem)
+            If picked IsNot Nothing Then txtCommandText.Text &= picked.Query
+        End Using
+    End Sub
+
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
         Me.Close()
     End Sub

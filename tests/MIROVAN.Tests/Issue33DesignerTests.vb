@@ -118,13 +118,46 @@ Public Class Issue33DesignerTests
     ''' Clicks an export item and answers the export dialog it opens: the file name, then OK.
     ''' </summary>
     Private Shared Sub ExportThroughDialog(ByVal owner As Form, ByVal item As ToolStripItem, ByVal fileName As String)
-        owner.BeginInvoke(New MethodInvoker(
-            Sub()
-                Dim dialog As DataExportForm = Application.OpenForms.OfType(Of DataExportForm)().Single()
+        AnswerDialog(Of DataExportForm)(owner, item,
+            Sub(dialog)
                 dialog.FileName = fileName
                 dialog.btnOK.PerformClick()
-            End Sub))
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks an item and, once the dialog of type T it opens is up, answers it.
+    ''' </summary>
+    Private Shared Sub AnswerDialog(Of T As Form)(ByVal owner As Form, ByVal item As ToolStripItem, ByVal answer As Action(Of T))
+        owner.BeginInvoke(New MethodInvoker(Sub() answer(Application.OpenForms.OfType(Of T)().Single())))
         item.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub XQueryDesigner_InsertsTheFunctionAndTheQueryPickedInTheirWindows()
+        Using designer As New XQueryDesignerForm With {.DataXML = OrdersXml}
+            designer.Queries = New List(Of MIROVAN.DataAssetEngine.QueryList) From {
+                New MIROVAN.DataAssetEngine.QueryList("Count", 1, "count(//order)"),
+                New MIROVAN.DataAssetEngine.QueryList("Sum", 2, "sum(//qty)")}
+            designer.Show()
+
+            AnswerDialog(Of InsertQueryForm)(designer, designer.InsertXQueryToolStripMenuItem,
+                Sub(dialog)
+                    dialog.lsvItems.Items(1).Selected = True
+                    DirectCast(dialog.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                End Sub)
+            Assert.Equal("sum(//qty)", designer.txtCommandText.Text)
+
+            Dim picked As String = Nothing
+            AnswerDialog(Of InsertFunctionForm)(designer, designer.InsertFunctionToolStripMenuItem,
+                Sub(dialog)
+                    dialog.lsvItems.Items(3).Selected = True
+                    picked = dialog.lsvItems.Items(3).Text
+                    DirectCast(dialog.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                End Sub)
+            Assert.False(String.IsNullOrEmpty(picked))
+            Assert.Equal("sum(//qty)" & picked & "()", designer.txtCommandText.Text)
+        End Using
     End Sub
 
 End Class
