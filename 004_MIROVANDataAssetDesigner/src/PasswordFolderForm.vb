@@ -158,8 +158,20 @@ Public Class PasswordFolderForm
     End Sub
 
     Private Function ValidatedFolderForSave() As Boolean
-        Return True
+        If mFolder IsNot Nothing AndAlso String.IsNullOrWhiteSpace(mFolder.Name) = False Then Return True
+        MessageBox.Show("A folder needs a name.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Return False
     End Function
+
+    Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
+
+        ' The folder keeps what was typed; OK closes the dialog without the unsaved-changes question.
+        If ValidatedFolderForSave() Then
+            mIsDirty = False
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+        End If
+
+    End Sub
 
     Private Sub txtName_TextChanged_1(sender As Object, e As EventArgs) Handles txtName.TextChanged
 

@@ -59,4 +59,17 @@ Partial Public Class PasswordManagementForm
         m_KeyStore = fileName
     End Sub
 
+    ''' <summary>
+    ''' Names a new folder in the folder window and adds it under the selected folder of the tree.
+    ''' </summary>
+    Private Sub NewFolder_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NewFolderToolStripButton.Click, NewFolderToolStripMenuItem.Click, NewFolderContextMenuItem.Click
+        Dim folder As New MIROVAN.PasswordVault.DataPasswordFolder With {.GUID = Guid.NewGuid().ToString()}
+        Using dlg As New PasswordFolderForm With {.Folder = folder}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+        End Using
+        Dim nodes As TreeNodeCollection = If(trvExplorer.SelectedNode Is Nothing, trvExplorer.Nodes, trvExplorer.SelectedNode.Nodes)
+        trvExplorer.SelectedNode = nodes.Add(folder.GUID, folder.Name)
+        trvExplorer.SelectedNode.Tag = folder
+    End Sub
+
 End Class

@@ -160,4 +160,24 @@ Public Class Issue33DesignerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub PasswordManagement_NewFolderIsNamedInTheFolderWindowAndAddedToTheTree()
+        Using manager As New PasswordManagementForm()
+            manager.Show()
+            Dim okEnabledAtFirst As Boolean = True
+            AnswerDialog(Of PasswordFolderForm)(manager, manager.NewFolderToolStripMenuItem,
+                Sub(dialog)
+                    okEnabledAtFirst = dialog.cmdOK.Enabled
+                    dialog.txtName.Text = "Banking"
+                    dialog.txtDesription.Text = "Bank logins"
+                    dialog.cmdOK.PerformClick()
+                End Sub)
+
+            Assert.False(okEnabledAtFirst)
+            Dim node As TreeNode = manager.trvExplorer.Nodes(0)
+            Assert.Equal("Banking", node.Text)
+            Assert.Equal("Bank logins", DirectCast(node.Tag, MIROVAN.PasswordVault.DataPasswordFolder).Description)
+        End Using
+    End Sub
+
 End Class
