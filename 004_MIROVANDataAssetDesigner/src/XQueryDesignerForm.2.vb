@@ -58,15 +58,6 @@ Partial Public Class XQueryDesignerForm
     Public Property DataSource As Object
 
     ''' <summary>
-    ''' Insert > Insert Function: the function picked in the functions dialog goes into the command text.
-    ''' </summary>
-    Private Sub InsertFunctionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertFunctionToolStripMenuItem.Click
-        Using dialog As New InsertFunctionForm()
-            If dialog.ShowDialog(Me) = DialogResult.OK Then txtCommandText.Text &= dialog.SelectedFunction
-        End Using
-    End Sub
-
-    ''' <summary>
     ''' The property has the same name as its type. It has no initializer, so it is Nothing until a
     ''' caller assigns it.
     ''' </summary>

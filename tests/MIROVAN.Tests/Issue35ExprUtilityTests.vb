@@ -59,32 +59,6 @@ Public Class Issue35ExprUtilityTests
     End Sub
 
     <Fact>
-    Public Sub XQueryDesigner_InsertFunctionPutsThePickedFunctionIntoTheCommandText()
-        Using designer As New MIROVAN.DataAssetDesigner.XQueryDesignerForm()
-            designer.Show()
-            Dim commandText As Control = designer.Controls.Find("txtCommandText", True).First()
-            commandText.Text = "x := "
-            Dim menu As ToolStripMenuItem = DirectCast(GetType(MIROVAN.DataAssetDesigner.XQueryDesignerForm).GetField("_InsertFunctionToolStripMenuItem", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(designer), ToolStripMenuItem)
-            Dim offered As Integer = 0
-            Dim timer As New Timer() With {.Interval = 50}
-            AddHandler timer.Tick, Sub()
-                                       Dim dialog As Form = Application.OpenForms.OfType(Of MIROVAN.DataAssetDesigner.InsertFunctionForm)().FirstOrDefault()
-                                       If dialog Is Nothing Then Return
-                                       timer.Stop()
-                                       Dim list As MIROVAN.EnhControls.EnhListView = DirectCast(dialog.Controls.Find("lsvItems", True).First(), MIROVAN.EnhControls.EnhListView)
-                                       offered = list.Items.Count
-                                       list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "mid").Selected = True
-                                       DirectCast(DirectCast(dialog.Controls.Find("_toolStrip", True).First(), ToolStrip).Items("btnInsert"), ToolStripButton).PerformClick()
-                                   End Sub
-            timer.Start()
-            menu.PerformClick()
-            timer.Dispose()
-            Assert.Equal(Functions.Defaults.Count, offered)
-            Assert.Equal("x := mid", commandText.Text)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub DataWebSpider_GetsBodyTitleAndLinksOfAPage()
         Dim html As String = "<html><head><title>Sales Q1</title></head><body><p>Total</p>" & vbCrLf & "<a href=""a.html"">A</a><a href='b.html'>B</a></body></html>"
         Assert.Equal("Sales Q1", DataWebSpider.GetTitle(html))
