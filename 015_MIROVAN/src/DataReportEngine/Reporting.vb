@@ -78,6 +78,7 @@ Namespace DataReportEngine
         Private m_ReportFont As String
         Private m_ReportFolders As ReportItemFolders
         Private m_ReportSections As ReportSections
+        Private m_RDL As XmlDocument
 
 #End Region
 
@@ -93,37 +94,41 @@ Namespace DataReportEngine
 
         Public Sub New(XML As String)
             InitializeProperties()
-
+            LoadReport(XML)
         End Sub
 
         Public Sub New(XML As XmlDocument)
             InitializeProperties()
-
+            LoadReport(XML)
         End Sub
 
         Public Sub New(XML As XmlDocument, XSLTURI As Uri)
             InitializeProperties()
-
+            LoadReport(XML)
         End Sub
 
         Public Sub New(XML As String, DataSource As Object)
             InitializeProperties()
-
+            LoadReport(XML)
+            LoadData(DataSource)
         End Sub
 
         Public Sub New(XSLTURI As Uri)
             InitializeProperties()
-
+            LoadReport(XSLTURI)
         End Sub
 
         Public Sub New(XSLTURI As Uri, DataSource As Object)
             InitializeProperties()
-
+            LoadReport(XSLTURI)
+            LoadData(DataSource)
         End Sub
 
 
         Private Sub InitializeProperties()
-
+            m_Report = New Report(Me)
+            m_ReportSections = New ReportSections()
+            bodyHTML = New StringBuilder()
         End Sub
 
 #End Region
@@ -227,7 +232,7 @@ Namespace DataReportEngine
         <XmlIgnore>
         Public ReadOnly Property Output As StringBuilder
             Get
-                Return Nothing
+                Return bodyHTML
             End Get
         End Property
 
@@ -508,9 +513,10 @@ Namespace DataReportEngine
         <Description("The Report Sections for the Report.")>
         Public Property ReportSections As ReportSections
             Get
-                Return Nothing
+                Return m_ReportSections
             End Get
             Set(value As ReportSections)
+                m_ReportSections = value
             End Set
         End Property
 
@@ -583,7 +589,8 @@ Namespace DataReportEngine
         End Sub
 
         Public Sub LoadData(value As String)
-
+            m_IsBuilt = False
+            m_Report.LoadData(value)
         End Sub
 
         Public Sub LoadData(value As String, format As String)
@@ -591,19 +598,20 @@ Namespace DataReportEngine
         End Sub
 
         Public Sub LoadData(value As Object)
-
+            m_IsBuilt = False
+            m_Report.LoadData(value)
         End Sub
 
         Public Sub LoadData(value As DataSet)
-
+            LoadData(CObj(value))
         End Sub
 
         Public Sub LoadData(value As XmlDocument)
-
+            LoadData(CObj(value))
         End Sub
 
         Public Function LoadReport(value As Uri) As Boolean
-            Return True
+            Return LoadReport(If(value.IsFile, value.LocalPath, value.ToString()))
         End Function
 
         Public Function LoadSubReport(value As Uri) As Boolean
@@ -615,12 +623,90 @@ Namespace DataReportEngine
         End Function
 
         Public Function LoadReport(value As String) As Boolean
-            Return True
+            Dim definition As New XmlDocument()
+            Try
+                If value.TrimStart().StartsWith("<") Then definition.LoadXml(value) Else definition.Load(value)
+            Catch ex As Exception When TypeOf ex Is XmlException OrElse TypeOf ex Is IO.IOException
+                m_Report.Log.Write("LoadReport", ReportBuildItem.BuildStatuses.Error, "The report definition could not be read.", ex.Message)
+                Return False
+            End Try
+            Return LoadReport(definition)
         End Function
 
         Public Function LoadReport(value As XmlDocument) As Boolean
+            Dim root As XmlElement = value.DocumentElement
+            If root Is Nothing OrElse root.LocalName <> "Reporting" Then
+                m_Report.Log.Write("LoadReport", ReportBuildItem.BuildStatuses.Error, "The report definition has no Reporting element.")
+                Return False
+            End If
+            m_RDL = value
+            m_ReportSections = New ReportSections()
+            Dim details As XmlElement = root("Report")
+            If details IsNot Nothing Then ReadProperties(details, m_Report)
+            For Each element As XmlElement In root.SelectNodes("ReportSections/*")
+                Dim section As ReportSection = CType(ReadItem(element, Nothing), ReportSection)
+                If section IsNot Nothing Then m_ReportSections.Add(section)
+            Next
+            m_IsLoaded = True
+            m_IsBuilt = False
+            m_Report.Log.Write("LoadReport", ReportBuildItem.BuildStatuses.Success, "Report definition loaded with " & m_ReportSections.Count & " section(s).")
             Return True
         End Function
+
+        ''' <summary>
+        ''' Creates the report element an element of the definition names (by its element name or
+        ''' xsi:type), with its simple properties and its report items.
+        ''' </summary>
+        Private Function ReadItem(element As XmlElement, parent As ReportBase) As ReportBase
+            Dim typeName As String = element.GetAttribute("type", "http://www.w3.org/2001/XMLSchema-instance")
+            If String.IsNullOrEmpty(typeName) Then typeName = element.LocalName
+            Dim itemType As Type = GetType(ReportBase).Assembly.GetType("MIROVAN.DataReportEngine." & typeName)
+            If itemType Is Nothing OrElse Not GetType(ReportBase).IsAssignableFrom(itemType) Then
+                m_Report.Log.Write(typeName, ReportBuildItem.BuildStatuses.Warning, "Unknown report item type skipped.")
+                Return Nothing
+            End If
+            Dim item As ReportBase = CType(Activator.CreateInstance(itemType), ReportBase)
+            ReadProperties(element, item)
+            item.SetReport(m_Report)
+            item.SetParent(parent)
+            Dim container As ReportContainer = TryCast(item, ReportContainer)
+            If container IsNot Nothing Then
+                container.ReportItems = New ReportItems()
+                For Each child As XmlElement In element.SelectNodes("ReportItems/*")
+                    Dim childItem As ReportBase = ReadItem(child, container)
+                    If childItem IsNot Nothing Then container.ReportItems.Add(childItem)
+                Next
+            End If
+            Return item
+        End Function
+
+        ''' <summary>
+        ''' Sets each simple (text, number, Boolean, enum) property that a child element names, and
+        ''' each list of report elements (such as a table's columns) from the elements it holds.
+        ''' </summary>
+        Private Sub ReadProperties(element As XmlElement, target As Object)
+            Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(target)
+            For Each child As XmlElement In element.ChildNodes.OfType(Of XmlElement)()
+                Dim prop As PropertyDescriptor = properties.Find(child.LocalName, False)
+                If prop Is Nothing OrElse prop.IsReadOnly OrElse child.LocalName = "ReportItems" Then Continue For
+                If child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element Then
+                    If Not GetType(IList).IsAssignableFrom(prop.PropertyType) OrElse prop.PropertyType.IsAbstract Then Continue For
+                    Dim list As IList = CType(Activator.CreateInstance(prop.PropertyType), IList)
+                    For Each listElement As XmlElement In child.ChildNodes.OfType(Of XmlElement)()
+                        Dim listItem As ReportBase = ReadItem(listElement, TryCast(target, ReportBase))
+                        If listItem IsNot Nothing Then list.Add(listItem)
+                    Next
+                    prop.SetValue(target, list)
+                    Continue For
+                End If
+                Dim converter As TypeConverter = TypeDescriptor.GetConverter(prop.PropertyType)
+                If prop.PropertyType Is GetType(String) Then
+                    prop.SetValue(target, child.InnerText)
+                ElseIf converter.CanConvertFrom(GetType(String)) Then
+                    prop.SetValue(target, converter.ConvertFromInvariantString(child.InnerText))
+                End If
+            Next
+        End Sub
 
         Public Function LoadSubReport(value As String) As Boolean
             Return True
@@ -636,16 +722,17 @@ Namespace DataReportEngine
         End Sub
 
         Public Function GetRDL() As String
-            Return Nothing
+            Return If(m_RDL Is Nothing, Nothing, m_RDL.OuterXml)
         End Function
 
         Public Function SetRDL(rdl As String) As Reporting
-            Return Nothing
+            LoadReport(rdl)
+            Return Me
         End Function
 
 
         Public Function GetDataXML() As String
-            Return Nothing
+            Return m_Report.GetDataXML()
         End Function
 
         Public Function ValidateLicense(value As String) As Boolean
@@ -831,22 +918,27 @@ Namespace DataReportEngine
 
 #Region "Outputs"
         Public Function GetOutputFileName() As String
-            Return Nothing
+            Return m_OutputFileName
         End Function
 
 #End Region
 
 #Region "Sections Outputs"
         Public Function ToOutput() As String
-            Return Nothing
+            Return GetHTML(True)
         End Function
 
         Public Function ToOutput(PDF As Boolean, Optional MIROVAN As Boolean = False) As String
-            Return Nothing
+            Return GetHTML(True)
         End Function
 
         Public Sub Build(Optional ByVal MIROVAN As Boolean = False)
-
+            bodyHTML = New StringBuilder()
+            For Each section As ReportSection In m_ReportSections
+                bodyHTML.Append(BuildSection(section))
+            Next
+            m_IsBuilt = True
+            m_Report.Log.Write("Build", ReportBuildItem.BuildStatuses.Success, "Report built: " & m_ReportSections.Count & " section(s).")
         End Sub
 
         Public Sub BuildBody(Optional ByVal MIROVAN As Boolean = False)
@@ -886,7 +978,7 @@ Namespace DataReportEngine
         End Function
 
         Public Function GetBodyTag() As String
-            Return Nothing
+            Return "<body>"
         End Function
 
         Public Function GetFooter() As String
@@ -897,7 +989,10 @@ Namespace DataReportEngine
 #Region "Sections"
 #Region "PDF"
         Public Function BuildPDF() As HtmlToPdfDocument
-            Return Nothing
+            Dim pdfDocument As New HtmlToPdfDocument()
+            pdfDocument.GlobalSettings.DocumentTitle = If(m_Report.Title, m_Report.Name)
+            pdfDocument.Objects.Add(New ObjectSettings With {.HtmlText = GetHTML(True)})
+            Return pdfDocument
         End Function
 
 
@@ -944,7 +1039,7 @@ Namespace DataReportEngine
         End Sub
 
         Public Function GetPDF() As Byte()
-            Return Nothing
+            Return GetPDF(BuildPDF())
         End Function
 
         Public Function GetPDF(base As ReportSectionBase) As Byte()
@@ -952,11 +1047,16 @@ Namespace DataReportEngine
         End Function
 
         Public Function GetPDFPageCount(PDF As Byte()) As Integer
-            Return 0
+            Using document As PdfSharp.Pdf.PdfDocument = PdfSharp.Pdf.IO.PdfReader.Open(New IO.MemoryStream(PDF), PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+                Return document.PageCount
+            End Using
         End Function
 
         Public Function GetPDF(pdfDocument As HtmlToPdfDocument) As Byte()
-            Return Nothing
+            Dim pdf As Byte() = ConvertPDF(pdfDocument)
+            m_PageCount = GetPDFPageCount(pdf)
+            m_Report.Log.Write("PDF", ReportBuildItem.BuildStatuses.Success, "PDF built: " & m_PageCount & " page(s).")
+            Return pdf
         End Function
 
         Private Function GetConvertResult(settings As ObjectSettings) As Byte()
@@ -1000,8 +1100,26 @@ Namespace DataReportEngine
 
 
         Public Function BuildSection(section As ReportSection) As String
-            Return Nothing
-
+            Dim html As New StringBuilder("<div class=""ReportSection"">" & Environment.NewLine)
+            If section.ReportItems IsNot Nothing Then
+                For Each item As ReportBase In section.ReportItems
+                    Try
+                        If TypeOf item Is ReportDataTabling Then
+                            html.Append(DirectCast(item, ReportDataTabling).ToOutput())
+                        ElseIf TypeOf item Is ReportText Then
+                            html.Append(WriteContent(DirectCast(item, ReportText)))
+                        Else
+                            m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Warning, "The report item has no HTML output.")
+                            Continue For
+                        End If
+                        html.Append(Environment.NewLine)
+                        m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Success, "Report item built.")
+                    Catch ex As Exception
+                        m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Error, "The report item could not be built.", ex.Message)
+                    End Try
+                Next
+            End If
+            Return html.Append("</div>" & Environment.NewLine).ToString()
         End Function
 
 #End Region
@@ -1047,6 +1165,9 @@ Namespace DataReportEngine
         End Function
 
         Public Function SaveHTML(name As String) As Boolean
+            SaveHTML(GetHTML(True), name)
+            m_OutputFileName = name
+            m_Report.Log.Write("SaveHTML", ReportBuildItem.BuildStatuses.Success, "Report saved to " & name)
             Return True
         End Function
 
@@ -1065,7 +1186,7 @@ Namespace DataReportEngine
         End Function
 
         Public Shared Sub SaveHTML(value As String, name As String)
-
+            IO.File.WriteAllText(name, value, New UTF8Encoding(False))
         End Sub
 
 
@@ -1092,14 +1213,19 @@ Namespace DataReportEngine
 
 #Region "Content"
         Public Function GetHTML(Optional full As Boolean = True) As String
-            Return Nothing
+            If Not m_IsBuilt Then Build()
+            If Not full Then Return bodyHTML.ToString()
+            Return "<!DOCTYPE html>" & Environment.NewLine & "<html><head><meta charset=""utf-8""/><title>" &
+                System.Web.HttpUtility.HtmlEncode(If(m_Report.Title, m_Report.Name)) & "</title>" & Environment.NewLine &
+                "<style>" & GetCSS(full) & "</style></head>" & Environment.NewLine & GetBodyTag() & Environment.NewLine &
+                bodyHTML.ToString() & GetFooter() & "</body></html>"
         End Function
 #End Region
 
 #Region "Doc X"
 
         Public Sub SaveDocX(name As String)
-
+            IO.File.WriteAllBytes(name, GetDocX())
         End Sub
 
         Public Sub SaveDocX(value As PublishFile)
@@ -1112,7 +1238,7 @@ Namespace DataReportEngine
         End Function
 
         Public Function GetDocX() As Byte()
-            Return Nothing
+            Return HTMLtoDOCX.GetDocX(GetHTML(True))
         End Function
 
 #End Region
@@ -1130,8 +1256,9 @@ Namespace DataReportEngine
             Return Nothing
         End Function
 
-        Public Shared Function WriteContent(value As ReportParagraphing) As String
-            Return Nothing
+        Public Shared Function WriteContent(value As ReportText) As String
+            If value.TextType = ReportText.TextTypes.HTML Then Return value.Content
+            Return "<p>" & System.Web.HttpUtility.HtmlEncode(value.Content).Replace(vbLf, "<br/>") & "</p>"
         End Function
 
         Public Sub WriteParagraph(value As ReportParagraphing)
@@ -1151,7 +1278,7 @@ Namespace DataReportEngine
         End Function
 
         Public Function GetCSS(Optional full As Boolean = False) As String
-            Return Nothing
+            Return "table.ReportDataTable { border-collapse: collapse; } table.ReportDataTable th, table.ReportDataTable td { border: 1px solid #999; padding: 2px 6px; }"
         End Function
 
         Private Function GetIndentation(level As Integer) As String
@@ -1166,7 +1293,8 @@ Namespace DataReportEngine
         End Sub
 
         Public Sub SavePDF(filename As String, Optional pdfonly As Boolean = False)
-
+            IO.File.WriteAllBytes(filename, GetPDF())
+            If Not pdfonly Then SaveHTML(IO.Path.ChangeExtension(filename, ".html"))
         End Sub
 
         Public Shared Function GetPDFSettings(ByVal value As String) As Settings
@@ -1175,7 +1303,7 @@ Namespace DataReportEngine
 
 
         Public Function ConvertPDF(ByVal pdfDocument As HtmlToPdfDocument) As Byte()
-            Return Nothing
+            Return New ThreadSafeConverter(New PdfToolset(New WinAnyCPUEmbeddedDeployment(New TempFolderDeployment()))).Convert(pdfDocument)
         End Function
 
         Private Sub TransformXmlBeforeInsertIntoTemplate()

@@ -1,0 +1,183 @@
+Imports System.Windows.Forms
+Imports MIROVAN.DataAssetDesigner
+
+Public Class Issue33DesignerTests
+    Inherits LicensedTest
+
+    Private Const OrdersXml As String = "<orders><order><item>A1</item><qty>2</qty></order><order><item>B2</item><qty>5</qty></order></orders>"
+
+    <Fact>
+    Public Sub XQueryDesigner_ShowsTheDataAndRunsTheQueryOfItsEditor()
+        Using designer As New XQueryDesignerForm With {.DataXML = OrdersXml}
+            designer.Show()
+            Assert.Equal("orders", designer.XmlDataTree.Nodes(0).Text)
+            Assert.Equal(2, designer.XmlDataTree.Nodes(0).Nodes.Count)
+
+            designer.txtCommandText.Text = "sum(//qty)"
+            designer.btnExecute.PerformClick()
+            Assert.Equal("7", designer.ResultXML)
+            Assert.Equal("7", designer.XmlDataResults.Text)
+            Assert.False(designer.ExecuteError)
+
+            designer.txtCommandText.Text = "//["
+            designer.btnExecute.PerformClick()
+            Assert.True(designer.ExecuteError)
+            Assert.StartsWith("Error:", designer.lblStatus.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JSonQueryDesigner_ShowsXmlDataAsJsonAndTheResultAsJson()
+        Using designer As New JSonQueryDesignerForm With {.DataXML = OrdersXml}
+            designer.Show()
+            Assert.Contains("orders.order(0).item", designer.JSonDataTree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+
+            designer.CommandText = "//item"
+            designer.btnExecute.PerformClick()
+            Assert.False(designer.ExecuteError)
+            Dim result = Newtonsoft.Json.Linq.JObject.Parse(designer.JSonDataResults.Text)
+            Assert.Equal(New String() {"A1", "B2"}, result("result")("item").Select(Function(t) t.ToString()).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JSonQueryDesigner_QueriesJsonDataThroughItsXmlForm()
+        Using designer As New JSonQueryDesignerForm With {.DataJSon = "{""order"":[{""qty"":2},{""qty"":5}]}"}
+            designer.Show()
+            designer.CommandText = "count(//order)"
+            designer.btnExecute.PerformClick()
+            Assert.Equal("2", designer.ResultXML)
+
+            designer.CommandText = ""
+            designer.btnExecute.PerformClick()
+            Assert.True(designer.ExecuteError)
+            Assert.Equal("There is no query to execute.", designer.ErrorMessage)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub XMLExplorer_LoadsValidatesAndExportsAFile()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim path As String = IO.Path.Combine(folder, "orders.xml")
+        IO.File.WriteAllText(path, OrdersXml.Replace("B2", "B,2"))
+        Using explorer As New XMLExplorerForm()
+            explorer.Show()
+            explorer.OpenMRUFile(path)
+            Assert.Equal("orders", explorer.XmlDataTree.Nodes(0).Text)
+            Assert.Equal("orders", explorer.trvSchema.Nodes(0).Text)
+            Dim status As Control = explorer.Controls.Find("_lblStatus", True)(0)
+
+            explorer.ValidateToolStripButton.PerformClick()
+            Assert.Equal("The document is valid.", status.Text)
+
+            ExportThroughDialog(explorer, explorer.mnuDataExportJSon, IO.Path.Combine(folder, "orders.json"))
+            Dim rows = Newtonsoft.Json.Linq.JArray.Parse(IO.File.ReadAllText(IO.Path.Combine(folder, "orders.json")))
+            Assert.Equal("B,2", rows(1)("item").ToString())
+
+            explorer.XmlEditor.Text = OrdersXml.Replace("<qty>5</qty>", "<weight>5</weight>")
+            explorer.ValidateToolStripButton.PerformClick()
+            Assert.StartsWith("Line 1", status.Text)
+        End Using
+        IO.Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub DataView_ShowsFiltersEditsAndExportsTheDataSet()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Using view As New DataViewForm With {.DataXML = OrdersXml.Replace("B2", "B,2")}
+            view.Show()
+            Assert.Equal(2, view.bindingSource.Count)
+
+            view.XmlDataTree.SelectedNode = view.XmlDataTree.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+            view.FilterTreeViewContextMenu.PerformClick()
+            Assert.Equal(1, view.bindingSource.Count)
+            Assert.Equal("1 item(s)", view.ItemsCountToolStripStatusLabel.Text)
+            view.ClearFiltersToolStripButton.PerformClick()
+            Assert.Equal(2, view.bindingSource.Count)
+
+            ExportThroughDialog(view, view.mnuDataExportCSV, IO.Path.Combine(folder, "orders.csv"))
+            Assert.Equal(New String() {"item,qty", "A1,2", """B,2"",5"}, IO.File.ReadAllLines(IO.Path.Combine(folder, "orders.csv")))
+            ExportThroughDialog(view, view.mnuDataExportXLSX, IO.Path.Combine(folder, "orders.xlsx"))
+            Using book As New ClosedXML.Excel.XLWorkbook(IO.Path.Combine(folder, "orders.xlsx"))
+                Assert.Equal("B,2", book.Worksheet(1).Cell(3, 1).GetString())
+            End Using
+
+            view.DataTableResultsGrid.Rows(0).Cells(1).Value = "9"
+            view.DataGridContextMenuAddRow.PerformClick()
+            DirectCast(view.bindingSource.Current, DataRowView)("item") = "C3"
+            view.btnOK.PerformClick()
+            Assert.Contains("<qty>9</qty>", view.DataXML)
+            Assert.Contains("<item>C3</item>", view.DataXML)
+        End Using
+        IO.Directory.Delete(folder, True)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks an export item and answers the export dialog it opens: the file name, then OK.
+    ''' </summary>
+    Private Shared Sub ExportThroughDialog(ByVal owner As Form, ByVal item As ToolStripItem, ByVal fileName As String)
+        AnswerDialog(Of DataExportForm)(owner, item,
+            Sub(dialog)
+                dialog.FileName = fileName
+                dialog.btnOK.PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks an item and, once the dialog of type T it opens is up, answers it.
+    ''' </summary>
+    Private Shared Sub AnswerDialog(Of T As Form)(ByVal owner As Form, ByVal item As ToolStripItem, ByVal answer As Action(Of T))
+        owner.BeginInvoke(New MethodInvoker(Sub() answer(Application.OpenForms.OfType(Of T)().Single())))
+        item.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub XQueryDesigner_InsertsTheFunctionAndTheQueryPickedInTheirWindows()
+        Using designer As New XQueryDesignerForm With {.DataXML = OrdersXml}
+            designer.Queries = New List(Of MIROVAN.DataAssetEngine.QueryList) From {
+                New MIROVAN.DataAssetEngine.QueryList("Count", 1, "count(//order)"),
+                New MIROVAN.DataAssetEngine.QueryList("Sum", 2, "sum(//qty)")}
+            designer.Show()
+
+            AnswerDialog(Of InsertQueryForm)(designer, designer.InsertXQueryToolStripMenuItem,
+                Sub(dialog)
+                    dialog.lsvItems.Items(1).Selected = True
+                    DirectCast(dialog.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                End Sub)
+            Assert.Equal("sum(//qty)", designer.txtCommandText.Text)
+
+            Dim picked As String = Nothing
+            AnswerDialog(Of InsertFunctionForm)(designer, designer.InsertFunctionToolStripMenuItem,
+                Sub(dialog)
+                    dialog.lsvItems.Items(3).Selected = True
+                    picked = dialog.lsvItems.Items(3).Text
+                    DirectCast(dialog.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                End Sub)
+            Assert.False(String.IsNullOrEmpty(picked))
+            Assert.Equal("sum(//qty)" & picked & "()", designer.txtCommandText.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PasswordManagement_NewFolderIsNamedInTheFolderWindowAndAddedToTheTree()
+        Using manager As New PasswordManagementForm()
+            manager.Show()
+            Dim okEnabledAtFirst As Boolean = True
+            AnswerDialog(Of PasswordFolderForm)(manager, manager.NewFolderToolStripMenuItem,
+                Sub(dialog)
+                    okEnabledAtFirst = dialog.cmdOK.Enabled
+                    dialog.txtName.Text = "Banking"
+                    dialog.txtDesription.Text = "Bank logins"
+                    dialog.cmdOK.PerformClick()
+                End Sub)
+
+            Assert.False(okEnabledAtFirst)
+            Dim node As TreeNode = manager.trvExplorer.Nodes(0)
+            Assert.Equal("Banking", node.Text)
+            Assert.Equal("Bank logins", DirectCast(node.Tag, MIROVAN.PasswordVault.DataPasswordFolder).Description)
+        End Using
+    End Sub
+
+End Class
