@@ -71,7 +71,7 @@ Namespace DataReportEngine
         End Sub
 
         Public Function HasColumns() As Boolean
-            Return True
+            Return Me.TableColumns IsNot Nothing AndAlso Me.TableColumns.Count > 0
         End Function
 
 #End Region
@@ -202,11 +202,31 @@ Namespace DataReportEngine
         End Function
 
         Public Overloads Function ToOutput() As String
-            Return Nothing
+            Return ToOutput(GetDataRows())
         End Function
 
         Public Overloads Function ToOutput(DataRows As List(Of DataRow)) As String
-            Return Nothing
+            Dim table As DataTable = If(Me.DataTable, GetDataTable())
+            If table Is Nothing Then Return "<p class=""ReportError"">No data table " & System.Web.HttpUtility.HtmlEncode(Me.TableName) & "</p>"
+            Dim columns As List(Of ReportDataTableColumn)
+            If HasColumns() Then
+                columns = Me.TableColumns.Where(Function(c) c.Visible).ToList()
+            Else
+                columns = table.Columns.Cast(Of DataColumn)().Select(Function(c) New ReportDataTableColumn With {.Name = c.ColumnName}).ToList()
+            End If
+            Dim html As New System.Text.StringBuilder("<table class=""ReportDataTable"">" & Environment.NewLine & "<tr>")
+            For Each column As ReportDataTableColumn In columns
+                html.Append(BuildHeaderCell(column))
+            Next
+            html.Append("</tr>" & Environment.NewLine)
+            For Each row As DataRow In DataRows
+                html.Append("<tr>")
+                For Each column As ReportDataTableColumn In columns
+                    html.Append(BuildCell(column, If(table.Columns.Contains(column.Name), Convert.ToString(row(column.Name)), "")))
+                Next
+                html.Append("</tr>" & Environment.NewLine)
+            Next
+            Return html.Append("</table>").ToString()
         End Function
 
         Public Overloads Function ToCSV() As String
@@ -365,11 +385,11 @@ Namespace DataReportEngine
         End Function
 
         Private Function BuildHeaderCell(e As ReportDataTableColumn) As String
-            Return Nothing
+            Return "<th>" & System.Web.HttpUtility.HtmlEncode(e.Heading) & "</th>"
         End Function
 
         Private Function BuildCell(e As ReportDataTableColumn, p As String) As String
-            Return Nothing
+            Return "<td>" & System.Web.HttpUtility.HtmlEncode(p) & "</td>"
         End Function
 
         Private Function BuildListCell(e As ReportDataTableColumn, p As String) As String
@@ -413,9 +433,11 @@ Namespace DataReportEngine
         End Sub
 
         Public Overrides Sub SetReport(e As Report)
+            MyBase.SetReport(e)
         End Sub
 
         Public Overrides Sub SetParent(e As ReportBase)
+            MyBase.SetParent(e)
         End Sub
 
         Public Overrides Sub SetNamespace(e As String)
