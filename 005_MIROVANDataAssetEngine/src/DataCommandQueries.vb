@@ -516,9 +516,11 @@ Public Class DataCommandQueries
     End Sub
 
     Public Sub CancelSearch()
+        isCancelled = True
     End Sub
 
     Public Sub OnProgress(ByVal percentDone As Integer)
+        RaiseEvent Progress(percentDone)
     End Sub
 
     Public Function LoadAll() As Boolean
@@ -534,17 +536,43 @@ Public Class DataCommandQueries
     ''' Load methods, which return a Boolean, this returns a separate DataCommandQueries collection.
     ''' </summary>
     Public Function Search(ByVal searchText As String, Optional ByVal searchField As String = "", Optional ByVal dataSourceName As String = "", Optional ByVal dataFolderName As String = "", Optional ByVal SearchCriteria As MIROVAN.DataEngine.Core.EngineCollectionBase(Of DataCommandQuery).SearchCriteria = MIROVAN.DataEngine.Core.EngineCollectionBase(Of DataCommandQuery).SearchCriteria.Contains) As DataCommandQueries
-        Return Nothing
+        ' The queries whose field (else name, description and command) holds the text (Contains) or
+        ' is the text (Standard), of the data source and folder when named.
+        Dim results As New DataCommandQueries
+        isCancelled = False
+        For index As Integer = 0 To Count - 1
+            If isCancelled Then Exit For
+            Dim query As DataCommandQuery = Me(index)
+            Dim values As New List(Of String)
+            If String.IsNullOrEmpty(searchField) Then
+                values.AddRange({query.QueryName, query.Description, query.CommandText})
+            Else
+                values.Add(Convert.ToString(CallByName(query, searchField, CallType.Get)))
+            End If
+            Dim found As Boolean = values.Any(Function(v) v IsNot Nothing AndAlso
+                                              If(SearchCriteria = MIROVAN.DataEngine.Core.EngineCollectionBase(Of DataCommandQuery).SearchCriteria.Contains,
+                                                 v.IndexOf(searchText, StringComparison.OrdinalIgnoreCase) >= 0,
+                                                 String.Equals(v, searchText, StringComparison.OrdinalIgnoreCase)))
+            If found AndAlso dataSourceName <> "" Then found = String.Equals(query.DataSourceName, dataSourceName, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(query.DataSourceConnectionGUID, dataSourceName, StringComparison.OrdinalIgnoreCase)
+            If found AndAlso dataFolderName <> "" Then found = String.Equals(query.DataFolderGUID, dataFolderName, StringComparison.OrdinalIgnoreCase)
+            If found Then results.Add(query)
+            OnProgress(CInt((index + 1) * 100 / Count))
+        Next
+        Return results
     End Function
 
     Public Sub Clear()
+        MyBase.Clear()
     End Sub
 
     Public Sub ClearResults()
+        For Each query As DataCommandQuery In Me
+            query.ClearResult()
+        Next
     End Sub
 
     Public Function HasResultData() As Boolean
-        Return True
+        Return Me.Any(Function(q) q.ResultData IsNot Nothing)
     End Function
 
     ''' <summary>
@@ -552,23 +580,23 @@ Public Class DataCommandQueries
     ''' DataCommandQuery itself and returns Object, so callers cast to the type they expect.
     ''' </summary>
     Public Function HasResultData(ByVal queryName As String) As Boolean
-        Return True
+        Return GetResultData(queryName) IsNot Nothing
     End Function
 
     Public Function HasResultData(ByVal queryID As Guid) As Boolean
-        Return True
+        Return GetResultData(queryID) IsNot Nothing
     End Function
 
     Public Function GetResultData(ByVal queryName As String) As Object
-        Return Nothing
+        Return GetResultData(Me.FirstOrDefault(Function(q) String.Equals(q.QueryName, queryName, StringComparison.OrdinalIgnoreCase)))
     End Function
 
     Public Function GetResultData(ByVal queryID As Guid) As Object
-        Return Nothing
+        Return GetResultData(Me.FirstOrDefault(Function(q) String.Equals(q.GUID, queryID.ToString(), StringComparison.OrdinalIgnoreCase)))
     End Function
 
     Public Function GetResultData(ByVal query As DataCommandQuery) As Object
-        Return Nothing
+        Return If(query Is Nothing, Nothing, query.ResultData)
     End Function
 
     Public Function HasScheduled(ByVal query As DataCommandQuery) As Boolean
@@ -576,7 +604,7 @@ Public Class DataCommandQueries
     End Function
 
     Public Function HasResultXSD() As Boolean
-        Return True
+        Return Me.Any(Function(q) q.HasResultXSD)
     End Function
 
     Public Function CloseConnections() As Boolean

@@ -913,7 +913,7 @@ Imports SXS = System.Xml.Serialization
         End Sub
 
         Private Sub DoDataSetError(ByVal e As Exception)
-            Dim message As String = If(e Is Nothing, "Unknown Error", e.Message)
+            Dim message As String = If(e Is Nothing, "Unknown Error", e.GetBaseException().Message)
             m_value = New ExecuteStatus() With {.Status = "Error", .Icon = "Error", .Code = ExecuteStatus.StatusCodes.Error, .Details = message, .Timestamp = Now}
             UpdateExecuteStatus("Error: " & message)
         End Sub

@@ -447,7 +447,7 @@ Public Class DataProcessing
         Catch ex As Exception
             m_HasError = True
             m_ExecuteException = ex
-            m_ExecuteStatusMessage = ex.Message
+            m_ExecuteStatusMessage = ex.GetBaseException().Message
             ExecuteState = ExecuteStatus.Error
         End Try
         m_ExecuteFinishTime = Now
@@ -506,7 +506,7 @@ Public Class DataProcessing
         Catch ex As Exception
             m_HasError = True
             m_ExecuteException = ex
-            m_ExecuteStatusMessage = ex.Message
+            m_ExecuteStatusMessage = ex.GetBaseException().Message
             ExecuteState = ExecuteStatus.Error
         End Try
         Return Not m_HasError

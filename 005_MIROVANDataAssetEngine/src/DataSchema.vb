@@ -527,7 +527,9 @@ Public Class DataSchema
     ''' </summary>
     ''' <param name="strFileName">XML Uri.</param>
     Public Function GetDataSetFromXMLURI(ByVal strFileName As String) As DataSet
-
+        Dim data As New DataSet
+        data.ReadXml(strFileName)
+        Return data
     End Function
 
 #End Region
@@ -540,7 +542,14 @@ Public Class DataSchema
     ''' </summary>
     ''' <param name="strFileName">Name of XML file.</param>
     Public Function GetDataSetFromXML(strFileName As String) As DataSet
-
+        ' An XML file, else the XML text itself.
+        Dim data As New DataSet
+        If File.Exists(strFileName) Then
+            data.ReadXml(strFileName)
+        Else
+            data.ReadXml(New StringReader(strFileName))
+        End If
+        Return data
     End Function
 
 #End Region
@@ -552,7 +561,7 @@ Public Class DataSchema
     ''' </summary>
     ''' <param name="strDBName">Data Source.</param>
     Public Function GetDataSetFromCSV(strDBName As String) As DataSet
-
+        Return New DataEngine.Core.DataCSV(strDBName).DataSet
     End Function
 
 #End Region

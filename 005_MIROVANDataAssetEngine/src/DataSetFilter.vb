@@ -28,9 +28,10 @@ Public Class DataSetFilter
     <TypeConverter(GetType(DataTablesList))>
     Public Property TableName As String
         Get
-            Return Nothing
+            Return pTableName
         End Get
         Set(value As String)
+            pTableName = value
         End Set
     End Property
 
@@ -43,9 +44,10 @@ Public Class DataSetFilter
     Description("The Data Filter Excludes the Data Table from the Data Set.")>
     Public Property ExcludeTable As Boolean
         Get
-            Return True
+            Return pExcludeTable
         End Get
         Set(value As Boolean)
+            pExcludeTable = value
         End Set
     End Property
 
@@ -74,25 +76,27 @@ Public Class DataSetFilter
      XmlIgnoreAttribute()>
     Public Overrides ReadOnly Property IsEmpty As Boolean
         Get
-            Return True
+            Return MyBase.IsEmpty AndAlso Not pExcludeTable
         End Get
     End Property
 
     Overrides Sub Clear()
-
+        MyBase.Clear()
+        pTableName = Nothing
+        pExcludeTable = False
     End Sub
 
 #End Region
 
     Public Function HasFilter() As Boolean
-        Return True
+        Return Not IsEmpty
     End Function
 
     ''' <summary>
     ''' Compares this filter with another DataSetFilter.
     ''' </summary>
     Public Function IsDifferent(ByVal filter As DataSetFilter) As Boolean
-        Return True
+        Return filter Is Nothing OrElse filter.ToString() <> ToString() OrElse filter.Enabled <> Enabled OrElse filter.RowStart <> RowStart OrElse filter.RowLimit <> RowLimit OrElse filter.ExcludeTable <> ExcludeTable
     End Function
 
 #Region "GetDataTable"
@@ -101,13 +105,18 @@ Public Class DataSetFilter
     ''' Picks a table from a whole DataSet. The overload below works on one DataTable.
     ''' </summary>
     Public Function GetDataTable(ByVal dataSet As DataSet) As DataTable
-        Return Nothing
+        Return GetDataTable(If(String.IsNullOrEmpty(pTableName), dataSet.Tables(0), dataSet.Tables(pTableName)))
     End Function
 
 #Region "GetDataResult"
 
     Public Function GetDataTable(ByVal dataTable As DataTable) As DataTable
-        Return Nothing
+        ' The rows of the select filter in the sort order, from the row start up to the row limit
+        ' (zero: no limit, -1: no rows).
+        Dim rows As IEnumerable(Of DataRow) = dataTable.Select(SelectFilter, SortOrder)
+        If RowStart > 0 Then rows = rows.Skip(RowStart)
+        If RowLimit <> 0 Then rows = rows.Take(Math.Max(RowLimit, 0))
+        Return GetDataTable(dataTable, rows.ToArray())
     End Function
 
     ''' <summary>
@@ -116,7 +125,11 @@ Public Class DataSetFilter
     ''' </summary>
     Public Shared Function GetDataTable(ByVal dataTable As DataTable,
                                         ByVal dataRows() As DataRow) As DataTable
-        Return Nothing
+        Dim result As DataTable = dataTable.Clone()
+        For Each row As DataRow In dataRows
+            result.ImportRow(row)
+        Next
+        Return result
     End Function
 
 #End Region
@@ -127,7 +140,7 @@ Public Class DataSetFilter
     ''' </summary>
     Public Shared Function GetDataTable(ByVal dataTable As DataTable,
                                     ByVal dataIndex As Integer) As DataTable
-        Return Nothing
+        Return GetDataTable(dataTable, New DataRow() {dataTable.Rows(dataIndex)})
     End Function
 
     ''' <summary>
@@ -135,14 +148,14 @@ Public Class DataSetFilter
     ''' </summary>
     Public Shared Function RemoveDataRelations(ByVal dataSet As DataSet,
                                                ByVal dataTable As DataTable) As DataTable
-        Return Nothing
+        Return DataProcessing.RemoveDataRelations(dataSet, dataTable)
     End Function
 
 #End Region
 
 
     Public Overrides Function ToString() As String
-        Return Nothing
+        Return pTableName & ": " & SelectFilter & If(String.IsNullOrEmpty(SortOrder), "", " ORDER BY " & SortOrder)
     End Function
 
 

@@ -23,9 +23,10 @@ Public Class DataTableDistinct
      Description("Enables Distinct Data on the Data Table.")>
     Public Property Enabled As Boolean
         Get
-            Return True
+            Return pDistinctEnabled
         End Get
         Set(value As Boolean)
+            pDistinctEnabled = value
         End Set
     End Property
 
@@ -59,9 +60,10 @@ Public Class DataTableDistinct
      Category("Data Distinct")>
     Public Property DistinctFunction As DistinctFunctions
         Get
-            Return DistinctFunctions.None
+            Return pDistinctFunction
         End Get
         Set(value As DistinctFunctions)
+            pDistinctFunction = value
         End Set
     End Property
 
@@ -75,9 +77,10 @@ Public Class DataTableDistinct
      Description("The Data Column Name for the Distinct Function on the Data Table.")>
     Public Property ColumnName As String
         Get
-            Return Nothing
+            Return pColumnName
         End Get
         Set(value As String)
+            pColumnName = value
         End Set
     End Property
 
@@ -107,9 +110,10 @@ Public Class DataTableDistinct
      RefreshProperties(RefreshProperties.All)>
     Public Property DistinctType As DistinctTypes
         Get
-            Return DistinctTypes.None
+            Return pDistinctType
         End Get
         Set(value As DistinctTypes)
+            pDistinctType = value
         End Set
     End Property
 
@@ -123,9 +127,10 @@ Public Class DataTableDistinct
      Category("Data Distinct")>
     Public Property DistinctView As Boolean
         Get
-            Return True
+            Return pDistinctView
         End Get
         Set(value As Boolean)
+            pDistinctView = value
         End Set
     End Property
 
@@ -145,9 +150,10 @@ Public Class DataTableDistinct
      Description("The Distinct Data Columns for the Data Table.")>
     Public Property DistinctColumns As DataTableDistinctColumns
         Get
-            Return Nothing
+            Return pDistinctColumns
         End Get
         Set(value As DataTableDistinctColumns)
+            pDistinctColumns = value
         End Set
     End Property
 
@@ -178,7 +184,7 @@ Public Class DataTableDistinct
         XmlIgnoreAttribute()>
     Public Overridable ReadOnly Property IsEmpty As Boolean
         Get
-            Return True
+            Return String.IsNullOrEmpty(pColumnName) AndAlso (pDistinctColumns Is Nothing OrElse pDistinctColumns.Count = 0)
         End Get
     End Property
 
@@ -187,7 +193,12 @@ Public Class DataTableDistinct
     ''' Overridable so that derived settings can also reset the fields they add.
     ''' </summary>
     Public Overridable Sub Clear()
-
+        pDistinctEnabled = False
+        pDistinctFunction = DistinctFunctions.None
+        pColumnName = Nothing
+        pDistinctType = DistinctTypes.None
+        pDistinctView = False
+        pDistinctColumns = Nothing
     End Sub
 
 
@@ -212,7 +223,8 @@ Public Class DataTableDistinct
     ''' </summary>
     Public Function GetDataTable(ByVal dataSet As DataSet,
                                  ByVal tableName As String) As DataTable
-        Return Nothing
+        Dim table As DataTable = dataSet.Tables(tableName)
+        Return GetDataTable(dataSet, table, table.Select())
     End Function
 
     ''' <summary>
@@ -222,14 +234,23 @@ Public Class DataTableDistinct
     Public Function CopyDataTable(ByVal dataSet As DataSet,
                                  ByVal dataTable As DataTable,
                                  ByVal dataRows() As DataRow) As DataTable
-        Return Nothing
+        Dim copy As DataTable = dataTable.Clone()
+        For Each row As DataRow In dataRows
+            copy.ImportRow(row)
+        Next
+        Return copy
     End Function
 
 
     Public Function GetDataTable(ByVal dataSet As DataSet,
                                  ByVal dataTable As DataTable,
                                  ByVal dataRows() As DataRow) As DataTable
-        Return Nothing
+        ' The distinct rows of the enabled distinct columns, else of the column named, else of all.
+        Dim columns As New List(Of String)
+        If pDistinctColumns IsNot Nothing Then columns.AddRange(pDistinctColumns.Where(Function(c) c.Enabled).Select(Function(c) c.Name))
+        If columns.Count = 0 AndAlso Not String.IsNullOrEmpty(pColumnName) Then columns.Add(pColumnName)
+        If columns.Count = 0 Then columns.AddRange(dataTable.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
+        Return New DataView(CopyDataTable(dataSet, dataTable, dataRows)).ToTable(dataTable.TableName, True, columns.ToArray())
     End Function
 
 #End Region

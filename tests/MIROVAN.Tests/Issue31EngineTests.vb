@@ -216,4 +216,115 @@ Public Class Issue31EngineTests
         Assert.Equal(0, store.DataQueryCount)
     End Sub
 
+    <Fact>
+    Public Sub DataProcessing_LoadsDataFilesForTheDesigners()
+        Dim processing As New DataProcessing
+        Assert.True(processing.TryLoadData(OrdersCsv(), "SELECT item FROM orders WHERE id = '3'"))
+        Assert.True(processing.HasLoaded)
+        Assert.Equal("pad", DirectCast(processing.DataResult, DataSet).Tables(0).Rows.Cast(Of DataRow).Single()("item"))
+        Assert.StartsWith("<?xml", processing.DataXML)
+        Assert.Contains("<item>pad</item>", processing.DataXML)
+        Assert.Contains("xs:element", processing.DataXSD)
+
+        Assert.True(processing.TryLoadDataFile(DataSourceTypes.JSon, OrdersJson()))
+        Assert.Equal(3, DirectCast(processing.DataResult, DataSet).Tables("order").Rows.Count)
+        Assert.Contains("{", processing.DataJSon)
+        Assert.Contains("xs:schema", DataProcessing.GetInferredXSD(File.ReadAllText(OrdersXml())))
+
+        Assert.False(processing.TryLoadData(Path.Combine(m_Folder, "missing.csv"), ""))
+        Assert.True(processing.HasError)
+        Assert.False(processing.HasLoaded)
+        Assert.Contains("missing.csv", processing.StatusMessage)
+    End Sub
+
+    <Fact>
+    Public Sub DataSource_OpensFilesAndDatabasesAndRefusesWhatIsMissing()
+        Assert.True(New DataSource(DataSourceTypes.CSV, OrdersCsv()).Open())
+        Assert.False(New DataSource(DataSourceTypes.XML, Path.Combine(m_Folder, "missing.xml")).Open())
+        Dim database As New DataSource(DataSourceTypes.Postgre, PostgreConnection)
+        Assert.True(database.Open())
+        Assert.True(database.IsOpen)
+        Assert.Equal("mirovan", database.Name)
+        database.Close()
+        Assert.False(database.IsOpen)
+        Assert.False(New DataSource(DataSourceTypes.MySQL, MariaDBConnection.Replace("Pwd=mirovan", "Pwd=wrong")).Open())
+    End Sub
+
+    <Fact>
+    Public Sub DataCsvAndSchema_ReadCsvAndXmlIntoDataSets()
+        Dim csv As New DataCSV(OrdersCsv())
+        Assert.Equal(3, csv.RowCount)
+        Assert.Equal("pen, blue", csv.DataTable.Rows(0)("item"))
+        Assert.Contains("<item>ink</item>", csv.GetXML())
+        Assert.Contains("""pen, blue""", csv.GetCSV())
+        Assert.Contains("2,ink,2", DataCSV.XMLToCSV(csv.GetXML()))
+
+        Dim schema As New DataSchema
+        Assert.Equal(3, schema.GetDataSetFromCSV(OrdersCsv()).Tables("orders").Rows.Count)
+        Assert.Equal("a & b", schema.GetDataSetFromXML(OrdersXml()).Tables("order").Rows(0)("note"))
+    End Sub
+
+    Private Shared Function OrdersSet() As DataSet
+        Dim data As New DataSet("shop")
+        Dim orders As DataTable = data.Tables.Add("orders")
+        orders.Columns.Add("id", GetType(Integer))
+        orders.Columns.Add("item")
+        orders.Columns.Add("qty", GetType(Integer))
+        orders.Rows.Add(1, "pen", 5)
+        orders.Rows.Add(2, "ink", 2)
+        orders.Rows.Add(3, "pen", 7)
+        Dim lines As DataTable = data.Tables.Add("lines")
+        lines.Columns.Add("order_id", GetType(Integer))
+        lines.Columns.Add("text")
+        lines.Rows.Add(1, "first")
+        data.Relations.Add("order_lines", orders.Columns("id"), lines.Columns("order_id")).Nested = True
+        Return data
+    End Function
+
+    <Fact>
+    Public Sub FilterDistinctAndRelations_WorkOnTheResultTables()
+        Dim filter As New DataSetFilter() With {.TableName = "orders", .SelectFilter = "qty > 3", .SortOrder = "qty DESC"}
+        Dim filtered As DataTable = filter.GetDataTable(OrdersSet())
+        Assert.Equal({7, 5}, filtered.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("qty"))).ToArray())
+        filter.RowLimit = 1
+        Assert.Equal(1, filter.GetDataTable(OrdersSet()).Rows.Count)
+
+        Dim distinct As New DataTableDistinct() With {.ColumnName = "item"}
+        Assert.Equal({"pen", "ink"}, distinct.GetDataTable(OrdersSet(), "orders").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item"))).ToArray())
+
+        Dim data As DataSet = OrdersSet()
+        Dim table As DataTable = DataProcessing.RemoveDataRelations(data, data.Tables("orders"))
+        Assert.False(data.Relations("order_lines").Nested)
+        Assert.Equal(3, table.Rows.Count)
+        Assert.DoesNotContain("<orders><id>1</id><item>pen</item><qty>5</qty><lines>", data.GetXml().Replace(vbLf, "").Replace(" ", ""))
+    End Sub
+
+    <Fact>
+    Public Sub Queries_SearchFindsTheQueriesHoldingTheText()
+        Dim queries As New DataCommandQueries
+        queries.Add(New DataCommandQuery(DataSourceTypes.CSV, "a.csv") With {.QueryName = "orders by month", .CommandText = "SELECT * FROM a"})
+        queries.Add(New DataCommandQuery(DataSourceTypes.CSV, "b.csv") With {.QueryName = "people", .CommandText = "SELECT * FROM orders"})
+        queries.Add(New DataCommandQuery(DataSourceTypes.CSV, "c.csv") With {.QueryName = "stock", .CommandText = "SELECT * FROM c"})
+        Assert.Equal({"orders by month", "people"}, queries.Search("orders").Select(Function(q) q.QueryName).ToArray())
+        Assert.Equal({"people"}, queries.Search("PEOPLE", "QueryName", SearchCriteria:=MIROVAN.DataEngine.Core.EngineCollectionBase(Of DataCommandQuery).SearchCriteria.Standard).Select(Function(q) q.QueryName).ToArray())
+        Assert.Empty(queries.Search("nothing like it"))
+    End Sub
+
+    <Fact>
+    Public Sub Convertors_TurnCsvJsonAndHtmlIntoXmlAndBack()
+        Dim xml As String = MIROVAN.DataAssetEngine.DataConvertor.CSV.CSVToXML(File.ReadAllText(OrdersCsv()))
+        Assert.Contains("<item>pen, blue</item>", xml)
+        Assert.Contains("<qty>7</qty>", xml)
+
+        Dim fromJson As String = MIROVAN.DataAssetEngine.DataConvertor.JSon.GetXMLData(File.ReadAllText(OrdersJson()))
+        Assert.Contains("<root><order><id>1</id><item>pen</item></order>", fromJson)
+        Assert.Contains("""item"": ""ink""", MIROVAN.DataAssetEngine.DataConvertor.JSon.XmlToJSON(fromJson))
+        Assert.Equal(2, MIROVAN.DataAssetEngine.DataConvertor.JSon.JSonToXML("[{""a"":1},{""a"":2}]").SelectNodes("/root/Item").Count)
+
+        Dim html As String = MIROVAN.DataAssetEngine.DataConvertor.HTML.HTMLToXML("<table><tr><td>pen<td>ink</table><br>")
+        Dim document As New System.Xml.XmlDocument
+        document.LoadXml(html)
+        Assert.Equal(2, document.SelectNodes("//td").Count)
+    End Sub
+
 End Class

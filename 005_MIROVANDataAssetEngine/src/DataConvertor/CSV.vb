@@ -39,7 +39,26 @@ Public NotInheritable Class CSV
 
     Public Shared Function CSVToXML(ByVal content As String,
                                     Optional ByVal hasHeaders As Boolean = True) As String
-        Return Nothing
+        ' Each record becomes a row element of the root, its fields named by the header (else Column1..n).
+        Dim table As New DataTable("row")
+        Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(New IO.StringReader(content))
+            parser.SetDelimiters(_Separator.ToString)
+            parser.HasFieldsEnclosedInQuotes = True
+            While Not parser.EndOfData
+                Dim fields As String() = parser.ReadFields()
+                If table.Columns.Count = 0 Then
+                    _CSVHeaders = Enumerable.Range(1, fields.Length).Select(Function(i) If(hasHeaders, System.Xml.XmlConvert.EncodeLocalName(fields(i - 1)), "Column" & i)).ToArray()
+                    For Each header As String In _CSVHeaders
+                        table.Columns.Add(header)
+                    Next
+                    If hasHeaders Then Continue While
+                End If
+                table.Rows.Add(fields.Take(table.Columns.Count).Cast(Of Object).ToArray())
+            End While
+        End Using
+        Dim data As New DataSet("root")
+        data.Tables.Add(table)
+        Return data.GetXml()
     End Function
 #End Region
 

@@ -11,13 +11,18 @@ Public NotInheritable Class HTML
 
     Public Shared Function HTMLToXML(
       ByVal content As String) As String
-
+        Dim htmlDocument As New HtmlDocument()
+        htmlDocument.LoadHtml(content)
+        Return HTMLToXML(htmlDocument)
     End Function
 
     Public Shared Function HTMLToXML(
       ByVal htmlDocument As HtmlDocument) As String
-
-
+        htmlDocument.OptionOutputAsXml = True
+        Using writer As New IO.StringWriter()
+            htmlDocument.Save(writer)
+            Return writer.ToString()
+        End Using
     End Function
 #End Region
 
@@ -25,7 +30,9 @@ Public NotInheritable Class HTML
 
     Public Shared Sub RemoveXMLAttributes(
       ByVal htmlDocument As HtmlDocument)
-
+        For Each node As HtmlNode In htmlDocument.DocumentNode.Descendants()
+            node.Attributes.RemoveAll()
+        Next
     End Sub
 
 

@@ -148,6 +148,7 @@ Public Class EnhException
 	''' Custom Exception 
 	''' </summary> 
 	Public Sub New(ByVal message As String, ByVal ex As Exception)
+		MyBase.New(message, ex)
 		' The base Exception constructor runs before this block. Anything thrown inside the Try is
 		' caught and dropped, so building the exception does not throw from this body in place of
 		' the error being reported.
@@ -177,6 +178,7 @@ Public Class EnhException
 	''' the second is Description. The DataCSV constructors rely on this order.
 	''' </summary>
 	Public Sub New(ByVal SourceModule As String, ByVal Description As String, ByVal ex As Exception)
+		MyBase.New(SourceModule & ": " & Description & If(ex Is Nothing, "", ": " & ex.Message), ex)
 		Try
 
 		Catch exp As Exception
