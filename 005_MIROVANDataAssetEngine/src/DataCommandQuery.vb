@@ -775,11 +775,11 @@ Imports SXS = System.Xml.Serialization
         End Function
 
         Public Function GetDataFilters() As DataSetFilters
-            Return Nothing
+            Return DataFilters
         End Function
 
         Public Function GetDataDistincts() As DataSetDistincts
-            Return Nothing
+            Return DataDistincts
         End Function
 
 
@@ -835,14 +835,29 @@ Imports SXS = System.Xml.Serialization
 
         Public Function ApplyDataFilters() As Boolean
 
+            ' The query's data filters on its result tables.
+            Dim ds As DataSet = TryCast(m_resultsdata, DataSet)
+            If ds Is Nothing OrElse DataFilters Is Nothing Then Return False
+            m_resultsdata = DataFilters.GetDataSet(ds)
             Return True
         End Function
 
         Public Function ApplySelectFilter(ByVal e As String, Optional ByVal p As String = "") As Boolean
-            Return True
+            Return ApplyDataFilter(New DataSetFilter() With {.SelectFilter = e, .SortOrder = p})
         End Function
 
         Public Function ApplyDataFilter(ByVal e As DataSetFilter) As Boolean
+            Dim ds As DataSet = TryCast(m_resultsdata, DataSet)
+            If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return False
+            Dim table As DataTable = If(String.IsNullOrEmpty(e.TableName), ds.Tables(0), ds.Tables(e.TableName))
+            Dim filtered As DataTable = e.GetDataTable(table)
+            Dim index As Integer = ds.Tables.IndexOf(table)
+            Dim result As New DataSet(ds.DataSetName)
+            For Each t As DataTable In ds.Tables
+                result.Tables.Add(If(ds.Tables.IndexOf(t) = index, filtered, t.Copy()))
+            Next
+            m_resultsdata = result
+            DoLoadResult(False)
             Return True
         End Function
 
@@ -858,6 +873,7 @@ Imports SXS = System.Xml.Serialization
             OnExecute("Executing " & GetDataName())
             Try
                 If Check() AndAlso DoLoadDataSource() Then DoExecuteCommand()
+                If Not HasError AndAlso DataFiltersEnabled Then ApplyDataFilters()
             Catch ex As Exception
                 DoDataSetError(ex)
             End Try

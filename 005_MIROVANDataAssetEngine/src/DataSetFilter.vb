@@ -220,7 +220,7 @@ Public Class DataSetFilters
 #Region "Contains"
 
     Public Function Contains(ByVal name As String) As Boolean
-        Return True
+        Return Me.Any(Function(f) String.Equals(f.TableName, name, StringComparison.OrdinalIgnoreCase))
     End Function
 
 
@@ -233,9 +233,11 @@ Public Class DataSetFilters
     ''' </summary>
     Default Public Overloads Property Item(ByVal name As String) As DataSetFilter
         Get
-            Return Nothing
+            Return Me.FirstOrDefault(Function(f) String.Equals(f.TableName, name, StringComparison.OrdinalIgnoreCase))
         End Get
         Set(value As DataSetFilter)
+            Dim index As Integer = FindIndex(Function(f) String.Equals(f.TableName, name, StringComparison.OrdinalIgnoreCase))
+            If index >= 0 Then Me(index) = value Else Add(value)
         End Set
     End Property
 
@@ -261,7 +263,14 @@ Public Class DataSetFilters
     ''' Applies the filters in this collection to a whole DataSet.
     ''' </summary>
     Public Function GetDataSet(ByVal dataSet As DataSet) As DataSet
-        Return Nothing
+        ' Each table with a filter (by its name) is filtered, or left out where its filter excludes it.
+        Dim result As New DataSet(dataSet.DataSetName)
+        For Each table As DataTable In dataSet.Tables
+            Dim filter As DataSetFilter = Item(table.TableName)
+            If filter IsNot Nothing AndAlso filter.ExcludeTable Then Continue For
+            result.Tables.Add(If(filter Is Nothing OrElse filter.IsEmpty, table.Copy(), filter.GetDataTable(table)))
+        Next
+        Return result
     End Function
 #End Region
 

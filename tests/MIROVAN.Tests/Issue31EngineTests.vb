@@ -52,6 +52,11 @@ Public Class Issue31EngineTests
         Assert.Contains("""pen, blue""", query.ResultCSV)
         Assert.Contains("""item"": ""pad""", query.ResultJSon)
         Assert.Contains("xs:schema", query.ResultXSD)
+
+        Dim filtered As New DataCommandQuery(DataSourceTypes.CSV, OrdersCsv()) With {.CommandText = "SELECT * FROM orders", .DataFiltersEnabled = True,
+                                                                                     .DataFilters = New DataSetFilters From {New DataSetFilter() With {.TableName = "orders", .SelectFilter = "item LIKE 'p%'", .SortOrder = "id DESC"}}}
+        Assert.True(filtered.Execute(), filtered.ExecuteError)
+        Assert.Equal({"pad", "pen, blue"}, DirectCast(filtered.ResultData, DataSet).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item"))).ToArray())
     End Sub
 
     <Fact>
@@ -206,6 +211,17 @@ Public Class Issue31EngineTests
             dal.ExecuteNonQuery("DROP DATABASE " & name)
             dal.Close()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub DataStore_OpensTheStoreItsSettingNames()
+        Dim store As New DataStoreScheduling With {.Name = "MyStore"}
+        Assert.True(store.Load())
+        Assert.Equal("MyStore", store.GetDataName())
+        Assert.Equal(MIROVAN.DataConnect.Core.DataSourceTypes.Postgre, store.DataSourceType)
+        Assert.Contains("127.0.0.1", store.ConnectionString)
+        Assert.NotNull(store.DataCommandQueries)
+        Assert.True(store.LoadedDataCommandQueries)
     End Sub
 
     <Fact>
