@@ -392,7 +392,7 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public ReadOnly Property IsBusy As Boolean
             Get
-                Return True
+                Return IsExecuting
             End Get
         End Property
 
@@ -404,7 +404,7 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public ReadOnly Property IsExecuting As Boolean
             Get
-                Return True
+                Return m_value = ExecuteStatus.Executing
             End Get
         End Property
 
@@ -563,6 +563,7 @@ Imports SXS = System.Xml.Serialization
 
         Public Sub SetBusy(Optional ByVal e As Boolean = True)
 
+            m_value = If(e, ExecuteStatus.Executing, ExecuteStatus.Ready)
 
         End Sub
 
@@ -739,12 +740,12 @@ Imports SXS = System.Xml.Serialization
 
         Public Function GetDataCommand() As String
 
-            Return CommandText
+            Return MyBase.GetCommandText()
         End Function
 
         Public Function PutDataCommand(ByVal e As String) As Boolean
 
-            CommandText = e
+            SetCommandText(e)
             Return True
         End Function
 

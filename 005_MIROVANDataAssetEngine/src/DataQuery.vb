@@ -1693,36 +1693,52 @@ Public Class DataQuery : Inherits DataSourceBase
         Return Nothing
     End Function
 
-    Public Function GetCommandText() As String
+    ''' <summary>
+    ''' A text kept in the query (Embedded_Text) or in its shared file (Shared_File).
+    ''' </summary>
+    Private Shared Function GetResourceText(ByVal source As DataStore.ResourceSources, ByVal text As String, ByVal file As String) As String
+        If source = DataStore.ResourceSources.Shared_File Then Return IO.File.ReadAllText(file)
+        Return text
+    End Function
 
-        Return Nothing
+    Private Shared Sub SetResourceText(ByVal source As DataStore.ResourceSources, ByRef text As String, ByVal file As String, ByVal value As String)
+        If source = DataStore.ResourceSources.Shared_File Then
+            IO.File.WriteAllText(file, value)
+        Else
+            text = value
+        End If
+    End Sub
+
+    Public Function GetCommandText() As String
+        Return GetResourceText(_CommandSource, _CommandText, _CommandFile)
     End Function
 
     Public Sub SetCommandText(ByVal e As String)
+        SetResourceText(_CommandSource, _CommandText, _CommandFile, e)
     End Sub
 
     Public Function GetXQueryText() As String
-
-        Return Nothing
+        Return GetResourceText(_XQuerySource, _XQueryText, _XQueryFile)
     End Function
 
     Public Sub SetXQueryText(ByVal e As String)
+        SetResourceText(_XQuerySource, _XQueryText, _XQueryFile, e)
     End Sub
 
     Public Function GetXSLTText() As String
-
-        Return Nothing
+        Return GetResourceText(_XSLTSource, _XSLTText, _XSLTFile)
     End Function
 
     Public Sub SetXSLTText(ByVal e As String)
+        SetResourceText(_XSLTSource, _XSLTText, _XSLTFile, e)
     End Sub
 
     Public Function GetPythonText() As String
-
-        Return Nothing
+        Return GetResourceText(_PythonSource, _PythonText, _PythonFile)
     End Function
 
     Public Sub SetPythonText(ByVal e As String)
+        SetResourceText(_PythonSource, _PythonText, _PythonFile, e)
     End Sub
 
     Private Function GetDataOutputsXML() As String

@@ -53,6 +53,10 @@ Public Class Issue31EngineTests
         Assert.Contains("""item"": ""pad""", query.ResultJSon)
         Assert.Contains("xs:schema", query.ResultXSD)
 
+        Dim fromFile As New DataCommandQuery(DataSourceTypes.CSV, OrdersCsv()) With {.CommandSource = DataStore.ResourceSources.Shared_File, .CommandFile = WriteFile("orders.sql", "SELECT id FROM orders WHERE item = 'ink'")}
+        Assert.True(fromFile.Execute(), fromFile.ExecuteError)
+        Assert.Equal(1, fromFile.ResultRows)
+
         Dim filtered As New DataCommandQuery(DataSourceTypes.CSV, OrdersCsv()) With {.CommandText = "SELECT * FROM orders", .DataFiltersEnabled = True,
                                                                                      .DataFilters = New DataSetFilters From {New DataSetFilter() With {.TableName = "orders", .SelectFilter = "item LIKE 'p%'", .SortOrder = "id DESC"}}}
         Assert.True(filtered.Execute(), filtered.ExecuteError)
