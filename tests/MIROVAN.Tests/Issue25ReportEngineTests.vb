@@ -176,4 +176,42 @@ Public Class Issue25ReportEngineTests
         Assert.Contains("title='Staff'", html)
     End Sub
 
+    ''' <summary>
+    ''' Groups write their own items; a paragraph whose rule query fails is left out (and logged);
+    ''' images come out as embedded PNGs: a base64 picture, a QR code, and a picture file, whose
+    ''' missing file is reported in place.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItems_GroupsRulesAndImages()
+        Dim pixel As String
+        Using bitmap As New System.Drawing.Bitmap(3, 2), stream As New MemoryStream()
+            bitmap.Save(stream, System.Drawing.Imaging.ImageFormat.Png)
+            pixel = Convert.ToBase64String(stream.ToArray())
+        End Using
+        Dim reporting As New Reporting(
+            "<Reporting><ReportSections><ReportSection><ReportItems>" &
+            "<ReportGroup><ReportItems><ReportParagraph><Content>In group</Content></ReportParagraph>" &
+            "<ReportParagraph><Content>Many staff</Content><Rule>Query</Rule><RuleQuery>count(//Staff) &gt; 5</RuleQuery></ReportParagraph>" &
+            "<ReportParagraph><Content>Some staff</Content><Rule>Query</Rule><RuleQuery>count(//Staff) = 2</RuleQuery></ReportParagraph>" &
+            "</ReportItems></ReportGroup>" &
+            "<ReportImage><ImageType>Base64</ImageType><Base64>" & pixel & "</Base64><Alt>dot</Alt></ReportImage>" &
+            "<ReportImage><ImageType>QRCode</ImageType><QRCode><Value>https://example.org/sales</Value></QRCode></ReportImage>" &
+            "<ReportImage><ImageType>Picture</ImageType><ContentFile><URI>/nonexistent/logo.png</URI></ContentFile></ReportImage>" &
+            "</ReportItems></ReportSection></ReportSections></Reporting>", Data())
+
+        Dim html As String = reporting.GetHTML(False)
+
+        Assert.Contains("<div class=""ReportGroup"">" & Environment.NewLine & "<p>In group</p>", html)
+        Assert.DoesNotContain("Many staff", html)
+        Assert.Contains("<p>Some staff</p>", html)
+        Assert.Contains("<img src=""data:image/png;base64," & pixel & """ alt=""dot""/>", html)
+        Assert.Contains("No image file /nonexistent/logo.png", html)
+        Dim images = System.Text.RegularExpressions.Regex.Matches(html, "base64,([^""]+)")
+        Assert.Equal(2, images.Count)
+        Using qr As System.Drawing.Image = System.Drawing.Image.FromStream(New MemoryStream(Convert.FromBase64String(images(1).Groups(1).Value)))
+            Assert.True(qr.Width > 20 AndAlso qr.Width = qr.Height)
+        End Using
+        Assert.Contains(reporting.Report.Log.Values, Function(i) i.Details = "Report item left out by its rule.")
+    End Sub
+
 End Class

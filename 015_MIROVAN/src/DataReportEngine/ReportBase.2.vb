@@ -502,12 +502,13 @@ Namespace DataReportEngine
     <Browsable(False), RefreshProperties(RefreshProperties.All)>
     Public Property URI() As String
       Get
-
+        Return mURI
       End Get
       Set(ByVal e As String)
-
+        mURI = e
       End Set
     End Property
+
 
 
     ''' <summary>

@@ -263,8 +263,10 @@ Inherits EngineClassBase
     ''' <param name="name">The optional Name for the XPath Expression</param>
     ''' <returns>A String.</returns>
     Public Function EvaluateXQuery(ByVal xpath As String, Optional ByVal guid As String = "", Optional ByVal name As String = "") As String
-
+        If m_Report Is Nothing Then Return Nothing
+        Return m_Report.EvaluateExpression(xpath)
     End Function
+
 
 
     ''' <summary>

@@ -456,8 +456,23 @@ Public Class ReportImaging
     ''' Create Report Item as HTML string.
     ''' </summary>
     Public Function ToOutput() As String
-        Return Nothing
+        Dim source As String = Nothing
+        Dim mime As String = "image/png"
+        Select Case Me.ImageType
+            Case ImageTypes.Base64
+                source = Me.Base64
+            Case ImageTypes.QRCode
+                source = Me.QRCode.GetBase64()
+            Case ImageTypes.Barcode
+                source = Me.Barcode.GetBase64()
+            Case ImageTypes.Picture
+                If Me.ContentFile Is Nothing OrElse Not IO.File.Exists(Me.ContentFile.URI) Then Return "<p class=""ReportError"">No image file " & System.Web.HttpUtility.HtmlEncode(If(Me.ContentFile Is Nothing, "", Me.ContentFile.URI)) & "</p>"
+                source = Convert.ToBase64String(IO.File.ReadAllBytes(Me.ContentFile.URI))
+                mime = "image/" & IO.Path.GetExtension(Me.ContentFile.URI).TrimStart("."c).ToLowerInvariant().Replace("jpg", "jpeg")
+        End Select
+        Return "<img src=""data:" & mime & ";base64," & source & """ alt=""" & System.Web.HttpUtility.HtmlEncode(Me.Alt) & """/>"
     End Function
+
     ''' <summary>
     ''' Build the Report Item, and add it to the Report Section Page.
     ''' </summary>

@@ -72,8 +72,10 @@ Namespace DataReportEngine
         ''' The base version always yields False, since Nothing converts to a Boolean's default.
         ''' </summary>
         Public Overridable Overloads Function RuleToBoolean() As Boolean
-            Return Nothing
+            If String.IsNullOrEmpty(_rule) OrElse Me.Report Is Nothing Then Return True
+            Return Me.Report.RuleToBoolean(_rule, "", _ruleType)
         End Function
+
 
     End Class
 

@@ -689,8 +689,9 @@ Namespace DataReportEngine
             For Each child As XmlElement In element.ChildNodes.OfType(Of XmlElement)()
                 Dim prop As PropertyDescriptor = properties.Find(child.LocalName, False)
                 If prop Is Nothing OrElse prop.IsReadOnly OrElse child.LocalName = "ReportItems" Then Continue For
-                If child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element Then
-                    If Not GetType(IList).IsAssignableFrom(prop.PropertyType) OrElse prop.PropertyType.IsAbstract Then Continue For
+                If child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element AndAlso GetType(IList).IsAssignableFrom(prop.PropertyType) Then
+                    If prop.PropertyType.IsAbstract Then Continue For
+
                     Dim list As IList = CType(Activator.CreateInstance(prop.PropertyType), IList)
                     For Each listElement As XmlElement In child.ChildNodes.OfType(Of XmlElement)()
                         Dim listItem As ReportBase = ReadItem(listElement, TryCast(target, ReportBase))
@@ -698,7 +699,13 @@ Namespace DataReportEngine
                     Next
                     prop.SetValue(target, list)
                     Continue For
+                ElseIf child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element Then
+                    Dim value As Object = If(prop.GetValue(target), Activator.CreateInstance(prop.PropertyType))
+                    ReadProperties(child, value)
+                    prop.SetValue(target, value)
+                    Continue For
                 End If
+
                 Dim converter As TypeConverter = TypeDescriptor.GetConverter(prop.PropertyType)
                 If prop.PropertyType Is GetType(String) Then
                     prop.SetValue(target, child.InnerText)
@@ -1100,11 +1107,29 @@ Namespace DataReportEngine
 
 
         Public Function BuildSection(section As ReportSection) As String
-            Dim html As New StringBuilder("<div class=""ReportSection"">" & Environment.NewLine)
-            If section.ReportItems IsNot Nothing Then
-                For Each item As ReportBase In section.ReportItems
+            Return "<div class=""ReportSection"">" & Environment.NewLine & BuildItems(section) & "</div>" & Environment.NewLine
+        End Function
+
+        ''' <summary>
+        ''' The HTML of a section's or group's report items, in order; an item whose rule fails is
+        ''' left out, and a group writes its own items.
+        ''' </summary>
+        Private Function BuildItems(container As ReportContainer) As String
+            Dim html As New StringBuilder()
+            If container.ReportItems IsNot Nothing Then
+                For Each item As ReportBase In container.ReportItems
                     Try
-                        If TypeOf item Is ReportDataTabling Then
+                        If (TypeOf item Is ReportParagraphing AndAlso Not DirectCast(item, ReportParagraphing).RuleToBoolean()) OrElse
+                           (TypeOf item Is ReportItem AndAlso Not DirectCast(item, ReportItem).RuleToBoolean()) Then
+                            m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Success, "Report item left out by its rule.")
+                            Continue For
+                        End If
+                        If TypeOf item Is ReportGroup Then
+                            html.Append("<div class=""ReportGroup"">" & Environment.NewLine & BuildItems(DirectCast(item, ReportGroup)) & "</div>")
+                        ElseIf TypeOf item Is ReportImaging Then
+                            html.Append(DirectCast(item, ReportImaging).ToOutput())
+                        ElseIf TypeOf item Is ReportDataTabling Then
+
                             html.Append(DirectCast(item, ReportDataTabling).ToOutput())
                         ElseIf TypeOf item Is ReportText Then
                             html.Append(WriteContent(DirectCast(item, ReportText)))
@@ -1119,8 +1144,9 @@ Namespace DataReportEngine
                     End Try
                 Next
             End If
-            Return html.Append("</div>" & Environment.NewLine).ToString()
+            Return html.ToString()
         End Function
+
 
 #End Region
 #End Region
