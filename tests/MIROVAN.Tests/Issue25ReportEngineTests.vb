@@ -214,4 +214,44 @@ Public Class Issue25ReportEngineTests
         Assert.Contains(reporting.Report.Log.Values, Function(i) i.Details = "Report item left out by its rule.")
     End Sub
 
+    ''' <summary>
+    ''' A grouped data table writes a heading and a table per value of its group column; a
+    ''' calendar writes its month; a sub report written in another file is built on the main
+    ''' report's data, and one whose file is missing leaves the rest of the report standing.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItems_GroupingCalendarAndSubReport()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "i25-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            Dim subFile As String = Path.Combine(folder, "staff.xml")
+            IO.File.WriteAllText(subFile, "<Reporting><ReportSections><ReportSection><ReportItems>" &
+                "<ReportParagraph><Content>Staff list</Content></ReportParagraph><ReportDataTable><TableName>Staff</TableName></ReportDataTable>" &
+                "</ReportItems></ReportSection></ReportSections></Reporting>")
+            Dim reporting As New Reporting(
+                "<Reporting><ReportSections><ReportSection><ReportItems>" &
+                "<ReportDataTableGrouping><GroupBy>Region</GroupBy><Header><Content>By region</Content></Header>" &
+                "<ReportTable><TableName>Staff</TableName></ReportTable></ReportDataTableGrouping>" &
+                "<ReportCalendar><VisibleDate><Value>2024-02-01</Value></VisibleDate></ReportCalendar>" &
+                "<ReportSubReport><ContentFile><URI>" & subFile & "</URI></ContentFile></ReportSubReport>" &
+                "<ReportSubReport><ContentFile><URI>" & Path.Combine(folder, "missing.xml") & "</URI></ContentFile></ReportSubReport>" &
+                "<ReportParagraph><Content>The end</Content></ReportParagraph>" &
+                "</ReportItems></ReportSection></ReportSections></Reporting>", Data())
+
+            Dim html As String = reporting.GetHTML(False)
+
+            Assert.Contains("<p>By region</p><h3 class=""ReportDataGroup"">North</h3>" & Environment.NewLine & "<table class=""ReportDataTable"">" & Environment.NewLine &
+                            "<tr><th>Name</th><th>Region</th></tr>" & Environment.NewLine & "<tr><td>Ada</td><td>North</td></tr>" & Environment.NewLine & "</table>", html)
+            Assert.Contains("<h3 class=""ReportDataGroup"">East</h3>", html)
+            Assert.Contains("February", html)
+            Assert.Matches(">29</a>|>29<", html)
+            Assert.Contains("<div class=""ReportSection"">" & Environment.NewLine & "<p>Staff list</p>", html)
+            Assert.Contains("<td>Bo</td><td>East</td>", html.Substring(html.IndexOf("Staff list")))
+            Assert.DoesNotContain("<html>", html.Substring(html.IndexOf("Staff list")))
+            Assert.Contains("<p>The end</p>", html)
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
 End Class

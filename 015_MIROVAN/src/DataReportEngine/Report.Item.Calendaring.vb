@@ -45,8 +45,8 @@ Namespace DataReportEngine
         Private mForeColor As Color
         Private mFont As ReportFont
         Private mShowGridLines As Boolean
-        Private mShowTitle As Boolean
-        Private mShowDayHeader As Boolean
+        Private mShowTitle As Boolean = True
+        Private mShowDayHeader As Boolean = True
         Private mShowNextPrevMonth As Boolean
         Private mVisibleDate As ReportDate
         Private mSelectedDate As ReportDate
@@ -248,9 +248,10 @@ Namespace DataReportEngine
         <DisplayName("Show Grid Lines")>
         Public Property ShowGridLines As Boolean
             Get
-                Return True
+                Return mShowGridLines
             End Get
             Set(value As Boolean)
+                mShowGridLines = value
             End Set
         End Property
 
@@ -266,9 +267,10 @@ Namespace DataReportEngine
         <Description("Show Title for the Report Calendar.")>
         Public Property ShowTitle As Boolean
             Get
-                Return True
+                Return mShowTitle
             End Get
             Set(value As Boolean)
+                mShowTitle = value
             End Set
         End Property
 
@@ -284,9 +286,10 @@ Namespace DataReportEngine
         <DisplayName("Show Day Header")>
         Public Property ShowDayHeader As Boolean
             Get
-                Return True
+                Return mShowDayHeader
             End Get
             Set(value As Boolean)
+                mShowDayHeader = value
             End Set
         End Property
 
@@ -302,9 +305,10 @@ Namespace DataReportEngine
         <Description("Show Next Prev Month for the Report Calendar.")>
         Public Property ShowNextPrevMonth As Boolean
             Get
-                Return True
+                Return mShowNextPrevMonth
             End Get
             Set(value As Boolean)
+                mShowNextPrevMonth = value
             End Set
         End Property
 
@@ -321,9 +325,10 @@ Namespace DataReportEngine
         <Description("The Visible Date for the Report Calendar.")>
         Public Property VisibleDate As ReportDate
             Get
-                Return Nothing
+                Return mVisibleDate
             End Get
             Set(value As ReportDate)
+                mVisibleDate = value
             End Set
         End Property
 
@@ -340,9 +345,10 @@ Namespace DataReportEngine
         <TypeConverter(GetType(ReportDatePropertiesConverter))>
         Public Property SelectedDate As ReportDate
             Get
-                Return Nothing
+                Return mSelectedDate
             End Get
             Set(value As ReportDate)
+                mSelectedDate = value
             End Set
         End Property
 
@@ -815,11 +821,15 @@ Namespace DataReportEngine
         ''' </summary>
         Public Function ToOutput() As String
 
-
-            ' This String result is Nothing, not an empty string. In Visual Basic, concatenating
-            ' with & and comparing with = "" both treat Nothing as empty. Calling a member such as
-            ' Length on it throws a NullReferenceException.
-            Return Nothing
+            Calendar = New WebControls.Calendar With {.ShowGridLines = mShowGridLines, .ShowTitle = mShowTitle,
+                .ShowDayHeader = mShowDayHeader, .ShowNextPrevMonth = mShowNextPrevMonth}
+            If mVisibleDate IsNot Nothing Then Calendar.VisibleDate = mVisibleDate.Value
+            If mSelectedDate IsNot Nothing Then Calendar.SelectedDate = mSelectedDate.Value
+            Using writer As New IO.StringWriter(), html As New System.Web.UI.HtmlTextWriter(writer)
+                Calendar.RenderControl(html)
+                mOutput = writer.ToString()
+            End Using
+            Return mOutput
 
         End Function
 

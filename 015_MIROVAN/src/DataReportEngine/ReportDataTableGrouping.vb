@@ -31,11 +31,10 @@ Namespace DataReportEngine
         ''' </summary>
         <Browsable(False)> Public Property GroupBy() As String
             Get
-
+                Return _groupBy
             End Get
             Set(ByVal value As String)
-
-
+                _groupBy = value
             End Set
         End Property
 
@@ -136,10 +135,10 @@ Namespace DataReportEngine
          GetType(System.Drawing.Design.UITypeEditor))> _
         Public Property Header() As ReportParagraphing
             Get
-
+                Return _header
             End Get
             Set(ByVal value As ReportParagraphing)
-
+                _header = value
             End Set
         End Property
 
@@ -152,10 +151,10 @@ Namespace DataReportEngine
          GetType(System.Drawing.Design.UITypeEditor))> _
         Public Property ReportTable() As ReportDataTabling
             Get
-
+                Return _reportTable
             End Get
             Set(ByVal value As ReportDataTabling)
-
+                _reportTable = value
             End Set
         End Property
 
@@ -216,10 +215,10 @@ Namespace DataReportEngine
          GetType(System.Drawing.Design.UITypeEditor))> _
         Public Property Footer() As ReportParagraphing
             Get
-
+                Return _footer
             End Get
             Set(ByVal value As ReportParagraphing)
-
+                _footer = value
             End Set
         End Property
 
@@ -324,7 +323,17 @@ Namespace DataReportEngine
         ''' Building the HTML Report Table GRID for the Data Report Data Table Grouping
         ''' </summary>
         Public Overloads Function ToOutput() As String
+            If _reportTable Is Nothing Then Return Nothing
+            Dim html As New System.Text.StringBuilder()
+            If _header IsNot Nothing Then html.Append(Reporting.WriteContent(_header))
+            For Each group As IGrouping(Of String, DataRow) In _reportTable.GetDataRows().GroupBy(Function(row) Convert.ToString(row(_groupBy)))
+                html.Append("<h3 class=""ReportDataGroup"">" & System.Web.HttpUtility.HtmlEncode(group.Key) & "</h3>" & Environment.NewLine)
+                html.Append(_reportTable.ToOutput(group.ToList()) & Environment.NewLine)
+            Next
+            If _footer IsNot Nothing Then html.Append(Reporting.WriteContent(_footer))
+            Return html.ToString()
         End Function
+
         Public Overloads Sub Build()
 
         End Sub
@@ -417,18 +426,18 @@ Namespace DataReportEngine
         ''' Sets the Report Base Data Table Report Item with the Parent Report
         ''' </summary>
         Public Overloads Overrides Sub SetReport(ByVal report As Report)
-
-
+            MyBase.SetReport(report)
+            If _reportTable IsNot Nothing Then _reportTable.SetReport(report)
         End Sub
 
         ''' <summary>
         ''' Sets the Report Base Data Table Report Item with the specified Parent
         ''' </summary>
         Public Overloads Overrides Sub SetParent(ByVal value As ReportBase)
-
-
-
+            MyBase.SetParent(value)
+            If _reportTable IsNot Nothing Then _reportTable.SetParent(Me)
         End Sub
+
 
         ''' <summary>
         ''' Sets the Report Base Data Table Report Item with the specified Namespace

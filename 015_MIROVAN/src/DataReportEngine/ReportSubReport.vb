@@ -52,17 +52,19 @@ Namespace DataReportEngine
         ''' Sets the main Report Item to a Child Item.
         ''' </summary>
         Public Overrides Sub SetReport(ByVal e As Report)
-
+            MyBase.SetReport(e)
 
         End Sub
+
 
         ''' <summary>
         ''' Sets the Report Item to a Child of the Parent Item.
         ''' </summary>
         Public Overrides Sub SetParent(ByVal e As ReportBase)
-
+            MyBase.SetParent(e)
 
         End Sub
+
 
         ''' <summary>
         ''' Sets the parts of a Child Item.

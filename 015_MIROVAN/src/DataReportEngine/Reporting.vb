@@ -611,12 +611,14 @@ Namespace DataReportEngine
         End Sub
 
         Public Function LoadReport(value As Uri) As Boolean
-            Return LoadReport(If(value.IsFile, value.LocalPath, value.ToString()))
+            Return LoadReport(If(value.IsAbsoluteUri AndAlso value.IsFile, value.LocalPath, value.OriginalString))
         End Function
 
         Public Function LoadSubReport(value As Uri) As Boolean
-            Return True
+            m_IsSubReport = True
+            Return LoadReport(value)
         End Function
+
 
         Public Function GetRDL(source As Uri) As String
             Return Nothing
@@ -716,12 +718,15 @@ Namespace DataReportEngine
         End Sub
 
         Public Function LoadSubReport(value As String) As Boolean
-            Return True
+            m_IsSubReport = True
+            Return LoadReport(value)
         End Function
 
         Public Function LoadSubReport(value As XmlDocument) As Boolean
-            Return True
+            m_IsSubReport = True
+            Return LoadReport(value)
         End Function
+
 
 
         Public Sub SaveReport(value As String)
@@ -932,8 +937,9 @@ Namespace DataReportEngine
 
 #Region "Sections Outputs"
         Public Function ToOutput() As String
-            Return GetHTML(True)
+            Return GetHTML(Not m_IsSubReport)
         End Function
+
 
         Public Function ToOutput(PDF As Boolean, Optional MIROVAN As Boolean = False) As String
             Return GetHTML(True)
@@ -1126,7 +1132,17 @@ Namespace DataReportEngine
                         End If
                         If TypeOf item Is ReportGroup Then
                             html.Append("<div class=""ReportGroup"">" & Environment.NewLine & BuildItems(DirectCast(item, ReportGroup)) & "</div>")
+                        ElseIf TypeOf item Is ReportDataTableGrouping Then
+                            html.Append(DirectCast(item, ReportDataTableGrouping).ToOutput())
+                        ElseIf TypeOf item Is ReportCalendaring Then
+                            html.Append(DirectCast(item, ReportCalendaring).ToOutput())
+                        ElseIf TypeOf item Is ReportSubReporting Then
+                            DirectCast(item, ReportSubReporting).Build()
+                            html.Append(DirectCast(item, ReportSubReporting).ToOutput())
                         ElseIf TypeOf item Is ReportImaging Then
+
+
+
                             html.Append(DirectCast(item, ReportImaging).ToOutput())
                         ElseIf TypeOf item Is ReportDataTabling Then
 

@@ -535,7 +535,12 @@ Namespace DataReportEngine
 #Region "Sub Build()"
         Public Sub Build()
 
+            If Me.Reporting Is Nothing Then LoadSubReport()
+            If Me.DataInheritance = DataInheritances.Inherit AndAlso Me.Report IsNot Nothing AndAlso Me.Report.DataSource IsNot Nothing Then Me.Reporting.LoadData(Me.Report.DataSource)
+            Me.Reporting.Build()
+
         End Sub
+
 #End Region
 #Region "Sub SetReport(ByVal e As Report)"
         Public Overrides Sub SetReport(ByVal e As Report)
