@@ -254,4 +254,35 @@ Public Class Issue25ReportEngineTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Constants write their value as text (encoded) or as HTML, and one that can't be read (no
+    ''' content file) is logged and left out; a barcode image is drawn for its value at the bar
+    ''' height it is given.
+
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItems_ConstantsAndBarcode()
+        Dim reporting As New Reporting(
+            "<Reporting><ReportSections><ReportSection><ReportItems>" &
+            "<ReportConstant><Content>Q1 &amp; Q2</Content><ContentFile><URI/></ContentFile></ReportConstant>" &
+            "<ReportConstant><Content>no file</Content></ReportConstant>" &
+            "<ReportConstant><TextType>HTML</TextType><Content>&lt;hr/&gt;</Content><ContentFile><URI/></ContentFile></ReportConstant>" &
+            "<ReportImage><ImageType>Barcode</ImageType><Barcode><Value>SALES-42</Value><MaxBarHeight>30</MaxBarHeight><BarScale>2</BarScale></Barcode></ReportImage>" &
+            "</ReportItems></ReportSection></ReportSections></Reporting>", Data())
+
+        Dim html As String = reporting.GetHTML(False)
+
+        Assert.Contains("<p>Q1 &amp; Q2</p>" & Environment.NewLine & "<hr/>", html)
+        Assert.DoesNotContain("no file", html)
+        Assert.Contains(reporting.Report.Log.Values, Function(i) i.Name = "ReportConstant" AndAlso i.Status = ReportBuildItem.BuildStatuses.Error)
+
+        Assert.DoesNotContain("no file", html)
+        Assert.Contains(reporting.Report.Log.Values, Function(i) i.Name = "ReportConstant" AndAlso i.Status = ReportBuildItem.BuildStatuses.Error)
+        Dim barcode As String = System.Text.RegularExpressions.Regex.Match(html, "base64,([^""]+)").Groups(1).Value
+        Using image As System.Drawing.Image = System.Drawing.Image.FromStream(New MemoryStream(Convert.FromBase64String(barcode)))
+            Assert.Equal(30, image.Height)
+            Assert.True(image.Width > 100)
+        End Using
+    End Sub
+
 End Class

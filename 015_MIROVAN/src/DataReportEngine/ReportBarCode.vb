@@ -75,8 +75,10 @@ Inherits ReportValueBase
     <TypeConverter(GetType(EnumConverter))> _
     Public Overloads Property Symbology As Zen.Barcode.BarcodeSymbology
         Get
+            Return mSymbology
         End Get
         Set(ByVal value As Zen.Barcode.BarcodeSymbology)
+            mSymbology = value
         End Set
     End Property
 
@@ -88,8 +90,10 @@ Inherits ReportValueBase
     <Category("Report Barcode")> _
     Public Overloads Property BarScale() As Integer
         Get
+            Return mBarScale
         End Get
         Set(ByVal Value As Integer)
+            mBarScale = Value
         End Set
     End Property
 
@@ -101,8 +105,10 @@ Inherits ReportValueBase
     <DisplayName("Max Bar Height")> _
     Public Overloads Property MaxBarHeight As Integer
         Get
+            Return mMaxBarHeight
         End Get
         Set(ByVal value As Integer)
+            mMaxBarHeight = value
         End Set
     End Property
 
@@ -151,24 +157,34 @@ Inherits ReportValueBase
     ''' Generates the Image for the Report Bar Code.
     ''' </summary>
     Public Function GetImage() As Image
+        Dim draw As Zen.Barcode.BarcodeDraw = Zen.Barcode.BarcodeDrawFactory.GetSymbology(mSymbology)
+        Dim metrics As Zen.Barcode.BarcodeMetrics = draw.GetDefaultMetrics(If(mMaxBarHeight > 0, mMaxBarHeight, 40))
+        If mBarScale > 0 Then metrics.Scale = mBarScale
+        Return draw.Draw(Me.ToString(), metrics)
     End Function
 
     ''' <summary>
     ''' Generates the Image for the Report Bar Code in the Specified Output Format.
     ''' </summary>
     Public Function GetImage(ByVal Output As String) As Image
+        Return GetImage()
     End Function
 
     ''' <summary>
     ''' Generates the Base64 Encoding of the Bitmap.
     ''' </summary>
     Public Function GetBase64() As String
+        Using image As Image = GetImage(), stream As New IO.MemoryStream()
+            image.Save(stream, ImageFormat.Png)
+            Return Convert.ToBase64String(stream.ToArray())
+        End Using
     End Function
 
     ''' <summary>
     ''' The String Representation of this Report Bar Code Object.
     ''' </summary>
     Overrides Function ToString() As String
+        Return Me.Value
     End Function
 
 End Class

@@ -83,9 +83,11 @@ Public Class ReportConstant
     End Sub
 
     Public Overrides Function ToOutput() As String
-        Return Nothing
+        If Me.TextType = ConstantTypes.HTML Then Return Me.Content
+        Return "<p>" & System.Web.HttpUtility.HtmlEncode(Me.Content) & "</p>"
 
     End Function
+
 
     ''' <summary>
     ''' Position is reset to None before the base attaches the report, so a constant never carries

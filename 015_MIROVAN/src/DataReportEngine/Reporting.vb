@@ -668,9 +668,15 @@ Namespace DataReportEngine
                 Return Nothing
             End If
             Dim item As ReportBase = CType(Activator.CreateInstance(itemType), ReportBase)
-            ReadProperties(element, item)
-            item.SetReport(m_Report)
-            item.SetParent(parent)
+            Try
+                ReadProperties(element, item)
+                item.SetReport(m_Report)
+                item.SetParent(parent)
+            Catch ex As Exception
+                m_Report.Log.Write(typeName, ReportBuildItem.BuildStatuses.Error, "The report item could not be read.", ex.Message)
+                Return Nothing
+            End Try
+
             Dim container As ReportContainer = TryCast(item, ReportContainer)
             If container IsNot Nothing Then
                 container.ReportItems = New ReportItems()
@@ -1139,7 +1145,10 @@ Namespace DataReportEngine
                         ElseIf TypeOf item Is ReportSubReporting Then
                             DirectCast(item, ReportSubReporting).Build()
                             html.Append(DirectCast(item, ReportSubReporting).ToOutput())
+                        ElseIf TypeOf item Is ReportConstant Then
+                            html.Append(DirectCast(item, ReportConstant).ToOutput())
                         ElseIf TypeOf item Is ReportImaging Then
+
 
 
 
