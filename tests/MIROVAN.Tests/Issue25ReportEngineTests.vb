@@ -61,6 +61,10 @@ Public Class Issue25ReportEngineTests
         Assert.Equal(html, reporting.ToOutput())
         Assert.DoesNotContain("<html>", reporting.GetHTML(False))
         Assert.Equal("Sales", reporting.Report.Name)
+        Dim section As String = reporting.ReportSections.First().ToOutput()
+        Assert.StartsWith("<p>Quarter &lt;one&gt; sales</p>", section)
+        Assert.Contains(section, html)
+
     End Sub
 
     ''' <summary>

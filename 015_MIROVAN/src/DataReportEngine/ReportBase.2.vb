@@ -251,8 +251,10 @@ Namespace DataReportEngine
 #Region " Class Public Methods "
 
     Public Overridable Overloads Function ToOutput() As String
-
+      If Me.Report Is Nothing OrElse Me.Report.Reporting Is Nothing Then Return String.Empty
+      Return Me.Report.Reporting.BuildItems(Me)
     End Function
+
 
     Public Overridable Overloads Sub Build()
 
@@ -260,14 +262,16 @@ Namespace DataReportEngine
 
 
     Public Overrides Sub SetReport(ByVal e As Report)
-
+      MyBase.SetReport(e)
+      If mReportItems IsNot Nothing Then mReportItems.SetReport(e)
     End Sub
 
     Public Overrides Sub SetParent(ByVal e As ReportBase)
-
+      MyBase.SetParent(e)
     End Sub
 
     Public Overrides Sub SetNamespace(ByVal e As String)
+
 
     End Sub
 

@@ -419,11 +419,11 @@ Namespace DataReportEngine
         End Sub
 
         Public Overrides Sub SetReport(e As Report)
-
+            MyBase.SetReport(e)
         End Sub
 
         Public Overrides Sub SetParent(e As ReportBase)
-
+            MyBase.SetParent(e)
         End Sub
 
         Public Overrides Sub SetNamespace(e As String)

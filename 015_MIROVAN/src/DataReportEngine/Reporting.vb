@@ -1126,7 +1126,8 @@ Namespace DataReportEngine
         ''' The HTML of a section's or group's report items, in order; an item whose rule fails is
         ''' left out, and a group writes its own items.
         ''' </summary>
-        Private Function BuildItems(container As ReportContainer) As String
+        Friend Function BuildItems(container As ReportContainer) As String
+
             Dim html As New StringBuilder()
             If container.ReportItems IsNot Nothing Then
                 For Each item As ReportBase In container.ReportItems
