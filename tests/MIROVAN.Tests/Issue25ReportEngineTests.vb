@@ -289,4 +289,32 @@ Public Class Issue25ReportEngineTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A pivot table writes a row per value of its row column and a column per value of its pivot
+    ''' column, each cell the sum (or count) of its data column.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItems_PivotTable()
+        Dim orders As New DataTable("Orders")
+        orders.Columns.Add("Region", GetType(String))
+        orders.Columns.Add("Quarter", GetType(String))
+        orders.Columns.Add("Amount", GetType(Integer))
+        For Each row In {New Object() {"North", "Q1", 10}, New Object() {"North", "Q1", 5}, New Object() {"North", "Q2", 7}, New Object() {"South", "Q2", 4}}
+            orders.Rows.Add(row)
+        Next
+        Dim data As New DataSet()
+        data.Tables.Add(orders)
+        Dim pivot As String = "<ReportDataPivotTable><TableName>Orders</TableName><PivotFunction>{0}</PivotFunction>" &
+            "<TableColumns><ReportDataPivotTableColumn><Name>Region</Name></ReportDataPivotTableColumn></TableColumns>" &
+            "<PivotColumn><Name>Quarter</Name></PivotColumn><DataColumn><Name>Amount</Name></DataColumn></ReportDataPivotTable>"
+        Dim reporting As New Reporting("<Reporting><ReportSections><ReportSection><ReportItems>" & String.Format(pivot, "Sum") & String.Format(pivot, "Count") &
+                                       "</ReportItems></ReportSection></ReportSections></Reporting>", data)
+
+        Dim html As String = reporting.GetHTML(False)
+
+        Assert.Contains("<tr><th>Region</th><th>Q1</th><th>Q2</th></tr>" & Environment.NewLine & "<tr><td>North</td><td>15</td><td>7</td></tr>" & Environment.NewLine &
+                        "<tr><td>South</td><td></td><td>4</td></tr>", html)
+        Assert.Contains("<tr><td>North</td><td>2</td><td>1</td></tr>" & Environment.NewLine & "<tr><td>South</td><td>0</td><td>1</td></tr>", html)
+    End Sub
+
 End Class

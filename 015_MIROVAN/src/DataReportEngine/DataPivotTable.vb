@@ -42,8 +42,10 @@ Namespace DataReportEngine
             <TypeConverter(GetType(ReportDataTableColumnsList))> _
             Public Overrides Property Name() As String
             Get
+                Return mvarName
             End Get
             Set(value As String)
+                mvarName = value
             End Set
         End Property
 
@@ -52,8 +54,10 @@ Namespace DataReportEngine
         <Category("Report Column")> _
         Public Property HeaderText() As String
             Get
+                Return mvarHeaderText
             End Get
             Set(value As String)
+                mvarHeaderText = value
             End Set
         End Property
 
@@ -225,10 +229,10 @@ Namespace DataReportEngine
         <TypeConverter(GetType(ReportDataTableColumnsList))> _
         Public Overrides Property Name() As String
             Get
-
+                Return mvarName
             End Get
             Set(value As String)
-
+                mvarName = value
             End Set
         End Property
 
@@ -237,10 +241,10 @@ Namespace DataReportEngine
         <Category("Report Column")> _
         Public Property HeaderText() As String
             Get
-
+                Return mvarHeaderText
             End Get
             Set(value As String)
-
+                mvarHeaderText = value
             End Set
         End Property
         '

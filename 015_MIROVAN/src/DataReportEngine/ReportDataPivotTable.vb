@@ -83,16 +83,18 @@ Namespace DataReportEngine
         ''' <remarks>Because of the linear, recusive nature of the structure we can set all of the parent report 
         ''' references of an entire report by simply setting the root report reference.</remarks>
         Public Overrides Sub SetReport(e As Report)
-
+            MyBase.SetReport(e)
         End Sub
+
 
         ''' <summary>
         ''' Override of Set Parent Reporting Object for setting the Parent of the Class
         ''' </summary>
         ''' <param name="e">The Reporting Base Object</param>
         Public Overrides Sub SetParent(e As ReportBase)
-
+            MyBase.SetParent(e)
         End Sub
+
 
         ''' <summary>
         ''' Sets the Report Element from the Templates to this Report and Parent Report Item

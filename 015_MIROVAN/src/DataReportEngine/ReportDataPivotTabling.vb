@@ -248,11 +248,10 @@ Namespace DataReportEngine
         <Editor(GetType(ReportItemEditor), GetType(System.Drawing.Design.UITypeEditor))>
         Public Overloads Property PivotColumn As ReportDataPivotTablePivotColumn
             Get
-                ' PivotColumn and DataColumn are edited with ReportItemEditor in the property
-                ' grid, not with the ReportDataPivotTableEditor set on the class.
-                Return Nothing
+                Return _pivotColumn
             End Get
             Set(ByVal value As ReportDataPivotTablePivotColumn)
+                _pivotColumn = value
             End Set
         End Property
 
@@ -266,9 +265,10 @@ Namespace DataReportEngine
         <Editor(GetType(ReportItemEditor), GetType(System.Drawing.Design.UITypeEditor))>
         Public Overloads Property DataColumn As ReportDataTableDataColumn
             Get
-                Return Nothing
+                Return _dataColumn
             End Get
             Set(ByVal value As ReportDataTableDataColumn)
+                _dataColumn = value
             End Set
         End Property
 
@@ -281,10 +281,10 @@ Namespace DataReportEngine
         <Category("Report Data Pivot"), DisplayName("Pivot Function"), Description("The Pivot Function for the Report Data Pivot Table.")> _
         Public Overloads Property PivotFunction As DataSetExtensions.PivotFunction
             Get
-                ' Nothing converts to the zero value of PivotFunction.
-                Return Nothing
+                Return _pivotFunction
             End Get
             Set(ByVal value As DataSetExtensions.PivotFunction)
+                _pivotFunction = value
             End Set
         End Property
 
@@ -517,9 +517,40 @@ Namespace DataReportEngine
         ''' <remarks></remarks>
         Public Overloads Function ToOutput() As String
 
-            Return Nothing
+            Dim rows As List(Of DataRow) = GetDataRows()
+            Dim rowColumn As ReportDataPivotTableColumn = Me.TableColumns.First()
+            Dim pivotValues As List(Of String) = rows.Select(Function(r) Convert.ToString(r(_pivotColumn.Name))).Distinct().ToList()
+            Dim html As New System.Text.StringBuilder("<table class=""ReportDataPivotTable"">" & Environment.NewLine & "<tr><th>" &
+                System.Web.HttpUtility.HtmlEncode(If(rowColumn.HeaderText, rowColumn.Name)) & "</th>")
+            For Each value As String In pivotValues
+                html.Append("<th>" & System.Web.HttpUtility.HtmlEncode(value) & "</th>")
+            Next
+            html.Append("</tr>" & Environment.NewLine)
+            For Each group As IGrouping(Of String, DataRow) In rows.GroupBy(Function(r) Convert.ToString(r(rowColumn.Name)))
+                html.Append("<tr><td>" & System.Web.HttpUtility.HtmlEncode(group.Key) & "</td>")
+                For Each value As String In pivotValues
+                    Dim pivotValue As String = value
+                    Dim cells As List(Of Object) = group.Where(Function(r) Convert.ToString(r(_pivotColumn.Name)) = pivotValue).Select(Function(r) r(_dataColumn.Name)).ToList()
+                    Dim cell As Object = Nothing
+                    If cells.Count > 0 OrElse _pivotFunction = DataSetExtensions.PivotFunction.Count Then
+                        Select Case _pivotFunction
+                            Case DataSetExtensions.PivotFunction.Count : cell = cells.Count
+                            Case DataSetExtensions.PivotFunction.Average : cell = cells.Average(Function(c) CDbl(c))
+                            Case DataSetExtensions.PivotFunction.Max : cell = cells.Max(Function(c) CDbl(c))
+                            Case DataSetExtensions.PivotFunction.Min : cell = cells.Min(Function(c) CDbl(c))
+                            Case DataSetExtensions.PivotFunction.First, DataSetExtensions.PivotFunction.None : cell = cells.First()
+                            Case DataSetExtensions.PivotFunction.Last : cell = cells.Last()
+                            Case Else : cell = cells.Sum(Function(c) CDbl(c))
+                        End Select
+                    End If
+                    html.Append("<td>" & System.Web.HttpUtility.HtmlEncode(Convert.ToString(cell)) & "</td>")
+                Next
+                html.Append("</tr>" & Environment.NewLine)
+            Next
+            Return html.Append("</table>").ToString()
 
         End Function
+
 
 #End Region
 
@@ -603,12 +634,13 @@ Namespace DataReportEngine
         ''' call made through a base-class reference reaches this method.
         ''' </summary>
         Public Overrides Sub SetReport(ByVal e As Report)
-
+            MyBase.SetReport(e)
         End Sub
 
         Public Overrides Sub SetParent(ByVal e As ReportBase)
-
+            MyBase.SetParent(e)
         End Sub
+
 
         Public Overloads Sub SetNamespace()
 

@@ -1148,7 +1148,10 @@ Namespace DataReportEngine
                             html.Append(DirectCast(item, ReportSubReporting).ToOutput())
                         ElseIf TypeOf item Is ReportConstant Then
                             html.Append(DirectCast(item, ReportConstant).ToOutput())
+                        ElseIf TypeOf item Is ReportDataPivotTabling Then
+                            html.Append(DirectCast(item, ReportDataPivotTabling).ToOutput())
                         ElseIf TypeOf item Is ReportImaging Then
+
 
 
 
