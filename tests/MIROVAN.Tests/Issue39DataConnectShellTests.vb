@@ -130,4 +130,84 @@ Public Class Issue39DataConnectShellTests
         Assert.Contains("such.csv", shown(2))
     End Sub
 
+    <Fact>
+    Public Sub WaitWindow_RunsTheWorkerWhileShownAndReturnsItsResult()
+        Dim shownWhileWorking As Boolean = False
+        Dim result As Object = MIROVAN.UtilityLibrary.WaitWindow.Show(
+            Sub(sender As Object, e As MIROVAN.UtilityLibrary.WaitWindowEventArgs)
+                shownWhileWorking = Application.OpenForms.OfType(Of AppShell.WaitForm)().Any(Function(f) f.Visible)
+                e.Window.Message = "Adding..."
+                e.Result = CInt(e.Arguments(0)) + CInt(e.Arguments(1))
+            End Sub, "Working...", 40, 2)
+        Assert.Equal(42, result)
+        Assert.True(shownWhileWorking)
+
+        Dim thrown = Assert.Throws(Of InvalidOperationException)(
+            Sub() MIROVAN.UtilityLibrary.WaitWindow.Show(Sub(sender As Object, e As MIROVAN.UtilityLibrary.WaitWindowEventArgs) Throw New InvalidOperationException("no data")))
+        Assert.Equal("no data", thrown.Message)
+    End Sub
+
+    <Fact>
+    Public Sub ErrorDialogAndReport_ShowTheErrorAndStoreTheChosenButton()
+        Dim failure As Exception
+        Try
+            Throw New IO.FileNotFoundException("orders.csv is missing")
+        Catch ex As Exception
+            failure = ex
+        End Try
+        Using dialog As New ErrorDialogs2.ErrorDialog() With {._reportData = failure}
+            dialog.Show()
+            Application.DoEvents()
+            Assert.Equal("orders.csv is missing", dialog.lblMessage.Text)
+            Assert.Contains("FileNotFoundException", dialog.txtErrorDetails.Text)
+            ' Under the test runner there is no entry assembly; the program's name is then the caller's.
+            Assert.Equal("MIROVAN.App Error", dialog.Text)
+            MIROVAN.CoreLib.ucIsActive = True
+            dialog._cmdResponse_4.PerformClick()
+            Assert.Equal(MIROVAN.UtilityLibrary.ErrorConstants.ErrorUserSelect.Error_Retry, dialog._selectedResponse)
+            Assert.False(MIROVAN.CoreLib.ucIsActive)
+        End Using
+        Using report As New ErrorReporting.ErrorReportForm() With {._errorInfo = failure}
+            report.Show()
+            report.Activate()
+            Application.DoEvents()
+            Assert.Equal("orders.csv is missing", report.lblMessage.Text)
+            Assert.Contains("FileNotFoundException", report.ErrorDetails.Text)
+            Assert.Equal("MIROVAN.App Error on " & Environment.MachineName, report.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RecentFilesForm_OpensPinsAndDeletesEntries()
+        Dim files = {TempPath("a.txt"), TempPath("b.txt"), TempPath("c.txt")}
+        For Each f In files
+            File.WriteAllText(f, f)
+        Next
+        Dim manager As New MIROVAN.UtilityLibrary.MRUFileManager()
+        manager.Initialize("Software\MIROVAN.Tests\Issue39-" & Guid.NewGuid().ToString("N"))
+        For Each f In files
+            manager.Add(f)
+        Next
+        Using form As New MIROVAN.UtilityLibrary.RecentFilesForm() With {.MRUFile = manager}
+            form.Show()
+            Dim names = Function() form.RecentListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+            Dim menu = Function(text As String) form.RecentListView.ContextMenuStrip.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = text)
+            Assert.Equal({"c", "b", "a"}, names())
+
+            form.RecentListView.Items(2).Selected = True
+            menu("Pin to Top").PerformClick()
+            Assert.Equal({"a", "c", "b"}, names())
+
+            form.RecentListView.Items(1).Selected = True
+            menu("Delete").PerformClick()
+            Assert.Equal({"a", "b"}, names())
+            Assert.DoesNotContain(files(2), manager.Items.Select(Function(i) i.FileName))
+
+            form.RecentListView.Items(1).Selected = True
+            menu("Open").PerformClick()
+            Assert.Equal(DialogResult.OK, form.DialogResult)
+            Assert.Equal(files(1), manager.Items(0).FileName)
+        End Using
+    End Sub
+
 End Class

@@ -54,6 +54,7 @@ Partial Class ErrorDialog
 		Me.HelpButton = False
 		Me.WindowState = System.Windows.Forms.FormWindowState.Normal
 		Me.Name = "ErrorDialog"
+		Me.ClientSize = New System.Drawing.Size(450, 165)
 		Me.cmdHelp.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
 		Me.cmdHelp.Text = "&Help"
 		Me.cmdHelp.Size = New System.Drawing.Size(85, 25)

@@ -64,11 +64,33 @@ Friend Class ErrorDialog
     End Function
 
     Private Sub _cmdResponse_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _cmdResponse_5.Click, _cmdResponse_4.Click, _cmdResponse_3.Click
-
+        ' Close, Retry and Copy: the choice is stored for the code that shows the box.
+        If eventSender Is _cmdResponse_3 Then
+            ucUserSelected = ErrorUserSelect.vbUserSelectClose
+        ElseIf eventSender Is _cmdResponse_4 Then
+            ucUserSelected = ErrorUserSelect.Error_Retry
+        Else
+            ucUserSelected = ErrorUserSelect.vbUserSelectCopy
+            Clipboard.SetText(lblMessage.Text & Environment.NewLine & txtErrorDetails.Text)
+        End If
+        _selectedResponse = ucUserSelected
+        vDeactivateErrorMSGBOX()
     End Sub
 
 	Private Sub UtilErrorMessageBox_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Me.lblContact.Text = CStr(ucUserProfile.ClientCompanyName)
+		' The error handed in as _reportData (an exception or Err) fills the message and details.
+		mvntErrorInfo = _reportData
+		Me.Text = Application.ProductName & " " & ErrorHandling.ErrorLabel
+		If TypeOf mvntErrorInfo Is Exception Then
+			Me.lblMessage.Text = DirectCast(mvntErrorInfo, Exception).Message
+			Me.txtErrorDetails.Text = mvntErrorInfo.ToString()
+		ElseIf TypeOf mvntErrorInfo Is ErrObject Then
+			Me.lblMessage.Text = DirectCast(mvntErrorInfo, ErrObject).Description
+			Me.txtErrorDetails.Text = "Error " & DirectCast(mvntErrorInfo, ErrObject).Number & " in " & DirectCast(mvntErrorInfo, ErrObject).Source
+		ElseIf mvntErrorInfo IsNot Nothing Then
+			Me.lblMessage.Text = mvntErrorInfo.ToString()
+		End If
     End Sub
 End Class
 End Namespace

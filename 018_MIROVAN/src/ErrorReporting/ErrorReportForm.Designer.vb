@@ -59,7 +59,6 @@ Partial Class ErrorReportForm
 		Me.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.HelpButton = False
 		Me.WindowState = System.Windows.Forms.FormWindowState.Normal
-		Me.Visible = True
 		Me.ImeMode = System.Windows.Forms.ImeMode.NoControl
 		Me.Name = "ErrorReportForm"
 		Me.cmdPrint.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

@@ -67,7 +67,20 @@ Friend Class ErrorReportForm
 
     End Sub
 
-    Private Sub OnActivate()
+    Private Sub OnActivate() Handles MyBase.Load, MyBase.Activated
+        ' Fills the window once from the error handed in as _errorInfo (an exception or Err).
+        If _isLoaded Then Exit Sub
+        _isLoaded = True
+        Me.Text = Me.Text.Replace("RemitWiz", Application.ProductName).Replace("%PC%", Environment.MachineName)
+        If TypeOf _errorInfo Is Exception Then
+            lblMessage.Text = DirectCast(_errorInfo, Exception).Message
+            ErrorDetails.Text = _errorInfo.ToString()
+        ElseIf TypeOf _errorInfo Is ErrObject Then
+            lblMessage.Text = DirectCast(_errorInfo, ErrObject).Description
+            ErrorDetails.Text = "Error " & DirectCast(_errorInfo, ErrObject).Number & " in " & DirectCast(_errorInfo, ErrObject).Source
+        ElseIf _errorInfo IsNot Nothing Then
+            lblMessage.Text = _errorInfo.ToString()
+        End If
 	End Sub
 End Class
 End Namespace

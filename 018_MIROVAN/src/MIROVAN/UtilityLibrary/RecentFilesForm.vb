@@ -143,8 +143,19 @@ Partial Public Class RecentFilesForm
     End Sub
 
     Private Sub CopyToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripButton.Click
-
+        '- Copy the selected file's full path.
+        If lsvItems.SelectedItems.Count > 0 Then Clipboard.SetText(SelectedFile())
     End Sub
+
+    ''' <summary>
+    ''' The full path of the selected entry: its Tag, or the path column where ShowAllRecent
+    ''' filled the list.
+    ''' </summary>
+    Private Function SelectedFile() As String
+        Dim item As ListViewItem = lsvItems.SelectedItems(0)
+        If item.Tag Is Nothing AndAlso item.SubItems.Count > 1 Then Return item.SubItems(1).Text
+        Return String.Concat(item.Tag)
+    End Function
 
     Private Sub ExitToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripButton.Click
         Close()
@@ -155,11 +166,18 @@ Partial Public Class RecentFilesForm
 #Region " ListView Events and Implementations for Context menu "
 
     Private Sub OpenItemToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenItemToolStripMenuItem.Click
-
+        '- Open the selected file as OK does.
+        Me.DialogResult = DialogResult.OK
+        btnOK_Click(sender, e)
     End Sub
 
     Private Sub ExportListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportListToolStripMenuItem.Click
-
+        '- Save the listed paths, one a line.
+        Using dlg As New SaveFileDialog With {.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) = DialogResult.OK Then
+                System.IO.File.WriteAllLines(dlg.FileName, lsvItems.Items.Cast(Of ListViewItem)().Select(Function(i) String.Concat(If(i.Tag, i.Text))).ToArray())
+            End If
+        End Using
     End Sub
 
     Private Sub RefreshListContextMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshListContextMenu.Click
@@ -185,15 +203,23 @@ Partial Public Class RecentFilesForm
 #Region "Static method(s)"
 
     Private Sub DeleteToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripButton.Click
-
+        '- Take the selected file off the recent list.
+        If MRUFile IsNot Nothing AndAlso lsvItems.SelectedItems.Count > 0 Then
+            MRUFile.Remove(SelectedFile())
+            LoadData()
+        End If
     End Sub
 
     Private Sub DeleteItemContextMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteItemContextMenuItem.Click
-
+        DeleteToolStripButton_Click(sender, e)
     End Sub
 
     Private Sub PinTopContextMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PinTopContextMenuItem.Click
-
+        '- The newest entry comes first, so adding it again puts it on top.
+        If MRUFile IsNot Nothing AndAlso lsvItems.SelectedItems.Count > 0 Then
+            MRUFile.Add(SelectedFile())
+            LoadData()
+        End If
     End Sub
 
     Private Sub PerformFind()
@@ -204,11 +230,15 @@ Partial Public Class RecentFilesForm
     End Sub
 
     Private Sub mnuListView_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles mnuListView.Opening
-
+        '- Item commands need a selected item.
+        Dim selected As Boolean = lsvItems.SelectedItems.Count > 0
+        OpenItemToolStripMenuItem.Enabled = selected
+        DeleteItemContextMenuItem.Enabled = selected
+        PinTopContextMenuItem.Enabled = selected
     End Sub
 
     Private Sub btnRecent_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRecent.Click
-
+        LoadData()
     End Sub
 
 #End Region

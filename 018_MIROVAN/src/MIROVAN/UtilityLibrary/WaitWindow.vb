@@ -15,13 +15,13 @@ Public NotInheritable Class WaitWindow
 	''' The constructor is private, so callers get a window only through these Show overloads.
 	''' </summary>
 	Public Shared Function Show(ByVal workerMethod As EventHandler(Of WaitWindowEventArgs)) As Object
-		Return Nothing
+		Return Show(workerMethod, "Please wait...")
 	End Function
 	Public Shared Function Show(ByVal workerMethod As EventHandler(Of WaitWindowEventArgs), ByVal message As String) As Object
-		Return Nothing
+		Return New WaitWindow().executeEvent(workerMethod, message, New List(Of Object))
 	End Function
 	Public Shared Function Show(ByVal workerMethod As EventHandler(Of WaitWindowEventArgs), ByVal message As String, ByVal ParamArray args As Object()) As Object
-		Return Nothing
+		Return New WaitWindow().executeEvent(workerMethod, message, New List(Of Object)(args))
 	End Function
 
 	Private Sub New()
@@ -30,17 +30,26 @@ Public NotInheritable Class WaitWindow
 
 	Public WriteOnly Property Message() As String
 		Set(ByVal value As String)
-
+			mWaitForm.SetMessage(value)
 		End Set
 	End Property
 
 
 	Public Sub Cancel()
-
+		mWaitForm.Invoke(New MethodInvoker(AddressOf mWaitForm.Close))
 	End Sub
 
 	Private Function executeEvent(ByVal workerMethod As EventHandler(Of WaitWindowEventArgs), ByVal message As String, ByVal args As List(Of Object)) As Object
-		Return Nothing
+		' The form runs the worker once it shows and closes when the worker is done.
+		_workerHandler = workerMethod
+		_workerArguments = args
+		mWaitForm = New AppShell.WaitForm(Me)
+		mWaitForm.SetMessage(message)
+		mWaitForm.ShowDialog()
+		Dim result As Object = mWaitForm.Tag
+		mWaitForm.Dispose()
+		If TypeOf result Is Exception Then Throw DirectCast(result, Exception)
+		Return result
 	End Function
 
 End Class
@@ -50,6 +59,8 @@ Public Class WaitWindowEventArgs
 
 	Sub New(ByVal owner As WaitWindow, ByVal args As List(Of Object))
 		MyBase.New()
+		_window = owner
+		_arguments = args
 	End Sub
 
 	Private _window As WaitWindow
