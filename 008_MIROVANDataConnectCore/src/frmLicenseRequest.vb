@@ -9,6 +9,11 @@ Partial Public Class frmLicenseRequest
 		LicenseManager.Validate(GetType(frmLicenseRequest))
 	End Sub
 
+	Private Sub frmLicenseRequest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+		' The request names the product, the machine and the machine's hardware ID.
+		If Me.txtRequest.Text = "" Then Me.txtRequest.Text = String.Join(Environment.NewLine, {"Product: " & Application.ProductName & " " & Application.ProductVersion, "Machine: " & Environment.MachineName, "Device ID: " & New Global.MIROVAN.DataConnect.DeviceID(True, True, True, True, True).ToString()})
+	End Sub
+
 	Private Sub btnEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmail.Click
 		OpenURL("mailto:dataconnect@vendor.example?Subject=License%20request%20for%20MIROVAN%20DataConnect&Body=" & Me.txtRequest.Text)
 	End Sub

@@ -210,4 +210,24 @@ Public Class Issue39DataConnectShellTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LicenceForms_AreLaidOutAndFilled()
+        Using about As New LicenseDialog.LicenseForm()
+            about.Show()
+            Assert.True(about.Controls.Count >= 20)
+            Assert.Equal(GetType(LicenseDialog.LicenseForm).Assembly.GetName().Version.ToString(), about.txtVersion.Text)
+            Assert.StartsWith("About ", about.Text)
+            ' The licence system's stand-in holds no licence, so none is shown.
+            Assert.Equal("Not licensed", about.txtLicenseType.Text)
+        End Using
+        Using request As New MIROVAN.UtilityLibrary.frmLicenseRequest(), coreRequest As New MIROVAN.DataConnect.Core.frmLicenseRequest()
+            request.Show()
+            coreRequest.Show()
+            Dim deviceId As String = New MIROVAN.DataConnect.DeviceID(True, True, True, True, True).ToString()
+            Assert.Contains("Machine: " & Environment.MachineName, request.txtRequest.Text)
+            Assert.Contains("Device ID: " & deviceId, request.txtRequest.Text)
+            Assert.Contains("Device ID: " & deviceId, coreRequest.txtRequest.Text)
+        End Using
+    End Sub
+
 End Class

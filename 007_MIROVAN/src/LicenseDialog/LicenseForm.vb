@@ -50,23 +50,36 @@ Partial Friend Class LicenseForm
 
 #End Region
 
-  Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+    Me.Close()
   End Sub
 
-  Private Sub cmdSysInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub cmdSysInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSysInfo.Click
+    ShowSystemInfo()
   End Sub
 
-  ''' <summary>
-  ''' This is the only handler here with a Handles clause. The Click handlers below run only if they
-  ''' are attached elsewhere with AddHandler.
-  ''' </summary>
   Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    UpdateProductInfo()
+    RefreshLicenseList()
   End Sub
 
   Public Sub UpdateProductInfo()
+    ' The running program's assembly describes the product.
+    Dim program As Reflection.Assembly = If(Reflection.Assembly.GetEntryAssembly(), Reflection.Assembly.GetExecutingAssembly())
+    Dim title = CType(Attribute.GetCustomAttribute(program, GetType(Reflection.AssemblyTitleAttribute)), Reflection.AssemblyTitleAttribute)
+    Dim copyright = CType(Attribute.GetCustomAttribute(program, GetType(Reflection.AssemblyCopyrightAttribute)), Reflection.AssemblyCopyrightAttribute)
+    Dim description = CType(Attribute.GetCustomAttribute(program, GetType(Reflection.AssemblyDescriptionAttribute)), Reflection.AssemblyDescriptionAttribute)
+    lblProduct.Text = program.GetName().Name
+    txtTitle.Text = If(title Is Nothing OrElse title.Title = "", program.GetName().Name, title.Title)
+    txtVersion.Text = program.GetName().Version.ToString()
+    txtCopyright.Text = If(copyright Is Nothing, "", copyright.Copyright)
+    txtDescription.Text = If(description Is Nothing, "", description.Description)
+    txtAssembly.Text = program.FullName
+    Me.Text = "About " & txtTitle.Text
   End Sub
 
-  Private Sub lblLicenseInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub lblLicenseInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblLicenseInfo.Click
+    RefreshLicenseList()
   End Sub
 
   Public Sub SetLicenseDetails(Optional lpszClassName As String = "", Optional lpWindowName As String = "", Optional hwndParent As String = "", Optional hwndChildAfter As String = "")
@@ -75,13 +88,48 @@ Partial Friend Class LicenseForm
 #Region " License functionality"
 
   Public Sub RefreshLicenseList()
+    Dim productId As Integer
+    Dim productName As String = "", licenseType As String = "", activated As String = ""
+    lsvLicense.Items.Clear()
+    If TryGetLicenseInfo(productId, productName, licenseType, activated) Then
+      txtProductID.Text = productId.ToString()
+      txtLicenseType.Text = licenseType
+      lsvLicense.Items.Add("Product").SubItems.Add(productName)
+      lsvLicense.Items.Add("Licence Type").SubItems.Add(licenseType)
+      lsvLicense.Items.Add("Activated").SubItems.Add(activated)
+    Else
+      txtProductID.Text = ""
+      txtLicenseType.Text = "Not licensed"
+      lsvLicense.Items.Add("Licence").SubItems.Add("No licence found")
+    End If
   End Sub
 
   Public Sub ShowSystemInfo()
+    ' The system information tool's path, from its own key or from the shared tools location.
+    Dim path As String = Nothing
+    Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(REGKEY_SYSINFO)
+      If key IsNot Nothing Then path = CStr(key.GetValue(REGVAL_SYSINFO))
+    End Using
+    If String.IsNullOrEmpty(path) Then
+      Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(REGKEY_SYSINFO_LOCATION)
+        If key IsNot Nothing AndAlso key.GetValue(REGVAL_SYSINFO_LOCATION) IsNot Nothing Then path = IO.Path.Combine(CStr(key.GetValue(REGVAL_SYSINFO_LOCATION)), "MSINFO32.EXE")
+      End Using
+    End If
+    If String.IsNullOrEmpty(path) OrElse Not IO.File.Exists(path) Then
+      MessageBox.Show(Me, "System Information Is Unavailable At This Time", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    Else
+      Process.Start(path)
+    End If
   End Sub
 
   Public Function TryGetLicenseInfo(ByRef productId As Integer, ByRef productName As String, ByRef licenseType As String, ByRef activated As String) As Boolean
 
+    ' The licensing system holds the current licence; without one there is nothing to show.
+    If Licensing.LicenseInfo.CurrentLicense Is Nothing Then Return False
+    productId = CInt(Licensing.LicenseInfo.Revision)
+    productName = Licensing.LicenseInfo.ProductName
+    licenseType = CStr(Licensing.LicenseInfo.LicenseTypeCache)
+    activated = CStr(Licensing.LicenseInfo.LicenseDateCache)
     Return True
 
   End Function
@@ -97,7 +145,10 @@ Partial Friend Class LicenseForm
   Private Sub cmdLicense_Click(ByVal sender As Object, ByVal e As System.EventArgs)
   End Sub
 
-  Private Sub cmdSendLicense_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdSendLicense_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSendLicense.Click
+    Using request As New MIROVAN.UtilityLibrary.frmLicenseRequest()
+      request.ShowDialog(Me)
+    End Using
   End Sub
 
 End Class

@@ -8,5 +8,10 @@ Public Class frmLicenseRequest
         System.ComponentModel.LicenseManager.Validate(GetType(frmLicenseRequest))
     End Sub
 
+    Private Sub frmLicenseRequest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The request names the product, the machine and the machine's hardware ID.
+        If txtRequest.Text = "" Then txtRequest.Text = String.Join(Environment.NewLine, {"Product: " & Application.ProductName & " " & Application.ProductVersion, "Machine: " & Environment.MachineName, "Device ID: " & New Global.MIROVAN.DataConnect.DeviceID(True, True, True, True, True).ToString()})
+    End Sub
+
 End Class
 End Namespace
