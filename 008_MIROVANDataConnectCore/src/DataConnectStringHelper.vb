@@ -53,12 +53,29 @@ Public Class DataConnectStringHelper
 	End Function
 
 	Public Shared Function GetODBCDrivers() As DataTable
-		Return Nothing
+		' The installed drivers, as the ODBC administrator registers them.
+		Dim table As DataTable = CreateProvidersTable()
+		ReadODBCList(Microsoft.Win32.Registry.LocalMachine, "SOFTWARE\ODBC\ODBCINST.INI\ODBC Drivers", table)
+		Return table
 	End Function
 
 	Public Shared Function GetODBCDataSources() As DataTable
-		Return Nothing
+		' The user's and the machine's data source names with their drivers.
+		Dim table As DataTable = CreateProvidersTable()
+		ReadODBCList(Microsoft.Win32.Registry.CurrentUser, "SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources", table)
+		ReadODBCList(Microsoft.Win32.Registry.LocalMachine, "SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources", table)
+		Return table
 	End Function
+
+	Private Shared Sub ReadODBCList(ByVal root As Microsoft.Win32.RegistryKey, ByVal keyPath As String, ByVal table As DataTable)
+		Using key As Microsoft.Win32.RegistryKey = root.OpenSubKey(keyPath)
+			If key Is Nothing Then Return
+			For Each name As String In key.GetValueNames()
+				table.Rows.Add(name, Convert.ToString(key.GetValue(name)))
+			Next
+		End Using
+		table.AcceptChanges()
+	End Sub
 
 	Public Shared Function EditODBCConnection(ByVal szConnStringIn As String, ByVal hWnd As IntPtr) As String
 

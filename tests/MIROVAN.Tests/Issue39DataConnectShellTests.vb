@@ -230,4 +230,59 @@ Public Class Issue39DataConnectShellTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ServerAndSqlPages_ReadTheirConnectionStringsBack()
+        Using host As New Form(), server As New DataSourceUI.ServerConnectionSource(),
+              sql As New SqlConnectionDialogs.SqlConnectionProperties(), vista As New SqlConnectionPages.ConnectionPropertiesPage()
+            host.Controls.Add(server)
+            host.Show()
+            Application.DoEvents()
+            server.ConnectionString = "Host=127.0.0.1;Port=3050;Database=sales;User=SYSDBA;Password=pw"
+            Assert.Equal("sales@127.0.0.1", server.GetConnectionDescription())
+            Assert.Equal("DataSource=127.0.0.1;Port=3050;Database=sales;User=SYSDBA;Password=pw", server.ConnectionString)
+            ' Reading IsValid runs the check without a message box that would wait on the user.
+            Assert.True(server.IsValid)
+
+            sql.ConnectionString = "Data Source=127.0.0.1,1;Initial Catalog=sales;User ID=sa;Password=pw;Connect Timeout=2"
+            Assert.True(sql.Controls.Count > 0)
+            Assert.Equal("127.0.0.1,1", sql.ServerName)
+            Assert.Equal("sales", sql.DataBase)
+            Assert.Equal("sa", sql.UserID)
+            Assert.Contains("Connect Timeout=2", sql.ConnectionString)
+            vista.ConnectionString = "Data Source=/no/such.vdb5;Password=pw"
+            Assert.Equal("/no/such.vdb5", vista.ServerName)
+            Assert.Contains("password=pw", vista.ConnectionString.ToLowerInvariant())
+
+            Dim results As New List(Of Boolean)
+            Dim shown = MessagesShownBy(
+                Sub()
+                    results.Add(sql.TestConnection())
+                    results.Add(vista.TestConnection())
+                End Sub)
+            ' SQL Server doesn't run here; the page says why the connection failed.
+            Assert.Equal({False, False}, results.ToArray())
+            Assert.Equal(2, shown.Count)
+            Assert.Contains("Test Connection Failed", shown(0))
+            Assert.Contains("such.vdb5", shown(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionStringHelpers_ListTheRegisteredOdbcDataSources()
+        Dim name As String = "Issue39-" & Guid.NewGuid().ToString("N")
+        Using key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources")
+            key.SetValue(name, "PostgreSQL Unicode")
+        End Using
+        Try
+            Dim sources As DataTable = DataConnectStringHelper.GetODBCDataSources()
+            Dim row = sources.Select("SOURCES_NAME = '" & name & "'").Single()
+            Assert.Equal("PostgreSQL Unicode", row("SOURCES_DESCRIPTION"))
+            Assert.NotNull(DataConnectStringHelper.GetODBCDrivers())
+        Finally
+            Using key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources", True)
+                key.DeleteValue(name)
+            End Using
+        End Try
+    End Sub
+
 End Class

@@ -36,6 +36,11 @@ Partial Class ServerConnectionSource
         Me.tbPassword = New System.Windows.Forms.TextBox()
         Me.tbUserName = New System.Windows.Forms.TextBox()
         Me.tbHost = New System.Windows.Forms.TextBox()
+        Me.Label2 = New System.Windows.Forms.Label() With {.Name = "Label2", .Text = "&Port:", .Location = New System.Drawing.Point(12, 16), .Size = New System.Drawing.Size(100, 20)}
+        Me.Label4 = New System.Windows.Forms.Label() With {.Name = "Label4", .Text = "&User Name:", .Location = New System.Drawing.Point(12, 60), .Size = New System.Drawing.Size(100, 20)}
+        Me.Label3 = New System.Windows.Forms.Label() With {.Name = "Label3", .Text = "Pass&word:", .Location = New System.Drawing.Point(12, 107), .Size = New System.Drawing.Size(100, 20)}
+        Me.Label1 = New System.Windows.Forms.Label() With {.Name = "Label1", .Text = "&Database:", .Location = New System.Drawing.Point(12, 154), .Size = New System.Drawing.Size(100, 20)}
+        Me.Label5 = New System.Windows.Forms.Label() With {.Name = "Label5", .Text = "&Host:", .Location = New System.Drawing.Point(12, 201), .Size = New System.Drawing.Size(100, 20)}
         Me.SuspendLayout()
         '
         'tbDatabase
@@ -57,6 +62,7 @@ Partial Class ServerConnectionSource
         Me.tbPassword.Location = New System.Drawing.Point(119, 104)
         Me.tbPassword.Name = "tbPassword"
         Me.tbPassword.Size = New System.Drawing.Size(185, 20)
+        Me.tbPassword.UseSystemPasswordChar = True
         Me.tbPassword.TabIndex = 7
         '
         'tbUserName
@@ -82,6 +88,12 @@ Partial Class ServerConnectionSource
         Me.Controls.Add(Me.tbPassword)
         Me.Controls.Add(Me.tbDatabase)
         Me.Controls.Add(Me.tbHost)
+        Me.Controls.Add(DirectCast(Me.Label2, System.Windows.Forms.Control))
+        Me.Controls.Add(DirectCast(Me.Label4, System.Windows.Forms.Control))
+        Me.Controls.Add(DirectCast(Me.Label3, System.Windows.Forms.Control))
+        Me.Controls.Add(DirectCast(Me.Label1, System.Windows.Forms.Control))
+        Me.Controls.Add(DirectCast(Me.Label5, System.Windows.Forms.Control))
+        Me.Size = New System.Drawing.Size(320, 230)
         Me.Name = "ServerConnectionSource"
         Me.ResumeLayout(False)
         Me.PerformLayout()

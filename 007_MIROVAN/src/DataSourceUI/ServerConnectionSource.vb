@@ -43,12 +43,32 @@ Partial Friend Class ServerConnectionSource
 
     Public Overrides Property ConnectionString() As String
         Get
-
+            ' Firebird's keys, each box under its own; empty boxes are left out.
+            Dim builder As New System.Data.Common.DbConnectionStringBuilder()
+            If tbHost.Text <> "" Then builder("DataSource") = tbHost.Text
+            If tbPort.Text <> "" Then builder("Port") = tbPort.Text
+            If tbDatabase.Text <> "" Then builder("Database") = tbDatabase.Text
+            If tbUserName.Text <> "" Then builder("User") = tbUserName.Text
+            If tbPassword.Text <> "" Then builder("Password") = tbPassword.Text
+            Return builder.ConnectionString
         End Get
         Set(ByVal Value As String)
-
+            Dim builder As New System.Data.Common.DbConnectionStringBuilder()
+            builder.ConnectionString = Value
+            tbHost.Text = FirstValue(builder, "DataSource", "Data Source", "Host", "Server")
+            tbPort.Text = FirstValue(builder, "Port")
+            tbDatabase.Text = FirstValue(builder, "Database", "Initial Catalog")
+            tbUserName.Text = FirstValue(builder, "User", "User Id", "UserID", "Uid", "Username")
+            tbPassword.Text = FirstValue(builder, "Password", "Pwd")
         End Set
     End Property
+
+    Private Shared Function FirstValue(ByVal builder As System.Data.Common.DbConnectionStringBuilder, ByVal ParamArray keys() As String) As String
+        For Each key As String In keys
+            If builder.ContainsKey(key) Then Return CStr(builder(key))
+        Next
+        Return ""
+    End Function
 
 #End Region
 
@@ -56,22 +76,22 @@ Partial Friend Class ServerConnectionSource
 
     Public Overrides ReadOnly Property ServerName() As String
         Get
-            Return Nothing
+            Return tbHost.Text
         End Get
     End Property
 
     Public Overrides ReadOnly Property DataBase() As String
         Get
-            Return Nothing
+            Return tbDatabase.Text
         End Get
     End Property
 
     <System.ComponentModel.Browsable(False)> _
     Public Overrides ReadOnly Property IsValid() As Boolean
         Get
-            ' Each read runs a full connection test. Browsable(False) keeps the property grid from
-            ' showing it and triggering that test.
-            Return TestConnection()
+            ' Each read runs the connection check without a message, so reading it never waits on
+            ' the user.
+            Return LicensingModel.DataStoreLicenseProvider.ValidateConnectionProperties(Me, False)
         End Get
     End Property
 
@@ -81,8 +101,7 @@ Partial Friend Class ServerConnectionSource
 
     Public Function GetConnectionDescription() As String
 
-        ' Both properties return Nothing here, and String.Format renders Nothing as empty text, so
-        ' this yields "@".
+        ' For example, "sales@localhost".
         Return String.Format("{0}@{1}", DataBase, ServerName)
 
     End Function
