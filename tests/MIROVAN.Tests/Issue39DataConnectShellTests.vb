@@ -285,4 +285,37 @@ Public Class Issue39DataConnectShellTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub OdbcAndScraperControls_KeepTheirStringsAndTestThem()
+        Dim page As String = TempPath("page.html")
+        File.WriteAllText(page, "<html><body><a href=""a.html"">a</a><a href=""b.html"">b</a></body></html>")
+        Using odbc As New DataSourceDialogs.DataSourceConnectionControl(), scraper As New DataUriScraperEditorDesigner.DataUriScraperEditorControl()
+            odbc.ConnectionString = "DSN=sales;UID=clerk;PWD=pw"
+            Assert.Equal("sales", odbc.ServerName)
+            Assert.Equal("clerk", odbc.UserNameTextBox.Text)
+            odbc.UserNameTextBox.Text = "manager"
+            Assert.Contains("uid=manager", odbc.ConnectionString.ToLowerInvariant())
+            odbc.ConnectionString = "Driver={PostgreSQL Unicode};Server=127.0.0.1;Database=mirovan"
+            Assert.Equal("PostgreSQL Unicode", odbc.ServerName)
+            Assert.Equal("mirovan", odbc.DataBase)
+            Assert.Same(odbc.DSNLessTabPage, odbc.MainTabControl.SelectedTab)
+
+            scraper.ConnectionString = page
+            Assert.Equal(page, scraper.GetScraperBuilder().File)
+            Dim results As New List(Of Boolean)
+            Dim shown = MessagesShownBy(
+                Sub()
+                    results.Add(scraper.TestConnection())
+                    results.Add(odbc.TestConnection())
+                    scraper.ConnectionString = "/no/such.html"
+                    results.Add(scraper.TestConnection())
+                End Sub)
+            ' ODBC has no driver manager here; the control says why the connection failed.
+            Assert.Equal({True, False, False}, results.ToArray())
+            Assert.Equal(2, shown.Count)
+            Assert.Contains("Test Connection Failed", shown(0))
+            Assert.Contains("such.html", shown(1))
+        End Using
+    End Sub
+
 End Class

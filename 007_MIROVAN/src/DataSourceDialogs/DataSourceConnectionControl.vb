@@ -10,6 +10,10 @@ Partial Friend Class DataSourceConnectionControl
     Private _ConnectionProperties As Object
 
     Public Sub New()
+        InitializeComponent()
+        _ConnectionProperties = New System.Data.Odbc.OdbcConnectionStringBuilder()
+        ConnectionToTheUI()
+        _Initialized = True
     End Sub
 
     ''' <summary>
@@ -22,26 +26,38 @@ Partial Friend Class DataSourceConnectionControl
     End Property
     Public Overrides ReadOnly Property ConnectionProperties As System.Data.Common.DbConnectionStringBuilder
         Get
-            Return Nothing
+            Return DirectCast(_ConnectionProperties, DbConnectionStringBuilder)
         End Get
     End Property
     Public Overrides Property ConnectionString() As String
         Get
-            Return Nothing
+            Return ConnectionProperties.ConnectionString
 
         End Get
         Set(ByVal value As String)
+            ' The boxes show the new string's parts; their handlers are held off meanwhile.
+            _Initialized = False
+            ConnectionProperties.ConnectionString = value
+            DSNCombo.Text = ExtractDataSourceName(value)
+            DriversCombo.Text = ExtractDriverName(value)
+            UserNameTextBox.Text = Convert.ToString(GetConnectionValue(ODBCConnectionPropertiesHelper.UID))
+            PasswordTextBox.Text = Convert.ToString(GetConnectionValue(ODBCConnectionPropertiesHelper.PWD))
+            CnnStrTextBox.Text = ConnectionProperties.ConnectionString
+            CnnStrDSNTextBox.Text = ConnectionProperties.ConnectionString
+            MainTabControl.SelectedTab = If(DSNCombo.Text <> "" OrElse DriversCombo.Text = "", DSNTabPage, DSNLessTabPage)
+            _Initialized = True
         End Set
     End Property
 
     Public Overrides ReadOnly Property ServerName As String
         Get
-            Return String.Empty
+            ' The data source name, or the driver where the string names none.
+            Return If(ExtractDataSourceName(ConnectionString) <> "", ExtractDataSourceName(ConnectionString), ExtractDriverName(ConnectionString))
         End Get
     End Property
     Public Overrides ReadOnly Property DataBase As String
         Get
-            Return String.Empty
+            Return Convert.ToString(If(GetConnectionValue("Database"), GetConnectionValue("DBQ")))
         End Get
     End Property
     ''' <summary>
@@ -51,16 +67,25 @@ Partial Friend Class DataSourceConnectionControl
     <Browsable(False)> _
     Public Overrides ReadOnly Property IsValid As Boolean
         Get
-            Return True
+            Return ServerName <> ""
         End Get
     End Property
 
     Public Overrides Function TestConnection() As Boolean
-        Return True
+        Try
+            Using connection As New System.Data.Odbc.OdbcConnection(ConnectionString)
+                connection.Open()
+            End Using
+        Catch ex As Exception
+            Return TestResult(ex)
+        End Try
+        Return TestResult(Nothing)
     End Function
 
 
     Public Overrides Sub ShowAdvancedProperties()
+        LicensingModel.DataStoreLicenseProvider.ShowAdvancedPropertyForm(_ConnectionProperties, False, DefaultTitle)
+        Me.ConnectionString = ConnectionProperties.ConnectionString
     End Sub
 
 
@@ -90,57 +115,94 @@ Partial Friend Class DataSourceConnectionControl
 #End Region
 
     Private Sub ConnectCombo_Drivers()
+        LoadDriverNames()
+        AddHandler DriversCombo.SelectedIndexChanged, AddressOf ProviderListChanged
+        AddHandler RefreshDSNButton.Click, Sub(sender As Object, e As EventArgs) LoadDataSourceNames()
     End Sub
 
     Private Sub ProviderListChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not _Initialized Then Return
+        ConnectionProperties("Driver") = "{" & DriversCombo.Text & "}"
+        CnnStrTextBox.Text = ConnectionProperties.ConnectionString
     End Sub
 
     Public Sub ResetSettings()
+        Me.ConnectionString = ""
     End Sub
 
     Private Sub LoadDataSourceNames()
+        ' The user's and the machine's data source names, as the ODBC administrator registers them.
+        DSNCombo.Items.Clear()
+        DSNCombo.Items.AddRange(RegisteredNames(Microsoft.Win32.Registry.CurrentUser, "SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources"))
+        DSNCombo.Items.AddRange(RegisteredNames(Microsoft.Win32.Registry.LocalMachine, "SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources"))
     End Sub
 
     Private Sub LoadDriverNames()
+        DriversCombo.Items.Clear()
+        DriversCombo.Items.AddRange(RegisteredNames(Microsoft.Win32.Registry.LocalMachine, "SOFTWARE\ODBC\ODBCINST.INI\ODBC Drivers"))
     End Sub
 
+    Private Shared Function RegisteredNames(ByVal root As Microsoft.Win32.RegistryKey, ByVal keyPath As String) As Object()
+        Using key As Microsoft.Win32.RegistryKey = root.OpenSubKey(keyPath)
+            If key Is Nothing Then Return New Object() {}
+            Return key.GetValueNames()
+        End Using
+    End Function
+
     Private Sub DSNCombo_TextUpdate(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not _Initialized Then Return
+        ConnectionProperties("DSN") = DSNCombo.Text
+        CnnStrDSNTextBox.Text = ConnectionProperties.ConnectionString
     End Sub
 
     Private Sub DSNCombo_Validating(ByVal sender As Object, ByVal e As System.EventArgs)
+        DSNCombo_TextUpdate(sender, e)
     End Sub
 
     Private Sub DSNCombo_DropDown(ByVal sender As Object, ByVal e As System.EventArgs)
+        LoadDataSourceNames()
     End Sub
 
     Private Sub CnnStrDSNTextBox_DSNTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' A string typed here replaces the whole connection.
+        If _Initialized AndAlso CnnStrDSNTextBox.Focused Then Me.ConnectionString = CnnStrDSNTextBox.Text
     End Sub
 
     Private Sub CnnStrTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If _Initialized AndAlso CnnStrTextBox.Focused Then Me.ConnectionString = CnnStrTextBox.Text
     End Sub
 
     Private Function ExtractDriverName(ByVal value As String) As String
-        Return Nothing
+        Dim builder As New System.Data.Odbc.OdbcConnectionStringBuilder(value)
+        Return builder.Driver.Trim("{"c, "}"c)
     End Function
 
     Private Function ExtractDataSourceName(ByVal value As String) As String
-        Return Nothing
+        Return New System.Data.Odbc.OdbcConnectionStringBuilder(value).Dsn
     End Function
 
     Private Function GetConnectionValue(ByVal key As String) As Object
+        Dim value As Object = Nothing
+        If ConnectionProperties.TryGetValue(key, value) Then Return value
         Return Nothing
     End Function
 
     Private Sub MainTabControl_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' Each page shows the connection string as it stands.
+        CnnStrTextBox.Text = ConnectionProperties.ConnectionString
+        CnnStrDSNTextBox.Text = ConnectionProperties.ConnectionString
     End Sub
 
     Private Sub CnnStrLinkLabel_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        CnnStrDSNTextBox.Visible = Not CnnStrDSNTextBox.Visible
     End Sub
 
     Private Sub BuildDSNButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ShowAdvancedProperties()
     End Sub
 
     Private Sub BuildButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ShowAdvancedProperties()
     End Sub
 
 End Class

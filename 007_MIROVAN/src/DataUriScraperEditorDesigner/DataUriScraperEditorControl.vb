@@ -15,8 +15,7 @@ Partial Friend Class DataUriScraperEditorControl
     Private _ConnectionStringContents As DataWebScraperBuilder
 
     Public Function GetScraperBuilder() As DataWebScraperBuilder
-        ' There is no lazy creation here, so this returns Nothing until SetScraperBuilder is
-        ' called.
+        ' Nothing until SetScraperBuilder is called or a connection string is set.
         Return _ConnectionStringContents
     End Function
 
@@ -39,7 +38,8 @@ Partial Friend Class DataUriScraperEditorControl
             Return DataUriTextBox.Text
         End Get
         Set(value As String)
-
+            DataUriTextBox.Text = value
+            CheckForScraper()
         End Set
     End Property
 
@@ -63,8 +63,8 @@ Partial Friend Class DataUriScraperEditorControl
     <System.ComponentModel.Browsable(False)> _
     Public Overrides ReadOnly Property IsValid As Boolean
         Get
-            ' TestConnection always returns True, so IsValid is always True.
-            Return TestConnection()
+            ' A link must be given; reading this does not fetch it.
+            Return DataUriTextBox.Text.Trim().Length > 0
         End Get
     End Property
 
@@ -74,10 +74,26 @@ Partial Friend Class DataUriScraperEditorControl
 
     Public Overrides Function TestConnection() As Boolean
 
-        Return True
+        ' A web link is fetched; anything else is read as a local file.
+        Dim link As Uri = Nothing
+        Try
+            If Uri.TryCreate(DataUriTextBox.Text, UriKind.Absolute, link) AndAlso link.Scheme <> Uri.UriSchemeFile Then
+                Using response As System.Net.WebResponse = System.Net.WebRequest.Create(link).GetResponse()
+                End Using
+            Else
+                Using stream As IO.Stream = IO.File.OpenRead(DataUriTextBox.Text)
+                End Using
+            End If
+        Catch ex As Exception
+            Return TestResult(ex)
+        End Try
+        Return TestResult(Nothing)
     End Function
 
     Public Overrides Sub ShowAdvancedProperties()
+
+        CheckForScraper()
+        LicensingModel.DataStoreLicenseProvider.ShowAdvancedPropertyForm(_ConnectionStringContents, False, Me.DefaultTitle)
 
     End Sub
 
@@ -99,6 +115,10 @@ Partial Friend Class DataUriScraperEditorControl
 
     Private Sub BrowseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
 
+        Using dlg As New OpenFileDialog With {.Filter = "HTML files (*.htm;*.html)|*.htm;*.html|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) = DialogResult.OK Then ConnectionString = dlg.FileName
+        End Using
+
     End Sub
 
 #End Region
@@ -106,9 +126,15 @@ Partial Friend Class DataUriScraperEditorControl
 
     Private Sub SetLink()
 
+        ' The builder's location is the link in the text box.
+        _ConnectionStringContents.File = DataUriTextBox.Text
+
     End Sub
 
     Private Sub CheckForScraper()
+
+        If _ConnectionStringContents Is Nothing Then _ConnectionStringContents = New DataWebScraperBuilder()
+        SetLink()
 
     End Sub
 End Class
