@@ -131,6 +131,7 @@ Public Class ReportBuildLogForm
     ''' Runs once, before the form is first shown.
     ''' </summary>
     Private Sub ReportBuildLogForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LoadData()
     End Sub
 
 
@@ -138,6 +139,42 @@ Public Class ReportBuildLogForm
 
 #Region "Load Build Log"
     Sub LoadData()
+        ' The report's own build log, where it has one, replaces the entries listed.
+        If Report IsNot Nothing AndAlso Report.Log IsNot Nothing Then
+            ReportDataSet.Tables(0).Rows.Clear()
+            For Each item As ReportBuildItem In Report.Log.Values
+                ReportDataSet.Tables(0).Rows.Add(New Object() {item.GUID, item.Name, "", item.Details, item.TimeStamp.ToString(), item.Status.ToString()})
+            Next
+        End If
+        If lsvBuildLog.Columns.Count = 0 Then
+            For Each col As DataColumn In ReportDataSet.Tables(0).Columns
+                If col.ColumnName <> "GUID" Then lsvBuildLog.Columns.Add(col.ColumnName, If(col.ColumnName = "Details", 400, 120))
+            Next
+        End If
+        BuildCount = 0 : SuccessCount = 0 : ErrorCount = 0 : WarningCount = 0
+        lsvBuildLog.BeginUpdate()
+        lsvBuildLog.Items.Clear()
+        For Each row As DataRow In ReportDataSet.Tables(0).Rows
+            Dim status As String = If(row.IsNull("Status"), "", CStr(row("Status")))
+            BuildCount += 1
+            Select Case status
+                Case LogFilters.Success.ToString() : SuccessCount += 1
+                Case LogFilters.Error.ToString() : ErrorCount += 1
+                Case LogFilters.Warning.ToString() : WarningCount += 1
+            End Select
+            If LogFilter <> LogFilters.All AndAlso status <> LogFilter.ToString() Then Continue For
+            Dim item As New ListViewItem(If(row.IsNull("Name"), "", CStr(row("Name"))))
+            For Each col As String In New String() {"Number", "Details", "DateStamp", "Status"}
+                item.SubItems.Add(If(row.IsNull(col), "", CStr(row(col))))
+            Next
+            item.Tag = row
+            lsvBuildLog.Items.Add(item)
+        Next
+        lsvBuildLog.EndUpdate()
+        btnAll.Text = "Total " & BuildCount
+        btnSuccess.Text = "Success " & SuccessCount
+        btnErrors.Text = "Error " & ErrorCount
+        btnWarnings.Text = "Warning " & WarningCount
     End Sub
 
 #End Region
@@ -149,17 +186,23 @@ Public Class ReportBuildLogForm
     ''' for Warning.
     ''' </summary>
     Private Sub AllLogFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAll.Click
+        LogFilter = LogFilters.All
+        LoadData()
     End Sub
 
     Private Sub SuccessLogFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSuccess.Click
+        LogFilter = LogFilters.Success
+        LoadData()
     End Sub
 
     Private Sub ErrorLogFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnErrors.Click
-
+        LogFilter = LogFilters.[Error]
+        LoadData()
     End Sub
 
     Private Sub WarningLogFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnWarnings.Click
-
+        LogFilter = LogFilters.Warning
+        LoadData()
     End Sub
 
 #End Region

@@ -32,7 +32,7 @@ Partial Public Class ReportDesignerForm
     ''' </summary>
     Public ReadOnly Property IsDirty As Boolean
         Get
-            Return True
+            Return XmlReportModified
         End Get
     End Property
 
@@ -41,10 +41,11 @@ Partial Public Class ReportDesignerForm
     ''' </summary>
     Public Property CanConnect As Boolean
         Get
-            Return True
+            Return btnOpenDataSource.Enabled
         End Get
         Set(ByVal value As Boolean)
-
+            btnOpenDataSource.Enabled = value
+            mnuFileOpenDataSource.Enabled = value
         End Set
     End Property
 
@@ -65,7 +66,9 @@ Partial Public Class ReportDesignerForm
     ''' Sets the dirty (IsDirty) property back to False to indicate that all files are saved.
     ''' </summary>
     Public Sub SetIsDirty(Optional ByVal e As Boolean = True)
-
+        XmlReportModified = Not e
+        If e Then LastReportXMLSaved = ReportXML
+        RefreshStatus()
     End Sub
 
 #End Region
@@ -78,6 +81,8 @@ Partial Public Class ReportDesignerForm
         Me.ReportXML = designXml
         Me.LastReportXML = designXml
         Me.XmlReportModified = False
+        Me.LastReportXMLSaved = designXml
+        RefreshDesigner()
     End Sub
 
     ''' <summary>
@@ -86,6 +91,8 @@ Partial Public Class ReportDesignerForm
     Public Sub OpenMRUFile(ByVal filename As String) Implements UtilityLibrary.IMRUClient.OpenMRUFile
         NewFile(IO.File.ReadAllText(filename))
         Me.ReportFileName = filename
+        If MRU IsNot Nothing Then MRU.Add(filename)
+        RefreshStatus()
     End Sub
 
     ''' <summary>

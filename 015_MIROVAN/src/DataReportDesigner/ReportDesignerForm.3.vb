@@ -32,7 +32,15 @@ Partial Public Class ReportDesignerForm
     Private Sub OnShapeSelectClick(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub OnDesignerShown()
+    Private Sub OnDesignerShown() Handles Me.Shown
+        If MRU Is Nothing Then
+            MRU = New MIROVAN.UtilityLibrary.MRUFileManager()
+            ' The manager's own menu filling shortens paths through shlwapi, which Mono lacks; the
+            ' recent files menu is filled from its Items when it opens.
+            MRU.Initialize("Software\MIROVAN\IndigoDRD\ReportDesigner\MRU")
+            MRU.LoadFromRegistry()
+        End If
+        RefreshMenus()
     End Sub
 
     Private Sub OnFunctionsReferenceMenuClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -110,7 +118,10 @@ Partial Public Class ReportDesignerForm
     Private Sub OnPageLayoutMenuClick(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub OnPageSetupMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPageSetupMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click
+        PreparePrint()
+        PageSetupDialog1.Document = m_printDocument
+        PageSetupDialog1.ShowDialog(Me)
     End Sub
 
     Private Sub ApplyPageSetup()
@@ -119,10 +130,20 @@ Partial Public Class ReportDesignerForm
     Private Sub OnPrintSetupMenuClick(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub OnPrintPreviewMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPrintPreviewMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePreviewReport.Click, PrintPreviewToolStripButton.Click
+        PreparePrint()
+        Using preview As New PrintPreviewDialog()
+            preview.Document = m_printDocument
+            preview.ShowDialog(Me)
+        End Using
     End Sub
 
-    Private Sub OnPrintMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPrintMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePrint.Click
+        PreparePrint()
+        Using dialog As New PrintDialog()
+            dialog.Document = m_printDocument
+            If dialog.ShowDialog(Me) = DialogResult.OK Then PrintReport()
+        End Using
     End Sub
 
     Private Sub ClearPrintFormatter()
@@ -141,9 +162,39 @@ Partial Public Class ReportDesignerForm
     End Sub
 
     Public Sub PrintReport()
+        PreparePrint()
+        m_printDocument.Print()
     End Sub
 
+    ''' <summary>
+    ''' Sets up the print document over the report's output text (the report XML while nothing is
+    ''' built), from its first line.
+    ''' </summary>
     Private Sub PreparePrint()
+        If m_printDocument Is Nothing Then
+            m_printDocument = New System.Drawing.Printing.PrintDocument()
+            AddHandler m_printDocument.PrintPage, AddressOf OnPrintPage
+        End If
+        If g_printerSettings IsNot Nothing Then m_printDocument.PrinterSettings = g_printerSettings
+        m_printDocument.DocumentName = If(String.IsNullOrEmpty(ReportFileName), "Report", IO.Path.GetFileName(ReportFileName))
+        Dim text As String = If(DRSReportViewer IsNot Nothing AndAlso DRSReportViewer.HasContent, DRSReportViewer.ReportText, ReportXML)
+        m_printLines = If(text, "").Replace(vbCrLf, vbLf).Split(CChar(vbLf))
+        m_printLine = 0
+    End Sub
+
+    Private m_printLines() As String
+    Private m_printLine As Integer
+
+    Private Sub OnPrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Dim y As Single = e.MarginBounds.Top
+        Dim lineHeight As Single = Me.Font.GetHeight(e.Graphics)
+        While m_printLine < m_printLines.Length AndAlso y + lineHeight <= e.MarginBounds.Bottom
+            e.Graphics.DrawString(m_printLines(m_printLine), Me.Font, Brushes.Black, e.MarginBounds.Left, y)
+            y += lineHeight
+            m_printLine += 1
+        End While
+        e.HasMorePages = m_printLine < m_printLines.Length
+        If Not e.HasMorePages Then m_printLine = 0
     End Sub
 
     Private Sub EditShapeText(ByVal editorService As IWindowsFormsEditorService, ByRef shapeText As ReportShapeText, ByRef result As DialogResult)
@@ -269,7 +320,26 @@ Partial Public Class ReportDesignerForm
     Private Sub OnMenuItemClick1(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
+    ''' <summary>
+    ''' Shows the report XML: the item tree, the report XML tab, the title and the status.
+    ''' </summary>
     Private Sub RefreshDesigner()
+        m_reportDocument = New Xml.XmlDocument()
+        Try
+            If String.IsNullOrWhiteSpace(ReportXML) Then
+                m_reportDocument.AppendChild(m_reportDocument.CreateElement("Report"))
+            Else
+                m_reportDocument.LoadXml(ReportXML)
+            End If
+            ToolStripStatus.Text = "Ready"
+        Catch ex As Xml.XmlException
+            m_reportDocument = Nothing
+            ToolStripStatus.Text = "The report XML is not valid: " & ex.Message
+        End Try
+        XmlReport.Text = If(ReportXML, "")
+        LoadReportTree()
+        RefreshStatus()
+        RefreshMenus()
     End Sub
 
     Private Sub EditExpressionText(ByVal editorService As IWindowsFormsEditorService, ByRef text As String, ByRef result As DialogResult)
@@ -315,12 +385,31 @@ Partial Public Class ReportDesignerForm
     End Sub
 
     Private Sub RefreshToolbars()
+        Dim hasItem As Boolean = trvReport.SelectedNode IsNot Nothing AndAlso trvReport.SelectedNode.Parent IsNot Nothing
+        MoveUpToolStripButton.Enabled = hasItem
+        MoveDownToolStripButton.Enabled = hasItem
+        NewReportItemButton.Enabled = m_reportDocument IsNot Nothing
+        btnCloseDataSource.Enabled = m_dataSet IsNot Nothing
     End Sub
 
     Private Sub RefreshMenus()
+        Dim hasItem As Boolean = trvReport.SelectedNode IsNot Nothing AndAlso trvReport.SelectedNode.Parent IsNot Nothing
+        For Each item As ToolStripItem In New ToolStripItem() {mnuCutToolStripMenuItem, mnuCopyToolStripMenuItem, mnuDeleteReportItem, mnuMoveUpToolStripMenuItem, mnuMoveDownToolStripMenuItem, CutTreeContextMenu, CopyTreeContextMenu, DeleteTreeContextMenu, MoveUpTreeContextMenu, MoveDownTreeContextMenu}
+            item.Enabled = hasItem
+        Next
+        mnuPasteToolStripMenuItem.Enabled = ReportCutCopyNode IsNot Nothing AndAlso m_reportDocument IsNot Nothing
+        PasteTreeContextMenu.Enabled = mnuPasteToolStripMenuItem.Enabled
+        mnuNewReportItem.Enabled = m_reportDocument IsNot Nothing
+        mnuFileCloseDataSource.Enabled = m_dataSet IsNot Nothing
+        ShowBuildLogToolStripMenuItem.Enabled = Reporting IsNot Nothing
+        RefreshToolbars()
     End Sub
 
     Private Sub RefreshStatus()
+        Dim name As String = If(String.IsNullOrEmpty(ReportFileName), "New Report", IO.Path.GetFileName(ReportFileName))
+        Me.Text = If(String.IsNullOrEmpty(FormTitlePrefix), "Report Designer", FormTitlePrefix) & " - [" & name & If(IsDirty, " *", "") & "]"
+        ToolStripStatusFileName.Text = If(ReportFileName, "")
+        ToolStripStatusConnected.Text = If(m_dataSet Is Nothing, "Not Connected", "Connected: " & m_dataSet.DataSetName)
     End Sub
 
     Private Sub EditNoteText(ByVal editorService As IWindowsFormsEditorService, ByRef text As String, ByRef result As DialogResult)
@@ -331,6 +420,320 @@ Partial Public Class ReportDesignerForm
 
     Private Sub EditTextWithSize(ByVal editorService As IWindowsFormsEditorService, ByRef text As String, ByRef result As DialogResult, ByVal multiline As Boolean, ByVal editorSize As Size)
     End Sub
+
+#Region " Report File, Items, Data and Build "
+
+    ''' <summary>
+    ''' The report XML as a document: the item tree's nodes hold its elements (Nothing while the
+    ''' report XML is not valid).
+    ''' </summary>
+    Private m_reportDocument As Xml.XmlDocument
+    ''' <summary>
+    ''' The report's open data source (Nothing while none is open).
+    ''' </summary>
+    Private m_dataSet As DataSet
+
+    Private Sub OnNewFileClick(ByVal sender As Object, ByVal e As EventArgs) Handles newToolStripMenuItem.Click, mnuFileCloseReport.Click
+        NewFile("")
+    End Sub
+
+    Private Sub OnOpenReportClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenReport.Click, OpenToolStripButton.Click
+        Using dialog As New OpenFileDialog()
+            dialog.Filter = saveFileDialog1.Filter
+            If dialog.ShowDialog(Me) = DialogResult.OK Then OpenMRUFile(dialog.FileName)
+        End Using
+    End Sub
+
+    Private Sub OnRecentFilesOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFile.DropDownOpening
+        mnuFileRecent.DropDownItems.Clear()
+        If MRU Is Nothing Then Exit Sub
+        For Each item As MRUFileItem In MRU.Items
+            mnuFileRecent.DropDownItems.Add(New ToolStripMenuItem(item.FileName) With {.Tag = item.FileName})
+        Next
+    End Sub
+
+    Private Sub OnRecentFileClick(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles mnuFileRecent.DropDownItemClicked
+        Dim filename As String = TryCast(e.ClickedItem.Tag, String)
+        If filename Is Nothing Then Exit Sub
+        If Not IO.File.Exists(filename) Then
+            MRU.Remove(filename)
+            ToolStripStatus.Text = "The file is not found: " & filename
+            Exit Sub
+        End If
+        OpenMRUFile(filename)
+    End Sub
+
+    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click
+        If String.IsNullOrEmpty(ReportFileName) Then
+            OnSaveAsClick(sender, e)
+        Else
+            SaveFile(ReportFileName)
+        End If
+    End Sub
+
+    Private Sub OnSaveAsClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveAs.Click
+        saveFileDialog1.FileName = If(ReportFileName, "")
+        If saveFileDialog1.ShowDialog(Me) = DialogResult.OK Then SaveFile(saveFileDialog1.FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the report XML to the file and makes it the report's file.
+    ''' </summary>
+    Public Sub SaveFile(ByVal filename As String)
+        ApplyReportXMLText()
+        IO.File.WriteAllText(filename, If(ReportXML, ""))
+        ReportFileName = filename
+        If MRU IsNot Nothing Then MRU.Add(filename)
+        SetIsDirty(True)
+    End Sub
+
+    Private Sub OnSaveHTMLClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveHTML.Click
+        Using dialog As New SaveFileDialog()
+            dialog.Filter = "HTML files (*.html)|*.html|All files (*.*)|*.*"
+            If dialog.ShowDialog(Me) = DialogResult.OK Then IO.File.WriteAllText(dialog.FileName, If(DRSReportViewer.ReportText, ""))
+        End Using
+    End Sub
+
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Fills the item tree from the report document: one node per element that holds elements,
+    ''' named by its element and its Name; elements holding only text are the item's properties.
+    ''' </summary>
+    Private Sub LoadReportTree(Optional ByVal selectElement As Xml.XmlElement = Nothing)
+        trvReport.BeginUpdate()
+        trvReport.Nodes.Clear()
+        If m_reportDocument IsNot Nothing AndAlso m_reportDocument.DocumentElement IsNot Nothing Then
+            Dim root As TreeNode = AddReportNode(trvReport.Nodes, m_reportDocument.DocumentElement, selectElement)
+            root.Expand()
+            If trvReport.SelectedNode Is Nothing Then trvReport.SelectedNode = root
+        End If
+        trvReport.EndUpdate()
+        If trvReport.SelectedNode IsNot Nothing Then trvReport.SelectedNode.EnsureVisible()
+        ShowItemProperties()
+    End Sub
+
+    Private Function AddReportNode(ByVal nodes As TreeNodeCollection, ByVal element As Xml.XmlElement, ByVal selectElement As Xml.XmlElement) As TreeNode
+        Dim node As TreeNode = nodes.Add(ReportNodeText(element))
+        node.Tag = element
+        For Each child As Xml.XmlNode In element.ChildNodes
+            Dim childElement = TryCast(child, Xml.XmlElement)
+            If childElement IsNot Nothing AndAlso IsReportItem(childElement) Then AddReportNode(node.Nodes, childElement, selectElement)
+        Next
+        If element Is selectElement Then
+            trvReport.SelectedNode = node
+            node.Expand()
+        End If
+        Return node
+    End Function
+
+    Private Shared Function IsReportItem(ByVal element As Xml.XmlElement) As Boolean
+        Return element.SelectSingleNode("*") IsNot Nothing
+    End Function
+
+    Private Shared Function ReportNodeText(ByVal element As Xml.XmlElement) As String
+        Dim name As Xml.XmlNode = element.SelectSingleNode("Name")
+        If name Is Nothing OrElse name.SelectSingleNode("*") IsNot Nothing OrElse name.InnerText = "" Then Return element.Name
+        Return element.Name & ": " & name.InnerText
+    End Function
+
+    Private ReadOnly Property SelectedElement As Xml.XmlElement
+        Get
+            If trvReport.SelectedNode Is Nothing Then Return Nothing
+            Return TryCast(trvReport.SelectedNode.Tag, Xml.XmlElement)
+        End Get
+    End Property
+
+    Private Sub OnReportTreeAfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles trvReport.AfterSelect
+        ShowItemProperties()
+        RefreshMenus()
+    End Sub
+
+    Private Sub ShowItemProperties()
+        ItemProperties.SelectedObject = SelectedElement
+        lblReportItem.Text = If(trvReport.SelectedNode Is Nothing, "Report Item", trvReport.SelectedNode.Text)
+    End Sub
+
+    ''' <summary>
+    ''' After a change to the report document: the report XML, its tab and the tree follow it.
+    ''' </summary>
+    Private Sub ReportDocumentChanged(Optional ByVal selectElement As Xml.XmlElement = Nothing)
+        ReportXML = FormatReportXML(m_reportDocument)
+        XmlReport.Text = ReportXML
+        XmlReportModified = True
+        LoadReportTree(selectElement)
+        RefreshStatus()
+        RefreshMenus()
+    End Sub
+
+    Private Shared Function FormatReportXML(ByVal document As Xml.XmlDocument) As String
+        Dim settings As New Xml.XmlWriterSettings With {.Indent = True, .OmitXmlDeclaration = document.FirstChild Is Nothing OrElse document.FirstChild.NodeType <> Xml.XmlNodeType.XmlDeclaration}
+        Dim text As New IO.StringWriter()
+        Using writer = Xml.XmlWriter.Create(text, settings)
+            document.Save(writer)
+        End Using
+        Return text.ToString()
+    End Function
+
+    Private Sub OnItemPropertyValueChanged(ByVal s As Object, ByVal e As PropertyValueChangedEventArgs) Handles ItemProperties.PropertyValueChanged
+        ReportDocumentChanged(SelectedElement)
+    End Sub
+
+    ''' <summary>
+    ''' Report XML edited in its tab is taken as the report when the tab is left.
+    ''' </summary>
+    Private Sub OnReportViewDeselecting(ByVal sender As Object, ByVal e As TabControlCancelEventArgs) Handles tabReportView.Deselecting
+        If e.TabPage Is tabReportXML Then ApplyReportXMLText()
+    End Sub
+
+    Private Sub ApplyReportXMLText()
+        If XmlReport.Text = If(ReportXML, "") Then Exit Sub
+        ReportXML = XmlReport.Text
+        RefreshDesigner()
+        XmlReportModified = True
+        RefreshStatus()
+    End Sub
+
+    ''' <summary>
+    ''' Adds a new report item of the kind the menu item names under the selected item.
+    ''' </summary>
+    Private Sub OnNewReportItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles NewReportSectionToolStripMenuItem.Click, NewReportSectionButton.Click, NewReportGroupToolStripMenuItem.Click, NewReportGroupButton.Click, NewReportParagraphToolStripMenuItem.Click, NewReportParagraphButton.Click, NewReportDataTableToolStripMenuItem.Click, NewReportDataTableButton.Click, NewReportChartToolStripMenuItem.Click, NewReportChartButton.Click, NewQueryToolStripMenuItem.Click, NewReportQueryButton.Click, NewConstantToolStripMenuItem.Click, NewReportConstantButton.Click, NewImageToolStripMenuItem.Click, NewReportImageButton.Click, NewRuleToolStripMenuItem.Click, NewReportRuleButton.Click, NewSubReportToolStripMenuItem.Click, NewSubReportButton.Click
+        If m_reportDocument Is Nothing Then Exit Sub
+        Dim kind As String = CType(sender, ToolStripItem).Text.Replace(" ", "")
+        Dim parent As Xml.XmlElement = If(SelectedElement, m_reportDocument.DocumentElement)
+        Dim item As Xml.XmlElement = m_reportDocument.CreateElement(kind)
+        item.AppendChild(m_reportDocument.CreateElement("Name")).InnerText = kind & (parent.SelectNodes(kind).Count + 1).ToString()
+        parent.AppendChild(item)
+        ReportDocumentChanged(item)
+    End Sub
+
+    Private Sub OnCopyItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCopyToolStripMenuItem.Click, CopyTreeContextMenu.Click, mnuCutToolStripMenuItem.Click, CutTreeContextMenu.Click
+        Dim item As Xml.XmlElement = SelectedElement
+        If item Is Nothing OrElse item Is m_reportDocument.DocumentElement Then Exit Sub
+        ReportCutCopyNode = New TreeNode(trvReport.SelectedNode.Text) With {.Tag = item.CloneNode(True)}
+        If sender Is mnuCutToolStripMenuItem OrElse sender Is CutTreeContextMenu Then
+            Dim parent = CType(item.ParentNode, Xml.XmlElement)
+            parent.RemoveChild(item)
+            ReportDocumentChanged(parent)
+        Else
+            RefreshMenus()
+        End If
+    End Sub
+
+    Private Sub OnPasteItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPasteToolStripMenuItem.Click, PasteTreeContextMenu.Click
+        If ReportCutCopyNode Is Nothing OrElse m_reportDocument Is Nothing Then Exit Sub
+        Dim parent As Xml.XmlElement = If(SelectedElement, m_reportDocument.DocumentElement)
+        Dim item = CType(parent.AppendChild(m_reportDocument.ImportNode(CType(ReportCutCopyNode.Tag, Xml.XmlNode), True)), Xml.XmlElement)
+        ReportDocumentChanged(item)
+    End Sub
+
+    Private Sub OnDeleteItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDeleteReportItem.Click, DeleteTreeContextMenu.Click
+        Dim item As Xml.XmlElement = SelectedElement
+        If item Is Nothing OrElse item Is m_reportDocument.DocumentElement Then Exit Sub
+        Dim parent = CType(item.ParentNode, Xml.XmlElement)
+        parent.RemoveChild(item)
+        ReportDocumentChanged(parent)
+    End Sub
+
+    ''' <summary>
+    ''' Moves the selected item before the item above it, or after the item below it.
+    ''' </summary>
+    Private Sub OnMoveItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuMoveUpToolStripMenuItem.Click, MoveUpTreeContextMenu.Click, MoveUpToolStripButton.Click, mnuMoveDownToolStripMenuItem.Click, MoveDownTreeContextMenu.Click, MoveDownToolStripButton.Click
+        Dim item As Xml.XmlElement = SelectedElement
+        If item Is Nothing OrElse item Is m_reportDocument.DocumentElement Then Exit Sub
+        Dim up As Boolean = sender Is mnuMoveUpToolStripMenuItem OrElse sender Is MoveUpTreeContextMenu OrElse sender Is MoveUpToolStripButton
+        Dim node As TreeNode = If(up, trvReport.SelectedNode.PrevNode, trvReport.SelectedNode.NextNode)
+        If node Is Nothing Then Exit Sub
+        Dim parent As Xml.XmlNode = item.ParentNode
+        parent.RemoveChild(item)
+        If up Then
+            parent.InsertBefore(item, CType(node.Tag, Xml.XmlNode))
+        Else
+            parent.InsertAfter(item, CType(node.Tag, Xml.XmlNode))
+        End If
+        ReportDocumentChanged(item)
+    End Sub
+
+    ''' <summary>
+    ''' Opens an XML data file as the report's data source: its tables in the data source grid,
+    ''' its document in the data tab.
+    ''' </summary>
+    Private Sub OnOpenDataSourceClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click
+        Using dialog As New OpenFileDialog()
+            dialog.Filter = "XML data files (*.xml)|*.xml|All files (*.*)|*.*"
+            If dialog.ShowDialog(Me) = DialogResult.OK Then OpenDataSource(dialog.FileName)
+        End Using
+    End Sub
+
+    Public Sub OpenDataSource(ByVal filename As String)
+        Dim data As New DataSet(IO.Path.GetFileNameWithoutExtension(filename))
+        data.ReadXml(filename)
+        Dim document As New Xml.XmlDocument()
+        document.Load(filename)
+        m_dataSet = data
+        DataSourceProperties.SelectedObject = data
+        XmlDataTree.XmlDocument = document
+        RefreshStatus()
+        RefreshMenus()
+    End Sub
+
+    Private Sub OnCloseDataSourceClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseDataSource.Click, btnCloseDataSource.Click
+        m_dataSet = Nothing
+        DataSourceProperties.SelectedObject = Nothing
+        XmlDataTree.XmlDocument = Nothing
+        RefreshStatus()
+        RefreshMenus()
+    End Sub
+
+    ''' <summary>
+    ''' Builds the report through the report engine on the open data and shows its HTML output.
+    ''' </summary>
+    Private Sub OnBuildClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuBuildRun.Click, mnuBuildReload.Click, ExecuteToolStripButton.Click
+        ApplyReportXMLText()
+        m_inBuild = True
+        Try
+            rptEngineObject = New MIROVAN.DataReportEngine.Reporting()
+            If Not rptEngineObject.LoadReport(If(ReportXML, "")) Then
+                ToolStripStatus.Text = "The report could not be loaded."
+                Exit Sub
+            End If
+            If m_dataSet IsNot Nothing Then rptEngineObject.LoadData(m_dataSet)
+            rptEngineObject.Build()
+            Dim html As String = rptEngineObject.GetHTML()
+            Reporting = rptEngineObject
+            reportExecuted = True
+            DRSReportViewer.LoadHTML(If(html, ""))
+            tabReportView.SelectedTab = tabOutputHTML
+            ToolStripStatus.Text = If(String.IsNullOrEmpty(html), "Built: the report engine gave no output.", "Built.")
+            If BuildLogform IsNot Nothing AndAlso Not BuildLogform.IsDisposed Then
+                BuildLogform.Report = Reporting.Report
+                BuildLogform.LoadData()
+            End If
+        Catch ex As Exception
+            _LastException = ex
+            ToolStripStatus.Text = "Build failed: " & ex.Message
+        Finally
+            m_inBuild = False
+            RefreshMenus()
+        End Try
+    End Sub
+
+    Private Sub OnValidateClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuBuildValidate.Click
+        ApplyReportXMLText()
+        If m_reportDocument IsNot Nothing Then ToolStripStatus.Text = "The report XML is valid."
+    End Sub
+
+    Private Sub OnShowBuildLogClick(ByVal sender As Object, ByVal e As EventArgs) Handles ShowBuildLogToolStripMenuItem.Click
+        If BuildLogform Is Nothing OrElse BuildLogform.IsDisposed Then BuildLogform = New ReportBuildLogForm()
+        If Reporting IsNot Nothing Then BuildLogform.Report = Reporting.Report
+        BuildLogform.LoadData()
+        BuildLogform.Show(Me)
+        BuildLogform.BringToFront()
+    End Sub
+
+#End Region
 
 #End Region 'Event Handlers
 
