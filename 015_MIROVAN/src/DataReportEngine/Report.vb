@@ -232,7 +232,7 @@ Namespace DataReportEngine
         ''' </summary>
         <XmlIgnore(), Browsable(False)> Public ReadOnly Property Reporting() As Reporting
             Get
-                Return Nothing
+                Return _reporting
             End Get
         End Property
 
@@ -325,9 +325,10 @@ Namespace DataReportEngine
          DisplayName("Name"), Category("Report")>
         Public Property Name() As String
             Get
-                Return Nothing
+                Return _name
             End Get
             Set(ByVal Value As String)
+                _name = Value
             End Set
         End Property
 
@@ -336,9 +337,10 @@ Namespace DataReportEngine
          DisplayName("Title"), Category("Report")>
         Public Property Title() As String
             Get
-                Return Nothing
+                Return _title
             End Get
             Set(ByVal Value As String)
+                _title = Value
             End Set
         End Property
 
@@ -881,7 +883,8 @@ Namespace DataReportEngine
          XmlIgnore()>
         Public ReadOnly Property Log() As ReportBuildLog
             Get
-                Return Nothing
+                If _buildlog Is Nothing Then _buildlog = New ReportBuildLog()
+                Return _buildlog
             End Get
         End Property
 
@@ -1467,9 +1470,11 @@ Namespace DataReportEngine
          XmlIgnore>
         Public Property DataXML() As String
             Get
-                Return Nothing
+                Return _xml
             End Get
             Set(ByVal value As String)
+                _xml = value
+                _xdmdata = Nothing
             End Set
         End Property
 
@@ -1490,9 +1495,10 @@ Namespace DataReportEngine
         <Browsable(False), XmlIgnore()>
         Public Overloads Property DataSource() As Object
             Get
-                Return Nothing
+                Return _datasource
             End Get
             Set(ByVal value As Object)
+                _datasource = value
             End Set
         End Property
 
@@ -1502,7 +1508,8 @@ Namespace DataReportEngine
         ''' </summary>
         <XmlIgnore(), Browsable(False)> Public ReadOnly Property DataXDM() As XdmNode
             Get
-                Return Nothing
+                If _xdmdata Is Nothing Then LoadXDM()
+                Return _xdmdata
             End Get
         End Property
 
@@ -1688,7 +1695,9 @@ Namespace DataReportEngine
         ''' </summary>
         Public Overloads Function LoadXDM() As XdmNode
 
-            Return Nothing
+            If String.IsNullOrEmpty(_xml) Then Return Nothing
+            _xdmdata = LoadXDM(_xml)
+            Return _xdmdata
 
         End Function
 
@@ -1701,6 +1710,21 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The Report Data.</param>
         Public Overloads Sub LoadData(ByVal e As Object)
+
+            If TypeOf e Is DataSet Then
+                LoadData(DirectCast(e, DataSet))
+            ElseIf TypeOf e Is DataTable Then
+                Dim table As DataTable = DirectCast(e, DataTable)
+                If table.DataSet Is Nothing Then
+                    Dim data As New DataSet()
+                    data.Tables.Add(table)
+                End If
+                LoadData(table.DataSet)
+            ElseIf TypeOf e Is XmlDocument Then
+                LoadData(DirectCast(e, XmlDocument))
+            ElseIf e IsNot Nothing Then
+                LoadData(e.ToString())
+            End If
 
         End Sub
 
@@ -1770,9 +1794,14 @@ Namespace DataReportEngine
         ''' <param name="e">The Location of the File.</param>
         Public Overloads Sub LoadData(ByVal e As String)
 
+            LoadXMLDocument(e)
+
         End Sub
 
         Private Sub LoadXMLDocument(ByVal e As String, Optional ByVal p As String = "")
+            Dim doc As New XmlDocument()
+            If e.TrimStart().StartsWith("<") Then doc.LoadXml(e) Else doc.Load(e)
+            LoadData(doc)
         End Sub
 
         ''' <summary>
@@ -1815,6 +1844,11 @@ Namespace DataReportEngine
         ''' <param name="e">The DataSet.</param>
         Public Overloads Sub LoadData(ByVal e As DataSet)
 
+            _datasource = e
+            Me.DataXML = e.GetXml()
+            Log.Write("LoadData", ReportBuildItem.BuildStatuses.Success, "Report data loaded: " & e.Tables.Count & " table(s).")
+            RaiseEvent DataLoaded()
+
         End Sub
 
         ''' <summary>
@@ -1822,6 +1856,13 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The XML Document.</param>
         Public Overloads Sub LoadData(ByVal e As XmlDocument)
+
+            Dim data As New DataSet()
+            data.ReadXml(New XmlNodeReader(e))
+            _datasource = data
+            Me.DataXML = e.OuterXml
+            Log.Write("LoadData", ReportBuildItem.BuildStatuses.Success, "Report data loaded from XML.")
+            RaiseEvent DataLoaded()
 
         End Sub
 
@@ -1840,7 +1881,9 @@ Namespace DataReportEngine
         ''' </summary>
         Public Overloads Function LoadXDM(ByVal e As String) As XdmNode
 
-            Return Nothing
+            Dim doc As New XmlDocument()
+            doc.LoadXml(e)
+            Return New Processor().NewDocumentBuilder().Build(doc)
         End Function
 
 #End Region
@@ -1856,7 +1899,7 @@ Namespace DataReportEngine
         <XmlIgnore(), Browsable(False)>
         Public ReadOnly Property HasData() As Boolean
             Get
-                Return True
+                Return Not String.IsNullOrEmpty(_xml)
             End Get
         End Property
 
@@ -1866,7 +1909,7 @@ Namespace DataReportEngine
         ''' <returns>The Report Data XML as String.</returns>
         Public Function GetDataXML() As String
 
-            Return Nothing
+            Return _xml
 
         End Function
 
@@ -2146,7 +2189,7 @@ Namespace DataReportEngine
                                                 Optional ByVal x As String = "",
                                                 Optional ByVal y As String = "") As Boolean
 
-            Return True
+            Return RuleToBoolean(e, p, s, x, DirectCast(Me.DataXDM, XdmItem))
         End Function
 
         ''' <summary>
@@ -2161,7 +2204,10 @@ Namespace DataReportEngine
                                                              ByVal x As String,
                                                              ByVal y As XdmItem) As Boolean
 
-            Return True
+            If String.IsNullOrEmpty(e) OrElse s = ReportCondition.RuleTypes.None Then Return True
+            If y Is Nothing Then y = New Processor().NewDocumentBuilder().Build(New XmlDocument())
+            If s = ReportCondition.RuleTypes.Python Then Return CBool(EvaluatePython(e, p, y))
+            Return CBool(DirectCast(EvaluateXPath("boolean(" & e & ")", y, x).First(), XdmAtomicValue).Value())
 
         End Function
 
@@ -2182,7 +2228,7 @@ Namespace DataReportEngine
                                        ByVal x As String,
                                        Optional ByVal y As String = "") As String
 
-            Return Nothing
+            Return GetValue(EvaluateXQuery(e, s, x)).ToString()
 
         End Function
 
@@ -2198,7 +2244,7 @@ Namespace DataReportEngine
                                         Optional ByVal y As String = "",
                                         Optional ByVal [as] As Boolean = False) As String
 
-            Return Nothing
+            Return GetValue(EvaluateXQuery(e, s, x)).ToString()
 
         End Function
 
@@ -2208,13 +2254,19 @@ Namespace DataReportEngine
         ''' <param name="e">The XQuery / XPath Expression.</param>
         Public Function EvaluateExpression(ByVal e As String) As String
 
-            Return Nothing
+            If Me.DataXDM Is Nothing Then Return Nothing
+            Return GetValue(EvaluateXPath(e, Me.DataXDM)).ToString()
 
         End Function
 
         Private Function GetValue(ByVal e As XdmValue) As StringBuilder
 
-            Return Nothing
+            Dim value As New StringBuilder()
+            For Each item As XdmItem In e
+                Dim node As XdmNode = TryCast(item, XdmNode)
+                value.Append(If(node IsNot Nothing, node.StringValue, item.ToString()))
+            Next
+            Return value
 
         End Function
 
@@ -2228,7 +2280,9 @@ Namespace DataReportEngine
                                         ByVal p As XdmItem,
                                         Optional ByVal s As String = "",
                                         Optional ByVal x As String = "") As XdmValue
-            Return Nothing
+            Dim selector As XPathSelector = New Processor().NewXPathCompiler().Compile(e).Load()
+            selector.ContextItem = p
+            Return selector.Evaluate()
         End Function
 
         ''' <summary>
@@ -2238,7 +2292,7 @@ Namespace DataReportEngine
                                        ByVal p As XdmItem,
                                        ByVal s As ReportNamespace) As XdmValue
 
-            Return Nothing
+            Return EvaluateXQuery(e, p, "")
 
         End Function
 
@@ -2250,7 +2304,9 @@ Namespace DataReportEngine
                                        Optional ByVal s As String = "",
                                        Optional ByVal x As String = "") As XdmValue
 
-            Return Nothing
+            Dim evaluator As XQueryEvaluator = New Processor().NewXQueryCompiler().Compile(e).Load()
+            evaluator.ContextItem = p
+            Return evaluator.Evaluate()
 
         End Function
 
@@ -2268,7 +2324,7 @@ Namespace DataReportEngine
                               ByVal p As XdmItem,
                               Optional ByVal s As ReportNamespace = Nothing) As String
 
-            Return Nothing
+            Return EvaluatePython(e, "", p, s)
 
         End Function
 
@@ -2281,7 +2337,7 @@ Namespace DataReportEngine
                               ByVal s As String,
                               ByVal x As String) As String
 
-            Return Nothing
+            Return EvaluatePython(e, s, p)
         End Function
 
         ''' <summary>
@@ -2292,7 +2348,7 @@ Namespace DataReportEngine
                               ByVal p As String,
                               Optional ByVal s As ReportNamespace = Nothing) As String
 
-            Return Nothing
+            Return EvaluatePython(e, p, DirectCast(Me.DataXDM, XdmItem), s)
 
         End Function
 
@@ -2309,7 +2365,12 @@ Namespace DataReportEngine
                                         Optional ByVal y As String = "",
                                         Optional ByVal [as] As Boolean = False) As String
 
-            Return Nothing
+            Using host As New PythonScriptHost()
+                host.RegisterVariable("context", If(s Is Nothing, Nothing, s.ToString()))
+                host.RegisterVariable("data", _xml)
+                Dim result As Object = host.Execute(e)
+                Return If(result IsNot Nothing, Convert.ToString(result, Globalization.CultureInfo.InvariantCulture), host.GetOutput())
+            End Using
 
         End Function
 
