@@ -327,7 +327,7 @@ Partial Public Class ReportDesignerForm
         m_reportDocument = New Xml.XmlDocument()
         Try
             If String.IsNullOrWhiteSpace(ReportXML) Then
-                m_reportDocument.AppendChild(m_reportDocument.CreateElement("Report"))
+                m_reportDocument.AppendChild(m_reportDocument.CreateElement("Reporting"))
             Else
                 m_reportDocument.LoadXml(ReportXML)
             End If
@@ -518,15 +518,59 @@ Partial Public Class ReportDesignerForm
     Private Function AddReportNode(ByVal nodes As TreeNodeCollection, ByVal element As Xml.XmlElement, ByVal selectElement As Xml.XmlElement) As TreeNode
         Dim node As TreeNode = nodes.Add(ReportNodeText(element))
         node.Tag = element
-        For Each child As Xml.XmlNode In element.ChildNodes
-            Dim childElement = TryCast(child, Xml.XmlElement)
-            If childElement IsNot Nothing AndAlso IsReportItem(childElement) Then AddReportNode(node.Nodes, childElement, selectElement)
-        Next
+        AddReportNodes(node, element, selectElement)
         If element Is selectElement Then
             trvReport.SelectedNode = node
             node.Expand()
         End If
         Return node
+    End Function
+
+    ''' <summary>
+    ''' Adds the items an element holds; the ReportSections and ReportItems lists that hold them
+    ''' are no items of their own.
+    ''' </summary>
+    Private Sub AddReportNodes(ByVal node As TreeNode, ByVal element As Xml.XmlElement, ByVal selectElement As Xml.XmlElement)
+        For Each child As Xml.XmlNode In element.ChildNodes
+            Dim childElement = TryCast(child, Xml.XmlElement)
+            If childElement Is Nothing OrElse Not IsReportItem(childElement) Then Continue For
+            If IsItemList(childElement) Then
+                AddReportNodes(node, childElement, selectElement)
+            Else
+                AddReportNode(node.Nodes, childElement, selectElement)
+            End If
+        Next
+    End Sub
+
+    Private Shared Function IsItemList(ByVal element As Xml.XmlElement) As Boolean
+        Return element.Name = "ReportSections" OrElse element.Name = "ReportItems"
+    End Function
+
+    ''' <summary>
+    ''' The item that holds an item (not the list it sits in).
+    ''' </summary>
+    Private Shared Function ParentItem(ByVal element As Xml.XmlElement) As Xml.XmlElement
+        Dim parent = TryCast(element.ParentNode, Xml.XmlElement)
+        If parent IsNot Nothing AndAlso IsItemList(parent) Then parent = TryCast(parent.ParentNode, Xml.XmlElement)
+        Return parent
+    End Function
+
+    ''' <summary>
+    ''' The list a new or pasted item of the given element name goes in: a section in the report's
+    ''' sections, any other item in the items of the selected item. Nothing (with a message) when
+    ''' no section or other item is selected to hold it.
+    ''' </summary>
+    Private Function ItemListFor(ByVal elementName As String) As Xml.XmlElement
+        Dim root As Xml.XmlElement = m_reportDocument.DocumentElement
+        Dim owner As Xml.XmlElement = If(elementName = "ReportSection", root, SelectedElement)
+        Dim listName As String = If(elementName = "ReportSection", "ReportSections", "ReportItems")
+        If owner Is Nothing OrElse owner Is root AndAlso listName = "ReportItems" OrElse owner.Name = "Report" AndAlso ParentItem(owner) Is root Then
+            ToolStripStatus.Text = "Select a section or another report item to hold the new item."
+            Return Nothing
+        End If
+        Dim list As Xml.XmlElement = owner(listName)
+        If list Is Nothing Then list = CType(owner.AppendChild(m_reportDocument.CreateElement(listName)), Xml.XmlElement)
+        Return list
     End Function
 
     Private Shared Function IsReportItem(ByVal element As Xml.XmlElement) As Boolean
@@ -601,10 +645,12 @@ Partial Public Class ReportDesignerForm
     ''' </summary>
     Private Sub OnNewReportItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles NewReportSectionToolStripMenuItem.Click, NewReportSectionButton.Click, NewReportGroupToolStripMenuItem.Click, NewReportGroupButton.Click, NewReportParagraphToolStripMenuItem.Click, NewReportParagraphButton.Click, NewReportDataTableToolStripMenuItem.Click, NewReportDataTableButton.Click, NewReportChartToolStripMenuItem.Click, NewReportChartButton.Click, NewQueryToolStripMenuItem.Click, NewReportQueryButton.Click, NewConstantToolStripMenuItem.Click, NewReportConstantButton.Click, NewImageToolStripMenuItem.Click, NewReportImageButton.Click, NewRuleToolStripMenuItem.Click, NewReportRuleButton.Click, NewSubReportToolStripMenuItem.Click, NewSubReportButton.Click
         If m_reportDocument Is Nothing Then Exit Sub
-        Dim kind As String = CType(sender, ToolStripItem).Text.Replace(" ", "")
-        Dim parent As Xml.XmlElement = If(SelectedElement, m_reportDocument.DocumentElement)
+        ' The element is named after the engine's class of the item (a rule is a ReportCondition).
+        Dim kind As String = "Report" & CType(sender, ToolStripItem).Text.Replace(" ", "").Replace("Rule", "Condition")
+        Dim parent As Xml.XmlElement = ItemListFor(kind)
+        If parent Is Nothing Then Exit Sub
         Dim item As Xml.XmlElement = m_reportDocument.CreateElement(kind)
-        item.AppendChild(m_reportDocument.CreateElement("Name")).InnerText = kind & (parent.SelectNodes(kind).Count + 1).ToString()
+        item.AppendChild(m_reportDocument.CreateElement("Name")).InnerText = kind.Substring(6) & (parent.SelectNodes(kind).Count + 1).ToString()
         parent.AppendChild(item)
         ReportDocumentChanged(item)
     End Sub
@@ -614,8 +660,8 @@ Partial Public Class ReportDesignerForm
         If item Is Nothing OrElse item Is m_reportDocument.DocumentElement Then Exit Sub
         ReportCutCopyNode = New TreeNode(trvReport.SelectedNode.Text) With {.Tag = item.CloneNode(True)}
         If sender Is mnuCutToolStripMenuItem OrElse sender Is CutTreeContextMenu Then
-            Dim parent = CType(item.ParentNode, Xml.XmlElement)
-            parent.RemoveChild(item)
+            Dim parent = ParentItem(item)
+            item.ParentNode.RemoveChild(item)
             ReportDocumentChanged(parent)
         Else
             RefreshMenus()
@@ -624,7 +670,8 @@ Partial Public Class ReportDesignerForm
 
     Private Sub OnPasteItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPasteToolStripMenuItem.Click, PasteTreeContextMenu.Click
         If ReportCutCopyNode Is Nothing OrElse m_reportDocument Is Nothing Then Exit Sub
-        Dim parent As Xml.XmlElement = If(SelectedElement, m_reportDocument.DocumentElement)
+        Dim parent As Xml.XmlElement = ItemListFor(CType(ReportCutCopyNode.Tag, Xml.XmlNode).Name)
+        If parent Is Nothing Then Exit Sub
         Dim item = CType(parent.AppendChild(m_reportDocument.ImportNode(CType(ReportCutCopyNode.Tag, Xml.XmlNode), True)), Xml.XmlElement)
         ReportDocumentChanged(item)
     End Sub
@@ -632,8 +679,8 @@ Partial Public Class ReportDesignerForm
     Private Sub OnDeleteItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDeleteReportItem.Click, DeleteTreeContextMenu.Click
         Dim item As Xml.XmlElement = SelectedElement
         If item Is Nothing OrElse item Is m_reportDocument.DocumentElement Then Exit Sub
-        Dim parent = CType(item.ParentNode, Xml.XmlElement)
-        parent.RemoveChild(item)
+        Dim parent = ParentItem(item)
+        item.ParentNode.RemoveChild(item)
         ReportDocumentChanged(parent)
     End Sub
 
@@ -645,7 +692,7 @@ Partial Public Class ReportDesignerForm
         If item Is Nothing OrElse item Is m_reportDocument.DocumentElement Then Exit Sub
         Dim up As Boolean = sender Is mnuMoveUpToolStripMenuItem OrElse sender Is MoveUpTreeContextMenu OrElse sender Is MoveUpToolStripButton
         Dim node As TreeNode = If(up, trvReport.SelectedNode.PrevNode, trvReport.SelectedNode.NextNode)
-        If node Is Nothing Then Exit Sub
+        If node Is Nothing OrElse CType(node.Tag, Xml.XmlNode).ParentNode IsNot item.ParentNode Then Exit Sub
         Dim parent As Xml.XmlNode = item.ParentNode
         parent.RemoveChild(item)
         If up Then
@@ -695,14 +742,14 @@ Partial Public Class ReportDesignerForm
         m_inBuild = True
         Try
             rptEngineObject = New MIROVAN.DataReportEngine.Reporting()
+            Reporting = rptEngineObject
             If Not rptEngineObject.LoadReport(If(ReportXML, "")) Then
-                ToolStripStatus.Text = "The report could not be loaded."
+                ToolStripStatus.Text = "The report could not be loaded: see the build log."
                 Exit Sub
             End If
             If m_dataSet IsNot Nothing Then rptEngineObject.LoadData(m_dataSet)
             rptEngineObject.Build()
             Dim html As String = rptEngineObject.GetHTML()
-            Reporting = rptEngineObject
             reportExecuted = True
             DRSReportViewer.LoadHTML(If(html, ""))
             tabReportView.SelectedTab = tabOutputHTML
