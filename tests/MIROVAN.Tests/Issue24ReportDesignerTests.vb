@@ -114,6 +114,8 @@ Public Class Issue24ReportDesignerTests
         Try
             designer.NewFile("<Reporting><Report><Name>R</Name></Report></Reporting>")
             Dim root = Function() designer.trvReport.Nodes(0)
+            designer.NewReportChartToolStripMenuItem.PerformClick()
+            Assert.StartsWith("Select a section", designer.ToolStripStatus.Text)
             designer.trvReport.SelectedNode = root()
             designer.NewReportSectionButton.PerformClick()
             designer.trvReport.SelectedNode = root()

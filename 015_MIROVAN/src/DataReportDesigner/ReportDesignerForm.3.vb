@@ -505,6 +505,7 @@ Partial Public Class ReportDesignerForm
     Private Sub LoadReportTree(Optional ByVal selectElement As Xml.XmlElement = Nothing)
         trvReport.BeginUpdate()
         trvReport.Nodes.Clear()
+        trvReport.SelectedNode = Nothing
         If m_reportDocument IsNot Nothing AndAlso m_reportDocument.DocumentElement IsNot Nothing Then
             Dim root As TreeNode = AddReportNode(trvReport.Nodes, m_reportDocument.DocumentElement, selectElement)
             root.Expand()
