@@ -60,7 +60,7 @@ Partial Public Class XQueryDesignerForm
     ''' <summary>
     ''' Insert > Insert Function: the function picked in the functions dialog goes into the command text.
     ''' </summary>
-    Private Sub InsertFunctionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertFunctionToolStripMenuItem.Click
+    Private Sub InsertFunctionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertFunctionToolStripMenuItem.Click, FunctionToolStripMenuButton.Click, QueryFunctionContextMenuItem.Click
         Using dialog As New InsertFunctionForm()
             If dialog.ShowDialog(Me) = DialogResult.OK Then txtCommandText.Text &= dialog.SelectedFunction
         End Using
@@ -232,17 +232,6 @@ Partial Public Class XQueryDesignerForm
         Using dlg As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             System.IO.File.WriteAllText(dlg.FileName, ResultXML)
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Adds the function picked in the Insert Function window to the end of the query.
-    ''' </summary>
-    Private Sub InsertFunctionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertFunctionToolStripMenuItem.Click, FunctionToolStripMenuButton.Click, QueryFunctionContextMenuItem.Click
-        Using dlg As New InsertFunctionForm()
-            If dlg.ShowDialog(Me) = DialogResult.OK AndAlso Not String.IsNullOrEmpty(dlg.SelectedFunction) Then
-                txtCommandText.Text &= dlg.SelectedFunction & "()"
-            End If
         End Using
     End Sub
 

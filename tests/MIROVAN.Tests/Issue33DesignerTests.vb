@@ -149,14 +149,14 @@ Public Class Issue33DesignerTests
             Assert.Equal("sum(//qty)", designer.txtCommandText.Text)
 
             Dim picked As String = Nothing
-            AnswerDialog(Of InsertFunctionForm)(designer, designer.InsertFunctionToolStripMenuItem,
+            AnswerDialog(Of InsertFunctionForm)(designer, designer.FunctionToolStripMenuButton,
                 Sub(dialog)
                     dialog.lsvItems.Items(3).Selected = True
                     picked = dialog.lsvItems.Items(3).Text
                     DirectCast(dialog.Controls.Find("btnOK", True)(0), Button).PerformClick()
                 End Sub)
             Assert.False(String.IsNullOrEmpty(picked))
-            Assert.Equal("sum(//qty)" & picked & "()", designer.txtCommandText.Text)
+            Assert.Equal("sum(//qty)" & picked, designer.txtCommandText.Text)
         End Using
     End Sub
 
