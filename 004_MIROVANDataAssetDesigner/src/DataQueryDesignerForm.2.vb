@@ -285,16 +285,50 @@ Partial Public Class DataQueryDesignerForm
     Private Sub EndUpdateToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
     End Sub
 
-    Private Sub ConnectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub ConnectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnOpenDataSource.Click, mnuFileOpenDataSource.Click
+        Using dlg As New OpenFileDialog With {.Filter = "Data files (*.csv;*.xml;*.json;*.xlsx;*.xls)|*.csv;*.xml;*.json;*.xlsx;*.xls|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            Select Case IO.Path.GetExtension(dlg.FileName).ToLowerInvariant()
+                Case ".xml" : DataSourceType = DataEngine.Core.DataSourceTypes.XML
+                Case ".json" : DataSourceType = DataEngine.Core.DataSourceTypes.JSon
+                Case ".xlsx" : DataSourceType = DataEngine.Core.DataSourceTypes.XLSX
+                Case ".xls" : DataSourceType = DataEngine.Core.DataSourceTypes.XLS
+                Case Else : DataSourceType = DataEngine.Core.DataSourceTypes.CSV
+            End Select
+            ConnectionString = dlg.FileName
+        End Using
+        ConnectDataSource()
     End Sub
 
-    Private Sub DisconnectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub DisconnectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCloseDataSource.Click, mnuFileCloseDataSource.Click
+        DisconnectDataSource()
     End Sub
 
-    Private Sub OpenProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub OpenProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileOpenProject.Click, mnuFileOpen.Click, OpenToolStripButton.Click
+        Using dlg As New OpenFileDialog With {.Filter = "Query projects (*.xml)|*.xml|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) = DialogResult.OK Then OpenFile(dlg.FileName)
+        End Using
     End Sub
 
-    Private Sub SaveProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    ''' <summary>
+    ''' Saves the project (its source, connection and command) as XML to the file named by the
+    ''' sender when it is a String (SaveFile), else to the project's file, asking for one if none.
+    ''' </summary>
+    Private Sub SaveProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileSaveProject.Click, mnuFileSave.Click, SaveToolStripButton.Click
+        Dim path As String = If(TryCast(e, String), FileName)
+        If String.IsNullOrEmpty(path) Then
+            Using dlg As New SaveFileDialog With {.Filter = "Query projects (*.xml)|*.xml|All files (*.*)|*.*"}
+                If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+                path = dlg.FileName
+            End Using
+        End If
+        SaveEditors()
+        Using writer As New IO.StreamWriter(path)
+            Dim serializer As New Xml.Serialization.XmlSerializer(GetType(DataAssetEngine.DataQueryFilterProject))
+            serializer.Serialize(writer, DataQueryProject)
+        End Using
+        FileNameTextBox.Text = path
+        ProjectStatus = 0
     End Sub
 
     Private Sub ContextMenuStrip_Opening(ByVal e As Object, ByVal as1 As System.ComponentModel.CancelEventArgs)
@@ -332,8 +366,24 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' Loads the schema.
     ''' </summary>
+    ''' <summary>
+    ''' Lists the tables of the result with their columns, and shows its XML and schema.
+    ''' </summary>
     Public Sub LoadSchema()
-
+        trvSchema.Nodes.Clear()
+        Dim ds As DataSet = TryCast(bindingSource.DataSource, DataSet)
+        If ds Is Nothing Then Return
+        For Each table As DataTable In ds.Tables
+            Dim node As TreeNode = trvSchema.Nodes.Add(table.TableName, table.TableName)
+            For Each column As DataColumn In table.Columns
+                node.Nodes.Add(column.ColumnName, column.ColumnName & " (" & column.DataType.Name & ")")
+            Next
+        Next
+        trvSchema.ExpandAll()
+        Dim doc As New Xml.XmlDocument()
+        doc.LoadXml(ds.GetXml())
+        XmlDataTree.XmlDocument = doc
+        XmlDataSchema.Text = DataXSD
     End Sub
 
     ''' <summary>
@@ -388,6 +438,9 @@ Partial Public Class DataQueryDesignerForm
     End Sub
 
     Private Sub SaveEditors()
+        CommandText = txtCommandText.Text
+        DataQueryProject.DataSourceType = DataSourceType
+        DataQueryProject.ConnectionString = ConnectionString
     End Sub
 
     Private Sub ResetEditors()
@@ -434,6 +487,17 @@ Partial Public Class DataQueryDesignerForm
 
     End Sub
 
+    Private Sub DataQueryDesignerForm_Load(ByVal e As Object, ByVal as1 As EventArgs) Handles Me.Load
+        If DataQueryProject Is Nothing Then NewProject()
+        txtCommandText.Text = CommandText
+        If Not String.IsNullOrEmpty(ConnectionString) Then ConnectDataSource()
+    End Sub
+
+    Private Sub NewToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles NewToolStripButton.Click, newToolStripMenuItem.Click
+        NewProject()
+        txtCommandText.Text = ""
+    End Sub
+
     Private Sub LoadDataCommand(Optional ByVal e As MIROVAN.DataAssetEngine.DataCommandQuery = Nothing)
     End Sub
 
@@ -441,12 +505,47 @@ Partial Public Class DataQueryDesignerForm
     End Sub
 
     Private Sub ConnectDataSource()
+        DataSourceNameTextBox.Text = ConnectionString
+        ToolStripStatusConnected.Text = DataSourceType.ToString() & ": " & ConnectionString
     End Sub
 
     Private Sub DisconnectDataSource()
+        ConnectionString = Nothing
+        DataSourceType = DataEngine.Core.DataSourceTypes.None
+        DataSourceNameTextBox.Text = ""
+        ToolStripStatusConnected.Text = "Not connected"
     End Sub
 
+    ''' <summary>
+    ''' Runs the command of the editor on the data source through the engine's data command query
+    ''' and shows its result: the rows, their XML, JSON and schema; an error goes to the message log.
+    ''' </summary>
     Private Sub ExecuteQuery()
+        CommandText = txtCommandText.Text
+        Dim query As New DataAssetEngine.DataCommandQuery(DataSourceType, ConnectionString)
+        query.CommandText = CommandText
+        DataCommand = query
+        If query.Execute() AndAlso TypeOf query.ResultData Is DataSet Then
+            Dim ds As DataSet = DirectCast(query.ResultData, DataSet)
+            bindingSource.DataSource = ds
+            If ds.Tables.Count > 0 Then bindingSource.DataMember = ds.Tables(0).TableName
+            DataTableResultsGrid.DataSource = Nothing
+            DataTableResultsGrid.DataSource = bindingSource
+            DataXML = query.ResultXML
+            DataXSD = query.ResultXSD
+            XmlDataResults.Text = query.ResultXML
+            JSonDataResults.Text = query.ResultJSon
+            ResultsStripRowCount.Text = String.Format("{0} row(s)", query.ResultRows)
+            LoadSchema()
+            lblStatus.Text = "Executed."
+        Else
+            lblStatus.Text = "Error: " & query.ExecuteError
+        End If
+        txtMessageLog.Text &= lblStatus.Text & vbCrLf
+    End Sub
+
+    Private Sub btnExecute_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click, QueryExecuteToolStripMenuRun.Click
+        ExecuteQuery()
     End Sub
 
     Private Sub ExecuteProcessing()
@@ -533,8 +632,20 @@ Partial Public Class DataQueryDesignerForm
     ''' Opens a file.
     ''' </summary>
     ''' <param name="e">The file name that is about to be opened.</param>
+    ''' <summary>
+    ''' Opens a saved project: its source, connection and command.
+    ''' </summary>
     Public Sub OpenFile(ByVal e As String)
-
+        Using reader As New IO.StreamReader(e)
+            Dim serializer As New Xml.Serialization.XmlSerializer(GetType(DataAssetEngine.DataQueryFilterProject))
+            DataQueryProject = DirectCast(serializer.Deserialize(reader), DataAssetEngine.DataQueryFilterProject)
+        End Using
+        DataSourceType = CType(DataQueryProject.DataSourceType, DataEngine.Core.DataSourceTypes)
+        ConnectionString = DataQueryProject.ConnectionString
+        txtCommandText.Text = CommandText
+        FileNameTextBox.Text = e
+        ConnectDataSource()
+        ProjectStatus = 0
     End Sub
 
     Private Sub RefreshProject()

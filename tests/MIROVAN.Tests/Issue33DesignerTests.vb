@@ -180,4 +180,25 @@ Public Class Issue33DesignerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DataQueryDesigner_SavesAndOpensItsProject()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".xml")
+        Using designer As New DataQueryDesignerForm()
+            designer.Show()
+            designer.DataSourceType = MIROVAN.DataEngine.Core.DataSourceTypes.CSV
+            designer.ConnectionString = "/data/orders.csv"
+            designer.txtCommandText.Text = "SELECT item FROM orders"
+            designer.FileNameTextBox.Text = path
+            designer.SaveToolStripButton.PerformClick()
+        End Using
+        Using designer As New DataQueryDesignerForm()
+            designer.Show()
+            designer.OpenMRUFile(path)
+            Assert.Equal("SELECT item FROM orders", designer.txtCommandText.Text)
+            Assert.Equal(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, designer.DataSourceType)
+            Assert.Equal("/data/orders.csv", designer.DataSourceNameTextBox.Text)
+        End Using
+        IO.File.Delete(path)
+    End Sub
+
 End Class
