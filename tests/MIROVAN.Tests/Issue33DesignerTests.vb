@@ -201,4 +201,26 @@ Public Class Issue33DesignerTests
         IO.File.Delete(path)
     End Sub
 
+    <Fact>
+    Public Sub DataQueryDesigner_ExecutesItsCommandOnACsvFile()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllText(path, "item,qty" & vbCrLf & "A1,2" & vbCrLf & """B,2"",5" & vbCrLf & "C3,7" & vbCrLf)
+        Using designer As New DataQueryDesignerForm()
+            designer.Show()
+            designer.DataSourceType = MIROVAN.DataEngine.Core.DataSourceTypes.CSV
+            designer.ConnectionString = path
+            designer.txtCommandText.Text = "SELECT item FROM orders WHERE qty > 3"
+            designer.btnExecute.PerformClick()
+            Assert.Equal("Executed.", designer.lblStatus.Text)
+            Assert.Equal(2, designer.bindingSource.Count)
+            Assert.Contains("<item>B,2</item>", designer.XmlDataResults.Text)
+            Assert.Equal("item (String)", designer.trvSchema.Nodes(0).Nodes(0).Text)
+
+            designer.ConnectionString = path & ".missing"
+            designer.btnExecute.PerformClick()
+            Assert.StartsWith("Error:", designer.lblStatus.Text)
+        End Using
+        IO.File.Delete(path)
+    End Sub
+
 End Class
