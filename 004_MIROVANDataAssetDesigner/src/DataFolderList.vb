@@ -67,7 +67,7 @@ Partial Public Class DataFolderList
     ''' </summary>
     Public Property SelectedGUID() As String
         Get
-
+            Return If(FolderTree.SelectedNode Is Nothing, Nothing, CStr(FolderTree.SelectedNode.Tag))
         End Get
         Set(ByVal value As String)
 
@@ -103,10 +103,10 @@ Partial Public Class DataFolderList
     ''' </summary>
     Public Property DataFolders() As MIROVAN.DataAssetEngine.DataFolders
         Get
-
+            Return m_DataFolders
         End Get
         Set(ByVal value As MIROVAN.DataAssetEngine.DataFolders)
-
+            m_DataFolders = value
         End Set
     End Property
 
@@ -115,10 +115,10 @@ Partial Public Class DataFolderList
     ''' </summary>
     Public Property FolderType() As MIROVAN.DataAssetEngine.DataFolder.FolderTypes
         Get
-
+            Return m_folderType
         End Get
         Set(ByVal value As MIROVAN.DataAssetEngine.DataFolder.FolderTypes)
-
+            m_folderType = value
         End Set
     End Property
 
@@ -151,7 +151,7 @@ Partial Public Class DataFolderList
     ''' </summary>
     Public ReadOnly Property FolderSelected() As Boolean
         Get
-            Return True
+            Return FolderTree.SelectedNode IsNot Nothing AndAlso FolderTree.SelectedNode.Parent IsNot Nothing
         End Get
     End Property
 
@@ -230,7 +230,7 @@ Partial Public Class DataFolderList
     ''' </summary>
     Public ReadOnly Property SelectedNode() As TreeNode
         Get
-
+            Return FolderTree.SelectedNode
         End Get
     End Property
 
@@ -257,7 +257,7 @@ Partial Public Class DataFolderList
     ''' </summary>
     Public ReadOnly Property SelectedText() As String
         Get
-
+            Return If(FolderTree.SelectedNode Is Nothing, Nothing, FolderTree.SelectedNode.Text)
         End Get
     End Property
 
@@ -266,7 +266,7 @@ Partial Public Class DataFolderList
     ''' </summary>
     Public ReadOnly Property SelectedID() As Integer
         Get
-
+            Return If(FolderTree.SelectedNode Is Nothing, 0, CInt(Val(FolderTree.SelectedNode.ToolTipText)))
         End Get
     End Property
 
@@ -275,7 +275,7 @@ Partial Public Class DataFolderList
     ''' </summary>
     Public ReadOnly Property SelectedKey() As String
         Get
-
+            Return If(FolderTree.SelectedNode Is Nothing, Nothing, FolderTree.SelectedNode.Name)
         End Get
     End Property
 
@@ -284,7 +284,7 @@ Partial Public Class DataFolderList
     ''' </summary>
     Public ReadOnly Property SelectedToolTip() As String
         Get
-
+            Return If(FolderTree.SelectedNode Is Nothing, Nothing, FolderTree.SelectedNode.ToolTipText)
         End Get
     End Property
 
@@ -321,13 +321,43 @@ Partial Public Class DataFolderList
         ' Runs after the Clear so the tree holds only the new root. Reversing the two steps would
         ' wipe the root just added.
         CreateRootNode()
+        AddFolderNodes()
     End Sub
 
     ''' <summary>
     ''' Displays the root node of the folder tree
     ''' </summary>
     Private Sub ShowFolderContexts()
+        FolderTree.Visible = m_ShowFolderContents
+    End Sub
 
+    ''' <summary>
+    ''' Adds the folders of DataFolders of this FolderType under their parent folders (the root
+    ''' for a folder without a known parent).
+    ''' </summary>
+    Private Sub AddFolderNodes()
+        If m_DataFolders Is Nothing OrElse FolderTree.Nodes.Count = 0 Then Return
+        Dim pending As New List(Of MIROVAN.DataAssetEngine.DataFolder)
+        For Each folder As MIROVAN.DataAssetEngine.DataFolder In m_DataFolders
+            If folder.FolderType = m_folderType Then pending.Add(folder)
+        Next
+        Do While pending.Count > 0
+            Dim added As Integer = 0
+            For Each folder As MIROVAN.DataAssetEngine.DataFolder In pending.ToArray()
+                Dim parents() As TreeNode = If(String.IsNullOrEmpty(folder.ParentGUID), New TreeNode() {}, FolderTree.Nodes.Find(folder.ParentGUID, True))
+                Dim isOrphan As Boolean = parents.Length = 0 AndAlso Not pending.Any(Function(f) f.GUID = folder.ParentGUID)
+                If parents.Length > 0 OrElse isOrphan Then
+                    Dim nodes As TreeNodeCollection = If(parents.Length > 0, parents(0).Nodes, FolderTree.Nodes(0).Nodes)
+                    Dim node As TreeNode = nodes.Add(folder.GUID, folder.FolderName)
+                    node.ToolTipText = CStr(folder.ID)
+                    node.Tag = folder.GUID
+                    pending.Remove(folder)
+                    added += 1
+                End If
+            Next
+            If added = 0 Then Exit Do
+        Loop
+        FolderTree.ExpandAll()
     End Sub
 
     ''' <summary>
@@ -378,6 +408,14 @@ Partial Public Class DataFolderList
                                 Optional ByVal sToolTipID As String = "") As TreeNode
 
         Dim node As System.Windows.Forms.TreeNode
+        ' The first node is the root; later ones go under the selected node, else the root.
+        If FolderTree.Nodes.Count = 0 Then
+            node = FolderTree.Nodes.Add(sKey, sText, sImageKey, sImageKey)
+        Else
+            node = If(FolderTree.SelectedNode, FolderTree.Nodes(0)).Nodes.Add(sKey, sText, sImageKey, sImageKey)
+        End If
+        node.ToolTipText = sToolTipText
+        node.Tag = If(String.IsNullOrEmpty(sToolTipID), sKey, sToolTipID)
         Return node
     End Function
 
@@ -436,6 +474,9 @@ Partial Public Class DataFolderList
     End Sub
 
     Private Sub FolderTree_NodeMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles FolderTree.NodeMouseClick
+        FolderTree.SelectedNode = e.Node
+        RaiseEvent NodeClick(e.Node)
+        RaiseEvent NodeClicked(New NodeClickEventArgs(e.Node))
     End Sub
 
     ''' <summary>

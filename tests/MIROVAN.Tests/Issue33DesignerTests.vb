@@ -223,4 +223,28 @@ Public Class Issue33DesignerTests
         IO.File.Delete(path)
     End Sub
 
+    <Fact>
+    Public Sub DataFolderList_ShowsItsRootAndAddedFoldersAndReportsTheSelectedOne()
+        Using host As New Form(), list As New DataFolderList()
+            host.Controls.Add(list)
+            host.Show()
+            list.FolderType = MIROVAN.DataAssetEngine.DataFolder.FolderTypes.Data_Output_Folder
+            list.LoadData()
+            Dim root As TreeNode = list.FolderTree.Nodes(0)
+            Assert.Equal("Data_Output_Folder", root.Text)
+            Assert.False(list.FolderSelected)
+
+            list.AddTreeNode("g-sales", "Sales", "7")
+            list.FolderTree.SelectedNode = root.Nodes(0)
+            list.AddTreeNode("g-2024", "2024", "8")
+            Assert.Equal("2024", root.Nodes(0).Nodes(0).Text)
+
+            list.FolderTree.SelectedNode = root.Nodes(0)
+            Assert.True(list.FolderSelected)
+            Assert.Equal("g-sales", list.SelectedGUID)
+            Assert.Equal(7, list.SelectedID)
+            Assert.Equal("Data_Output_Folder\Sales", list.GetFolderPath(list.SelectedNode))
+        End Using
+    End Sub
+
 End Class
