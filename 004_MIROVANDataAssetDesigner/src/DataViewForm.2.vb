@@ -159,7 +159,7 @@ Partial Public Class DataViewForm
     ''' Shows only the rows whose column holds the value of the data tree's selected text node (a
     ''' leaf under its element's node).
     ''' </summary>
-    Private Sub FilterTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FilterTreeViewContextMenu.Click
+    Private Sub FilterTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FilterTreeViewContextMenu.Click, FilterListToolStripButton.Click
         Dim node As TreeNode = XmlDataTree.SelectedNode
         If node Is Nothing OrElse node.Parent Is Nothing OrElse node.Nodes.Count > 0 Then Return
         Dim table As DataTable = DirectCast(DataSource, DataSet).Tables(bindingSource.DataMember)
@@ -170,6 +170,23 @@ Partial Public Class DataViewForm
         End If
         bindingSource.Filter = String.Format("[{0}] = '{1}'", column, node.Text.Replace("'", "''"))
         UpdateItemsCount()
+    End Sub
+
+    ''' <summary>
+    ''' Opens an XML file as the data set shown.
+    ''' </summary>
+    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click
+        Using dlg As New OpenFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            DataXML = IO.File.ReadAllText(dlg.FileName)
+            DataSource = Nothing
+            FileNameStatusLabel.Text = dlg.FileName
+        End Using
+        LoadData()
+    End Sub
+
+    Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click
+        LoadData()
     End Sub
 
     Private Sub ClearFilters_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearFilterTreeViewContextMenu.Click, ClearFiltersToolStripButton.Click, mnuDataClearFilters.Click

@@ -91,7 +91,7 @@ Public Class Issue33DesignerTests
             Assert.Equal(2, view.bindingSource.Count)
 
             view.XmlDataTree.SelectedNode = view.XmlDataTree.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
-            view.FilterTreeViewContextMenu.PerformClick()
+            view.FilterListToolStripButton.PerformClick()
             Assert.Equal(1, view.bindingSource.Count)
             Assert.Equal("1 item(s)", view.ItemsCountToolStripStatusLabel.Text)
             view.ClearFiltersToolStripButton.PerformClick()
