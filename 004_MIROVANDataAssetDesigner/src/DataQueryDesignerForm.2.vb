@@ -548,6 +548,33 @@ Partial Public Class DataQueryDesignerForm
         ExecuteQuery()
     End Sub
 
+    ''' <summary>
+    ''' Checks the command of the editor for the data source without running it.
+    ''' </summary>
+    Private Sub btnCheckSql_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCheckSql.Click
+        Dim query As New DataAssetEngine.DataCommandQuery(DataSourceType, ConnectionString)
+        lblStatus.Text = If(query.Check(txtCommandText.Text), "The command is valid.", "Error: " & query.ExecuteError)
+        txtMessageLog.Text &= lblStatus.Text & vbCrLf
+    End Sub
+
+    ''' <summary>
+    ''' Exports the result through the export dialog, in the format of the item clicked.
+    ''' </summary>
+    Private Sub mnuFileExport_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileExportXML.Click, mnuFileExportGridXML.Click, mnuFileExportCSV.Click, mnuFileExportGridCSV.Click, mnuFileExportJSon.Click, mnuFileExportGridJson.Click, mnuFileExportXLSX.Click, mnuFileExportGridXLSX.Click
+        If TypeOf bindingSource.DataSource IsNot DataSet Then Return
+        _exportForm = New DataExportForm With {.DataSet = DirectCast(bindingSource.DataSource, DataSet), .TableName = bindingSource.DataMember}
+        If e Is mnuFileExportCSV OrElse e Is mnuFileExportGridCSV Then
+            _exportForm.ExportFormat = "CSV"
+        ElseIf e Is mnuFileExportJSon OrElse e Is mnuFileExportGridJson Then
+            _exportForm.ExportFormat = "JSON"
+        ElseIf e Is mnuFileExportXLSX OrElse e Is mnuFileExportGridXLSX Then
+            _exportForm.ExportFormat = "XLSX"
+        Else
+            _exportForm.ExportFormat = "XML"
+        End If
+        _exportForm.ShowDialog(Me)
+    End Sub
+
     Private Sub ExecuteProcessing()
     End Sub
 

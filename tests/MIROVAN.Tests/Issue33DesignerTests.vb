@@ -126,6 +126,19 @@ Public Class Issue33DesignerTests
     End Sub
 
     ''' <summary>
+    ''' The menu item of that name, at any depth of the menus.
+    ''' </summary>
+    Private Shared Function FindItem(ByVal items As ToolStripItemCollection, ByVal name As String) As ToolStripItem
+        For Each item As ToolStripItem In items
+            If item.Name = name Then Return item
+            Dim menu As ToolStripDropDownItem = TryCast(item, ToolStripDropDownItem)
+            Dim found As ToolStripItem = If(menu Is Nothing, Nothing, FindItem(menu.DropDownItems, name))
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' Clicks an item and, once the dialog of type T it opens is up, answers it.
     ''' </summary>
     Private Shared Sub AnswerDialog(Of T As Form)(ByVal owner As Form, ByVal item As ToolStripItem, ByVal answer As Action(Of T))
@@ -215,6 +228,14 @@ Public Class Issue33DesignerTests
             Assert.Equal(2, designer.bindingSource.Count)
             Assert.Contains("<item>B,2</item>", designer.XmlDataResults.Text)
             Assert.Equal("item (String)", designer.trvSchema.Nodes(0).Nodes(0).Text)
+            ExportThroughDialog(designer, FindItem(designer.MainMenu1.Items, "mnuFileExportCSV"), path & ".out.csv")
+            Assert.Equal(New String() {"item", """B,2""", "C3"}, IO.File.ReadAllLines(path & ".out.csv"))
+            IO.File.Delete(path & ".out.csv")
+
+            designer.txtCommandText.Text = "DROP TABLE orders"
+            designer.btnCheckSql.PerformClick()
+            Assert.StartsWith("Error: The Data Command is not a valid SELECT", designer.lblStatus.Text)
+            designer.txtCommandText.Text = "SELECT item FROM orders WHERE qty > 3"
 
             designer.ConnectionString = path & ".missing"
             designer.btnExecute.PerformClick()
