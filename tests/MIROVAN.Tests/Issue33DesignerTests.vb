@@ -169,7 +169,7 @@ Public Class Issue33DesignerTests
                     DirectCast(dialog.Controls.Find("btnOK", True)(0), Button).PerformClick()
                 End Sub)
             Assert.False(String.IsNullOrEmpty(picked))
-            Assert.Equal("sum(//qty)" & picked, designer.txtCommandText.Text)
+            Assert.Equal("sum(//qty)" & picked & "()", designer.txtCommandText.Text)
         End Using
     End Sub
 
