@@ -2,7 +2,8 @@ Imports MIROVAN.DataAssetDesigner
 
 Namespace DataReportDesigner
 ''' <summary>
-''' OnFormClosed and OnAppClosed are empty, so neither shared event is raised from here.
+''' OnAppClosed raises AppClosed when the program ends. OnFormClosed is empty, so FormClosed is not
+''' raised from here.
 ''' </summary>
 Public Class FormHandler
     Delegate Sub AppClosedEventHandler()
@@ -17,7 +18,7 @@ Public Class FormHandler
     End Sub
 
     Public Shared Sub OnAppClosed()
-       
+        RaiseEvent AppClosed()
     End Sub
 
     ''' <summary>

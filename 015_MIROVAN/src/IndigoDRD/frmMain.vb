@@ -30,8 +30,14 @@ Public Class frmMain
     Public Sub New()
         InitializeComponent()
     End Sub
+    ''' <summary>
+    ''' Ends the program: FormHandler raises AppClosed, the tray icon goes and this main form
+    ''' closes, with which the program ends.
+    ''' </summary>
     Public Sub CheckCloseApp(Optional ByVal bForce As Boolean = False, Optional ByVal bQuiet As Boolean = False)
-
+        FormHandler.OnAppClosed()
+        Me.TrayIcon.Visible = False
+        Me.Close()
     End Sub
 
     Private Sub OnStartUp()
@@ -75,6 +81,10 @@ Public Class frmMain
 
     Private Sub ReportManagerPopupMenuItem_Click(sender As Object, e As EventArgs) Handles ReportManagerPopupMenuItem.Click
         Me.FormHandler.OpenReports(False)
+    End Sub
+
+    Private Sub ExitApplicationPopupMenuItem_Click(sender As Object, e As EventArgs) Handles ExitApplicationPopupMenuItem.Click
+        CheckCloseApp()
     End Sub
 
 End Class

@@ -7,12 +7,19 @@ Partial Class frmSplashScreen
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
     End Sub
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Public WithEvents tmrUnload As System.Windows.Forms.Timer
+    Public WithEvents tmrUnload As System.Timers.Timer
     Public WithEvents lblVersion As System.Windows.Forms.Label
     Public WithEvents lblOrganization As System.Windows.Forms.Label
     Public WithEvents lblUser As System.Windows.Forms.Label
@@ -22,11 +29,11 @@ Partial Class frmSplashScreen
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Me.tmrUnload = New System.Windows.Forms.Timer(Me.components)
+        Me.tmrUnload = New System.Timers.Timer()
         Me.lblVersion = New System.Windows.Forms.Label()
         Me.lblOrganization = New System.Windows.Forms.Label()
         Me.lblUser = New System.Windows.Forms.Label()
-        Me.tmrFade = New System.Windows.Forms.Timer(Me.components)
+        Me.tmrFade = New System.Timers.Timer()
         Me.lblProductName = New System.Windows.Forms.Label()
         Me.picSplash = New System.Windows.Forms.PictureBox()
         Me.picMIROVAN = New System.Windows.Forms.PictureBox()
@@ -40,6 +47,7 @@ Partial Class frmSplashScreen
         'tmrUnload
         '
         Me.tmrUnload.Interval = 1300
+        Me.tmrUnload.SynchronizingObject = Me
         '
         'lblVersion
         '
@@ -49,7 +57,7 @@ Partial Class frmSplashScreen
         Me.lblVersion.ImageAlign = System.Drawing.ContentAlignment.BottomRight
         Me.lblVersion.Location = New System.Drawing.Point(288, 154)
         Me.lblVersion.Name = "lblVersion"
-        Me.lblVersion.Size = New System.Drawing.Size(308, 17)
+        Me.lblVersion.Size = New System.Drawing.Size(296, 21)
         Me.lblVersion.TabIndex = 22
         Me.lblVersion.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -78,6 +86,7 @@ Partial Class frmSplashScreen
         'tmrFade
         '
         Me.tmrFade.Interval = 120
+        Me.tmrFade.SynchronizingObject = Me
         '
         'lblProductName
         '
@@ -86,7 +95,7 @@ Partial Class frmSplashScreen
         Me.lblProductName.ForeColor = System.Drawing.SystemColors.AppWorkspace
         Me.lblProductName.Location = New System.Drawing.Point(288, 121)
         Me.lblProductName.Name = "lblProductName"
-        Me.lblProductName.Size = New System.Drawing.Size(307, 31)
+        Me.lblProductName.Size = New System.Drawing.Size(296, 31)
         Me.lblProductName.TabIndex = 27
         Me.lblProductName.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -133,7 +142,7 @@ Partial Class frmSplashScreen
         Me.lblCopyright.ForeColor = System.Drawing.SystemColors.ControlDarkDark
         Me.lblCopyright.Location = New System.Drawing.Point(230, 260)
         Me.lblCopyright.Name = "lblCopyright"
-        Me.lblCopyright.Size = New System.Drawing.Size(377, 40)
+        Me.lblCopyright.Size = New System.Drawing.Size(354, 40)
         Me.lblCopyright.TabIndex = 32
         Me.lblCopyright.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -145,11 +154,11 @@ Partial Class frmSplashScreen
         Me.Controls.Add(Me.lblCopyright)
         Me.Controls.Add(Me.picLogo)
         Me.Controls.Add(Me.picMIROVAN)
-        Me.Controls.Add(Me.picSplash)
         Me.Controls.Add(Me.lblProductName)
         Me.Controls.Add(Me.lblVersion)
         Me.Controls.Add(Me.lblOrganization)
         Me.Controls.Add(Me.lblUser)
+        Me.Controls.Add(Me.picSplash)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Margin = New System.Windows.Forms.Padding(5, 5, 5, 5)
         Me.Name = "frmSplashScreen"
@@ -162,7 +171,7 @@ Partial Class frmSplashScreen
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents tmrFade As System.Windows.Forms.Timer
+    Friend WithEvents tmrFade As System.Timers.Timer
     Friend WithEvents lblProductName As Label
     Friend WithEvents picSplash As PictureBox
     Friend WithEvents picMIROVAN As PictureBox
