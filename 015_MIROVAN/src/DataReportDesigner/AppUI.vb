@@ -142,7 +142,7 @@ Partial Public Class AppUI
 
     End Sub
 
-    Private Shared Sub ShowLicenseRequest()
+    Public Shared Sub ShowLicenseRequest()
         Try
             ' The type is qualified with the add-in file name minus its extension
             ' ("ReportLicensing.ReportLicensing, MIROVAN.ReportLicensing"). GetType is told to
@@ -164,6 +164,19 @@ Partial Public Class AppUI
             ' exception details are dropped.
             MsgBox("Unable to load the License Request Form!", MsgBoxStyle.Critical)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens a tool window of the data asset designer (MIROVAN.DataAssetDesigner). That library
+    ''' builds on this program, so its windows are found by their names, as the licence add-in is;
+    ''' each call opens a new window.
+    ''' </summary>
+    Public Shared Sub ShowDataAssetTool(ByVal formName As String, Optional parentForm As Form = Nothing)
+        Dim toolType As Type = Type.GetType("MIROVAN.DataAssetDesigner." & formName & ", MIROVAN.DataAssetDesigner", True)
+        Dim viewer As Form = CType(Activator.CreateInstance(toolType), Form)
+        viewer.StartPosition = FormStartPosition.CenterScreen
+        viewer.Show(parentForm)
+        viewer.BringToFront()
     End Sub
 
 #End Region

@@ -15,11 +15,11 @@ Public Class ISetup
     Public Shared Property UIHelpOption As UIHelpOptions
 
     Public Shared Sub ShowLicenseInfo()
-
+        ISetupBase.ShowLicenseInfo(New ISetup())
     End Sub
 
     Public Shared Sub ShowHardwareID()
-
+        ISetupBase.ShowHardwareID(New ISetup())
     End Sub
 
     Public Shared Function GetHardwareID(Optional ByVal aIncludeHardDriveSerial As Boolean = False,
@@ -33,7 +33,7 @@ Public Class ISetup
     End Function
 
     Public Shared Sub ShowAbout()
-
+        ISetupBase.ShowAbout(New ISetup())
     End Sub
 
     Public Shared Function GetAppCount() As Integer

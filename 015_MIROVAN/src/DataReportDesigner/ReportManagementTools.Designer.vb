@@ -148,6 +148,7 @@ Partial Class ReportManagementTools
         '
         'StatusBarStrip
         '
+        Me.StatusBarStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemsCountToolStripStatusLabel, Me.StoreNameToolStripStatusLabel, Me.ComputerNameToolStripStatusLabel})
         Me.StatusBarStrip.Location = New System.Drawing.Point(0, 391)
         Me.StatusBarStrip.Name = "StatusBarStrip"
         Me.StatusBarStrip.Size = New System.Drawing.Size(700, 22)
@@ -332,7 +333,7 @@ Partial Class ReportManagementTools
         '
         'MainMenu1
         '
-        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuViewMain, Me.mnuTools, Me.mnuManagement, Me.mnuLicensing, Me.mnuHelp})
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuViewMain, Me.mnuTools, Me.mnuSecurity, Me.mnuManagement, Me.mnuLicensing, Me.mnuHelp})
         Me.MainMenu1.Location = New System.Drawing.Point(0, 0)
         Me.MainMenu1.Name = "MainMenu1"
         Me.MainMenu1.Size = New System.Drawing.Size(700, 24)

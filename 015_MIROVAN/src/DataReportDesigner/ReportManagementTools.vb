@@ -29,6 +29,11 @@ Public Class ReportManagementTools
     Dim WE8Closing As Boolean
     Dim ToolsClosing As Boolean
 
+    ''' <summary>
+    ''' The program's data store whose reports the list shows, as RefreshData last loaded it.
+    ''' </summary>
+    Dim ReportStore As DataAssetEngine.DataStore
+
     Sub New()
         InitializeComponent()
     End Sub
@@ -97,8 +102,16 @@ Public Class ReportManagementTools
 
     End Sub
 
+    ''' <summary>
+    ''' The menu items whose tools this window opens are enabled; the management tool of Support
+    ''' only with the licensing add-in.
+    ''' </summary>
     Private Sub InitializeForm()
-
+        mnuViewLargeIcons.Enabled = True
+        mnuListDetails.Enabled = True
+        mnuLicensingReportFile.Enabled = True
+        mnuLicensingManagement.Enabled = AppUI.CheckLicenseAddIn()
+        mnuHelpLicenseInfo.Enabled = True
     End Sub
 
     Private Sub InitHotKEY()
@@ -109,12 +122,24 @@ Public Class ReportManagementTools
 
     End Sub
 
+    ''' <summary>
+    ''' The columns of the details view: one per report value the list shows.
+    ''' </summary>
     Private Sub InitializeColumns()
-
+        lsvItems.Columns.Clear()
+        lsvItems.Columns.Add("Report", 200)
+        lsvItems.Columns.Add("Description", 250)
+        lsvItems.Columns.Add("Type", 100)
+        lsvItems.Columns.Add("Modified", 130)
     End Sub
 
+    ''' <summary>
+    ''' The list shows large icons or details, as the View menu has it checked.
+    ''' </summary>
     Private Sub InitView()
-
+        lsvItems.LargeImageList = LargeIcons
+        lsvItems.SmallImageList = SmallIcons
+        lsvItems.View = If(mnuListDetails.Checked, View.Details, View.LargeIcon)
     End Sub
 
     Private Sub InitializeContextMenu()
@@ -134,27 +159,59 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub UpdateItemCount()
-
+        ItemsCountToolStripStatusLabel.Text = String.Format("{0} reports", lsvItems.Items.Count)
     End Sub
 
+    ''' <summary>
+    ''' The status bar names the data store and this computer.
+    ''' </summary>
     Private Sub UpdateStoreDescription()
-
+        StoreNameToolStripStatusLabel.Text = ReportStore.Name
+        ComputerNameToolStripStatusLabel.Text = Environment.MachineName
     End Sub
 
+    ''' <summary>
+    ''' One list item per report of the store: its name, description, type and when it was last
+    ''' changed; the item keeps its report.
+    ''' </summary>
     Private Sub UpdateResults()
-
+        lsvItems.BeginUpdate()
+        lsvItems.Items.Clear()
+        If ReportStore.DataReports IsNot Nothing Then
+            For Each report As DataAssetEngine.DataReport In ReportStore.DataReports
+                Dim item As New ListViewItem(report.ReportName, 0)
+                item.SubItems.Add(report.Description)
+                item.SubItems.Add(report.ReportType.ToString())
+                item.SubItems.Add(report.ModifiedDate.ToString("g"))
+                item.Tag = report
+                lsvItems.Items.Add(item)
+            Next
+        End If
+        lsvItems.EndUpdate()
+        UpdateItemCount()
     End Sub
 
+    ''' <summary>
+    ''' Opens the selected report in the report designer, with the report's own XML.
+    ''' </summary>
     Private Sub ShowItemProperties()
-
+        If lsvItems.SelectedItems.Count = 0 Then Exit Sub
+        Dim report = CType(lsvItems.SelectedItems(0).Tag, DataAssetEngine.DataReport)
+        AppUI.ShowReportDesigner(report.ReportText)
     End Sub
 
     Private Sub View_MouseEnter(sender As Object, e As EventArgs)
 
     End Sub
 
+    ''' <summary>
+    ''' Loads the reports of the program's data store anew and shows them.
+    ''' </summary>
     Public Sub RefreshData()
-
+        ReportStore = New DataAssetEngine.DataStore
+        ReportStore.LoadDataReports()
+        UpdateResults()
+        UpdateStoreDescription()
     End Sub
 
     ''' <summary>
@@ -198,6 +255,11 @@ Public Class ReportManagementTools
 
         ReadDataSettings(Me)
 
+        InitializeForm()
+        InitializeColumns()
+        InitView()
+        RefreshData()
+
     End Sub
 
     Private Sub mnuFileExit_Click(sender As Object, e As EventArgs) Handles mnuFileExit.Click
@@ -206,13 +268,16 @@ Public Class ReportManagementTools
         Me.Close()
     End Sub
 
-    Private Sub lsvItems_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub lsvItems_DoubleClick(sender As Object, e As EventArgs) Handles lsvItems.DoubleClick, OpenListContextMenuItem.Click
+        ShowItemProperties()
     End Sub
 
     Private Sub ShowDetailsToolStripButton_Click(sender As Object, e As EventArgs) Handles DetailsIconsToolStripButton.Click
+        SetLargeIcons(False)
     End Sub
 
-    Private Sub RefreshToolStripButton_Click(sender As Object, e As EventArgs) Handles RefreshToolStripButton.Click
+    Private Sub RefreshToolStripButton_Click(sender As Object, e As EventArgs) Handles RefreshToolStripButton.Click, mnuViewRefresh.Click, RefreshListContextMenuItem.Click
+        RefreshData()
     End Sub
 
     Private Sub LoadXmlDriverList()
@@ -220,21 +285,27 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub LargeIconsToolStripButton_Click(sender As Object, e As EventArgs) Handles LargeIconsToolStripButton.Click
+        SetLargeIcons(True)
     End Sub
 
     Private Sub ExitToolStripButton_Click(sender As Object, e As EventArgs) Handles ExitToolStripButton.Click
+        Me.Close()
     End Sub
 
     Private Sub OpenItemToolStripButton_Click(sender As Object, e As EventArgs) Handles OpenItemToolStripButton.Click
+        ShowItemProperties()
     End Sub
 
     Private Sub mnuFileClose_Click(sender As Object, e As EventArgs) Handles mnuFileClose.Click
+        Me.Close()
     End Sub
 
     Private Sub mnuViewLargeIcons_Click(sender As Object, e As EventArgs) Handles mnuViewLargeIcons.Click
+        SetLargeIcons(True)
     End Sub
 
     Private Sub mnuListDetails_Click(sender As Object, e As EventArgs) Handles mnuListDetails.Click
+        SetLargeIcons(False)
     End Sub
 
     Private Sub ToolsItemContentEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemContentEditor.Click
@@ -259,12 +330,14 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemReportDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemReportDesigner.Click
+        AppUI.ShowReportDesigner()
     End Sub
 
     Private Sub ToolsItemReportViewer_Click(sender As Object, e As EventArgs) Handles ToolsItemReportViewer.Click
     End Sub
 
     Private Sub ToolsItemXQueryDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemXQueryDesigner.Click
+        AppUI.ShowDataAssetTool("XQueryDesignerForm", Me)
     End Sub
 
     Private Sub ToolsItemDataFiltering_Click(sender As Object, e As EventArgs) Handles ToolsItemDataFiltering.Click
@@ -286,6 +359,8 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemDrawingDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemDrawingDesigner.Click
+        Dim designer As New ContentEditor.DrawingDesignerForm
+        designer.Show(Me)
     End Sub
 
     Private Sub ToolsItemJSonEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemJSonEditor.Click
@@ -298,48 +373,63 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemXSDDiagrams_Click(sender As Object, e As EventArgs) Handles ToolsItemXSDDiagrams.Click
+        AppUI.ShowDataAssetTool("XSDDiagrams", Me)
     End Sub
 
     Private Sub ToolsItemChartDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemChartDesigner.Click
+        AppUI.ShowChartDesigner()
     End Sub
 
     Private Sub mnuSecurityEncryptionTool_Click(sender As Object, e As EventArgs) Handles mnuSecurityEncryptionTool.Click
+        AppUI.ShowEncryptionTool()
     End Sub
 
     Private Sub mnuSecurityDecryptionTool_Click(sender As Object, e As EventArgs) Handles mnuSecurityDecryptionTool.Click
+        AppUI.ShowDecryptionTool()
     End Sub
 
     Private Sub mnuSecurityAESSettings_Click(sender As Object, e As EventArgs) Handles mnuSecurityAESSettings.Click
+        UtilityLibrary.UI.ShowEncryptionProperties(New UtilityLibrary.DataEncryption)
     End Sub
 
     Private Sub mnuLicensingReportFile_Click(sender As Object, e As EventArgs) Handles mnuLicensingReportFile.Click
+        AppUI.ShowReportLicenseFile(Me)
     End Sub
 
     Private Sub ToolsItemTextComparer_Click(sender As Object, e As EventArgs) Handles ToolsItemTextComparer.Click
+        Dim comparer As New ContentEditor.TextComparerFilesForm
+        comparer.Show(Me)
     End Sub
 
     Private Sub ToolsItemReportTemplates_Click(sender As Object, e As EventArgs) Handles ToolsItemReportTemplates.Click
+        AppUI.ShowReportTemplateManagement(Me)
     End Sub
 
     Private Sub mnuLicensingManagement_Click(sender As Object, e As EventArgs) Handles mnuLicensingManagement.Click
+        AppUI.ShowLicenseRequest()
     End Sub
 
     Private Sub ToolsItemJSonQueryDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemJSonQueryDesigner.Click
+        AppUI.ShowDataAssetTool("JSonQueryDesignerForm", Me)
     End Sub
 
     Private Sub ToolsItemQueryDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemQueryDesigner.Click
+        AppUI.ShowDataAssetTool("DataQueryDesignerForm", Me)
     End Sub
 
     Private Sub ToolsItemFragmentLibrary_Click(sender As Object, e As EventArgs) Handles ToolsItemFragmentLibrary.Click
+        AppUI.ShowReportFragmentLibrary(Me)
     End Sub
 
     Private Sub ToolsItemReportExplorer_Click(sender As Object, e As EventArgs) Handles ToolsItemReportExplorer.Click
     End Sub
 
     Private Sub ToolsItemXMLExplorer_Click(sender As Object, e As EventArgs) Handles ToolsItemXMLExplorer.Click
+        AppUI.ShowDataAssetTool("XMLExplorerForm", Me)
     End Sub
 
-    Private Sub mnuFileRecent_Click(sender As Object, e As EventArgs)
+    Private Sub mnuFileRecent_Click(sender As Object, e As EventArgs) Handles mnuFileRecent.Click
+        AppUI.ShowRecentReportFiles(Me)
     End Sub
 
     Private Sub ToolsItemDataTableDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemDataTableDesigner.Click
@@ -352,6 +442,7 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemWebScrapingDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemWebScrapingDesigner.Click
+        AppUI.ShowDataAssetTool("WebscrapeDesignForm", Me)
     End Sub
 
     Private Sub ToolsItemDataSheetsEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemDataSheetsEditor.Click
@@ -364,15 +455,19 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub mnuManagementTemplates_Click(sender As Object, e As EventArgs) Handles mnuManagementTemplates.Click
+        AppUI.ShowReportTemplateManagement(Me)
     End Sub
 
     Private Sub mnuManagementPublish_Click(sender As Object, e As EventArgs) Handles mnuManagementPublish.Click
+        AppUI.ShowReportPublishManagement(Me)
     End Sub
 
     Private Sub mnuManagementFilePackage_Click(sender As Object, e As EventArgs) Handles mnuManagementFilePackage.Click
+        AppUI.ShowDataAssetTool("FilePackageManagerForm", Me)
     End Sub
 
     Private Sub mnuManagementPassword_Click(sender As Object, e As EventArgs) Handles mnuManagementPassword.Click
+        AppUI.ShowDataAssetTool("PasswordManagementForm", Me)
     End Sub
 
     Private Sub ToolsItemUtilityTextEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemUtilityTextEditor.Click
@@ -381,7 +476,32 @@ Public Class ReportManagementTools
     Private Sub RSSFeedsToolStripMenuItem_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub ReportManagerToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ReportManagerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReportManagerToolStripMenuItem.Click
+        AppUI.ShowReportTemplateManagement(Me)
+    End Sub
+
+    Private Sub mnuHelpAbout_Click(sender As Object, e As EventArgs) Handles mnuHelpAbout.Click
+        ISetup.ShowAbout()
+    End Sub
+
+    Private Sub mnuHelpHardwareID_Click(sender As Object, e As EventArgs) Handles mnuHelpHardwareID.Click
+        ISetup.ShowHardwareID()
+    End Sub
+
+    Private Sub mnuHelpLicenseInfo_Click(sender As Object, e As EventArgs) Handles mnuHelpLicenseInfo.Click
+        ISetup.ShowLicenseInfo()
+    End Sub
+
+    ''' <summary>
+    ''' Large icons (True) or details (False): the View menu and the tool bar check the one shown,
+    ''' and the list follows.
+    ''' </summary>
+    Private Sub SetLargeIcons(ByVal large As Boolean)
+        mnuViewLargeIcons.Checked = large
+        LargeIconsToolStripButton.Checked = large
+        mnuListDetails.Checked = Not large
+        DetailsIconsToolStripButton.Checked = Not large
+        InitView()
     End Sub
 
 End Class
