@@ -36,6 +36,165 @@ Public Class Issue23IndigoDRDTests
     End Sub
 
     ''' <summary>
+    ''' Runs action, which shows a message box, and returns the box's caption and text (caption,
+    ''' a line feed, text) after closing it.
+    ''' </summary>
+    Private Shared Function CaptureMessage(ByVal action As Action) As String
+        Dim seen As String = Nothing
+        Using poll As New Timer()
+            poll.Interval = 200
+            AddHandler poll.Tick, Sub()
+                                      For Each f As Form In Application.OpenForms
+                                          If f.GetType().Name = "MessageBoxForm" Then
+                                              Dim textField = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                              seen = f.Text & vbLf & If(textField Is Nothing, "", CStr(textField.GetValue(f)))
+                                              poll.Stop()
+                                              f.Close()
+                                              Exit For
+                                          End If
+                                      Next
+                                  End Sub
+            poll.Start()
+            action()
+        End Using
+        Return seen
+    End Function
+
+    Private Shared Function OpenForm(ByVal typeName As String) As Form
+        For Each f As Form In Application.OpenForms
+            If f.GetType().FullName = typeName AndAlso f.Visible Then Return f
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Closes every open window but the given ones.
+    ''' </summary>
+    Private Shared Sub CloseOthers(ByVal ParamArray keep As Form())
+        Dim open As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            open.Add(f)
+        Next
+        For Each f As Form In open
+            If Array.IndexOf(keep, f) < 0 Then f.Dispose()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The tray's Report Manager opens the manager with its report list set up from the data
+    ''' store (columns, count, store and computer in the status bar); View and the tool bar switch
+    ''' the list between large icons and details; Refresh loads it again; File > Close closes it,
+    ''' and the designer opens after it.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportManager_OpensFromTheTrayAndItsListViewsRefreshAndClose()
+        Dim forms = StartForms()
+        Dim main = forms.Item1
+        Try
+            main.Show()
+            main.ReportManagerPopupMenuItem.PerformClick()
+            Dim manager = AppUI.ReportManagementTools
+            Assert.True(manager.Visible)
+            Dim list = manager.lsvItems
+            Assert.Equal(New String() {"Report", "Description", "Type", "Modified"}, list.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToArray())
+            Assert.Equal(View.LargeIcon, list.View)
+            Assert.Equal(String.Format("{0} reports", list.Items.Count), manager.ItemsCountToolStripStatusLabel.Text)
+            Assert.Equal(Environment.MachineName, manager.ComputerNameToolStripStatusLabel.Text)
+            Assert.Equal(3, manager.StatusBarStrip.Items.Count)
+
+            manager.mnuListDetails.PerformClick()
+            Assert.Equal(View.Details, list.View)
+            Assert.True(manager.mnuListDetails.Checked AndAlso manager.DetailsIconsToolStripButton.Checked)
+            Assert.False(manager.mnuViewLargeIcons.Checked OrElse manager.LargeIconsToolStripButton.Checked)
+            manager.LargeIconsToolStripButton.PerformClick()
+            Assert.Equal(View.LargeIcon, list.View)
+            Assert.True(manager.mnuViewLargeIcons.Checked)
+            manager.DetailsIconsToolStripButton.PerformClick()
+            Assert.Equal(View.Details, list.View)
+
+            manager.ComputerNameToolStripStatusLabel.Text = ""
+            manager.RefreshToolStripButton.PerformClick()
+            Assert.Equal(Environment.MachineName, manager.ComputerNameToolStripStatusLabel.Text)
+
+            ' Nothing selected: opening an item does nothing.
+            manager.OpenItemToolStripButton.PerformClick()
+            Assert.Null(OpenForm("MIROVAN.DataReportDesigner.ReportDesignerForm"))
+
+            manager.mnuFileClose.PerformClick()
+            Assert.False(manager.Visible)
+
+            ' With the manager closed, the tray's designer still opens.
+            main.ReportDesignerPopupMenuItem.PerformClick()
+            Assert.True(AppUI.ReportDesigner.Visible)
+        Finally
+            CloseOthers()
+            main.Dispose()
+            forms.Item2.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The manager's Tools, Management, Security, Support and File items open the windows that
+    ''' carry their purpose, in this program and in the libraries beside it; the Security menu is on
+    ''' the menu strip.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportManager_MenuItemsOpenTheirWindows()
+        Using manager As New ReportManagementTools()
+            manager.Show()
+            Assert.Contains(manager.mnuSecurity, manager.MainMenu1.Items.Cast(Of ToolStripItem)())
+            Dim cases As New List(Of Tuple(Of ToolStripMenuItem, String)) From {
+                Tuple.Create(manager.ToolsItemReportDesigner, "MIROVAN.DataReportDesigner.ReportDesignerForm"),
+                Tuple.Create(manager.ToolsItemChartDesigner, "MIROVAN.DataReportDesigner.ReportChartDesignForm"),
+                Tuple.Create(manager.ToolsItemFragmentLibrary, "MIROVAN.DataReportDesigner.ReportFragmentLibraryForm"),
+                Tuple.Create(manager.ToolsItemXQueryDesigner, "MIROVAN.DataAssetDesigner.XQueryDesignerForm"),
+                Tuple.Create(manager.ToolsItemJSonQueryDesigner, "MIROVAN.DataAssetDesigner.JSonQueryDesignerForm"),
+                Tuple.Create(manager.ToolsItemXMLExplorer, "MIROVAN.DataAssetDesigner.XMLExplorerForm"),
+                Tuple.Create(manager.ToolsItemTextComparer, "MIROVAN.ContentEditor.TextComparerFilesForm"),
+                Tuple.Create(manager.ToolsItemDrawingDesigner, "MIROVAN.ContentEditor.DrawingDesignerForm"),
+                Tuple.Create(manager.mnuManagementTemplates, "MIROVAN.DataReportDesigner.ReportTemplateManagementForm"),
+                Tuple.Create(manager.mnuManagementPassword, "MIROVAN.DataAssetDesigner.PasswordManagementForm"),
+                Tuple.Create(manager.mnuManagementFilePackage, "MIROVAN.DataAssetDesigner.FilePackageManagerForm"),
+                Tuple.Create(manager.mnuSecurityEncryptionTool, "MIROVAN.DataEncryptTool.EncrypterForm"),
+                Tuple.Create(manager.mnuSecurityDecryptionTool, "MIROVAN.DataEncryptTool.DecrypterForm"),
+                Tuple.Create(manager.mnuLicensingReportFile, "MIROVAN.DataReportDesigner.ReportPropertiesForm"),
+                Tuple.Create(manager.mnuFileRecent, "MIROVAN.UtilityLibrary.RecentFilesForm")}
+            Try
+                For Each c In cases
+                    c.Item1.PerformClick()
+                    Application.DoEvents()
+                    Assert.True(OpenForm(c.Item2) IsNot Nothing, c.Item1.Name & " opens " & c.Item2)
+                Next
+            Finally
+                CloseOthers(manager)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Help > About, ID and Licensing show the program's name, version and hardware ID through
+    ''' ISetup; Support > Management Tool without its licensing add-in says it can't load the form.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportManager_HelpAndSupportShowTheirMessages()
+        Using manager As New ReportManagementTools()
+            manager.Show()
+            Dim about As String = CaptureMessage(Sub() manager.mnuHelpAbout.PerformClick())
+            Assert.StartsWith("About MIROVAN.IndigoDRD" & vbLf & "MIROVAN.IndigoDRD", about)
+            Assert.Contains("Version " & GetType(ISetup).Assembly.GetName().Version.ToString(), about)
+
+            Dim id As String = CaptureMessage(Sub() manager.mnuHelpHardwareID.PerformClick())
+            Assert.Matches("HardwareID = [0-9A-F]{8}(-[0-9A-F]{8}){3}", id)
+            Dim licensing As String = CaptureMessage(Sub() manager.mnuHelpLicenseInfo.PerformClick())
+            Assert.Contains("Application: MIROVAN.IndigoDRD", licensing)
+            Assert.Contains(id.Substring(id.IndexOf("HardwareID = ") + 13), licensing)
+
+            Dim failed As String = CaptureMessage(Sub() manager.mnuLicensingManagement.PerformClick())
+            Assert.EndsWith("Unable to load the License Request Form!", failed)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The splash shows the program's name, version and copyright from the application's
     ''' information, and closes by itself after its time while the tray form stays hidden.
     ''' </summary>

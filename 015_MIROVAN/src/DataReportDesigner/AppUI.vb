@@ -52,7 +52,8 @@ Partial Public Class AppUI
             ReportDesigner = New ReportDesignerForm
             ReportDesigner.Show()
         End If
-        If ReportManagementTools IsNot Nothing Then
+        ' A manager closed since it was opened is disposed and can't be shown or hidden.
+        If ReportManagementTools IsNot Nothing AndAlso Not ReportManagementTools.IsDisposed Then
             ReportManagementTools.DisplayTools(ApplicationTools)
 
         End If
