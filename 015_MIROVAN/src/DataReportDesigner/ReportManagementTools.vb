@@ -103,14 +103,14 @@ Public Class ReportManagementTools
     End Sub
 
     ''' <summary>
-    ''' The menu items whose tools this window opens are enabled; the management tool of Support
-    ''' only with the licensing add-in.
+    ''' The menu items whose tools this window opens are enabled. Support's management tool is the
+    ''' licensing add-in's, which says so when it can't be loaded.
     ''' </summary>
     Private Sub InitializeForm()
         mnuViewLargeIcons.Enabled = True
         mnuListDetails.Enabled = True
         mnuLicensingReportFile.Enabled = True
-        mnuLicensingManagement.Enabled = AppUI.CheckLicenseAddIn()
+        mnuLicensingManagement.Enabled = True
         mnuHelpLicenseInfo.Enabled = True
     End Sub
 
