@@ -209,6 +209,7 @@ Public Class ReportManagementTools
     ''' </summary>
     Public Sub RefreshData()
         ReportStore = New DataAssetEngine.DataStore
+        ReportStore.Initialize()
         ReportStore.LoadDataReports()
         UpdateResults()
         UpdateStoreDescription()
