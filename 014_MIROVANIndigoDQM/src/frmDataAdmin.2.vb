@@ -116,7 +116,7 @@ Partial Public Class frmDataAdmin
 
     Public ReadOnly Property DataAssetStore As DataStore
         Get
-            Return Nothing
+            Return AppData.DataAssetStore
         End Get
     End Property
 
@@ -134,8 +134,8 @@ Partial Public Class frmDataAdmin
 
 #Region " Form Events "
 
-    Private Sub HandleLoad(sender As Object, e As System.EventArgs)
-
+    Private Sub HandleLoad(sender As Object, e As System.EventArgs) Handles MyBase.Load
+        LoadData()
     End Sub
 
     Private Sub HandleShown(sender As Object, e As System.EventArgs)
@@ -158,8 +158,22 @@ Partial Public Class frmDataAdmin
 
     End Sub
 
-    Private Sub HandleTreeViewSelection(sender As Object, e As System.Windows.Forms.TreeViewEventArgs)
-
+    Private Sub HandleTreeViewSelection(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles DataQueriesTreeView.AfterSelect, DataSourcesTreeView.AfterSelect, DataReportsTreeView.AfterSelect, DataExecutionPlansTreeView.AfterSelect, DataOutputsTreeView.AfterSelect
+        ' The item a node holds becomes the current one of its kind; a query shows its text.
+        Dim item As Object = e.Node.Tag
+        If TypeOf item Is MIROVAN.DataAssetEngine.DataCommandQuery Then
+            DataCommandQuery = DirectCast(item, MIROVAN.DataAssetEngine.DataCommandQuery)
+            CommandTextReport.Text = DataCommandQuery.CommandText
+        ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataSourceConnection Then
+            CurrentDataSourceConnection = DirectCast(item, MIROVAN.DataAssetEngine.DataSourceConnection)
+        ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataReport Then
+            CurrentDataReport = DirectCast(item, MIROVAN.DataAssetEngine.DataReport)
+        ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataOutput Then
+            CurrentDataOutput = DirectCast(item, MIROVAN.DataAssetEngine.DataOutput)
+        ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataExecutionPlan Then
+            DataExecutionPlan = DirectCast(item, MIROVAN.DataAssetEngine.DataExecutionPlan)
+        End If
+        DataSourcePropertyGrid.SelectedObject = item
     End Sub
 
     Private Sub HandleRefreshRequest(sender As Object, e As System.EventArgs)
@@ -242,6 +256,78 @@ Partial Public Class frmDataAdmin
         AppUI.ShowRSSFeeds()
     End Sub
 
+    Private Sub EncryptText_Click(sender As Object, e As System.EventArgs) Handles EncryptTextMenu.Click
+        ' The selected query text, or all of it when none is selected.
+        AppUI.ShowEncryptionTool(If(CommandTextReport.SelectedText <> "", CommandTextReport.SelectedText, CommandTextReport.Text), Me)
+    End Sub
+
+    Private Sub ShowDataAdmin_Click(sender As Object, e As System.EventArgs) Handles ToolsDataAdminMenu.Click
+        AppUI.ShowDataAdmin()
+    End Sub
+
+    Private Sub ShowSystemReport_Click(sender As Object, e As System.EventArgs) Handles FileSystemReportMenu.Click
+        AppUI.ShowSystemStatus()
+    End Sub
+
+    Private Sub ShowXQueryDesigner_Click(sender As Object, e As System.EventArgs) Handles ToolsXQueryDesignerMenu.Click, DataOpenXQueryMenu.Click, OpenXQueryMenu.Click, XQueryButton.Click
+        Dim designer As New XQueryDesignerForm
+        designer.DataXML = XmlDataResultsControl.Text
+        designer.Show(Me)
+    End Sub
+
+    Private Sub ShowJSonQueryDesigner_Click(sender As Object, e As System.EventArgs) Handles ToolsJsonQueryDesignerMenu.Click, DataOpenJsonQueryMenu.Click, OpenJsonQueryMenu.Click, OpenJsonQueryButton.Click
+        Dim designer As New JSonQueryDesignerForm
+        designer.Show(Me)
+    End Sub
+
+    Private Sub ShowWebScrapingDesigner_Click(sender As Object, e As System.EventArgs) Handles ToolsWebScrapingDesignerMenu.Click
+        Dim designer As New WebscrapeDesignForm
+        designer.Show(Me)
+    End Sub
+
+    Private Sub ShowXMLExplorer_Click(sender As Object, e As System.EventArgs) Handles ToolsXmlExplorerMenu.Click
+        Dim explorer As New XMLExplorerForm
+        explorer.Show(Me)
+    End Sub
+
+    Private Sub ShowDataView_Click(sender As Object, e As System.EventArgs) Handles ToolsDataViewEditorMenu.Click, ToolsDataSheetsEditorMenu.Click, ToolsDataTreeViewMenu.Click
+        Dim view As New DataViewForm
+        view.Show(Me)
+    End Sub
+
+    Private Sub ShowTextComparer_Click(sender As Object, e As System.EventArgs) Handles ToolsTextComparerMenu.Click
+        Dim comparer As New MIROVAN.ContentEditor.TextComparerFilesForm
+        comparer.Show(Me)
+    End Sub
+
+    Private Sub ShowFilePackages_Click(sender As Object, e As System.EventArgs) Handles ManagementFilePackageMenu.Click
+        Dim packages As New FilePackageManagerForm
+        packages.Show(Me)
+    End Sub
+
+    Private Sub ShowPasswords_Click(sender As Object, e As System.EventArgs) Handles ManagementPasswordMenu.Click, PasswordManagementToolStripButton2.Click
+        Dim passwords As New PasswordManagementForm
+        passwords.Show(Me)
+    End Sub
+
+    Private Sub ShowReportViewer_Click(sender As Object, e As System.EventArgs) Handles ToolsReportViewerMenu.Click, PreviewReportButton.Click
+        ' The results of the current query, as a data set.
+        Dim viewer As New ReportViewerDialog
+        Dim table As DataTable = TryCast(DataBindingSource.DataSource, DataTable)
+        If table IsNot Nothing Then
+            viewer.DataSet = If(table.DataSet, New DataSet)
+            If table.DataSet Is Nothing Then viewer.DataSet.Tables.Add(table.Copy())
+        End If
+        viewer.Show(Me)
+    End Sub
+
+    Private Sub ShowProperties_Click(sender As Object, e As System.EventArgs) Handles FilePropertiesMenu.Click, PropertiesToolStripButtonMenu.Click, TreeContextPropertiesMenu.Click
+        ' The chosen item's properties, or the store's when no item is chosen.
+        Dim page As New frmPropertiesPage
+        page.SelectedObject = If(DataSourcePropertyGrid.SelectedObject, DataAssetStore)
+        page.Show(Me)
+    End Sub
+
     Private Sub CloseForm_Click(sender As Object, e As System.EventArgs) Handles FileCloseMenu.Click, FileExitMenu.Click, ExitToolStripButton.Click
         CloseForm()
     End Sub
@@ -270,7 +356,9 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub ClearTreeViews()
-
+        For Each tree As TreeView In {DataQueriesTreeView, DataSourcesTreeView, DataReportsTreeView, DataExecutionPlansTreeView, DataOutputsTreeView}
+            tree.Nodes.Clear()
+        Next
     End Sub
 
     Private Sub BindDataOutputs()
@@ -290,7 +378,26 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub RebuildDataTree()
-
+        ' One tree for each kind of item of the store, its items under the kind's root node.
+        Dim store As DataStore = DataAssetStore
+        Dim trees As TreeView() = {DataQueriesTreeView, DataSourcesTreeView, DataReportsTreeView, DataExecutionPlansTreeView, DataOutputsTreeView}
+        Dim roots As String() = {DataStore.DataQueryRootName, DataStore.DataSourceRootName, DataStore.DataReportRootName, DataStore.DataExecutionPlansRootName, DataStore.DataOutputsRootName}
+        Dim items As IEnumerable() = {store.DataCommandQueries, store.DataSources, store.DataReports, store.DataExecutionPlans, store.DataOutputs}
+        Dim names As String() = {"QueryName", "DataSourceName", "ReportName", "PlanName", "OutputName"}
+        Dim count As Integer = 0
+        ClearTreeViews()
+        For i As Integer = 0 To trees.Length - 1
+            Dim root As TreeNode = AddTreeNode(trees(i), roots(i), Nothing)
+            If items(i) IsNot Nothing Then
+                For Each item As Object In items(i)
+                    AddTreeNodeWithData(trees(i), CStr(item.GUID), CStr(CallByName(item, names(i), CallType.Get)), roots(i), item, root)
+                    count += 1
+                Next
+            End If
+            root.Expand()
+        Next
+        ItemCountStatusLabel.Text = count & " Items"
+        IsTreeLoaded = True
     End Sub
 
 #End Region
@@ -298,7 +405,32 @@ Partial Public Class frmDataAdmin
 #Region " Data Methods & Routines "
 
     Public Sub LoadData()
-
+        ' The store loads each kind of item in turn while the loading window shows which.
+        Dim store As DataStore = DataAssetStore
+        Dim steps As String() = {DataStore.DataQueryRootName, DataStore.DataSourceRootName, DataStore.DataReportRootName, DataStore.DataExecutionPlansRootName, DataStore.DataOutputsRootName}
+        Dim progress As New frmLoadingProgress
+        progress.TotalItems = steps.Length
+        progress.ProgressBar.Maximum = steps.Length
+        progress.Show()
+        Try
+            For i As Integer = 0 To steps.Length - 1
+                progress.UpdateProgress("Loading Data Store", steps(i), i)
+                progress.Refresh()
+                Select Case i
+                    Case 0 : store.LoadDataCommandQueries() : store.LoadDataFolders(DataFolder.FolderTypes.Data_Query_Folder)
+                    Case 1 : store.LoadDataSources() : store.LoadDataFolders(DataFolder.FolderTypes.Data_Source_Folder)
+                    Case 2 : store.LoadDataReports() : store.LoadDataFolders(DataFolder.FolderTypes.Data_Report_Folder)
+                    Case 3 : store.LoadDataExecutionPlans() : store.LoadDataFolders(DataFolder.FolderTypes.Data_Execution_Plan_Folder)
+                    Case 4 : store.LoadDataOutputs() : store.LoadDataFolders(DataFolder.FolderTypes.Data_Output_Folder)
+                End Select
+            Next
+            progress.UpdateProgress("Loading Data Store", store.GetDataName(), steps.Length)
+        Finally
+            progress.Close()
+        End Try
+        RebuildDataTree()
+        MainPropertyGrid.SelectedObject = store
+        StoreNameStatusLabel.Text = store.GetDataName()
     End Sub
 
     ''' <summary>
@@ -317,7 +449,7 @@ Partial Public Class frmDataAdmin
     ''' caller is compiled.
     ''' </summary>
     Public Sub ReloadData(Optional e As Boolean = False)
-
+        LoadData()
     End Sub
 
     Public Sub RefreshAll()
@@ -325,7 +457,8 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Public Sub RefreshData()
-
+        RebuildDataTree()
+        MainPropertyGrid.Refresh()
     End Sub
 
 #End Region
@@ -365,11 +498,26 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub UpdateDataViews(Optional refresh As Boolean = False)
-
+        ' Each results page shows the current query's results in its own form.
+        Dim query As MIROVAN.DataAssetEngine.DataCommandQuery = DataCommandQuery
+        Dim data As Object = If(query Is Nothing, Nothing, query.ResultData)
+        Dim table As DataTable = TryCast(data, DataTable)
+        If table Is Nothing AndAlso TypeOf data Is DataSet AndAlso DirectCast(data, DataSet).Tables.Count > 0 Then table = DirectCast(data, DataSet).Tables(0)
+        DataBindingSource.DataSource = table
+        DataSetResultsGrid.DataSource = data
+        ResultsRowCountLabel.Text = If(table Is Nothing, 0, table.Rows.Count) & " Rows"
+        XmlDataResultsControl.Text = If(query Is Nothing, "", query.ResultXML)
+        CsvDataResultsWrapper.Text = If(query Is Nothing, "", query.ResultCSV)
+        JsonDataResultsReport.Text = If(query Is Nothing, "", query.ResultJSon)
+        XmlDataSchemaControl.Text = If(query Is Nothing, "", query.ResultXSD)
+        HtmlReportViewerControl.LoadContent(If(query Is Nothing, "", query.GetHTMLReport()))
+        RssDataReportViewer.LoadContent(If(query Is Nothing, "", query.GetRSSFeed()))
     End Sub
 
     Private Sub ShowStatusMessage(Optional message As String = "")
-
+        ' The status bar shows the message, and the Messages page keeps it.
+        ToolStripStatusLabel.Text = message
+        If message <> "" Then MessageLogTextEditor.Text &= message & Environment.NewLine
     End Sub
 
     Private Sub SetDataPanelVisible(Optional visible As Boolean = False)
@@ -385,15 +533,25 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Function AddTreeNode(ByRef treeView As TreeView, key As String, parentNode As TreeNode) As TreeNode
-        Return Nothing
+        ' The node of that key, made under the parent (or at the top) when it is not there yet.
+        Dim node As TreeNode = FindTreeNode(treeView, key, parentNode)
+        If node Is Nothing Then
+            node = If(parentNode Is Nothing, treeView.Nodes, parentNode.Nodes).Add(key, key, key, key)
+        End If
+        Return node
     End Function
 
     Private Function FindTreeNode(ByRef treeView As TreeView, key As String, parentNode As TreeNode) As TreeNode
-        Return Nothing
+        Dim nodes As TreeNodeCollection = If(parentNode Is Nothing, treeView.Nodes, parentNode.Nodes)
+        Return If(nodes.ContainsKey(key), nodes(key), Nothing)
     End Function
 
     Private Function AddTreeNodeWithData(ByRef treeView As TreeView, key As String, text As String, imageKey As String, tag As Object, Optional data As Object = Nothing) As TreeNode
-        Return Nothing
+        ' data is the parent node, when one is given.
+        Dim parentNode As TreeNode = TryCast(data, TreeNode)
+        Dim node As TreeNode = If(parentNode Is Nothing, treeView.Nodes, parentNode.Nodes).Add(key, text, imageKey, imageKey)
+        node.Tag = tag
+        Return node
     End Function
 
 #End Region

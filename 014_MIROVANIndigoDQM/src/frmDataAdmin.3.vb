@@ -28,7 +28,8 @@ Partial Public Class frmDataAdmin
     Private Sub HandleImportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleRefreshClick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleRefreshClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshToolStripButton.Click, ViewRefreshMenu.Click, TreeContextRefreshMenu.Click, ReloadToolStripButton.Click
+        If sender Is ReloadToolStripButton Then ReloadData() Else RefreshData()
     End Sub
 
     ''' <summary>
@@ -42,10 +43,33 @@ Partial Public Class frmDataAdmin
     Private Sub HandleCloseClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click, FileSaveMenu.Click
+        ' The query box's text goes into the current query, then the store saves its items.
+        If DataCommandQuery IsNot Nothing Then DataCommandQuery.CommandText = CommandTextReport.Text
+        DataAssetStore.Save()
+        ShowStatusMessage("Saved " & DataAssetStore.GetDataName())
+        RefreshData()
     End Sub
 
-    Private Sub HandleDeleteClick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleDeleteClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripButton.Click, FileDeleteMenu.Click, TreeContextDeleteMenu.Click
+        ' The item of the node chosen in the explorer's open tree, after the user agrees.
+        Dim tree As TreeView = ExplorerTabControl.SelectedTab.Controls.OfType(Of TreeView)().FirstOrDefault()
+        If tree Is Nothing OrElse tree.SelectedNode Is Nothing OrElse tree.SelectedNode.Tag Is Nothing Then Return
+        Dim item As Object = tree.SelectedNode.Tag
+        If MessageBox.Show(Me, "Delete " & tree.SelectedNode.Text & "?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Return
+        Dim store As MIROVAN.DataAssetEngine.DataStore = DataAssetStore
+        If TypeOf item Is MIROVAN.DataAssetEngine.DataCommandQuery Then
+            store.DeleteDataCommandQuery(item.QueryName)
+        ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataSourceConnection Then
+            store.DeleteDataSource(item.DataSourceName)
+        ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataReport Then
+            store.DeleteDataReport(item.ReportName)
+        ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataExecutionPlan Then
+            store.DeleteDataExecutionPlan(item.PlanName)
+        ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataOutput Then
+            store.DeleteDataOutput(item.OutputName)
+        End If
+        RefreshData()
     End Sub
 
     ''' <summary>
@@ -55,7 +79,31 @@ Partial Public Class frmDataAdmin
     Private Sub RefreshTree()
     End Sub
 
-    Private Sub HandleBrowseClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleBrowseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenQueryButton.Click, OpenCsvButton.Click, OpenXmlButton.Click, OpenJsonButton.Click, OpenHtmlReportButton.Click, OpenXsdButton.Click, OpenRssReportButton.Click
+        ' Each Open... button reads a file of its kind into its own pane.
+        Using dialog As New OpenFileDialog
+            Select Case True
+                Case sender Is OpenQueryButton : dialog.Filter = "Query files (*.sql;*.txt)|*.sql;*.txt|All files (*.*)|*.*"
+                Case sender Is OpenCsvButton : dialog.Filter = "CSV files (*.csv)|*.csv|All files (*.*)|*.*"
+                Case sender Is OpenXmlButton : dialog.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
+                Case sender Is OpenJsonButton : dialog.Filter = "JSON files (*.json)|*.json|All files (*.*)|*.*"
+                Case sender Is OpenXsdButton : dialog.Filter = "XSD files (*.xsd)|*.xsd|All files (*.*)|*.*"
+                Case Else : dialog.Filter = "HTML files (*.htm;*.html)|*.htm;*.html|All files (*.*)|*.*"
+            End Select
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            Dim fileName As String = dialog.FileName
+            Select Case True
+                Case sender Is OpenQueryButton
+                    CommandTextReport.Text = System.IO.File.ReadAllText(fileName)
+                    QueryFileName = fileName
+                Case sender Is OpenCsvButton : CsvDataResultsWrapper.Text = System.IO.File.ReadAllText(fileName)
+                Case sender Is OpenXmlButton : XmlDataResultsControl.Text = System.IO.File.ReadAllText(fileName)
+                Case sender Is OpenJsonButton : JsonDataResultsReport.Text = System.IO.File.ReadAllText(fileName)
+                Case sender Is OpenXsdButton : XmlDataSchemaControl.Text = System.IO.File.ReadAllText(fileName)
+                Case sender Is OpenHtmlReportButton : HtmlReportViewerControl.LoadFile(fileName)
+                Case sender Is OpenRssReportButton : RssDataReportViewer.LoadFile(fileName)
+            End Select
+        End Using
     End Sub
 
     ''' <summary>
@@ -64,18 +112,71 @@ Partial Public Class frmDataAdmin
     ''' MIROVAN.DataConnect.Core.
     ''' </summary>
     Private Sub ShowExportOptions(ByVal exportType As DataExportTypes, Optional ByVal userInterfaceOnly As Boolean = False)
+        ' Writes the grid's rows (userInterfaceOnly) or the query's results in the chosen format, to
+        ' the file the save dialog names.
+        Dim table As DataTable = TryCast(DataBindingSource.DataSource, DataTable)
+        Dim query As MIROVAN.DataAssetEngine.DataCommandQuery = DataCommandQuery
+        If table Is Nothing AndAlso (userInterfaceOnly OrElse query Is Nothing OrElse exportType = DataExportTypes.XLSX) Then
+            ShowStatusMessage("There are no results to export")
+            Return
+        End If
+        Dim extension As String = {"xml", "csv", "json", "xlsx"}(exportType)
+        SaveFileDialog.Filter = extension.ToUpper() & " files (*." & extension & ")|*." & extension & "|All files (*.*)|*.*"
+        SaveFileDialog.DefaultExt = extension
+        If SaveFileDialog.ShowDialog(Me) <> DialogResult.OK Then Return
+        Dim fileName As String = SaveFileDialog.FileName
+        Dim fromGrid As Boolean = userInterfaceOnly OrElse query Is Nothing
+        Select Case exportType
+            Case DataExportTypes.XML
+                If fromGrid Then
+                    If table.TableName = "" Then table.TableName = "Row"
+                    table.WriteXml(fileName, XmlWriteMode.IgnoreSchema)
+                Else
+                    System.IO.File.WriteAllText(fileName, query.ResultXML)
+                End If
+            Case DataExportTypes.CSV
+                If fromGrid Then
+                    Dim quote As Func(Of Object, String) = Function(v) ControlChars.Quote & Convert.ToString(v).Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote
+                    Dim lines As New List(Of String) From {String.Join(",", table.Columns.Cast(Of DataColumn)().Select(Function(c) quote(c.ColumnName)))}
+                    lines.AddRange(table.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray.Select(quote))))
+                    System.IO.File.WriteAllLines(fileName, lines)
+                Else
+                    System.IO.File.WriteAllText(fileName, query.ResultCSV)
+                End If
+            Case DataExportTypes.JSon
+                System.IO.File.WriteAllText(fileName, If(fromGrid, Newtonsoft.Json.JsonConvert.SerializeObject(table, Newtonsoft.Json.Formatting.Indented), query.ResultJSon))
+            Case DataExportTypes.XLSX
+                Using book As New ClosedXML.Excel.XLWorkbook
+                    book.Worksheets.Add(table, If(table.TableName = "", "Results", table.TableName))
+                    book.SaveAs(fileName)
+                End Using
+        End Select
+        ShowStatusMessage("Exported to " & fileName)
     End Sub
 
-    Private Sub HandleNewClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleNewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click, FileNewDataQueryMenu.Click, NewDataQueryMenu.Click
+        ' A new query, in the query designer.
+        Dim designer As New DataQueryDesignerForm
+        designer.DataCommand = New MIROVAN.DataAssetEngine.DataCommandQuery
+        designer.Show(Me)
     End Sub
 
-    Private Sub HandleEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditToolStripButton.Click, FileEditMenu.Click, TreeContextEditMenu.Click, ToolsQueryDesignerMenu.Click, QueryDesignerToolStripButton.Click
+        ' The chosen query (a new one when none is chosen), in the query designer.
+        Dim designer As New DataQueryDesignerForm
+        designer.DataCommand = If(DataCommandQuery, New MIROVAN.DataAssetEngine.DataCommandQuery)
+        designer.Show(Me)
     End Sub
 
     Private Sub HandleSearchClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleClearClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleClearClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearToolStripButton.Click, mnuDataClearResults.Click
+        ' The results and messages go; the query text stays.
+        If DataCommandQuery IsNot Nothing Then DataCommandQuery.ClearResult()
+        UpdateDataViews()
+        MessageLogTextEditor.Text = ""
+        ToolStripStatusLabel.Text = ""
     End Sub
 
     Private Sub HandleSelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -105,16 +206,44 @@ Partial Public Class frmDataAdmin
     Private Sub HandleActionClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleConnectClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleConnectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsConnectMenu.Click, ConnectToolStripButton.Click, TreeContextConnectMenu.Click
+        ' The connection dialog, on the chosen data source's connection string; what it gives back
+        ' becomes that source's connection.
+        Dim dialog As New MIROVAN.DataConnect.DataConnectDialog
+        If CurrentDataSourceConnection IsNot Nothing Then dialog.ConnectionString = CurrentDataSourceConnection.ConnectionString
+        If dialog.ShowDialog(Me) = DialogResult.OK Then
+            IsConnected = True
+            If CurrentDataSourceConnection IsNot Nothing Then CurrentDataSourceConnection.ConnectionString = dialog.ConnectionString
+            QuerySourceStatusLabel.Text = dialog.ServerName & " " & dialog.Database
+        End If
     End Sub
 
     Private Sub HandleDisconnectClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExecuteQueryToolStripButton.Click, DataExecuteMenu.Click, TreeContextExecuteMenu.Click, ExecuteRunMenu.Click
+        ' The query box's text runs as the current query (a new one when none is chosen), on the
+        ' chosen data source; the results fill the pages, an error goes to the Messages page.
+        If DataCommandQuery Is Nothing Then DataCommandQuery = New MIROVAN.DataAssetEngine.DataCommandQuery
+        DataCommandQuery.CommandText = CommandTextReport.Text
+        If CurrentDataSourceConnection IsNot Nothing Then DataCommandQuery.DataSourceConnectionGUID = CurrentDataSourceConnection.GUID
+        Try
+            If DataCommandQuery.Execute() AndAlso Not DataCommandQuery.HasError Then
+                UpdateDataViews(True)
+                ShowStatusMessage(DataCommandQuery.StatusMessage)
+            Else
+                ShowStatusMessage(DataCommandQuery.ExecuteError)
+                OutputTabControl.SelectedTab = MessageLogTabPage
+            End If
+        Catch ex As Exception
+            ShowStatusMessage(ex.Message)
+            OutputTabControl.SelectedTab = MessageLogTabPage
+        End Try
     End Sub
 
-    Private Sub HandleStopClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleStopClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopExecuteToolStripButton.Click, DataStopMenu.Click
+        If DataCommandQuery IsNot Nothing Then DataCommandQuery.CancelExecute()
+        If ExecuteBackgroundWorker.IsBusy Then ExecuteBackgroundWorker.CancelAsync()
     End Sub
 
     Private Sub HandlePauseClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -159,7 +288,25 @@ Partial Public Class frmDataAdmin
     Private Sub HandleRemoveColumnClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleValidateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleValidateClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckToolStripButton.Click, DataCheckMenu.Click, TestExecuteToolStripButton.Click, DataTestMenu.Click
+        ' Check reads the query text; Test tries the query's connection. Either tells the outcome in
+        ' the Messages page.
+        If DataCommandQuery Is Nothing Then DataCommandQuery = New MIROVAN.DataAssetEngine.DataCommandQuery
+        DataCommandQuery.CommandText = CommandTextReport.Text
+        If CurrentDataSourceConnection IsNot Nothing Then DataCommandQuery.DataSourceConnectionGUID = CurrentDataSourceConnection.GUID
+        Dim isTest As Boolean = sender Is TestExecuteToolStripButton OrElse sender Is DataTestMenu
+        Dim passed As Boolean
+        Try
+            passed = If(isTest, DataCommandQuery.Test(), DataCommandQuery.Check(CommandTextReport.Text)) AndAlso Not DataCommandQuery.HasError
+        Catch ex As Exception
+            ShowStatusMessage(ex.Message)
+        End Try
+        If passed Then
+            ShowStatusMessage(If(isTest, "Test", "Check") & " passed")
+        Else
+            ShowStatusMessage(DataCommandQuery.ExecuteError)
+            OutputTabControl.SelectedTab = MessageLogTabPage
+        End If
     End Sub
 
     Private Sub HandleApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -260,7 +407,11 @@ Partial Public Class frmDataAdmin
     Private Sub HandleTableSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleViewChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleViewChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewResultsDataMenu.Click, ViewResultsXmlMenu.Click, ViewResultsCsvMenu.Click, ViewResultsJsonMenu.Click, ViewResultsRssMenu.Click, ViewResultsHtmlMenu.Click, ViewDataReportMenu.Click
+        ' Each View > ... Results item brings up its page of the results.
+        Dim pages As New Dictionary(Of Object, TabPage) From {{ViewResultsDataMenu, DataResultsTabPage}, {ViewResultsXmlMenu, XmlResultsTabPage}, {ViewResultsCsvMenu, CsvResultsTabPage}, {ViewResultsJsonMenu, JsonResultsTabPage}, {ViewResultsRssMenu, RssResultsTabPage}, {ViewResultsHtmlMenu, HtmlResultsTabPage}, {ViewDataReportMenu, DataReportTabPage}}
+        OutputTabControl.SelectedTab = DataViewTabPage
+        ResultsTabControl.SelectedTab = pages(sender)
     End Sub
 
     Private Sub HandleLoadStepWizardClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -305,7 +456,12 @@ Partial Public Class frmDataAdmin
     Private Sub HandleQueryExecuted(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleExportDropDownItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleExportDropDownItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileExportXmlMenu.Click, FileExportCsvMenu.Click, FileExportJsonMenu.Click, FileExportXlsxMenu.Click, ExportResultsXmlToolStripButton.Click, ExportResultsCsvToolStripButton.Click, ExportResultsJsonToolStripButton.Click, ExportResultsXlsxToolStripButton.Click, FileExportGridXmlMenu.Click, FileExportGridCsvMenu.Click, FileExportGridJsonMenu.Click, FileExportGridXlsxMenu.Click, ExportGridXmlToolStripButton.Click, ExportGridCsvToolStripButton.Click, ExportGridJsonToolStripButton.Click, ExportGridXlsxToolStripButton.Click, DataGridContextExportXmlMenu.Click, DataGridContextExportCsvMenu.Click, DataGridContextExportJsonMenu.Click, DataGridContextExportXlsxMenu.Click
+        ' The item's text names the format; the Grid items and the grid's own menu export the grid.
+        Dim item As ToolStripItem = DirectCast(sender, ToolStripItem)
+        Dim exportType As DataExportTypes = {DataExportTypes.XML, DataExportTypes.CSV, DataExportTypes.JSon, DataExportTypes.XLSX}(Array.IndexOf({"XML", "CSV", "JSON", "XLSX"}, item.Text))
+        Dim grid As Boolean = item.OwnerItem Is FileExportGridMenu OrElse item.OwnerItem Is ExportGridToolStripButton OrElse item.OwnerItem Is DataGridContextExportMenu
+        ShowExportOptions(exportType, grid)
     End Sub
 
     Private Sub HandleColumnResized(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -1,0 +1,197 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MIROVAN.IndigoDQM
+
+''' <summary>
+''' The main window of IndigoDQM (frmDataAdmin), opened as the program's start opens it, driven
+''' through its own menus, tool bar and buttons.
+''' </summary>
+Public Class Issue28DataAdminTests
+    Inherits LicensedTest
+    Implements IDisposable
+
+    Private ReadOnly Main As frmDataAdmin
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue28-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+        AppUI.ShowDataAdmin()
+        Main = AppUI.ReportingDataView
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If form IsNot Main Then form.Close()
+        Next
+        Main.Close()
+        Directory.Delete(Folder, True)
+    End Sub
+
+    ''' <summary>A member of the window (its controls and menu items are Friend).</summary>
+    Private Function Member(Of T)(ByVal name As String) As T
+        Return DirectCast(GetType(frmDataAdmin).GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Main), T)
+    End Function
+
+    Private Sub Click(ByVal name As String)
+        Member(Of ToolStripItem)(name).PerformClick()
+    End Sub
+
+    Private Function OpenedForm(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().LastOrDefault()
+    End Function
+
+    ''' <summary>
+    ''' Answers the next file dialog with the given file name, as a user types it and presses
+    ''' Open or Save.
+    ''' </summary>
+    Private Sub AnswerFileDialog(ByVal fileName As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                Dim controls As List(Of Control) = AllControls(dialog)
+                controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
+        Dim found As New List(Of Control)
+        For Each child As Control In parent.Controls
+            found.Add(child)
+            found.AddRange(AllControls(child))
+        Next
+        Return found
+    End Function
+
+    <Fact>
+    Public Sub TheStartOpensTheStoreIntoTheExplorerTreesAndTheDataStoreGrid()
+        Dim store = AppData.DataAssetStore
+
+        Assert.Same(store, Main.DataAssetStore)
+        Assert.Same(store, Member(Of Object)("MainPropertyGrid").SelectedObject)
+        Dim trees = {"DataQueriesTreeView", "DataSourcesTreeView", "DataReportsTreeView", "DataExecutionPlansTreeView", "DataOutputsTreeView"}
+        Dim roots = {MIROVAN.DataAssetEngine.DataStore.DataQueryRootName, MIROVAN.DataAssetEngine.DataStore.DataSourceRootName, MIROVAN.DataAssetEngine.DataStore.DataReportRootName, MIROVAN.DataAssetEngine.DataStore.DataExecutionPlansRootName, MIROVAN.DataAssetEngine.DataStore.DataOutputsRootName}
+        Dim lists As IEnumerable() = {store.DataCommandQueries, store.DataSources, store.DataReports, store.DataExecutionPlans, store.DataOutputs}
+        Dim count As Integer = 0
+        For i As Integer = 0 To trees.Length - 1
+            Dim tree = Member(Of TreeView)(trees(i))
+            Assert.Equal(roots(i), tree.Nodes.Cast(Of TreeNode)().Single().Text)
+            Dim items As Integer = If(lists(i) Is Nothing, 0, lists(i).Cast(Of Object)().Count())
+            Assert.Equal(items, tree.Nodes(0).Nodes.Count)
+            count += items
+        Next
+        Assert.Equal(count & " Items", Member(Of ToolStripItem)("ItemCountStatusLabel").Text)
+        Assert.Empty(Application.OpenForms.OfType(Of frmLoadingProgress)())
+    End Sub
+
+    <Fact>
+    Public Sub TheViewResultsItemsBringUpTheirPages()
+        Dim pages = Member(Of TabControl)("ResultsTabControl")
+        For Each pair In {({"ViewResultsXmlMenu", "XmlResultsTabPage"}), ({"ViewResultsCsvMenu", "CsvResultsTabPage"}), ({"ViewResultsJsonMenu", "JsonResultsTabPage"}), ({"ViewResultsRssMenu", "RssResultsTabPage"}), ({"ViewResultsHtmlMenu", "HtmlResultsTabPage"}), ({"ViewDataReportMenu", "DataReportTabPage"}), ({"ViewResultsDataMenu", "DataResultsTabPage"})}
+            Click(pair(0))
+            Assert.Equal(pair(1), pages.SelectedTab.Name)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ClearResultsEmptiesTheResultsAndMessagesAndKeepsTheQuery()
+        Dim query = Member(Of Control)("CommandTextReport")
+        Dim messages = Member(Of Control)("MessageLogTextEditor")
+        query.Text = "SELECT * FROM people.csv"
+        messages.Text = "an earlier message"
+        Member(Of BindingSource)("DataBindingSource").DataSource = PeopleTable()
+
+        Click("mnuDataClearResults")
+
+        Assert.Equal("SELECT * FROM people.csv", query.Text)
+        Assert.Equal("", messages.Text)
+        Assert.Null(Member(Of BindingSource)("DataBindingSource").DataSource)
+        Assert.Equal("0 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
+    End Sub
+
+    <Fact>
+    Public Sub ExportGridCsvWritesTheGridsRowsToTheFileTheSaveDialogNames()
+        Member(Of BindingSource)("DataBindingSource").DataSource = PeopleTable()
+        Dim target As String = Path.Combine(Folder, "people-out.csv")
+        AnswerFileDialog(target)
+
+        Click("FileExportGridCsvMenu")
+
+        Assert.Equal({"""Name"",""Age""", """Ann"",""31""", """Bob """"B"""""",""42"""}, File.ReadAllLines(target))
+    End Sub
+
+    <Fact>
+    Public Sub ExportWithNoResultsSaysSoAndAsksForNoFile()
+        Click("DataGridContextExportJsonMenu")
+
+        Assert.Contains("There are no results to export", Member(Of Control)("MessageLogTextEditor").Text)
+        Assert.Empty(Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().FullName.Contains("CommonDialog")))
+    End Sub
+
+    <Fact>
+    Public Sub OpenCsvReadsTheChosenFileIntoTheCsvPane()
+        Dim source As String = Path.Combine(Folder, "people.csv")
+        File.WriteAllText(source, "Name,Age" & vbLf & "Ann,31" & vbLf & "Bob,42" & vbLf)
+        AnswerFileDialog(source)
+
+        Click("ViewResultsCsvMenu")
+        Member(Of Button)("OpenCsvButton").PerformClick()
+
+        Assert.Equal(File.ReadAllText(source), Member(Of Control)("CsvDataResultsWrapper").Text)
+    End Sub
+
+    <Fact>
+    Public Sub EditOpensTheQueryChosenInTheTreeInTheQueryDesigner()
+        Dim query As New MIROVAN.DataAssetEngine.DataCommandQuery
+        Dim tree = Member(Of TreeView)("DataQueriesTreeView")
+        Dim node = tree.Nodes(0).Nodes.Add("people", "people")
+        node.Tag = query
+        tree.SelectedNode = node
+
+        Click("EditToolStripButton")
+
+        Assert.Same(query, OpenedForm(Of MIROVAN.DataAssetDesigner.DataQueryDesignerForm)().DataCommand)
+    End Sub
+
+    <Fact>
+    Public Sub EncryptTextOpensTheEncryptionToolWithTheQueryText()
+        Member(Of Control)("CommandTextReport").Text = "SELECT secret FROM people"
+
+        Click("EncryptTextMenu")
+
+        Assert.Equal("SELECT secret FROM people", OpenedForm(Of MIROVAN.DataEncryptTool.EncrypterForm)().DataContent)
+    End Sub
+
+    <Theory>
+    <InlineData("ToolsXQueryDesignerMenu", GetType(MIROVAN.DataAssetDesigner.XQueryDesignerForm))>
+    <InlineData("ToolsJsonQueryDesignerMenu", GetType(MIROVAN.DataAssetDesigner.JSonQueryDesignerForm))>
+    <InlineData("ToolsWebScrapingDesignerMenu", GetType(MIROVAN.DataAssetDesigner.WebscrapeDesignForm))>
+    <InlineData("ToolsXmlExplorerMenu", GetType(MIROVAN.DataAssetDesigner.XMLExplorerForm))>
+    <InlineData("ToolsDataViewEditorMenu", GetType(MIROVAN.DataAssetDesigner.DataViewForm))>
+    <InlineData("ToolsTextComparerMenu", GetType(MIROVAN.ContentEditor.TextComparerFilesForm))>
+    <InlineData("ManagementFilePackageMenu", GetType(MIROVAN.DataAssetDesigner.FilePackageManagerForm))>
+    <InlineData("ManagementPasswordMenu", GetType(MIROVAN.DataAssetDesigner.PasswordManagementForm))>
+    <InlineData("ToolsReportViewerMenu", GetType(MIROVAN.DataAssetDesigner.ReportViewerDialog))>
+    <InlineData("FilePropertiesMenu", GetType(frmPropertiesPage))>
+    <InlineData("NewToolStripButton", GetType(MIROVAN.DataAssetDesigner.DataQueryDesignerForm))>
+    Public Sub TheToolItemsOpenTheirWindows(ByVal item As String, ByVal window As Type)
+        Click(item)
+
+        Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(f) f.GetType() Is window AndAlso f.Visible)
+    End Sub
+
+    Private Shared Function PeopleTable() As DataTable
+        Dim table As New DataTable("people")
+        table.Columns.Add("Name")
+        table.Columns.Add("Age", GetType(Integer))
+        table.Rows.Add("Ann", 31)
+        table.Rows.Add("Bob ""B""", 42)
+        Return table
+    End Function
+
+End Class
