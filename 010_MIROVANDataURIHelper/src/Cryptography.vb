@@ -135,7 +135,9 @@ Public Class Cryptography
         End Get
         Set(ByVal value As String)
             Me.m_KeyPassword = value
-            Me.m_Key = Me.DeriveKey(value, 64)
+            ' The same password (and Salt, when one is set) gives the same key, so what one instance
+            ' encrypts another decrypts; without a Salt it is taken from the password's hash.
+            Me.m_Key = New Rfc2898DeriveBytes(value, If(Me.m_Salt, New SHA512Managed().ComputeHash(Me.StringToBytes(value)))).GetBytes(Me.GetKeySize() \ 8)
         End Set
     End Property
 
@@ -275,7 +277,7 @@ Public Class Cryptography
                     bytKey = Me.Key
             End Select
 
-            ret = Me.EncryptContent(x, content)
+            ret = Me.EncodeContent(Me.EncryptContent(x, content))
             'Encrypt the content
         Catch ex As CryptographicException
             m_Exception = ex
@@ -506,7 +508,7 @@ Public Class Cryptography
                     x = New SHA512Managed
             End Select
 
-            ret = BytesToString(x.ComputeHash(Me.StringToBytes(source)))      'Hash the source
+            ret = BytesToString(Me.EncodeContent(x.ComputeHash(Me.StringToBytes(source))))      'Hash the source
         Catch ex As CryptographicException
             m_Exception = ex
         Finally
@@ -552,13 +554,20 @@ Public Class Cryptography
     End Function
 
     ''' <summary>
-    ''' Converts a given string to the current encoding
+    ''' Converts given bytes to the current encoding (the Unicode bytes of their Base64 or hex text)
     ''' </summary>
     ''' <param name="content">The content to convert</param>
     ''' <returns>A byte array, converted to the current encoding</returns>
     ''' <remarks></remarks>
-    Private Function EncodeContent(ByVal content As String) As Byte()
+    Private Function EncodeContent(ByVal content As Byte()) As Byte()
         Dim buff As Byte() = Nothing
+
+        Select Case Me.m_Encoding
+            Case EncodingType.BASE_64
+                buff = Me.StringToBytes(System.Convert.ToBase64String(content))
+            Case EncodingType.HEX
+                buff = Me.ToHexBytes(content)
+        End Select
 
         Return buff
     End Function
@@ -586,7 +595,7 @@ Public Class Cryptography
             Case EncodingType.BASE_64
                 buff = System.Convert.FromBase64String(content)
             Case EncodingType.HEX
-                buff = Me.StringToHexBytes(content)
+                buff = content.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(h) System.Convert.ToByte(h, 16)).ToArray()
         End Select
 
         Return buff
@@ -615,7 +624,7 @@ Public Class Cryptography
         Dim bytKey As Byte()
 
         provider.Mode = CipherMode.CBC
-        provider.Padding = PaddingMode.Zeros
+        provider.Padding = PaddingMode.PKCS7
         bytKey = (Me.Key)
 
         'Encrypt the content
@@ -639,7 +648,7 @@ Public Class Cryptography
 
         bytCT = DecodeContent(content)
         provider.Mode = CipherMode.CBC
-        provider.Padding = PaddingMode.Zeros
+        provider.Padding = PaddingMode.PKCS7
         bytKey = (Me.Key)
 
         'Decrypt the content

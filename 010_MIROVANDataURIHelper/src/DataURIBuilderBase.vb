@@ -593,7 +593,7 @@ Public Class DataURIBuilderBase
     ''' </summary>
     Public Function GetLocation() As String
 
-        Dim tUri As String = Me.m_UriBuilder.Host + Me.GetHostPath
+        Dim tUri As String = If(String.IsNullOrEmpty(Me.URI.UserInfo), "", Me.URI.UserInfo & "@") & Me.URI.Authority
 
         Return tUri
 
