@@ -28,7 +28,10 @@ Public Class FontList
 
     <XmlIgnore()> Public Shared ReadOnly Property Fonts() As String()
         Get
-            Return Nothing
+            If _fonts Is Nothing Then
+                LoadList()
+            End If
+            Return _fonts
         End Get
     End Property
 
@@ -38,7 +41,7 @@ Public Class FontList
 
     Public Overrides Function GetStandardValues(ByVal e As ITypeDescriptorContext) As TypeConverter.StandardValuesCollection
 
-        Return Nothing
+        Return New StandardValuesCollection(Fonts)
 
     End Function
 
@@ -67,6 +70,10 @@ Public Class FontList
 #Region " Implementation: Methods - (Shared) "
 
     Public Shared Sub LoadList()
+
+        Using installed As New System.Drawing.Text.InstalledFontCollection()
+            _fonts = installed.Families.Select(Function(f) f.Name).ToArray()
+        End Using
 
     End Sub
 

@@ -56,4 +56,65 @@ Public Class Issue36DataURIConvertorTests
         Assert.Throws(Of System.Security.Cryptography.CryptographicException)(Function() New Cryptography().GenerateHash("abc"))
     End Sub
 
+    <Fact>
+    Public Sub PDFSettings_DefaultsFromTheQueryToolsOptionsThenWrittenAndReadBack()
+        ' IndigoDQM's own settings make the PDF settings and give them their defaults.
+        Dim options As New MIROVAN.IndigoDQM.Configuration.Settings()
+        options.SetDefaults()
+        Dim pdf As MIROVAN.ContentConvertor.PDFDocument.Settings = options.PDFSettings
+        ' Arial, or the installed family standing for it: one the grid's font list offers.
+        Assert.Contains(pdf.HeaderFontName, MIROVAN.ContentConvertor.FontList.Fonts)
+        Assert.Equal(10.0, pdf.FooterFontSize)
+        Assert.Equal(Drawing.Printing.PaperKind.A4, pdf.PaperKind)
+        Assert.Equal(MIROVAN.ContentConvertor.PrintDocument.TextPlacement.Footer, pdf.PageNumberPlacement)
+        Assert.Contains(pdf.PageNumberFormat, MIROVAN.ContentConvertor.PDFPageNumberFormatsList.PageNumberFormatsList)
+        Assert.True(pdf.PermitPrint)
+
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "Issue36PDF")
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Dim file As String = Path.Combine(folder, "sub", "pdf.xml")
+        pdf.HeaderText = "Q1"
+        pdf.PageOrientation = MIROVAN.ContentConvertor.PrintDocument.PageOrientation.Landscape
+        pdf.WriteFile(file)
+        pdf.HeaderText = "Q2"
+        Dim back As MIROVAN.ContentConvertor.PDFDocument.Settings = MIROVAN.ContentConvertor.PDFDocument.Settings.ReadFile(file)
+        Assert.Equal("Q1", back.HeaderText)
+        Assert.Equal(MIROVAN.ContentConvertor.PrintDocument.PageOrientation.Landscape, back.PageOrientation)
+        Assert.Equal(pdf.HeaderFontName, back.HeaderFontName)
+
+        ' No file yet: the defaults.
+        Dim missing As MIROVAN.ContentConvertor.PDFDocument.Settings = MIROVAN.ContentConvertor.PDFDocument.Settings.ReadFile(Path.Combine(folder, "none.xml"))
+        Assert.Equal(pdf.HeaderFontName, missing.HeaderFontName)
+        Assert.Equal(String.Empty, missing.HeaderText)
+    End Sub
+
+    <Fact>
+    Public Sub PDFSettings_SavedAndLoadedFromTheUsersDataFolder()
+        Dim dataHome As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "Issue36Home")
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", folder)
+        Try
+            Dim pdf As New MIROVAN.ContentConvertor.PDFDocument.Settings()
+            MIROVAN.ContentConvertor.PDFDocument.Settings.SetDefaults(pdf)
+            pdf.FooterText = "Confidential"
+            pdf.Save()
+            Assert.StartsWith(folder, MIROVAN.ContentConvertor.PDFDocument.Settings.GetLocalDataFileName())
+            Assert.True(pdf.Exists())
+            Assert.Equal("Confidential", MIROVAN.ContentConvertor.PDFDocument.Settings.Load().FooterText)
+        Finally
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", dataHome)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PropertyGridLists_FontsAndPageNumberFormats()
+        Dim fonts As New MIROVAN.ContentConvertor.FontList()
+        Dim names = fonts.GetStandardValues(Nothing)
+        Assert.True(names.Count > 0)
+        Assert.Equal(MIROVAN.ContentConvertor.FontList.Fonts.Length, names.Count)
+
+        Dim formats As New MIROVAN.ContentConvertor.PDFPageNumberFormatsList()
+        Assert.Contains("Page [page] of [topage]", formats.GetStandardValues(Nothing).Cast(Of String)())
+    End Sub
+
 End Class

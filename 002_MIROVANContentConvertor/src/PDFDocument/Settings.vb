@@ -133,7 +133,50 @@ Public NotInheritable Class Settings
     End Property
 
     Public Shared Sub SetDefaults(ByVal e As Settings)
+        With e
+            .PrinterSettings = New PrinterSettings
+            .PageOrientation = PrintDocument.PageOrientation.Portrait
+            .PaperKind = Drawing.Printing.PaperKind.A4
+            .Margins = New MarginSettings(10, 10, 10, 10)
+            .OutputDPI = DPIResolution.Medium_300_Dpi
+            .ImageDPI = DPIResolution.Medium_300_Dpi
+            .ImageQuality = 94
+            .ColorMode = TuesPechkin.GlobalSettings.DocumentColorMode.Color
+            .IntelligentShrinking = True
+            .UseCompression = True
+            .EnableZoom = False
+            .ZoomFactor = 1
 
+            .HeaderEnabled = False
+            .HeaderText = String.Empty
+            .HeaderFontName = _textFont.Name
+            .HeaderFontSize = _textFont.Size
+            .HeaderAlignment = TextAlignment.Left
+            .HeaderLine = False
+            .HeaderSpacing = 0
+
+            .FooterEnabled = False
+            .FooterText = String.Empty
+            .FooterFontName = _textFont.Name
+            .FooterFontSize = _textFont.Size
+            .FooterAlignment = TextAlignment.Left
+            .FooterLine = False
+            .FooterSpacing = 0
+
+            .PageNumberPlacement = TextPlacement.Footer
+            .PageNumberAlignment = TextAlignment.Right
+            .PageNumberFormat = PDFPageNumberFormatsList.PageNumberFormatsList(0)
+
+            .DateFormat = Microsoft.VisualBasic.DateFormat.GeneralDate
+            .DatePlacement = TextPlacement.Footer
+            .DateAlignment = TextAlignment.Left
+
+            .SecurityEnabled = False
+            .DocumentSecurityLevel = PdfDocumentSecurityLevel.None
+            .PermitPrint = True
+            .PermitModifyDocument = True
+            .PermitExtractContent = True
+        End With
     End Sub
 
 #End Region
@@ -326,7 +369,7 @@ Public NotInheritable Class Settings
 #Region "Save to User Settings (as XML)"
 
     Shared Function GetLocalDataFileName() As String
-        Return Nothing
+        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "MIROVAN", "ContentConvertor", "PDFSettings.xml")
     End Function
 
     Public Function DeepCopy() As Settings
@@ -335,23 +378,36 @@ Public NotInheritable Class Settings
 
     Public Function Exists() As Boolean
 
-        Return True
+        Return File.Exists(GetLocalDataFileName())
     End Function
 
     Public Shared Function Load() As Settings
-        Return Nothing
+        Return ReadFile(GetLocalDataFileName())
     End Function
 
     Public Sub Save()
-
+        Me.WriteFile(GetLocalDataFileName())
     End Sub
 
+    ''' <summary>
+    ''' A missing file gives new settings with their defaults.
+    ''' </summary>
     Public Shared Function ReadFile(ByVal e As String) As Settings
-        Return Nothing
+        If Not File.Exists(e) Then
+            Dim result As New Settings
+            SetDefaults(result)
+            Return result
+        End If
+        Using stream As New FileStream(e, FileMode.Open, FileAccess.Read)
+            Return DirectCast(New XmlSerializer(GetType(Settings)).Deserialize(stream), Settings)
+        End Using
     End Function
 
     Public Sub WriteFile(ByVal e As String)
-
+        Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(e)))
+        Using stream As New FileStream(e, FileMode.Create, FileAccess.Write)
+            Call New XmlSerializer(GetType(Settings)).Serialize(stream, Me)
+        End Using
     End Sub
 
 #Region "Printer Information Properties"

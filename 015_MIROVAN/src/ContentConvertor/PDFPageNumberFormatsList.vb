@@ -12,13 +12,17 @@ Public Class PDFPageNumberFormatsList
     <Xml.Serialization.XmlIgnore()> _
     Public Shared ReadOnly Property PageNumberFormatsList() As String()
         Get
-            Return Nothing
+            ' [page] and [topage] are the PDF renderer's tokens for this page and the last one.
+            If formatsList Is Nothing Then
+                formatsList = New String() {"Page [page] of [topage]", "Page [page]", "[page] of [topage]", "[page] / [topage]", "[page]"}
+            End If
+            Return formatsList
         End Get
     End Property
 
     Public Overloads Overrides Function GetStandardValues(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
 
-        Return Nothing
+        Return New StandardValuesCollection(PageNumberFormatsList)
     End Function
 
     ''' <summary>
