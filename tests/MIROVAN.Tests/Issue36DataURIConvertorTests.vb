@@ -117,4 +117,25 @@ Public Class Issue36DataURIConvertorTests
         Assert.Contains("Page [page] of [topage]", formats.GetStandardValues(Nothing).Cast(Of String)())
     End Sub
 
+    <Fact>
+    Public Sub PrintSettings_SetDefaultsGivesThePrintDefaults()
+        Dim print As New MIROVAN.ContentConvertor.PrintDocument.Settings()
+        print.SetDefaults()
+        Assert.NotNull(print.PageSettings)
+        Assert.Equal(1, print.Copies)
+        Assert.Equal("A4", print.PaperKind)
+        Assert.Equal("Simplex", print.Duplex)
+        Assert.Equal(100, print.Margins.Left)
+        Assert.Equal(Drawing.Printing.PrintRange.AllPages, print.PrintRange)
+        Assert.Equal("Header (Left)", print.HeaderText)
+        Assert.True(print.HeaderFont.Bold)
+
+        print.PaperKind = "Letter"
+        print.Copies = 3
+        Assert.Equal("Letter", print.PaperKind)
+        Assert.Equal(3, print.Copies)
+        print.SetDefaults()
+        Assert.Equal("A4", print.PaperKind)
+    End Sub
+
 End Class

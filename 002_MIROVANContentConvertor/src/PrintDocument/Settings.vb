@@ -90,6 +90,46 @@ Namespace PrintDocument
 
 
         Public Sub SetDefaults()
+            _PrinterSettings = New System.Drawing.Printing.PrinterSettings
+            _PageSettings = New System.Drawing.Printing.PageSettings
+
+            _paperKind = System.Drawing.Printing.PaperKind.A4
+            _paperSourceKind = System.Drawing.Printing.PaperSourceKind.AutomaticFeed
+            _printerResolutionKind = System.Drawing.Printing.PrinterResolutionKind.Medium
+
+            _pageOrientation = PageOrientation.Portrait
+            _duplex = System.Drawing.Printing.Duplex.Simplex
+            _collate = False
+            _copies = 1
+
+            _pageRange = System.Drawing.Printing.PrintRange.AllPages
+            _fromPage = 1
+            _toPage = 1
+
+            _stretchToFit = False
+            _fileName = String.Empty
+            _pageMargins = New System.Drawing.Printing.Margins(100, 100, 100, 100)
+            _originAtMargins = False
+            _totalPages = 0
+            _printToFile = False
+            _overlapArea = 10
+
+            _headerText = "Header (Left)"
+            _headerFont = New System.Drawing.Font("Arial", 18, System.Drawing.FontStyle.Bold)
+            _headerColor = System.Drawing.Color.Black
+            _footerText = "Footer (Left)"
+            _footerFont = New System.Drawing.Font("Arial", 14, System.Drawing.FontStyle.Bold)
+            _footerColor = System.Drawing.Color.Black
+            _pageNumberPlacement = TextPlacement.Footer
+            _pageNumberAlignment = TextAlignment.Right
+            _pageNumberFont = New System.Drawing.Font("Arial", 12, System.Drawing.FontStyle.Bold)
+            _pageNumberColor = System.Drawing.Color.Black
+            _datePlacement = TextPlacement.Footer
+            _dateAlignment = TextAlignment.Left
+            _dateFont = New System.Drawing.Font("Arial", 12, System.Drawing.FontStyle.Bold)
+            _dateColor = System.Drawing.Color.Black
+
+            _defaultFont = New System.Drawing.Font("Arial", 12, System.Drawing.FontStyle.Bold)
         End Sub
 
 #Region "Document"
@@ -103,9 +143,10 @@ Namespace PrintDocument
         Category("Document")> _
         Public Property PageSettings() As System.Drawing.Printing.PageSettings
             Get
-                Return Nothing
+                Return _PageSettings
             End Get
             Set(ByVal Value As System.Drawing.Printing.PageSettings)
+                _PageSettings = Value
             End Set
         End Property
 
@@ -121,9 +162,10 @@ Namespace PrintDocument
         DefaultValue(0)> _
         Public Property PageOrientation() As PageOrientation
             Get
-                Return Nothing
+                Return _pageOrientation
             End Get
             Set(ByVal Value As PageOrientation)
+                _pageOrientation = Value
             End Set
         End Property
 
@@ -140,9 +182,10 @@ Namespace PrintDocument
         TypeConverter(GetType(DuplexKindSelectionConverter))> _
         Public Property Duplex() As String
             Get
-                Return Nothing
+                Return _duplex.ToString
             End Get
             Set(ByVal Value As String)
+                _duplex = CType([Enum].Parse(GetType(System.Drawing.Printing.Duplex), Value), System.Drawing.Printing.Duplex)
             End Set
         End Property
 
@@ -152,9 +195,10 @@ Namespace PrintDocument
         Description("Number of copies that should be printed.")> _
         Public Property Copies() As Integer
             Get
-                Return 0
+                Return _copies
             End Get
             Set(ByVal Value As Integer)
+                _copies = Value
             End Set
         End Property
 
@@ -164,9 +208,10 @@ Namespace PrintDocument
         Description("In case of more than one copy, collation will keep page numbers together.")> _
         Public Property Collate() As Boolean
             Get
-                Return True
+                Return _collate
             End Get
             Set(ByVal Value As Boolean)
+                _collate = Value
             End Set
         End Property
 
@@ -176,9 +221,10 @@ Namespace PrintDocument
         Description("Indicates whether the document should be printed as a bitmap to a file.")> _
         Public Property PrintToFile() As Boolean
             Get
-                Return True
+                Return _printToFile
             End Get
             Set(ByVal Value As Boolean)
+                _printToFile = Value
             End Set
         End Property
 
@@ -192,9 +238,10 @@ Namespace PrintDocument
         Editor(GetType(FileNameEditor), GetType(System.Drawing.Design.UITypeEditor))> _
         Public Property FileName() As String
             Get
-                Return Nothing
+                Return _fileName
             End Get
             Set(ByVal Value As String)
+                _fileName = Value
             End Set
         End Property
 #End Region
@@ -210,9 +257,10 @@ Namespace PrintDocument
         Description(""), DefaultValue(False)> _
         Public Property OriginAtMargins() As Boolean
             Get
-                Return True
+                Return _originAtMargins
             End Get
             Set(ByVal Value As Boolean)
+                _originAtMargins = Value
             End Set
         End Property
 
@@ -228,9 +276,10 @@ Namespace PrintDocument
         TypeConverter(GetType(MarginsConverter))> _
         Public Property Margins() As System.Drawing.Printing.Margins
             Get
-                Return Nothing
+                Return _pageMargins
             End Get
             Set(ByVal Value As System.Drawing.Printing.Margins)
+                _pageMargins = Value
             End Set
         End Property
 
@@ -240,9 +289,10 @@ Namespace PrintDocument
         DefaultValue(10)> _
         Public Property OverlapArea() As Integer
             Get
-                Return 0
+                Return _overlapArea
             End Get
             Set(ByVal Value As Integer)
+                _overlapArea = Value
             End Set
         End Property
 
@@ -252,9 +302,10 @@ Namespace PrintDocument
         Description("Stretch control to fit page.")> _
         Public Property StretchToFit() As Boolean
             Get
-                Return True
+                Return _stretchToFit
             End Get
             Set(ByVal Value As Boolean)
+                _stretchToFit = Value
             End Set
         End Property
 
@@ -272,9 +323,10 @@ Namespace PrintDocument
         Description("The range of the document that should be printed.")> _
         Public Property PrintRange() As System.Drawing.Printing.PrintRange
             Get
-                Return Nothing
+                Return _pageRange
             End Get
             Set(ByVal Value As System.Drawing.Printing.PrintRange)
+                _pageRange = Value
             End Set
         End Property
 
@@ -288,9 +340,10 @@ Namespace PrintDocument
         Description("Print document starting from this page number.")> _
         Public Property FromPage() As Integer
             Get
-                Return 0
+                Return _fromPage
             End Get
             Set(ByVal Value As Integer)
+                _fromPage = Value
             End Set
         End Property
 
@@ -300,9 +353,10 @@ Namespace PrintDocument
         Description("Print document up to and including this page number.")> _
         Public Property ToPage() As Integer
             Get
-                Return 0
+                Return _toPage
             End Get
             Set(ByVal Value As Integer)
+                _toPage = Value
             End Set
         End Property
 
@@ -328,9 +382,10 @@ Namespace PrintDocument
         [ReadOnly](True)> _
         Public Property TotalPages() As Integer
             Get
-                Return 0
+                Return _totalPages
             End Get
             Set(ByVal Value As Integer)
+                _totalPages = Value
             End Set
         End Property
 #End Region
@@ -346,9 +401,10 @@ Namespace PrintDocument
         Category("Choice of printer"), RefreshProperties(RefreshProperties.All)> _
         Public Property PrinterSettings() As System.Drawing.Printing.PrinterSettings
             Get
-                Return Nothing
+                Return _PrinterSettings
             End Get
             Set(ByVal Value As System.Drawing.Printing.PrinterSettings)
+                _PrinterSettings = Value
             End Set
         End Property
 
@@ -356,7 +412,7 @@ Namespace PrintDocument
         <Category("Choice of printer"), Browsable(False)> _
         Public ReadOnly Property DefaultPrinter() As String
             Get
-                Return Nothing
+                Return New System.Drawing.Printing.PrinterSettings().PrinterName
             End Get
         End Property
 
@@ -372,9 +428,10 @@ Namespace PrintDocument
         , TypeConverter(GetType(PrinterSelectionConverter))> _
         Public Property SelectedPrinter() As String
             Get
-                Return Nothing
+                Return _PrinterSettings.PrinterName
             End Get
             Set(ByVal Value As String)
+                _PrinterSettings.PrinterName = Value
             End Set
         End Property
 #End Region
@@ -391,9 +448,10 @@ Namespace PrintDocument
         , Description("Paper size kind for selected printer."), DefaultValue("A4")> _
         Public Property PaperKind() As String
             Get
-                Return Nothing
+                Return _paperKind.ToString
             End Get
             Set(ByVal Value As String)
+                _paperKind = CType([Enum].Parse(GetType(System.Drawing.Printing.PaperKind), Value), System.Drawing.Printing.PaperKind)
             End Set
         End Property
 
@@ -405,9 +463,10 @@ Namespace PrintDocument
          TypeConverter(GetType(PaperSourceKindSelectionConverter))> _
         Public Property PaperSourceKind() As String
             Get
-                Return Nothing
+                Return _paperSourceKind.ToString
             End Get
             Set(ByVal Value As String)
+                _paperSourceKind = CType([Enum].Parse(GetType(System.Drawing.Printing.PaperSourceKind), Value), System.Drawing.Printing.PaperSourceKind)
             End Set
         End Property
 
@@ -419,9 +478,10 @@ Namespace PrintDocument
         Description("Resolution choice for selected printer.")> _
         Public Property PrinterResolutionKind() As String
             Get
-                Return Nothing
+                Return _printerResolutionKind.ToString
             End Get
             Set(ByVal Value As String)
+                _printerResolutionKind = CType([Enum].Parse(GetType(System.Drawing.Printing.PrinterResolutionKind), Value), System.Drawing.Printing.PrinterResolutionKind)
             End Set
         End Property
 
@@ -493,9 +553,10 @@ Namespace PrintDocument
          Description("Text for the document header (e.g. document name).")> _
         Public Property HeaderText() As String
             Get
-                Return Nothing
+                Return _headerText
             End Get
             Set(ByVal Value As String)
+                _headerText = Value
             End Set
         End Property
 
@@ -510,9 +571,10 @@ Namespace PrintDocument
          , XmlIgnore()> _
         Public Property HeaderFont() As System.Drawing.Font
             Get
-                Return Nothing
+                Return _headerFont
             End Get
             Set(ByVal Value As System.Drawing.Font)
+                _headerFont = Value
             End Set
         End Property
 
@@ -522,9 +584,10 @@ Namespace PrintDocument
          , XmlIgnore()> _
         Public Property HeaderColor() As System.Drawing.Color
             Get
-                Return Nothing
+                Return _headerColor
             End Get
             Set(ByVal Value As System.Drawing.Color)
+                _headerColor = Value
             End Set
         End Property
 #End Region
@@ -535,9 +598,10 @@ Namespace PrintDocument
          Description("Placement of the page number.")> _
         Public Property PageNumberPlacement() As TextPlacement
             Get
-                Return Nothing
+                Return _pageNumberPlacement
             End Get
             Set(ByVal Value As TextPlacement)
+                _pageNumberPlacement = Value
             End Set
         End Property
 
@@ -547,9 +611,10 @@ Namespace PrintDocument
         Description("Alignment of the page number.")> _
         Public Property PageNumberAlignment() As TextAlignment
             Get
-                Return Nothing
+                Return _pageNumberAlignment
             End Get
             Set(ByVal Value As TextAlignment)
+                _pageNumberAlignment = Value
             End Set
         End Property
 
@@ -560,9 +625,10 @@ Namespace PrintDocument
         , XmlIgnore()> _
         Public Property PageNumberFont() As System.Drawing.Font
             Get
-                Return Nothing
+                Return _pageNumberFont
             End Get
             Set(ByVal Value As System.Drawing.Font)
+                _pageNumberFont = Value
             End Set
         End Property
 
@@ -572,9 +638,10 @@ Namespace PrintDocument
          , XmlIgnore()> _
         Public Property PageNumberColor() As System.Drawing.Color
             Get
-                Return Nothing
+                Return _pageNumberColor
             End Get
             Set(ByVal Value As System.Drawing.Color)
+                _pageNumberColor = Value
             End Set
         End Property
 
@@ -587,9 +654,10 @@ Namespace PrintDocument
        Description("Placement of the print date.")> _
         Public Property DatePlacement() As TextPlacement
             Get
-                Return Nothing
+                Return _datePlacement
             End Get
             Set(ByVal Value As TextPlacement)
+                _datePlacement = Value
             End Set
         End Property
 
@@ -598,9 +666,10 @@ Namespace PrintDocument
         Description("Alignment of the print date.")> _
         Public Property DateAlignment() As TextAlignment
             Get
-                Return Nothing
+                Return _dateAlignment
             End Get
             Set(ByVal Value As TextAlignment)
+                _dateAlignment = Value
             End Set
         End Property
 
@@ -611,9 +680,10 @@ Namespace PrintDocument
        , XmlIgnore()> _
         Public Property DateFont() As System.Drawing.Font
             Get
-                Return Nothing
+                Return _dateFont
             End Get
             Set(ByVal Value As System.Drawing.Font)
+                _dateFont = Value
             End Set
         End Property
 
@@ -623,9 +693,10 @@ Namespace PrintDocument
        , XmlIgnore()> _
         Public Property DateColor() As System.Drawing.Color
             Get
-                Return Nothing
+                Return _dateColor
             End Get
             Set(ByVal Value As System.Drawing.Color)
+                _dateColor = Value
             End Set
         End Property
 
@@ -637,9 +708,10 @@ Namespace PrintDocument
          Description("Text for the document footer.")> _
         Public Property FooterText() As String
             Get
-                Return Nothing
+                Return _footerText
             End Get
             Set(ByVal Value As String)
+                _footerText = Value
             End Set
         End Property
 
@@ -649,9 +721,10 @@ Namespace PrintDocument
          Description("Font for the document footer.")> _
         Public Property FooterFont() As System.Drawing.Font
             Get
-                Return Nothing
+                Return _footerFont
             End Get
             Set(ByVal Value As System.Drawing.Font)
+                _footerFont = Value
             End Set
         End Property
 
@@ -660,9 +733,10 @@ Namespace PrintDocument
          Description("Color for the document footer.")> _
         Public Property FooterColor() As System.Drawing.Color
             Get
-                Return Nothing
+                Return _footerColor
             End Get
             Set(ByVal Value As System.Drawing.Color)
+                _footerColor = Value
             End Set
         End Property
 
