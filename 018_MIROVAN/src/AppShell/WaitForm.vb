@@ -38,7 +38,13 @@ Partial Friend Class WaitForm
         Catch ex As Exception
             Me.Tag = ex
         End Try
-        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+        ' After a Cancel the window may be gone already.
+        If Me.IsHandleCreated AndAlso Not Me.IsDisposed Then
+            Try
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+            Catch ex As InvalidOperationException
+            End Try
+        End If
     End Sub
 
     Friend Sub SetMessage(ByVal message As String)
