@@ -10,8 +10,7 @@ Friend Class DataCsvReaderForm
 #Region "Fields"
 
     ''' <summary>
-    ''' Only the Get and Set methods below read or assign this; nothing in this class creates or
-    ''' disposes it.
+    ''' Set through SetCsvReader, or made by UpdateBuilder when the path is set first.
     ''' </summary>
     Private _DataURIBuilder As DataCSVBuilderRead
 #End Region

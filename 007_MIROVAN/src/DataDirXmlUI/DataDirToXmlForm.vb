@@ -10,7 +10,7 @@ Friend Class DataDirToXmlForm
 #Region "Fields"
 
     ''' <summary>
-    ''' Held only through GetXmlBuilder and SetXmlBuilder; this class never creates it.
+    ''' Set through SetXmlBuilder, or made by UpdateBuilder when the path is set first.
     ''' </summary>
     Private _DataURIBuilder As DataDirToXMLBuilder
 #End Region
