@@ -148,7 +148,16 @@ Public Class Issue24ReportDesignerTests
             Dim xml As New Xml.XmlDocument()
             xml.LoadXml(designer.ReportXML)
             Assert.Equal(2, xml.SelectNodes("/Reporting/ReportSections/ReportSection/ReportItems/*").Count)
-            Assert.Same(designer.ItemProperties.SelectedObject, designer.trvReport.SelectedNode.Tag)
+
+            ' An edit committed in the item property grid lands in the report XML and the tree.
+            designer.trvReport.SelectedNode = root().Nodes(1).Nodes(0)
+            Dim item As Object = designer.ItemProperties.SelectedObject
+            Dim name As System.ComponentModel.PropertyDescriptor = System.ComponentModel.TypeDescriptor.GetProperties(item)("Name")
+            Assert.Equal("Chart1", name.GetValue(item))
+            name.SetValue(item, "Totals")
+            designer.ItemProperties.GetType().GetMethod("OnPropertyValueChanged", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(designer.ItemProperties, New Object() {New PropertyValueChangedEventArgs(Nothing, "Chart1")})
+            Assert.Equal("ReportChart: Totals", designer.trvReport.SelectedNode.Text)
+            Assert.Contains("<Name>Totals</Name>", designer.ReportXML)
         Finally
             CloseDesigner()
         End Try

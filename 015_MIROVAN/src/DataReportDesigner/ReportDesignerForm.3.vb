@@ -597,7 +597,7 @@ Partial Public Class ReportDesignerForm
     End Sub
 
     Private Sub ShowItemProperties()
-        ItemProperties.SelectedObject = SelectedElement
+        ItemProperties.SelectedObject = If(SelectedElement Is Nothing, Nothing, New ReportItemProperties(SelectedElement))
         lblReportItem.Text = If(trvReport.SelectedNode Is Nothing, "Report Item", trvReport.SelectedNode.Text)
     End Sub
 
@@ -786,6 +786,91 @@ Partial Public Class ReportDesignerForm
 #End Region 'Event Handlers
 
 #End Region ' Methods 
+
+End Class
+
+''' <summary>
+''' A report item of the designer's tree as the item property grid shows it: each value its element
+''' holds (a child element with text only) is a text property of that name, written back into the
+''' element when the grid commits an edit.
+''' </summary>
+Friend Class ReportItemProperties
+    Inherits CustomTypeDescriptor
+
+    Public ReadOnly Property Element As Xml.XmlElement
+
+    Public Sub New(ByVal element As Xml.XmlElement)
+        Me.Element = element
+    End Sub
+
+    Public Overrides Function GetProperties() As PropertyDescriptorCollection
+        Dim list As New List(Of PropertyDescriptor)
+        For Each child As Xml.XmlElement In Element.ChildNodes.OfType(Of Xml.XmlElement)()
+            If child.SelectSingleNode("*") Is Nothing Then list.Add(New ValueProperty(child))
+        Next
+        Return New PropertyDescriptorCollection(list.ToArray())
+    End Function
+
+    Public Overrides Function GetProperties(ByVal attributes() As Attribute) As PropertyDescriptorCollection
+        Return GetProperties()
+    End Function
+
+    Public Overrides Function GetPropertyOwner(ByVal pd As PropertyDescriptor) As Object
+        Return Me
+    End Function
+
+    Public Overrides Function GetClassName() As String
+        Return Element.Name
+    End Function
+
+    Private Class ValueProperty
+        Inherits PropertyDescriptor
+
+        Private ReadOnly m_value As Xml.XmlElement
+
+        Public Sub New(ByVal value As Xml.XmlElement)
+            MyBase.New(value.Name, New Attribute() {New CategoryAttribute(CType(value.ParentNode, Xml.XmlElement).Name)})
+            m_value = value
+        End Sub
+
+        Public Overrides ReadOnly Property ComponentType As Type
+            Get
+                Return GetType(ReportItemProperties)
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsReadOnly As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property PropertyType As Type
+            Get
+                Return GetType(String)
+            End Get
+        End Property
+
+        Public Overrides Function CanResetValue(ByVal component As Object) As Boolean
+            Return False
+        End Function
+
+        Public Overrides Sub ResetValue(ByVal component As Object)
+        End Sub
+
+        Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
+            Return False
+        End Function
+
+        Public Overrides Function GetValue(ByVal component As Object) As Object
+            Return m_value.InnerText
+        End Function
+
+        Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
+            m_value.InnerText = If(CStr(value), "")
+            OnValueChanged(component, EventArgs.Empty)
+        End Sub
+    End Class
 
 End Class
 
