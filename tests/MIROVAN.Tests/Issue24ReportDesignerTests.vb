@@ -220,6 +220,13 @@ Public Class Issue24ReportDesignerTests
             Assert.Equal("c", log.lsvBuildLog.Items(0).Text)
             log.btnAll.PerformClick()
             Assert.Equal(4, log.lsvBuildLog.Items.Count)
+
+            log.lsvBuildLog.Items(2).Selected = True
+            log.DetailsToolStripMenuItem.PerformClick()
+            Assert.NotNull(log.rptInfoForm)
+            Assert.True(log.rptInfoForm.Visible)
+            Assert.Equal("c", CStr(CType(log.BindingSourceReportInfo.Current, System.Data.DataRowView)("Name")))
+            log.rptInfoForm.Close()
         End Using
     End Sub
 

@@ -180,6 +180,23 @@ Public Class ReportBuildLogForm
 #End Region
 
 #Region "Toolbar and Context Menu"
+#Region "Details"
+    ''' <summary>
+    ''' Opens the details window (ReportBuildLogDetailsForm) on the selected entry.
+    ''' </summary>
+    Private Sub DetailsLog_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DetailsToolStripMenuItem.Click, lsvBuildLog.DoubleClick
+        If lsvBuildLog.SelectedItems.Count = 0 Then Exit Sub
+        BindingSourceReportInfo.Position = ReportDataSet.Tables(0).Rows.IndexOf(CType(lsvBuildLog.SelectedItems(0).Tag, DataRow))
+        If rptInfoForm Is Nothing OrElse rptInfoForm.IsDisposed Then rptInfoForm = New ReportBuildLogDetailsForm With {.LogForm = Me}
+        rptInfoForm.Show(Me)
+        rptInfoForm.BringToFront()
+    End Sub
+
+    Private Sub RefreshLog_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshLogContextMenuItem.Click
+        LoadData()
+    End Sub
+#End Region
+
 #Region "Log Filters"
     ''' <summary>
     ''' Each filter button matches one LogFilters member, from btnAll for All through btnWarnings
