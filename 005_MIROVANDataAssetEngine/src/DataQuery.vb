@@ -1438,9 +1438,207 @@ Public Class DataQuery : Inherits DataSourceBase
 #Region " Class Methods: "
 
     Protected Overrides Sub GetRowDataItems()
+        MyBase.GetRowDataItems()
+        Items(NameOf(XQueryEngine)) = XQueryEngine
+        Items(NameOf(DataSourceInstance)) = DataSourceInstance
+        Items(NameOf(DataSourceConnectionGUID)) = DataSourceConnectionGUID
+        Items(NameOf(ID)) = ID
+        Items(NameOf(GUID)) = GUID
+        Items(NameOf(QueryName)) = QueryName
+        Items(NameOf(Description)) = Description
+        Items(NameOf(Reference)) = Reference
+        Items(NameOf(Notes)) = Notes
+        Items(NameOf(CommandSource)) = CommandSource
+        Items(NameOf(CommandEncrypted)) = CommandEncrypted
+        Items(NameOf(CommandText)) = CommandText
+        Items(NameOf(CommandFile)) = CommandFile
+        Items(NameOf(DataFiltersEnabled)) = DataFiltersEnabled
+        Items(NameOf(DataFiltersSource)) = DataFiltersSource
+        Items(NameOf(DataFiltersFile)) = DataFiltersFile
+        Items(NameOf(XQueryEnabled)) = XQueryEnabled
+        Items(NameOf(XQuerySource)) = XQuerySource
+        Items(NameOf(XQueryEncrypted)) = XQueryEncrypted
+        Items(NameOf(XQueryText)) = XQueryText
+        Items(NameOf(XQueryFile)) = XQueryFile
+        Items(NameOf(XQuerySchemaOption)) = XQuerySchemaOption
+        Items(NameOf(PythonEnabled)) = PythonEnabled
+        Items(NameOf(PythonSource)) = PythonSource
+        Items(NameOf(PythonEncrypted)) = PythonEncrypted
+        Items(NameOf(PythonText)) = PythonText
+        Items(NameOf(PythonFile)) = PythonFile
+        Items(NameOf(PythonExecuteWhen)) = PythonExecuteWhen
+        Items(NameOf(PythonDataOption)) = PythonDataOption
+        Items(NameOf(PythonSchemaOption)) = PythonSchemaOption
+        Items(NameOf(EnableFilterExpressionPrompt)) = EnableFilterExpressionPrompt
+        Items(NameOf(ResultDataName)) = ResultDataName
+        Items(NameOf(ResultTableName)) = ResultTableName
+        Items(NameOf(NamespacePrefix)) = NamespacePrefix
+        Items(NameOf(NamespaceURI)) = NamespaceURI
+        Items(NameOf(OmitXMLDeclaration)) = OmitXMLDeclaration
+        Items(NameOf(RemoveXMLNamespace)) = RemoveXMLNamespace
+        Items(NameOf(SaveResultXML)) = SaveResultXML
+        Items(NameOf(SaveResultXSD)) = SaveResultXSD
+        Items(NameOf(SaveResultXMLOption)) = SaveResultXMLOption
+        Items(NameOf(SaveResultXMLLocation)) = SaveResultXMLLocation
+        Items(NameOf(SaveResultJSon)) = SaveResultJSon
+        Items(NameOf(SaveResultJSonOption)) = SaveResultJSonOption
+        Items(NameOf(SaveResultJSonLocation)) = SaveResultJSonLocation
+        Items(NameOf(ResultCSVWithHeader)) = ResultCSVWithHeader
+        Items(NameOf(ResultCSVSeparator)) = ResultCSVSeparator
+        Items(NameOf(ResultCSVTabDelimited)) = ResultCSVTabDelimited
+        Items(NameOf(ResultCSVTextQualifier)) = ResultCSVTextQualifier
+        Items(NameOf(SaveResultXLSX)) = SaveResultXLSX
+        Items(NameOf(SaveResultCSV)) = SaveResultCSV
+        Items(NameOf(SaveResultCSVOption)) = SaveResultCSVOption
+        Items(NameOf(SaveResultCSVLocation)) = SaveResultCSVLocation
+        Items(NameOf(EnableHTMLReport)) = EnableHTMLReport
+        Items(NameOf(EnableRSSReport)) = EnableRSSReport
+        Items(NameOf(XSLTEnabled)) = XSLTEnabled
+        Items(NameOf(XSLTEncrypted)) = XSLTEncrypted
+        Items(NameOf(XSLTSource)) = XSLTSource
+        Items(NameOf(XSLTText)) = XSLTText
+        Items(NameOf(XSLTFile)) = XSLTFile
+        Items(NameOf(XSLTExecuteWhen)) = XSLTExecuteWhen
+        Items(NameOf(HTMLReportOption)) = HTMLReportOption
+        Items(NameOf(HTMLReportText)) = HTMLReportText
+        Items(NameOf(HTMLReportFile)) = HTMLReportFile
+        Items(NameOf(SaveHTMLReport)) = SaveHTMLReport
+        Items(NameOf(SaveHTMLReportOption)) = SaveHTMLReportOption
+        Items(NameOf(SaveHTMLReportLocation)) = SaveHTMLReportLocation
+        Items(NameOf(SaveHTMLReportToPDF)) = SaveHTMLReportToPDF
+        Items(NameOf(SaveRSSFeed)) = SaveRSSFeed
+        Items(NameOf(SaveRSSFeedWithXSLT)) = SaveRSSFeedWithXSLT
+        Items(NameOf(SaveRSSFeedOption)) = SaveRSSFeedOption
+        Items(NameOf(SaveRSSFeedLocation)) = SaveRSSFeedLocation
+        Items(NameOf(ReportInstance)) = ReportInstance
+        Items(NameOf(ReportType)) = ReportType
+        Items(NameOf(ReportFile)) = ReportFile
+        Items(NameOf(DataReportGUID)) = DataReportGUID
+        Items(NameOf(DataMigrationEnabled)) = DataMigrationEnabled
+        Items(NameOf(DataDestinationInstance)) = DataDestinationInstance
+        Items(NameOf(DataDestinationType)) = DataDestinationType
+        Items(NameOf(EncryptDataDestinationConnectionString)) = EncryptDataDestinationConnectionString
+        Items(NameOf(DataDestinationConnectionString)) = DataDestinationConnectionString
+        Items(NameOf(DestinationConnectionText)) = DestinationConnectionText
+        Items(NameOf(DataDestinationConnectionGUID)) = DataDestinationConnectionGUID
+        Items(NameOf(DataDestinationTableName)) = DataDestinationTableName
+        Items(NameOf(EnableDataMigrationWarning)) = EnableDataMigrationWarning
+        Items(NameOf(EnableDataMigrationLog)) = EnableDataMigrationLog
+        Items(NameOf(AddExecutionData)) = AddExecutionData
+        Items(NameOf(EnableAutoExecute)) = EnableAutoExecute
+        Items(NameOf(ExecuteScript)) = ExecuteScript
+        Items(NameOf(ScriptFile)) = ScriptFile
+        Items(NameOf(ScriptArguments)) = ScriptArguments
+        Items(NameOf(ScriptWait)) = ScriptWait
+        Items(NameOf(EnableSecurity)) = EnableSecurity
+        Items(NameOf(IsHidden)) = IsHidden
+        Items(NameOf(DisableExecution)) = DisableExecution
+        Items(NameOf(SecurityProtocol)) = SecurityProtocol
+        Items(NameOf(LastExecutedBy)) = LastExecutedBy
+        Items(NameOf(LastExecutedDate)) = LastExecutedDate
+        Items(NameOf(ExecutedCount)) = ExecutedCount
     End Sub
 
     Protected Overrides Sub SetRowDataItems()
+        MyBase.SetRowDataItems()
+        XQueryEngine = GetRowDataValue(NameOf(XQueryEngine), XQueryEngine)
+        DataSourceInstance = GetRowDataValue(NameOf(DataSourceInstance), DataSourceInstance)
+        DataSourceConnectionGUID = GetRowDataValue(NameOf(DataSourceConnectionGUID), DataSourceConnectionGUID)
+        ID = GetRowDataValue(NameOf(ID), ID)
+        GUID = GetRowDataValue(NameOf(GUID), GUID)
+        QueryName = GetRowDataValue(NameOf(QueryName), QueryName)
+        Description = GetRowDataValue(NameOf(Description), Description)
+        Reference = GetRowDataValue(NameOf(Reference), Reference)
+        Notes = GetRowDataValue(NameOf(Notes), Notes)
+        CommandSource = GetRowDataValue(NameOf(CommandSource), CommandSource)
+        CommandEncrypted = GetRowDataValue(NameOf(CommandEncrypted), CommandEncrypted)
+        CommandText = GetRowDataValue(NameOf(CommandText), CommandText)
+        CommandFile = GetRowDataValue(NameOf(CommandFile), CommandFile)
+        DataFiltersEnabled = GetRowDataValue(NameOf(DataFiltersEnabled), DataFiltersEnabled)
+        DataFiltersSource = GetRowDataValue(NameOf(DataFiltersSource), DataFiltersSource)
+        DataFiltersFile = GetRowDataValue(NameOf(DataFiltersFile), DataFiltersFile)
+        XQueryEnabled = GetRowDataValue(NameOf(XQueryEnabled), XQueryEnabled)
+        XQuerySource = GetRowDataValue(NameOf(XQuerySource), XQuerySource)
+        XQueryEncrypted = GetRowDataValue(NameOf(XQueryEncrypted), XQueryEncrypted)
+        XQueryText = GetRowDataValue(NameOf(XQueryText), XQueryText)
+        XQueryFile = GetRowDataValue(NameOf(XQueryFile), XQueryFile)
+        XQuerySchemaOption = GetRowDataValue(NameOf(XQuerySchemaOption), XQuerySchemaOption)
+        PythonEnabled = GetRowDataValue(NameOf(PythonEnabled), PythonEnabled)
+        PythonSource = GetRowDataValue(NameOf(PythonSource), PythonSource)
+        PythonEncrypted = GetRowDataValue(NameOf(PythonEncrypted), PythonEncrypted)
+        PythonText = GetRowDataValue(NameOf(PythonText), PythonText)
+        PythonFile = GetRowDataValue(NameOf(PythonFile), PythonFile)
+        PythonExecuteWhen = GetRowDataValue(NameOf(PythonExecuteWhen), PythonExecuteWhen)
+        PythonDataOption = GetRowDataValue(NameOf(PythonDataOption), PythonDataOption)
+        PythonSchemaOption = GetRowDataValue(NameOf(PythonSchemaOption), PythonSchemaOption)
+        EnableFilterExpressionPrompt = GetRowDataValue(NameOf(EnableFilterExpressionPrompt), EnableFilterExpressionPrompt)
+        ResultDataName = GetRowDataValue(NameOf(ResultDataName), ResultDataName)
+        ResultTableName = GetRowDataValue(NameOf(ResultTableName), ResultTableName)
+        NamespacePrefix = GetRowDataValue(NameOf(NamespacePrefix), NamespacePrefix)
+        NamespaceURI = GetRowDataValue(NameOf(NamespaceURI), NamespaceURI)
+        OmitXMLDeclaration = GetRowDataValue(NameOf(OmitXMLDeclaration), OmitXMLDeclaration)
+        RemoveXMLNamespace = GetRowDataValue(NameOf(RemoveXMLNamespace), RemoveXMLNamespace)
+        SaveResultXML = GetRowDataValue(NameOf(SaveResultXML), SaveResultXML)
+        SaveResultXSD = GetRowDataValue(NameOf(SaveResultXSD), SaveResultXSD)
+        SaveResultXMLOption = GetRowDataValue(NameOf(SaveResultXMLOption), SaveResultXMLOption)
+        SaveResultXMLLocation = GetRowDataValue(NameOf(SaveResultXMLLocation), SaveResultXMLLocation)
+        SaveResultJSon = GetRowDataValue(NameOf(SaveResultJSon), SaveResultJSon)
+        SaveResultJSonOption = GetRowDataValue(NameOf(SaveResultJSonOption), SaveResultJSonOption)
+        SaveResultJSonLocation = GetRowDataValue(NameOf(SaveResultJSonLocation), SaveResultJSonLocation)
+        ResultCSVWithHeader = GetRowDataValue(NameOf(ResultCSVWithHeader), ResultCSVWithHeader)
+        ResultCSVSeparator = GetRowDataValue(NameOf(ResultCSVSeparator), ResultCSVSeparator)
+        ResultCSVTabDelimited = GetRowDataValue(NameOf(ResultCSVTabDelimited), ResultCSVTabDelimited)
+        ResultCSVTextQualifier = GetRowDataValue(NameOf(ResultCSVTextQualifier), ResultCSVTextQualifier)
+        SaveResultXLSX = GetRowDataValue(NameOf(SaveResultXLSX), SaveResultXLSX)
+        SaveResultCSV = GetRowDataValue(NameOf(SaveResultCSV), SaveResultCSV)
+        SaveResultCSVOption = GetRowDataValue(NameOf(SaveResultCSVOption), SaveResultCSVOption)
+        SaveResultCSVLocation = GetRowDataValue(NameOf(SaveResultCSVLocation), SaveResultCSVLocation)
+        EnableHTMLReport = GetRowDataValue(NameOf(EnableHTMLReport), EnableHTMLReport)
+        EnableRSSReport = GetRowDataValue(NameOf(EnableRSSReport), EnableRSSReport)
+        XSLTEnabled = GetRowDataValue(NameOf(XSLTEnabled), XSLTEnabled)
+        XSLTEncrypted = GetRowDataValue(NameOf(XSLTEncrypted), XSLTEncrypted)
+        XSLTSource = GetRowDataValue(NameOf(XSLTSource), XSLTSource)
+        XSLTText = GetRowDataValue(NameOf(XSLTText), XSLTText)
+        XSLTFile = GetRowDataValue(NameOf(XSLTFile), XSLTFile)
+        XSLTExecuteWhen = GetRowDataValue(NameOf(XSLTExecuteWhen), XSLTExecuteWhen)
+        HTMLReportOption = GetRowDataValue(NameOf(HTMLReportOption), HTMLReportOption)
+        HTMLReportText = GetRowDataValue(NameOf(HTMLReportText), HTMLReportText)
+        HTMLReportFile = GetRowDataValue(NameOf(HTMLReportFile), HTMLReportFile)
+        SaveHTMLReport = GetRowDataValue(NameOf(SaveHTMLReport), SaveHTMLReport)
+        SaveHTMLReportOption = GetRowDataValue(NameOf(SaveHTMLReportOption), SaveHTMLReportOption)
+        SaveHTMLReportLocation = GetRowDataValue(NameOf(SaveHTMLReportLocation), SaveHTMLReportLocation)
+        SaveHTMLReportToPDF = GetRowDataValue(NameOf(SaveHTMLReportToPDF), SaveHTMLReportToPDF)
+        SaveRSSFeed = GetRowDataValue(NameOf(SaveRSSFeed), SaveRSSFeed)
+        SaveRSSFeedWithXSLT = GetRowDataValue(NameOf(SaveRSSFeedWithXSLT), SaveRSSFeedWithXSLT)
+        SaveRSSFeedOption = GetRowDataValue(NameOf(SaveRSSFeedOption), SaveRSSFeedOption)
+        SaveRSSFeedLocation = GetRowDataValue(NameOf(SaveRSSFeedLocation), SaveRSSFeedLocation)
+        ReportInstance = GetRowDataValue(NameOf(ReportInstance), ReportInstance)
+        ReportType = GetRowDataValue(NameOf(ReportType), ReportType)
+        ReportFile = GetRowDataValue(NameOf(ReportFile), ReportFile)
+        DataReportGUID = GetRowDataValue(NameOf(DataReportGUID), DataReportGUID)
+        DataMigrationEnabled = GetRowDataValue(NameOf(DataMigrationEnabled), DataMigrationEnabled)
+        DataDestinationInstance = GetRowDataValue(NameOf(DataDestinationInstance), DataDestinationInstance)
+        DataDestinationType = GetRowDataValue(NameOf(DataDestinationType), DataDestinationType)
+        EncryptDataDestinationConnectionString = GetRowDataValue(NameOf(EncryptDataDestinationConnectionString), EncryptDataDestinationConnectionString)
+        DataDestinationConnectionString = GetRowDataValue(NameOf(DataDestinationConnectionString), DataDestinationConnectionString)
+        DestinationConnectionText = GetRowDataValue(NameOf(DestinationConnectionText), DestinationConnectionText)
+        DataDestinationConnectionGUID = GetRowDataValue(NameOf(DataDestinationConnectionGUID), DataDestinationConnectionGUID)
+        DataDestinationTableName = GetRowDataValue(NameOf(DataDestinationTableName), DataDestinationTableName)
+        EnableDataMigrationWarning = GetRowDataValue(NameOf(EnableDataMigrationWarning), EnableDataMigrationWarning)
+        EnableDataMigrationLog = GetRowDataValue(NameOf(EnableDataMigrationLog), EnableDataMigrationLog)
+        AddExecutionData = GetRowDataValue(NameOf(AddExecutionData), AddExecutionData)
+        EnableAutoExecute = GetRowDataValue(NameOf(EnableAutoExecute), EnableAutoExecute)
+        ExecuteScript = GetRowDataValue(NameOf(ExecuteScript), ExecuteScript)
+        ScriptFile = GetRowDataValue(NameOf(ScriptFile), ScriptFile)
+        ScriptArguments = GetRowDataValue(NameOf(ScriptArguments), ScriptArguments)
+        ScriptWait = GetRowDataValue(NameOf(ScriptWait), ScriptWait)
+        EnableSecurity = GetRowDataValue(NameOf(EnableSecurity), EnableSecurity)
+        IsHidden = GetRowDataValue(NameOf(IsHidden), IsHidden)
+        DisableExecution = GetRowDataValue(NameOf(DisableExecution), DisableExecution)
+        SecurityProtocol = GetRowDataValue(NameOf(SecurityProtocol), SecurityProtocol)
+        LastExecutedBy = GetRowDataValue(NameOf(LastExecutedBy), LastExecutedBy)
+        LastExecutedDate = GetRowDataValue(NameOf(LastExecutedDate), LastExecutedDate)
+        ExecutedCount = GetRowDataValue(NameOf(ExecutedCount), ExecutedCount)
     End Sub
 
     Public Sub SetDataScheduleXML(ByVal e As String)
@@ -1495,36 +1693,52 @@ Public Class DataQuery : Inherits DataSourceBase
         Return Nothing
     End Function
 
-    Public Function GetCommandText() As String
+    ''' <summary>
+    ''' A text kept in the query (Embedded_Text) or in its shared file (Shared_File).
+    ''' </summary>
+    Private Shared Function GetResourceText(ByVal source As DataStore.ResourceSources, ByVal text As String, ByVal file As String) As String
+        If source = DataStore.ResourceSources.Shared_File Then Return IO.File.ReadAllText(file)
+        Return text
+    End Function
 
-        Return Nothing
+    Private Shared Sub SetResourceText(ByVal source As DataStore.ResourceSources, ByRef text As String, ByVal file As String, ByVal value As String)
+        If source = DataStore.ResourceSources.Shared_File Then
+            IO.File.WriteAllText(file, value)
+        Else
+            text = value
+        End If
+    End Sub
+
+    Public Function GetCommandText() As String
+        Return GetResourceText(_CommandSource, _CommandText, _CommandFile)
     End Function
 
     Public Sub SetCommandText(ByVal e As String)
+        SetResourceText(_CommandSource, _CommandText, _CommandFile, e)
     End Sub
 
     Public Function GetXQueryText() As String
-
-        Return Nothing
+        Return GetResourceText(_XQuerySource, _XQueryText, _XQueryFile)
     End Function
 
     Public Sub SetXQueryText(ByVal e As String)
+        SetResourceText(_XQuerySource, _XQueryText, _XQueryFile, e)
     End Sub
 
     Public Function GetXSLTText() As String
-
-        Return Nothing
+        Return GetResourceText(_XSLTSource, _XSLTText, _XSLTFile)
     End Function
 
     Public Sub SetXSLTText(ByVal e As String)
+        SetResourceText(_XSLTSource, _XSLTText, _XSLTFile, e)
     End Sub
 
     Public Function GetPythonText() As String
-
-        Return Nothing
+        Return GetResourceText(_PythonSource, _PythonText, _PythonFile)
     End Function
 
     Public Sub SetPythonText(ByVal e As String)
+        SetResourceText(_PythonSource, _PythonText, _PythonFile, e)
     End Sub
 
     Private Function GetDataOutputsXML() As String

@@ -52,6 +52,15 @@ Public Class Issue31EngineTests
         Assert.Contains("""pen, blue""", query.ResultCSV)
         Assert.Contains("""item"": ""pad""", query.ResultJSon)
         Assert.Contains("xs:schema", query.ResultXSD)
+
+        Dim fromFile As New DataCommandQuery(DataSourceTypes.CSV, OrdersCsv()) With {.CommandSource = DataStore.ResourceSources.Shared_File, .CommandFile = WriteFile("orders.sql", "SELECT id FROM orders WHERE item = 'ink'")}
+        Assert.True(fromFile.Execute(), fromFile.ExecuteError)
+        Assert.Equal(1, fromFile.ResultRows)
+
+        Dim filtered As New DataCommandQuery(DataSourceTypes.CSV, OrdersCsv()) With {.CommandText = "SELECT * FROM orders", .DataFiltersEnabled = True,
+                                                                                     .DataFilters = New DataSetFilters From {New DataSetFilter() With {.TableName = "orders", .SelectFilter = "item LIKE 'p%'", .SortOrder = "id DESC"}}}
+        Assert.True(filtered.Execute(), filtered.ExecuteError)
+        Assert.Equal({"pad", "pen, blue"}, DirectCast(filtered.ResultData, DataSet).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item"))).ToArray())
     End Sub
 
     <Fact>
@@ -141,6 +150,201 @@ Public Class Issue31EngineTests
         Finally
             DropOrders(type, connection, table)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A new empty database on the server for a store, and its connection string (no pooling, so
+    ''' the database can be dropped after).
+    ''' </summary>
+    Private Shared Function CreateStoreDatabase(ByVal type As DataSourceTypes, ByVal connection As String, ByVal name As String) As String
+        Dim dal As New DataAccessLayer(type, connection)
+        dal.ExecuteNonQuery("CREATE DATABASE " & name)
+        dal.Close()
+        Return connection.Replace("Database=mirovan", "Database=" & name) & ";Pooling=false"
+    End Function
+
+    <Theory>
+    <InlineData(DataSourceTypes.Postgre, PostgreConnection)>
+    <InlineData(DataSourceTypes.MySQL, MariaDBConnection)>
+    Public Sub DataStore_MakesItsTablesThenSavesLoadsAndDeletesItsItems(ByVal type As DataSourceTypes, ByVal connection As String)
+        Dim name As String = "store_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim storeConnection As String = CreateStoreDatabase(type, connection, name)
+        Try
+            DataStore.Open(type, storeConnection)
+            Dim store As New DataStoreScheduling
+            Assert.True(store.Load())
+            Assert.Equal(0, store.DataQueryCount)
+            Assert.False(store.HasChanged())
+            Assert.Equal(0, store.GetActiveSchedulesCount())
+
+            store.DataCommandQueries.Add(New DataCommandQuery(DataSourceTypes.CSV, "/data/orders.csv") With {.QueryName = "orders", .CommandText = "SELECT * FROM orders"})
+            store.DataCommandQueries.Add(New DataCommandQuery(DataSourceTypes.Postgre, PostgreConnection) With {.QueryName = "people", .CommandText = "SELECT 1", .SaveResultXMLOption = DataQuery.SaveResultOptions.Data_Output_Directory})
+            store.DataReports.Add(New DataReport() With {.ReportName = "sales"})
+            store.DataQueryFolders.Add(New DataFolder() With {.FolderName = "Month", .FolderType = DataFolder.FolderTypes.Data_Query_Folder})
+            store.DataSchedules.Add(New DataSchedule() With {.Name = "nightly", .Schedule = New DataScheduleBase() With {.Enabled = True}})
+            Assert.True(store.HasDataCommandQueriesChanged())
+            store.Save()
+            Assert.False(store.HasChanged())
+
+            Dim loaded As New DataStoreScheduling
+            Assert.True(loaded.Load())
+            Assert.Equal({"orders", "people"}, loaded.DataCommandQueries.Select(Function(q) q.QueryName).ToArray())
+            Dim people As DataCommandQuery = loaded.DataCommandQueries(1)
+            Assert.Equal(DataSourceTypes.Postgre, people.ResultDataType)
+            Assert.Equal("SELECT 1", people.CommandText)
+            Assert.Equal(PostgreConnection, people.ConnectionString)
+            Assert.Equal(DataQuery.SaveResultOptions.Data_Output_Directory, people.SaveResultXMLOption)
+            Assert.Equal("sales", loaded.DataReports.Single().ReportName)
+            Assert.Equal("Month", loaded.DataQueryFolders.Single().FolderName)
+            Assert.Equal(1, loaded.GetActiveSchedulesCount())
+
+            Assert.False(loaded.DeleteDataCommandQuery("nope"))
+            Assert.True(loaded.DeleteDataCommandQuery("orders"))
+            Dim after As New DataStoreScheduling
+            Assert.True(after.Load())
+            Assert.Equal("people", after.DataCommandQueries.Single().QueryName)
+
+            Dim file As String = Path.Combine(m_Folder, "store.xml")
+            after.SaveXML(file)
+            Dim saved As New DataSet
+            saved.ReadXml(file)
+            Assert.Equal("people", saved.Tables("data_command_queries").Rows(0)("item_name"))
+        Finally
+            DataStore.Open(DataSourceTypes.None, Nothing)
+            Dim dal As New DataAccessLayer(type, connection)
+            dal.ExecuteNonQuery("DROP DATABASE " & name)
+            dal.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DataStore_OpensTheStoreItsSettingNames()
+        Dim store As New DataStoreScheduling With {.Name = "MyStore"}
+        Assert.True(store.Load())
+        Assert.Equal("MyStore", store.GetDataName())
+        Assert.Equal(MIROVAN.DataConnect.Core.DataSourceTypes.Postgre, store.DataSourceType)
+        Assert.Contains("127.0.0.1", store.ConnectionString)
+        Assert.NotNull(store.DataCommandQueries)
+        Assert.True(store.LoadedDataCommandQueries)
+    End Sub
+
+    <Fact>
+    Public Sub DataStore_ReportsAStoreItCannotReach()
+        Dim store As New DataStore With {.DataSourceType = MIROVAN.DataConnect.Core.DataSourceTypes.Postgre, .ConnectionString = "Host=127.0.0.1;Port=5432;Username=mirovan;Password=wrong;Database=mirovan;Pooling=false"}
+        Assert.False(store.Load())
+        Assert.False(store.LoadedDataCommandQueries)
+        Assert.Equal(0, store.DataQueryCount)
+    End Sub
+
+    <Fact>
+    Public Sub DataProcessing_LoadsDataFilesForTheDesigners()
+        Dim processing As New DataProcessing
+        Assert.True(processing.TryLoadData(OrdersCsv(), "SELECT item FROM orders WHERE id = '3'"))
+        Assert.True(processing.HasLoaded)
+        Assert.Equal("pad", DirectCast(processing.DataResult, DataSet).Tables(0).Rows.Cast(Of DataRow).Single()("item"))
+        Assert.StartsWith("<?xml", processing.DataXML)
+        Assert.Contains("<item>pad</item>", processing.DataXML)
+        Assert.Contains("xs:element", processing.DataXSD)
+
+        Assert.True(processing.TryLoadDataFile(DataSourceTypes.JSon, OrdersJson()))
+        Assert.Equal(3, DirectCast(processing.DataResult, DataSet).Tables("order").Rows.Count)
+        Assert.Contains("{", processing.DataJSon)
+        Assert.Contains("xs:schema", DataProcessing.GetInferredXSD(File.ReadAllText(OrdersXml())))
+
+        Assert.False(processing.TryLoadData(Path.Combine(m_Folder, "missing.csv"), ""))
+        Assert.True(processing.HasError)
+        Assert.False(processing.HasLoaded)
+        Assert.Contains("missing.csv", processing.StatusMessage)
+    End Sub
+
+    <Fact>
+    Public Sub DataSource_OpensFilesAndDatabasesAndRefusesWhatIsMissing()
+        Assert.True(New DataSource(DataSourceTypes.CSV, OrdersCsv()).Open())
+        Assert.False(New DataSource(DataSourceTypes.XML, Path.Combine(m_Folder, "missing.xml")).Open())
+        Dim database As New DataSource(DataSourceTypes.Postgre, PostgreConnection)
+        Assert.True(database.Open())
+        Assert.True(database.IsOpen)
+        Assert.Equal("mirovan", database.Name)
+        database.Close()
+        Assert.False(database.IsOpen)
+        Assert.False(New DataSource(DataSourceTypes.MySQL, MariaDBConnection.Replace("Pwd=mirovan", "Pwd=wrong")).Open())
+    End Sub
+
+    <Fact>
+    Public Sub DataCsvAndSchema_ReadCsvAndXmlIntoDataSets()
+        Dim csv As New DataCSV(OrdersCsv())
+        Assert.Equal(3, csv.RowCount)
+        Assert.Equal("pen, blue", csv.DataTable.Rows(0)("item"))
+        Assert.Contains("<item>ink</item>", csv.GetXML())
+        Assert.Contains("""pen, blue""", csv.GetCSV())
+        Assert.Contains("2,ink,2", DataCSV.XMLToCSV(csv.GetXML()))
+
+        Dim schema As New DataSchema
+        Assert.Equal(3, schema.GetDataSetFromCSV(OrdersCsv()).Tables("orders").Rows.Count)
+        Assert.Equal("a & b", schema.GetDataSetFromXML(OrdersXml()).Tables("order").Rows(0)("note"))
+    End Sub
+
+    Private Shared Function OrdersSet() As DataSet
+        Dim data As New DataSet("shop")
+        Dim orders As DataTable = data.Tables.Add("orders")
+        orders.Columns.Add("id", GetType(Integer))
+        orders.Columns.Add("item")
+        orders.Columns.Add("qty", GetType(Integer))
+        orders.Rows.Add(1, "pen", 5)
+        orders.Rows.Add(2, "ink", 2)
+        orders.Rows.Add(3, "pen", 7)
+        Dim lines As DataTable = data.Tables.Add("lines")
+        lines.Columns.Add("order_id", GetType(Integer))
+        lines.Columns.Add("text")
+        lines.Rows.Add(1, "first")
+        data.Relations.Add("order_lines", orders.Columns("id"), lines.Columns("order_id")).Nested = True
+        Return data
+    End Function
+
+    <Fact>
+    Public Sub FilterDistinctAndRelations_WorkOnTheResultTables()
+        Dim filter As New DataSetFilter() With {.TableName = "orders", .SelectFilter = "qty > 3", .SortOrder = "qty DESC"}
+        Dim filtered As DataTable = filter.GetDataTable(OrdersSet())
+        Assert.Equal({7, 5}, filtered.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("qty"))).ToArray())
+        filter.RowLimit = 1
+        Assert.Equal(1, filter.GetDataTable(OrdersSet()).Rows.Count)
+
+        Dim distinct As New DataTableDistinct() With {.ColumnName = "item"}
+        Assert.Equal({"pen", "ink"}, distinct.GetDataTable(OrdersSet(), "orders").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item"))).ToArray())
+
+        Dim data As DataSet = OrdersSet()
+        Dim table As DataTable = DataProcessing.RemoveDataRelations(data, data.Tables("orders"))
+        Assert.False(data.Relations("order_lines").Nested)
+        Assert.Equal(3, table.Rows.Count)
+        Assert.DoesNotContain("<orders><id>1</id><item>pen</item><qty>5</qty><lines>", data.GetXml().Replace(vbLf, "").Replace(" ", ""))
+    End Sub
+
+    <Fact>
+    Public Sub Queries_SearchFindsTheQueriesHoldingTheText()
+        Dim queries As New DataCommandQueries
+        queries.Add(New DataCommandQuery(DataSourceTypes.CSV, "a.csv") With {.QueryName = "orders by month", .CommandText = "SELECT * FROM a"})
+        queries.Add(New DataCommandQuery(DataSourceTypes.CSV, "b.csv") With {.QueryName = "people", .CommandText = "SELECT * FROM orders"})
+        queries.Add(New DataCommandQuery(DataSourceTypes.CSV, "c.csv") With {.QueryName = "stock", .CommandText = "SELECT * FROM c"})
+        Assert.Equal({"orders by month", "people"}, queries.Search("orders").Select(Function(q) q.QueryName).ToArray())
+        Assert.Equal({"people"}, queries.Search("PEOPLE", "QueryName", SearchCriteria:=MIROVAN.DataEngine.Core.EngineCollectionBase(Of DataCommandQuery).SearchCriteria.Standard).Select(Function(q) q.QueryName).ToArray())
+        Assert.Empty(queries.Search("nothing like it"))
+    End Sub
+
+    <Fact>
+    Public Sub Convertors_TurnCsvJsonAndHtmlIntoXmlAndBack()
+        Dim xml As String = MIROVAN.DataAssetEngine.DataConvertor.CSV.CSVToXML(File.ReadAllText(OrdersCsv()))
+        Assert.Contains("<item>pen, blue</item>", xml)
+        Assert.Contains("<qty>7</qty>", xml)
+
+        Dim fromJson As String = MIROVAN.DataAssetEngine.DataConvertor.JSon.GetXMLData(File.ReadAllText(OrdersJson()))
+        Assert.Contains("<root><order><id>1</id><item>pen</item></order>", fromJson)
+        Assert.Contains("""item"": ""ink""", MIROVAN.DataAssetEngine.DataConvertor.JSon.XmlToJSON(fromJson))
+        Assert.Equal(2, MIROVAN.DataAssetEngine.DataConvertor.JSon.JSonToXML("[{""a"":1},{""a"":2}]").SelectNodes("/root/Item").Count)
+
+        Dim html As String = MIROVAN.DataAssetEngine.DataConvertor.HTML.HTMLToXML("<table><tr><td>pen<td>ink</table><br>")
+        Dim document As New System.Xml.XmlDocument
+        document.LoadXml(html)
+        Assert.Equal(2, document.SelectNodes("//td").Count)
     End Sub
 
 End Class

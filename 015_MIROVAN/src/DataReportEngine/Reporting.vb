@@ -611,12 +611,14 @@ Namespace DataReportEngine
         End Sub
 
         Public Function LoadReport(value As Uri) As Boolean
-            Return LoadReport(If(value.IsFile, value.LocalPath, value.ToString()))
+            Return LoadReport(If(value.IsAbsoluteUri AndAlso value.IsFile, value.LocalPath, value.OriginalString))
         End Function
 
         Public Function LoadSubReport(value As Uri) As Boolean
-            Return True
+            m_IsSubReport = True
+            Return LoadReport(value)
         End Function
+
 
         Public Function GetRDL(source As Uri) As String
             Return Nothing
@@ -666,9 +668,15 @@ Namespace DataReportEngine
                 Return Nothing
             End If
             Dim item As ReportBase = CType(Activator.CreateInstance(itemType), ReportBase)
-            ReadProperties(element, item)
-            item.SetReport(m_Report)
-            item.SetParent(parent)
+            Try
+                ReadProperties(element, item)
+                item.SetReport(m_Report)
+                item.SetParent(parent)
+            Catch ex As Exception
+                m_Report.Log.Write(typeName, ReportBuildItem.BuildStatuses.Error, "The report item could not be read.", ex.Message)
+                Return Nothing
+            End Try
+
             Dim container As ReportContainer = TryCast(item, ReportContainer)
             If container IsNot Nothing Then
                 container.ReportItems = New ReportItems()
@@ -689,8 +697,9 @@ Namespace DataReportEngine
             For Each child As XmlElement In element.ChildNodes.OfType(Of XmlElement)()
                 Dim prop As PropertyDescriptor = properties.Find(child.LocalName, False)
                 If prop Is Nothing OrElse prop.IsReadOnly OrElse child.LocalName = "ReportItems" Then Continue For
-                If child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element Then
-                    If Not GetType(IList).IsAssignableFrom(prop.PropertyType) OrElse prop.PropertyType.IsAbstract Then Continue For
+                If child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element AndAlso GetType(IList).IsAssignableFrom(prop.PropertyType) Then
+                    If prop.PropertyType.IsAbstract Then Continue For
+
                     Dim list As IList = CType(Activator.CreateInstance(prop.PropertyType), IList)
                     For Each listElement As XmlElement In child.ChildNodes.OfType(Of XmlElement)()
                         Dim listItem As ReportBase = ReadItem(listElement, TryCast(target, ReportBase))
@@ -698,7 +707,13 @@ Namespace DataReportEngine
                     Next
                     prop.SetValue(target, list)
                     Continue For
+                ElseIf child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element Then
+                    Dim value As Object = If(prop.GetValue(target), Activator.CreateInstance(prop.PropertyType))
+                    ReadProperties(child, value)
+                    prop.SetValue(target, value)
+                    Continue For
                 End If
+
                 Dim converter As TypeConverter = TypeDescriptor.GetConverter(prop.PropertyType)
                 If prop.PropertyType Is GetType(String) Then
                     prop.SetValue(target, child.InnerText)
@@ -709,12 +724,15 @@ Namespace DataReportEngine
         End Sub
 
         Public Function LoadSubReport(value As String) As Boolean
-            Return True
+            m_IsSubReport = True
+            Return LoadReport(value)
         End Function
 
         Public Function LoadSubReport(value As XmlDocument) As Boolean
-            Return True
+            m_IsSubReport = True
+            Return LoadReport(value)
         End Function
+
 
 
         Public Sub SaveReport(value As String)
@@ -925,8 +943,9 @@ Namespace DataReportEngine
 
 #Region "Sections Outputs"
         Public Function ToOutput() As String
-            Return GetHTML(True)
+            Return GetHTML(Not m_IsSubReport)
         End Function
+
 
         Public Function ToOutput(PDF As Boolean, Optional MIROVAN As Boolean = False) As String
             Return GetHTML(True)
@@ -1100,11 +1119,46 @@ Namespace DataReportEngine
 
 
         Public Function BuildSection(section As ReportSection) As String
-            Dim html As New StringBuilder("<div class=""ReportSection"">" & Environment.NewLine)
-            If section.ReportItems IsNot Nothing Then
-                For Each item As ReportBase In section.ReportItems
+            Return "<div class=""ReportSection"">" & Environment.NewLine & BuildItems(section) & "</div>" & Environment.NewLine
+        End Function
+
+        ''' <summary>
+        ''' The HTML of a section's or group's report items, in order; an item whose rule fails is
+        ''' left out, and a group writes its own items.
+        ''' </summary>
+        Friend Function BuildItems(container As ReportContainer) As String
+
+            Dim html As New StringBuilder()
+            If container.ReportItems IsNot Nothing Then
+                For Each item As ReportBase In container.ReportItems
                     Try
-                        If TypeOf item Is ReportDataTabling Then
+                        If (TypeOf item Is ReportParagraphing AndAlso Not DirectCast(item, ReportParagraphing).RuleToBoolean()) OrElse
+                           (TypeOf item Is ReportItem AndAlso Not DirectCast(item, ReportItem).RuleToBoolean()) Then
+                            m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Success, "Report item left out by its rule.")
+                            Continue For
+                        End If
+                        If TypeOf item Is ReportGroup Then
+                            html.Append("<div class=""ReportGroup"">" & Environment.NewLine & BuildItems(DirectCast(item, ReportGroup)) & "</div>")
+                        ElseIf TypeOf item Is ReportDataTableGrouping Then
+                            html.Append(DirectCast(item, ReportDataTableGrouping).ToOutput())
+                        ElseIf TypeOf item Is ReportCalendaring Then
+                            html.Append(DirectCast(item, ReportCalendaring).ToOutput())
+                        ElseIf TypeOf item Is ReportSubReporting Then
+                            DirectCast(item, ReportSubReporting).Build()
+                            html.Append(DirectCast(item, ReportSubReporting).ToOutput())
+                        ElseIf TypeOf item Is ReportConstant Then
+                            html.Append(DirectCast(item, ReportConstant).ToOutput())
+                        ElseIf TypeOf item Is ReportDataPivotTabling Then
+                            html.Append(DirectCast(item, ReportDataPivotTabling).ToOutput())
+                        ElseIf TypeOf item Is ReportImaging Then
+
+
+
+
+
+                            html.Append(DirectCast(item, ReportImaging).ToOutput())
+                        ElseIf TypeOf item Is ReportDataTabling Then
+
                             html.Append(DirectCast(item, ReportDataTabling).ToOutput())
                         ElseIf TypeOf item Is ReportText Then
                             html.Append(WriteContent(DirectCast(item, ReportText)))
@@ -1119,8 +1173,9 @@ Namespace DataReportEngine
                     End Try
                 Next
             End If
-            Return html.Append("</div>" & Environment.NewLine).ToString()
+            Return html.ToString()
         End Function
+
 
 #End Region
 #End Region
