@@ -781,6 +781,26 @@ Partial Public Class ReportDesignerForm
         BuildLogform.BringToFront()
     End Sub
 
+    Private Sub OnChartDesignerClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemChartDesigner.Click
+        AppUI.ShowChartDesigner()
+    End Sub
+
+    Private Sub OnFragmentLibraryClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemFragmentLibrary.Click
+        AppUI.ShowReportFragmentLibrary(Me)
+    End Sub
+
+    Private Sub OnReportTemplatesClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemReportTemplates.Click
+        AppUI.ShowReportTemplateManagement(Me)
+    End Sub
+
+    Private Sub OnEncryptionToolClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSecurityEncryptionTool.Click
+        AppUI.ShowEncryptionTool(If(ReportFileName, ""), Reporting)
+    End Sub
+
+    Private Sub OnDecryptionToolClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSecurityDecryptionTool.Click
+        AppUI.ShowDecryptionTool(Reporting)
+    End Sub
+
 #End Region
 
 #End Region 'Event Handlers

@@ -55,6 +55,13 @@ Partial Class ReportDesignerForm
         Me.mnuBuildValidate = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.ShowBuildLogToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuToolsMain = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsItemChartDesigner = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsItemFragmentLibrary = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsItemReportTemplates = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuSecurity = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuSecurityEncryptionTool = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuSecurityDecryptionTool = New System.Windows.Forms.ToolStripMenuItem()
         Me.NewReportSectionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NewReportGroupToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NewReportParagraphToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -149,7 +156,7 @@ Partial Class ReportDesignerForm
         '
         'MainMenu1
         '
-        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuEdit, Me.mnuBuild})
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuEdit, Me.mnuBuild, Me.mnuToolsMain, Me.mnuSecurity})
         Me.MainMenu1.Location = New System.Drawing.Point(0, 0)
         Me.MainMenu1.Name = "MainMenu1"
         Me.MainMenu1.Size = New System.Drawing.Size(1024, 24)
@@ -362,6 +369,50 @@ Partial Class ReportDesignerForm
         Me.ShowBuildLogToolStripMenuItem.Name = "ShowBuildLogToolStripMenuItem"
         Me.ShowBuildLogToolStripMenuItem.Size = New System.Drawing.Size(200, 22)
         Me.ShowBuildLogToolStripMenuItem.Text = "Show Build &Log"
+        '
+        'mnuToolsMain
+        '
+        Me.mnuToolsMain.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsItemChartDesigner, Me.ToolsItemFragmentLibrary, Me.ToolsItemReportTemplates})
+        Me.mnuToolsMain.Name = "mnuToolsMain"
+        Me.mnuToolsMain.Size = New System.Drawing.Size(46, 20)
+        Me.mnuToolsMain.Text = "&Tools"
+        '
+        'ToolsItemChartDesigner
+        '
+        Me.ToolsItemChartDesigner.Name = "ToolsItemChartDesigner"
+        Me.ToolsItemChartDesigner.Size = New System.Drawing.Size(200, 22)
+        Me.ToolsItemChartDesigner.Text = "&Chart Designer"
+        '
+        'ToolsItemFragmentLibrary
+        '
+        Me.ToolsItemFragmentLibrary.Name = "ToolsItemFragmentLibrary"
+        Me.ToolsItemFragmentLibrary.Size = New System.Drawing.Size(200, 22)
+        Me.ToolsItemFragmentLibrary.Text = "&Fragment Library"
+        '
+        'ToolsItemReportTemplates
+        '
+        Me.ToolsItemReportTemplates.Name = "ToolsItemReportTemplates"
+        Me.ToolsItemReportTemplates.Size = New System.Drawing.Size(200, 22)
+        Me.ToolsItemReportTemplates.Text = "Report &Templates"
+        '
+        'mnuSecurity
+        '
+        Me.mnuSecurity.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuSecurityEncryptionTool, Me.mnuSecurityDecryptionTool})
+        Me.mnuSecurity.Name = "mnuSecurity"
+        Me.mnuSecurity.Size = New System.Drawing.Size(46, 20)
+        Me.mnuSecurity.Text = "&Security"
+        '
+        'mnuSecurityEncryptionTool
+        '
+        Me.mnuSecurityEncryptionTool.Name = "mnuSecurityEncryptionTool"
+        Me.mnuSecurityEncryptionTool.Size = New System.Drawing.Size(200, 22)
+        Me.mnuSecurityEncryptionTool.Text = "&Encryption Tool"
+        '
+        'mnuSecurityDecryptionTool
+        '
+        Me.mnuSecurityDecryptionTool.Name = "mnuSecurityDecryptionTool"
+        Me.mnuSecurityDecryptionTool.Size = New System.Drawing.Size(200, 22)
+        Me.mnuSecurityDecryptionTool.Text = "&Decryption Tool"
         '
         'NewReportSectionToolStripMenuItem
         '
