@@ -168,6 +168,19 @@ Public Class DataCSVBuilder : Inherits DataURIBuilderEncrypted
 
     Public Overrides Sub SetData(ByVal data As String)
         MyBase.SetData(data)
+        For Each item As String In data.Split(CChar(paramURISplit)).Skip(1)
+            Dim args() As String = item.Split(CChar(paramEq))
+            Select Case args(0)
+                Case "hasheader"
+                    m_hasHeader = Boolean.Parse(args(1))
+                Case "separator"
+                    m_separator = ChrW(Integer.Parse(args(1)))
+                Case "tabdelimited"
+                    m_tabDelimited = Boolean.Parse(args(1))
+                Case "textqualifier"
+                    m_textQualifier = ChrW(Integer.Parse(args(1)))
+            End Select
+        Next
     End Sub
 
     Public Function GetURI(ByVal data As String) As String
@@ -179,7 +192,13 @@ Public Class DataCSVBuilder : Inherits DataURIBuilderEncrypted
 #Region " Public Function(s)"
 
     Public Overrides Function GetParameters() As String
-        Return MyBase.GetParameters()
+        Dim s As String = MyBase.GetParameters()
+        ' The separator and qualifier go as character codes: ";" or "=" would split the string.
+        If m_hasHeader Then s &= paramValQ & "hasheader" & paramEq & "true"
+        If m_separator <> Default_Separator Then s &= paramValQ & "separator" & paramEq & AscW(m_separator).ToString
+        If m_tabDelimited Then s &= paramValQ & "tabdelimited" & paramEq & "true"
+        If m_textQualifier <> Default_TextQualifier Then s &= paramValQ & "textqualifier" & paramEq & AscW(m_textQualifier).ToString
+        Return s
     End Function
 
     Public Shared Function HasParams(ByVal uri As String) As Boolean

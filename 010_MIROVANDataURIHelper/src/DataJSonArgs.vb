@@ -24,8 +24,8 @@ Public Class DataJSonBuilderRead
     '''	</summary>
     Public Sub New()
         ' Parameterless form for callers that create the object by reflection.
-        ' RemoveAttributes only becomes True after MyBase.New returns, so code in the base
-        ' constructor still sees False.
+        ' RemoveAttributes gets its default, True, from SetDefaults, which the base constructor
+        ' runs (or SetData, which runs it first).
         MyBase.New(String.Empty)
     End Sub
 
@@ -73,7 +73,7 @@ Public Class DataJSonBuilderRead
     ''' This is a Flag to remove all attributes 
     '''	</summary>
     <CategoryAttribute("Attributes"), DescriptionAttribute("The option to Remove the Data Type Attributes."), DisplayName("Remove"), RefreshProperties(RefreshProperties.All)> _
-    Public Property RemoveAttributes As Boolean = True
+    Public Property RemoveAttributes As Boolean
 
     '''	<summary>
     '''	Create a Data source (uri constructed from parts)))
@@ -93,6 +93,7 @@ Public Class DataJSonBuilderRead
         MyBase.SetDefaults()
         ' The base defaults run first so that they cannot replace this scheme.
         Scheme = "file"
+        RemoveAttributes = True
     End Sub
 
     '''	<summary>
@@ -100,14 +101,15 @@ Public Class DataJSonBuilderRead
     '''	</summary>
     Public Overrides Sub SetData(ByVal dataURI__1 As String)
         MyBase.SetData(dataURI__1)
+        If dataURI__1.Contains(paramValQ & "removeattributes" & paramEq & "false") Then RemoveAttributes = False
     End Sub
 
     '''	<summary>
-    ''' Describe this object to a string for display in designer
+    ''' The options that follow the File in GetBuilder
     '''	</summary>
     Public Overrides Function GetParameters() As String
-        ' Text shown for this object in the designer.
-        Dim tmp As String = URIString
+        Dim tmp As String = MyBase.GetParameters()
+        If Not RemoveAttributes Then tmp &= paramValQ & "removeattributes" & paramEq & "false"
         Return tmp
     End Function
 

@@ -126,7 +126,8 @@ Public Class DataScriptBuilderRead : Inherits DataURIBuilderEncrypted
     End Sub
 
     Public Overrides Function GetParameters() As String
-        Return _Args
+        ' GetBuilder writes File, "&", Arguments: the form SetData reads back.
+        Return "&" & _Args
     End Function
     Public Shared Function HasParams(uriString As String) As Boolean
         Return True 'True=None

@@ -127,7 +127,8 @@ Public Class DataScriptBuilderWrite : Inherits DataURIBuilderEncrypted
     End Sub
 
     Public Overrides Function GetParameters() As String
-        Return _Args
+        ' GetBuilder writes File, "&", Arguments: the form SetData reads back.
+        Return "&" & _Args
     End Function
 
     Public Shared Function HasParams(uriString As String) As Boolean

@@ -19,6 +19,7 @@ Public Class DataURIBuilder : Inherits DataURIBuilderBase
 
     Public Sub New()
         MyBase.New()
+        Me.SetDefaults()
     End Sub
 
 #End Region
@@ -26,6 +27,8 @@ Public Class DataURIBuilder : Inherits DataURIBuilderBase
 
     Public Sub New(uriString As String)
         MyBase.New(uriString)
+        ' The File and options are read from the string as Parse reads them.
+        If String.IsNullOrEmpty(uriString) Then Me.SetDefaults() Else Me.SetData(uriString)
     End Sub
 #End Region
 #Region ":: First Uri"
@@ -104,8 +107,8 @@ Public Class DataURIBuilder : Inherits DataURIBuilderBase
     Public Overridable Function GetBuilder() As String
         ' Here File reads Parameter1, so the fallback matters only when an override of File
         ' returns Nothing. Concat turns Nothing into an empty string, so this never returns
-        ' Nothing.
-        Return String.Concat(CStr(If(File IsNot Nothing, File, Parameter1)))
+        ' Nothing. The options follow the File, as SetData reads them back.
+        Return String.Concat(CStr(If(File IsNot Nothing, File, Parameter1)), GetParameters())
     End Function
     ''' <summary>
     ''' This function reads a textfile from the URI location.
@@ -220,15 +223,30 @@ Public Class DataURIBuilder : Inherits DataURIBuilderBase
     End Function
 
     ''' <summary>
-    ''' Parses <paramref name="value"/> into the URI parts; a file URI or path also becomes the
-    ''' File. The column options go back to their defaults.
+    ''' Parses <paramref name="value"/> (a URI or path, then the options GetParameters writes)
+    ''' into the URI parts; a file URI or path becomes the File as its local path, any other
+    ''' location as given. Options missing from the string go back to their defaults.
     ''' </summary>
     Public Overridable Sub SetData(ByVal value As String)
         Me.SetDefaults()
-        Me.ParseURI(value)
-        If Me.IsParsed AndAlso Me.IsFile Then
-            Me.Parameter1 = Me.LocalPath
+        Dim param() As String = value.Split(CChar(paramURISplit))
+        Me.ParseURI(param(0))
+        If Me.IsParsed Then
+            Me.Parameter1 = If(Me.IsFile, Me.LocalPath, param(0))
         End If
+        For Each item As String In param.Skip(1)
+            Dim args() As String = item.Split(CChar(paramEq))
+            Select Case args(0)
+                Case "columnnames"
+                    UserColumnNames(Boolean.Parse(args(1)))
+                Case "columnnamescasing"
+                    UserColumnNamesCasing(CType([Enum].Parse(GetType(CasingTypes), args(1), True), CasingTypes))
+                Case "columnnamesprefix"
+                    UserColumnNamesPrefix(args(1))
+                Case "columnsindex"
+                    UserColumnsIndex(Boolean.Parse(args(1)))
+            End Select
+        Next
     End Sub
 
     ''' <summary>

@@ -567,7 +567,7 @@ Public Class DataURIBuilderBase
     ''' <param name="value">The URI.</param>
     Private Sub ParseValue(value As String)
 
-        If value IsNot Nothing Then
+        If Not String.IsNullOrEmpty(value) Then
 
 
             ' Cleared before parsing, so if UriBuilder throws UriFormatException the instance

@@ -60,8 +60,7 @@ Public Class DataURIBuilderEncrypted : Inherits DataURIBuilder
     ''' <param name="uriString"></param>
     Public Overloads Shared Function Parse(ByVal uriString As String) As DataURIBuilderEncrypted
         Dim U As DataURIBuilderEncrypted = Nothing
-        ' In this class SetData does nothing, so the result holds only constructor state;
-        ' subclasses override SetData to fill it.
+        ' SetData reads the File and the column options; subclasses override it to read more.
         Dim bld As New DataURIBuilderEncrypted()
 
         bld.SetData(uriString)
@@ -71,16 +70,17 @@ Public Class DataURIBuilderEncrypted : Inherits DataURIBuilder
     End Function
 
     ''' <summary>
-    ''' Empty hook for subclasses; their MyBase.SetDefaults calls add nothing here.
+    ''' The base defaults (the column options); subclasses add their own.
     ''' </summary>
     Public Overrides Sub SetDefaults()
+        MyBase.SetDefaults()
     End Sub
 
     ''' <summary>
-    ''' Empty hook for subclasses, which parse the string themselves; their MyBase.SetData calls
-    ''' add nothing here.
+    ''' The base reads the File and the column options; subclasses read their own options after it.
     ''' </summary>
     Public Overrides Sub SetData(ByVal Text As String)
+        MyBase.SetData(Text)
     End Sub
 
     Public Overrides Function GetBuilder() As String
@@ -94,9 +94,8 @@ Public Class DataURIBuilderEncrypted : Inherits DataURIBuilder
     ''' Named Parameter List to Append to the <see cref="DataURIBuilderEncrypted.GetBuilder"/> method.
     ''' </summary>
     Public Overrides Function GetParameters() As String
-        ' Subclasses return their Arguments text; here there is none, so callers must allow
-        ' Nothing.
-        Return Nothing
+        ' Subclasses add their own options, or return their Arguments text.
+        Return MyBase.GetParameters()
     End Function
     Public Shared Function HasParams(ByVal uriString As String) As Boolean
         Return True 'True=None

@@ -86,9 +86,9 @@ Public Class DataXLSBuilderRead
     End Function
 
     Public Overrides Function GetBuilder() As String
-        ' Holds only the scheme, "//" and the file path. Values from GetParameters are not
-        ' part of this string.
-        Dim s As String = DataURIBuilder.schemeDataURI & "//" & Me.File
+        ' The scheme, the ":" that SetData skips, the file path, then the options from
+        ' GetParameters.
+        Dim s As String = DataURIBuilder.schemeDataURI & ":" & Me.File & Me.GetParameters()
 
         Return s
     End Function
@@ -118,6 +118,8 @@ Public Class DataXLSBuilderRead
 
         Dim param() As String = value.Split(CChar(DataURIBuilder.paramURISplit))
         Dim args() As String
+        ' The first segment is the file path.
+        Me.File = param(0)
 
         Dim i As Integer, m As Integer = param.Length
         While (i < m)

@@ -131,6 +131,8 @@ Public Class DataXMLBuilderRead
 	''' </summary>
 	Public Overrides Sub SetDefaults()
 		MyBase.SetDefaults()
+		HasSchema = False
+		XMLDataType = XMLDataTypes.XML_Automatic
 	End Sub
 
 	''' <summary>
@@ -139,6 +141,15 @@ Public Class DataXMLBuilderRead
 	''' <param name="Value">The URI.</param>
 	Public Overrides Sub SetData(ByVal Value As String)
 		MyBase.SetData(Value)
+		For Each item As String In Value.Split(CChar(paramURISplit)).Skip(1)
+			Dim args() As String = item.Split(CChar(paramEq))
+			Select Case args(0)
+				Case "hasschema"
+					HasSchema = Boolean.Parse(args(1))
+				Case "xmldatatype"
+					XMLDataType = CType([Enum].Parse(GetType(XMLDataTypes), args(1), True), XMLDataTypes)
+			End Select
+		Next
 		Return
 	End Sub
 
@@ -158,9 +169,11 @@ Public Class DataXMLBuilderRead
 	''' <returns>The URI parameters (if any, or Nothing).</returns>
 	''' <remarks>Used to extract just the parameters from the data URI. If no parameters are found or the parameters can not be parsed, Nothing is returned.</remarks>
 	Public Overrides Function GetParameters() As String
-		' Passes straight through, so the Nothing-on-failure result described above comes from the
-		' base.
-		Return MyBase.GetParameters()
+		' The base options, then the schema flag and data type where they differ from SetDefaults.
+		Dim s As String = MyBase.GetParameters()
+		If HasSchema Then s &= paramValQ & "hasschema" & paramEq & "true"
+		If XMLDataType <> XMLDataTypes.XML_Automatic Then s &= paramValQ & "xmldatatype" & paramEq & XMLDataType.ToString.ToLower
+		Return s
 	End Function
 
 	''' <summary>

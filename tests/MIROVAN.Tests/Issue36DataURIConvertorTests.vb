@@ -27,6 +27,52 @@ Public Class Issue36DataURIConvertorTests
     End Sub
 
     <Fact>
+    Public Sub SourceURIs_BuiltAndReadBackWithTheirFileOptionsAndScheme()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "Issue36 URIs")
+        Dim csvFile As String = Path.Combine(folder, "sales.csv")
+
+        ' The report engine's delimited-text source: a CSV reader made from a file URI.
+        Dim csv As New DataCSVBuilderRead(New Uri(csvFile).AbsoluteUri)
+        Assert.Equal(csvFile, csv.File)
+        Assert.Equal("file", csv.Scheme)
+        csv.HasHeader = True
+        csv.Separator = ";"c
+        csv.UserColumnNamesCasing(DataURIBuilder.CasingTypes.Upper)
+        Dim csvBack As DataCSVBuilderRead = DataCSVBuilderRead.Parse(csv.GetBuilder())
+        Assert.Equal(csvFile, csvBack.File)
+        Assert.Equal("file", csvBack.Scheme)
+        Assert.True(csvBack.HasHeader)
+        Assert.Equal(";"c, csvBack.Separator)
+        Assert.Equal(DataURIBuilder.CasingTypes.Upper, csvBack.UserColumnNamesCasing())
+        Assert.False(DataCSVBuilderRead.Parse(csvFile).HasHeader)
+
+        ' The App's workbook and XML dialogs keep a builder and its File.
+        Dim xlsx As New DataXLSXBuilderRead() With {.File = Path.Combine(folder, "book.xlsx"), .HasHeader = False}
+        Dim xlsxBack As DataXLSXBuilderRead = DataXLSXBuilderRead.Parse(xlsx.GetBuilder())
+        Assert.Equal(xlsx.File, xlsxBack.File)
+        Assert.False(xlsxBack.HasHeader)
+        Assert.True(DataXLSXBuilderRead.Parse("data:" & xlsx.File).HasHeader)
+
+        Dim xml As New DataXMLBuilderRead() With {.File = Path.Combine(folder, "a.xml"), .XMLDataType = DataXMLBuilderSchema.XMLDataTypes.XML_Document}
+        Dim xmlBack As DataXMLBuilderRead = DataXMLBuilderRead.Parse(xml.GetBuilder())
+        Assert.Equal(xml.File, xmlBack.File)
+        Assert.Equal(DataXMLBuilderSchema.XMLDataTypes.XML_Document, xmlBack.XMLDataType)
+
+        Dim json As New DataJSonBuilderRead() With {.File = Path.Combine(folder, "a.json"), .RemoveAttributes = False}
+        json.UserColumnNames(False)
+        Dim jsonBack As DataJSonBuilderRead = DataJSonBuilderRead.Parse(json.GetBuilder())
+        Assert.Equal(json.File, jsonBack.File)
+        Assert.False(jsonBack.RemoveAttributes)
+        Assert.False(jsonBack.UserColumnNames())
+
+        Dim rss As New DataRSSBuilderRead("http://example.org/rss.xml")
+        Assert.Equal("http://example.org/rss.xml", rss.File)
+        Dim rssBack As New DataRSSBuilderRead(rss.GetBuilder())
+        Assert.Equal("http://example.org/rss.xml", rssBack.File)
+        Assert.Equal("http", rssBack.Scheme)
+    End Sub
+
+    <Fact>
     Public Sub Cryptography_DecryptGivesBackWhatEncryptMade()
         ' The drawing library's own calls: a fresh Cryptography for each, the same password.
         Dim sealed As String = MIROVAN.DrawingLibrary.EncryptionBase.EncryptData("Hello chart", "pw")
