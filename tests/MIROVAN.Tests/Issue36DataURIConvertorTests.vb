@@ -184,4 +184,27 @@ Public Class Issue36DataURIConvertorTests
         Assert.Equal("A4", print.PaperKind)
     End Sub
 
+    <Fact>
+    Public Sub PasswordVault_SavedAsXmlKeepsItsPasswordsOnlyEncrypted()
+        Dim vault As New MIROVAN.PasswordVault.DataPasswordItems()
+        Dim folder As New MIROVAN.PasswordVault.DataPasswordFolder With {.Name = "Databases", .GUID = Guid.NewGuid().ToString()}
+        vault.Add(folder)
+        vault.Add(New MIROVAN.PasswordVault.DataPassword With {.Name = "Sales DB", .UserLogin = "ann", .Password = "s3cret!", .Phrase = "open sesame", .Parent = folder, .GUID = Guid.NewGuid().ToString()})
+        vault.Add(New MIROVAN.PasswordVault.DataPassword With {.Name = "Mail", .UserLogin = "bob", .GUID = Guid.NewGuid().ToString()})
+
+        Dim serializer As New Xml.Serialization.XmlSerializer(GetType(MIROVAN.PasswordVault.DataPasswordItems))
+        Dim xml As New StringWriter()
+        serializer.Serialize(xml, vault)
+        Assert.DoesNotContain("s3cret!", xml.ToString())
+        Assert.DoesNotContain("open sesame", xml.ToString())
+
+        Dim back = DirectCast(serializer.Deserialize(New StringReader(xml.ToString())), MIROVAN.PasswordVault.DataPasswordItems)
+        Dim items = back.OfType(Of MIROVAN.PasswordVault.DataPassword)().ToList()
+        Assert.Equal(2, items.Count)
+        Assert.Equal("ann", items(0).UserLogin)
+        Assert.Equal("s3cret!", items(0).Password)
+        Assert.Equal("open sesame", items(0).Phrase)
+        Assert.Equal("", items(1).Password)
+    End Sub
+
 End Class

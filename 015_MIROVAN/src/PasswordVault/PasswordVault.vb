@@ -108,6 +108,30 @@ Namespace PasswordVault
         End Property
 
         '--------------------------------------------------------------------------
+        ' The Password and Phrase as saved: Password and Phrase are XmlIgnore, so the
+        ' XML file holds only these encrypted forms, read back into them on load.
+        '--------------------------------------------------------------------------
+        <System.ComponentModel.Browsable(False)> _
+        Public Property PasswordString() As String
+            Get
+                Return Global.MIROVAN.DataURIHelper.DataURIEncryption.EncryptData(_password)
+            End Get
+            Set(ByVal Value As String)
+                _password = Global.MIROVAN.DataURIHelper.DataURIEncryption.DecryptData(Value)
+            End Set
+        End Property
+
+        <System.ComponentModel.Browsable(False)> _
+        Public Property PhraseString() As String
+            Get
+                Return Global.MIROVAN.DataURIHelper.DataURIEncryption.EncryptData(_phrase)
+            End Get
+            Set(ByVal Value As String)
+                _phrase = Global.MIROVAN.DataURIHelper.DataURIEncryption.DecryptData(Value)
+            End Set
+        End Property
+
+        '--------------------------------------------------------------------------
         ' The EMail for the Password Location.
         '--------------------------------------------------------------------------
         <System.ComponentModel.Description("The EMail for the Password Location.")> _
