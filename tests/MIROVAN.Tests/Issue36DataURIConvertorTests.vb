@@ -153,14 +153,17 @@ Public Class Issue36DataURIConvertorTests
     End Sub
 
     <Fact>
-    Public Sub PropertyGridLists_FontsAndPageNumberFormats()
-        Dim fonts As New MIROVAN.ContentConvertor.FontList()
-        Dim names = fonts.GetStandardValues(Nothing)
-        Assert.True(names.Count > 0)
-        Assert.Equal(MIROVAN.ContentConvertor.FontList.Fonts.Length, names.Count)
-
-        Dim formats As New MIROVAN.ContentConvertor.PDFPageNumberFormatsList()
-        Assert.Contains("Page [page] of [topage]", formats.GetStandardValues(Nothing).Cast(Of String)())
+    Public Sub PDFSettingsGrid_OffersTheInstalledFontsAndPageNumberFormats()
+        Dim options As New MIROVAN.IndigoDQM.Configuration.Settings()
+        options.SetDefaults()
+        ' The converters the option page's property grid asks for the two drop-downs.
+        Dim properties = ComponentModel.TypeDescriptor.GetProperties(options.PDFSettings)
+        Dim fonts = properties("HeaderFontName").Converter.GetStandardValues()
+        Assert.True(fonts.Count > 0)
+        Assert.Equal(MIROVAN.ContentConvertor.FontList.Fonts.Length, fonts.Count)
+        Dim formats = properties("PageNumberFormat").Converter.GetStandardValues().Cast(Of String)().ToList()
+        Assert.Contains("Page [page] of [topage]", formats)
+        Assert.Equal(MIROVAN.ContentConvertor.PDFPageNumberFormatsList.PageNumberFormatsList.Length, formats.Count)
     End Sub
 
     <Fact>
