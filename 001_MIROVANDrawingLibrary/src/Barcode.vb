@@ -353,6 +353,12 @@ Description("The Type of Shape.")> _
                             .Text = Value
                             .RefreshBarcode()
                             .DrawToBitmap(NewBit, dRectDesination)
+                            ' The bars and caption sit in child controls, which Mono's
+                            ' DrawToBitmap leaves out: they are drawn in as the panel lays them out.
+                            Using g As Graphics = Graphics.FromImage(NewBit)
+                                If .BarCode.BackgroundImage IsNot Nothing Then g.DrawImage(.BarCode.BackgroundImage, (.BarCode.Width - .BarCode.BackgroundImage.Width) \ 2, (.BarCode.Height - .BarCode.BackgroundImage.Height) \ 2, .BarCode.BackgroundImage.Width, .BarCode.BackgroundImage.Height)
+                                If .BarText.Visible Then TextRenderer.DrawText(g, .BarText.Text, .BarText.Font, .BarText.Bounds, .BarText.ForeColor, TextFormatFlags.HorizontalCenter)
+                            End Using
                         End With
 
                         Using ms As New IO.MemoryStream

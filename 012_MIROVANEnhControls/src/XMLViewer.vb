@@ -110,28 +110,50 @@ Partial Public Class XMLViewer
     Private Function BuildRtf(ByVal xNode As Xml.Linq.XElement, ByVal Indent As Integer) As String
         Dim strRtf As String
         Dim xElements1() As Xml.Linq.XElement
-        Dim xElements2() As Xml.Linq.XElement
+        Dim strName As String = RtfText(xNode.Name.ToString())
 
+        ' The root call writes the settings' header; each level indents two spaces more.
         ' If node has child node, recursion...
         ' otherwise, list text data, and end tag node
-        strRtf = xmlViewerSettings.ToRtfFormatString
-
-        xElements1 = xNode.Elements.ToArray()
-        For Each childElement As Xml.Linq.XElement In xElements1
-
-
-            xElements2 = childElement.Elements.ToArray()
-            For Each xElement2 As Xml.Linq.XElement In xElements2
-                ' Each level of recursion adds 10 to Indent and walks the grandchildren of the
-                ' current node.
-                strRtf = BuildRtf(xElement2, Indent + 10)
-
-            Next
-
+        strRtf = If(Indent = 0, xmlViewerSettings.ToRtfFormatString & "\f0\fs20 ", "")
+        strRtf &= Space(Indent \ 5) & "\cf" & XMLViewerSettings.TagID & " <\cf" & XMLViewerSettings.ElementID & " " & strName
+        For Each xAttr As Xml.Linq.XAttribute In xNode.Attributes
+            strRtf &= " \cf" & XMLViewerSettings.AttributeKeyID & " " & RtfText(xAttr.Name.ToString()) & "\cf" & XMLViewerSettings.TagID & " =""\cf" & XMLViewerSettings.AttributeValueID & " " & RtfText(xAttr.Value) & "\cf" & XMLViewerSettings.TagID & " """
         Next
 
-        Return strRtf
+        xElements1 = xNode.Elements.ToArray()
+        If xElements1.Length = 0 AndAlso xNode.IsEmpty Then
+            strRtf &= "\cf" & XMLViewerSettings.TagID & " />\par" & vbCrLf
+        ElseIf xElements1.Length = 0 Then
+            strRtf &= "\cf" & XMLViewerSettings.TagID & " >\cf" & XMLViewerSettings.ValueID & " " & RtfText(xNode.Value) & "\cf" & XMLViewerSettings.TagID & " </\cf" & XMLViewerSettings.ElementID & " " & strName & "\cf" & XMLViewerSettings.TagID & " >\par" & vbCrLf
+        Else
+            strRtf &= "\cf" & XMLViewerSettings.TagID & " >\par" & vbCrLf
+            For Each childElement As Xml.Linq.XElement In xElements1
+                ' Each level of recursion adds 10 to Indent.
+                strRtf &= BuildRtf(childElement, Indent + 10)
+            Next
+            strRtf &= Space(Indent \ 5) & "\cf" & XMLViewerSettings.TagID & " </\cf" & XMLViewerSettings.ElementID & " " & strName & "\cf" & XMLViewerSettings.TagID & " >\par" & vbCrLf
+        End If
 
+        Return If(Indent = 0, strRtf & "}", strRtf)
+
+    End Function
+
+    ''' <summary>
+    ''' Escapes text for RTF: backslashes and braces, line breaks as \line, characters beyond
+    ''' ASCII as \u escapes.
+    ''' </summary>
+    Private Shared Function RtfText(ByVal text As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each ch As Char In text.Replace(vbCrLf, vbLf)
+            Select Case ch
+                Case "\"c, "{"c, "}"c : sb.Append("\"c).Append(ch)
+                Case ChrW(10) : sb.Append("\line ")
+                Case Else
+                    If AscW(ch) > 127 Then sb.Append("\u").Append(AscW(ch) - If(AscW(ch) > 32767, 65536, 0)).Append("?") Else sb.Append(ch)
+            End Select
+        Next
+        Return sb.ToString()
     End Function
 
     Public Overloads Function Draw(ByVal x As Integer, ByVal y As Integer, ByVal g As Graphics, ByVal Width As Integer, ByVal Height As Integer, ByVal ScreenFontSize As Integer, ByVal NeededFontSize As Integer, ByVal GraphicsScale As Double, ByVal DPI As Double) As Integer

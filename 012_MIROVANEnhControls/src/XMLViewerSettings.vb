@@ -134,6 +134,7 @@ Public Class XMLViewerSettings
         strRtf &= ";\red" & AttributeKeyColor.R & "\green" & AttributeKeyColor.G & "\blue" & AttributeKeyColor.B
         strRtf &= ";\red" & AttributeValueColor.R & "\green" & AttributeValueColor.G & "\blue" & AttributeValueColor.B
         strRtf &= ";\red" & TagColor.R & "\green" & TagColor.G & "\blue" & TagColor.B
+        strRtf &= ";}" & Chr(13)
 
         Return strRtf
 

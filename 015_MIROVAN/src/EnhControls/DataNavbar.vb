@@ -18,8 +18,8 @@ Public Class DataNavBar
     Public Event MoveDown(sender As Object, e As System.EventArgs)
 
     ''' <summary>
-    ''' These values are only stored; nothing here checks their range or updates the page counter
-    ''' labels.
+    ''' The setters only store these values; UpdatePosition keeps them in range and updates the page
+    ''' counter labels.
     ''' </summary>
     Private mRecordCount As Integer
     Private mPageSize As Integer
@@ -32,6 +32,8 @@ Public Class DataNavBar
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
+        ' The line's container fills the bar; behind the buttons it leaves them seen and clickable.
+        Me.ShapeContainer1.SendToBack()
 
     End Sub
 
@@ -105,8 +107,14 @@ Public Class DataNavBar
         End Set
     End Property
 
+    ''' <summary>
+    ''' Works out the pages from RecordCount and PageSize, then shows the position and enables the
+    ''' buttons that lead somewhere.
+    ''' </summary>
     Public Sub ApplyChanges()
-
+        UpdatePosition()
+        SetNavOptions()
+        SizeControl()
     End Sub
 
     Private Sub LoadPageSizes()
@@ -120,7 +128,11 @@ Public Class DataNavBar
     End Sub
 
     Public Sub SetNavOptions()
-
+        Me.lblFirst.Enabled = Me.mPageCurrent > 1
+        Me.lblPrevious.Enabled = Me.mPageCurrent > 1
+        Me.lblNext.Enabled = Me.mPageCurrent < Me.mPageTotal
+        Me.lblLast.Enabled = Me.mPageCurrent < Me.mPageTotal
+        Me.lblResults.Visible = Me.mShowDetails
     End Sub
 
     ''' <summary>
@@ -164,7 +176,9 @@ Public Class DataNavBar
     End Sub
 
     Public Sub SizeControl()
-
+        ' The up and down buttons keep to the right end of the bar.
+        Me.lblDown.Left = Me.Width - Me.lblDown.Width - 9
+        Me.lblUp.Left = Me.lblDown.Left - Me.lblUp.Width - 6
     End Sub
 
     Private Sub DataNavBar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -178,8 +192,16 @@ Public Class DataNavBar
         RaiseEvent PageSizeChanged(Me, e)
     End Sub
 
+    ''' <summary>
+    ''' 95 records in pages of 10 make 10 pages; page 3 reads "Page 3 of 10" and "Results 21-30 of
+    ''' 95". A page size of 0 takes the default page size; the current page is kept within the pages.
+    ''' </summary>
     Public Sub UpdatePosition()
-
+        If Me.mPageSize <= 0 Then Me.mPageSize = If(Me.mDefaultPageSize > 0, Me.mDefaultPageSize, 500)
+        Me.mPageTotal = Math.Max(1, CInt(Math.Ceiling(Me.mRecordCount / Me.mPageSize)))
+        Me.mPageCurrent = Math.Min(Math.Max(Me.mPageCurrent, 1), Me.mPageTotal)
+        Me.lblDetails.Text = "Page " & Me.mPageCurrent & " of " & Me.mPageTotal
+        Me.lblResults.Text = "Results " & Math.Min((Me.mPageCurrent - 1) * Me.mPageSize + 1, Me.mRecordCount) & "-" & Math.Min(Me.mPageCurrent * Me.mPageSize, Me.mRecordCount) & " of " & Me.mRecordCount
     End Sub
 End Class
 End Namespace

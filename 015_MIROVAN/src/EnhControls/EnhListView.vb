@@ -152,6 +152,7 @@ Public Class EnhListView
         ' only after InitializeComponent has created it.
         AddHandler PrintDocument1.BeginPrint, AddressOf PrintDocument1_BeginPrint
         AddHandler PrintDocument1.PrintPage, AddressOf PrintDocument1_PrintPage
+        AddHandler ListView.ItemChecked, AddressOf EnhListView_ItemChecked
     End Sub
     Private Sub ApplicationSpecificListView_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
 
@@ -172,22 +173,26 @@ Public Class EnhListView
     End Sub
 
     Private Sub EnhListView_ItemChecked(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckedEventArgs)
-
+        RefreshStatus()
     End Sub
 
+    ''' <summary>
+    ''' The status strip counts the items, and the checked ones when ShowCheckedCount is set:
+    ''' "3 Items, 1 Checked".
+    ''' </summary>
     Public Sub RefreshStatus()
-
-
+        SetStatusStrip(ListView.Items.Count & " " & "Item".Pluralize(ListView.Items.Count) & _
+            If(ShowCheckedCount, ", " & ItemsCheckedCount() & " Checked", ""))
     End Sub
     Public Overloads Sub Sort()
         ListView.Sort()
     End Sub
     Public Overloads Sub Sort(ByVal sortOrder As System.Windows.Forms.SortOrder)
-
-
+        Sort(0, sortOrder)
     End Sub
     Public Overloads Sub Sort(ByVal column As Integer, ByVal sortOrder As System.Windows.Forms.SortOrder)
-
+        ListView.ListViewItemSorter = New ListViewSorter(column, sortOrder)
+        ListView.Sort()
     End Sub
 End Class
 End Namespace

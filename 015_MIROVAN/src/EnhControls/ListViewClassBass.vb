@@ -1069,7 +1069,6 @@ Public Class ListViewClassBass
             .Name = "lsvItems"
             _ContextMenu = cmnuList
             .Text = "List Of Text Items"
-            .Columns.Add(0)
             .FullRowSelect = True
             .CheckBoxes = False
             .HideSelection = False

@@ -13,6 +13,8 @@ Public Class ProgressIndicator
         End Get
         Set(ByVal value As Short)
             ProgressBar.Value = value
+            ' The label shows how far along its range the bar is: 60 of 0..100 reads "60 %".
+            lblMessage.Text = If(Max > Min, CInt((CInt(value) - Min) * 100 / (CInt(Max) - Min)), 100) & " %"
         End Set
     End Property
 
@@ -49,6 +51,9 @@ Public Class ProgressIndicator
     End Sub
 
     Private Sub ucProgressIndicator_Resize(ByVal e As Object, ByVal p As EventArgs) Handles MyBase.Resize
+        If fraProgress Is Nothing Then Exit Sub
+        fraProgress.Size = Me.ClientSize
+        lblMessage.Width = Math.Max(0, fraProgress.Width - lblMessage.Left - 6)
     End Sub
 End Class
 End Namespace

@@ -37,17 +37,29 @@ Public Class TextReport
       DisplayName("EnableContextMenu")> _
     Public Property EnableContextMenu() As Boolean
         Get
-            Return True
+            Return Me.ContextMenuStrip Is TextContextMenuStrip
         End Get
         Set(ByVal Value As Boolean)
+            Me.ContextMenuStrip = If(Value, TextContextMenuStrip, Nothing)
         End Set
     End Property
-    Private Sub PrintDocument_BeginPrint(ByVal sender As Object, ByVal p As System.Drawing.Printing.PrintEventArgs)
-
+    Private Sub PrintDocument_BeginPrint(ByVal sender As Object, ByVal p As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument.BeginPrint
+        RTXfinalPrint = 0
     End Sub
 
-    Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal p As System.Drawing.Printing.PrintPageEventArgs)
-
+    ''' <summary>
+    ''' Prints the text from RTXfinalPrint on in the page's margins; the next page goes on from the
+    ''' first character that did not fit.
+    ''' </summary>
+    Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal p As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
+        Dim charsFitted, linesFilled As Integer
+        Dim rest As String = Me.Text.Substring(Math.Min(RTXfinalPrint, Me.Text.Length))
+        Using fmt As New System.Drawing.StringFormat(System.Drawing.StringFormatFlags.LineLimit)
+            p.Graphics.MeasureString(rest, Me.Font, p.MarginBounds.Size, fmt, charsFitted, linesFilled)
+            p.Graphics.DrawString(rest, Me.Font, System.Drawing.Brushes.Black, p.MarginBounds, fmt)
+        End Using
+        RTXfinalPrint += charsFitted
+        p.HasMorePages = charsFitted > 0 AndAlso RTXfinalPrint < Me.Text.Length
     End Sub
 
 #Region "Nothing"
@@ -92,7 +104,7 @@ Public ReadOnly Property ColumnNumber() As Integer
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub PageSetup()
-
+        PageSetupDialog.ShowDialog()
     End Sub
 
     ''' <summary>
@@ -100,7 +112,7 @@ Public ReadOnly Property ColumnNumber() As Integer
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub Print()
-
+        If PrintDialog.ShowDialog() = DialogResult.OK Then PrintDocument.Print()
     End Sub
 
     ''' <summary>
@@ -108,11 +120,14 @@ Public ReadOnly Property ColumnNumber() As Integer
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub PrintPreview()
-
+        Using dlg As New PrintPreviewDialog()
+            dlg.Document = PrintDocument
+            dlg.ShowDialog()
+        End Using
     End Sub
 
     Public Sub Delete()
-
+        Me.SelectedText = ""
     End Sub
 
     Private Sub InitContextMenu()
@@ -120,47 +135,63 @@ Public ReadOnly Property ColumnNumber() As Integer
     End Sub
 
     Private Sub EnableMenuItems()
-
+        UndoToolStripMenuItem.Enabled = Me.CanUndo
+        RedoToolStripMenuItem.Enabled = Me.CanRedo
+        TextCutToolStripMenuItem.Enabled = Me.SelectionLength > 0 AndAlso Not Me.ReadOnly
+        DeleteToolStripMenuItem.Enabled = TextCutToolStripMenuItem.Enabled
+        TextCopyToolStripMenuItem.Enabled = Me.SelectionLength > 0
+        PasteToolStripMenuItem.Enabled = Not Me.ReadOnly AndAlso Clipboard.ContainsText()
+        TextPrintToolStripMenuItem.Enabled = Me.TextLength > 0
+        TextPreviewToolStripMenuItem.Enabled = Me.TextLength > 0
     End Sub
 
-    Private Sub TextContextMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
-
+    Private Sub TextContextMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextContextMenuStrip.Opening
+        EnableMenuItems()
     End Sub
 
-    Private Sub UndoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UndoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoToolStripMenuItem.Click
+        Me.Undo()
+    End Sub
+    Private Sub RedoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RedoToolStripMenuItem.Click
+        Me.Redo()
+    End Sub
+    Private Sub TextCutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextCutToolStripMenuItem.Click
+        Me.Cut()
+    End Sub
+    Private Sub TextCopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextCopyToolStripMenuItem.Click
+        Me.Copy()
+    End Sub
+    Private Sub PasteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasteToolStripMenuItem.Click
+        Me.Paste()
 
     End Sub
-    Private Sub RedoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
+        Delete()
     End Sub
-    Private Sub TextCutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub TextSelectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextSelectToolStripMenuItem.Click
+        Me.SelectAll()
     End Sub
-    Private Sub TextCopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
-    End Sub
-    Private Sub PasteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
-
-    End Sub
-    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
-    End Sub
-    Private Sub TextSelectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
-    End Sub
-    Private Sub TextPrintToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub TextPrintToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextPrintToolStripMenuItem.Click
+        Print()
     End Sub
 
-    Private Sub TextPreviewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub TextPreviewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextPreviewToolStripMenuItem.Click
+        PrintPreview()
     End Sub
 
+    ''' <summary>
+    ''' Saves the text to a file the user picks: rich text for .rtf, plain text otherwise.
+    ''' </summary>
     Public Sub SaveText()
+        Using dlg As New SaveFileDialog()
+            dlg.Filter = "Text Files (*.txt)|*.txt|Rich Text Files (*.rtf)|*.rtf|All Files (*.*)|*.*"
+            If dlg.ShowDialog() = DialogResult.OK Then
+                Me.SaveFile(dlg.FileName, If(dlg.FileName.EndsWith(".rtf", StringComparison.OrdinalIgnoreCase), RichTextBoxStreamType.RichText, RichTextBoxStreamType.PlainText))
+            End If
+        End Using
     End Sub
-    Private Sub TextSaveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub TextSaveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextSaveToolStripMenuItem.Click
+        SaveText()
     End Sub
 #End Region
 End Class

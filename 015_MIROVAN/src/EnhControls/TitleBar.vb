@@ -15,6 +15,7 @@ Public Class TitleBar
     Private vHover As Boolean
 
     Private vFont As Font
+    Private mCancelButton As Boolean
 
     Public Event FontChange(ByVal ParentForm As System.Object, p As System.Windows.Forms.PaintEventArgs)
     Public Event AlignIconChange(ByVal ParentForm As System.Object, p As System.Windows.Forms.PaintEventArgs)
@@ -73,6 +74,8 @@ Public Class TitleBar
         End Get
         Set(value As String)
             MyBase.Text = value
+            Refresh()
+            RaiseEvent CaptionChange(Me.ParentForm, value, EventArgs.Empty)
         End Set
     End Property
 
@@ -96,67 +99,69 @@ Public Class TitleBar
 
     Public Property TextImageRelation() As TextImageRelation
         Get
-
+            Return Title.TextImageRelation
         End Get
         Set(value As TextImageRelation)
-
+            Title.TextImageRelation = value
 
         End Set
     End Property
 
     Public Property TextAlign() As ContentAlignment
         Get
-
+            Return Title.TextAlign
         End Get
         Set(value As ContentAlignment)
-
-
+            Title.TextAlign = value
+            RaiseEvent AlignCaptionChange(Me.ParentForm, EventArgs.Empty)
         End Set
     End Property
 
     Public Property HoverUnderLine As Boolean
         Get
-            Return True
+            Return mHoverUnderline
         End Get
         Set(ByVal Value As Boolean)
-
+            mHoverUnderline = Value
+            RaiseEvent HoverUnderlineChange(Me.ParentForm, EventArgs.Empty)
         End Set
     End Property
 
     Public Property ImageAlign() As ContentAlignment
         Get
-
+            Return Title.ImageAlign
         End Get
         Set(value As ContentAlignment)
-
+            Title.ImageAlign = value
         End Set
     End Property
 
     Public Property CancelButton() As Boolean
         Get
-            Return True
+            Return mCancelButton
         End Get
         Set(ByVal value As Boolean)
-
+            mCancelButton = value
+            imgCancel.Visible = value
         End Set
     End Property
 
     Public Property Image() As Image
         Get
-            Return Nothing
+            Return Title.Image
         End Get
         Set(value As Image)
-
+            Title.Image = value
         End Set
     End Property
 
     Public Property BorderStyle() As System.Windows.Forms.BorderStyle
         Get
-
+            Return MyBase.BorderStyle
         End Get
         Set(value As System.Windows.Forms.BorderStyle)
-
-
+            MyBase.BorderStyle = value
+            RaiseEvent BorderStyleChange(Me.ParentForm, EventArgs.Empty)
         End Set
     End Property
 
@@ -191,10 +196,11 @@ Public Class TitleBar
     ''' </summary>
     Public Property Enabled As Boolean
         Get
-            Return True
+            Return MyBase.Enabled
         End Get
         Set(ByVal value As Boolean)
-
+            MyBase.Enabled = value
+            RaiseEvent EnabledChange(Me.ParentForm, EventArgs.Empty)
         End Set
     End Property
 
@@ -208,20 +214,28 @@ Public Class TitleBar
         End Set
     End Property
 
+    ''' <summary>
+    ''' The caption shows the control's Text; colours and font come to it from the control.
+    ''' </summary>
     Public Overrides Sub Refresh()
-
+        If Title Is Nothing Then Exit Sub
+        Title.Text = Me.Text
+        SizeControl()
+        MyBase.Refresh()
     End Sub
 
-    Private Sub Title_Click(sender As Object, e As EventArgs)
-
+    Private Sub Title_Click(sender As Object, e As EventArgs) Handles Title.Click
+        RaiseEvent Click(0, Me.ParentForm, e)
     End Sub
 
-    Private Sub Title_MouseEnter(sender As Object, e As EventArgs)
-
+    Private Sub Title_MouseEnter(sender As Object, e As EventArgs) Handles Title.MouseEnter
+        vHover = True
+        If mHoverUnderline Then Title.Font = New Font(Me.Font, Me.Font.Style Or FontStyle.Underline)
     End Sub
 
-    Private Sub Title_MouseLeave(sender As Object, e As EventArgs)
-
+    Private Sub Title_MouseLeave(sender As Object, e As EventArgs) Handles Title.MouseLeave
+        vHover = False
+        Title.ResetFont()
     End Sub
 
     Private Sub Title_MouseDown(sender As Object, e As MouseEventArgs)
@@ -232,28 +246,38 @@ Public Class TitleBar
 
     End Sub
 
-    Private Sub Title_DoubleClick(sender As Object, e As EventArgs)
-
+    Private Sub Title_DoubleClick(sender As Object, e As EventArgs) Handles Title.DoubleClick
+        RaiseEvent DoubleClick(Me.ParentForm, e)
     End Sub
 
-    Private Sub imgCancel_MouseDown(sender As Object, e As MouseEventArgs)
-
+    Private Sub imgCancel_MouseDown(sender As Object, e As MouseEventArgs) Handles imgCancel.MouseDown
+        imgCancel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
     End Sub
 
-    Private Sub imgCancel_MouseUp(sender As Object, e As MouseEventArgs)
-
+    ''' <summary>
+    ''' Releasing the mouse over the cancel image raises Cancel.
+    ''' </summary>
+    Private Sub imgCancel_MouseUp(sender As Object, e As MouseEventArgs) Handles imgCancel.MouseUp
+        imgCancel.BorderStyle = System.Windows.Forms.BorderStyle.None
+        If imgCancel.ClientRectangle.Contains(e.Location) Then RaiseEvent Cancel(1, Me.ParentForm, e)
     End Sub
 
     Public Sub InitProperties()
-
+        mHoverUnderline = True
+        Me.CancelButton = True
+        SizeControl()
     End Sub
 
-    Private Sub TitleBar_SizeChanged(sender As Object, e As EventArgs)
-
+    Private Sub TitleBar_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+        SizeControl()
     End Sub
 
+    ''' <summary>
+    ''' The cancel image takes a square at the right end as high as the bar.
+    ''' </summary>
     Public Sub SizeControl()
-
+        If imgCancel Is Nothing Then Exit Sub
+        imgCancel.Width = picTitleBar.ClientSize.Height
 
     End Sub
 

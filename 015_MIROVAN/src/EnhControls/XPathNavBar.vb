@@ -262,13 +262,8 @@ Public Class XPathNavBar
         End If
 
         Dim objXNA = m_XmlDocument.SelectNodes(e).Item(0)
-        Dim linkednode As TreeNode = Nothing
-
-        ' linkednode ends up holding the value from the last attribute; an element with no
-        ' attributes leaves it Nothing.
-        For Each A As Xml.XmlNode In objXNA.Attributes
-            linkednode = A.LinkedNode
-        Next
+        ' The tree node that shows the match; Nothing when the tree shows another document.
+        Dim linkednode As TreeNode = objXNA.LinkedNode
 
         ' The first top-level node whose path resolves is selected as a fallback in case the
         ' target lookup below finds nothing.
@@ -284,10 +279,10 @@ Public Class XPathNavBar
         If linkednode Is Nothing Then
             fullpath = "/" & objXDE.Name & "[" & FindIndexTo(objXNA) & "]"
         Else
-            fullpath = linkednode.FullPath & "/@" & objXNA.Name
+            fullpath = linkednode.FullPath
         End If
 
-        Dim tn As TreeNode = TreeNodeByPath(fullpath)
+        Dim tn As TreeNode = If(linkednode, TreeNodeByPath(fullpath))
 
         If tn IsNot Nothing Then
             m_XmlTreeView.SelectedNode = tn
