@@ -21,7 +21,7 @@ Public Class DataSourceFactory
 	<System.ComponentModel.Browsable(False)> _
 	Public Shared ReadOnly Property Disposed() As Boolean
         Get
-			Return True
+			Return _disposed
 		End Get
     End Property
 
@@ -29,7 +29,8 @@ Public Class DataSourceFactory
 	''' This is shared, so it affects the single factory state for the whole AppDomain.
 	''' </summary>
 	Public Shared Sub Dispose()
-		'
+		Clear()
+		_disposed = True
     End Sub
 
     ''' <summary>
@@ -46,22 +47,26 @@ Public Class DataSourceFactory
 	Public Shared DataSources As DataSources
 
     Public Shared Sub Add(ByVal e As DataSource)
-        '
+        If Not DataSources.Contains(e) Then DataSources.Add(e)
     End Sub
 
 	Public Shared Sub Remove(ByVal e As DataSource)
-		'
+		DataSources.Remove(e)
 	End Sub
 
 	Public Shared Sub Clear()
-		'
+		For Each source As DataSource In DataSources
+			source.CloseIfOpen()
+		Next
+		DataSources.Clear()
 	End Sub
 
     ''' <summary>
     ''' This makes the given source the active one held by the factory.
     ''' </summary>
     Public Shared Sub Activate(ByVal e As DataSource)
-		'
+		Add(e)
+		DataSource = e
 	End Sub
 
 #Region "Private Data"
