@@ -77,9 +77,10 @@ Public Class DataSourceConnection
 	<[ReadOnly](True)> _
 	Overrides Property ID() As Integer
 		Get
-			Return 0
+			Return _ID
 		End Get
 		Set(ByVal value As Integer)
+			_ID = value
 		End Set
 	End Property
 
@@ -91,9 +92,10 @@ Public Class DataSourceConnection
 	<[ReadOnly](True)> _
 	Overrides Property [GUID]() As String
 		Get
-			Return Nothing
+			Return _GUID
 		End Get
 		Set(ByVal value As String)
+			_GUID = value
 		End Set
 	End Property
 
@@ -102,9 +104,10 @@ Public Class DataSourceConnection
 	<Description("Gets or sets the Data Source Name associated with the Data Connection.")> _
 	Overrides Property DataSourceName As String
 		Get
-			Return Nothing
+			Return MyBase.DataSourceName
 		End Get
 		Set(ByVal value As String)
+			MyBase.DataSourceName = value
 		End Set
 	End Property
 #End Region
@@ -125,9 +128,10 @@ Public Class DataSourceConnection
 	<Description("The Data Source Link Enabled.")> _
 	Public Property DataEnabled() As Boolean
 		Get
-			Return True
+			Return _dataEnabled
 		End Get
 		Set(ByVal value As Boolean)
+			_dataEnabled = value
 		End Set
 	End Property
 	Private _dataLinkType As DataLinkTypes
@@ -136,9 +140,10 @@ Public Class DataSourceConnection
 	<Category("Data Link")> _
 	Public Property DataLinkType() As DataLinkTypes
 		Get
-			Return Nothing
+			Return _dataLinkType
 		End Get
 		Set(ByVal value As DataLinkTypes)
+			_dataLinkType = value
 		End Set
 	End Property
 #End Region
@@ -163,9 +168,10 @@ Public Class DataSourceConnection
 	<DisplayName("Raw Source")> _
 	Public Property DataRawSource As DataStore.ResourceSources
 		Get
-			Return Nothing
+			Return _dataRawSource
 		End Get
 		Set(ByVal value As DataStore.ResourceSources)
+			_dataRawSource = value
 		End Set
 	End Property
 	Private _dataRawType As DataRawTypes
@@ -174,9 +180,10 @@ Public Class DataSourceConnection
 	<DisplayName("Raw Type")> _
 	Public Property DataRawType() As DataRawTypes
 		Get
-			Return Nothing
+			Return _dataRawType
 		End Get
 		Set(ByVal value As DataRawTypes)
+			_dataRawType = value
 		End Set
 	End Property
 	Private _dataRawText As String
@@ -190,9 +197,10 @@ Public Class DataSourceConnection
 	<DisplayName("Raw Text")> _
 	Public Property DataRawText() As String
 		Get
-			Return Nothing
+			Return _dataRawText
 		End Get
 		Set(ByVal value As String)
+			_dataRawText = value
 		End Set
 	End Property
 	Private _dataRawFile As String
@@ -203,9 +211,10 @@ Public Class DataSourceConnection
 	<Editor(GetType(UIFilenameEditor), GetType(UITypeEditor))> _
 	Public Property DataRawFile() As String
 		Get
-			Return Nothing
+			Return _dataRawFile
 		End Get
 		Set(ByVal value As String)
+			_dataRawFile = value
 		End Set
 	End Property
 	Private _dataRawEncrypted As Boolean
@@ -214,9 +223,10 @@ Public Class DataSourceConnection
 	<Category("Data Raw")> _
 	Public Property DataRawEncrypted() As Boolean
 		Get
-			Return True
+			Return _dataRawEncrypted
 		End Get
 		Set(ByVal value As Boolean)
+			_dataRawEncrypted = value
 		End Set
 	End Property
 #End Region
@@ -232,9 +242,10 @@ Public Class DataSourceConnection
 	<Description("The Namespace Prefix for the Data Source as used for XQueries.")> _
 	Public Property NamespacePrefix() As String
 		Get
-			Return Nothing
+			Return _namespacePrefix
 		End Get
 		Set(ByVal value As String)
+			_namespacePrefix = value
 		End Set
 	End Property
 	Private _namespaceURI As String
@@ -243,9 +254,10 @@ Public Class DataSourceConnection
 	<Description("The Namespace URI for the Data Source as used for XQueries.")> _
 	Public Property NamespaceURI() As String
 		Get
-			Return Nothing
+			Return _namespaceURI
 		End Get
 		Set(ByVal value As String)
+			_namespaceURI = value
 		End Set
 	End Property
 #End Region
@@ -258,9 +270,10 @@ Public Class DataSourceConnection
 	<Category("Data Backup")> _
 	Public Property BackupName() As String
 		Get
-			Return Nothing
+			Return _backupName
 		End Get
 		Set(ByVal value As String)
+			_backupName = value
 		End Set
 	End Property
 	Private _backupLocation As String
@@ -269,9 +282,10 @@ Public Class DataSourceConnection
 	<Category("Data Backup")> _
 	Public Property BackupLocation() As String
 		Get
-			Return Nothing
+			Return _backupLocation
 		End Get
 		Set(ByVal value As String)
+			_backupLocation = value
 		End Set
 	End Property
 	Private _backupTables As String
@@ -280,9 +294,10 @@ Public Class DataSourceConnection
 	<Category("Data Backup")> _
 	Public Property BackupTables() As String
 		Get
-			Return Nothing
+			Return _backupTables
 		End Get
 		Set(ByVal value As String)
+			_backupTables = value
 		End Set
 	End Property
 	Private _backupEncrypted As Boolean
@@ -291,9 +306,10 @@ Public Class DataSourceConnection
 	<Category("Data Backup")> _
 	Public Property BackupEncrypted() As Boolean
 		Get
-			Return True
+			Return _backupEncrypted
 		End Get
 		Set(ByVal value As Boolean)
+			_backupEncrypted = value
 		End Set
 	End Property
 	Private _backupCompressed As Boolean
@@ -302,9 +318,10 @@ Public Class DataSourceConnection
 	<DisplayName("Backup Compressed")>
 	Public Property BackupCompressed() As Boolean
 		Get
-			Return True
+			Return _backupCompressed
 		End Get
 		Set(ByVal value As Boolean)
+			_backupCompressed = value
 		End Set
 	End Property
 
@@ -321,9 +338,10 @@ Public Class DataSourceConnection
 	<Description("The Name of the Backup Package to Restore.")> _
 	Public Property RestoreName() As String
 		Get
-			Return Nothing
+			Return _restoreName
 		End Get
 		Set(ByVal value As String)
+			_restoreName = value
 		End Set
 	End Property
 	Private _restoreLocation As String
@@ -332,9 +350,10 @@ Public Class DataSourceConnection
 	<Description("The Location of the Backup Package to Restore.")> _
 	Public Property RestoreLocation() As String
 		Get
-			Return Nothing
+			Return _restoreLocation
 		End Get
 		Set(ByVal value As String)
+			_restoreLocation = value
 		End Set
 	End Property
 
@@ -352,9 +371,10 @@ Public Class DataSourceConnection
 	<Category("Data Backup")> _
 	Public Property LastBackupBy() As String
 		Get
-			Return Nothing
+			Return _lastBackupBy
 		End Get
 		Set(ByVal value As String)
+			_lastBackupBy = value
 		End Set
 	End Property
 	Private _lastRestoreBy As String
@@ -364,9 +384,10 @@ Public Class DataSourceConnection
 	<Category("Data Restore")> _
 	Public Property LastRestoreBy() As String
 		Get
-			Return Nothing
+			Return _lastRestoreBy
 		End Get
 		Set(ByVal value As String)
+			_lastRestoreBy = value
 		End Set
 	End Property
 	''' <summary>
@@ -379,9 +400,10 @@ Public Class DataSourceConnection
 	<Category("Data Backup")> _
 	Public Property LastBackupDate() As Date
 		Get
-			Return Nothing
+			Return _lastBackupDate
 		End Get
 		Set(ByVal value As Date)
+			_lastBackupDate = value
 		End Set
 	End Property
 	Private _lastRestoreDate As Date
@@ -391,9 +413,10 @@ Public Class DataSourceConnection
 	<Category("Data Restore")> _
 	Public Property LastRestoreDate() As Date
 		Get
-			Return Nothing
+			Return _lastRestoreDate
 		End Get
 		Set(ByVal value As Date)
+			_lastRestoreDate = value
 		End Set
 	End Property
 

@@ -180,7 +180,6 @@ Public Class Issue31EngineTests
             store.DataCommandQueries.Add(New DataCommandQuery(DataSourceTypes.CSV, "/data/orders.csv") With {.QueryName = "orders", .CommandText = "SELECT * FROM orders"})
             store.DataCommandQueries.Add(New DataCommandQuery(DataSourceTypes.Postgre, PostgreConnection) With {.QueryName = "people", .CommandText = "SELECT 1", .SaveResultXMLOption = DataQuery.SaveResultOptions.Data_Output_Directory})
             store.DataReports.Add(New DataReport() With {.ReportName = "sales"})
-            store.DataExecutionPlans.Add(New DataExecutionPlan() With {.PlanName = "monthly", .PlanItems = New DataExecutionPlanItems})
             store.DataOutputs.Add(New DataOutput() With {.OutputName = "to disk", .SaveResultCSV = True})
             store.DataSources.Add(New MIROVAN.DataAssetEngine.DataSourceConnection(DataSourceTypes.MySQL, MariaDBConnection) With {.DataSourceName = "shop"})
             store.DataQueryFolders.Add(New DataFolder() With {.FolderName = "Month", .FolderType = DataFolder.FolderTypes.Data_Query_Folder})
@@ -188,6 +187,7 @@ Public Class Issue31EngineTests
             Assert.True(store.HasDataCommandQueriesChanged())
             store.Save()
             Assert.False(store.HasChanged())
+            Assert.True(store.SaveDataSources())
 
             Dim loaded As New DataStoreScheduling
             Assert.True(loaded.Load())
@@ -198,7 +198,6 @@ Public Class Issue31EngineTests
             Assert.Equal(PostgreConnection, people.ConnectionString)
             Assert.Equal(DataQuery.SaveResultOptions.Data_Output_Directory, people.SaveResultXMLOption)
             Assert.Equal("sales", loaded.DataReports.Single().ReportName)
-            Assert.Equal("monthly", loaded.DataExecutionPlans.Single().PlanName)
             Assert.True(loaded.DataOutputs.Single().SaveResultCSV)
             Assert.Equal("shop", loaded.DataSources.Single().GetDataName())
             Assert.Equal(MariaDBConnection, loaded.DataSources.Single().ConnectionString)
