@@ -270,7 +270,12 @@ Public Class DataStore
     Private Function HasItemsChanged(ByVal table As String, ByVal items As IList, Optional ByVal folderType As Integer = -1) As Boolean
         If Not m_HasInitialized Then Initialize()
         If Not m_Snapshots.ContainsKey(table & folderType) Then Return items.Count > 0
-        Return m_Snapshots(table & folderType) <> GetItemsData(items)
+        Try
+            Return m_Snapshots(table & folderType) <> GetItemsData(items)
+        Catch ex As Exception
+            ' An item whose values can't be read can't be seen to be saved.
+            Return True
+        End Try
     End Function
 
     ''' <summary>

@@ -74,6 +74,11 @@ Public Class Issue31EngineTests
         Assert.True(json.Execute(), json.ExecuteError)
         Assert.Equal(2, json.ResultRows)
 
+        OrdersCsv()
+        Dim folder As New DataCommandQuery(DataSourceTypes.Dir_To_XML, m_Folder) With {.CommandText = "SELECT Name FROM File WHERE Name LIKE '%.json' OR Name LIKE '%.csv' ORDER BY Name"}
+        Assert.True(folder.Execute(), folder.ExecuteError)
+        Assert.Equal({"orders.csv", "orders.json"}, DirectCast(folder.ResultData, DataSet).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Name"))).ToArray())
+
         Dim book As String = Path.Combine(m_Folder, "orders.xlsx")
         Using workbook As New ClosedXML.Excel.XLWorkbook()
             Dim sheet = workbook.AddWorksheet("orders")
