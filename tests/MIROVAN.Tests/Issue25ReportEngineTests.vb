@@ -61,6 +61,9 @@ Public Class Issue25ReportEngineTests
         Assert.Equal(html, reporting.ToOutput())
         Assert.DoesNotContain("<html>", reporting.GetHTML(False))
         Assert.Equal("Sales", reporting.Report.Name)
+        Assert.Contains("<Staff>", reporting.GetDataXML())
+        Assert.Equal(Definition, reporting.GetRDL())
+
         Dim section As String = reporting.ReportSections.First().ToOutput()
         Assert.StartsWith("<p>Quarter &lt;one&gt; sales</p>", section)
         Assert.Contains(section, html)
