@@ -63,11 +63,9 @@ Public Class Issue25ReportEngineTests
         Assert.Equal("Sales", reporting.Report.Name)
         Assert.Contains("<Staff>", reporting.GetDataXML())
         Assert.Equal(Definition, reporting.GetRDL())
-
         Dim section As String = reporting.ReportSections.First().ToOutput()
         Assert.StartsWith("<p>Quarter &lt;one&gt; sales</p>", section)
         Assert.Contains(section, html)
-
     End Sub
 
     ''' <summary>
@@ -265,7 +263,6 @@ Public Class Issue25ReportEngineTests
     ''' Constants write their value as text (encoded) or as HTML, and one that can't be read (no
     ''' content file) is logged and left out; a barcode image is drawn for its value at the bar
     ''' height it is given.
-
     ''' </summary>
     <Fact>
     Public Sub ReportItems_ConstantsAndBarcode()
@@ -282,7 +279,6 @@ Public Class Issue25ReportEngineTests
         Assert.Contains("<p>Q1 &amp; Q2</p>" & Environment.NewLine & "<hr/>", html)
         Assert.DoesNotContain("no file", html)
         Assert.Contains(reporting.Report.Log.Values, Function(i) i.Name = "ReportConstant" AndAlso i.Status = ReportBuildItem.BuildStatuses.Error)
-
         Assert.DoesNotContain("no file", html)
         Assert.Contains(reporting.Report.Log.Values, Function(i) i.Name = "ReportConstant" AndAlso i.Status = ReportBuildItem.BuildStatuses.Error)
         Dim barcode As String = System.Text.RegularExpressions.Regex.Match(html, "base64,([^""]+)").Groups(1).Value

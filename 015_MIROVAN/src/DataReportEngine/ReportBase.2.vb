@@ -255,7 +255,6 @@ Namespace DataReportEngine
       Return Me.Report.Reporting.BuildItems(Me)
     End Function
 
-
     Public Overridable Overloads Sub Build()
 
     End Sub
@@ -271,7 +270,6 @@ Namespace DataReportEngine
     End Sub
 
     Public Overrides Sub SetNamespace(ByVal e As String)
-
 
     End Sub
 
@@ -512,7 +510,6 @@ Namespace DataReportEngine
         mURI = e
       End Set
     End Property
-
 
 
     ''' <summary>

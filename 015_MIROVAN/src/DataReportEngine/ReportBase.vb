@@ -268,7 +268,6 @@ Inherits EngineClassBase
     End Function
 
 
-
     ''' <summary>
     ''' Evaluates the Python Expression on the current Report Base Context
     ''' </summary>

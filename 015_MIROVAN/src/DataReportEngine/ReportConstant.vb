@@ -88,7 +88,6 @@ Public Class ReportConstant
 
     End Function
 
-
     ''' <summary>
     ''' Position is reset to None before the base attaches the report, so a constant never carries
     ''' its earlier position into another report.

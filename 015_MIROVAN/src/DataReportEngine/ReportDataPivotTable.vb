@@ -86,7 +86,6 @@ Namespace DataReportEngine
             MyBase.SetReport(e)
         End Sub
 
-
         ''' <summary>
         ''' Override of Set Parent Reporting Object for setting the Parent of the Class
         ''' </summary>
@@ -94,7 +93,6 @@ Namespace DataReportEngine
         Public Overrides Sub SetParent(e As ReportBase)
             MyBase.SetParent(e)
         End Sub
-
 
         ''' <summary>
         ''' Sets the Report Element from the Templates to this Report and Parent Report Item

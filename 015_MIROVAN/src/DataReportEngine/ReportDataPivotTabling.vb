@@ -551,7 +551,6 @@ Namespace DataReportEngine
 
         End Function
 
-
 #End Region
 
         ''' <summary>
@@ -640,7 +639,6 @@ Namespace DataReportEngine
         Public Overrides Sub SetParent(ByVal e As ReportBase)
             MyBase.SetParent(e)
         End Sub
-
 
         Public Overloads Sub SetNamespace()
 

@@ -333,7 +333,6 @@ Namespace DataReportEngine
             If _footer IsNot Nothing Then html.Append(Reporting.WriteContent(_footer))
             Return html.ToString()
         End Function
-
         Public Overloads Sub Build()
 
         End Sub
@@ -437,7 +436,6 @@ Namespace DataReportEngine
             MyBase.SetParent(value)
             If _reportTable IsNot Nothing Then _reportTable.SetParent(Me)
         End Sub
-
 
         ''' <summary>
         ''' Sets the Report Base Data Table Report Item with the specified Namespace

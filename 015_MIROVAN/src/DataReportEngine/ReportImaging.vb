@@ -472,7 +472,6 @@ Public Class ReportImaging
         End Select
         Return "<img src=""data:" & mime & ";base64," & source & """ alt=""" & System.Web.HttpUtility.HtmlEncode(Me.Alt) & """/>"
     End Function
-
     ''' <summary>
     ''' Build the Report Item, and add it to the Report Section Page.
     ''' </summary>

@@ -76,7 +76,6 @@ Namespace DataReportEngine
             Return Me.Report.RuleToBoolean(_rule, "", _ruleType)
         End Function
 
-
     End Class
 
     ''' <summary>

@@ -56,7 +56,6 @@ Namespace DataReportEngine
 
         End Sub
 
-
         ''' <summary>
         ''' Sets the Report Item to a Child of the Parent Item.
         ''' </summary>
@@ -64,7 +63,6 @@ Namespace DataReportEngine
             MyBase.SetParent(e)
 
         End Sub
-
 
         ''' <summary>
         ''' Sets the parts of a Child Item.

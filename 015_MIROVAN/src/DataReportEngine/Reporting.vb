@@ -619,7 +619,6 @@ Namespace DataReportEngine
             Return LoadReport(value)
         End Function
 
-
         Public Function GetRDL(source As Uri) As String
             Return Nothing
         End Function
@@ -676,7 +675,6 @@ Namespace DataReportEngine
                 m_Report.Log.Write(typeName, ReportBuildItem.BuildStatuses.Error, "The report item could not be read.", ex.Message)
                 Return Nothing
             End Try
-
             Dim container As ReportContainer = TryCast(item, ReportContainer)
             If container IsNot Nothing Then
                 container.ReportItems = New ReportItems()
@@ -699,7 +697,6 @@ Namespace DataReportEngine
                 If prop Is Nothing OrElse prop.IsReadOnly OrElse child.LocalName = "ReportItems" Then Continue For
                 If child.HasChildNodes AndAlso child.FirstChild.NodeType = XmlNodeType.Element AndAlso GetType(IList).IsAssignableFrom(prop.PropertyType) Then
                     If prop.PropertyType.IsAbstract Then Continue For
-
                     Dim list As IList = CType(Activator.CreateInstance(prop.PropertyType), IList)
                     For Each listElement As XmlElement In child.ChildNodes.OfType(Of XmlElement)()
                         Dim listItem As ReportBase = ReadItem(listElement, TryCast(target, ReportBase))
@@ -713,7 +710,6 @@ Namespace DataReportEngine
                     prop.SetValue(target, value)
                     Continue For
                 End If
-
                 Dim converter As TypeConverter = TypeDescriptor.GetConverter(prop.PropertyType)
                 If prop.PropertyType Is GetType(String) Then
                     prop.SetValue(target, child.InnerText)
@@ -732,7 +728,6 @@ Namespace DataReportEngine
             m_IsSubReport = True
             Return LoadReport(value)
         End Function
-
 
 
         Public Sub SaveReport(value As String)
@@ -946,7 +941,6 @@ Namespace DataReportEngine
             Return GetHTML(Not m_IsSubReport)
         End Function
 
-
         Public Function ToOutput(PDF As Boolean, Optional MIROVAN As Boolean = False) As String
             Return GetHTML(True)
         End Function
@@ -1127,7 +1121,6 @@ Namespace DataReportEngine
         ''' left out, and a group writes its own items.
         ''' </summary>
         Friend Function BuildItems(container As ReportContainer) As String
-
             Dim html As New StringBuilder()
             If container.ReportItems IsNot Nothing Then
                 For Each item As ReportBase In container.ReportItems
@@ -1151,14 +1144,8 @@ Namespace DataReportEngine
                         ElseIf TypeOf item Is ReportDataPivotTabling Then
                             html.Append(DirectCast(item, ReportDataPivotTabling).ToOutput())
                         ElseIf TypeOf item Is ReportImaging Then
-
-
-
-
-
                             html.Append(DirectCast(item, ReportImaging).ToOutput())
                         ElseIf TypeOf item Is ReportDataTabling Then
-
                             html.Append(DirectCast(item, ReportDataTabling).ToOutput())
                         ElseIf TypeOf item Is ReportText Then
                             html.Append(WriteContent(DirectCast(item, ReportText)))
@@ -1175,7 +1162,6 @@ Namespace DataReportEngine
             End If
             Return html.ToString()
         End Function
-
 
 #End Region
 #End Region

@@ -540,7 +540,6 @@ Namespace DataReportEngine
             Me.Reporting.Build()
 
         End Sub
-
 #End Region
 #Region "Sub SetReport(ByVal e As Report)"
         Public Overrides Sub SetReport(ByVal e As Report)
