@@ -1583,6 +1583,7 @@ Namespace DataReportEngine
         End Sub
 
         Public Overloads Sub ClearLog()
+            Log.Clear()
         End Sub
 
         ''' <summary>

@@ -545,7 +545,7 @@ Namespace DataReportEngine
         End Sub
 
         Public Sub ClearLog()
-
+            m_Report.ClearLog()
         End Sub
 
         Public Sub ClearData()
@@ -1202,7 +1202,8 @@ Namespace DataReportEngine
         End Function
 
         Public Function SaveHTML() As Boolean
-            Return True
+            If String.IsNullOrEmpty(m_OutputFileName) Then Return False
+            Return SaveHTML(m_OutputFileName)
         End Function
 
         Public Function SaveHTML(name As String) As Boolean
@@ -1215,6 +1216,10 @@ Namespace DataReportEngine
         Public Function SaveHTML(value As Uri,
                                  Optional Credential As System.Net.NetworkCredential = Nothing
                                                                    ) As Boolean
+            If value.IsFile Then Return SaveHTML(value.LocalPath)
+            Using client As New System.Net.WebClient With {.Credentials = Credential, .Encoding = Encoding.UTF8}
+                client.UploadString(value, GetHTML(True))
+            End Using
             Return True
         End Function
 
@@ -1232,6 +1237,9 @@ Namespace DataReportEngine
 
 
         Public Function SaveText(name As String) As Boolean
+            Dim html As New HtmlAgilityPack.HtmlDocument()
+            html.LoadHtml(GetHTML(False))
+            IO.File.WriteAllText(name, HtmlAgilityPack.HtmlEntity.DeEntitize(html.DocumentNode.InnerText), New UTF8Encoding(False))
             Return True
         End Function
 
