@@ -166,19 +166,22 @@ Public Class Issue25ReportEngineTests
 
     ''' <summary>
     ''' Report items to HTML: a data table with its own columns shows those columns under their
-    ''' header texts; the HTML report builder writes a table per data table with its headings.
+    ''' header texts, formatted by the report's data format (its number format); the HTML report
+    ''' builder writes a table per data table with its headings.
     ''' </summary>
     <Fact>
     Public Sub ReportItems_DataTableColumnsAndHTMLReportBuilder()
         Dim reporting As New Reporting(
-            "<Reporting><ReportSections><ReportSection><ReportItems><ReportDataTable><TableName>Sales</TableName>" &
-            "<TableColumns><ReportDataTableColumn><Name>Amount</Name><HeaderText>Total</HeaderText></ReportDataTableColumn>" &
+            "<Reporting><Report><ReportDataFormats><ReportDataFormat><Name>Money</Name><NumberFormat><DecimalPlaces>2</DecimalPlaces>" &
+            "<GroupDigits>True</GroupDigits></NumberFormat></ReportDataFormat></ReportDataFormats></Report>" &
+            "<ReportSections><ReportSection><ReportItems><ReportDataTable><TableName>Sales</TableName>" &
+            "<TableColumns><ReportDataTableColumn><Name>Amount</Name><HeaderText>Total</HeaderText><DataFormat>Money</DataFormat></ReportDataTableColumn>" &
             "<ReportDataTableColumn><Name>Region</Name></ReportDataTableColumn></TableColumns>" &
             "</ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>", Data())
         Dim table As ReportDataTable = DirectCast(reporting.ReportSections(0).ReportItems.First(), ReportDataTable)
         Assert.Equal("<table class=""ReportDataTable"">" & Environment.NewLine & "<tr><th>Total</th><th>Region</th></tr>" & Environment.NewLine &
-                     "<tr><td>15.5</td><td>North</td></tr>" & Environment.NewLine & "<tr><td>3</td><td>South</td></tr>" & Environment.NewLine &
-                     "<tr><td>40</td><td>East</td></tr>" & Environment.NewLine & "</table>", table.ToOutput())
+                     "<tr><td>15.50</td><td>North</td></tr>" & Environment.NewLine & "<tr><td>3.00</td><td>South</td></tr>" & Environment.NewLine &
+                     "<tr><td>40.00</td><td>East</td></tr>" & Environment.NewLine & "</table>", table.ToOutput())
 
         Dim builder As New HTMLReportBuilder()
         Dim html As String = builder.GetHTMLReport(Data())

@@ -279,9 +279,10 @@ Namespace DataReportEngine
 		Category("Report Column")> _
 		Public Property DataFormat() As String
 			Get
-				Return Nothing
+			    Return dfn
 			End Get
 			Set(ByVal value As String)
+			    dfn = value
 			End Set
 		End Property
 

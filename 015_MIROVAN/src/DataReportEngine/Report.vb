@@ -1964,7 +1964,8 @@ Namespace DataReportEngine
         ''' <param name="e">The Data Format Name.</param>
         Public Overloads Function GetDataFormat(Optional ByVal e As String = "") As ReportDataFormat
 
-            Return Nothing
+            If _dataFormats Is Nothing Then Return Nothing
+            Return _dataFormats.FirstOrDefault(Function(format) format.Name = e)
 
         End Function
 

@@ -261,12 +261,12 @@ Namespace DataReportEngine
         Public Property NumberFormat As ReportNumberFormat
             Get
 
-                Return Nothing
+                Return m_NumberFormat
 
             End Get
 
             Set(ByVal e As ReportNumberFormat)
-
+                m_NumberFormat = e
             End Set
 
         End Property
@@ -554,7 +554,8 @@ Namespace DataReportEngine
         ''' <returns>The Formatted String.</returns>
         Public Overridable Function ToFormatted(ByVal e As String) As String
 
-            Return Nothing
+            If m_NumberFormat IsNot Nothing Then Return m_NumberFormat.Format(e)
+            Return e
 
         End Function
 

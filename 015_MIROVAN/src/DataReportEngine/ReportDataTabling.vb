@@ -222,7 +222,7 @@ Namespace DataReportEngine
             For Each row As DataRow In DataRows
                 html.Append("<tr>")
                 For Each column As ReportDataTableColumn In columns
-                    html.Append(BuildCell(column, If(table.Columns.Contains(column.Name), Convert.ToString(row(column.Name)), "")))
+                    html.Append(BuildCell(column, If(table.Columns.Contains(column.Name), GetFieldFormatted(column, Convert.ToString(row(column.Name))), "")))
                 Next
                 html.Append("</tr>" & Environment.NewLine)
             Next
@@ -401,7 +401,8 @@ Namespace DataReportEngine
         End Function
 
         Public Function GetFieldFormatted(e As ReportDataTableColumn, p As String) As String
-            Return Nothing
+            If String.IsNullOrEmpty(e.DataFormat) OrElse Me.Report Is Nothing OrElse Me.Report.GetDataFormat(e.DataFormat) Is Nothing Then Return p
+            Return Me.Report.GetDataFormat(e.DataFormat).ToFormatted(p)
         End Function
 
         Public Function GetFieldValue(e As ReportDataTableColumn, p As String) As String
