@@ -392,7 +392,7 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public ReadOnly Property IsBusy As Boolean
             Get
-                Return True
+                Return IsExecuting
             End Get
         End Property
 
@@ -404,7 +404,7 @@ Imports SXS = System.Xml.Serialization
         <SXS.XmlIgnore()>
         Public ReadOnly Property IsExecuting As Boolean
             Get
-                Return True
+                Return m_value = ExecuteStatus.Executing
             End Get
         End Property
 
@@ -496,6 +496,19 @@ Imports SXS = System.Xml.Serialization
             End Get
         End Property
 
+        ''' <summary>
+        ''' The query's row values add its source type to those of DataQuery.
+        ''' </summary>
+        Protected Overrides Sub GetRowDataItems()
+            MyBase.GetRowDataItems()
+            Items(NameOf(ResultDataType)) = m_datasource
+        End Sub
+
+        Protected Overrides Sub SetRowDataItems()
+            MyBase.SetRowDataItems()
+            m_datasource = GetRowDataValue(NameOf(ResultDataType), m_datasource)
+        End Sub
+
         Public Sub Initialize()
             m_message = New System.Text.StringBuilder
             m_value = ExecuteStatus.Ready
@@ -550,6 +563,7 @@ Imports SXS = System.Xml.Serialization
 
         Public Sub SetBusy(Optional ByVal e As Boolean = True)
 
+            m_value = If(e, ExecuteStatus.Executing, ExecuteStatus.Ready)
 
         End Sub
 
@@ -726,12 +740,12 @@ Imports SXS = System.Xml.Serialization
 
         Public Function GetDataCommand() As String
 
-            Return CommandText
+            Return MyBase.GetCommandText()
         End Function
 
         Public Function PutDataCommand(ByVal e As String) As Boolean
 
-            CommandText = e
+            SetCommandText(e)
             Return True
         End Function
 
@@ -762,11 +776,11 @@ Imports SXS = System.Xml.Serialization
         End Function
 
         Public Function GetDataFilters() As DataSetFilters
-            Return Nothing
+            Return DataFilters
         End Function
 
         Public Function GetDataDistincts() As DataSetDistincts
-            Return Nothing
+            Return DataDistincts
         End Function
 
 
@@ -822,14 +836,29 @@ Imports SXS = System.Xml.Serialization
 
         Public Function ApplyDataFilters() As Boolean
 
+            ' The query's data filters on its result tables.
+            Dim ds As DataSet = TryCast(m_resultsdata, DataSet)
+            If ds Is Nothing OrElse DataFilters Is Nothing Then Return False
+            m_resultsdata = DataFilters.GetDataSet(ds)
             Return True
         End Function
 
         Public Function ApplySelectFilter(ByVal e As String, Optional ByVal p As String = "") As Boolean
-            Return True
+            Return ApplyDataFilter(New DataSetFilter() With {.SelectFilter = e, .SortOrder = p})
         End Function
 
         Public Function ApplyDataFilter(ByVal e As DataSetFilter) As Boolean
+            Dim ds As DataSet = TryCast(m_resultsdata, DataSet)
+            If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return False
+            Dim table As DataTable = If(String.IsNullOrEmpty(e.TableName), ds.Tables(0), ds.Tables(e.TableName))
+            Dim filtered As DataTable = e.GetDataTable(table)
+            Dim index As Integer = ds.Tables.IndexOf(table)
+            Dim result As New DataSet(ds.DataSetName)
+            For Each t As DataTable In ds.Tables
+                result.Tables.Add(If(ds.Tables.IndexOf(t) = index, filtered, t.Copy()))
+            Next
+            m_resultsdata = result
+            DoLoadResult(False)
             Return True
         End Function
 
@@ -845,6 +874,7 @@ Imports SXS = System.Xml.Serialization
             OnExecute("Executing " & GetDataName())
             Try
                 If Check() AndAlso DoLoadDataSource() Then DoExecuteCommand()
+                If Not HasError AndAlso DataFiltersEnabled Then ApplyDataFilters()
             Catch ex As Exception
                 DoDataSetError(ex)
             End Try
@@ -900,7 +930,7 @@ Imports SXS = System.Xml.Serialization
         End Sub
 
         Private Sub DoDataSetError(ByVal e As Exception)
-            Dim message As String = If(e Is Nothing, "Unknown Error", e.Message)
+            Dim message As String = If(e Is Nothing, "Unknown Error", e.GetBaseException().Message)
             m_value = New ExecuteStatus() With {.Status = "Error", .Icon = "Error", .Code = ExecuteStatus.StatusCodes.Error, .Details = message, .Timestamp = Now}
             UpdateExecuteStatus("Error: " & message)
         End Sub

@@ -567,7 +567,7 @@ Public Class DataURIBuilderBase
     ''' <param name="value">The URI.</param>
     Private Sub ParseValue(value As String)
 
-        If value IsNot Nothing Then
+        If Not String.IsNullOrEmpty(value) Then
 
 
             ' Cleared before parsing, so if UriBuilder throws UriFormatException the instance
@@ -593,7 +593,7 @@ Public Class DataURIBuilderBase
     ''' </summary>
     Public Function GetLocation() As String
 
-        Dim tUri As String = Me.m_UriBuilder.Host + Me.GetHostPath
+        Dim tUri As String = If(String.IsNullOrEmpty(Me.URI.UserInfo), "", Me.URI.UserInfo & "@") & Me.URI.Authority
 
         Return tUri
 

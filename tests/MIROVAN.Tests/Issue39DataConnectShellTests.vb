@@ -130,4 +130,192 @@ Public Class Issue39DataConnectShellTests
         Assert.Contains("such.csv", shown(2))
     End Sub
 
+    <Fact>
+    Public Sub WaitWindow_RunsTheWorkerWhileShownAndReturnsItsResult()
+        Dim shownWhileWorking As Boolean = False
+        Dim result As Object = MIROVAN.UtilityLibrary.WaitWindow.Show(
+            Sub(sender As Object, e As MIROVAN.UtilityLibrary.WaitWindowEventArgs)
+                shownWhileWorking = Application.OpenForms.OfType(Of AppShell.WaitForm)().Any(Function(f) f.Visible)
+                e.Window.Message = "Adding..."
+                e.Result = CInt(e.Arguments(0)) + CInt(e.Arguments(1))
+            End Sub, "Working...", 40, 2)
+        Assert.Equal(42, result)
+        Assert.True(shownWhileWorking)
+
+        Dim thrown = Assert.Throws(Of InvalidOperationException)(
+            Sub() MIROVAN.UtilityLibrary.WaitWindow.Show(Sub(sender As Object, e As MIROVAN.UtilityLibrary.WaitWindowEventArgs) Throw New InvalidOperationException("no data")))
+        Assert.Equal("no data", thrown.Message)
+    End Sub
+
+    <Fact>
+    Public Sub ErrorDialogAndReport_ShowTheErrorAndStoreTheChosenButton()
+        Dim failure As Exception
+        Try
+            Throw New IO.FileNotFoundException("orders.csv is missing")
+        Catch ex As Exception
+            failure = ex
+        End Try
+        Using dialog As New ErrorDialogs2.ErrorDialog() With {._reportData = failure}
+            dialog.Show()
+            Application.DoEvents()
+            Assert.Equal("orders.csv is missing", dialog.lblMessage.Text)
+            Assert.Contains("FileNotFoundException", dialog.txtErrorDetails.Text)
+            ' Under the test runner there is no entry assembly; the program's name is then the caller's.
+            Assert.Equal("MIROVAN.App Error", dialog.Text)
+            MIROVAN.CoreLib.ucIsActive = True
+            dialog._cmdResponse_4.PerformClick()
+            Assert.Equal(MIROVAN.UtilityLibrary.ErrorConstants.ErrorUserSelect.Error_Retry, dialog._selectedResponse)
+            Assert.False(MIROVAN.CoreLib.ucIsActive)
+        End Using
+        Using report As New ErrorReporting.ErrorReportForm() With {._errorInfo = failure}
+            report.Show()
+            report.Activate()
+            Application.DoEvents()
+            Assert.Equal("orders.csv is missing", report.lblMessage.Text)
+            Assert.Contains("FileNotFoundException", report.ErrorDetails.Text)
+            Assert.Equal("MIROVAN.App Error on " & Environment.MachineName, report.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RecentFilesForm_OpensPinsAndDeletesEntries()
+        Dim files = {TempPath("a.txt"), TempPath("b.txt"), TempPath("c.txt")}
+        For Each f In files
+            File.WriteAllText(f, f)
+        Next
+        Dim manager As New MIROVAN.UtilityLibrary.MRUFileManager()
+        manager.Initialize("Software\MIROVAN.Tests\Issue39-" & Guid.NewGuid().ToString("N"))
+        For Each f In files
+            manager.Add(f)
+        Next
+        Using form As New MIROVAN.UtilityLibrary.RecentFilesForm() With {.MRUFile = manager}
+            form.Show()
+            Dim names = Function() form.RecentListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+            Dim menu = Function(text As String) form.RecentListView.ContextMenuStrip.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = text)
+            Assert.Equal({"c", "b", "a"}, names())
+
+            form.RecentListView.Items(2).Selected = True
+            menu("Pin to Top").PerformClick()
+            Assert.Equal({"a", "c", "b"}, names())
+
+            form.RecentListView.Items(1).Selected = True
+            menu("Delete").PerformClick()
+            Assert.Equal({"a", "b"}, names())
+            Assert.DoesNotContain(files(2), manager.Items.Select(Function(i) i.FileName))
+
+            form.RecentListView.Items(1).Selected = True
+            menu("Open").PerformClick()
+            Assert.Equal(DialogResult.OK, form.DialogResult)
+            Assert.Equal(files(1), manager.Items(0).FileName)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LicenceForms_AreLaidOutAndFilled()
+        Using about As New LicenseDialog.LicenseForm()
+            about.Show()
+            Assert.True(about.Controls.Count >= 20)
+            Assert.Equal(GetType(LicenseDialog.LicenseForm).Assembly.GetName().Version.ToString(), about.txtVersion.Text)
+            Assert.StartsWith("About ", about.Text)
+            ' The licence system's stand-in holds no licence, so none is shown.
+            Assert.Equal("Not licensed", about.txtLicenseType.Text)
+        End Using
+        Using request As New MIROVAN.UtilityLibrary.frmLicenseRequest(), coreRequest As New MIROVAN.DataConnect.Core.frmLicenseRequest()
+            request.Show()
+            coreRequest.Show()
+            Dim deviceId As String = New MIROVAN.DataConnect.DeviceID(True, True, True, True, True).ToString()
+            Assert.Contains("Machine: " & Environment.MachineName, request.txtRequest.Text)
+            Assert.Contains("Device ID: " & deviceId, request.txtRequest.Text)
+            Assert.Contains("Device ID: " & deviceId, coreRequest.txtRequest.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ServerAndSqlPages_ReadTheirConnectionStringsBack()
+        Using host As New Form(), server As New DataSourceUI.ServerConnectionSource(),
+              sql As New SqlConnectionDialogs.SqlConnectionProperties(), vista As New SqlConnectionPages.ConnectionPropertiesPage()
+            host.Controls.Add(server)
+            host.Show()
+            Application.DoEvents()
+            server.ConnectionString = "Host=127.0.0.1;Port=3050;Database=sales;User=SYSDBA;Password=pw"
+            Assert.Equal("sales@127.0.0.1", server.GetConnectionDescription())
+            Assert.Equal("DataSource=127.0.0.1;Port=3050;Database=sales;User=SYSDBA;Password=pw", server.ConnectionString)
+            ' Reading IsValid runs the check without a message box that would wait on the user.
+            Assert.True(server.IsValid)
+
+            sql.ConnectionString = "Data Source=127.0.0.1,1;Initial Catalog=sales;User ID=sa;Password=pw;Connect Timeout=2"
+            Assert.True(sql.Controls.Count > 0)
+            Assert.Equal("127.0.0.1,1", sql.ServerName)
+            Assert.Equal("sales", sql.DataBase)
+            Assert.Equal("sa", sql.UserID)
+            Assert.Contains("Connect Timeout=2", sql.ConnectionString)
+            vista.ConnectionString = "Data Source=/no/such.vdb5;Password=pw"
+            Assert.Equal("/no/such.vdb5", vista.ServerName)
+            Assert.Contains("password=pw", vista.ConnectionString.ToLowerInvariant())
+
+            Dim results As New List(Of Boolean)
+            Dim shown = MessagesShownBy(
+                Sub()
+                    results.Add(sql.TestConnection())
+                    results.Add(vista.TestConnection())
+                End Sub)
+            ' SQL Server doesn't run here; the page says why the connection failed.
+            Assert.Equal({False, False}, results.ToArray())
+            Assert.Equal(2, shown.Count)
+            Assert.Contains("Test Connection Failed", shown(0))
+            Assert.Contains("such.vdb5", shown(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionStringHelpers_ListTheRegisteredOdbcDataSources()
+        Dim name As String = "Issue39-" & Guid.NewGuid().ToString("N")
+        Using key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources")
+            key.SetValue(name, "PostgreSQL Unicode")
+        End Using
+        Try
+            Dim sources As DataTable = DataConnectStringHelper.GetODBCDataSources()
+            Dim row = sources.Select("SOURCES_NAME = '" & name & "'").Single()
+            Assert.Equal("PostgreSQL Unicode", row("SOURCES_DESCRIPTION"))
+            Assert.NotNull(DataConnectStringHelper.GetODBCDrivers())
+        Finally
+            Using key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources", True)
+                key.DeleteValue(name)
+            End Using
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OdbcAndScraperControls_KeepTheirStringsAndTestThem()
+        Dim page As String = TempPath("page.html")
+        File.WriteAllText(page, "<html><body><a href=""a.html"">a</a><a href=""b.html"">b</a></body></html>")
+        Using odbc As New DataSourceDialogs.DataSourceConnectionControl(), scraper As New DataUriScraperEditorDesigner.DataUriScraperEditorControl()
+            odbc.ConnectionString = "DSN=sales;UID=clerk;PWD=pw"
+            Assert.Equal("sales", odbc.ServerName)
+            Assert.Equal("clerk", odbc.UserNameTextBox.Text)
+            odbc.UserNameTextBox.Text = "manager"
+            Assert.Contains("uid=manager", odbc.ConnectionString.ToLowerInvariant())
+            odbc.ConnectionString = "Driver={PostgreSQL Unicode};Server=127.0.0.1;Database=mirovan"
+            Assert.Equal("PostgreSQL Unicode", odbc.ServerName)
+            Assert.Equal("mirovan", odbc.DataBase)
+            Assert.Same(odbc.DSNLessTabPage, odbc.MainTabControl.SelectedTab)
+
+            scraper.ConnectionString = page
+            Assert.Equal(page, scraper.GetScraperBuilder().File)
+            Dim results As New List(Of Boolean)
+            Dim shown = MessagesShownBy(
+                Sub()
+                    results.Add(scraper.TestConnection())
+                    results.Add(odbc.TestConnection())
+                    scraper.ConnectionString = "/no/such.html"
+                    results.Add(scraper.TestConnection())
+                End Sub)
+            ' ODBC has no driver manager here; the control says why the connection failed.
+            Assert.Equal({True, False, False}, results.ToArray())
+            Assert.Equal(2, shown.Count)
+            Assert.Contains("Test Connection Failed", shown(0))
+            Assert.Contains("such.html", shown(1))
+        End Using
+    End Sub
+
 End Class
