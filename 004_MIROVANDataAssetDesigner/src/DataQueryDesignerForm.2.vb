@@ -504,9 +504,33 @@ Partial Public Class DataQueryDesignerForm
     Private Sub CloseProject(ByVal e As Object, Optional ByRef as1 As Boolean = False)
     End Sub
 
+    ''' <summary>
+    ''' Takes the data source; a database is opened and its tables with their columns are listed.
+    ''' </summary>
     Private Sub ConnectDataSource()
         DataSourceNameTextBox.Text = ConnectionString
         ToolStripStatusConnected.Text = DataSourceType.ToString() & ": " & ConnectionString
+        Dim source As New MIROVAN.DataEngine.Core.DataSource(DataSourceType, ConnectionString)
+        If Not source.IsDataBase Then Return
+        If Not source.Open() Then
+            lblStatus.Text = "Error: the data source could not be opened."
+            txtMessageLog.Text &= lblStatus.Text & vbCrLf
+            Return
+        End If
+        Try
+            trvSchema.Nodes.Clear()
+            For Each table As DataRow In source.DBConnection.GetSchema("Tables").Rows
+                Dim name As String = CStr(table("table_name"))
+                If Not trvSchema.Nodes.ContainsKey(name) Then trvSchema.Nodes.Add(name, name)
+            Next
+            For Each column As DataRow In source.DBConnection.GetSchema("Columns").Rows
+                Dim node As TreeNode = trvSchema.Nodes(CStr(column("table_name")))
+                If node IsNot Nothing Then node.Nodes.Add(CStr(column("column_name")), CStr(column("column_name")) & " (" & CStr(column("data_type")) & ")")
+            Next
+            lblStatus.Text = String.Format("Connected: {0} table(s).", trvSchema.Nodes.Count)
+        Finally
+            source.Close()
+        End Try
     End Sub
 
     Private Sub DisconnectDataSource()

@@ -268,4 +268,36 @@ Public Class Issue33DesignerTests
         End Using
     End Sub
 
+    <Theory>
+    <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, Issue31EngineTests.PostgreConnection)>
+    <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.MySQL, Issue31EngineTests.MariaDBConnection)>
+    Public Sub DataQueryDesigner_ListsTheTablesOfADatabaseAndRunsSqlOnIt(ByVal type As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal connection As String)
+        Dim table As String = "i33_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dal As New MIROVAN.DataEngine.Core.DataAccessLayer(type, connection)
+        dal.ExecuteNonQuery("CREATE TABLE " & table & " (id INTEGER, item VARCHAR(20))")
+        dal.ExecuteNonQuery("INSERT INTO " & table & " (id, item) VALUES (1, 'pen'), (2, 'ink')")
+        dal.Close()
+        Try
+            Using designer As New DataQueryDesignerForm With {.DataSourceType = type, .ConnectionString = connection}
+                designer.Show()
+                Dim node As TreeNode = designer.trvSchema.Nodes(table)
+                Assert.NotNull(node)
+                Assert.Equal(New String() {"id", "item"}, node.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Name).OrderBy(Function(n) n).ToArray())
+
+                designer.txtCommandText.Text = "SELECT item FROM " & table & " WHERE id = 2"
+                designer.btnExecute.PerformClick()
+                Assert.Contains("<item>ink</item>", designer.XmlDataResults.Text)
+                Assert.Equal(1, designer.bindingSource.Count)
+            End Using
+            Using designer As New DataQueryDesignerForm With {.DataSourceType = type, .ConnectionString = connection.Replace("Password=mirovan", "Password=wrong").Replace("Pwd=mirovan", "Pwd=wrong")}
+                designer.Show()
+                Assert.Equal("Error: the data source could not be opened.", designer.lblStatus.Text)
+            End Using
+        Finally
+            dal = New MIROVAN.DataEngine.Core.DataAccessLayer(type, connection)
+            dal.ExecuteNonQuery("DROP TABLE " & table)
+            dal.Close()
+        End Try
+    End Sub
+
 End Class
