@@ -248,6 +248,19 @@ Partial Public Class XQueryDesignerForm
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Checks that the query of the editor compiles, without running it.
+    ''' </summary>
+    Private Sub btnCheckXQuery_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCheckXQuery.Click
+        Try
+            System.Xml.XPath.XPathExpression.Compile(txtCommandText.Text)
+            lblStatus.Text = "The query is valid."
+        Catch ex As Exception
+            lblStatus.Text = "Error: " & ex.Message
+        End Try
+        txtMessageLog.Text &= lblStatus.Text & vbCrLf
+    End Sub
+
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
         Me.Close()
     End Sub

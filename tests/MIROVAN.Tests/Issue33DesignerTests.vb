@@ -19,7 +19,12 @@ Public Class Issue33DesignerTests
             Assert.Equal("7", designer.XmlDataResults.Text)
             Assert.False(designer.ExecuteError)
 
+            designer.btnCheckXQuery.PerformClick()
+            Assert.Equal("The query is valid.", designer.lblStatus.Text)
+
             designer.txtCommandText.Text = "//["
+            designer.btnCheckXQuery.PerformClick()
+            Assert.StartsWith("Error:", designer.lblStatus.Text)
             designer.btnExecute.PerformClick()
             Assert.True(designer.ExecuteError)
             Assert.StartsWith("Error:", designer.lblStatus.Text)
