@@ -65,9 +65,25 @@ Public Class FilePackagePropertiesForm
     End Sub
 
     Private Sub RefreshData()
+        If m_RefreshingData Then Return
+        m_RefreshingData = True
+        Try
+            If FileItem IsNot Nothing Then
+                LoadDetails()
+                LoadEncryptionInfo()
+            End If
+            LoadFileSystemInfo()
+        Finally
+            m_RefreshingData = False
+        End Try
     End Sub
 
     Public Sub LoadData()
+        ' A file named but not given as FileInfo is read from the file system.
+        If FileInfo Is Nothing AndAlso Not String.IsNullOrEmpty(FileName) AndAlso IO.File.Exists(FileName) Then
+            FileInfo = New IO.FileInfo(FileName)
+        End If
+        RefreshData()
     End Sub
 
     Private Sub LoadDetails()

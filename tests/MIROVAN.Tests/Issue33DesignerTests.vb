@@ -305,4 +305,21 @@ Public Class Issue33DesignerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub FilePackageProperties_ShowsTheFileSystemDetailsOfTheFile()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllText(path, New String("x"c, 2048))
+        Using properties As New FilePackagePropertiesForm With {.FileName = path}
+            properties.LoadData()
+            Assert.Equal(".csv", properties.txtType.Text)
+            Assert.Equal(IO.File.GetLastWriteTimeUtc(path).ToShortDateString(), properties.txtModified.Text)
+            Assert.Equal("2 KB", properties.txtSize.Text)
+        End Using
+        IO.File.Delete(path)
+        Using properties As New FilePackagePropertiesForm With {.FileName = path}
+            properties.LoadData()
+            Assert.Equal("", properties.txtType.Text)
+        End Using
+    End Sub
+
 End Class
