@@ -310,6 +310,18 @@ Partial Public Class XMLExplorerForm
         DataExportForm.ShowDialog(Me)
     End Sub
 
+    ''' <summary>
+    ''' Shows the path of the node selected in the tree.
+    ''' </summary>
+    Private Sub XmlDataTree_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles XmlDataTree.AfterSelect
+        Dim node As TreeNode = If(e.Node.Nodes.Count = 0 AndAlso e.Node.Parent IsNot Nothing, e.Node.Parent, e.Node)
+        txtXPath.Text = "/" & node.FullPath & If(node Is e.Node, "", "/text()")
+    End Sub
+
+    Private Sub btnCopyXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyXPath.Click, CopyXPathToolStripMenuItem.Click
+        If txtXPath.Text <> "" Then Clipboard.SetText(txtXPath.Text)
+    End Sub
+
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
         Me.Close()
     End Sub

@@ -261,6 +261,22 @@ Partial Public Class XQueryDesignerForm
         txtMessageLog.Text &= lblStatus.Text & vbCrLf
     End Sub
 
+    ''' <summary>
+    ''' Shows the path of the node selected in the data tree; Insert XPath adds it to the query.
+    ''' </summary>
+    Private Sub XmlDataTree_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles XmlDataTree.AfterSelect
+        Dim node As TreeNode = If(e.Node.Nodes.Count = 0 AndAlso e.Node.Parent IsNot Nothing, e.Node.Parent, e.Node)
+        txtXPath.Text = "/" & node.FullPath & If(node Is e.Node, "", "/text()")
+    End Sub
+
+    Private Sub InsertXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertXPathXMLTreeViewContextMenu.Click, InsertXPathToolStripMenuItem.Click
+        txtCommandText.Text &= txtXPath.Text
+    End Sub
+
+    Private Sub btnCopyXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyXPath.Click, CopyXPathXMLTreeViewContextMenu.Click
+        If txtXPath.Text <> "" Then Clipboard.SetText(txtXPath.Text)
+    End Sub
+
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
         Me.Close()
     End Sub

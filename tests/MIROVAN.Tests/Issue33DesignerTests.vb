@@ -13,6 +13,12 @@ Public Class Issue33DesignerTests
             Assert.Equal("orders", designer.XmlDataTree.Nodes(0).Text)
             Assert.Equal(2, designer.XmlDataTree.Nodes(0).Nodes.Count)
 
+            designer.XmlDataTree.SelectedNode = designer.XmlDataTree.Nodes(0).Nodes(1).Nodes(1).Nodes(0)
+            Assert.Equal("/orders/order/qty/text()", designer.txtXPath.Text)
+            designer.XmlDataTree.SelectedNode = designer.XmlDataTree.Nodes(0).Nodes(1).Nodes(1)
+            designer.txtCommandText.Text = "sum("
+            designer.InsertXPathXMLTreeViewContextMenu.PerformClick()
+            Assert.Equal("sum(/orders/order/qty", designer.txtCommandText.Text)
             designer.txtCommandText.Text = "sum(//qty)"
             designer.btnExecute.PerformClick()
             Assert.Equal("7", designer.ResultXML)
@@ -71,6 +77,8 @@ Public Class Issue33DesignerTests
             explorer.OpenMRUFile(path)
             Assert.Equal("orders", explorer.XmlDataTree.Nodes(0).Text)
             Assert.Equal("orders", explorer.trvSchema.Nodes(0).Text)
+            explorer.XmlDataTree.SelectedNode = explorer.XmlDataTree.Nodes(0).Nodes(1).Nodes(0)
+            Assert.Equal("/orders/order/item", explorer.txtXPath.Text)
             Dim status As Control = explorer.Controls.Find("_lblStatus", True)(0)
 
             explorer.ValidateToolStripButton.PerformClick()
