@@ -61,6 +61,10 @@ Public Class Issue25ReportEngineTests
         Assert.Equal(html, reporting.ToOutput())
         Assert.DoesNotContain("<html>", reporting.GetHTML(False))
         Assert.Equal("Sales", reporting.Report.Name)
+        Dim section As String = reporting.ReportSections.First().ToOutput()
+        Assert.StartsWith("<p>Quarter &lt;one&gt; sales</p>", section)
+        Assert.Contains(section, html)
+
     End Sub
 
     ''' <summary>
@@ -174,6 +178,143 @@ Public Class Issue25ReportEngineTests
         Assert.Equal(2, System.Text.RegularExpressions.Regex.Matches(html, "<table ").Count)
         Assert.Matches("<td [^>]*>\s*Bo\s*</td>", html)
         Assert.Contains("title='Staff'", html)
+    End Sub
+
+    ''' <summary>
+    ''' Groups write their own items; a paragraph whose rule query fails is left out (and logged);
+    ''' images come out as embedded PNGs: a base64 picture, a QR code, and a picture file, whose
+    ''' missing file is reported in place.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItems_GroupsRulesAndImages()
+        Dim pixel As String
+        Using bitmap As New System.Drawing.Bitmap(3, 2), stream As New MemoryStream()
+            bitmap.Save(stream, System.Drawing.Imaging.ImageFormat.Png)
+            pixel = Convert.ToBase64String(stream.ToArray())
+        End Using
+        Dim reporting As New Reporting(
+            "<Reporting><ReportSections><ReportSection><ReportItems>" &
+            "<ReportGroup><ReportItems><ReportParagraph><Content>In group</Content></ReportParagraph>" &
+            "<ReportParagraph><Content>Many staff</Content><Rule>Query</Rule><RuleQuery>count(//Staff) &gt; 5</RuleQuery></ReportParagraph>" &
+            "<ReportParagraph><Content>Some staff</Content><Rule>Query</Rule><RuleQuery>count(//Staff) = 2</RuleQuery></ReportParagraph>" &
+            "</ReportItems></ReportGroup>" &
+            "<ReportImage><ImageType>Base64</ImageType><Base64>" & pixel & "</Base64><Alt>dot</Alt></ReportImage>" &
+            "<ReportImage><ImageType>QRCode</ImageType><QRCode><Value>https://example.org/sales</Value></QRCode></ReportImage>" &
+            "<ReportImage><ImageType>Picture</ImageType><ContentFile><URI>/nonexistent/logo.png</URI></ContentFile></ReportImage>" &
+            "</ReportItems></ReportSection></ReportSections></Reporting>", Data())
+
+        Dim html As String = reporting.GetHTML(False)
+
+        Assert.Contains("<div class=""ReportGroup"">" & Environment.NewLine & "<p>In group</p>", html)
+        Assert.DoesNotContain("Many staff", html)
+        Assert.Contains("<p>Some staff</p>", html)
+        Assert.Contains("<img src=""data:image/png;base64," & pixel & """ alt=""dot""/>", html)
+        Assert.Contains("No image file /nonexistent/logo.png", html)
+        Dim images = System.Text.RegularExpressions.Regex.Matches(html, "base64,([^""]+)")
+        Assert.Equal(2, images.Count)
+        Using qr As System.Drawing.Image = System.Drawing.Image.FromStream(New MemoryStream(Convert.FromBase64String(images(1).Groups(1).Value)))
+            Assert.True(qr.Width > 20 AndAlso qr.Width = qr.Height)
+        End Using
+        Assert.Contains(reporting.Report.Log.Values, Function(i) i.Details = "Report item left out by its rule.")
+    End Sub
+
+    ''' <summary>
+    ''' A grouped data table writes a heading and a table per value of its group column; a
+    ''' calendar writes its month; a sub report written in another file is built on the main
+    ''' report's data, and one whose file is missing leaves the rest of the report standing.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItems_GroupingCalendarAndSubReport()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "i25-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            Dim subFile As String = Path.Combine(folder, "staff.xml")
+            IO.File.WriteAllText(subFile, "<Reporting><ReportSections><ReportSection><ReportItems>" &
+                "<ReportParagraph><Content>Staff list</Content></ReportParagraph><ReportDataTable><TableName>Staff</TableName></ReportDataTable>" &
+                "</ReportItems></ReportSection></ReportSections></Reporting>")
+            Dim reporting As New Reporting(
+                "<Reporting><ReportSections><ReportSection><ReportItems>" &
+                "<ReportDataTableGrouping><GroupBy>Region</GroupBy><Header><Content>By region</Content></Header>" &
+                "<ReportTable><TableName>Staff</TableName></ReportTable></ReportDataTableGrouping>" &
+                "<ReportCalendar><VisibleDate><Value>2024-02-01</Value></VisibleDate></ReportCalendar>" &
+                "<ReportSubReport><ContentFile><URI>" & subFile & "</URI></ContentFile></ReportSubReport>" &
+                "<ReportSubReport><ContentFile><URI>" & Path.Combine(folder, "missing.xml") & "</URI></ContentFile></ReportSubReport>" &
+                "<ReportParagraph><Content>The end</Content></ReportParagraph>" &
+                "</ReportItems></ReportSection></ReportSections></Reporting>", Data())
+
+            Dim html As String = reporting.GetHTML(False)
+
+            Assert.Contains("<p>By region</p><h3 class=""ReportDataGroup"">North</h3>" & Environment.NewLine & "<table class=""ReportDataTable"">" & Environment.NewLine &
+                            "<tr><th>Name</th><th>Region</th></tr>" & Environment.NewLine & "<tr><td>Ada</td><td>North</td></tr>" & Environment.NewLine & "</table>", html)
+            Assert.Contains("<h3 class=""ReportDataGroup"">East</h3>", html)
+            Assert.Contains("February", html)
+            Assert.Matches(">29</a>|>29<", html)
+            Assert.Contains("<div class=""ReportSection"">" & Environment.NewLine & "<p>Staff list</p>", html)
+            Assert.Contains("<td>Bo</td><td>East</td>", html.Substring(html.IndexOf("Staff list")))
+            Assert.DoesNotContain("<html>", html.Substring(html.IndexOf("Staff list")))
+            Assert.Contains("<p>The end</p>", html)
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Constants write their value as text (encoded) or as HTML, and one that can't be read (no
+    ''' content file) is logged and left out; a barcode image is drawn for its value at the bar
+    ''' height it is given.
+
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItems_ConstantsAndBarcode()
+        Dim reporting As New Reporting(
+            "<Reporting><ReportSections><ReportSection><ReportItems>" &
+            "<ReportConstant><Content>Q1 &amp; Q2</Content><ContentFile><URI/></ContentFile></ReportConstant>" &
+            "<ReportConstant><Content>no file</Content></ReportConstant>" &
+            "<ReportConstant><TextType>HTML</TextType><Content>&lt;hr/&gt;</Content><ContentFile><URI/></ContentFile></ReportConstant>" &
+            "<ReportImage><ImageType>Barcode</ImageType><Barcode><Value>SALES-42</Value><MaxBarHeight>30</MaxBarHeight><BarScale>2</BarScale></Barcode></ReportImage>" &
+            "</ReportItems></ReportSection></ReportSections></Reporting>", Data())
+
+        Dim html As String = reporting.GetHTML(False)
+
+        Assert.Contains("<p>Q1 &amp; Q2</p>" & Environment.NewLine & "<hr/>", html)
+        Assert.DoesNotContain("no file", html)
+        Assert.Contains(reporting.Report.Log.Values, Function(i) i.Name = "ReportConstant" AndAlso i.Status = ReportBuildItem.BuildStatuses.Error)
+
+        Assert.DoesNotContain("no file", html)
+        Assert.Contains(reporting.Report.Log.Values, Function(i) i.Name = "ReportConstant" AndAlso i.Status = ReportBuildItem.BuildStatuses.Error)
+        Dim barcode As String = System.Text.RegularExpressions.Regex.Match(html, "base64,([^""]+)").Groups(1).Value
+        Using image As System.Drawing.Image = System.Drawing.Image.FromStream(New MemoryStream(Convert.FromBase64String(barcode)))
+            Assert.Equal(30, image.Height)
+            Assert.True(image.Width > 100)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A pivot table writes a row per value of its row column and a column per value of its pivot
+    ''' column, each cell the sum (or count) of its data column.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItems_PivotTable()
+        Dim orders As New DataTable("Orders")
+        orders.Columns.Add("Region", GetType(String))
+        orders.Columns.Add("Quarter", GetType(String))
+        orders.Columns.Add("Amount", GetType(Integer))
+        For Each row In {New Object() {"North", "Q1", 10}, New Object() {"North", "Q1", 5}, New Object() {"North", "Q2", 7}, New Object() {"South", "Q2", 4}}
+            orders.Rows.Add(row)
+        Next
+        Dim data As New DataSet()
+        data.Tables.Add(orders)
+        Dim pivot As String = "<ReportDataPivotTable><TableName>Orders</TableName><PivotFunction>{0}</PivotFunction>" &
+            "<TableColumns><ReportDataPivotTableColumn><Name>Region</Name></ReportDataPivotTableColumn></TableColumns>" &
+            "<PivotColumn><Name>Quarter</Name></PivotColumn><DataColumn><Name>Amount</Name></DataColumn></ReportDataPivotTable>"
+        Dim reporting As New Reporting("<Reporting><ReportSections><ReportSection><ReportItems>" & String.Format(pivot, "Sum") & String.Format(pivot, "Count") &
+                                       "</ReportItems></ReportSection></ReportSections></Reporting>", data)
+
+        Dim html As String = reporting.GetHTML(False)
+
+        Assert.Contains("<tr><th>Region</th><th>Q1</th><th>Q2</th></tr>" & Environment.NewLine & "<tr><td>North</td><td>15</td><td>7</td></tr>" & Environment.NewLine &
+                        "<tr><td>South</td><td></td><td>4</td></tr>", html)
+        Assert.Contains("<tr><td>North</td><td>2</td><td>1</td></tr>" & Environment.NewLine & "<tr><td>South</td><td>0</td><td>1</td></tr>", html)
     End Sub
 
 End Class
