@@ -489,6 +489,7 @@ Partial Public Class DataQueryDesignerForm
 
     Private Sub DataQueryDesignerForm_Load(ByVal e As Object, ByVal as1 As EventArgs) Handles Me.Load
         If DataQueryProject Is Nothing Then NewProject()
+        LoadDataCommand()
         txtCommandText.Text = CommandText
         If Not String.IsNullOrEmpty(ConnectionString) Then ConnectDataSource()
     End Sub
@@ -498,7 +499,15 @@ Partial Public Class DataQueryDesignerForm
         txtCommandText.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' Takes the source, connection and command of the query given, else of DataCommand.
+    ''' </summary>
     Private Sub LoadDataCommand(Optional ByVal e As MIROVAN.DataAssetEngine.DataCommandQuery = Nothing)
+        If e Is Nothing Then e = DataCommand
+        If e Is Nothing Then Return
+        DataSourceType = e.ResultDataType
+        ConnectionString = e.ConnectionString
+        CommandText = e.CommandText
     End Sub
 
     Private Sub CloseProject(ByVal e As Object, Optional ByRef as1 As Boolean = False)
@@ -546,9 +555,13 @@ Partial Public Class DataQueryDesignerForm
     ''' </summary>
     Private Sub ExecuteQuery()
         CommandText = txtCommandText.Text
-        Dim query As New DataAssetEngine.DataCommandQuery(DataSourceType, ConnectionString)
+        ' The query given keeps the command when it runs on the same source; else a new one runs.
+        Dim query As DataAssetEngine.DataCommandQuery = DataCommand
+        If query Is Nothing OrElse query.ResultDataType <> DataSourceType OrElse query.ConnectionString <> ConnectionString Then
+            query = New DataAssetEngine.DataCommandQuery(DataSourceType, ConnectionString)
+            DataCommand = query
+        End If
         query.CommandText = CommandText
-        DataCommand = query
         If query.Execute() AndAlso TypeOf query.ResultData Is DataSet Then
             Dim ds As DataSet = DirectCast(query.ResultData, DataSet)
             bindingSource.DataSource = ds

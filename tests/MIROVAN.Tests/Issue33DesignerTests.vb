@@ -231,13 +231,15 @@ Public Class Issue33DesignerTests
     Public Sub DataQueryDesigner_ExecutesItsCommandOnACsvFile()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".csv")
         IO.File.WriteAllText(path, "item,qty" & vbCrLf & "A1,2" & vbCrLf & """B,2"",5" & vbCrLf & "C3,7" & vbCrLf)
-        Using designer As New DataQueryDesignerForm()
+        Dim query As New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, path) With {.CommandText = "SELECT item FROM orders"}
+        Using designer As New DataQueryDesignerForm With {.DataCommand = query}
             designer.Show()
-            designer.DataSourceType = MIROVAN.DataEngine.Core.DataSourceTypes.CSV
-            designer.ConnectionString = path
+            Assert.Equal("SELECT item FROM orders", designer.txtCommandText.Text)
+            Assert.Equal(path, designer.DataSourceNameTextBox.Text)
             designer.txtCommandText.Text = "SELECT item FROM orders WHERE qty > 3"
             designer.btnExecute.PerformClick()
             Assert.Equal("Executed.", designer.lblStatus.Text)
+            Assert.Equal(2, query.ResultRows)
             Assert.Equal(2, designer.bindingSource.Count)
             Assert.Contains("<item>B,2</item>", designer.XmlDataResults.Text)
             Assert.Equal("item (String)", designer.trvSchema.Nodes(0).Nodes(0).Text)
