@@ -115,6 +115,10 @@ Public Class Issue23IndigoDRDTests
             manager.ComputerNameToolStripStatusLabel.Text = ""
             manager.RefreshToolStripButton.PerformClick()
             Assert.Equal(Environment.MachineName, manager.ComputerNameToolStripStatusLabel.Text)
+            manager.ComputerNameToolStripStatusLabel.Text = ""
+            Assert.Equal("&Refresh", manager.RefreshListContextMenuItem.Text)
+            manager.RefreshListContextMenuItem.PerformClick()
+            Assert.Equal(Environment.MachineName, manager.ComputerNameToolStripStatusLabel.Text)
 
             ' Nothing selected: opening an item does nothing.
             manager.OpenItemToolStripButton.PerformClick()

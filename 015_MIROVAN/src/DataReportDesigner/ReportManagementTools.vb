@@ -142,8 +142,12 @@ Public Class ReportManagementTools
         lsvItems.View = If(mnuListDetails.Checked, View.Details, View.LargeIcon)
     End Sub
 
+    ''' <summary>
+    ''' The list's context menu opens the selected report or refreshes the list.
+    ''' </summary>
     Private Sub InitializeContextMenu()
-
+        OpenListContextMenuItem.Text = "&Open"
+        RefreshListContextMenuItem.Text = "&Refresh"
     End Sub
 
     Private Sub InitializeToolbar()
@@ -257,6 +261,7 @@ Public Class ReportManagementTools
         ReadDataSettings(Me)
 
         InitializeForm()
+        InitializeContextMenu()
         InitializeColumns()
         InitView()
         RefreshData()
