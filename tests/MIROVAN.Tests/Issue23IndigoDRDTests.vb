@@ -138,6 +138,52 @@ Public Class Issue23IndigoDRDTests
     End Sub
 
     ''' <summary>
+    ''' The manager lists the reports of the program's data store (a PostgreSQL store made for the
+    ''' test): name, description, count and store in the status bar; opening an item opens the
+    ''' designer with the report's XML. A store it can't reach leaves the list empty.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportManager_ListsTheDataStoresReportsAndOpensOne()
+        Const server As String = "Host=127.0.0.1;Port=5432;Username=mirovan;Password=mirovan;Database=mirovan"
+        Dim name As String = "drd_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dal As New Global.MIROVAN.DataEngine.Core.DataAccessLayer(Global.MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, server)
+        dal.ExecuteNonQuery("CREATE DATABASE " & name)
+        dal.Close()
+        Dim connection As String = server.Replace("Database=mirovan", "Database=" & name) & ";Pooling=false"
+        Try
+            Global.MIROVAN.DataAssetEngine.DataStore.Open(Global.MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, connection)
+            Dim store As New Global.MIROVAN.DataAssetEngine.DataStore
+            store.Initialize()
+            store.DataReports.Add(New Global.MIROVAN.DataAssetEngine.DataReport() With {.ReportName = "Sales", .Description = "Sales by region", .ReportText = "<Report><Name>Sales</Name></Report>"})
+            store.DataReports.Add(New Global.MIROVAN.DataAssetEngine.DataReport() With {.ReportName = "Staff", .Description = "Staff by age", .ReportText = "<Report><Name>Staff</Name></Report>"})
+            Assert.True(store.SaveDataReports())
+
+            Using manager As New ReportManagementTools()
+                manager.Show()
+                Dim list = manager.lsvItems
+                Assert.Equal({"Sales", "Staff"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+                Assert.Equal("Staff by age", list.Items(1).SubItems(1).Text)
+                Assert.Equal("2 reports", manager.ItemsCountToolStripStatusLabel.Text)
+
+                list.Items(1).Selected = True
+                manager.OpenItemToolStripButton.PerformClick()
+                Assert.Equal("<Report><Name>Staff</Name></Report>", AppUI.ReportDesigner.ReportXML)
+                AppUI.ReportDesigner.Dispose()
+
+                Global.MIROVAN.DataAssetEngine.DataStore.Open(Global.MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, connection.Replace("Password=mirovan", "Password=wrong"))
+                manager.RefreshToolStripButton.PerformClick()
+                Assert.Equal(0, list.Items.Count)
+                Assert.Equal("0 reports", manager.ItemsCountToolStripStatusLabel.Text)
+            End Using
+        Finally
+            Global.MIROVAN.DataAssetEngine.DataStore.Open(Global.MIROVAN.DataEngine.Core.DataSourceTypes.None, Nothing)
+            dal = New Global.MIROVAN.DataEngine.Core.DataAccessLayer(Global.MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, server)
+            dal.ExecuteNonQuery("DROP DATABASE " & name)
+            dal.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The manager's Tools, Management, Security, Support and File items open the windows that
     ''' carry their purpose, in this program and in the libraries beside it; the Security menu is on
     ''' the menu strip.
