@@ -211,9 +211,15 @@ Partial Public Class frmDataAdmin
         ' becomes that source's connection.
         Dim dialog As New MIROVAN.DataConnect.DataConnectDialog
         If CurrentDataSourceConnection IsNot Nothing Then dialog.ConnectionString = CurrentDataSourceConnection.ConnectionString
+        If CurrentDataSourceConnection IsNot Nothing Then dialog.DataSourceType = CType(CInt(CurrentDataSourceConnection.DataSourceType), DataSourceTypes)
         If dialog.ShowDialog(Me) = DialogResult.OK Then
             IsConnected = True
-            If CurrentDataSourceConnection IsNot Nothing Then CurrentDataSourceConnection.ConnectionString = dialog.ConnectionString
+            If CurrentDataSourceConnection Is Nothing Then
+                CurrentDataSourceConnection = New MIROVAN.DataAssetEngine.DataSourceConnection(CType(CInt(dialog.DataSourceType), MIROVAN.DataEngine.Core.DataSourceTypes), dialog.ConnectionString)
+            Else
+                CurrentDataSourceConnection.DataSourceType = CType(CInt(dialog.DataSourceType), MIROVAN.DataEngine.Core.DataSourceTypes)
+            End If
+            CurrentDataSourceConnection.ConnectionString = dialog.ConnectionString
             QuerySourceStatusLabel.Text = dialog.ServerName & " " & dialog.Database
         End If
     End Sub
@@ -224,9 +230,7 @@ Partial Public Class frmDataAdmin
     Private Sub HandleStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExecuteQueryToolStripButton.Click, DataExecuteMenu.Click, TreeContextExecuteMenu.Click, ExecuteRunMenu.Click
         ' The query box's text runs as the current query (a new one when none is chosen), on the
         ' chosen data source; the results fill the pages, an error goes to the Messages page.
-        If DataCommandQuery Is Nothing Then DataCommandQuery = New MIROVAN.DataAssetEngine.DataCommandQuery
-        DataCommandQuery.CommandText = CommandTextReport.Text
-        If CurrentDataSourceConnection IsNot Nothing Then DataCommandQuery.DataSourceConnectionGUID = CurrentDataSourceConnection.GUID
+        SetDataCommandQuery()
         Try
             If DataCommandQuery.Execute() AndAlso Not DataCommandQuery.HasError Then
                 UpdateDataViews(True)
@@ -239,6 +243,21 @@ Partial Public Class frmDataAdmin
             ShowStatusMessage(ex.Message)
             OutputTabControl.SelectedTab = MessageLogTabPage
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The query box's text becomes the current query's command; a data source chosen in the tree
+    ''' or through Connect gives the query its source (a new query when the source differs).
+    ''' </summary>
+    Private Sub SetDataCommandQuery()
+        Dim source As MIROVAN.DataAssetEngine.DataSourceConnection = CurrentDataSourceConnection
+        If source IsNot Nothing AndAlso (DataCommandQuery Is Nothing OrElse DataCommandQuery.ResultDataType <> source.DataSourceType OrElse DataCommandQuery.ConnectionString <> source.ConnectionString) Then
+            DataCommandQuery = New MIROVAN.DataAssetEngine.DataCommandQuery(source.DataSourceType, source.ConnectionString)
+            DataCommandQuery.DataSourceConnectionGUID = source.GUID
+        ElseIf DataCommandQuery Is Nothing Then
+            DataCommandQuery = New MIROVAN.DataAssetEngine.DataCommandQuery
+        End If
+        DataCommandQuery.CommandText = CommandTextReport.Text
     End Sub
 
     Private Sub HandleStopClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopExecuteToolStripButton.Click, DataStopMenu.Click
@@ -291,9 +310,7 @@ Partial Public Class frmDataAdmin
     Private Sub HandleValidateClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckToolStripButton.Click, DataCheckMenu.Click, TestExecuteToolStripButton.Click, DataTestMenu.Click
         ' Check reads the query text; Test tries the query's connection. Either tells the outcome in
         ' the Messages page.
-        If DataCommandQuery Is Nothing Then DataCommandQuery = New MIROVAN.DataAssetEngine.DataCommandQuery
-        DataCommandQuery.CommandText = CommandTextReport.Text
-        If CurrentDataSourceConnection IsNot Nothing Then DataCommandQuery.DataSourceConnectionGUID = CurrentDataSourceConnection.GUID
+        SetDataCommandQuery()
         Dim isTest As Boolean = sender Is TestExecuteToolStripButton OrElse sender Is DataTestMenu
         Dim passed As Boolean
         Try

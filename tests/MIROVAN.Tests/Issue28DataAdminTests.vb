@@ -185,6 +185,76 @@ Public Class Issue28DataAdminTests
         Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(f) f.GetType() Is window AndAlso f.Visible)
     End Sub
 
+    ''' <summary>
+    ''' The user chooses a query of the store, on its data source, in the Queries tree (as the store
+    ''' fills it), and types its command in the query box.
+    ''' </summary>
+    Private Sub ChooseQuery(ByVal type As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal connection As String, ByVal command As String)
+        Dim tree = Member(Of TreeView)("DataQueriesTreeView")
+        Dim node = tree.Nodes(0).Nodes.Add("people", "people")
+        node.Tag = New MIROVAN.DataAssetEngine.DataCommandQuery(type, connection)
+        tree.SelectedNode = node
+        Member(Of Control)("CommandTextReport").Text = command
+    End Sub
+
+    <Theory>
+    <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, "people.csv", "Name,Age|Ann,31|Bob,42|Cy,27", "SELECT * FROM people.csv")>
+    <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.XML, "people.xml", "<people><person><Name>Ann</Name></person><person><Name>Bob</Name></person><person><Name>Cy</Name></person></people>", "/people/person")>
+    <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.JSon, "people.json", "{'person':[{'Name':'Ann'},{'Name':'Bob'},{'Name':'Cy'}]}", "SELECT Name FROM person")>
+    Public Sub ExecuteRunsTheChosenQueryOnItsSourceAndFillsTheResultPages(ByVal type As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal name As String, ByVal text As String, ByVal command As String)
+        Dim source As String = Path.Combine(Folder, name)
+        File.WriteAllText(source, text.Replace("|", vbLf).Replace("'", """"))
+        ChooseQuery(type, source, command)
+
+        Click("ExecuteQueryToolStripButton")
+
+        Assert.Equal("3 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
+        Dim table = DirectCast(Member(Of BindingSource)("DataBindingSource").DataSource, DataTable)
+        Assert.Equal({"Ann", "Bob", "Cy"}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Name"))))
+        Assert.Contains("<Name>Bob</Name>", Member(Of Control)("XmlDataResultsControl").Text)
+        Assert.Contains("Cy", Member(Of Control)("CsvDataResultsWrapper").Text)
+        Assert.Contains("""Ann""", Member(Of Control)("JsonDataResultsReport").Text)
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteRunsSqlOnAPostgreSQLTable()
+        Dim table As String = "people_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dal As New MIROVAN.DataEngine.Core.DataAccessLayer(MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, Issue31EngineTests.PostgreConnection)
+        dal.ExecuteNonQuery("CREATE TABLE " & table & " (name VARCHAR(20)); INSERT INTO " & table & " VALUES ('Ann'), ('Bob')")
+        Try
+            ChooseQuery(MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, Issue31EngineTests.PostgreConnection, "SELECT name FROM " & table & " ORDER BY name")
+
+            Click("DataExecuteMenu")
+
+            Assert.Equal("2 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
+            Assert.Contains("<name>Bob</name>", Member(Of Control)("XmlDataResultsControl").Text)
+        Finally
+            dal.ExecuteNonQuery("DROP TABLE " & table)
+            dal.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyOrBrokenQueryShowsItsErrorInMessages()
+        Dim source As String = Path.Combine(Folder, "people.csv")
+        File.WriteAllText(source, "Name" & vbLf & "Ann" & vbLf)
+        ChooseQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, source, "")
+        Dim messages = Member(Of Control)("MessageLogTextEditor")
+
+        Click("ExecuteQueryToolStripButton")
+
+        Assert.Equal("MessageLogTabPage", Member(Of TabControl)("OutputTabControl").SelectedTab.Name)
+        Assert.NotEqual("", messages.Text.Trim())
+        Assert.Equal("0 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
+
+        Click("mnuDataClearResults")
+        Member(Of Control)("CommandTextReport").Text = "SELEC broken"
+        Click("DataCheckMenu")
+
+        Assert.NotEqual("", messages.Text.Trim())
+        Assert.DoesNotContain("Check passed", messages.Text)
+    End Sub
+
     Private Shared Function PeopleTable() As DataTable
         Dim table As New DataTable("people")
         table.Columns.Add("Name")
