@@ -91,7 +91,7 @@ Public Class Issue33DesignerTests
             Assert.Equal(2, view.bindingSource.Count)
 
             view.XmlDataTree.SelectedNode = view.XmlDataTree.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
-            view.FilterTreeViewContextMenu.PerformClick()
+            view.FilterListToolStripButton.PerformClick()
             Assert.Equal(1, view.bindingSource.Count)
             Assert.Equal("1 item(s)", view.ItemsCountToolStripStatusLabel.Text)
             view.ClearFiltersToolStripButton.PerformClick()
@@ -126,6 +126,19 @@ Public Class Issue33DesignerTests
     End Sub
 
     ''' <summary>
+    ''' The menu item of that name, at any depth of the menus.
+    ''' </summary>
+    Private Shared Function FindItem(ByVal items As ToolStripItemCollection, ByVal name As String) As ToolStripItem
+        For Each item As ToolStripItem In items
+            If item.Name = name Then Return item
+            Dim menu As ToolStripDropDownItem = TryCast(item, ToolStripDropDownItem)
+            Dim found As ToolStripItem = If(menu Is Nothing, Nothing, FindItem(menu.DropDownItems, name))
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' Clicks an item and, once the dialog of type T it opens is up, answers it.
     ''' </summary>
     Private Shared Sub AnswerDialog(Of T As Form)(ByVal owner As Form, ByVal item As ToolStripItem, ByVal answer As Action(Of T))
@@ -149,7 +162,7 @@ Public Class Issue33DesignerTests
             Assert.Equal("sum(//qty)", designer.txtCommandText.Text)
 
             Dim picked As String = Nothing
-            AnswerDialog(Of InsertFunctionForm)(designer, designer.InsertFunctionToolStripMenuItem,
+            AnswerDialog(Of InsertFunctionForm)(designer, designer.FunctionToolStripMenuButton,
                 Sub(dialog)
                     dialog.lsvItems.Items(3).Selected = True
                     picked = dialog.lsvItems.Items(3).Text
@@ -177,6 +190,81 @@ Public Class Issue33DesignerTests
             Dim node As TreeNode = manager.trvExplorer.Nodes(0)
             Assert.Equal("Banking", node.Text)
             Assert.Equal("Bank logins", DirectCast(node.Tag, MIROVAN.PasswordVault.DataPasswordFolder).Description)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DataQueryDesigner_SavesAndOpensItsProject()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".xml")
+        Using designer As New DataQueryDesignerForm()
+            designer.Show()
+            designer.DataSourceType = MIROVAN.DataEngine.Core.DataSourceTypes.CSV
+            designer.ConnectionString = "/data/orders.csv"
+            designer.txtCommandText.Text = "SELECT item FROM orders"
+            designer.FileNameTextBox.Text = path
+            designer.SaveToolStripButton.PerformClick()
+        End Using
+        Using designer As New DataQueryDesignerForm()
+            designer.Show()
+            designer.OpenMRUFile(path)
+            Assert.Equal("SELECT item FROM orders", designer.txtCommandText.Text)
+            Assert.Equal(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, designer.DataSourceType)
+            Assert.Equal("/data/orders.csv", designer.DataSourceNameTextBox.Text)
+        End Using
+        IO.File.Delete(path)
+    End Sub
+
+    <Fact>
+    Public Sub DataQueryDesigner_ExecutesItsCommandOnACsvFile()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllText(path, "item,qty" & vbCrLf & "A1,2" & vbCrLf & """B,2"",5" & vbCrLf & "C3,7" & vbCrLf)
+        Using designer As New DataQueryDesignerForm()
+            designer.Show()
+            designer.DataSourceType = MIROVAN.DataEngine.Core.DataSourceTypes.CSV
+            designer.ConnectionString = path
+            designer.txtCommandText.Text = "SELECT item FROM orders WHERE qty > 3"
+            designer.btnExecute.PerformClick()
+            Assert.Equal("Executed.", designer.lblStatus.Text)
+            Assert.Equal(2, designer.bindingSource.Count)
+            Assert.Contains("<item>B,2</item>", designer.XmlDataResults.Text)
+            Assert.Equal("item (String)", designer.trvSchema.Nodes(0).Nodes(0).Text)
+            ExportThroughDialog(designer, FindItem(designer.MainMenu1.Items, "mnuFileExportCSV"), path & ".out.csv")
+            Assert.Equal(New String() {"item", """B,2""", "C3"}, IO.File.ReadAllLines(path & ".out.csv"))
+            IO.File.Delete(path & ".out.csv")
+
+            designer.txtCommandText.Text = "DROP TABLE orders"
+            designer.btnCheckSql.PerformClick()
+            Assert.StartsWith("Error: The Data Command is not a valid SELECT", designer.lblStatus.Text)
+            designer.txtCommandText.Text = "SELECT item FROM orders WHERE qty > 3"
+
+            designer.ConnectionString = path & ".missing"
+            designer.btnExecute.PerformClick()
+            Assert.StartsWith("Error:", designer.lblStatus.Text)
+        End Using
+        IO.File.Delete(path)
+    End Sub
+
+    <Fact>
+    Public Sub DataFolderList_ShowsItsRootAndAddedFoldersAndReportsTheSelectedOne()
+        Using host As New Form(), list As New DataFolderList()
+            host.Controls.Add(list)
+            host.Show()
+            list.FolderType = MIROVAN.DataAssetEngine.DataFolder.FolderTypes.Data_Output_Folder
+            list.LoadData()
+            Dim root As TreeNode = list.FolderTree.Nodes(0)
+            Assert.Equal("Data_Output_Folder", root.Text)
+            Assert.False(list.FolderSelected)
+
+            list.AddTreeNode("g-sales", "Sales", "7")
+            list.FolderTree.SelectedNode = root.Nodes(0)
+            list.AddTreeNode("g-2024", "2024", "8")
+            Assert.Equal("2024", root.Nodes(0).Nodes(0).Text)
+
+            list.FolderTree.SelectedNode = root.Nodes(0)
+            Assert.True(list.FolderSelected)
+            Assert.Equal("g-sales", list.SelectedGUID)
+            Assert.Equal(7, list.SelectedID)
+            Assert.Equal("Data_Output_Folder\Sales", list.GetFolderPath(list.SelectedNode))
         End Using
     End Sub
 
