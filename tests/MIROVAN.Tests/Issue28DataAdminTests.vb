@@ -167,6 +167,22 @@ Public Class Issue28DataAdminTests
         Assert.Equal("SELECT secret FROM people", OpenedForm(Of MIROVAN.DataEncryptTool.EncrypterForm)().DataContent)
     End Sub
 
+    <Fact>
+    Public Sub FindInTheTreeSelectsTheNextNodeThatHoldsTheWords()
+        Dim tree = Member(Of TreeView)("DataQueriesTreeView")
+        For Each name In {"orders", "people by age", "people by name"}
+            tree.Nodes(0).Nodes.Add(name, name)
+        Next
+
+        Click("TreeFindMenu")
+        Dim find = OpenedForm(Of MIROVAN.DataAssetDesigner.frmSearchText)()
+        find.FindText = "PEOPLE"
+        find.Search()
+        Assert.Equal("people by age", tree.SelectedNode.Text)
+        find.Search()
+        Assert.Equal("people by name", tree.SelectedNode.Text)
+    End Sub
+
     <Theory>
     <InlineData("ToolsXQueryDesignerMenu", GetType(MIROVAN.DataAssetDesigner.XQueryDesignerForm))>
     <InlineData("ToolsJsonQueryDesignerMenu", GetType(MIROVAN.DataAssetDesigner.JSonQueryDesignerForm))>
