@@ -445,27 +445,32 @@ Partial Public Class frmDataAdmin
 #Region " Data Methods & Routines "
 
     Public Sub LoadData()
-        ' The store loads each kind of item in turn while the loading window shows which.
+        ' The store loads its items; the loading window shows while it does, from the store's
+        ' Loading event, and moves on at each LoadProgress.
         Dim store As DataStore = DataAssetStore
         Dim steps As String() = {DataStore.DataQueryRootName, DataStore.DataSourceRootName, DataStore.DataReportRootName, DataStore.DataExecutionPlansRootName, DataStore.DataOutputsRootName}
         Dim progress As New frmLoadingProgress
         progress.TotalItems = steps.Length
         progress.ProgressBar.Maximum = steps.Length
-        progress.Show()
+        Dim onLoading As DataStore.LoadingEventHandler = Sub(sender, e)
+                                                             progress.Show()
+                                                             progress.UpdateProgress("Loading Data Store", steps(0), 0)
+                                                             progress.Refresh()
+                                                         End Sub
+        Dim onLoadProgress As DataStore.LoadProgressEventHandler = Sub(sender, e)
+                                                                       Dim i As Integer = Math.Min(progress.ProgressBar.Value + 1, steps.Length)
+                                                                       progress.UpdateProgress(If(i < steps.Length, steps(i), store.GetDataName()), i)
+                                                                       progress.Refresh()
+                                                                   End Sub
+        AddHandler store.Loading, onLoading
+        AddHandler store.LoadProgress, onLoadProgress
         Try
-            For i As Integer = 0 To steps.Length - 1
-                progress.UpdateProgress("Loading Data Store", steps(i), i)
-                progress.Refresh()
-                Select Case i
-                    Case 0 : store.LoadDataCommandQueries() : store.LoadDataFolders(DataFolder.FolderTypes.Data_Query_Folder)
-                    Case 1 : store.LoadDataSources() : store.LoadDataFolders(DataFolder.FolderTypes.Data_Source_Folder)
-                    Case 2 : store.LoadDataReports() : store.LoadDataFolders(DataFolder.FolderTypes.Data_Report_Folder)
-                    Case 3 : store.LoadDataExecutionPlans() : store.LoadDataFolders(DataFolder.FolderTypes.Data_Execution_Plan_Folder)
-                    Case 4 : store.LoadDataOutputs() : store.LoadDataFolders(DataFolder.FolderTypes.Data_Output_Folder)
-                End Select
-            Next
-            progress.UpdateProgress("Loading Data Store", store.GetDataName(), steps.Length)
+            store.Load()
+        Catch ex As Exception
+            ShowStatusMessage(ex.Message)
         Finally
+            RemoveHandler store.Loading, onLoading
+            RemoveHandler store.LoadProgress, onLoadProgress
             progress.Close()
         End Try
         RebuildDataTree()

@@ -347,7 +347,9 @@ Partial Public Class frmDataAdmin
     Private Sub HandleHoverChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandTextReport.TextChanged
+        QueryLengthStatusLabel.Text = "Length " & CommandTextReport.TextLength
+        IsQueryModified = True
     End Sub
 
     Private Sub HandleSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -90,6 +90,35 @@ Public Class Issue28DataAdminTests
     End Sub
 
     <Fact>
+    Public Sub ReloadShowsTheLoadingWindowWhileTheStoreLoadsAndRefreshShowsItsItems()
+        Dim store = AppData.DataAssetStore
+        Dim seen As New List(Of String)
+        Dim onProgress As MIROVAN.DataAssetEngine.DataStore.LoadProgressEventHandler =
+            Sub(sender, e) seen.AddRange(Application.OpenForms.OfType(Of frmLoadingProgress)().Where(Function(f) f.Visible).Select(Function(f) f.ProgressTitle.Text))
+        AddHandler store.LoadProgress, onProgress
+        Try
+            Click("ReloadToolStripButton")
+        Finally
+            RemoveHandler store.LoadProgress, onProgress
+        End Try
+        Assert.NotEmpty(seen)
+        Assert.All(seen, Sub(title) Assert.Equal("Loading Data Store", title))
+        Assert.Empty(Application.OpenForms.OfType(Of frmLoadingProgress)())
+
+        Dim query As New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "people by age"}
+        store.DataCommandQueries.Add(query)
+        Try
+            Click("RefreshToolStripButton")
+
+            Dim node = Member(Of TreeView)("DataQueriesTreeView").Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Tag Is query)
+            Assert.Equal("people by age", node.Text)
+            Assert.Equal(store.DataQueryCount + store.DataSourceCount + store.DataReportCount + store.DataExecutionPlansCount + store.DataOutputCount & " Items", Member(Of ToolStripItem)("ItemCountStatusLabel").Text)
+        Finally
+            store.DataCommandQueries.Remove(query)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheViewResultsItemsBringUpTheirPages()
         Dim pages = Member(Of TabControl)("ResultsTabControl")
         For Each pair In {({"ViewResultsXmlMenu", "XmlResultsTabPage"}), ({"ViewResultsCsvMenu", "CsvResultsTabPage"}), ({"ViewResultsJsonMenu", "JsonResultsTabPage"}), ({"ViewResultsRssMenu", "RssResultsTabPage"}), ({"ViewResultsHtmlMenu", "HtmlResultsTabPage"}), ({"ViewDataReportMenu", "DataReportTabPage"}), ({"ViewResultsDataMenu", "DataResultsTabPage"})}
