@@ -59,6 +59,19 @@ Public Class Issue28DataAdminTests
         timer.Start()
     End Sub
 
+    ''' <summary>Answers the next message box with the given button, as a user presses it.</summary>
+    Private Sub AnswerMessageBox(ByVal button As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+                If box Is Nothing Then Return
+                timer.Stop()
+                AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
     Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
         Dim found As New List(Of Control)
         For Each child As Control In parent.Controls
@@ -116,6 +129,31 @@ Public Class Issue28DataAdminTests
         Finally
             store.DataCommandQueries.Remove(query)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveKeepsTheQueryInTheStoreAndDeleteTakesItOut()
+        Dim store = AppData.DataAssetStore
+        Dim name As String = "people " & Guid.NewGuid().ToString("N")
+        Dim query As New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, Path.Combine(Folder, "people.csv")) With {.QueryName = name}
+        store.DataCommandQueries.Add(query)
+        Click("RefreshToolStripButton")
+        Dim tree = Member(Of TreeView)("DataQueriesTreeView")
+        tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = name)
+        Member(Of Control)("CommandTextReport").Text = "SELECT Name FROM people.csv"
+
+        Click("FileSaveMenu")
+        Click("ReloadToolStripButton")
+
+        Dim saved = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = name)
+        Assert.Equal("SELECT Name FROM people.csv", DirectCast(saved.Tag, MIROVAN.DataAssetEngine.DataCommandQuery).CommandText)
+
+        tree.SelectedNode = saved
+        AnswerMessageBox("Yes")
+        Click("TreeContextDeleteMenu")
+        Click("ReloadToolStripButton")
+
+        Assert.DoesNotContain(tree.Nodes(0).Nodes.Cast(Of TreeNode)(), Function(n) n.Text = name)
     End Sub
 
     <Fact>
