@@ -27,6 +27,52 @@ Public Class Issue36DataURIConvertorTests
     End Sub
 
     <Fact>
+    Public Sub SourceURIs_BuiltAndReadBackWithTheirFileOptionsAndScheme()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "Issue36 URIs")
+        Dim csvFile As String = Path.Combine(folder, "sales.csv")
+
+        ' The report engine's delimited-text source: a CSV reader made from a file URI.
+        Dim csv As New DataCSVBuilderRead(New Uri(csvFile).AbsoluteUri)
+        Assert.Equal(csvFile, csv.File)
+        Assert.Equal("file", csv.Scheme)
+        csv.HasHeader = True
+        csv.Separator = ";"c
+        csv.UserColumnNamesCasing(DataURIBuilder.CasingTypes.Upper)
+        Dim csvBack As DataCSVBuilderRead = DataCSVBuilderRead.Parse(csv.GetBuilder())
+        Assert.Equal(csvFile, csvBack.File)
+        Assert.Equal("file", csvBack.Scheme)
+        Assert.True(csvBack.HasHeader)
+        Assert.Equal(";"c, csvBack.Separator)
+        Assert.Equal(DataURIBuilder.CasingTypes.Upper, csvBack.UserColumnNamesCasing())
+        Assert.False(DataCSVBuilderRead.Parse(csvFile).HasHeader)
+
+        ' The App's workbook and XML dialogs keep a builder and its File.
+        Dim xlsx As New DataXLSXBuilderRead() With {.File = Path.Combine(folder, "book.xlsx"), .HasHeader = False}
+        Dim xlsxBack As DataXLSXBuilderRead = DataXLSXBuilderRead.Parse(xlsx.GetBuilder())
+        Assert.Equal(xlsx.File, xlsxBack.File)
+        Assert.False(xlsxBack.HasHeader)
+        Assert.True(DataXLSXBuilderRead.Parse("data:" & xlsx.File).HasHeader)
+
+        Dim xml As New DataXMLBuilderRead() With {.File = Path.Combine(folder, "a.xml"), .XMLDataType = DataXMLBuilderSchema.XMLDataTypes.XML_Document}
+        Dim xmlBack As DataXMLBuilderRead = DataXMLBuilderRead.Parse(xml.GetBuilder())
+        Assert.Equal(xml.File, xmlBack.File)
+        Assert.Equal(DataXMLBuilderSchema.XMLDataTypes.XML_Document, xmlBack.XMLDataType)
+
+        Dim json As New DataJSonBuilderRead() With {.File = Path.Combine(folder, "a.json"), .RemoveAttributes = False}
+        json.UserColumnNames(False)
+        Dim jsonBack As DataJSonBuilderRead = DataJSonBuilderRead.Parse(json.GetBuilder())
+        Assert.Equal(json.File, jsonBack.File)
+        Assert.False(jsonBack.RemoveAttributes)
+        Assert.False(jsonBack.UserColumnNames())
+
+        Dim rss As New DataRSSBuilderRead("http://example.org/rss.xml")
+        Assert.Equal("http://example.org/rss.xml", rss.File)
+        Dim rssBack As New DataRSSBuilderRead(rss.GetBuilder())
+        Assert.Equal("http://example.org/rss.xml", rssBack.File)
+        Assert.Equal("http", rssBack.Scheme)
+    End Sub
+
+    <Fact>
     Public Sub Cryptography_DecryptGivesBackWhatEncryptMade()
         ' The drawing library's own calls: a fresh Cryptography for each, the same password.
         Dim sealed As String = MIROVAN.DrawingLibrary.EncryptionBase.EncryptData("Hello chart", "pw")
@@ -107,14 +153,17 @@ Public Class Issue36DataURIConvertorTests
     End Sub
 
     <Fact>
-    Public Sub PropertyGridLists_FontsAndPageNumberFormats()
-        Dim fonts As New MIROVAN.ContentConvertor.FontList()
-        Dim names = fonts.GetStandardValues(Nothing)
-        Assert.True(names.Count > 0)
-        Assert.Equal(MIROVAN.ContentConvertor.FontList.Fonts.Length, names.Count)
-
-        Dim formats As New MIROVAN.ContentConvertor.PDFPageNumberFormatsList()
-        Assert.Contains("Page [page] of [topage]", formats.GetStandardValues(Nothing).Cast(Of String)())
+    Public Sub PDFSettingsGrid_OffersTheInstalledFontsAndPageNumberFormats()
+        Dim options As New MIROVAN.IndigoDQM.Configuration.Settings()
+        options.SetDefaults()
+        ' The converters the option page's property grid asks for the two drop-downs.
+        Dim properties = ComponentModel.TypeDescriptor.GetProperties(options.PDFSettings)
+        Dim fonts = properties("HeaderFontName").Converter.GetStandardValues()
+        Assert.True(fonts.Count > 0)
+        Assert.Equal(MIROVAN.ContentConvertor.FontList.Fonts.Length, fonts.Count)
+        Dim formats = properties("PageNumberFormat").Converter.GetStandardValues().Cast(Of String)().ToList()
+        Assert.Contains("Page [page] of [topage]", formats)
+        Assert.Equal(MIROVAN.ContentConvertor.PDFPageNumberFormatsList.PageNumberFormatsList.Length, formats.Count)
     End Sub
 
     <Fact>
@@ -136,6 +185,29 @@ Public Class Issue36DataURIConvertorTests
         Assert.Equal(3, print.Copies)
         print.SetDefaults()
         Assert.Equal("A4", print.PaperKind)
+    End Sub
+
+    <Fact>
+    Public Sub PasswordVault_SavedAsXmlKeepsItsPasswordsOnlyEncrypted()
+        Dim vault As New MIROVAN.PasswordVault.DataPasswordItems()
+        Dim folder As New MIROVAN.PasswordVault.DataPasswordFolder With {.Name = "Databases", .GUID = Guid.NewGuid().ToString()}
+        vault.Add(folder)
+        vault.Add(New MIROVAN.PasswordVault.DataPassword With {.Name = "Sales DB", .UserLogin = "ann", .Password = "s3cret!", .Phrase = "open sesame", .Parent = folder, .GUID = Guid.NewGuid().ToString()})
+        vault.Add(New MIROVAN.PasswordVault.DataPassword With {.Name = "Mail", .UserLogin = "bob", .GUID = Guid.NewGuid().ToString()})
+
+        Dim serializer As New Xml.Serialization.XmlSerializer(GetType(MIROVAN.PasswordVault.DataPasswordItems))
+        Dim xml As New StringWriter()
+        serializer.Serialize(xml, vault)
+        Assert.DoesNotContain("s3cret!", xml.ToString())
+        Assert.DoesNotContain("open sesame", xml.ToString())
+
+        Dim back = DirectCast(serializer.Deserialize(New StringReader(xml.ToString())), MIROVAN.PasswordVault.DataPasswordItems)
+        Dim items = back.OfType(Of MIROVAN.PasswordVault.DataPassword)().ToList()
+        Assert.Equal(2, items.Count)
+        Assert.Equal("ann", items(0).UserLogin)
+        Assert.Equal("s3cret!", items(0).Password)
+        Assert.Equal("open sesame", items(0).Phrase)
+        Assert.Equal("", items(1).Password)
     End Sub
 
 End Class
