@@ -193,6 +193,30 @@ Public Class Issue28DataAdminTests
     End Sub
 
     <Fact>
+    Public Sub ExportResultsWritesTheExecutedQuerysResultsAsJsonAndXlsx()
+        Dim source As String = Path.Combine(Folder, "people.csv")
+        File.WriteAllText(source, "Name,Age" & vbLf & "Ann,31" & vbLf & "Bob,42" & vbLf)
+        ChooseQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, source, "SELECT Name FROM people.csv WHERE Age > 40")
+        Click("ExecuteQueryToolStripButton")
+        Dim json As String = Path.Combine(Folder, "out.json")
+        AnswerFileDialog(json)
+
+        Click("ExportResultsJsonToolStripButton")
+
+        Dim text As String = File.ReadAllText(json)
+        Assert.Contains("Bob", text)
+        Assert.DoesNotContain("Ann", text)
+
+        Dim xlsx As String = Path.Combine(Folder, "out.xlsx")
+        AnswerFileDialog(xlsx)
+        Click("FileExportXlsxMenu")
+
+        Using book As New ClosedXML.Excel.XLWorkbook(xlsx)
+            Assert.Equal("Bob", book.Worksheet(1).Cell(2, 1).GetString())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExportWithNoResultsSaysSoAndAsksForNoFile()
         Click("DataGridContextExportJsonMenu")
 
@@ -297,6 +321,8 @@ Public Class Issue28DataAdminTests
         Assert.Contains("<Name>Bob</Name>", Member(Of Control)("XmlDataResultsControl").Text)
         Assert.Contains("Cy", Member(Of Control)("CsvDataResultsWrapper").Text)
         Assert.Contains("""Ann""", Member(Of Control)("JsonDataResultsReport").Text)
+        Assert.Contains("Name", Member(Of Control)("XmlDataSchemaControl").Text)
+        Assert.Contains(":schema", Member(Of Control)("XmlDataSchemaControl").Text)
     End Sub
 
     <Fact>
