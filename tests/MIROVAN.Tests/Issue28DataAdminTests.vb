@@ -59,6 +59,19 @@ Public Class Issue28DataAdminTests
         timer.Start()
     End Sub
 
+    ''' <summary>Answers the next message box with the given button, as a user presses it.</summary>
+    Private Sub AnswerMessageBox(ByVal button As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+                If box Is Nothing Then Return
+                timer.Stop()
+                AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
     Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
         Dim found As New List(Of Control)
         For Each child As Control In parent.Controls
@@ -87,6 +100,60 @@ Public Class Issue28DataAdminTests
         Next
         Assert.Equal(count & " Items", Member(Of ToolStripItem)("ItemCountStatusLabel").Text)
         Assert.Empty(Application.OpenForms.OfType(Of frmLoadingProgress)())
+    End Sub
+
+    <Fact>
+    Public Sub ReloadShowsTheLoadingWindowWhileTheStoreLoadsAndRefreshShowsItsItems()
+        Dim store = AppData.DataAssetStore
+        Dim seen As New List(Of String)
+        Dim onProgress As MIROVAN.DataAssetEngine.DataStore.LoadProgressEventHandler =
+            Sub(sender, e) seen.AddRange(Application.OpenForms.OfType(Of frmLoadingProgress)().Where(Function(f) f.Visible).Select(Function(f) f.ProgressTitle.Text))
+        AddHandler store.LoadProgress, onProgress
+        Try
+            Click("ReloadToolStripButton")
+        Finally
+            RemoveHandler store.LoadProgress, onProgress
+        End Try
+        Assert.NotEmpty(seen)
+        Assert.All(seen, Sub(title) Assert.Equal("Loading Data Store", title))
+        Assert.Empty(Application.OpenForms.OfType(Of frmLoadingProgress)())
+
+        Dim query As New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "people by age"}
+        store.DataCommandQueries.Add(query)
+        Try
+            Click("RefreshToolStripButton")
+
+            Dim node = Member(Of TreeView)("DataQueriesTreeView").Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Tag Is query)
+            Assert.Equal("people by age", node.Text)
+            Assert.Equal(store.DataQueryCount + store.DataSourceCount + store.DataReportCount + store.DataExecutionPlansCount + store.DataOutputCount & " Items", Member(Of ToolStripItem)("ItemCountStatusLabel").Text)
+        Finally
+            store.DataCommandQueries.Remove(query)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveKeepsTheQueryInTheStoreAndDeleteTakesItOut()
+        Dim store = AppData.DataAssetStore
+        Dim name As String = "people " & Guid.NewGuid().ToString("N")
+        Dim query As New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, Path.Combine(Folder, "people.csv")) With {.QueryName = name}
+        store.DataCommandQueries.Add(query)
+        Click("RefreshToolStripButton")
+        Dim tree = Member(Of TreeView)("DataQueriesTreeView")
+        tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = name)
+        Member(Of Control)("CommandTextReport").Text = "SELECT Name FROM people.csv"
+
+        Click("FileSaveMenu")
+        Click("ReloadToolStripButton")
+
+        Dim saved = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = name)
+        Assert.Equal("SELECT Name FROM people.csv", DirectCast(saved.Tag, MIROVAN.DataAssetEngine.DataCommandQuery).CommandText)
+
+        tree.SelectedNode = saved
+        AnswerMessageBox("Yes")
+        Click("TreeContextDeleteMenu")
+        Click("ReloadToolStripButton")
+
+        Assert.DoesNotContain(tree.Nodes(0).Nodes.Cast(Of TreeNode)(), Function(n) n.Text = name)
     End Sub
 
     <Fact>
@@ -123,6 +190,30 @@ Public Class Issue28DataAdminTests
         Click("FileExportGridCsvMenu")
 
         Assert.Equal({"""Name"",""Age""", """Ann"",""31""", """Bob """"B"""""",""42"""}, File.ReadAllLines(target))
+    End Sub
+
+    <Fact>
+    Public Sub ExportResultsWritesTheExecutedQuerysResultsAsJsonAndXlsx()
+        Dim source As String = Path.Combine(Folder, "people.csv")
+        File.WriteAllText(source, "Name,Age" & vbLf & "Ann,31" & vbLf & "Bob,42" & vbLf)
+        ChooseQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, source, "SELECT Name FROM people.csv WHERE Age > 40")
+        Click("ExecuteQueryToolStripButton")
+        Dim json As String = Path.Combine(Folder, "out.json")
+        AnswerFileDialog(json)
+
+        Click("ExportResultsJsonToolStripButton")
+
+        Dim text As String = File.ReadAllText(json)
+        Assert.Contains("Bob", text)
+        Assert.DoesNotContain("Ann", text)
+
+        Dim xlsx As String = Path.Combine(Folder, "out.xlsx")
+        AnswerFileDialog(xlsx)
+        Click("FileExportXlsxMenu")
+
+        Using book As New ClosedXML.Excel.XLWorkbook(xlsx)
+            Assert.Equal("Bob", book.Worksheet(1).Cell(2, 1).GetString())
+        End Using
     End Sub
 
     <Fact>
@@ -167,6 +258,22 @@ Public Class Issue28DataAdminTests
         Assert.Equal("SELECT secret FROM people", OpenedForm(Of MIROVAN.DataEncryptTool.EncrypterForm)().DataContent)
     End Sub
 
+    <Fact>
+    Public Sub FindInTheTreeSelectsTheNextNodeThatHoldsTheWords()
+        Dim tree = Member(Of TreeView)("DataQueriesTreeView")
+        For Each name In {"orders", "people by age", "people by name"}
+            tree.Nodes(0).Nodes.Add(name, name)
+        Next
+
+        Click("TreeFindMenu")
+        Dim find = OpenedForm(Of MIROVAN.DataAssetDesigner.frmSearchText)()
+        find.FindText = "PEOPLE"
+        find.Search()
+        Assert.Equal("people by age", tree.SelectedNode.Text)
+        find.Search()
+        Assert.Equal("people by name", tree.SelectedNode.Text)
+    End Sub
+
     <Theory>
     <InlineData("ToolsXQueryDesignerMenu", GetType(MIROVAN.DataAssetDesigner.XQueryDesignerForm))>
     <InlineData("ToolsJsonQueryDesignerMenu", GetType(MIROVAN.DataAssetDesigner.JSonQueryDesignerForm))>
@@ -183,6 +290,78 @@ Public Class Issue28DataAdminTests
         Click(item)
 
         Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(f) f.GetType() Is window AndAlso f.Visible)
+    End Sub
+
+    ''' <summary>
+    ''' The user chooses a query of the store, on its data source, in the Queries tree (as the store
+    ''' fills it), and types its command in the query box.
+    ''' </summary>
+    Private Sub ChooseQuery(ByVal type As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal connection As String, ByVal command As String)
+        Dim tree = Member(Of TreeView)("DataQueriesTreeView")
+        Dim node = tree.Nodes(0).Nodes.Add("people", "people")
+        node.Tag = New MIROVAN.DataAssetEngine.DataCommandQuery(type, connection)
+        tree.SelectedNode = node
+        Member(Of Control)("CommandTextReport").Text = command
+    End Sub
+
+    <Theory>
+    <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, "people.csv", "Name,Age|Ann,31|Bob,42|Cy,27", "SELECT * FROM people.csv")>
+    <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.XML, "people.xml", "<people><person><Name>Ann</Name></person><person><Name>Bob</Name></person><person><Name>Cy</Name></person></people>", "/people/person")>
+    <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.JSon, "people.json", "{'person':[{'Name':'Ann'},{'Name':'Bob'},{'Name':'Cy'}]}", "SELECT Name FROM person")>
+    Public Sub ExecuteRunsTheChosenQueryOnItsSourceAndFillsTheResultPages(ByVal type As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal name As String, ByVal text As String, ByVal command As String)
+        Dim source As String = Path.Combine(Folder, name)
+        File.WriteAllText(source, text.Replace("|", vbLf).Replace("'", """"))
+        ChooseQuery(type, source, command)
+
+        Click("ExecuteQueryToolStripButton")
+
+        Assert.Equal("3 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
+        Dim table = DirectCast(Member(Of BindingSource)("DataBindingSource").DataSource, DataTable)
+        Assert.Equal({"Ann", "Bob", "Cy"}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Name"))))
+        Assert.Contains("<Name>Bob</Name>", Member(Of Control)("XmlDataResultsControl").Text)
+        Assert.Contains("Cy", Member(Of Control)("CsvDataResultsWrapper").Text)
+        Assert.Contains("""Ann""", Member(Of Control)("JsonDataResultsReport").Text)
+        Assert.Contains("Name", Member(Of Control)("XmlDataSchemaControl").Text)
+        Assert.Contains(":schema", Member(Of Control)("XmlDataSchemaControl").Text)
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteRunsSqlOnAPostgreSQLTable()
+        Dim table As String = "people_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dal As New MIROVAN.DataEngine.Core.DataAccessLayer(MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, Issue31EngineTests.PostgreConnection)
+        dal.ExecuteNonQuery("CREATE TABLE " & table & " (name VARCHAR(20)); INSERT INTO " & table & " VALUES ('Ann'), ('Bob')")
+        Try
+            ChooseQuery(MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, Issue31EngineTests.PostgreConnection, "SELECT name FROM " & table & " ORDER BY name")
+
+            Click("DataExecuteMenu")
+
+            Assert.Equal("2 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
+            Assert.Contains("<name>Bob</name>", Member(Of Control)("XmlDataResultsControl").Text)
+        Finally
+            dal.ExecuteNonQuery("DROP TABLE " & table)
+            dal.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyOrBrokenQueryShowsItsErrorInMessages()
+        Dim source As String = Path.Combine(Folder, "people.csv")
+        File.WriteAllText(source, "Name" & vbLf & "Ann" & vbLf)
+        ChooseQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, source, "")
+        Dim messages = Member(Of Control)("MessageLogTextEditor")
+
+        Click("ExecuteQueryToolStripButton")
+
+        Assert.Equal("MessageLogTabPage", Member(Of TabControl)("OutputTabControl").SelectedTab.Name)
+        Assert.NotEqual("", messages.Text.Trim())
+        Assert.Equal("0 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
+
+        Click("mnuDataClearResults")
+        Member(Of Control)("CommandTextReport").Text = "SELEC broken"
+        Click("DataCheckMenu")
+
+        Assert.NotEqual("", messages.Text.Trim())
+        Assert.DoesNotContain("Check passed", messages.Text)
     End Sub
 
     Private Shared Function PeopleTable() As DataTable

@@ -74,6 +74,11 @@ Public Class Issue31EngineTests
         Assert.True(json.Execute(), json.ExecuteError)
         Assert.Equal(2, json.ResultRows)
 
+        OrdersCsv()
+        Dim folder As New DataCommandQuery(DataSourceTypes.Dir_To_XML, m_Folder) With {.CommandText = "SELECT Name FROM File WHERE Name LIKE '%.json' OR Name LIKE '%.csv' ORDER BY Name"}
+        Assert.True(folder.Execute(), folder.ExecuteError)
+        Assert.Equal({"orders.csv", "orders.json"}, DirectCast(folder.ResultData, DataSet).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Name"))).ToArray())
+
         Dim book As String = Path.Combine(m_Folder, "orders.xlsx")
         Using workbook As New ClosedXML.Excel.XLWorkbook()
             Dim sheet = workbook.AddWorksheet("orders")
@@ -180,11 +185,14 @@ Public Class Issue31EngineTests
             store.DataCommandQueries.Add(New DataCommandQuery(DataSourceTypes.CSV, "/data/orders.csv") With {.QueryName = "orders", .CommandText = "SELECT * FROM orders"})
             store.DataCommandQueries.Add(New DataCommandQuery(DataSourceTypes.Postgre, PostgreConnection) With {.QueryName = "people", .CommandText = "SELECT 1", .SaveResultXMLOption = DataQuery.SaveResultOptions.Data_Output_Directory})
             store.DataReports.Add(New DataReport() With {.ReportName = "sales"})
+            store.DataOutputs.Add(New DataOutput() With {.OutputName = "to disk", .SaveResultCSV = True})
+            store.DataSources.Add(New MIROVAN.DataAssetEngine.DataSourceConnection(DataSourceTypes.MySQL, MariaDBConnection) With {.DataSourceName = "shop"})
             store.DataQueryFolders.Add(New DataFolder() With {.FolderName = "Month", .FolderType = DataFolder.FolderTypes.Data_Query_Folder})
             store.DataSchedules.Add(New DataSchedule() With {.Name = "nightly", .Schedule = New DataScheduleBase() With {.Enabled = True}})
             Assert.True(store.HasDataCommandQueriesChanged())
             store.Save()
             Assert.False(store.HasChanged())
+            Assert.True(store.SaveDataSources())
 
             Dim loaded As New DataStoreScheduling
             Assert.True(loaded.Load())
@@ -195,6 +203,9 @@ Public Class Issue31EngineTests
             Assert.Equal(PostgreConnection, people.ConnectionString)
             Assert.Equal(DataQuery.SaveResultOptions.Data_Output_Directory, people.SaveResultXMLOption)
             Assert.Equal("sales", loaded.DataReports.Single().ReportName)
+            Assert.True(loaded.DataOutputs.Single().SaveResultCSV)
+            Assert.Equal("shop", loaded.DataSources.Single().GetDataName())
+            Assert.Equal(MariaDBConnection, loaded.DataSources.Single().ConnectionString)
             Assert.Equal("Month", loaded.DataQueryFolders.Single().FolderName)
             Assert.Equal(1, loaded.GetActiveSchedulesCount())
 

@@ -13,13 +13,24 @@ Public Class Issue33DesignerTests
             Assert.Equal("orders", designer.XmlDataTree.Nodes(0).Text)
             Assert.Equal(2, designer.XmlDataTree.Nodes(0).Nodes.Count)
 
+            designer.XmlDataTree.SelectedNode = designer.XmlDataTree.Nodes(0).Nodes(1).Nodes(1).Nodes(0)
+            Assert.Equal("/orders/order/qty/text()", designer.txtXPath.Text)
+            designer.XmlDataTree.SelectedNode = designer.XmlDataTree.Nodes(0).Nodes(1).Nodes(1)
+            designer.txtCommandText.Text = "sum("
+            designer.InsertXPathXMLTreeViewContextMenu.PerformClick()
+            Assert.Equal("sum(/orders/order/qty", designer.txtCommandText.Text)
             designer.txtCommandText.Text = "sum(//qty)"
             designer.btnExecute.PerformClick()
             Assert.Equal("7", designer.ResultXML)
             Assert.Equal("7", designer.XmlDataResults.Text)
             Assert.False(designer.ExecuteError)
 
+            designer.btnCheckXQuery.PerformClick()
+            Assert.Equal("The query is valid.", designer.lblStatus.Text)
+
             designer.txtCommandText.Text = "//["
+            designer.btnCheckXQuery.PerformClick()
+            Assert.StartsWith("Error:", designer.lblStatus.Text)
             designer.btnExecute.PerformClick()
             Assert.True(designer.ExecuteError)
             Assert.StartsWith("Error:", designer.lblStatus.Text)
@@ -66,6 +77,8 @@ Public Class Issue33DesignerTests
             explorer.OpenMRUFile(path)
             Assert.Equal("orders", explorer.XmlDataTree.Nodes(0).Text)
             Assert.Equal("orders", explorer.trvSchema.Nodes(0).Text)
+            explorer.XmlDataTree.SelectedNode = explorer.XmlDataTree.Nodes(0).Nodes(1).Nodes(0)
+            Assert.Equal("/orders/order/item", explorer.txtXPath.Text)
             Dim status As Control = explorer.Controls.Find("_lblStatus", True)(0)
 
             explorer.ValidateToolStripButton.PerformClick()
@@ -218,13 +231,15 @@ Public Class Issue33DesignerTests
     Public Sub DataQueryDesigner_ExecutesItsCommandOnACsvFile()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".csv")
         IO.File.WriteAllText(path, "item,qty" & vbCrLf & "A1,2" & vbCrLf & """B,2"",5" & vbCrLf & "C3,7" & vbCrLf)
-        Using designer As New DataQueryDesignerForm()
+        Dim query As New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, path) With {.CommandText = "SELECT item FROM orders"}
+        Using designer As New DataQueryDesignerForm With {.DataCommand = query}
             designer.Show()
-            designer.DataSourceType = MIROVAN.DataEngine.Core.DataSourceTypes.CSV
-            designer.ConnectionString = path
+            Assert.Equal("SELECT item FROM orders", designer.txtCommandText.Text)
+            Assert.Equal(path, designer.DataSourceNameTextBox.Text)
             designer.txtCommandText.Text = "SELECT item FROM orders WHERE qty > 3"
             designer.btnExecute.PerformClick()
             Assert.Equal("Executed.", designer.lblStatus.Text)
+            Assert.Equal(2, query.ResultRows)
             Assert.Equal(2, designer.bindingSource.Count)
             Assert.Contains("<item>B,2</item>", designer.XmlDataResults.Text)
             Assert.Equal("item (String)", designer.trvSchema.Nodes(0).Nodes(0).Text)
@@ -265,6 +280,55 @@ Public Class Issue33DesignerTests
             Assert.Equal("g-sales", list.SelectedGUID)
             Assert.Equal(7, list.SelectedID)
             Assert.Equal("Data_Output_Folder\Sales", list.GetFolderPath(list.SelectedNode))
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, Issue31EngineTests.PostgreConnection)>
+    <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.MySQL, Issue31EngineTests.MariaDBConnection)>
+    Public Sub DataQueryDesigner_ListsTheTablesOfADatabaseAndRunsSqlOnIt(ByVal type As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal connection As String)
+        Dim table As String = "i33_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dal As New MIROVAN.DataEngine.Core.DataAccessLayer(type, connection)
+        dal.ExecuteNonQuery("CREATE TABLE " & table & " (id INTEGER, item VARCHAR(20))")
+        dal.ExecuteNonQuery("INSERT INTO " & table & " (id, item) VALUES (1, 'pen'), (2, 'ink')")
+        dal.Close()
+        Try
+            Using designer As New DataQueryDesignerForm With {.DataSourceType = type, .ConnectionString = connection}
+                designer.Show()
+                Dim node As TreeNode = designer.trvSchema.Nodes(table)
+                Assert.NotNull(node)
+                Assert.Equal(New String() {"id", "item"}, node.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Name).OrderBy(Function(n) n).ToArray())
+
+                designer.txtCommandText.Text = "SELECT item FROM " & table & " WHERE id = 2"
+                designer.btnExecute.PerformClick()
+                Assert.Contains("<item>ink</item>", designer.XmlDataResults.Text)
+                Assert.Equal(1, designer.bindingSource.Count)
+            End Using
+            Using designer As New DataQueryDesignerForm With {.DataSourceType = type, .ConnectionString = connection.Replace("Password=mirovan", "Password=wrong").Replace("Pwd=mirovan", "Pwd=wrong")}
+                designer.Show()
+                Assert.Equal("Error: the data source could not be opened.", designer.lblStatus.Text)
+            End Using
+        Finally
+            dal = New MIROVAN.DataEngine.Core.DataAccessLayer(type, connection)
+            dal.ExecuteNonQuery("DROP TABLE " & table)
+            dal.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FilePackageProperties_ShowsTheFileSystemDetailsOfTheFile()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllText(path, New String("x"c, 2048))
+        Using properties As New FilePackagePropertiesForm With {.FileName = path}
+            properties.LoadData()
+            Assert.Equal(".csv", properties.txtType.Text)
+            Assert.Equal(IO.File.GetLastWriteTimeUtc(path).ToShortDateString(), properties.txtModified.Text)
+            Assert.Equal("2 KB", properties.txtSize.Text)
+        End Using
+        IO.File.Delete(path)
+        Using properties As New FilePackagePropertiesForm With {.FileName = path}
+            properties.LoadData()
+            Assert.Equal("", properties.txtType.Text)
         End Using
     End Sub
 
