@@ -586,6 +586,14 @@ Partial Public Class DataQueryDesignerForm
     End Sub
 
     ''' <summary>
+    ''' Opens the XQuery designer on the XML of the result.
+    ''' </summary>
+    Private Sub ToolsItemXQueryDesigner_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles ToolsItemXQueryDesigner.Click, btnXQuery.Click, XQueryOpenToolStripMenuItem.Click
+        Dim designer As New XQueryDesignerForm With {.DataXML = DataXML}
+        designer.Show(Me)
+    End Sub
+
+    ''' <summary>
     ''' Checks the command of the editor for the data source without running it.
     ''' </summary>
     Private Sub btnCheckSql_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCheckSql.Click

@@ -218,6 +218,15 @@ Partial Public Class DataViewForm
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' Opens the XQuery designer on the XML of the data set shown.
+    ''' </summary>
+    Private Sub ToolsItemXQueryDesigner_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemXQueryDesigner.Click, mnuDataOpenXQuery.Click, OpenXQueryTreeViewContextMenu.Click
+        Dim ds As DataSet = TryCast(DataSource, DataSet)
+        Dim designer As New XQueryDesignerForm With {.DataXML = If(ds Is Nothing, DataXML, ds.GetXml())}
+        designer.Show(Me)
+    End Sub
+
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
         Me.Close()
     End Sub

@@ -322,6 +322,14 @@ Partial Public Class XMLExplorerForm
         If txtXPath.Text <> "" Then Clipboard.SetText(txtXPath.Text)
     End Sub
 
+    ''' <summary>
+    ''' Opens the XQuery designer on the document of the editor.
+    ''' </summary>
+    Private Sub ToolsItemXQueryDesigner_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemXQueryDesigner.Click, OpenXQueryTreeViewContextMenu.Click
+        Dim designer As New XQueryDesignerForm With {.DataXML = XmlEditor.Text}
+        designer.Show(Me)
+    End Sub
+
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
         Me.Close()
     End Sub

@@ -79,6 +79,10 @@ Public Class Issue33DesignerTests
             Assert.Equal("orders", explorer.trvSchema.Nodes(0).Text)
             explorer.XmlDataTree.SelectedNode = explorer.XmlDataTree.Nodes(0).Nodes(1).Nodes(0)
             Assert.Equal("/orders/order/item", explorer.txtXPath.Text)
+            explorer.ToolsItemXQueryDesigner.PerformClick()
+            Using designer As XQueryDesignerForm = Application.OpenForms.OfType(Of XQueryDesignerForm)().Single()
+                Assert.Equal("orders", designer.XmlDataTree.Nodes(0).Text)
+            End Using
             Dim status As Control = explorer.Controls.Find("_lblStatus", True)(0)
 
             explorer.ValidateToolStripButton.PerformClick()
