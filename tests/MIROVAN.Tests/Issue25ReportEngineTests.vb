@@ -61,10 +61,11 @@ Public Class Issue25ReportEngineTests
         Assert.Equal(html, reporting.ToOutput())
         Assert.DoesNotContain("<html>", reporting.GetHTML(False))
         Assert.Equal("Sales", reporting.Report.Name)
+        Assert.Contains("<Staff>", reporting.GetDataXML())
+        Assert.Equal(Definition, reporting.GetRDL())
         Dim section As String = reporting.ReportSections.First().ToOutput()
         Assert.StartsWith("<p>Quarter &lt;one&gt; sales</p>", section)
         Assert.Contains(section, html)
-
     End Sub
 
     ''' <summary>
@@ -135,6 +136,14 @@ Public Class Issue25ReportEngineTests
             Assert.True(reporting.SaveHTML(file))
             Assert.Equal(reporting.GetHTML(), IO.File.ReadAllText(file))
             Assert.Equal(file, reporting.GetOutputFileName())
+            IO.File.Delete(file)
+            Assert.True(reporting.SaveHTML())
+            Assert.Equal(reporting.GetHTML(), IO.File.ReadAllText(file))
+            Assert.False(New Reporting(Definition).SaveHTML())
+            Dim text As String = Path.Combine(folder, "sales.txt")
+            Assert.True(reporting.SaveText(text))
+            Assert.Contains("Quarter <one> sales", IO.File.ReadAllText(text))
+            Assert.Contains("East40", IO.File.ReadAllText(text).Replace(vbLf, "").Replace(vbCr, ""))
 
             Dim pdf As Byte() = reporting.GetPDF()
             Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(pdf, 0, 4))
@@ -157,19 +166,22 @@ Public Class Issue25ReportEngineTests
 
     ''' <summary>
     ''' Report items to HTML: a data table with its own columns shows those columns under their
-    ''' header texts; the HTML report builder writes a table per data table with its headings.
+    ''' header texts, formatted by the report's data format (its number format); the HTML report
+    ''' builder writes a table per data table with its headings.
     ''' </summary>
     <Fact>
     Public Sub ReportItems_DataTableColumnsAndHTMLReportBuilder()
         Dim reporting As New Reporting(
-            "<Reporting><ReportSections><ReportSection><ReportItems><ReportDataTable><TableName>Sales</TableName>" &
-            "<TableColumns><ReportDataTableColumn><Name>Amount</Name><HeaderText>Total</HeaderText></ReportDataTableColumn>" &
+            "<Reporting><Report><ReportDataFormats><ReportDataFormat><Name>Money</Name><NumberFormat><DecimalPlaces>2</DecimalPlaces>" &
+            "<GroupDigits>True</GroupDigits></NumberFormat></ReportDataFormat></ReportDataFormats></Report>" &
+            "<ReportSections><ReportSection><ReportItems><ReportDataTable><TableName>Sales</TableName>" &
+            "<TableColumns><ReportDataTableColumn><Name>Amount</Name><HeaderText>Total</HeaderText><DataFormat>Money</DataFormat></ReportDataTableColumn>" &
             "<ReportDataTableColumn><Name>Region</Name></ReportDataTableColumn></TableColumns>" &
             "</ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>", Data())
         Dim table As ReportDataTable = DirectCast(reporting.ReportSections(0).ReportItems.First(), ReportDataTable)
         Assert.Equal("<table class=""ReportDataTable"">" & Environment.NewLine & "<tr><th>Total</th><th>Region</th></tr>" & Environment.NewLine &
-                     "<tr><td>15.5</td><td>North</td></tr>" & Environment.NewLine & "<tr><td>3</td><td>South</td></tr>" & Environment.NewLine &
-                     "<tr><td>40</td><td>East</td></tr>" & Environment.NewLine & "</table>", table.ToOutput())
+                     "<tr><td>15.50</td><td>North</td></tr>" & Environment.NewLine & "<tr><td>3.00</td><td>South</td></tr>" & Environment.NewLine &
+                     "<tr><td>40.00</td><td>East</td></tr>" & Environment.NewLine & "</table>", table.ToOutput())
 
         Dim builder As New HTMLReportBuilder()
         Dim html As String = builder.GetHTMLReport(Data())
@@ -262,7 +274,6 @@ Public Class Issue25ReportEngineTests
     ''' Constants write their value as text (encoded) or as HTML, and one that can't be read (no
     ''' content file) is logged and left out; a barcode image is drawn for its value at the bar
     ''' height it is given.
-
     ''' </summary>
     <Fact>
     Public Sub ReportItems_ConstantsAndBarcode()
@@ -279,7 +290,6 @@ Public Class Issue25ReportEngineTests
         Assert.Contains("<p>Q1 &amp; Q2</p>" & Environment.NewLine & "<hr/>", html)
         Assert.DoesNotContain("no file", html)
         Assert.Contains(reporting.Report.Log.Values, Function(i) i.Name = "ReportConstant" AndAlso i.Status = ReportBuildItem.BuildStatuses.Error)
-
         Assert.DoesNotContain("no file", html)
         Assert.Contains(reporting.Report.Log.Values, Function(i) i.Name = "ReportConstant" AndAlso i.Status = ReportBuildItem.BuildStatuses.Error)
         Dim barcode As String = System.Text.RegularExpressions.Regex.Match(html, "base64,([^""]+)").Groups(1).Value
