@@ -111,12 +111,35 @@ Partial Public Class frmDataManagementTools
     ''' Public, so other forms can trigger a refresh without going through a menu event.
     ''' </summary>
     Public Sub RefreshData()
-
+        ' The open file's items, read again.
+        If Not String.IsNullOrEmpty(mFileName) Then LoadData()
     End Sub
 
     Public Sub LoadData()
-
-
+        ' The open XML file's records as a table: a column per field, an item per record.
+        Dim data As New DataSet
+        data.ReadXml(mFileName)
+        mData = data
+        lsvItems.BeginUpdate()
+        lsvItems.Items.Clear()
+        lsvItems.Columns.Clear()
+        lsvItems.View = View.Details
+        If data.Tables.Count > 0 Then
+            Dim table As DataTable = data.Tables(0)
+            For Each column As DataColumn In table.Columns
+                lsvItems.Columns.Add(column.ColumnName, 120)
+            Next
+            For Each row As DataRow In table.Rows
+                Dim item As New ListViewItem(row(0).ToString())
+                For index As Integer = 1 To table.Columns.Count - 1
+                    item.SubItems.Add(row(index).ToString())
+                Next
+                lsvItems.Items.Add(item)
+            Next
+        End If
+        lsvItems.EndUpdate()
+        ItemsCountToolStripStatusLabel.Text = lsvItems.Items.Count & " Items"
+        StoreNameToolStripStatusLabel.Text = mFileName
     End Sub
 
 #End Region
@@ -249,11 +272,13 @@ Partial Public Class frmDataManagementTools
     End Sub
 
     Private Sub goQueryDesigner(sender As Object, ac As System.EventArgs) Handles ToolsItemXQueryDesigner.Click
-
+        Dim designer As New XQueryDesignerForm
+        designer.Show(Me)
     End Sub
 
     Private Sub goXPathQueryDesigner(sender As Object, ac As System.EventArgs) Handles ToolsItemQueryDesigner.Click
-
+        Dim designer As New DataQueryDesignerForm
+        designer.Show(Me)
     End Sub
 
     Private Sub LayoutDataToTables(sender As Object, ac As System.EventArgs) Handles ToolsItemReportDesigner.Click
@@ -261,8 +286,10 @@ Partial Public Class frmDataManagementTools
     End Sub
 
     Private Sub ShowReportViewer(sender As Object, ac As System.EventArgs) Handles ToolsItemReportViewer.Click
-
-
+        ' The open file's data.
+        Dim viewer As New ReportViewerDialog
+        If mData IsNot Nothing Then viewer.DataSet = mData
+        viewer.Show(Me)
     End Sub
 
 #End Region
@@ -348,12 +375,14 @@ Partial Public Class frmDataManagementTools
         AppUI.ShowEncryptionSettings()
     End Sub
 
-    Private Sub ToolsItemDataTreeView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemDataTreeView.Click
-
+    Private Sub ToolsItemDataTreeView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemDataTreeView.Click, ToolsItemDataViewEditor.Click, ToolsItemDataSheetsEditor.Click
+        Dim view As New DataViewForm
+        view.Show(Me)
     End Sub
 
     Private Sub ToolsItemDataFiltering_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemDataFiltering.Click
-
+        Dim view As New DataViewForm
+        view.Show(Me)
     End Sub
 
     ''' <summary>
@@ -425,6 +454,31 @@ Partial Public Class frmDataManagementTools
         AppUI.ShowFileEncryptionTool(Me)
     End Sub
 
+    Private Sub ShowJSonQueryDesigner(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemJSonQueryDesigner.Click
+        Dim designer As New JSonQueryDesignerForm
+        designer.Show(Me)
+    End Sub
+
+    Private Sub ShowXMLExplorer(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemXMLExplorer.Click
+        Dim explorer As New XMLExplorerForm
+        explorer.Show(Me)
+    End Sub
+
+    Private Sub ShowFilePackages(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuManagementFilePackage.Click
+        Dim packages As New FilePackageManagerForm
+        packages.Show(Me)
+    End Sub
+
+    Private Sub ShowTextComparer(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemTextComparer.Click
+        Dim comparer As New MIROVAN.ContentEditor.TextComparerFilesForm
+        comparer.Show(Me)
+    End Sub
+
+    Private Sub ShowDrawingDesigner(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemDrawingDesigner.Click
+        Dim designer As New MIROVAN.ContentEditor.DrawingDesignerForm
+        designer.Show(Me)
+    End Sub
+
     Private Sub CloseWindow(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
         Me.Close()
     End Sub
@@ -439,6 +493,7 @@ Partial Public Class frmDataManagementTools
     Private Shared ReadOnly SourceDirectories As New Dictionary(Of String, String)
     Private SourceDirectoryKey As String
     Private mFileName As String
+    Private mData As DataSet
 
     ''' <summary>
     ''' Shows or removes the tool tips of the window's controls, as the ToolTips setting says.

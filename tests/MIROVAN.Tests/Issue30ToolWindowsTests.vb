@@ -1,0 +1,112 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MIROVAN.IndigoDQM
+Imports AppUI = MIROVAN.IndigoDQM.AppUI
+Imports MIROVAN.DataAssetDesigner
+
+''' <summary>
+''' The IndigoDQM tool windows (data management tools, system status, search, encryption), opened
+''' as the program's menus open them through AppUI, driven through their own menus and buttons.
+''' </summary>
+Public Class Issue30ToolWindowsTests
+    Inherits LicensedTest
+    Implements IDisposable
+
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue30-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            form.Close()
+        Next
+        Directory.Delete(Folder, True)
+    End Sub
+
+    ''' <summary>A member of a window (its controls and menu items are Friend).</summary>
+    Private Shared Function Member(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Return DirectCast(owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(owner), T)
+    End Function
+
+    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
+        Member(Of ToolStripItem)(owner, name).PerformClick()
+    End Sub
+
+    Private Shared Function OpenedForm(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().LastOrDefault()
+    End Function
+
+    ''' <summary>
+    ''' Answers the next file dialog with the given file name, as a user types it and presses
+    ''' Open or Save.
+    ''' </summary>
+    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                Dim controls As List(Of Control) = AllControls(dialog)
+                controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
+        Dim found As New List(Of Control)
+        For Each child As Control In parent.Controls
+            found.Add(child)
+            found.AddRange(AllControls(child))
+        Next
+        Return found
+    End Function
+
+    <Fact>
+    Public Sub DataToolsOpenLoadsTheFileAndRefreshReadsItAgain()
+        Dim file As String = Path.Combine(Folder, "orders.xml")
+        System.IO.File.WriteAllText(file, "<Orders><Order><Id>1</Id><Total>9.5</Total></Order><Order><Id>2</Id><Total>20</Total></Order></Orders>")
+        AppUI.ShowDataManagementTools()
+        Dim tools As frmDataManagementTools = AppUI.DataManagementTools
+
+        AnswerFileDialog(file)
+        Click(tools, "mnuFileOpen")
+
+        Dim list As ListView = Member(Of Object)(tools, "lsvItems").ListView
+        Assert.Equal(2, list.Items.Count)
+        Assert.Equal({"Id", "Total"}, list.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToArray())
+        Assert.Equal("20", list.Items(1).SubItems(1).Text)
+        Assert.Equal("2 Items", Member(Of ToolStripItem)(tools, "ItemsCountToolStripStatusLabel").Text)
+
+        System.IO.File.WriteAllText(file, "<Orders><Order><Id>7</Id><Total>1</Total></Order></Orders>")
+        Click(tools, "mnuViewRefresh")
+        Assert.Equal("7", list.Items.Cast(Of ListViewItem)().Single().Text)
+    End Sub
+
+    <Fact>
+    Public Sub DataToolsMenusOpenTheirDesigners()
+        AppUI.ShowDataManagementTools()
+        Dim tools As frmDataManagementTools = AppUI.DataManagementTools
+        Click(tools, "ToolsItemQueryDesigner")
+        Assert.NotNull(OpenedForm(Of DataQueryDesignerForm)())
+        Click(tools, "ToolsItemXQueryDesigner")
+        Assert.NotNull(OpenedForm(Of XQueryDesignerForm)())
+        Click(tools, "ToolsItemJSonQueryDesigner")
+        Assert.NotNull(OpenedForm(Of JSonQueryDesignerForm)())
+        Click(tools, "ToolsItemXMLExplorer")
+        Assert.NotNull(OpenedForm(Of XMLExplorerForm)())
+        Click(tools, "ToolsItemDataTreeView")
+        Assert.NotNull(OpenedForm(Of DataViewForm)())
+        Click(tools, "mnuManagementFilePackage")
+        Assert.NotNull(OpenedForm(Of FilePackageManagerForm)())
+        Click(tools, "ToolsItemTextComparer")
+        Assert.NotNull(OpenedForm(Of MIROVAN.ContentEditor.TextComparerFilesForm)())
+        Click(tools, "ToolsItemReportViewer")
+        Assert.NotNull(OpenedForm(Of ReportViewerDialog)())
+    End Sub
+
+End Class
