@@ -30,6 +30,18 @@ Partial Public Class frmSearchDataQueries
 #Region "Form Methods"
 
     Private Sub lsvItems_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvItems.DoubleClick
+        Call EditDataCommandQuery()
+    End Sub
+
+    Private Sub cmdSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
+        Call Search()
+    End Sub
+
+    Private Sub cmdNewSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNewSearch.Click
+        Me.txtDate.Text = ""
+        Me.txtExecutedBy.Text = ""
+        Me.lsvItems.Items.Clear()
+        Me.ItemsToolStripStatusLabel.Text = "0 Items"
     End Sub
 
     Private Sub frmSearchDataQueries_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
@@ -65,11 +77,33 @@ Partial Public Class frmSearchDataQueries
     End Function
 
     ''' <summary>
-    ''' Returns True for every input, including the empty defaults.
+    ''' Lists the store's queries whose date (created or modified) and user (creator or last
+    ''' modifier) fit the fields given: both (And) or either (Or). True when any is found.
     ''' </summary>
     Public Function Search(Optional ByVal strValue As String = "", Optional ByVal strOnCancel As String = "", Optional ByVal strOnFound As String = "", Optional ByVal strOnNotFound As String = "") As Boolean
+        Dim strDate As String = Me.txtDate.Text.Trim
+        Dim strUser As String = If(strValue <> "", strValue, Me.txtExecutedBy.Text.Trim)
 
-        Search = True
+        Me.lsvItems.Items.Clear()
+        If strDate <> "" AndAlso Not IsDate(strDate) Then
+            Me.ItemsToolStripStatusLabel.Text = "Not a date: " & strDate
+            Return False
+        End If
+        Call UpdateDataStoreConnection()
+        m_DataCommandQueries = m_AppStore.DataCommandQueries
+        If m_DataCommandQueries IsNot Nothing Then
+            For Each dcq As DataCommandQuery In m_DataCommandQueries
+                Dim blnDate As Boolean = strDate <> "" AndAlso (dcq.CreatedDate.Date = CDate(strDate).Date OrElse dcq.ModifiedDate.Date = CDate(strDate).Date)
+                Dim blnUser As Boolean = strUser <> "" AndAlso (InStr(dcq.CreatedBy, strUser, CompareMethod.Text) > 0 OrElse InStr(dcq.ModifiedBy, strUser, CompareMethod.Text) > 0)
+                If Me.optSearchOr.Checked Then
+                    If blnDate OrElse blnUser Then Call AddItemFromDataCommandQuery(dcq)
+                ElseIf (blnDate OrElse strDate = "") AndAlso (blnUser OrElse strUser = "") AndAlso (strDate <> "" OrElse strUser <> "") Then
+                    Call AddItemFromDataCommandQuery(dcq)
+                End If
+            Next
+        End If
+        Search = Me.lsvItems.Items.Count > 0
+        Me.ItemsToolStripStatusLabel.Text = If(Search, If(strOnFound <> "", strOnFound, Me.lsvItems.Items.Count & " Items"), If(strOnNotFound <> "", strOnNotFound, "0 Items"))
 
     End Function
 
@@ -169,6 +203,12 @@ Partial Public Class frmSearchDataQueries
     End Function
 
     Public Function EditDataCommandQuery() As Boolean
+        ' The chosen query, in the query designer.
+        If Me.lsvItems.SelectedItem Is Nothing Then Return False
+        m_datDataCmdQuery = DirectCast(Me.lsvItems.SelectedItem.Tag, DataCommandQuery)
+        Dim designer As New DataQueryDesignerForm
+        designer.DataCommand = m_datDataCmdQuery
+        designer.Show(Me)
         EditDataCommandQuery = True
     End Function
 
@@ -179,6 +219,7 @@ Partial Public Class frmSearchDataQueries
     End Sub
 
     Private Sub UpdateDataStoreConnection()
+        m_AppStore = AppData.DataAssetStore
     End Sub
 #End Region
 
@@ -393,22 +434,10 @@ Partial Public Class frmSearchDataQueries
     End Sub
 
     Private Sub txtReference_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtReference.TextChanged
-        If MsgBox("Your Name:  " & Me.txtDate.SelectionStart & vbCrLf &
-               "Your Reference number:  " & Me.txtDate.SelectionLength, MsgBoxStyle.Critical) = MsgBoxResult.Ok Then
-
-        Else
-
-        End If
 
     End Sub
 
     Private Sub txtName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtName.TextChanged
-        If MsgBox("Your Name:  " & Me.txtDate.SelectionStart & vbCrLf &
-               "Your Reference number:  " & Me.txtDate.SelectionLength, MsgBoxStyle.Critical) = MsgBoxResult.Ok Then
-
-        Else
-
-        End If
     End Sub
 
     Private Sub lblDate_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblDate.Validated

@@ -109,4 +109,53 @@ Public Class Issue30ToolWindowsTests
         Assert.NotNull(OpenedForm(Of ReportViewerDialog)())
     End Sub
 
+    <Fact>
+    Public Sub SearchFindsTheStoresQueriesByDateAndUserAndOpensTheChosenOne()
+        Dim store = AppData.DataAssetStore
+        If store.DataCommandQueries Is Nothing Then store.DataCommandQueries = New MIROVAN.DataAssetEngine.DataCommandQueries
+        Dim day As New Date(2026, 12, 15)
+        Dim queries = {
+            New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "a", .CommandFile = Path.Combine(Folder, "orders.sql"), .CreatedBy = "ann", .CreatedDate = day},
+            New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "b", .CommandFile = Path.Combine(Folder, "stock.sql"), .CreatedBy = "bob", .CreatedDate = day.AddDays(-3), .ModifiedBy = "ann", .ModifiedDate = day},
+            New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "c", .CommandFile = Path.Combine(Folder, "people.sql"), .CreatedBy = "bob", .CreatedDate = day.AddDays(-9)}}
+        For Each query In queries
+            store.DataCommandQueries.Add(query)
+        Next
+        Try
+            AppUI.ShowSearchDataQueries()
+            Dim search As frmSearchDataQueries = AppUI.SearchDataQueries
+            Dim list As ListView = Member(Of Object)(search, "lsvItems").ListView
+            Dim names As Func(Of String()) = Function() list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray()
+            Dim status As ToolStripItem = Member(Of ToolStripItem)(search, "ItemsToolStripStatusLabel")
+
+            Member(Of TextBox)(search, "txtDate").Text = day.ToShortDateString()
+            Member(Of TextBox)(search, "txtExecutedBy").Text = "ANN"
+            Member(Of Button)(search, "cmdSearch").PerformClick()
+            Assert.Equal({"orders.sql", "stock.sql"}, names())
+            Assert.Equal("2 Items", status.Text)
+
+            Member(Of TextBox)(search, "txtExecutedBy").Text = "bob"
+            Member(Of Button)(search, "cmdSearch").PerformClick()
+            Assert.Equal({"stock.sql"}, names())
+            Member(Of RadioButton)(search, "optSearchOr").Checked = True
+            Member(Of Button)(search, "cmdSearch").PerformClick()
+            Assert.Equal({"orders.sql", "people.sql", "stock.sql"}, names())
+
+            Member(Of TextBox)(search, "txtDate").Text = "not a date"
+            Member(Of Button)(search, "cmdSearch").PerformClick()
+            Assert.Empty(names())
+            Assert.Equal("Not a date: not a date", status.Text)
+
+            Member(Of TextBox)(search, "txtDate").Text = ""
+            Member(Of Button)(search, "cmdSearch").PerformClick()
+            list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "people.sql").Selected = True
+            search.EditDataCommandQuery()
+            Assert.Same(queries(2), OpenedForm(Of DataQueryDesignerForm)().DataCommand)
+        Finally
+            For Each query In queries
+                store.DataCommandQueries.Remove(query)
+            Next
+        End Try
+    End Sub
+
 End Class
