@@ -164,6 +164,7 @@ Public Class Issue23IndigoDRDTests
                 Assert.Equal({"Sales", "Staff"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
                 Assert.Equal("Staff by age", list.Items(1).SubItems(1).Text)
                 Assert.Equal("2 reports", manager.ItemsCountToolStripStatusLabel.Text)
+                Assert.Equal("Postgre", manager.StoreNameToolStripStatusLabel.Text)
 
                 list.Items(1).Selected = True
                 manager.OpenItemToolStripButton.PerformClick()

@@ -167,16 +167,16 @@ Public Class ReportManagementTools
     End Sub
 
     ''' <summary>
-    ''' The status bar names the data store and this computer.
+    ''' The status bar names the data store (by its kind where it has no name) and this computer.
     ''' </summary>
     Private Sub UpdateStoreDescription()
-        StoreNameToolStripStatusLabel.Text = ReportStore.Name
+        StoreNameToolStripStatusLabel.Text = If(String.IsNullOrEmpty(ReportStore.Name), ReportStore.DataSourceType.ToString(), ReportStore.Name)
         ComputerNameToolStripStatusLabel.Text = Environment.MachineName
     End Sub
 
     ''' <summary>
     ''' One list item per report of the store: its name, description, type and when it was last
-    ''' changed; the item keeps its report.
+    ''' changed (blank when never); the item keeps its report.
     ''' </summary>
     Private Sub UpdateResults()
         lsvItems.BeginUpdate()
@@ -186,7 +186,7 @@ Public Class ReportManagementTools
                 Dim item As New ListViewItem(report.ReportName, 0)
                 item.SubItems.Add(report.Description)
                 item.SubItems.Add(report.ReportType.ToString())
-                item.SubItems.Add(report.ModifiedDate.ToString("g"))
+                item.SubItems.Add(If(report.ModifiedDate = Date.MinValue, "", report.ModifiedDate.ToString("g")))
                 item.Tag = report
                 lsvItems.Items.Add(item)
             Next
