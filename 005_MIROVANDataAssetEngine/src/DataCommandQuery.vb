@@ -914,7 +914,11 @@ Imports SXS = System.Xml.Serialization
 
             m_resultsDSC = New DataEngine.Core.DataSource(m_datasource, ConnectionString)
             If m_resultsDSC.Open() Then Return True
-            DoDataSetError(New InvalidOperationException("The Data Source could not be opened: " & If(m_resultsDSC.IsDataBase, m_resultsDSC.Location & " " & m_resultsDSC.Name, ConnectionString)))
+            If m_datasource = DataEngine.Core.DataSourceTypes.None Then
+                DoDataSetError(New InvalidOperationException("The Data Command Query has no Data Source."))
+            Else
+                DoDataSetError(New InvalidOperationException("The Data Source could not be opened: " & If(m_resultsDSC.IsDataBase, m_resultsDSC.Location & " " & m_resultsDSC.Name, ConnectionString)))
+            End If
             Return False
         End Function
 

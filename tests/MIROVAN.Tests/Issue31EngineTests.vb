@@ -109,6 +109,9 @@ Public Class Issue31EngineTests
 
         Dim empty As New DataCommandQuery(DataSourceTypes.CSV, OrdersCsv())
         Assert.False(empty.Execute())
+        Dim noSource As New DataCommandQuery() With {.CommandText = "SELECT 1"}
+        Assert.False(noSource.Execute())
+        Assert.Contains("no Data Source", noSource.ExecuteError)
         Assert.True(empty.Test())
     End Sub
 
