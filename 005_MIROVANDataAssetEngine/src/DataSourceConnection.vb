@@ -54,11 +54,11 @@ Public Class DataSourceConnection
 	End Sub
 	Sub New(ByVal vType As DataSourceTypes)
 		MyBase.New()
-		SetDBConnection(vType)
+		Builder = New DataConnectionBuilder(vType)
+		DataSourceType = vType
 	End Sub
 	Sub New(ByVal vType As DataSourceTypes, ByVal vDBA As String)
-		MyBase.New()
-		SetDBConnection(vType, vDBA)
+		MyClass.New(vType)
 		ConnectionString = vDBA
 	End Sub
 #End Region
@@ -433,7 +433,8 @@ Public Class DataSourceConnection
 		ID = GetRowDataValue(NameOf(ID), ID)
 		GUID = GetRowDataValue(NameOf(GUID), GUID)
 		' The source's type is kept by its name.
-		DbSourceType = CType([Enum].Parse(GetType(DataEngine.Core.DataSourceTypes), GetRowDataValue(NameOf(DataSourceType), GetDBTypeName())), DataEngine.Core.DataSourceTypes)
+		If Builder Is Nothing Then Builder = New DataConnectionBuilder()
+		DataSourceType = CType([Enum].Parse(GetType(DataEngine.Core.DataSourceTypes), GetRowDataValue(NameOf(DataSourceType), GetDBTypeName())), DataEngine.Core.DataSourceTypes)
 	End Sub
 #End Region
 

@@ -209,6 +209,7 @@ Public Class Issue31EngineTests
             Assert.True(loaded.DataOutputs.Single().SaveResultCSV)
             Assert.Equal("shop", loaded.DataSources.Single().GetDataName())
             Assert.Equal(MariaDBConnection, loaded.DataSources.Single().ConnectionString)
+            Assert.Equal(DataSourceTypes.MySQL, loaded.DataSources.Single().DataSourceType)
             Assert.Equal("Month", loaded.DataQueryFolders.Single().FolderName)
             Assert.Equal(1, loaded.GetActiveSchedulesCount())
 
