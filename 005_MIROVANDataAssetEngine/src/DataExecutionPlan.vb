@@ -178,6 +178,7 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
     <NonSerialized()> Private _DataOutputItems As DataOutputItems
     <NonSerialized()> Private _PlanItems As DataExecutionPlanItems
     <NonSerialized()> Private _DataCommands As DataCommandQueries
+    <NonSerialized()> Private _ResultDataSet As DataSet     ' the tables the last run's queries gave
 
     Private _ResultData As MIROVAN.DataEngine.Core.DataClass    ' Caveat: the Report Engine needs to set these values
     Private _ExecuteState As ExecuteStatus                  ' Ie: the SMTP / SMS / Notifier Classes.
@@ -2263,21 +2264,29 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
     ''' Returns the XQuery Text or Encrypts the XQuery file and xquery file and returns the encrypted string
     ''' </summary>
     Public Function GetXQuery() As String
-        Return ""
+        Return GetScriptText(_XQuerySource, _XQueryText, _XQueryFile)
+    End Function
+
+    ''' <summary>
+    ''' A script's text: the shared file's where it is kept in one, else the plan's own.
+    ''' </summary>
+    Private Shared Function GetScriptText(ByVal Source As DataStore.ResourceSources, ByVal Text As String, ByVal FileName As String) As String
+        If Source = DataStore.ResourceSources.Shared_File Then Return File.ReadAllText(FileName)
+        Return Text
     End Function
 
     ''' <summary>
     ''' Returns the XSLT Text or Encrypts the XQuery file and xquery file and returns the encrypted string
     ''' </summary>
     Public Function GetXSLT() As String
-        Return ""
+        Return GetScriptText(_XSLTSource, _XSLTText, _XSLTFile)
     End Function
 
     ''' <summary>
     ''' Returns the Python Text or Encrypts the XQuery file and xquery file and returns the encrypted string
     ''' </summary>
     Public Function GetPython() As String
-        Return ""
+        Return GetScriptText(_PythonSource, _PythonText, _PythonFile)
     End Function
 
     Private Sub EncryptScripts()
@@ -2299,8 +2308,19 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
     ''' </summary>
     Public Function Check(ByVal DataCommandQueries As DataCommandQueries) As Boolean
 
-
-        Return True
+        ' Each query's command is checked; each that fails is logged.
+        If DataCommandQueries Is Nothing OrElse DataCommandQueries.Count = 0 Then
+            WriteLog("The Data Execution Plan has no Data Command Query.", "", DataCommandLog.LogLevels.Log_Warning)
+            Return False
+        End If
+        Dim Checked As Boolean = True
+        For Each Query As DataCommandQuery In DataCommandQueries
+            If Not Query.Check() Then
+                Checked = False
+                WriteLog(Query.QueryName & ": " & Query.ExecuteError, "", DataCommandLog.LogLevels.Log_Error)
+            End If
+        Next
+        Return Checked
 
     End Function
 
@@ -2319,15 +2339,109 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
     End Function
     Public Function Test(ByVal DataCommandQueries As DataCommandQueries, Optional ByVal TestAll As Boolean = False) As Boolean
 
-        Return True
+        Return Execute(TestAll, True, DataCommandQueries)
 
     End Function
 
     ''' <summary>
     ''' Executes the Data Plan for testing
     ''' </summary>
+    ''' <remarks>
+    ''' Runs the plan's queries in the order of its items (all of them where ExecuteAll is set or
+    ''' the plan has no items), then its XQuery, Python script and process; unless TestOnly the
+    ''' result goes to the plan's outputs and log. False when there is no query or one fails.
+    ''' </remarks>
     Public Function Execute(Optional ByVal ExecuteAll As Boolean = False, Optional ByVal TestOnly As Boolean = False, Optional ByVal DataCommandQueries As DataCommandQueries = Nothing) As Boolean
-        Return True
+        If _BusyState OrElse _DisableExecution OrElse _Cancelled Then Return False
+
+        If (_DataOutputItems Is Nothing) Then
+            _DataOutputItems = New DataOutputItems(Me)
+        End If
+        SetBusy()
+        _ExecuteError = Nothing
+        _Progress = 0
+        _StartTimeDate = System.DateTime.Now
+        _StartTime = _StartTimeDate.ToString
+        _ResultDataSet = New DataSet(If(String.IsNullOrEmpty(_ResultDataName), "DataExecutionPlan", _ResultDataName))
+        OnExecute(If(TestOnly, ExecuteStatus.Testing_Data_Plan.Status, ExecuteStatus.Executing_Data_Plan.Status), Me.PlanName)
+
+        Try
+            Dim Queries As List(Of DataCommandQuery) = GetExecuteQueries(If(DataCommandQueries, Me.DataCommandQueries), ExecuteAll)
+            If Queries.Count = 0 Then Throw New InvalidOperationException("The Data Execution Plan has no Data Command Query to execute.")
+
+            For Index As Integer = 0 To Queries.Count - 1
+                If _Cancelled Then Exit For
+                _DataCommandQuery = Queries(Index)
+                Me.Progress = Index * 100 \ Queries.Count
+                OnExecute(ExecuteStatus.Executing.Status, "Executing " & _DataCommandQuery.QueryName)
+                If Not _DataCommandQuery.Execute() Then Throw New InvalidOperationException(_DataCommandQuery.QueryName & ": " & _DataCommandQuery.ExecuteError)
+                AddResultData(_DataCommandQuery)
+                If _EnableSnapShot AndAlso Not TestOnly Then
+                    Dim Snapshot As New DataCommandSnapshot() With {.DataCommandQueryID = _DataCommandQuery.ID, .CommandText = _DataCommandQuery.GetDataCommand(),
+                                                                   .ResultXML = _DataCommandQuery.ResultXML, .ResultXSD = _DataCommandQuery.ResultXSD}
+                    Snapshot.SaveSnapshot()
+                End If
+                OnExecute(ExecuteStatus.Executing.Status, _DataCommandQuery.QueryName & ": " & _DataCommandQuery.ResultRows & " rows")
+            Next
+
+            ExecuteDevice()
+            ExecuteDataScript()
+            ExecuteProcess()
+
+            If Not TestOnly Then WriteDataOutputs(True)
+        Catch ex As Exception
+            EndExecute(ex)
+        End Try
+
+        PostCleanup()
+        OnExecute(If(HasError, ExecuteStatus.Finished_Execute_With_Error.Status, ExecuteStatus.Finished_Execute.Status), If(HasError, ExecuteError, GetResultRows() & " rows"))
+        If Not TestOnly AndAlso Not HasError Then WriteLog("Executed: " & GetResultRows() & " rows")
+        RaiseEvent Executed(Me, New ExecutedEventArgs)
+        Return Not HasError
+    End Function
+
+    ''' <summary>
+    ''' The queries to run, in the order of the plan's (enabled) items; all of them where the plan
+    ''' has no items. Without queries the plan's items name queries of the data store.
+    ''' </summary>
+    Private Function GetExecuteQueries(ByVal DataCommandQueries As DataCommandQueries, ByVal ExecuteAll As Boolean) As List(Of DataCommandQuery)
+        Dim HasItems As Boolean = _PlanItems IsNot Nothing AndAlso _PlanItems.Count > 0
+        If DataCommandQueries Is Nothing AndAlso HasItems Then
+            Dim Store As New DataStore
+            Store.Initialize()
+            Store.LoadDataCommandQueries()
+            DataCommandQueries = Store.DataCommandQueries
+        End If
+        If DataCommandQueries Is Nothing Then Return New List(Of DataCommandQuery)
+        Dim All As List(Of DataCommandQuery) = DataCommandQueries.Cast(Of DataCommandQuery).ToList()
+        If Not HasItems Then Return All
+        Return (From Item As DataExecutionPlanItem In _PlanItems Where ExecuteAll OrElse Item.IsEnabled Order By Item.ExecutionOrder
+                Select All.FirstOrDefault(Function(q) q.GUID = Item.DataCommandQueryGUID)).Where(Function(q) q IsNot Nothing).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Adds the tables of the query's result to the plan's; a table whose name is taken is named
+    ''' after its query.
+    ''' </summary>
+    Private Sub AddResultData(ByVal Query As DataCommandQuery)
+        Dim Data As DataSet = TryCast(Query.ResultData, DataSet)
+        If Data Is Nothing Then Return
+        For Each Table As DataTable In Data.Tables
+            Dim Copy As DataTable = Table.Copy()
+            If _ResultDataSet.Tables.Contains(Copy.TableName) Then Copy.TableName = If(String.IsNullOrEmpty(Query.QueryName), Copy.TableName, Query.QueryName)
+            Dim Number As Integer = 1
+            Dim Name As String = Copy.TableName
+            While _ResultDataSet.Tables.Contains(Copy.TableName)
+                Number += 1
+                Copy.TableName = Name & Number
+            End While
+            _ResultDataSet.Tables.Add(Copy)
+        Next
+    End Sub
+
+    Private Function GetResultRows() As Integer
+        If _ResultDataSet Is Nothing Then Return 0
+        Return _ResultDataSet.Tables.Cast(Of DataTable).Sum(Function(t) t.Rows.Count)
     End Function
 
 #Region "Execute DataPlan Helpers"
@@ -2336,20 +2450,43 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
     ''' Executes the post process cleanup code
     ''' </summary>
     Private Sub PostCleanup()
-
+        _DataCommandQuery = Nothing
+        SetBusy(False)
     End Sub
 
     ''' <summary>
     ''' Executes the DataDevice for Testing (LoadDevice, TestDevice, etc..)
     ''' </summary>
+    ''' <remarks>The plan's XQuery runs over its result XML; what it gives becomes the result.</remarks>
     Private Function ExecuteDevice() As Boolean
+        If Not _XQueryEnabled OrElse Not HasOutputData() Then Return True
+        Dim Query As String = GetXQuery()
+        If String.IsNullOrEmpty(Query) Then Return True
+        OnExecute(ExecuteStatus.Executing.Status, "XQuery")
+        Dim Document As New XmlDocument
+        Document.LoadXml(_ResultDataSet.GetXml())
+        Dim Result As XmlNode = XQueryProcessor.Run(Query, Document)
+        Dim Data As New DataSet(_ResultDataSet.DataSetName)
+        Data.ReadXml(New XmlNodeReader(Result))
+        _ResultDataSet = Data
         Return True
     End Function
 
     ''' <summary>
     ''' Executes the Data Script in Test Mode without Saving the Result Data
     ''' </summary>
+    ''' <remarks>The plan's Python script runs with the result tables as "data"; what it prints goes to the status.</remarks>
     Private Function ExecuteDataScript() As Boolean
+        If Not _PythonEnabled Then Return True
+        Dim Script As String = GetPython()
+        If String.IsNullOrEmpty(Script) Then Return True
+        OnExecute(ExecuteStatus.Executing.Status, "Python")
+        Using Host As New PythonScriptHost()
+            Host.RegisterVariable("data", _ResultDataSet)
+            Host.Execute(Script)
+            Dim Output As String = Host.GetOutput()
+            If Output.Length > 0 Then OnExecute(ExecuteStatus.Executing.Status, Output.TrimEnd())
+        End Using
         Return True
     End Function
 
@@ -2357,6 +2494,14 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
     ''' Executes a System Script or Process 
     ''' </summary>
     Private Function ExecuteProcess() As Boolean
+        If Not _ExecuteScript OrElse String.IsNullOrEmpty(_ScriptFile) Then Return True
+        OnExecute(ExecuteStatus.Executing.Status, _ScriptFile)
+        Using Started As Process = Process.Start(New ProcessStartInfo(_ScriptFile, If(_ScriptArguments, "")) With {.UseShellExecute = False})
+            If _ScriptWait Then
+                Started.WaitForExit()
+                If Started.ExitCode <> 0 Then WriteLog(_ScriptFile & " exited with " & Started.ExitCode, "", DataCommandLog.LogLevels.Log_Warning)
+            End If
+        End Using
         Return True
     End Function
 
@@ -2512,7 +2657,7 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
     ''' Returns true when the Execute or Test has Output Data to be Displayed
     ''' </summary>
     Public Function HasOutputData() As Boolean
-        Return False
+        Return _ResultDataSet IsNot Nothing AndAlso _ResultDataSet.Tables.Count > 0
     End Function
 
 #End Region
@@ -2535,20 +2680,88 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
 #Region " Execution Results Methods"
 
 #Region " Data Output Result Methods "
+    ''' <summary>
+    ''' Writes the result to the plan's own result files, then to each of its enabled data outputs
+    ''' (kept in the data store) in their order.
+    ''' </summary>
     Public Sub WriteDataOutputs(Optional ByVal WithStatus As Boolean = False)
+        If Not HasOutputData() Then Return
+        WriteResultDataXML()
+        WriteResultDataJSon()
+        WriteResultDataXLSX()
 
+        If _DataOutputItems Is Nothing OrElse _DataOutputItems.GetEnabledCount = 0 Then Return
+        Dim Outputs As New DataOutputs
+        Outputs.LoadAll()
+        For Each Item As DataOutputItem In _DataOutputItems.Where(Function(i) i.Enabled).OrderBy(Function(i) i.ExecutionOrder)
+            Dim Output As DataOutput = Outputs.FirstOrDefault(Function(o) o.GUID = Item.DataOutputGUID)
+            If Output Is Nothing Then
+                WriteLog("Data Output not found: " & Item.DataOutputGUID, "", DataCommandLog.LogLevels.Log_Warning)
+                Continue For
+            End If
+            If WithStatus Then OnExecute(ExecuteStatus.Saving_Data_Plan.Status, Output.OutputName)
+            With Output
+                If .SaveResultXML Then WriteResultXML(GetOutputPath(.SaveResultXMLOption, .SaveResultXMLLocation, ".xml"), .SaveResultXSD)
+                If .SaveResultJSon Then File.WriteAllText(GetOutputPath(.SaveResultJSonOption, .SaveResultJSonLocation, ".json"), Newtonsoft.Json.JsonConvert.SerializeObject(_ResultDataSet, Newtonsoft.Json.Formatting.Indented))
+                If .SaveResultCSV Then File.WriteAllText(GetOutputPath(.SaveResultCSVOption, .SaveResultCSVLocation, ".csv"), GetResultCSV(.SaveResultCSVTableName))
+                If .SaveResultXLSX Then WriteResultXLSX(GetOutputPath(.SaveResultXLSXOption, .SaveResultXLSXLocation, ".xlsx"))
+            End With
+        Next
     End Sub
 
-    Public Sub WriteResultDataXML()
+    ''' <summary>
+    ''' The file to write: the location itself, or the plan's name in the location's folder.
+    ''' </summary>
+    Private Function GetOutputPath(ByVal SaveOption As DataQuery.SaveResultOptions, ByVal Location As String, ByVal Extension As String) As String
+        If SaveOption = DataQuery.SaveResultOptions.Data_Output_Directory Then Return Path.Combine(Location, If(String.IsNullOrEmpty(PlanName), "DataExecutionPlan", PlanName) & Extension)
+        Return Location
+    End Function
 
+    Private Sub WriteResultXML(ByVal FilePath As String, ByVal WithSchema As Boolean)
+        _ResultDataSet.WriteXml(FilePath)
+        If WithSchema Then _ResultDataSet.WriteXmlSchema(Path.ChangeExtension(FilePath, ".xsd"))
+    End Sub
+
+    Private Sub WriteResultXLSX(ByVal FilePath As String)
+        Using Book As New ClosedXML.Excel.XLWorkbook()
+            For Each Table As DataTable In _ResultDataSet.Tables
+                ' A sheet of the table's name; its Excel table is named apart, as a sheet name may read as a cell.
+                Book.Worksheets.Add(Table.TableName).Cell(1, 1).InsertTable(Table, "Table_" & Table.TableName)
+            Next
+            Book.SaveAs(FilePath)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The result table (the first where none is named) as CSV, by the plan's CSV settings.
+    ''' </summary>
+    Private Function GetResultCSV(Optional ByVal TableName As String = "") As String
+        Dim Table As DataTable = If(String.IsNullOrEmpty(TableName) OrElse Not _ResultDataSet.Tables.Contains(TableName), _ResultDataSet.Tables(0), _ResultDataSet.Tables(TableName))
+        Dim Separator As String = If(_ResultCSVTabDelimited, vbTab, If(_ResultCSVSeparator = Nothing, ",", _ResultCSVSeparator.ToString))
+        Dim Qualifier As String = If(_ResultCSVTextQualifier = Nothing, ControlChars.Quote, _ResultCSVTextQualifier.ToString)
+        Dim Field As Func(Of Object, String) = Function(v)
+                                                   Dim Text As String = Convert.ToString(v, Globalization.CultureInfo.InvariantCulture)
+                                                   If Text.Contains(Separator) OrElse Text.Contains(Qualifier) OrElse Text.Contains(vbLf) Then Text = Qualifier & Text.Replace(Qualifier, Qualifier & Qualifier) & Qualifier
+                                                   Return Text
+                                               End Function
+        Dim CSV As New StringBuilder
+        If _ResultCSVWithHeader Then CSV.AppendLine(String.Join(Separator, Table.Columns.Cast(Of DataColumn).Select(Function(c) Field(c.ColumnName))))
+        For Each Row As DataRow In Table.Rows
+            CSV.AppendLine(String.Join(Separator, Row.ItemArray.Select(Field)))
+        Next
+        Return CSV.ToString
+    End Function
+
+    Public Sub WriteResultDataXML()
+        If _SaveResultXML AndAlso HasOutputData() Then WriteResultXML(GetOutputPath(_SaveResultXMLOption, _SaveResultXMLLocation, ".xml"), _SaveResultXSD)
     End Sub
 
     Public Sub WriteResultDataJSon()
-
+        If _SaveResultJSon AndAlso HasOutputData() Then File.WriteAllText(GetOutputPath(_SaveResultJSonOption, _SaveResultJSonLocation, ".json"), Newtonsoft.Json.JsonConvert.SerializeObject(_ResultDataSet, Newtonsoft.Json.Formatting.Indented))
     End Sub
 
     Public Sub WriteResultDataXLSX()
-
+        If _SaveResultXLSX AndAlso HasOutputData() Then WriteResultXLSX(GetOutputPath(_SaveResultXLSXOption, _SaveResultXLSXLocation, ".xlsx"))
     End Sub
 
     Public Function GetRSSReportURI() As DataURIBuilder
@@ -2613,8 +2826,25 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
 
 #Region "Data Execution Log Methods"
 
+    ''' <summary>
+    ''' Adds an entry (the fields of a DataExecutionPlanLog) to the log file in the plan's data
+    ''' folder, where the plan's log is enabled.
+    ''' </summary>
     Public Sub WriteLog(ByVal ErrorMessage As String, ByVal StackTrace As String, ByVal Level As DataCommandLog.LogLevels, ByVal StartTime As DateTime, ByVal FinishTime As DateTime)
-
+        If Not _EnableLog Then Return
+        If String.IsNullOrEmpty(Me.GUID) Then Me.GUID = System.Guid.NewGuid().ToString()
+        Dim LogFile As String = DataFile(Me.GUID, "DataExecutionPlanLog")
+        Dim Log As XDocument = If(File.Exists(LogFile), XDocument.Load(LogFile), New XDocument(New XElement("DataExecutionPlanLog")))
+        Log.Root.Add(New XElement("Entry",
+                                  New XElement("PlanName", Me.PlanName),
+                                  New XElement("LocalComputer", System.Environment.MachineName),
+                                  New XElement("Message", ErrorMessage),
+                                  New XElement("Details", StackTrace),
+                                  New XElement("LogLevel", Level.ToString),
+                                  New XElement("ExecutedBy", System.Environment.UserName),
+                                  New XElement("ExecutionStart", StartTime),
+                                  New XElement("ExecutionFinish", FinishTime)))
+        Log.Save(LogFile)
     End Sub
 
     ''' <summary>

@@ -35,6 +35,12 @@ Public Class DataOutputs
     End Sub
 
     Public Function LoadAll() As Boolean
+        ' The outputs of the data store.
+        Dim store As New DataStore
+        store.Initialize()
+        If Not store.LoadDataOutputs() Then Return False
+        Me.Clear()
+        Me.AddRange(store.DataOutputs)
         Return True
     End Function
 

@@ -570,14 +570,41 @@ End Class
 
     Public Function IsScheduleDue() As Boolean
 
-        Return True
+        Return IsScheduleDue(Now)
 
     End Function
 
 
     Public Function IsScheduleDue(ByVal ondatetime As Date) As Boolean
 
-        Return True
+        ' A disabled schedule is never due; nor is one before its start or after its end.
+        If Not Enabled OrElse ondatetime < StartTime Then Return False
+        If EndTimeEnabled AndAlso ondatetime > EndTime Then Return False
+
+        ' Run once: due from its Run On date (else its start) until it has run.
+        If Task = ScheduleTasks.Schedule_Once Then
+            Return LastExecuted = Date.MinValue AndAlso ondatetime >= If(RunOn = Date.MinValue, StartTime, RunOn)
+        End If
+
+        ' Daily: only on the days ticked (every day where none is).
+        Dim days As Boolean() = {OnSun, OnMon, OnTue, OnWed, OnThu, OnFri, OnSat}
+        If days.Contains(True) AndAlso Not days(ondatetime.DayOfWeek) Then Return False
+
+        If Interval = ScheduleIntervals.Schedule_Period Then
+            ' Every X seconds, minutes or hours since it last ran.
+            If LastExecuted = Date.MinValue Then Return True
+            Dim every As TimeSpan
+            Select Case [Period]
+                Case SchedulePeriods.Schedule_Hours : every = TimeSpan.FromHours(EveryPeriod)
+                Case SchedulePeriods.Schedule_Minutes : every = TimeSpan.FromMinutes(EveryPeriod)
+                Case Else : every = TimeSpan.FromSeconds(EveryPeriod)
+            End Select
+            Return ondatetime >= LastExecuted.Add(every)
+        End If
+
+        ' At the time of day of Every Time, once a day.
+        Dim dueTime As Date = ondatetime.Date.Add(EveryTime.TimeOfDay)
+        Return ondatetime >= dueTime AndAlso LastExecuted < dueTime
 
     End Function
 
@@ -614,6 +641,12 @@ End Class
 
     Public Function LoadAll() As Boolean
 
+        ' The schedules of the data store.
+        Dim store As New DataStore
+        store.Initialize()
+        If Not store.LoadDataSchedules() Then Return False
+        Me.Clear()
+        Me.AddRange(store.DataSchedules)
         Return True
 
     End Function

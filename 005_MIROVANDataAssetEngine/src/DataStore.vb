@@ -214,14 +214,14 @@ Public Class DataStore
     ''' The store's database access over its connection (PostgreSQL or MariaDB/MySQL). On an empty
     ''' database it first makes the store's tables from the schema file of its server kind.
     ''' </summary>
-    Private Function GetStoreAccess() As DataAccessLayer
+    Friend Function GetStoreAccess() As DataAccessLayer
         If Not m_HasInitialized Then Initialize()
         Dim storeType As Global.MIROVAN.DataEngine.Core.DataSourceTypes = CType(CInt(DataSourceType), Global.MIROVAN.DataEngine.Core.DataSourceTypes)
         Dim dal As New DataAccessLayer(storeType, ConnectionString)
         If Not m_SchemaChecked Then
             Try
                 Dim kind As String = If(storeType = Global.MIROVAN.DataEngine.Core.DataSourceTypes.MySQL, "MySQL", "Postgre")
-                dal.AddParameter("@table_name", "data_command_queries")
+                dal.AddParameter("@table_name", "data_command_snapshots")
                 Dim count As Integer = Convert.ToInt32(dal.ExecuteScalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = " &
                                                                          If(kind = "MySQL", "DATABASE()", "current_schema()") & " AND table_name = @table_name"))
                 dal.ClearCommand()

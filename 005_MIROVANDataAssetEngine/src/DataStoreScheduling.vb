@@ -195,7 +195,15 @@ Public Class DataStoreScheduling : Inherits DataStore
     ''' <returns>Returns whether there is a schedule to execute</returns>
     ''' <remarks></remarks>
     Public Function CheckSchedule() As Boolean
+        Return GetDuePlans().Count > 0
+    End Function
 
+    ''' <summary>
+    ''' The store's execution plans whose schedule is due.
+    ''' </summary>
+    Private Function GetDuePlans() As List(Of DataExecutionPlan)
+        If DataExecutionPlans Is Nothing Then Return New List(Of DataExecutionPlan)
+        Return DataExecutionPlans.Where(Function(p) p.DataSchedule IsNot Nothing AndAlso p.DataSchedule.IsScheduleDue()).ToList()
     End Function
 
     ''' <summary>
@@ -204,21 +212,36 @@ Public Class DataStoreScheduling : Inherits DataStore
     ''' <param name="Value">Schedule enabled</param>
     ''' <remarks></remarks>
     Public Overloads Sub EnableScheduling(ByVal Value As Boolean)
-
+        If Not Value Then
+            DisableScheduling()
+            Return
+        End If
+        ' The schedules are checked once each CheckInterval; due plans run on the background worker.
+        If ExecuteBackgroundWorker Is Nothing Then ExecuteBackgroundWorker = New BackgroundWorker
+        If _ScheduleLog Is Nothing Then _ScheduleLog = New List(Of String)
+        If ScheduleCheckTimer Is Nothing Then
+            ScheduleCheckTimer = New Timers.Timer(CheckInterval)
+            AddHandler ScheduleCheckTimer.Elapsed, AddressOf ScheduleCheckTimer_Elapsed
+        End If
+        ScheduleCheckActive = True
+        _IsScheduling = True
+        ScheduleCheckTimer.Start()
     End Sub
 
     ''' <summary>
     ''' Enabled scheduling
     ''' </summary>
     Public Overloads Sub EnableScheduling()
-
+        EnableScheduling(True)
     End Sub
 
     ''' <summary>
     ''' Disables schedule
     ''' </summary>
     Public Overloads Sub DisableScheduling()
-
+        If ScheduleCheckTimer IsNot Nothing Then ScheduleCheckTimer.Stop()
+        ScheduleCheckActive = False
+        _IsScheduling = False
     End Sub
 
     ''' <summary>
@@ -228,7 +251,10 @@ Public Class DataStoreScheduling : Inherits DataStore
     ''' <param name="e">Timer elapsed event arguments</param>
     ''' <remarks></remarks>
     Private Overloads Sub ScheduleCheckTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs)
-
+        If Not ScheduleCheckActive OrElse ScheduleProcessExecuting OrElse ExecuteBackgroundWorker.IsBusy Then Return
+        If Not CheckSchedule() Then Return
+        ScheduleProcessExecuting = True
+        ExecuteBackgroundWorker.RunWorkerAsync(GetDuePlans())
     End Sub
 
     ''' <summary>
@@ -247,8 +273,18 @@ Public Class DataStoreScheduling : Inherits DataStore
     ''' <param name="sender">Sender object</param>
     ''' <param name="e">Do work event arguments</param>
     ''' <remarks></remarks>
-    Private Sub ScheduleBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-
+    Private Sub ScheduleBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles ExecuteBackgroundWorker.DoWork
+        ' Each due plan runs; its schedule records the run and the log gets a line for it.
+        For Each Plan As DataExecutionPlan In DirectCast(e.Argument, List(Of DataExecutionPlan))
+            Dim Executed As Boolean = Plan.Execute()
+            Plan.DataSchedule.LastExecuted = Now
+            Plan.DataSchedule.ExecutedCount += 1
+            SyncLock _ScheduleLog
+                _ScheduleLog.Add(Now.ToString & " " & Plan.PlanName & ": " & If(Executed, "Executed", Plan.ExecuteError))
+                If _SchedueLogMaxLines > 0 AndAlso _ScheduleLog.Count > _SchedueLogMaxLines Then _ScheduleLog.RemoveRange(0, _ScheduleLog.Count - _SchedueLogMaxLines)
+            End SyncLock
+            RaiseEvent ScheduleExecuted(Me, New ScheduleExecutedEventArguments)
+        Next
     End Sub
 
     ''' <summary>
@@ -257,8 +293,9 @@ Public Class DataStoreScheduling : Inherits DataStore
     ''' <param name="sender">Sender object</param>
     ''' <param name="e">Run worker completed event arguments</param>
     ''' <remarks></remarks>
-    Private Sub ScheduleBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
-
+    Private Sub ScheduleBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ExecuteBackgroundWorker.RunWorkerCompleted
+        ScheduleProcessExecuting = False
+        RaiseEvent ScheduleExecuteComplete(Me, New ScheduleExecuteCompleteEventArguments)
     End Sub
 
     ''' <summary>
@@ -267,7 +304,8 @@ Public Class DataStoreScheduling : Inherits DataStore
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function CanRunSchedules() As Boolean
-
+        ' One store schedules at a time.
+        Return Not _IsScheduling
     End Function
 
 #End Region

@@ -18,7 +18,10 @@ Public Class PythonFunctions
     ''' Returns a new list on every call, so a caller may change it without affecting later calls.
     ''' </summary>
     Public Shared Function GetFunctions() As List(Of String)
-        Return New List(Of String) From {"sqrt"}
+        ' The functions of the math module that the scripts' engine offers, by name.
+        Dim Engine As Microsoft.Scripting.Hosting.ScriptEngine = IronPython.Hosting.Python.CreateEngine()
+        Dim MathModule As Microsoft.Scripting.Hosting.ScriptScope = IronPython.Hosting.Python.ImportModule(Engine, "math")
+        Return MathModule.GetVariableNames().Where(Function(n) Not n.StartsWith("_") AndAlso Engine.Operations.IsCallable(MathModule.GetVariable(n))).OrderBy(Function(n) n).ToList()
     End Function
 
 End Class

@@ -27,6 +27,7 @@ Public Class PythonScriptHost
     Public Sub New()
         Me.FEng = Python.CreateEngine()
         Me.FScope = Me.FEng.CreateScope()
+        BuildTrace()
     End Sub
 
 
@@ -44,6 +45,7 @@ Public Class PythonScriptHost
 
     Public Function GetOutput() As String
         If (Not Me.FStream Is Nothing) Then
+            Me.SReader.Flush()
             Me.FStream.Flush()
             Return System.Text.Encoding.UTF8.GetString(Me.FStream.ToArray)
         Else
@@ -81,6 +83,8 @@ Public Class PythonScriptHost
     End Sub
 
     Private Sub BuildTrace()
+        ' What the scripts print is captured for GetOutput.
+        ScriptTrace()
     End Sub
 
     ''' <summary>
@@ -142,7 +146,13 @@ Public Class PythonScriptHost
         If (Script Is Nothing) Then Return False
         If (Script Is "") Then Return False
 
-        Return False
+        ' True when the script compiles; a syntax error makes it False.
+        Try
+            Me.FEng.CreateScriptSourceFromString(Script, SourceCodeKind.Statements).Compile()
+        Catch ex As SyntaxErrorException
+            Return False
+        End Try
+        Return True
     End Function
 
 End Class

@@ -38,12 +38,12 @@ Public Class XPath
     End Function
 
     ''' <summary>
-    ''' Nodes without an owner document count as missing; an XmlDocument itself has no owner
-    ''' document, so passing one returns False.
+    ''' Nodes without an owner document count as missing; an XmlDocument itself has none and is
+    ''' searched as it is.
     ''' </summary>
     Public Shared Function NodeExists(ByVal Node As XmlNode, ByVal ParamArray NodeNames() As String) As Boolean
         If Node Is Nothing Then Return False
-        If Node.OwnerDocument Is Nothing Then Return False
+        If Node.OwnerDocument Is Nothing AndAlso Not TypeOf Node Is XmlDocument Then Return False
 
         Dim NewNode As XmlNode = GetNodeItem(Node, NodeNames)
         If NewNode Is Nothing Then Return False
@@ -55,7 +55,7 @@ Public Class XPath
         Dim NodeKey As String = ""
         Dim AttrExists As Boolean = True
         For Each sNode As String In AttributeNames
-            NodeKey &= IIf(NodeKey = "", "", "," & Chr(254)) & """" & sNode & """"
+            NodeKey &= IIf(NodeKey = "", "", "/") & sNode
         Next
 
         AttrExists = AttrExists AndAlso (Not Attribute.SelectNodes("(" & NodeKey & ")").Count = 0)
@@ -69,7 +69,7 @@ Public Class XPath
     ''' </summary>
     Public Shared Function GetNodeItem(ByVal Node As XmlNode, ByVal ParamArray NodeNames() As String) As XmlNode
         If Node Is Nothing Then Return Nothing
-        If Node.OwnerDocument Is Nothing Then Return Nothing
+        If Node.OwnerDocument Is Nothing AndAlso Not TypeOf Node Is XmlDocument Then Return Nothing
 
         Dim sNode As String = ""
         For Each s As String In NodeNames
@@ -86,11 +86,11 @@ Public Class XPath
     ''' </summary>
     Public Shared Function GetNode(ByVal Node As XmlNode, ByVal ParamArray NodeNames() As String) As XmlNode
         If Node Is Nothing Then Return Nothing
-        If Node.OwnerDocument Is Nothing Then Return Nothing
+        If Node.OwnerDocument Is Nothing AndAlso Not TypeOf Node Is XmlDocument Then Return Nothing
 
         Dim NodeKey As String = ""
         For Each sNode As String In NodeNames
-            NodeKey &= IIf(NodeKey = "", "", "," & Chr(254)) & """" & sNode & """"
+            NodeKey &= IIf(NodeKey = "", "", "/") & sNode
         Next
 
         If TypeOf Node Is XmlElement Then
@@ -190,11 +190,11 @@ Public Class XPath
     End Function
 
     Public Shared Function GetNodeItemXML(ByVal Node As XmlNode, ByVal ParamArray NodeNames() As String) As String
-        Dim XMLString As String = GetNodeText(Node, NodeNames)
-        Dim XMLDoc As XmlDocument = CType(Node, XmlDocument)
-        Dim XMLNode As XmlNode = XMLDoc.SelectSingleNode("//")
+        ' The node item itself as XML; empty text when the path is missing.
+        Dim XMLNode As XmlNode = GetNodeItem(Node, NodeNames)
+        If XMLNode Is Nothing Then Return ""
 
-        Return ""
+        Return XMLNode.OuterXml
     End Function
 
     ''' <summary>
@@ -208,7 +208,10 @@ Public Class XPath
         Dim Parser As System.Text.RegularExpressions.Match = Regex.Match(Template, XPath)
         Dim mCapture As System.Text.RegularExpressions.Capture = Nothing
 
-        Return ""
+        ' The text the pattern captures last (its whole match where it has no group).
+        If Not Parser.Success Then Return ""
+        mCapture = Parser.Groups(Parser.Groups.Count - 1)
+        Return mCapture.Value
     End Function
 
     Public Shared Function Evaluate(ByVal Expression As XPathExpression, ByVal Navigator As XPathNavigator, Optional ByVal Document As XmlDocument = Nothing,
@@ -219,7 +222,10 @@ Public Class XPath
         If Navigator Is Nothing Then Return Nothing
 
         If (ReturnAsXml = True) Then
-            Dim Tis As String = ""
+            ' A node set comes back as the nodes' XML, one after another.
+            Dim Tis As Object = Navigator.Evaluate(Expression)
+            If Not TypeOf Tis Is XPathNodeIterator Then Return XPath.OutputAs(Tis)
+            Return String.Join("", CType(Tis, XPathNodeIterator).Cast(Of XPathNavigator).Select(Function(x As XPathNavigator) x.OuterXml))
         Else
             Return XPath.OutputAs(Navigator.Evaluate(Expression))
         End If
@@ -236,6 +242,10 @@ Public Class XPath
             Return String.Join("", n.Cast(Of XmlNode).Select(Function(x As XmlNode) x.OuterXml))
 
         End If
+        ' A node set from a navigator gives its nodes' text, one a line.
+        If TypeOf Value Is XPathNodeIterator Then
+            Return String.Join(vbLf, CType(Value, XPathNodeIterator).Cast(Of XPathNavigator).Select(Function(x As XPathNavigator) x.Value))
+        End If
 
         Return Xml.XmlConvert.ToString(Value)
 
@@ -251,6 +261,14 @@ Public Class XPath
 
     Public Shared Function Validate(ByVal XPath As String) As Boolean
 
+        ' True when the expression compiles.
+        Try
+            XPathExpression.Compile(XPath)
+        Catch ex As XPathException
+            Return False
+        Catch ex As ArgumentException
+            Return False
+        End Try
         Return True
     End Function
 

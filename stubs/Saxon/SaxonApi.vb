@@ -217,7 +217,12 @@ Namespace Saxon.Api
         Friend Overrides Sub Write(result As XdmValue)
             XmlDocument = New XmlDocument()
             Using writer As XmlWriter = XmlDocument.CreateNavigator().AppendChild()
+                ' A DOM document has one root: a result of several items (or of text) is held
+                ' under one "sequence" element.
+                Dim one As XdmNode = If(result.Count = 1, TryCast(result.First(), XdmNode), Nothing)
+                If one Is Nothing Then writer.WriteStartElement("sequence")
                 WriteTo(result, writer)
+                If one Is Nothing Then writer.WriteEndElement()
             End Using
         End Sub
     End Class

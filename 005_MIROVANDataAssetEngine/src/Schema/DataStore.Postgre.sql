@@ -1,8 +1,9 @@
--- Data asset store tables for PostgreSQL; the store runs this file when it opens an empty database.
-CREATE TABLE data_command_queries (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
-CREATE TABLE data_sources (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
-CREATE TABLE data_reports (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
-CREATE TABLE data_execution_plans (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
-CREATE TABLE data_outputs (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
-CREATE TABLE data_schedules (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
-CREATE TABLE data_folders (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), folder_type INTEGER NOT NULL, item_data TEXT, modified_date TIMESTAMP);
+-- Data asset store tables for PostgreSQL; the store runs this file when it opens a database that lacks its tables.
+CREATE TABLE IF NOT EXISTS data_command_queries (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
+CREATE TABLE IF NOT EXISTS data_sources (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
+CREATE TABLE IF NOT EXISTS data_reports (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
+CREATE TABLE IF NOT EXISTS data_execution_plans (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
+CREATE TABLE IF NOT EXISTS data_outputs (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
+CREATE TABLE IF NOT EXISTS data_schedules (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), item_data TEXT, modified_date TIMESTAMP);
+CREATE TABLE IF NOT EXISTS data_folders (item_guid VARCHAR(64) NOT NULL PRIMARY KEY, item_name VARCHAR(255), folder_type INTEGER NOT NULL, item_data TEXT, modified_date TIMESTAMP);
+CREATE TABLE IF NOT EXISTS data_command_snapshots (snapshot_id SERIAL PRIMARY KEY, data_command_query_id INTEGER NOT NULL, data_command_log_id INTEGER, command_text TEXT, result_xml TEXT, result_xsd TEXT, date_stamp TIMESTAMP);
