@@ -159,10 +159,12 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub HandleTreeViewSelection(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles DataQueriesTreeView.AfterSelect, DataSourcesTreeView.AfterSelect, DataReportsTreeView.AfterSelect, DataExecutionPlansTreeView.AfterSelect, DataOutputsTreeView.AfterSelect
-        ' The item a node holds becomes the current one of its kind; a query shows its text.
+        ' The item a node holds becomes the current one of its kind; a query shows its text and
+        ' runs on its own source.
         Dim item As Object = e.Node.Tag
         If TypeOf item Is MIROVAN.DataAssetEngine.DataCommandQuery Then
             DataCommandQuery = DirectCast(item, MIROVAN.DataAssetEngine.DataCommandQuery)
+            CurrentDataSourceConnection = Nothing
             CommandTextReport.Text = DataCommandQuery.CommandText
         ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataSourceConnection Then
             CurrentDataSourceConnection = DirectCast(item, MIROVAN.DataAssetEngine.DataSourceConnection)

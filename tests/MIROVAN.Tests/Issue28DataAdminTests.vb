@@ -46,15 +46,22 @@ Public Class Issue28DataAdminTests
     ''' Open or Save.
     ''' </summary>
     Private Sub AnswerFileDialog(ByVal fileName As String)
+        ' Mono's file dialog may first say that its start folder (the desktop) does not exist: that
+        ' box is closed, then the name typed and Open or Save pressed.
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,
             Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
-                If dialog Is Nothing Then Return
-                timer.Stop()
-                Dim controls As List(Of Control) = AllControls(dialog)
-                controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+                Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+                Dim box As Form = forms.LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+                Dim dialog As Form = forms.LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
+                If box IsNot Nothing Then
+                    AllControls(box).OfType(Of Button)().First().PerformClick()
+                ElseIf dialog IsNot Nothing Then
+                    Dim controls As List(Of Control) = AllControls(dialog)
+                    controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                    controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+                    timer.Stop()
+                End If
             End Sub
         timer.Start()
     End Sub
