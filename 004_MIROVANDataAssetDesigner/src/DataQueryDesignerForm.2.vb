@@ -489,6 +489,7 @@ Partial Public Class DataQueryDesignerForm
 
     Private Sub DataQueryDesignerForm_Load(ByVal e As Object, ByVal as1 As EventArgs) Handles Me.Load
         If DataQueryProject Is Nothing Then NewProject()
+        LoadDataCommand()
         txtCommandText.Text = CommandText
         If Not String.IsNullOrEmpty(ConnectionString) Then ConnectDataSource()
     End Sub
@@ -498,15 +499,47 @@ Partial Public Class DataQueryDesignerForm
         txtCommandText.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' Takes the source, connection and command of the query given, else of DataCommand.
+    ''' </summary>
     Private Sub LoadDataCommand(Optional ByVal e As MIROVAN.DataAssetEngine.DataCommandQuery = Nothing)
+        If e Is Nothing Then e = DataCommand
+        If e Is Nothing Then Return
+        DataSourceType = e.ResultDataType
+        ConnectionString = e.ConnectionString
+        CommandText = e.CommandText
     End Sub
 
     Private Sub CloseProject(ByVal e As Object, Optional ByRef as1 As Boolean = False)
     End Sub
 
+    ''' <summary>
+    ''' Takes the data source; a database is opened and its tables with their columns are listed.
+    ''' </summary>
     Private Sub ConnectDataSource()
         DataSourceNameTextBox.Text = ConnectionString
         ToolStripStatusConnected.Text = DataSourceType.ToString() & ": " & ConnectionString
+        Dim source As New MIROVAN.DataEngine.Core.DataSource(DataSourceType, ConnectionString)
+        If Not source.IsDataBase Then Return
+        If Not source.Open() Then
+            lblStatus.Text = "Error: the data source could not be opened."
+            txtMessageLog.Text &= lblStatus.Text & vbCrLf
+            Return
+        End If
+        Try
+            trvSchema.Nodes.Clear()
+            For Each table As DataRow In source.DBConnection.GetSchema("Tables").Rows
+                Dim name As String = CStr(table("table_name"))
+                If Not trvSchema.Nodes.ContainsKey(name) Then trvSchema.Nodes.Add(name, name)
+            Next
+            For Each column As DataRow In source.DBConnection.GetSchema("Columns").Rows
+                Dim node As TreeNode = trvSchema.Nodes(CStr(column("table_name")))
+                If node IsNot Nothing Then node.Nodes.Add(CStr(column("column_name")), CStr(column("column_name")) & " (" & CStr(column("data_type")) & ")")
+            Next
+            lblStatus.Text = String.Format("Connected: {0} table(s).", trvSchema.Nodes.Count)
+        Finally
+            source.Close()
+        End Try
     End Sub
 
     Private Sub DisconnectDataSource()
@@ -522,9 +555,13 @@ Partial Public Class DataQueryDesignerForm
     ''' </summary>
     Private Sub ExecuteQuery()
         CommandText = txtCommandText.Text
-        Dim query As New DataAssetEngine.DataCommandQuery(DataSourceType, ConnectionString)
+        ' The query given keeps the command when it runs on the same source; else a new one runs.
+        Dim query As DataAssetEngine.DataCommandQuery = DataCommand
+        If query Is Nothing OrElse query.ResultDataType <> DataSourceType OrElse query.ConnectionString <> ConnectionString Then
+            query = New DataAssetEngine.DataCommandQuery(DataSourceType, ConnectionString)
+            DataCommand = query
+        End If
         query.CommandText = CommandText
-        DataCommand = query
         If query.Execute() AndAlso TypeOf query.ResultData Is DataSet Then
             Dim ds As DataSet = DirectCast(query.ResultData, DataSet)
             bindingSource.DataSource = ds
@@ -546,6 +583,14 @@ Partial Public Class DataQueryDesignerForm
 
     Private Sub btnExecute_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click, QueryExecuteToolStripMenuRun.Click
         ExecuteQuery()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the XQuery designer on the XML of the result.
+    ''' </summary>
+    Private Sub ToolsItemXQueryDesigner_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles ToolsItemXQueryDesigner.Click, btnXQuery.Click, XQueryOpenToolStripMenuItem.Click
+        Dim designer As New XQueryDesignerForm With {.DataXML = DataXML}
+        designer.Show(Me)
     End Sub
 
     ''' <summary>

@@ -248,6 +248,35 @@ Partial Public Class XQueryDesignerForm
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Checks that the query of the editor compiles, without running it.
+    ''' </summary>
+    Private Sub btnCheckXQuery_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCheckXQuery.Click
+        Try
+            System.Xml.XPath.XPathExpression.Compile(txtCommandText.Text)
+            lblStatus.Text = "The query is valid."
+        Catch ex As Exception
+            lblStatus.Text = "Error: " & ex.Message
+        End Try
+        txtMessageLog.Text &= lblStatus.Text & vbCrLf
+    End Sub
+
+    ''' <summary>
+    ''' Shows the path of the node selected in the data tree; Insert XPath adds it to the query.
+    ''' </summary>
+    Private Sub XmlDataTree_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles XmlDataTree.AfterSelect
+        Dim node As TreeNode = If(e.Node.Nodes.Count = 0 AndAlso e.Node.Parent IsNot Nothing, e.Node.Parent, e.Node)
+        txtXPath.Text = "/" & node.FullPath & If(node Is e.Node, "", "/text()")
+    End Sub
+
+    Private Sub InsertXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertXPathXMLTreeViewContextMenu.Click, InsertXPathToolStripMenuItem.Click
+        txtCommandText.Text &= txtXPath.Text
+    End Sub
+
+    Private Sub btnCopyXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyXPath.Click, CopyXPathXMLTreeViewContextMenu.Click
+        If txtXPath.Text <> "" Then Clipboard.SetText(txtXPath.Text)
+    End Sub
+
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
         Me.Close()
     End Sub
