@@ -281,6 +281,25 @@ Public Class Issue28DataAdminTests
         Assert.Equal("people by name", tree.SelectedNode.Text)
     End Sub
 
+    <Fact>
+    Public Sub ConnectOpensTheConnectionDialog()
+        Dim shown As String = Nothing
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.OfType(Of MIROVAN.DataConnect.DataConnectionForm)().LastOrDefault()
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                shown = dialog.Text
+                AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+            End Sub
+        timer.Start()
+
+        Click("ConnectToolStripButton")
+
+        Assert.Equal("Connection String Dialog", shown)
+    End Sub
+
     <Theory>
     <InlineData("ToolsXQueryDesignerMenu", GetType(MIROVAN.DataAssetDesigner.XQueryDesignerForm))>
     <InlineData("ToolsJsonQueryDesignerMenu", GetType(MIROVAN.DataAssetDesigner.JSonQueryDesignerForm))>
