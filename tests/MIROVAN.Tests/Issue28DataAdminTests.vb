@@ -282,22 +282,27 @@ Public Class Issue28DataAdminTests
     End Sub
 
     <Fact>
-    Public Sub ConnectOpensTheConnectionDialog()
-        Dim shown As String = Nothing
+    Public Sub ConnectMakesTheDialogsConnectionTheQueryBoxsSource()
+        Dim file As String = Path.Combine(Folder, "people.csv")
+        IO.File.WriteAllText(file, "Name,Age" & vbLf & "Ann,31" & vbLf & "Bob,42" & vbLf)
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,
             Sub()
                 Dim dialog As Form = Application.OpenForms.OfType(Of MIROVAN.DataConnect.DataConnectionForm)().LastOrDefault()
                 If dialog Is Nothing Then Return
                 timer.Stop()
-                shown = dialog.Text
-                AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                Dim types = AllControls(dialog).OfType(Of ComboBox)().Single()
+                types.SelectedIndex = types.Items.Cast(Of Object)().ToList().FindIndex(Function(t) t.ToString() = "CSV")
+                AllControls(dialog).OfType(Of TextBox)().Single().Text = file
+                AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
             End Sub
         timer.Start()
 
         Click("ConnectToolStripButton")
+        Member(Of Control)("CommandTextReport").Text = "SELECT Name FROM people.csv"
+        Click("ExecuteQueryToolStripButton")
 
-        Assert.Equal("Connection String Dialog", shown)
+        Assert.Equal("2 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
     End Sub
 
     <Theory>
@@ -349,6 +354,23 @@ Public Class Issue28DataAdminTests
         Assert.Contains("""Ann""", Member(Of Control)("JsonDataResultsReport").Text)
         Assert.Contains("Name", Member(Of Control)("XmlDataSchemaControl").Text)
         Assert.Contains(":schema", Member(Of Control)("XmlDataSchemaControl").Text)
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteRunsTheQueryBoxOnTheDataSourceChosenInTheSourcesTree()
+        Dim file As String = Path.Combine(Folder, "people.csv")
+        IO.File.WriteAllText(file, "Name,Age" & vbLf & "Ann,31" & vbLf & "Bob,42" & vbLf)
+        Member(Of TabControl)("ExplorerTabControl").SelectedTab = Member(Of TabPage)("DataSourcesTabPage")
+        Dim tree = Member(Of TreeView)("DataSourcesTreeView")
+        Dim node = tree.Nodes(0).Nodes.Add("people", "people")
+        node.Tag = New MIROVAN.DataAssetEngine.DataSourceConnection(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, file)
+        tree.SelectedNode = node
+        Member(Of Control)("CommandTextReport").Text = "SELECT Name FROM people.csv WHERE Age > 40"
+
+        Click("ExecuteQueryToolStripButton")
+
+        Assert.Equal("1 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
+        Assert.Contains("<Name>Bob</Name>", Member(Of Control)("XmlDataResultsControl").Text)
     End Sub
 
     <Fact>
