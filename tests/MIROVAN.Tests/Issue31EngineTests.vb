@@ -109,6 +109,9 @@ Public Class Issue31EngineTests
 
         Dim empty As New DataCommandQuery(DataSourceTypes.CSV, OrdersCsv())
         Assert.False(empty.Execute())
+        Dim noSource As New DataCommandQuery() With {.CommandText = "SELECT 1"}
+        Assert.False(noSource.Execute())
+        Assert.Contains("no Data Source", noSource.ExecuteError)
         Assert.True(empty.Test())
     End Sub
 
@@ -206,6 +209,7 @@ Public Class Issue31EngineTests
             Assert.True(loaded.DataOutputs.Single().SaveResultCSV)
             Assert.Equal("shop", loaded.DataSources.Single().GetDataName())
             Assert.Equal(MariaDBConnection, loaded.DataSources.Single().ConnectionString)
+            Assert.Equal(DataSourceTypes.MySQL, loaded.DataSources.Single().DataSourceType)
             Assert.Equal("Month", loaded.DataQueryFolders.Single().FolderName)
             Assert.Equal(1, loaded.GetActiveSchedulesCount())
 
