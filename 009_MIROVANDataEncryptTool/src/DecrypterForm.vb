@@ -135,7 +135,7 @@ Partial Public Class DecrypterForm
     Private Sub btnDecrypt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDecrypt.Click, DataDecryptToolStripMenu.Click, TextDecryptContextMenuItem.Click
         DataRaw = txtDataEncrypted.Text
         Try
-            DataDecrypted = MIROVAN.UtilityLibrary.DataEncryption.DecryptData(DataRaw)
+            DataDecrypted = MIROVAN.UtilityLibrary.DataEncryption.DecryptData(DataRaw, MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionPassword)
             EncryptionError = False
             StatusMessage = "Data decrypted"
             txtDataContent.Text = DataDecrypted

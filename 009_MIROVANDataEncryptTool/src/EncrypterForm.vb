@@ -176,7 +176,7 @@ Partial Public Class EncrypterForm
     Private Sub btnEncrypt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEncrypt.Click, DataEncryptToolStripMenu.Click
         DataRaw = txtDataContent.Text
         Try
-            DataEncrypted = MIROVAN.UtilityLibrary.DataEncryption.EncryptData(DataRaw)
+            DataEncrypted = MIROVAN.UtilityLibrary.DataEncryption.EncryptData(DataRaw, MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionPassword)
             EncryptionError = False
             StatusMessage = "Data encrypted"
         Catch ex As Exception
@@ -192,6 +192,14 @@ Partial Public Class EncrypterForm
 #End Region
 
 #Region "Encrypt and Decrypt files"
+
+    Private Sub EncryptFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEncryptFile.Click, EncryptFileToolStripButton.Click
+        MIROVAN.UtilityLibrary.UI.ShowFileEncrypt(Me)
+    End Sub
+
+    Private Sub DecryptFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenEncrypted.Click
+        MIROVAN.UtilityLibrary.UI.ShowFileDecrypt(Me)
+    End Sub
 
 #End Region
 

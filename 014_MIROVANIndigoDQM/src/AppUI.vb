@@ -91,9 +91,8 @@ Public Class AppUI
   ''' <param name="frmOwner">Owner form for the decryption tool</param>
   ''' <remarks></remarks>
   Public Shared Sub ShowFileEncryptionTool(Optional ByVal frmOwner As Form = Nothing)
-    ' The encryption tool works on data files (its File menu and FileName).
-    Dim encrypter As New EncrypterForm
-    encrypter.Show(frmOwner)
+    ' Encrypts a file on disk (the encryption tool's Encrypt File command).
+    MIROVAN.UtilityLibrary.UI.ShowFileEncrypt(frmOwner)
   End Sub
 
   ''' <summary>
@@ -104,7 +103,10 @@ Public Class AppUI
     ' The data encryption scheme's properties (password source and location, kept for the whole
     ' process) in the encryption properties dialog.
     Dim scheme As New MIROVAN.UtilityLibrary.DataEncryption
-    MIROVAN.UtilityLibrary.UI.ShowEncryptionProperties(scheme)
+    scheme.Password = MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionPassword
+    If MIROVAN.UtilityLibrary.UI.ShowEncryptionProperties(scheme) Then
+      MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionPassword = scheme.Password
+    End If
   End Sub
 
   ''' <summary>

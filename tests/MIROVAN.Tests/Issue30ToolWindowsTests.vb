@@ -57,6 +57,60 @@ Public Class Issue30ToolWindowsTests
         timer.Start()
     End Sub
 
+    ''' <summary>
+    ''' Answers the file dialogs to come, in turn, with the given file names, as a user types each
+    ''' and presses Open or Save.
+    ''' </summary>
+    Private Shared Sub AnswerFileDialogs(ParamArray fileNames As String())
+        Dim names As New Queue(Of String)(fileNames)
+        Dim answered As Form = Nothing
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog") AndAlso f.Visible)
+                If dialog Is Nothing OrElse dialog Is answered Then Return
+                answered = dialog
+                Dim controls As List(Of Control) = AllControls(dialog)
+                controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = names.Dequeue()
+                If names.Count = 0 Then timer.Stop()
+                controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Answers the next message box with OK, keeping its text.</summary>
+    Private Shared Function AnswerMessageBox() As Func(Of String)
+        Dim text As String = Nothing
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+                If box Is Nothing Then Return
+                timer.Stop()
+                text = String.Join(" ", AllControls(box).Select(Function(c) c.Text).Concat({box.Text}))
+                AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick()
+            End Sub
+        timer.Start()
+        Return Function() text
+    End Function
+
+    ''' <summary>
+    ''' Answers the encryption properties dialog: the password typed into its grid, then OK.
+    ''' </summary>
+    Private Shared Sub AnswerEncryptionProperties(ByVal password As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Text = "Encryption Properties")
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                Dim grid As PropertyGrid = AllControls(dialog).OfType(Of PropertyGrid)().First()
+                DirectCast(grid.SelectedObject, MIROVAN.UtilityLibrary.DataEncryption).Password = password
+                AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
     Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
         Dim found As New List(Of Control)
         For Each child As Control In parent.Controls
@@ -156,6 +210,51 @@ Public Class Issue30ToolWindowsTests
                 store.DataCommandQueries.Remove(query)
             Next
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub EncryptionSettingsPasswordIsTheOneEncryptionThenUses()
+        Dim before As String = MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionPassword
+        Try
+            AnswerEncryptionProperties("Abc123!xyz")
+            AppUI.ShowEncryptionSettings()
+            Assert.Equal("Abc123!xyz", MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionPassword)
+
+            AppUI.ShowEncryptionTool("Hello DQM 1")
+            Dim encrypter = OpenedForm(Of MIROVAN.DataEncryptTool.EncrypterForm)()
+            Member(Of Object)(encrypter, "btnEncrypt").PerformClick()
+            Dim cipher As String = encrypter.DataEncrypted
+            Assert.Equal("Hello DQM 1", MIROVAN.UtilityLibrary.DataEncryption.DecryptData(cipher, "Abc123!xyz"))
+            Assert.ThrowsAny(Of Exception)(Function() MIROVAN.UtilityLibrary.DataEncryption.DecryptData(cipher))
+        Finally
+            MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionPassword = before
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FileEncryptionToolEncryptsAFileAndTheEncrypterDecryptsIt()
+        Dim plain As String = Path.Combine(Folder, "report.csv")
+        Dim cipher As String = Path.Combine(Folder, "report.ecf")
+        Dim back As String = Path.Combine(Folder, "report-back.csv")
+        System.IO.File.WriteAllText(plain, "Id,Name" & vbCrLf & "1,Ünïcode ✓" & vbCrLf & "2,Bob" & vbCrLf)
+
+        AnswerFileDialogs(plain, cipher)
+        AppUI.ShowFileEncryptionTool()
+        Assert.True(System.IO.File.Exists(cipher))
+        Assert.DoesNotContain("Bob", System.IO.File.ReadAllText(cipher))
+
+        AppUI.ShowEncryptionTool()
+        Dim encrypter = OpenedForm(Of MIROVAN.DataEncryptTool.EncrypterForm)()
+        AnswerFileDialogs(cipher, back)
+        Click(encrypter, "mnuFileOpenEncrypted")
+        Assert.Equal(System.IO.File.ReadAllBytes(plain), System.IO.File.ReadAllBytes(back))
+
+        ' A file that is not encrypted: a message, and no save dialog.
+        Dim message = AnswerMessageBox()
+        AnswerFileDialogs(plain)
+        Click(encrypter, "mnuFileOpenEncrypted")
+        Assert.Contains("Decrypt File", message())
+        Assert.Equal(3, Directory.GetFiles(Folder).Length)
     End Sub
 
 End Class
