@@ -257,4 +257,87 @@ Public Class Issue30ToolWindowsTests
         Assert.Equal(3, Directory.GetFiles(Folder).Length)
     End Sub
 
+    Private Const FeedXml As String = "<?xml version=""1.0"" encoding=""utf-8""?><rss version=""2.0""><channel><title>Shop news</title><link>http://127.0.0.1/</link><description>What is new</description>" &
+        "<item><title>Orders up 5%</title><link>http://127.0.0.1/a</link><description>&lt;b&gt;Many&lt;/b&gt; orders</description><pubDate>Tue, 15 Dec 2026 08:00:00 GMT</pubDate></item>" &
+        "<item><title>Stock low</title><link>http://127.0.0.1/b</link><description>Few left</description></item></channel></rss>"
+
+    Private Const AtomXml As String = "<feed xmlns=""http://www.w3.org/2005/Atom""><title>Team log</title><subtitle>Atom feed</subtitle><link href=""http://127.0.0.1/log""/>" &
+        "<entry><title>Build green</title><link rel=""alternate"" href=""http://127.0.0.1/log/1""/><updated>2026-12-15T07:00:00Z</updated><summary>All tests pass</summary><author><name>ann</name></author></entry></feed>"
+
+    <Fact>
+    Public Sub FeedLoadsFromTheWebAndFromFilesAsRssAndAtom()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = DirectCast(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim prefix As String = "http://127.0.0.1:" & port & "/"
+        Dim requests As Integer = 0
+        Using listener As New Net.HttpListener()
+            listener.Prefixes.Add(prefix)
+            listener.Start()
+            Dim serving As Threading.Tasks.Task = Threading.Tasks.Task.Run(
+                Sub()
+                    Do While listener.IsListening
+                        Dim context As Net.HttpListenerContext
+                        Try
+                            context = listener.GetContext()
+                        Catch
+                            Exit Do
+                        End Try
+                        Threading.Interlocked.Increment(requests)
+                        If context.Request.Url.AbsolutePath = "/feed.xml" Then
+                            Dim body() As Byte = Text.Encoding.UTF8.GetBytes(FeedXml)
+                            context.Response.ContentType = "application/rss+xml; charset=utf-8"
+                            context.Response.OutputStream.Write(body, 0, body.Length)
+                        Else
+                            context.Response.StatusCode = 404
+                        End If
+                        context.Response.Close()
+                    Loop
+                End Sub)
+
+            Dim feed As New MIROVAN.RSSFeedEngine.FeedRSS With {.URL = prefix & "feed.xml"}
+            Assert.True(feed.LoadFromWeb())
+            Assert.Equal(1, requests)
+            Assert.Equal("Shop news", feed.GetChannelTitle())
+            Assert.Equal({"Orders up 5%", "Stock low"}, feed.RSS.Items.Cast(Of MIROVAN.RSSFeedEngine.RSSItem)().Select(Function(i) i.Subject).ToArray())
+            Assert.Equal(2, feed.GetChannelsNewItems())
+            Assert.Contains("<a href=""http://127.0.0.1/b"">Stock low</a>", feed.GetHTML())
+            Assert.Contains("<b>Many</b> orders", feed.GetHTML())
+
+            Dim missing As New MIROVAN.RSSFeedEngine.FeedRSS With {.URL = prefix & "missing.xml"}
+            Assert.False(missing.LoadFromWeb())
+            Assert.False(missing.IsLoaded)
+            listener.Stop()
+        End Using
+
+        Dim atom As String = Path.Combine(Folder, "log.xml")
+        System.IO.File.WriteAllText(atom, AtomXml)
+        Dim local As New MIROVAN.RSSFeedEngine.FeedRSS With {.URL = New Uri(atom).AbsoluteUri}
+        Assert.True(local.Load())
+        Assert.Equal("Team log", local.GetName())
+        Dim entry As MIROVAN.RSSFeedEngine.RSSItem = local.RSS.Items.Cast(Of MIROVAN.RSSFeedEngine.RSSItem)().Single()
+        Assert.Equal({"Build green", "http://127.0.0.1/log/1", "All tests pass", "ann"}, {entry.Subject, entry.Link, entry.Content, entry.Author})
+
+        Dim rss As String = Path.Combine(Folder, "feed.xml")
+        System.IO.File.WriteAllText(rss, FeedXml)
+        Dim file As New MIROVAN.RSSFeedEngine.FeedRSS
+        Assert.True(file.LoadLocal(rss))
+        Assert.Equal(2, file.GetChannelsNewItems())
+        Assert.False(file.LoadLocal(Path.Combine(Folder, "none.xml")))
+        System.IO.File.WriteAllText(rss, "<html><body>no feed</body></html>")
+        Assert.False(New MIROVAN.RSSFeedEngine.FeedRSS().LoadLocal(rss))
+    End Sub
+
+    <Fact>
+    Public Sub FeedUrlMustBeAnHttpOrFileAddress()
+        Dim feed As New MIROVAN.RSSFeedEngine.FeedRSS With {.URL = "not a url"}
+        Assert.False(feed.IsValidURL())
+        Assert.False(feed.LoadFromWeb())
+        feed.URL = "ftp://127.0.0.1/feed.xml"
+        Assert.False(feed.IsValidURL())
+        feed.URL = "http://127.0.0.1/feed.xml"
+        Assert.True(feed.IsValidURL())
+    End Sub
+
 End Class

@@ -104,8 +104,7 @@ Namespace MIROVAN.RSSFeedEngine
         <Browsable(False), XmlIgnore()> _
         Public ReadOnly Property IsLoaded() As Boolean
             Get
-                ' This always returns True, whether or not a load has happened.
-                Return True
+                Return Me.FRSS IsNot Nothing
             End Get
         End Property
 
@@ -127,7 +126,7 @@ Namespace MIROVAN.RSSFeedEngine
             Get
                 ' XmlIgnore keeps runtime-only values like this one out of the XML written by
                 ' XmlSerializer. Browsable(False) hides them from the property grid.
-                Return Nothing
+                Return Me.GetHTML()
             End Get
         End Property
 
@@ -137,11 +136,10 @@ Namespace MIROVAN.RSSFeedEngine
         <Browsable(False), XmlIgnore()> _
         Public Property RSS() As RSS
             Get
-                ' The getter always returns Nothing, and the setter keeps nothing, so FRSS is not
-                ' touched here.
-                Return Nothing
+                Return Me.FRSS
             End Get
             Set(ByVal value As MIROVAN.RSSFeedEngine.RSS)
+                Me.FRSS = value
             End Set
         End Property
 
@@ -164,9 +162,10 @@ Namespace MIROVAN.RSSFeedEngine
         <FileDialogFilter("CSS files (*.css)|*.css|All files (*.*)|*.*")> _
         Public Property CSSFile() As String
             Get
-                Return Nothing
+                Return Me.VCSSFile
             End Get
             Set(ByVal value As String)
+                Me.VCSSFile = value
             End Set
         End Property
 
@@ -178,10 +177,10 @@ Namespace MIROVAN.RSSFeedEngine
         <Editor(GetType(FlagEnumUIEditor), GetType(UITypeEditor))> _
         Public Property HTMLOutputOption() As FeedRSS.HTMLOutputOptions
             Get
-                ' Nothing converted to this enum is 0, which is HTML_Output_All.
-                Return Nothing
+                Return Me.VHTMLOutputOption
             End Get
             Set(ByVal value As FeedRSS.HTMLOutputOptions)
+                Me.VHTMLOutputOption = value
             End Set
         End Property
 
@@ -192,9 +191,10 @@ Namespace MIROVAN.RSSFeedEngine
         <Description("The URL of the Feed RSS.")> _
         Public Property URL() As String
             Get
-                Return Nothing
+                Return Me.VFeedURL
             End Get
             Set(ByVal value As String)
+                Me.VFeedURL = value
             End Set
         End Property
 
@@ -205,9 +205,10 @@ Namespace MIROVAN.RSSFeedEngine
         <Description("The User Name for accessing the Feed if authentication is required.")> _
         Public Property User() As String
             Get
-                Return Nothing
+                Return Me.VUser
             End Get
             Set(ByVal value As String)
+                Me.VUser = value
             End Set
         End Property
 
@@ -220,9 +221,10 @@ Namespace MIROVAN.RSSFeedEngine
             Get
                 ' PasswordPropertyText only masks the value in the property grid. It does not
                 ' change how the value is stored or serialized.
-                Return Nothing
+                Return Me.VPassword
             End Get
             Set(ByVal value As String)
+                Me.VPassword = value
             End Set
         End Property
 
@@ -233,9 +235,10 @@ Namespace MIROVAN.RSSFeedEngine
         <Description("The Website for the Feed.")> _
         Public Property Website() As String
             Get
-                Return Nothing
+                Return Me.VWebsite
             End Get
             Set(ByVal value As String)
+                Me.VWebsite = value
             End Set
         End Property
 
@@ -246,10 +249,10 @@ Namespace MIROVAN.RSSFeedEngine
         <Description("Enables or disables the Auto Update for the Feed Item.")> _
         Public Property EnableAutoUpdate() As Boolean
             Get
-                ' This always returns True. The setter does not write FEnableAutoUpdate.
-                Return True
+                Return Me.FEnableAutoUpdate
             End Get
             Set(ByVal value As Boolean)
+                Me.FEnableAutoUpdate = value
             End Set
         End Property
 
@@ -260,9 +263,10 @@ Namespace MIROVAN.RSSFeedEngine
         <Description("The Enable Update Alert flag for the Feed Item.")> _
         Public Property EnableUpdateAlert() As Boolean
             Get
-                Return True
+                Return Me.FEnableUpdateAlert
             End Get
             Set(ByVal value As Boolean)
+                Me.FEnableUpdateAlert = value
             End Set
         End Property
 
@@ -273,11 +277,10 @@ Namespace MIROVAN.RSSFeedEngine
         <Description("The Update Frequency for the Feed Item.")> _
         Public Property UpdateFrequency() As FeedRSS.UpdateFrequencies
             Get
-                ' Nothing converted to this enum is 0, which is Every_5_Mins. This differs from
-                ' the Every_1_Hour set in the constructor.
-                Return Nothing
+                Return Me.VUpdateFrequency
             End Get
             Set(ByVal value As FeedRSS.UpdateFrequencies)
+                Me.VUpdateFrequency = value
             End Set
         End Property
 
@@ -288,10 +291,10 @@ Namespace MIROVAN.RSSFeedEngine
         <Description("The Update Policy for the Feed Item.")> _
         Public Property UpdatePolicy() As FeedRSS.FeedUpdatePolicy
             Get
-                ' Nothing converted to this enum is 0, which is Store_Frequency.
-                Return Nothing
+                Return Me.VUpdatePolicy
             End Get
             Set(ByVal value As FeedRSS.FeedUpdatePolicy)
+                Me.VUpdatePolicy = value
             End Set
         End Property
 
@@ -317,14 +320,16 @@ Namespace MIROVAN.RSSFeedEngine
         '''Gets the Feed Item Name.
         '''</summary>
         Public Function GetName() As String
-            Return Nothing
+            ' The channel's title, or the URL while the feed is not loaded.
+            Return If(Me.GetChannelTitle(), Me.VFeedURL)
         End Function
 
         '''<summary>
         '''Gets the Channel Title of the RSS File.
         '''</summary>
         Public Function GetChannelTitle() As String
-            Return Nothing
+            If Me.FRSS Is Nothing Then Return Nothing
+            Return Me.FRSS.Title
         End Function
 
         '''<summary>
@@ -349,6 +354,8 @@ Namespace MIROVAN.RSSFeedEngine
         '''Clears the Feed Item.
         '''</summary>
         Public Sub Clear()
+            Me.FRSS = Nothing
+            Me.FHTMLLines = Nothing
         End Sub
 
         '''<summary>
@@ -390,22 +397,54 @@ Namespace MIROVAN.RSSFeedEngine
         '''Gets the count of New Items tha Channel has.
         '''</summary>
         Public Function GetChannelsNewItems() As Integer
-            ' This always returns 0, whatever the channel holds.
-            Return 0
+            If Me.FRSS Is Nothing Then Return 0
+            Return Me.FRSS.Items.GetNewItemsCount()
         End Function
 
         '''<summary>
         '''Loads the Feed from the Web.
         '''</summary>
         Public Function LoadFromWeb(Optional ByVal e As Boolean = True) As Boolean
-            ' This always reports success, whatever value e has.
-            Return True
+            ' The feed's URL, with the user and password when the feed asks for them. False when
+            ' the URL is not valid, the server can't be reached or the answer is no feed.
+            If Not Me.IsValidURL() Then Return False
+            Try
+                Using client As New System.Net.WebClient
+                    If Me.VUser <> "" Then client.Credentials = New System.Net.NetworkCredential(Me.VUser, Me.VPassword)
+                    client.Encoding = Encoding.UTF8
+                    Return Me.LoadText(client.DownloadString(Me.VFeedURL))
+                End Using
+            Catch ex As Exception
+                Return False
+            End Try
         End Function
 
         '''<summary>
         '''Load the Feed from Local XML File.
         '''</summary>
         Public Function LoadLocal(Optional ByVal e As String = "") As Boolean
+            ' The file named, or the feed's own URL when it names a file.
+            Dim path As String = e
+            If path = "" AndAlso Me.IsValidURL() AndAlso New Uri(Me.VFeedURL).IsFile Then path = New Uri(Me.VFeedURL).LocalPath
+            If path = "" OrElse Not System.IO.File.Exists(path) Then Return False
+            Try
+                Return Me.LoadText(System.IO.File.ReadAllText(path))
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
+
+        '''<summary>
+        '''Reads the feed document (RSS 2.0 or Atom) into the feed's RSS.
+        '''</summary>
+        Private Function LoadText(ByVal text As String) As Boolean
+            Dim doc As New System.Xml.XmlDocument
+            doc.XmlResolver = Nothing
+            doc.LoadXml(text)
+            Dim channel As New RSS
+            If Not channel.LoadXML(doc) Then Return False
+            channel.Items.FeedRSS = Me
+            Me.FRSS = channel
             Return True
         End Function
 
@@ -413,8 +452,9 @@ Namespace MIROVAN.RSSFeedEngine
         '''Loads the Feed RSS.
         '''</summary>
         Public Function Load(Optional ByVal e As Boolean = False, Optional ByVal ac As Boolean = True) As Boolean
-            ' This always returns True, for any combination of e and ac.
-            Return True
+            ' A feed whose URL names a file is read from it; any other from the web.
+            If Me.IsValidURL() AndAlso New Uri(Me.VFeedURL).IsFile Then Return Me.LoadLocal()
+            Return Me.LoadFromWeb(ac)
         End Function
 
         '''<summary>
@@ -458,7 +498,16 @@ Namespace MIROVAN.RSSFeedEngine
         '''Gets the RSS Feed in HTML Format.
         '''</summary>
         Public Function GetHTML() As String
-            Return Nothing
+            ' The channel (title and description, unless left out) and its new items.
+            If Me.FRSS Is Nothing Then Return Nothing
+            Me.FHTMLLines = New StringBuilder
+            Me.FHTMLLines.Append("<html><head><title>").Append(System.Net.WebUtility.HtmlEncode(Me.FRSS.Title)).Append("</title></head><body>")
+            If (Me.VHTMLOutputOption And HTMLOutputOptions.HTML_Output_NoChannelInfo) = 0 Then
+                Me.FHTMLLines.Append("<h1>").Append(System.Net.WebUtility.HtmlEncode(Me.FRSS.Title)).Append("</h1>")
+                Me.FHTMLLines.Append("<p>").Append(System.Net.WebUtility.HtmlEncode(Me.FRSS.Description)).Append("</p>")
+            End If
+            Me.FHTMLLines.Append(Me.FRSS.Items.GetHTML()).Append("</body></html>")
+            Return Me.FHTMLLines.ToString()
         End Function
 
         '''<summary>
@@ -539,8 +588,10 @@ Namespace MIROVAN.RSSFeedEngine
         '''Validates the URL.
         '''</summary>
         Public Function IsValidURL() As Boolean
-            ' This always returns True, so every URL passes, including an empty one.
-            Return True
+            ' An absolute http, https or file address.
+            Dim address As Uri = Nothing
+            If Not Uri.TryCreate(Me.VFeedURL, UriKind.Absolute, address) Then Return False
+            Return address.Scheme = Uri.UriSchemeHttp OrElse address.Scheme = Uri.UriSchemeHttps OrElse address.Scheme = Uri.UriSchemeFile
         End Function
 
 #End Region 'Methods

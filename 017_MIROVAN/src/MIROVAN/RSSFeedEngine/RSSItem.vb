@@ -526,6 +526,12 @@ Public Class RSSItem
 
         Dim strXML As New System.Text.StringBuilder
 
+        ' The title as a link, the date and author, then the content (HTML as the feed gives it).
+        strXML.Append("<div class=""item""><h2><a href=""").Append(System.Net.WebUtility.HtmlEncode(Me.rrsi_Link)).Append(""">")
+        strXML.Append(System.Net.WebUtility.HtmlEncode(Me.rrsi_Subject)).Append("</a></h2>")
+        strXML.Append("<p class=""date"">").Append(System.Net.WebUtility.HtmlEncode(Me.rrsi_PubDate)).Append(" ").Append(System.Net.WebUtility.HtmlEncode(Me.rrsi_Author)).Append("</p>")
+        strXML.Append("<div>").Append(Me.rrsi_Content).Append("</div></div>")
+
         Return strXML.ToString
 
     End Function
