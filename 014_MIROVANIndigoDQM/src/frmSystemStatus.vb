@@ -55,6 +55,7 @@ Public Class frmSystemStatus
     ''' NullReferenceException.
     ''' </summary>
     Private Sub frmSystemStatus_FormClosed(ByVal e As System.Object, ByVal ac As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        RemoveHandler Global.MIROVAN.IndigoDQM.AppEvents.LogUpdated, AddressOf LogUpdated
         Me.AppEvents.Dispose()
         ' Setting the WithEvents field to Nothing after disposing detaches this form's handlers,
         ' so the disposed object keeps no link back to the closed form.
@@ -63,10 +64,35 @@ Public Class frmSystemStatus
 
 
     Private Sub frmSystemStatus_Load(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles MyBase.Load
-
+        Call LoadProperties()
+        ' The system log so far, and each line logged while the window is open.
+        Me.txtSystemLog.Text = Global.MIROVAN.IndigoDQM.AppEvents.EventLog.ToString()
+        AddHandler Global.MIROVAN.IndigoDQM.AppEvents.LogUpdated, AddressOf LogUpdated
     End Sub
 
+    Private Sub LogUpdated(ByVal msg As String)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New Action(Of String)(AddressOf LogUpdated), msg)
+            Return
+        End If
+        Me.txtSystemLog.Text &= msg & vbCrLf
+    End Sub
+
+    ''' <summary>
+    ''' The data store connection's fields, its status and its encryption password's quality.
+    ''' </summary>
     Private Sub LoadProperties()
+        Dim store = AppData.DataAssetStoreConnection
+        Me.txtName.Text = store.DatabaseName
+        Me.txtType.Text = store.DataSourceType.ToString()
+        Me.txtReference.Text = store.Reference
+        Me.txtServer.Text = store.DataServerName
+        Me.txtOrganization.Text = store.Organization
+        Me.txtDescription.Text = store.Description
+        Me.txtActivatedDate.Text = store.ActivatedDate.ToString()
+        Me.txtActivatedCount.Text = store.ActivatedCount.ToString()
+        Me.txtStatus.Text = If(store.IsActive, "Active", "Inactive")
+        Call SetPasswordQuality()
     End Sub
 
 #End Region
@@ -209,7 +235,8 @@ Public Class frmSystemStatus
     Private Sub mnuEditSelectAll_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
     End Sub
 
-    Private Sub mnuViewRefresh_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub mnuViewRefresh_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click
+        Call LoadProperties()
     End Sub
 
 #End Region
@@ -321,6 +348,11 @@ Public Class frmSystemStatus
 #Region "Quality Methods"
 
     Public Sub SetPasswordQuality()
+        Dim encryption As MIROVAN.UtilityLibrary.DataEncryption = AppData.DataAssetStoreConnection.DataEncryption
+        Dim quality As Integer = If(encryption Is Nothing, 0, encryption.Quality)
+        Me.QualityBar.Value = Math.Max(Me.QualityBar.Minimum, Math.Min(Me.QualityBar.Maximum, quality))
+        Me.lblPercentQuality.Text = quality & "%"
+        Me.lblDataEncryption.Text = If(encryption Is Nothing, "None", "AES, " & encryption.PasswordSource.ToString() & " password (" & encryption.Length & " characters)")
     End Sub
 
     Private Sub CleanDatastoreMenu(ByVal e As System.Object, ByVal ac As System.EventArgs)

@@ -340,4 +340,30 @@ Public Class Issue30ToolWindowsTests
         Assert.True(feed.IsValidURL())
     End Sub
 
+    <Fact>
+    Public Sub SystemStatusShowsTheDataStoreAndTheSystemLog()
+        Dim before = AppData.DataAssetStoreConnection
+        Dim store As New MIROVAN.DataConnect.Core.DataStoreConnection With {.DatabaseName = "mirovan", .DataServerName = "127.0.0.1", .Reference = "DQM-7", .Organization = "Shop", .Description = "Test store", .ActivatedCount = 3}
+        store.DataEncryption = New MIROVAN.UtilityLibrary.DataEncryption With {.Password = "Abc123!xyz"}
+        AppData.DataAssetStoreConnection = store
+        Try
+            AppEvents.OnLogUpdated("Store opened")
+            AppUI.ShowSystemStatus()
+            Dim status As frmSystemStatus = AppUI.SystemStatus
+            Assert.Equal({"mirovan", "127.0.0.1", "DQM-7", "Shop", "Test store", "3"}, {status.txtName.Text, status.txtServer.Text, status.txtReference.Text, status.txtOrganization.Text, status.txtDescription.Text, status.txtActivatedCount.Text})
+            Assert.Equal(store.DataEncryption.Quality & "%", status.lblPercentQuality.Text)
+            Assert.NotEqual("0%", status.lblPercentQuality.Text)
+            Dim log As Control = Member(Of Control)(status, "txtSystemLog")
+            Assert.Contains("Store opened", log.Text)
+
+            AppEvents.OnLogUpdated("Plan run 2")
+            Assert.Contains("Plan run 2", log.Text)
+            store.Organization = "Shop 2"
+            Click(status, "mnuViewRefresh")
+            Assert.Equal("Shop 2", status.txtOrganization.Text)
+        Finally
+            AppData.DataAssetStoreConnection = before
+        End Try
+    End Sub
+
 End Class
