@@ -61,6 +61,8 @@ Public NotInheritable Class CharGridUtils
                         g.TextRenderingHint = TextRenderingHint.AntiAlias
                         g.DrawString(c.ToString(), oFont, Brushes.Black, New RectangleF(0, 0, size, size), format)
                     End Using
+                    ' The image carries its character, so a grid cell showing it can tell which it is.
+                    bmp.Tag = c
                     images(i) = bmp
                 Next
             End Using

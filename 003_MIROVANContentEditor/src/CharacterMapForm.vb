@@ -142,8 +142,33 @@ Public Class CharacterMapForm
 
     End Sub
 
+    'Private Method
+    Private Function SelectedGlyph() As String
+
+        ' Each cell holds the glyph's image, and the image holds its character.
+        Dim oCell As DataGridViewCell = If(CharGrid.SelectedCells.Count > 0, CharGrid.SelectedCells(0), CharGrid.CurrentCell)
+        If oCell Is Nothing OrElse Not TypeOf oCell.Value Is Image Then Return Nothing
+        Return Convert.ToString(DirectCast(oCell.Value, Image).Tag)
+
+    End Function
+
     'Event Handler
-    Private Sub CharGrid_SelectionChanged(ByVal o As Object, ByVal e As EventArgs)
+    Private Sub CharGrid_SelectionChanged(ByVal o As Object, ByVal e As EventArgs) _
+            Handles CharGrid.SelectionChanged
+
+        Dim sGlyph As String = SelectedGlyph()
+        If String.IsNullOrEmpty(sGlyph) Then Return
+
+        Dim iCode As Integer = AscW(sGlyph)
+        Me.lblChar.Text = sGlyph
+        If (Not Me.cboFonts.SelectedItem Is Nothing) Then
+            Me.lblChar.Font = New Font(Me.cboFonts.SelectedItem.ToString(), Me.lblChar.Font.Size, Me.lblChar.Font.Style)
+        End If
+        Me.txtDec.Text = iCode.ToString()
+        Me.txtHex.Text = Hex(iCode)
+        Me.txtOct.Text = Oct(iCode)
+        CheckFontAndGlyph()
+
     End Sub
 
     'Event Handler
@@ -151,7 +176,15 @@ Public Class CharacterMapForm
     End Sub
 
     'Event Handler
-    Private Sub CharGrid_Click(ByVal o As Object, ByVal e As EventArgs)
+    Private Sub CharGrid_Click(ByVal o As Object, ByVal e As EventArgs) _
+            Handles CharGrid.Click
+
+        ' A click adds the picked glyph to the collected characters.
+        Dim sGlyph As String = SelectedGlyph()
+        If String.IsNullOrEmpty(sGlyph) Then Return
+        txtChars.AppendText(sGlyph)
+        m_selectedChars = txtChars.Text
+
     End Sub
 
     'Event Handler

@@ -17,60 +17,64 @@ Partial Public Class DrawingDesignerForm
 
     End Sub
 
-    Private Sub OpenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click
+        Using dialog As New OpenFileDialog With {.Filter = DrawingFilter}
+            If dialog.ShowDialog(Me) = DialogResult.OK Then OpenMRUFile(dialog.FileName)
+        End Using
     End Sub
 
     Private Sub ReviewProgressToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
 
-    Private Sub CloseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub CloseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileClose.Click
+        Me.Close()
     End Sub
 
-    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
+        Me.DialogResult = DialogResult.Cancel
+        Me.Close()
     End Sub
 
     Private Sub MeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
 
-    Private Sub UndoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub UndoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UndoToolStripMenuItem.Click, mnuEditUndo.Click
+        CanvasCtl.Undo()
     End Sub
 
-    Private Sub RedoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub RedoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RedoToolStripMenuItem.Click, mnuEditRedo.Click
+        CanvasCtl.Redo()
     End Sub
 
-    Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectAllToolStripMenuItem.Click, mnuEditSelectAll.Click
+        CanvasCtl.SelectAll()
     End Sub
 
     Private Sub UpdateMenuState()
 
     End Sub
 
-    Private Sub CutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub CutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CutToolStripMenuItem.Click, mnuEditCut.Click
+        CanvasCtl.Cut()
     End Sub
 
-    Private Sub CopyToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub CopyToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CopyToolStripMenuItem.Click, mnuEditCopy.Click
+        CanvasCtl.Copy()
     End Sub
 
-    Private Sub PasteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub PasteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PasteToolStripMenuItem.Click, mnuEditPaste.Click
+        CanvasCtl.Paste()
     End Sub
 
-    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteToolStripMenuItem.Click, mnuEditDelete.Click
+        CanvasCtl.Delete()
     End Sub
 
     Private Sub FindToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -199,6 +203,52 @@ Partial Public Class DrawingDesignerForm
     Public Sub OpenMRUFile(ByVal filename As String) Implements UtilityLibrary.IMRUClient.OpenMRUFile
         CanvasCtl.Deserialize(IO.File.ReadAllBytes(filename))
         m_filename = filename
+        FileNameStatusLabel.Text = filename
+    End Sub
+
+    Private Const DrawingFilter As String = "Drawings (*.drw)|*.drw|All files (*.*)|*.*"
+
+    ''' <summary>
+    ''' A new drawing: the canvas is cleared and has no file yet.
+    ''' </summary>
+    Private Sub mnuFileNew_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileNew.Click, NewToolStripButton.Click
+        CanvasCtl.Clear()
+        m_filename = Nothing
+        FileNameStatusLabel.Text = String.Empty
+    End Sub
+
+    ''' <summary>
+    ''' Saves the drawing (the serialized canvas) to its file, or to one asked for when it has none.
+    ''' </summary>
+    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click
+        If String.IsNullOrEmpty(m_filename) Then
+            mnuFileSaveAs_Click(sender, e)
+            Return
+        End If
+        IO.File.WriteAllBytes(m_filename, CanvasCtl.Serialize())
+        CanvasCtl.SetIsDirty(False)
+        FileNameStatusLabel.Text = m_filename
+    End Sub
+
+    Private Sub mnuFileSaveAs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveAs.Click
+        Using dialog As New SaveFileDialog With {.Filter = DrawingFilter}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            m_filename = dialog.FileName
+        End Using
+        mnuFileSave_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' A shape button or Insert item picks the canvas's drawing tool: the next drag on the canvas
+    ''' draws that shape.
+    ''' </summary>
+    Private Sub ShapeTool_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectBtn.Click, RectBtn.Click, ElipseBtn.Click, RRectBtn.Click, LineBtn.Click, ArcBtn.Click, StarBtn.Click, TriangleBtn.Click, DiamondBtn.Click, PieBtn.Click, CylBtn.Click, mnuInsertRect.Click, mnuInsertCircle.Click, mnuInsertRRect.Click, mnuInsertLine.Click, mnuInsertArc.Click, mnuInsertStar.Click, mnuInsertTriangle.Click, mnuInsertDiamond.Click, mnuInsertPie.Click, mnuInsertCylinder.Click
+        Dim tools As New Dictionary(Of Object, String) From {
+            {SelectBtn, "select"}, {RectBtn, "DR"}, {ElipseBtn, "ELL"}, {RRectBtn, "DRR"}, {LineBtn, "LI"}, {ArcBtn, "ARC"},
+            {StarBtn, "STR"}, {TriangleBtn, "TR"}, {DiamondBtn, "DM"}, {PieBtn, "PIE"}, {CylBtn, "CYL"},
+            {mnuInsertRect, "DR"}, {mnuInsertCircle, "ELL"}, {mnuInsertRRect, "DRR"}, {mnuInsertLine, "LI"}, {mnuInsertArc, "ARC"},
+            {mnuInsertStar, "STR"}, {mnuInsertTriangle, "TR"}, {mnuInsertDiamond, "DM"}, {mnuInsertPie, "PIE"}, {mnuInsertCylinder, "CYL"}}
+        CanvasCtl.Option = tools(sender)
     End Sub
 
     Private Sub NavigateToUri(ByVal uri As System.Uri)

@@ -297,6 +297,140 @@ Partial Public Class DrawingDesignerForm
     Friend WithEvents mnuViewBase64 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator39 As System.Windows.Forms.ToolStripSeparator
 
+    ''' <summary>
+    ''' Lays out the window; the canvas control is put in its panel once the window is made.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        ' The canvas control measures text on the printer as it is made; where the platform can't
+        ' (Mono: NotImplementedException), the window opens without it and says why.
+        Try
+            CanvasCtl = New MIROVAN.DrawingLibrary.CanvasCtl With {.Name = "CanvasCtl", .Dock = DockStyle.Fill, .ContextMenuStrip = GraphicsContextMenuStrip}
+            pnlCanvas.Controls.Add(CanvasCtl)
+            GraphicsProperties.SelectedObject = CanvasCtl.Canvas
+        Catch ex As NotImplementedException
+            FileNameStatusLabel.Text = "No drawing canvas: " & ex.Message
+            For Each item As ToolStripItem In New ToolStripItem() {mnuFileNew, mnuFileOpen, mnuFileSave, mnuFileSaveAs, mnuEdit, mnuInsert}
+                item.Enabled = False
+            Next
+            _toolStrip.Enabled = False
+            GraphicsToolStrip.Enabled = False
+        End Try
+    End Sub
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.MainMenu1 = New System.Windows.Forms.MenuStrip With {.Name = "MainMenu1"}
+        Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem("&File") With {.Name = "mnuFile"}
+        Me.mnuFileNew = New System.Windows.Forms.ToolStripMenuItem("&New") With {.Name = "mnuFileNew", .ShortcutKeys = Keys.Control Or Keys.N}
+        Me.mnuFileOpen = New System.Windows.Forms.ToolStripMenuItem("&Open...") With {.Name = "mnuFileOpen", .ShortcutKeys = Keys.Control Or Keys.O}
+        Me.mnuFileSave = New System.Windows.Forms.ToolStripMenuItem("&Save") With {.Name = "mnuFileSave", .ShortcutKeys = Keys.Control Or Keys.S}
+        Me.mnuFileSaveAs = New System.Windows.Forms.ToolStripMenuItem("Save &As...") With {.Name = "mnuFileSaveAs"}
+        Me._mnuFileItem_13 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileClose = New System.Windows.Forms.ToolStripMenuItem("&Close") With {.Name = "mnuFileClose"}
+        Me.mnuEdit = New System.Windows.Forms.ToolStripMenuItem("&Edit") With {.Name = "mnuEdit"}
+        Me.mnuEditUndo = New System.Windows.Forms.ToolStripMenuItem("&Undo") With {.Name = "mnuEditUndo", .ShortcutKeys = Keys.Control Or Keys.Z}
+        Me.mnuEditRedo = New System.Windows.Forms.ToolStripMenuItem("&Redo") With {.Name = "mnuEditRedo", .ShortcutKeys = Keys.Control Or Keys.Y}
+        Me.mnuEditUndoSeperator = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuEditCut = New System.Windows.Forms.ToolStripMenuItem("Cu&t") With {.Name = "mnuEditCut", .ShortcutKeys = Keys.Control Or Keys.X}
+        Me.mnuEditCopy = New System.Windows.Forms.ToolStripMenuItem("&Copy") With {.Name = "mnuEditCopy", .ShortcutKeys = Keys.Control Or Keys.C}
+        Me.mnuEditPaste = New System.Windows.Forms.ToolStripMenuItem("&Paste") With {.Name = "mnuEditPaste", .ShortcutKeys = Keys.Control Or Keys.V}
+        Me.mnuEditDelete = New System.Windows.Forms.ToolStripMenuItem("&Delete") With {.Name = "mnuEditDelete"}
+        Me._mnuEditItem_3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuEditSelectAll = New System.Windows.Forms.ToolStripMenuItem("Select &All") With {.Name = "mnuEditSelectAll", .ShortcutKeys = Keys.Control Or Keys.A}
+        Me.mnuInsert = New System.Windows.Forms.ToolStripMenuItem("&Insert") With {.Name = "mnuInsert"}
+        Me.mnuInsertRect = New System.Windows.Forms.ToolStripMenuItem("&Rectangle") With {.Name = "mnuInsertRect"}
+        Me.mnuInsertCircle = New System.Windows.Forms.ToolStripMenuItem("&Ellipse") With {.Name = "mnuInsertCircle"}
+        Me.mnuInsertRRect = New System.Windows.Forms.ToolStripMenuItem("R&ounded Rectangle") With {.Name = "mnuInsertRRect"}
+        Me.mnuInsertLine = New System.Windows.Forms.ToolStripMenuItem("&Line") With {.Name = "mnuInsertLine"}
+        Me.mnuInsertArc = New System.Windows.Forms.ToolStripMenuItem("&Arc") With {.Name = "mnuInsertArc"}
+        Me.mnuInsertStar = New System.Windows.Forms.ToolStripMenuItem("&Star") With {.Name = "mnuInsertStar"}
+        Me.mnuInsertTriangle = New System.Windows.Forms.ToolStripMenuItem("&Triangle") With {.Name = "mnuInsertTriangle"}
+        Me.mnuInsertDiamond = New System.Windows.Forms.ToolStripMenuItem("&Diamond") With {.Name = "mnuInsertDiamond"}
+        Me.mnuInsertPie = New System.Windows.Forms.ToolStripMenuItem("&Pie") With {.Name = "mnuInsertPie"}
+        Me.mnuInsertCylinder = New System.Windows.Forms.ToolStripMenuItem("&Cylinder") With {.Name = "mnuInsertCylinder"}
+        Me._toolStrip = New System.Windows.Forms.ToolStrip With {.Name = "_toolStrip"}
+        Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton("New") With {.Name = "NewToolStripButton"}
+        Me.OpenToolStripButton = New System.Windows.Forms.ToolStripButton("Open") With {.Name = "OpenToolStripButton"}
+        Me.SaveToolStripButton = New System.Windows.Forms.ToolStripButton("Save") With {.Name = "SaveToolStripButton"}
+        Me.GraphicsToolStrip = New System.Windows.Forms.ToolStrip With {.Name = "GraphicsToolStrip"}
+        Me.SelectBtn = New System.Windows.Forms.ToolStripButton("Select") With {.Name = "SelectBtn"}
+        Me.RectBtn = New System.Windows.Forms.ToolStripButton("Rectangle") With {.Name = "RectBtn"}
+        Me.ElipseBtn = New System.Windows.Forms.ToolStripButton("Ellipse") With {.Name = "ElipseBtn"}
+        Me.RRectBtn = New System.Windows.Forms.ToolStripButton("Rounded") With {.Name = "RRectBtn"}
+        Me.LineBtn = New System.Windows.Forms.ToolStripButton("Line") With {.Name = "LineBtn"}
+        Me.ArcBtn = New System.Windows.Forms.ToolStripButton("Arc") With {.Name = "ArcBtn"}
+        Me.StarBtn = New System.Windows.Forms.ToolStripButton("Star") With {.Name = "StarBtn"}
+        Me.TriangleBtn = New System.Windows.Forms.ToolStripButton("Triangle") With {.Name = "TriangleBtn"}
+        Me.DiamondBtn = New System.Windows.Forms.ToolStripButton("Diamond") With {.Name = "DiamondBtn"}
+        Me.PieBtn = New System.Windows.Forms.ToolStripButton("Pie") With {.Name = "PieBtn"}
+        Me.CylBtn = New System.Windows.Forms.ToolStripButton("Cylinder") With {.Name = "CylBtn"}
+        Me.GraphicsContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components) With {.Name = "GraphicsContextMenuStrip"}
+        Me.UndoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("&Undo") With {.Name = "UndoToolStripMenuItem"}
+        Me.RedoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("&Redo") With {.Name = "RedoToolStripMenuItem"}
+        Me.UndoToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.CutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("Cu&t") With {.Name = "CutToolStripMenuItem"}
+        Me.CopyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("&Copy") With {.Name = "CopyToolStripMenuItem"}
+        Me.PasteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("&Paste") With {.Name = "PasteToolStripMenuItem"}
+        Me.DeleteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("&Delete") With {.Name = "DeleteToolStripMenuItem"}
+        Me.ToolStripSeparator16 = New System.Windows.Forms.ToolStripSeparator()
+        Me.SelectAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("Select &All") With {.Name = "SelectAllToolStripMenuItem"}
+        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer With {.Name = "SplitContainer1", .Dock = DockStyle.Fill}
+        Me.pnlCanvas = New System.Windows.Forms.Panel With {.Name = "pnlCanvas", .Dock = DockStyle.Fill, .BackColor = Color.White}
+        Me.GraphicsProperties = New System.Windows.Forms.PropertyGrid With {.Name = "GraphicsProperties", .Dock = DockStyle.Fill}
+        Me.pnlOKCancel = New System.Windows.Forms.Panel With {.Name = "pnlOKCancel", .Dock = DockStyle.Bottom, .Height = 36}
+        Me.btnOK = New System.Windows.Forms.Button With {.Name = "btnOK", .Text = "&OK", .Anchor = AnchorStyles.Top Or AnchorStyles.Right, .Location = New Point(620, 6), .Size = New Size(75, 23)}
+        Me.btnCancel = New System.Windows.Forms.Button With {.Name = "btnCancel", .Text = "&Cancel", .Anchor = AnchorStyles.Top Or AnchorStyles.Right, .Location = New Point(700, 6), .Size = New Size(75, 23)}
+        Me.StatusStrip1 = New System.Windows.Forms.StatusStrip With {.Name = "StatusStrip1"}
+        Me.FileNameStatusLabel = New System.Windows.Forms.ToolStripStatusLabel With {.Name = "FileNameStatusLabel", .Spring = True, .TextAlign = ContentAlignment.MiddleLeft}
+        Me.XToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel With {.Name = "XToolStripStatusLabel"}
+        Me.YToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel With {.Name = "YToolStripStatusLabel"}
+        Me.SplitContainer1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MainMenu1
+        '
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileOpen, Me.mnuFileSave, Me.mnuFileSaveAs, Me._mnuFileItem_13, Me.mnuFileClose})
+        Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEditUndo, Me.mnuEditRedo, Me.mnuEditUndoSeperator, Me.mnuEditCut, Me.mnuEditCopy, Me.mnuEditPaste, Me.mnuEditDelete, Me._mnuEditItem_3, Me.mnuEditSelectAll})
+        Me.mnuInsert.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuInsertRect, Me.mnuInsertCircle, Me.mnuInsertRRect, Me.mnuInsertLine, Me.mnuInsertArc, Me.mnuInsertStar, Me.mnuInsertTriangle, Me.mnuInsertDiamond, Me.mnuInsertPie, Me.mnuInsertCylinder})
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuEdit, Me.mnuInsert})
+        '
+        '_toolStrip and GraphicsToolStrip
+        '
+        Me._toolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.OpenToolStripButton, Me.SaveToolStripButton})
+        Me.GraphicsToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SelectBtn, Me.RectBtn, Me.ElipseBtn, Me.RRectBtn, Me.LineBtn, Me.ArcBtn, Me.StarBtn, Me.TriangleBtn, Me.DiamondBtn, Me.PieBtn, Me.CylBtn})
+        Me.GraphicsContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UndoToolStripMenuItem, Me.RedoToolStripMenuItem, Me.UndoToolStripSeparator, Me.CutToolStripMenuItem, Me.CopyToolStripMenuItem, Me.PasteToolStripMenuItem, Me.DeleteToolStripMenuItem, Me.ToolStripSeparator16, Me.SelectAllToolStripMenuItem})
+        '
+        'SplitContainer1: the canvas, and the properties of the drawing
+        '
+        Me.SplitContainer1.Panel1.Controls.Add(Me.pnlCanvas)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.GraphicsProperties)
+        Me.SplitContainer1.SplitterDistance = 560
+        '
+        'pnlOKCancel and StatusStrip1
+        '
+        Me.pnlOKCancel.Controls.Add(Me.btnOK)
+        Me.pnlOKCancel.Controls.Add(Me.btnCancel)
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileNameStatusLabel, Me.XToolStripStatusLabel, Me.YToolStripStatusLabel})
+        '
+        'DrawingDesignerForm
+        '
+        Me.ClientSize = New System.Drawing.Size(784, 561)
+        Me.Controls.Add(Me.SplitContainer1)
+        Me.Controls.Add(Me.GraphicsToolStrip)
+        Me.Controls.Add(Me._toolStrip)
+        Me.Controls.Add(Me.pnlOKCancel)
+        Me.Controls.Add(Me.StatusStrip1)
+        Me.Controls.Add(Me.MainMenu1)
+        Me.MainMenuStrip = Me.MainMenu1
+        Me.Name = "DrawingDesignerForm"
+        Me.Text = "Drawing Designer"
+        Me.SplitContainer1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+
 #Region "Fields"
 
     Private XMRUM As MRUFileManager

@@ -445,7 +445,7 @@ Partial Public Class HTMLEditorBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub ExecuteInsertTableColumn()
-
+        InsertTableColumn(0)
     End Sub
 
     ''' <summary>
@@ -453,7 +453,7 @@ Partial Public Class HTMLEditorBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub ExecuteInsertTableRow()
-
+        InsertTableRow(0)
     End Sub
 
     ''' <summary>
@@ -461,7 +461,7 @@ Partial Public Class HTMLEditorBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub ExecuteTableAddTableRow()
-
+        InsertTableRow(1)
     End Sub
 
     ''' <summary>
@@ -469,7 +469,7 @@ Partial Public Class HTMLEditorBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub ExecuteTableAddTableColumn()
-
+        InsertTableColumn(1)
     End Sub
 
     ''' <summary>
@@ -485,7 +485,10 @@ Partial Public Class HTMLEditorBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub ExecuteTableDeleteRow()
-
+        Dim oTable As Object = SelectionAncestor("TABLE")
+        Dim oRow As Object = SelectionAncestor("TR")
+        If oTable Is Nothing OrElse oRow Is Nothing Then Return
+        oTable.deleteRow(oRow.rowIndex)
     End Sub
 
 
@@ -494,7 +497,14 @@ Partial Public Class HTMLEditorBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub ExecuteTableDeleteColumn()
-
+        Dim oTable As Object = SelectionAncestor("TABLE")
+        Dim oCell As Object = SelectionAncestor("TD")
+        If oTable Is Nothing OrElse oCell Is Nothing Then Return
+        Dim iColumn As Integer = CInt(oCell.cellIndex)
+        For i As Integer = CInt(oTable.rows.length) - 1 To 0 Step -1
+            Dim oRow As Object = oTable.rows.item(i)
+            If iColumn < CInt(oRow.cells.length) Then oRow.deleteCell(iColumn)
+        Next
     End Sub
 
 
@@ -503,7 +513,9 @@ Partial Public Class HTMLEditorBase
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub ExecuteTableDeleteTable()
-
+        Dim oTable As Object = SelectionAncestor("TABLE")
+        If oTable Is Nothing Then Return
+        oTable.outerHTML = String.Empty
     End Sub
 
     ''' <summary>
@@ -532,6 +544,49 @@ Partial Public Class HTMLEditorBase
     End Sub
 
 #End Region
+
+    ''' <summary>
+    ''' The element of the given tag that holds the selection (the selected control, or the text
+    ''' selection's parent), found late bound through the browser's DOM; Nothing when there is none,
+    ''' or no document (no browser engine).
+    ''' </summary>
+    Private Function SelectionAncestor(ByVal sTagName As String) As Object
+        If Document Is Nothing Then Return Nothing
+        Dim oDom As Object = Document.DomDocument
+        Dim oRange As Object = oDom.selection.createRange()
+        Dim oElem As Object = If(CStr(oDom.selection.type) = "Control", oRange.item(0), oRange.parentElement())
+        Do While oElem IsNot Nothing AndAlso Not String.Equals(CStr(oElem.tagName), sTagName, StringComparison.OrdinalIgnoreCase)
+            oElem = oElem.parentElement
+        Loop
+        Return oElem
+    End Function
+
+    ''' <summary>
+    ''' Inserts a row of as many cells as the selected row has, above it (iOffset 0) or below it (1).
+    ''' </summary>
+    Private Sub InsertTableRow(ByVal iOffset As Integer)
+        Dim oTable As Object = SelectionAncestor("TABLE")
+        Dim oRow As Object = SelectionAncestor("TR")
+        If oTable Is Nothing OrElse oRow Is Nothing Then Return
+        Dim oNewRow As Object = oTable.insertRow(CInt(oRow.rowIndex) + iOffset)
+        For i As Integer = 0 To CInt(oRow.cells.length) - 1
+            oNewRow.insertCell(i)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Inserts a cell in every row, left of the selected cell's column (iOffset 0) or right of it (1).
+    ''' </summary>
+    Private Sub InsertTableColumn(ByVal iOffset As Integer)
+        Dim oTable As Object = SelectionAncestor("TABLE")
+        Dim oCell As Object = SelectionAncestor("TD")
+        If oTable Is Nothing OrElse oCell Is Nothing Then Return
+        Dim iColumn As Integer = CInt(oCell.cellIndex) + iOffset
+        For i As Integer = 0 To CInt(oTable.rows.length) - 1
+            Dim oRow As Object = oTable.rows.item(i)
+            oRow.insertCell(Math.Min(iColumn, CInt(oRow.cells.length)))
+        Next
+    End Sub
 
 #Region "SetClean"
 
@@ -577,11 +632,11 @@ Partial Public Class HTMLEditorBase
 #Region "Editable Document specific commands"
 
     Public Sub Copy()
-
+        If Document IsNot Nothing Then Document.ExecCommand("Copy", False, Nothing)
     End Sub
 
     Public Sub SelectAll()
-
+        If Document IsNot Nothing Then Document.ExecCommand("SelectAll", False, Nothing)
     End Sub
 
 

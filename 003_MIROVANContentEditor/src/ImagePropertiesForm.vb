@@ -54,6 +54,8 @@ Public Class ImagePropertiesForm
     End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
+        GetCurrenImage()
+        RefreshImagePreview()
     End Sub
 
     Private Sub ImagePropertiesForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
@@ -66,14 +68,22 @@ Public Class ImagePropertiesForm
     End Sub
 
     Private Sub GetCurrenImage()
-
+        ' The image the grid edits is the one previewed.
+        If TypeOf Properties.SelectedObject Is Image Then _Image = DirectCast(Properties.SelectedObject, Image)
     End Sub
 
     ''' <summary>
     ''' REFRESH IMAGE
     ''' </summary>
     Private Sub RefreshImagePreview()
-
+        ImagePreview.Image = _Image
+        ' An image larger than the preview is shrunk to fit it; a smaller one is shown centred at its size.
+        If _Image IsNot Nothing AndAlso (_Image.Width > ImagePreview.Width OrElse _Image.Height > ImagePreview.Height) Then
+            ImagePreview.SizeMode = PictureBoxSizeMode.Zoom
+        Else
+            ImagePreview.SizeMode = PictureBoxSizeMode.CenterImage
+        End If
+        ImagePreview.Refresh()
     End Sub
 
     ''' <summary>
@@ -101,6 +111,7 @@ Public Class ImagePropertiesForm
     End Sub
 
     Public Sub RefreshImage()
+        btnRefresh_Click(btnRefresh, Nothing)
     End Sub
 
     Shared Sub New()

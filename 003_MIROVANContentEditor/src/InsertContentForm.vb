@@ -16,6 +16,7 @@ Public Class InsertContentForm
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
+        Me.Content.Text = strInputDefaultValue
 
     End Sub
 #End Region

@@ -31,13 +31,21 @@ Public Class InsertFieldForm
 
         Try
 
+            If lsvItems.Columns.Count = 0 Then SetColumnWidth()
+
             Select Case FieldType
 
                 Case FieldTypes.Field
+                    FillItems()
                 Case FieldTypes.Function
+                    FillItems()
                 Case FieldTypes.Constant
+                    FillItems()
                 Case FieldTypes.Tag
+                    FillItems()
                 Case FieldTypes.Unit
+
+                    FillItems()
 
                     With lsvItems
 
@@ -51,7 +59,11 @@ Public Class InsertFieldForm
 
                 Case FieldTypes.Data
 
+                    FillItems()
+
                 Case FieldTypes.Expression
+
+                    FillItems()
 
             End Select
 
@@ -61,6 +73,23 @@ Public Class InsertFieldForm
 
     End Sub
 
+
+    ''' <summary>
+    ''' Lists the fields, one item each, the field's text in the first column.
+    ''' </summary>
+    Private Sub FillItems()
+
+        lsvItems.Items.Clear()
+
+        If Fields IsNot Nothing Then
+            For Each oField As Object In Fields
+                lsvItems.Items.Add(Convert.ToString(oField)).Tag = oField
+            Next
+        End If
+
+        StatusStripItemCount.Text = lsvItems.Items.Count & " items"
+
+    End Sub
 
     Private Sub InsertFieldForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
@@ -216,6 +245,9 @@ Public Class InsertFieldForm
 
         Try
 
+            ' As the dialog closes, the picked item is kept for the caller.
+            If Not Me.Visible Then lsvItems_SelectedIndexChanged(lsvItems, EventArgs.Empty)
+
         Catch
 
         End Try
@@ -228,6 +260,12 @@ Public Class InsertFieldForm
     End Sub
 
     Private Sub lsvItems_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        ' The picked item is what the caller reads back; with none picked both are cleared.
+        Dim oItem As ListViewItem = If(lsvItems.SelectedItems.Count > 0, lsvItems.SelectedItems(0), Nothing)
+        SelectedField = If(oItem Is Nothing, Nothing, oItem.Text)
+        SelectedValue = If(oItem Is Nothing OrElse oItem.SubItems.Count < 2, SelectedField, oItem.SubItems(1).Text)
+        btnInsert.Enabled = oItem IsNot Nothing
 
     End Sub
 

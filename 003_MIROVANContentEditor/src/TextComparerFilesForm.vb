@@ -115,6 +115,11 @@ Public Class TextComparerFilesForm
         ' them.
         Me.SaveData()
 
+        ' The differences, line by line, through the utility library's text diff.
+        Dim loDiff As New TextDifference()
+        loDiff.Compare(New TextFile(Me.File1), New TextFile(Me.File2), Me.DiffLevel)
+        MessageBox.Show(String.Join(vbCrLf, loDiff.DiffReport().ToArray()), "Text Comparer", MessageBoxButtons.OK, MessageBoxIcon.Information)
+
         ' Setting DialogResult closes the modal dialog. Callers should read File1, File2 and
         ' DiffLevel only when it returns OK.
         Me.DialogResult = Windows.Forms.DialogResult.OK

@@ -24,7 +24,7 @@ Public Class ContentEditorTests
                 dialog.Controls("txtFile1").Text = file1
                 dialog.Controls("txtFile2").Text = file2
                 CType(dialog.Controls("groupBox1").Controls("rbSlow"), RadioButton).Checked = True
-                CType(dialog.Controls("btnCompare"), Button).PerformClick()
+                Issue38ContentEditorTests.MessagesShownBy(Sub() CType(dialog.Controls("btnCompare"), Button).PerformClick())
 
                 Assert.Equal(DialogResult.OK, dialog.DialogResult)
                 Assert.Equal(file1, dialog.File1)
