@@ -35,10 +35,11 @@ Public Class frmPropertiesPage
 
 	Public Property ShowOpenSave As Boolean
 		Get
-			Return True
+			Return btnOpen.Enabled
 		End Get
 		Set(value As Boolean)
-
+			btnOpen.Enabled = value
+			btnSave.Enabled = value
 		End Set
 	End Property
 
@@ -52,7 +53,7 @@ Public Class frmPropertiesPage
 	End Property
 
 	''' <summary>
-	''' Only keeps the reference; nothing here hands it to the property grid.
+	''' The object shown in the property grid; the title names its type.
 	''' </summary>
 	Public Property SelectedObject As Object
 		Get
@@ -60,6 +61,9 @@ Public Class frmPropertiesPage
 		End Get
 		Set(value As Object)
 			m_selectedObject = value
+			Properties.SelectedObject = value
+			m_alteredItemLabel = If(value Is Nothing, "", value.GetType().Name)
+			LoadData()
 		End Set
 	End Property
 
@@ -104,8 +108,8 @@ Public Class frmPropertiesPage
 	End Sub
 
 	Private Sub SetLabelText()
-
-
+		' A changed object not yet applied is marked in the title.
+		Me.Text = "Properties for " & m_alteredItemLabel & If(m_bisDirty, " *", "")
 	End Sub
 
 	Public Overloads Sub LoadData()
@@ -116,8 +120,18 @@ Public Class frmPropertiesPage
 
 	End Sub
 
+	''' <summary>
+	''' Writes the object shown back to the XML file it was opened from, if any, and the page is
+	''' no longer dirty.
+	''' </summary>
 	Public Overloads Sub SaveData()
-
+		If m_selectedObject IsNot Nothing AndAlso Not String.IsNullOrEmpty(m_sOpenLocation) Then
+			Dim serializer As New System.Xml.Serialization.XmlSerializer(m_selectedObject.GetType())
+			Using writer As New System.IO.StreamWriter(m_sOpenLocation)
+				serializer.Serialize(writer, m_selectedObject)
+			End Using
+		End If
+		SetIsDirty(False)
 	End Sub
 
 	Private Function CheckData() As Boolean
@@ -127,7 +141,7 @@ Public Class frmPropertiesPage
 	End Function
 
 	Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
-
+		SaveData()
 	End Sub
 
 	Private Sub btnXML_Click(sender As Object, e As EventArgs) Handles btnXML.Click
@@ -203,7 +217,7 @@ Public Class frmPropertiesPage
 	End Sub
 
 	Private Sub Properties_PropertyValueChanged(s As Object, e As PropertyValueChangedEventArgs) Handles Properties.PropertyValueChanged
-
+		SetIsDirty()
 	End Sub
 
 	Private Sub SetSelectedReportDefinition()

@@ -366,4 +366,42 @@ Public Class Issue30ToolWindowsTests
         End Try
     End Sub
 
+    ''' <summary>An object the properties page shows, written to and read from XML.</summary>
+    Public Class SampleSettings
+        Public Property Name As String
+        Public Property Count As Integer
+    End Class
+
+    <Fact>
+    Public Sub PropertiesPageShowsTheObjectOpensItsFileAndAppliesChanges()
+        Dim file As String = Path.Combine(Folder, "sample.idqm")
+        Using writer As New StreamWriter(file)
+            Call New Xml.Serialization.XmlSerializer(GetType(SampleSettings)).Serialize(writer, New SampleSettings With {.Name = "from file", .Count = 7})
+        End Using
+        AppUI.ShowDataAdmin()
+        Click(AppUI.ReportingDataView, "FilePropertiesMenu")
+        Dim page As frmPropertiesPage = OpenedForm(Of frmPropertiesPage)()
+        Dim grid As PropertyGrid = Member(Of Object)(page, "Properties")
+        Assert.NotNull(grid.SelectedObject)
+        Assert.Same(page.SelectedObject, grid.SelectedObject)
+
+        page.SelectedObject = New SampleSettings With {.Name = "first", .Count = 1}
+        Assert.Equal("Properties for SampleSettings", page.Text)
+        Assert.Equal("first", DirectCast(grid.SelectedObject, SampleSettings).Name)
+
+        page.ShowOpenSave = True
+        AnswerFileDialogs(file)
+        page.btnOpen.PerformClick()
+        Dim shown As SampleSettings = DirectCast(grid.SelectedObject, SampleSettings)
+        Assert.Equal({"from file", "7"}, {shown.Name, shown.Count.ToString()})
+
+        shown.Count = 8
+        Assert.EndsWith(" *", page.Text)
+        page.btnOK.PerformClick()
+        Assert.Equal("Properties for SampleSettings", page.Text)
+        Using reader As New StreamReader(file)
+            Assert.Equal(8, DirectCast(New Xml.Serialization.XmlSerializer(GetType(SampleSettings)).Deserialize(reader), SampleSettings).Count)
+        End Using
+    End Sub
+
 End Class
