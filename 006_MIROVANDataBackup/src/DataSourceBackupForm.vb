@@ -53,6 +53,8 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
     Private isExecutingValue As Boolean
 
     Private checkedCountValue As Integer
+    Private executedCount As Integer
+    Private isRestoring As Boolean
     Private hasExecutedValue As Boolean
     Private dataRawValue As String
 
@@ -201,7 +203,16 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 
 #Region "Text Editing Operations"
 
-    Private Sub mnuEditSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditSelectAll.Click
+    Private Sub mnuEditSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditSelectAll.Click, ListContextMenuSelectAll.Click
+        Me.lsvItems.CheckListItems(True)
+    End Sub
+
+    Private Sub ClearSelection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListContextMenuClear.Click, ClearSelectionToolStripMenuItem.Click
+        Me.lsvItems.CheckListItems(False)
+    End Sub
+
+    Private Sub chkSelectAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSelectAll.CheckedChanged
+        Me.lsvItems.CheckListItems(Me.chkSelectAll.Checked)
     End Sub
 
 #End Region
@@ -209,15 +220,36 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 #Region "Calculate Sizes"
 
     Public Sub CalculateSizes()
+        ' Each item's rows and size, and the total of the checked ones.
+        Dim total As Long = 0
+        Try
+            For Each item As ListViewItem In Me.lsvItems.Items
+                GetControlSizes(DirectCast(item.Tag, BackupItem), item)
+                If item.Checked Then total += DirectCast(item.Tag, BackupItem).DataSize
+            Next
+        Catch ex As Exception
+            AppendLog("Error: " & ex.Message)
+        End Try
+        Me.txtDataLength.Text = total.ToString("N0") & " bytes"
     End Sub
 
     Private Sub GetControlSizes(ByVal op As BackupItem, ByVal item As ListViewItem)
+        Dim table As DataTable = Me.BackupPackage.GetItemData(op)
+        If table Is Nothing Then
+            UpdateFolderSizes(0, op.DataSize, item)
+        Else
+            UpdateFileSizes(table, item)
+        End If
     End Sub
 
     Private Sub UpdateFolderSizes(ByVal objectSize As Integer, ByVal datasize As Long, ByVal item As ListViewItem)
+        ' Columns: Name, Type, Rows, Size, File.
+        item.SubItems(2).Text = If(objectSize > 0, objectSize.ToString(), "")
+        item.SubItems(3).Text = datasize.ToString("N0")
     End Sub
 
     Private Sub UpdateFileSizes(ByVal schema As DataTable, ByVal item As ListViewItem)
+        UpdateFolderSizes(schema.Rows.Count, DirectCast(item.Tag, BackupItem).DataSize, item)
     End Sub
 
 #End Region
@@ -230,6 +262,16 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
         ' The timer is used to control the start of execution and is employed
         ' because there could be some delay in the response for the execution
         ' (e.g., call to a remote service)
+        Me.IsExecuting = True
+        Me.startTime = DateTime.Now
+        Me.executedCount = 0
+        If Not Me.BackupPackage Is Nothing Then Me.BackupPackage.Cancelled = False
+        Me.BackgroundWorker1.WorkerReportsProgress = True
+        Me.ExecutionProgress = New frmExecutionProgress With {.TotalItems = Math.Max(Me.CheckedCount, 1), .ItemCaption = "Items"}
+        Me.ExecutionProgress.ProgressTitle.Text = If(Me.isRestoring, "Restore ", "Backup ") & Me.txtBackupName.Text
+        Me.ExecutionProgress.Initialize()
+        Me.ExecutionProgress.Show(Me)
+        AppendLog(If(Me.isRestoring, "Restore of ", "Backup of ") & Me.txtBackupName.Text & If(Me.isRestoring, " from ", " to ") & Me.txtBackupLocation.Text & " started")
     End Sub
 
 #End Region
@@ -239,6 +281,50 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
     Private Sub OnExecuted(ByVal sender As Object, ByVal e As EventArgs)
         ' The timer is used to control the end of execution and is employed
         ' because there is a delay in the response of the thread cancelation.
+        Dim result As RunWorkerCompletedEventArgs = DirectCast(e, RunWorkerCompletedEventArgs)
+        Me.ExecutionProgress.StopTimer()
+        Me.ExecutionProgress.Close()
+        If result.Error IsNot Nothing Then
+            AppendLog("Error: " & result.Error.Message)
+            Me.ToolStripStatusLabel1.Text = "Failed"
+        Else
+            Dim connection As MIROVAN.DataAssetEngine.DataSourceConnection = Me.DataSourceConnection
+            If Me.isRestoring Then
+                connection.LastRestoreBy = Environment.UserName
+                connection.LastRestoreDate = DateTime.Now
+                connection.RestoreLocation = Me.txtBackupLocation.Text
+            Else
+                connection.BackupName = Me.txtBackupName.Text
+                connection.BackupLocation = Me.txtBackupLocation.Text
+                connection.LastBackupBy = Environment.UserName
+                connection.LastBackupDate = DateTime.Now
+            End If
+            If Not Me.DataStore Is Nothing Then
+                Me.DataStore.BackupName = connection.BackupName
+                Me.DataStore.BackupLocation = connection.BackupLocation
+                Me.DataStore.BackupCompressed = connection.BackupCompressed
+                Me.DataStore.LastBackupBy = connection.LastBackupBy
+                Me.DataStore.LastBackupDate = connection.LastBackupDate
+                Me.DataStore.LastRestoreBy = connection.LastRestoreBy
+                Me.DataStore.LastRestoreDate = connection.LastRestoreDate
+            End If
+            Me.HasExecuted = True
+            Me.txtLastBackupBy.Text = connection.LastBackupBy
+            Me.txtLastBackupDate.Text = If(connection.LastBackupDate = Date.MinValue, "", connection.LastBackupDate.ToString())
+            AppendLog(result.Result & If(Me.isRestoring, " items restored", " items backed up") & If(Me.BackupPackage.Cancelled, " (stopped)", "") & " in " & (DateTime.Now - Me.startTime).ToString())
+            Me.ToolStripStatusLabel1.Text = "Done"
+        End If
+        Me.DataToolStripMenuStop.Enabled = False
+        Me.DataToolStripMenuExecute.Enabled = True
+        Me.ToolStripProgressBar1.Visible = False
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+        Me.isRestoring = False
+        Me.IsExecuting = False
+        RaiseEvent ExecuteUpdated(Me, New WindowsFormsUpdatedEventArgs)
+    End Sub
+
+    Private Sub AppendLog(ByVal message As String)
+        Me.txtMessageLog.Text &= DateTime.Now.ToString("T") & " " & message & vbCrLf
     End Sub
 
 #End Region
@@ -251,9 +337,34 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 #Region "Load Data"
 
     Public Sub LoadData()
+        ' The data store is backed up through a connection of its own type and connection string.
+        If Me.DataSourceConnection Is Nothing AndAlso Not Me.DataStore Is Nothing Then
+            Me.DataSourceConnection = New MIROVAN.DataAssetEngine.DataSourceConnection(CType(CInt(Me.DataStore.DataSourceType), MIROVAN.DataEngine.Core.DataSourceTypes), Me.DataStore.ConnectionString) With {
+                .DataSourceName = Me.DataStore.Name, .BackupName = Me.DataStore.BackupName, .BackupLocation = Me.DataStore.BackupLocation, .BackupCompressed = Me.DataStore.BackupCompressed,
+                .LastBackupBy = Me.DataStore.LastBackupBy, .LastBackupDate = Me.DataStore.LastBackupDate}
+        End If
+        If Me.DataSourceConnection Is Nothing Then Return
+        Try
+            SetBackupPackage(New BackupPackage With {.DataSourceConnection = Me.DataSourceConnection})
+            Me.ToolStripStatusLabel1.Text = "Ready"
+        Catch ex As Exception
+            AppendLog("Error: " & ex.Message)
+            Me.ToolStripStatusLabel1.Text = "Failed"
+        End Try
+        isLoaded = True
     End Sub
 
     Public Sub RefreshData()
+        LoadData()
+    End Sub
+
+    Private Sub DataSourceBackupForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        PopulateColumns()
+        LoadData()
+    End Sub
+
+    Private Sub RefreshData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshToolStripButton.Click, ListContextMenuRefresh.Click, _mnuView_15.Click
+        RefreshData()
     End Sub
 
 #End Region
@@ -261,12 +372,38 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 #Region "Populate List"
 
     Private Sub PopulateList()
+        Me.lsvItems.ClearEvents()
+        For Each op As BackupItem In Me.BackupPackage.Items
+            Dim item As New EnhListViewCheckBoxItem With {.Text = op.DataName, .Tag = op}
+            For Each text As String In {op.DataType.ToString(), "", op.DataSize.ToString("N0"), op.DataFile}
+                item.SubItems.Add(New EnhListViewSubItem With {.Text = text})
+            Next
+            Me.lsvItems.Items.Add(item)
+            item.Checked = op.Included
+        Next
+        Me.lsvItems.RefreshStatus()
     End Sub
 
     Private Sub SetBackupPackage(ByVal value As BackupPackage)
+        Me.BackupPackage = value
+        Dim connection As MIROVAN.DataAssetEngine.DataSourceConnection = value.DataSourceConnection
+        Dim source As New DataSource(connection.DataSourceType, connection.ConnectionString)
+        Me.txtServerName.Text = source.Location
+        Me.txtDatabase.Text = source.Name
+        Me.txtType.Text = connection.DataSourceType.ToString()
+        Me.txtBackupName.Text = If(String.IsNullOrEmpty(connection.BackupName), If(connection.GetDataName(), source.Name), connection.BackupName)
+        Me.txtBackupLocation.Text = If(String.IsNullOrEmpty(connection.BackupLocation), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Backups", Me.txtBackupName.Text), connection.BackupLocation)
+        Me.txtLastBackupBy.Text = connection.LastBackupBy
+        Me.txtLastBackupDate.Text = If(connection.LastBackupDate = Date.MinValue, "", connection.LastBackupDate.ToString())
+        Me.chkCompressedBackup.Checked = connection.BackupCompressed
+        value.LoadItems()
+        PopulateList()
     End Sub
 
     Private Sub PopulateColumns()
+        For Each column As String In {"Name", "Type", "Rows", "Size", "File"}
+            Me.lsvItems.Columns.Add(column, 100, HorizontalAlignment.Left)
+        Next
         Me.lsvItems.LoadColumns()   ' unbound column mode
 
     End Sub
@@ -280,6 +417,8 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 #Region "Execute Handler"
 
     Public Sub Execute()
+        GetBackupPackage()
+        OnExecuting(Me, EventArgs.Empty)
         Me.DataToolStripMenuStop.Enabled = True
         Me.DataToolStripMenuExecute.Enabled = False
 
@@ -325,6 +464,11 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
             ' (2) rename or create "{FileName}.dbs" and "{FileName}.dbs.bak" where it is necessary, because it is set for backing up and exists already
             ' or exists but is not set for backing up, just renamed to {FileName}.dbs.bak
             ' (3) delete {FileName}.dbs.bak
+            If Me.isRestoring Then
+                e.Result = Me.BackupPackage.Restore()
+            Else
+                e.Result = Me.BackupPackage.Backup(Me.DataSourceConnection.BackupCompressed)
+            End If
         Else
             ' An exception thrown in DoWork does not reach the caller of Execute. BackgroundWorker
             ' catches it and hands it to RunWorkerCompleted as e.Error.
@@ -334,7 +478,46 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
     End Sub
 
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
+        Me.executedCount += 1
+        Me.ExecutionProgress.UpdateProgress(CStr(e.UserState), "", Me.executedCount)
+        AppendLog(CStr(e.UserState))
+    End Sub
 
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        OnExecuted(sender, e)
+    End Sub
+
+    Private Sub BackupPackage_ItemExecuted(ByVal item As BackupItem, ByVal message As String) Handles BackupPackage.ItemExecuted
+        Me.BackgroundWorker1.ReportProgress(0, message)
+    End Sub
+
+    Private Sub Execute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click, ExecuteToolStripMenuRun.Click
+        If Not Me.IsExecuting Then Execute()
+    End Sub
+
+    Private Sub Stop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStop.Click, DataToolStripMenuStop.Click, ExecutionProgress.CancelExecute
+        If Not Me.BackupPackage Is Nothing Then Me.BackupPackage.Cancelled = True
+    End Sub
+
+    Private Sub RestoreDataSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuRestoreDataSource.Click
+        If Me.IsExecuting OrElse Me.BackupPackage Is Nothing Then Return
+        If MessageBox.Show(Me, "Restore " & Me.txtBackupName.Text & " from " & Me.txtBackupLocation.Text & "? Its data replaces the data of the data source.", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then Return
+        Me.isRestoring = True
+        Execute()
+    End Sub
+
+    Private Sub Calculate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalculate.Click
+        CalculateSizes()
+    End Sub
+
+    Private Sub BackupLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackupLocation.Click, BackupLocationToolStripButton.Click, mnuToolsItemBackupLocation.Click
+        Using dialog As New FolderBrowserDialog With {.SelectedPath = Me.txtBackupLocation.Text}
+            If dialog.ShowDialog(Me) = DialogResult.OK Then Me.txtBackupLocation.Text = dialog.SelectedPath
+        End Using
+    End Sub
+
+    Private Sub Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
+        Me.Close()
     End Sub
 #End Region
 
@@ -363,6 +546,7 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 
                 lvItemCheckBox = CType(item, EnhListViewCheckBoxItem)
 
+                DirectCast(lvItemCheckBox.Tag, BackupItem).Included = lvItemCheckBox.Checked
                 If lvItemCheckBox.Checked Then
 
                     ' Starts at 1 because SubItems(0) is the item's own first-column text, not a
@@ -377,6 +561,8 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 
             End If
         Next
+        Me.CheckedCount = Me.lsvItems.ItemsCheckedCount()
+        If Not package Is Nothing Then package.DataSourceConnection.BackupCompressed = Me.chkCompressedBackup.Checked
 
     End Sub
 

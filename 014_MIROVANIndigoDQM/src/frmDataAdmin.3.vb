@@ -454,6 +454,22 @@ Partial Public Class frmDataAdmin
     Private Sub HandleClearBackupClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
+    Private Sub HandleBackupDataStoreClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileBackupDataStoreMenu.Click, FileRestoreDataStoreMenu.Click
+        ' The backup window, for the program's data store.
+        Dim form As New MIROVAN.DataBackup.DataSourceBackupForm With {.DataStore = DataAssetStore}
+        form.Show(Me)
+    End Sub
+
+    Private Sub HandleBackupDataSourceClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataBackupDataSourceMenu.Click, DataRestoreDataSourceMenu.Click, BackupDataSourceToolStripButton.Click, TreeContextMenuBackup.Click, TreeContextRestoreMenu.Click
+        ' The backup window, for the data source chosen in the explorer.
+        If CurrentDataSourceConnection Is Nothing Then
+            ShowStatusMessage("Choose a data source to back up or restore")
+            Return
+        End If
+        Dim form As New MIROVAN.DataBackup.DataSourceBackupForm With {.DataSourceConnection = CurrentDataSourceConnection}
+        form.Show(Me)
+    End Sub
+
     Private Sub HandleConnectionLost(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 

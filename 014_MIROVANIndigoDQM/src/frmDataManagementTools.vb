@@ -270,11 +270,13 @@ Partial Public Class frmDataManagementTools
 #Region " Tool Stuff "
 
     Private Sub BackupDataStore(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolStripMenuBackupDataStore.Click
-
+        Dim form As New MIROVAN.DataBackup.DataSourceBackupForm With {.DataStore = AppData.DataAssetStore}
+        form.Show(Me)
     End Sub
 
     Private Sub RestoreDataStore(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolStripMenuRestoreDataStore.Click
-
+        Dim form As New MIROVAN.DataBackup.DataSourceBackupForm With {.DataStore = AppData.DataAssetStore}
+        form.Show(Me)
     End Sub
 
 #End Region

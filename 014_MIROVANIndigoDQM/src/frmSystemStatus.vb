@@ -250,7 +250,9 @@ Public Class frmSystemStatus
     Private Sub UpdateStatus(ByVal message As String)
     End Sub
 
-    Private Sub ToolStripMenuBackupDataStore_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub ToolStripMenuBackupDataStore_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles ToolStripMenuBackupDataStore.Click, ToolStripMenuRestoreDataStore.Click
+        Dim form As New MIROVAN.DataBackup.DataSourceBackupForm With {.DataStore = AppData.DataAssetStore}
+        form.Show(Me)
     End Sub
 
     Private Sub ToolStripMenuRestoreDataStore_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
