@@ -226,12 +226,12 @@ Partial Class DataSourceBackupForm
 		'DataToolStripMenuExecute
 		'
 		Me.DataToolStripMenuExecute.Name = "DataToolStripMenuExecute"
-		Me.DataToolStripMenuExecute.Text = "Data Tool Strip Menu Execute"
+		Me.DataToolStripMenuExecute.Text = "Execute"
 		'
 		'DataToolStripMenuStop
 		'
 		Me.DataToolStripMenuStop.Name = "DataToolStripMenuStop"
-		Me.DataToolStripMenuStop.Text = "Data Tool Strip Menu Stop"
+		Me.DataToolStripMenuStop.Text = "Stop"
 		'
 		'mnuViewMain
 		'

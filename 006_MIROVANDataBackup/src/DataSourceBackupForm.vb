@@ -236,7 +236,7 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
     Private Sub GetControlSizes(ByVal op As BackupItem, ByVal item As ListViewItem)
         Dim table As DataTable = Me.BackupPackage.GetItemData(op)
         If table Is Nothing Then
-            UpdateFolderSizes(0, op.DataSize, item)
+            UpdateFolderSizes(-1, op.DataSize, item)
         Else
             UpdateFileSizes(table, item)
         End If
@@ -244,7 +244,8 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 
     Private Sub UpdateFolderSizes(ByVal objectSize As Integer, ByVal datasize As Long, ByVal item As ListViewItem)
         ' Columns: Name, Type, Rows, Size, File.
-        item.SubItems(2).Text = If(objectSize > 0, objectSize.ToString(), "")
+        ' A file has no rows (-1).
+        item.SubItems(2).Text = If(objectSize >= 0, objectSize.ToString(), "")
         item.SubItems(3).Text = datasize.ToString("N0")
     End Sub
 
