@@ -402,6 +402,7 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
     End Sub
 
     Private Sub PopulateColumns()
+        Me.lsvItems.Columns.Clear()
         For Each column As String In {"Name", "Type", "Rows", "Size", "File"}
             Me.lsvItems.Columns.Add(column, 100, HorizontalAlignment.Left)
         Next
@@ -503,6 +504,9 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
     Private Sub RestoreDataSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuRestoreDataSource.Click
         If Me.IsExecuting OrElse Me.BackupPackage Is Nothing Then Return
         If MessageBox.Show(Me, "Restore " & Me.txtBackupName.Text & " from " & Me.txtBackupLocation.Text & "? Its data replaces the data of the data source.", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then Return
+        ' Under Mono the list refreshes while the message box disables the window, and the list's
+        ' Refresh leaves it one column.
+        PopulateColumns()
         Me.isRestoring = True
         Execute()
     End Sub

@@ -153,6 +153,7 @@ Public Class Issue34BackupTests
         Click(form, "ToolStripMenuRestoreDataSource")
         WaitForExecuted(form)
         Assert.Contains("2 items restored", Member(Of Control)(form, "txtMessageLog").Text)
+        Assert.Equal(5, Member(Of MIROVAN.EnhControls.EnhListView)(form, "lsvItems").Columns.Count)
         Dim orders As DataTable = Query(DataSourceTypes.Postgre, connection, "SELECT id, item, price FROM orders ORDER BY id")
         Assert.Equal({"pen", "ink"}, orders.Rows.Cast(Of DataRow)().Select(Function(r) r("item").ToString()).ToArray())
         Assert.Equal(1.5D, Convert.ToDecimal(orders.Rows(0)("price")))
