@@ -146,7 +146,13 @@ Public Class BackupPackage
     ''' Reads the item list of a backup folder (or of its zip, when the backup was compressed).
     ''' </summary>
     Public Sub Open()
-        Using reader As New StreamReader(IO.Path.Combine(GetBackupFolder(), PackageFileName))
+        Dim folder As String = GetBackupFolder()
+        Open(folder)
+        If folder <> Directory Then IO.Directory.Delete(folder, True)
+    End Sub
+
+    Private Sub Open(ByVal folder As String)
+        Using reader As New StreamReader(IO.Path.Combine(folder, PackageFileName))
             Dim serializer As New XmlSerializer(GetType(List(Of BackupItem)))
             Items = DirectCast(serializer.Deserialize(reader), List(Of BackupItem))
         End Using
@@ -197,12 +203,14 @@ Public Class BackupPackage
 
     ''' <summary>
     ''' Puts each included item of the backup back: a table's rows replace those of the table (which
-    ''' is made when missing), a file is copied back over the source's file. Returns the number of
-    ''' items restored.
+    ''' is made when missing), a file is copied back over the source's file. An item left out of the
+    ''' list before is left out. Returns the number of items restored.
     ''' </summary>
     Public Function Restore() As Integer
         Dim folder As String = GetBackupFolder()
-        Open()
+        Dim excluded As List(Of String) = Items.Where(Function(i) Not i.Included).Select(Function(i) i.DataName).ToList()
+        Open(folder)
+        Items.Where(Function(i) excluded.Contains(i.DataName)).ToList().ForEach(Sub(i) i.Included = False)
         Dim count As Integer = 0
         Dim tables As List(Of String) = If(Source.IsDataBase, GetTableNames(), Nothing)
         For Each item As BackupItem In Items.Where(Function(i) i.Included).ToList()
@@ -218,6 +226,7 @@ Public Class BackupPackage
             count += 1
             RaiseEvent ItemExecuted(item, "Restored " & item.DataName & If(tables Is Nothing, "", " (" & item.RowCount & " rows)"))
         Next
+        If folder <> Directory Then IO.Directory.Delete(folder, True)
         Return count
     End Function
 

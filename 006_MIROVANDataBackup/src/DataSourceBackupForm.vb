@@ -595,11 +595,31 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 #Region "Open BackupPackage"
 
     Public Sub OpenMRUFile(ByVal FileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        OpenFile(FileName)
     End Sub
 
+    ''' <summary>
+    ''' Opens the item list of a backup: its folder becomes the location, and its items the list.
+    ''' </summary>
     Public Function OpenFile(ByVal FileName As String) As Boolean
+        If Me.BackupPackage Is Nothing Then Return False
+        Try
+            Me.BackupPackage.Directory = Path.GetDirectoryName(FileName)
+            Me.BackupPackage.Open()
+        Catch ex As Exception
+            AppendLog("Error: " & ex.Message)
+            Return False
+        End Try
+        Me.txtBackupLocation.Text = Me.BackupPackage.Directory
+        PopulateList()
         Return True
     End Function
+
+    Private Sub OpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click
+        Using dialog As New OpenFileDialog With {.Filter = "Backup Package (" & MIROVAN.DataBackup.BackupPackage.PackageFileName & ")|" & MIROVAN.DataBackup.BackupPackage.PackageFileName & "|XML files (*.xml)|*.xml"}
+            If dialog.ShowDialog(Me) = DialogResult.OK Then OpenFile(dialog.FileName)
+        End Using
+    End Sub
 
 #End Region
 

@@ -83,6 +83,23 @@ Public Class Issue34BackupTests
         Assert.False(form.IsExecuting)
     End Sub
 
+    ''' <summary>
+    ''' Answers the next file dialog with the given file name, as a user types it and presses Open.
+    ''' </summary>
+    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                Dim controls As List(Of Control) = AllControls(dialog)
+                controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
     ''' <summary>Answers the next message box with the given button, as a user presses it.</summary>
     Private Shared Sub AnswerMessageBox(ByVal button As String)
         Dim timer As New Timer With {.Interval = 200}
@@ -144,6 +161,13 @@ Public Class Issue34BackupTests
         Assert.True(File.Exists(Path.Combine(location, BackupPackage.PackageFileName)))
         Assert.Equal(location, source.BackupLocation)
         Assert.Equal(Environment.UserName, form.txtLastBackupBy.Text)
+
+        ' The backup's item list opens from File > Open, its folder becoming the location.
+        form.txtBackupLocation.Text = Folder
+        AnswerFileDialog(Path.Combine(location, BackupPackage.PackageFileName))
+        Click(form, "mnuFileOpen")
+        Assert.Equal(location, form.txtBackupLocation.Text)
+        Assert.Equal({"notes", "orders"}, ItemTexts(form))
 
         Dim dal As New DataAccessLayer(DataSourceTypes.Postgre, connection)
         dal.ExecuteNonQuery("DELETE FROM orders")
@@ -229,6 +253,7 @@ Public Class Issue34BackupTests
         Dim orders As DataTable = Query(type, target, "SELECT id, item, price FROM orders ORDER BY id")
         Assert.Equal({"pen", "ink"}, orders.Rows.Cast(Of DataRow)().Select(Function(r) r("item").ToString()).ToArray())
         Assert.Equal(1.5D, Convert.ToDecimal(orders.Rows(0)("price")))
+        Assert.Equal(DBNull.Value, orders.Rows(1)("price"))
         Assert.Equal(0, Query(type, target, "SELECT note FROM notes").Rows.Count)
 
         Dim missing As New BackupPackage With {.DataSourceConnection = New MIROVAN.DataAssetEngine.DataSourceConnection(type, target), .Directory = Path.Combine(Folder, "none")}
@@ -236,16 +261,30 @@ Public Class Issue34BackupTests
     End Sub
 
     <Fact>
-    Public Sub BackupPackage_CopiesTheFilesOfAFileSourceAndCopiesThemBack()
-        Dim csv As String = Path.Combine(Folder, "orders.csv")
+    Public Sub BackupPackage_CopiesTheFilesOfAFileSourceAndCopiesBackThoseStillChosen()
+        Dim files As String = Path.Combine(Folder, "files")
+        Directory.CreateDirectory(files)
+        Dim csv As String = Path.Combine(files, "orders.csv")
         File.WriteAllText(csv, "id,item" & vbLf & "1,pen" & vbLf)
-        Dim package As New BackupPackage With {.DataSourceConnection = New MIROVAN.DataAssetEngine.DataSourceConnection(DataSourceTypes.CSV, csv), .Directory = Path.Combine(Folder, "csv")}
+        File.WriteAllText(Path.Combine(files, "orders.json"), "[{""id"":1}]")
+        Dim package As New BackupPackage With {.DataSourceConnection = New MIROVAN.DataAssetEngine.DataSourceConnection(DataSourceTypes.Dir_To_XML, files), .Directory = Path.Combine(Folder, "files-backup")}
         package.LoadItems()
-        Assert.Equal(BackupItem.DataTypes.CSV, package.Items.Single().DataType)
-        Assert.Equal(1, package.Backup())
+        Dim json As BackupItem = package.Items.Single(Function(i) i.DataName = "orders.json")
+        Assert.Equal(BackupItem.DataTypes.JSon, json.DataType)
+        Assert.Equal(BackupItem.DataTypes.CSV, package.Items.Single(Function(i) i.DataName = "orders.csv").DataType)
+        Assert.Equal(2, package.Backup())
         File.WriteAllText(csv, "changed")
+        File.WriteAllText(Path.Combine(files, "orders.json"), "changed")
+        json.Included = False
         Assert.Equal(1, package.Restore())
         Assert.Equal("id,item" & vbLf & "1,pen" & vbLf, File.ReadAllText(csv))
+        Assert.Equal("changed", File.ReadAllText(Path.Combine(files, "orders.json")))
+
+        Dim one As New BackupPackage With {.DataSourceConnection = New MIROVAN.DataAssetEngine.DataSourceConnection(DataSourceTypes.CSV, csv), .Directory = Path.Combine(Folder, "csv")}
+        one.LoadItems()
+        Assert.Equal("orders.csv", one.Items.Single().DataName)
+        Assert.Equal(1, one.Backup())
+        Assert.Equal("id,item" & vbLf & "1,pen" & vbLf, File.ReadAllText(Path.Combine(Folder, "csv", "orders.csv")))
     End Sub
 
 End Class
