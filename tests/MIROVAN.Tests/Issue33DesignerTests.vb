@@ -336,4 +336,44 @@ Public Class Issue33DesignerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DataFolderList_ShowsTheStoresFoldersUnderTheirParents()
+        Dim type As MIROVAN.DataEngine.Core.DataSourceTypes = MIROVAN.DataEngine.Core.DataSourceTypes.Postgre
+        Dim name As String = "i33_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dal As New MIROVAN.DataEngine.Core.DataAccessLayer(type, Issue31EngineTests.PostgreConnection)
+        dal.ExecuteNonQuery("CREATE DATABASE " & name)
+        dal.Close()
+        Try
+            MIROVAN.DataAssetEngine.DataStore.Open(type, Issue31EngineTests.PostgreConnection.Replace("Database=mirovan", "Database=" & name) & ";Pooling=false")
+            Dim store As New MIROVAN.DataAssetEngine.DataStore
+            Assert.True(store.Load())
+            Dim sales As New MIROVAN.DataAssetEngine.DataFolder With {.GUID = "g-sales", .ID = 1, .FolderName = "Sales", .FolderType = MIROVAN.DataAssetEngine.DataFolder.FolderTypes.Data_Output_Folder}
+            store.DataOutputFolders.Add(sales)
+            store.DataOutputFolders.Add(New MIROVAN.DataAssetEngine.DataFolder With {.GUID = "g-2024", .ID = 2, .FolderName = "2024", .ParentGUID = "g-sales", .FolderType = MIROVAN.DataAssetEngine.DataFolder.FolderTypes.Data_Output_Folder})
+            store.DataOutputFolders.Add(New MIROVAN.DataAssetEngine.DataFolder With {.GUID = "g-lost", .ID = 3, .FolderName = "Lost", .ParentGUID = "g-none", .FolderType = MIROVAN.DataAssetEngine.DataFolder.FolderTypes.Data_Output_Folder})
+            Assert.True(store.SaveDataFolders(MIROVAN.DataAssetEngine.DataFolder.FolderTypes.Data_Output_Folder))
+
+            Dim loaded As New MIROVAN.DataAssetEngine.DataStore
+            Assert.True(loaded.LoadDataFolders(MIROVAN.DataAssetEngine.DataFolder.FolderTypes.Data_Output_Folder))
+            Using host As New Form(), list As New DataFolderList()
+                host.Controls.Add(list)
+                host.Show()
+                list.FolderType = MIROVAN.DataAssetEngine.DataFolder.FolderTypes.Data_Output_Folder
+                list.DataFolders = loaded.DataOutputFolders
+                list.LoadData()
+                Dim root As TreeNode = list.FolderTree.Nodes(0)
+                Assert.Equal(New String() {"Lost", "Sales"}, root.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).OrderBy(Function(t) t).ToArray())
+                list.FolderTree.SelectedNode = root.Nodes("g-sales").Nodes(0)
+                Assert.Equal("Data_Output_Folder\Sales\2024", list.GetFolderPath(list.SelectedNode))
+                Assert.Equal("g-2024", list.SelectedGUID)
+                Assert.Equal(2, list.SelectedID)
+            End Using
+        Finally
+            MIROVAN.DataAssetEngine.DataStore.Open(MIROVAN.DataEngine.Core.DataSourceTypes.None, Nothing)
+            dal = New MIROVAN.DataEngine.Core.DataAccessLayer(type, Issue31EngineTests.PostgreConnection)
+            dal.ExecuteNonQuery("DROP DATABASE " & name)
+            dal.Close()
+        End Try
+    End Sub
+
 End Class
