@@ -599,6 +599,11 @@ Partial Public Class FilePackageManagerForm
         Me.PackageListView.ContextMenuStrip = Me.PackageFileListContextMenu
         Me.PackageListView.SmallImageList = Me.SmallIcons
         Me.PackageListView.View = System.Windows.Forms.View.Details
+        Me.PackageListView.Columns.Add("Name", 160)
+        Me.PackageListView.Columns.Add("Size", 70)
+        Me.PackageListView.Columns.Add("Type", 60)
+        Me.PackageListView.Columns.Add("Included", 60)
+        Me.PackageListView.Columns.Add("File Name", 300)
         '
         'mnuFileSave
         '

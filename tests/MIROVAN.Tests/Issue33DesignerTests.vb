@@ -376,4 +376,109 @@ Public Class Issue33DesignerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub FilePackageManager_ListsMakesRunsSavesAndOpensAPackage()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(folder, "inner"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(folder, "out"))
+        IO.File.WriteAllText(IO.Path.Combine(folder, "a.csv"), New String("x"c, 2048))
+        IO.File.WriteAllText(IO.Path.Combine(folder, "b.txt"), "b")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "inner", "c.txt"), "c")
+        MIROVAN.DataReportDesigner.AppUI.ShowDataAssetTool("FilePackageManagerForm")
+        Using manager As FilePackageManagerForm = Application.OpenForms.OfType(Of FilePackageManagerForm)().Single()
+            manager.cbPaths.Text = IO.Path.Combine(folder, "nope")
+            manager.btnGo.PerformClick()
+            Assert.EndsWith("does not exist.", manager.ToolStripStatusLabel1.Text)
+            manager.cbPaths.Text = folder
+            manager.btnGo.PerformClick()
+            Assert.Equal(New String() {"inner", "out", "a.csv", "b.txt"}, manager.FileListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+
+            ' The folder and a file go in; c.txt (of the folder) is moved up, a.csv left out in its properties.
+            manager.FileListView.Items(0).Selected = True
+            manager.FileListView.Items(2).Selected = True
+            ToolButton(manager, "btnAdd").PerformClick()
+            manager.txtPackageName.Text = "Orders"
+            manager.txtPackageLocation.Text = IO.Path.Combine(folder, "out")
+            Assert.Equal(New String() {"c.txt", "a.csv"}, manager.PackageListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+            manager.PackageListView.Items(1).Selected = True
+            manager.MoveUpToolStripButton.PerformClick()
+            Assert.Equal("a.csv", manager.PackageListView.Items(0).Text)
+            Dim size As String = Nothing
+            AnswerDialog(Of FilePackagePropertiesForm)(manager, manager.PackageFilePropertiesContextMenu,
+                Sub(dialog)
+                    size = dialog.txtSize.Text
+                    dialog.chkIncluded.CheckState = CheckState.Unchecked
+                    dialog.cmdOK.PerformClick()
+                End Sub)
+            Assert.Equal("2 KB", size)
+            Assert.Equal("No", manager.PackageListView.Items(0).SubItems(3).Text)
+
+            ToolButton(manager, "btnExecutePackage").PerformClick()
+            Dim zipFile As String = IO.Path.Combine(folder, "out", "Orders.zip")
+            Using zip As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(zipFile)
+                Assert.Equal(New String() {"c.txt"}, zip.Entries.Select(Function(z) z.FileName).ToArray())
+            End Using
+            Assert.Equal(Environment.UserName, manager.txtLastBy.Text)
+            Assert.Contains("1/1", manager.txtMessageLog.Text)
+
+            Dim packageFile As String = IO.Path.Combine(folder, "orders.fpk")
+            AnswerFileDialog(packageFile)
+            manager.SaveToolStripButton.PerformClick()
+            Assert.True(IO.File.Exists(packageFile))
+
+            manager.NewToolStripButton.PerformClick()
+            Assert.Equal(0, manager.PackageListView.Items.Count)
+            ToolButton(manager, "btnExecutePackage").PerformClick()
+            Assert.Equal("Error: The File Package includes no file.", manager.lblWarning.Text)
+
+            manager.OpenMRUFile(packageFile)
+            Assert.Equal("Orders", manager.txtPackageName.Text)
+            Assert.Equal(New String() {"a.csv", "c.txt"}, manager.PackageListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+            manager.PackageListView.Items(0).Selected = True
+            manager.PackageFileIncludedContextMenu.PerformClick()
+            ToolButton(manager, "btnExecutePackage").PerformClick()
+            Using zip As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(zipFile)
+                Assert.Equal(New String() {"a.csv", "c.txt"}, zip.Entries.Select(Function(z) z.FileName).ToArray())
+            End Using
+        End Using
+        IO.Directory.Delete(folder, True)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next file dialog with the file name, as a user types it and presses Open or Save
+    ''' (closing first the box Mono's dialog may show about its start folder).
+    ''' </summary>
+    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+                Dim box As Form = forms.LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+                Dim dialog As Form = forms.LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
+                If box IsNot Nothing Then
+                    AllControls(box).OfType(Of Button)().First().PerformClick()
+                ElseIf dialog IsNot Nothing Then
+                    Dim controls As List(Of Control) = AllControls(dialog)
+                    controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                    controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+                    timer.Stop()
+                End If
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>The tool bar button of that name.</summary>
+    Private Shared Function ToolButton(ByVal owner As Form, ByVal name As String) As ToolStripItem
+        Return AllControls(owner).OfType(Of ToolStrip)().Select(Function(t) FindItem(t.Items, name)).First(Function(i) i IsNot Nothing)
+    End Function
+
+    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
+        Dim found As New List(Of Control)
+        For Each child As Control In parent.Controls
+            found.Add(child)
+            found.AddRange(AllControls(child))
+        Next
+        Return found
+    End Function
+
 End Class
