@@ -359,6 +359,41 @@ Partial Public Class FilePackageManagerForm
         End Using
     End Sub
 
+    Private Sub ExportList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileExportList.Click
+        PackageListView.ExportCSV()
+    End Sub
+
+    Private Sub Print_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintToolStripButton.Click, mnuFilePrint.Click
+        PackageListView.Print()
+    End Sub
+
+    Private Sub PrintPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrintPreview.Click, mnuFilePrintPreview.Click
+        PackageListView.PrintPreview()
+    End Sub
+
+    Private Sub View_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuViewLargeIcons.Click, mnuViewSmallIcons.Click, mnuViewListDetails.Click
+        FileListView.View = If(sender Is mnuViewLargeIcons, View.LargeIcon, If(sender Is mnuViewSmallIcons, View.SmallIcon, View.Details))
+    End Sub
+
+    Private Sub mnuViewHideStatusBar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuViewHideStatusBar.Click
+        StatusBarStrip.Visible = Not StatusBarStrip.Visible
+    End Sub
+
+    Private Sub TreeNode_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExpandNodeTreeViewContextMenu.Click, CollapseNodeTreeViewContextMenu.Click, RefreshTreeViewContextMenu.Click
+        Dim node As TreeNode = ExpTree1.SelectedNode
+        If node Is Nothing Then Return
+        If sender Is RefreshTreeViewContextMenu Then
+            ' Read again when next opened.
+            node.Collapse()
+            node.Nodes.Clear()
+            node.Nodes.Add("")
+        ElseIf sender Is ExpandNodeTreeViewContextMenu Then
+            node.Expand()
+        Else
+            node.Collapse()
+        End If
+    End Sub
+
     Private Sub Exit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripButton.Click, mnuFileExit.Click
         Me.Close()
     End Sub

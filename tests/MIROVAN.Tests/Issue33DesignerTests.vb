@@ -421,6 +421,10 @@ Public Class Issue33DesignerTests
             Assert.Equal(Environment.UserName, manager.txtLastBy.Text)
             Assert.Contains("1/1", manager.txtMessageLog.Text)
 
+            AnswerFileDialog(IO.Path.Combine(folder, "list.csv"))
+            manager.mnuFileExportList.PerformClick()
+            Assert.Contains("c.txt", IO.File.ReadAllText(IO.Path.Combine(folder, "list.csv")))
+
             Dim packageFile As String = IO.Path.Combine(folder, "orders.fpk")
             AnswerFileDialog(packageFile)
             manager.SaveToolStripButton.PerformClick()
