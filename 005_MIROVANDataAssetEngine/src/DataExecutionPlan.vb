@@ -296,6 +296,7 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
     <Browsable(False)> _
     Public Property PlanItems() As DataExecutionPlanItems
         Get
+            If _PlanItems Is Nothing Then _PlanItems = New DataExecutionPlanItems(Me)
             Return _PlanItems
         End Get
         Set(ByVal Value As DataExecutionPlanItems)
@@ -1781,7 +1782,7 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
             .Item("Description") = Me._Description
             .Item("Reference") = Me._Reference
 
-            ' PlanItems must be assigned before saving, because a Nothing value throws here.
+            ' PlanItems is created on first access, so a new plan saves an empty list here.
             ' The format written has to match what LoadBinary reads in SetRowDataItems.
             .Item("PlanItems") = Me.PlanItems.ToBinary()    ' IO.DataRowHelper Does not Like XMLNodes, so Serialize to Str
             .Item("DataFolderGUID") = Me.DataFolderGUID

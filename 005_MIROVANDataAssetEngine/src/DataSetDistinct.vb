@@ -32,9 +32,10 @@ Public Class DataSetDistinct
     <TypeConverter(GetType(DataTablesList))>
     Public Property TableName As String
         Get
-            Return Nothing
+            Return pTableName
         End Get
         Set(value As String)
+            pTableName = value
         End Set
     End Property
 

@@ -232,6 +232,44 @@ Public Class Issue31EngineTests
         End Try
     End Sub
 
+    <Theory>
+    <InlineData(DataSourceTypes.Postgre, PostgreConnection)>
+    <InlineData(DataSourceTypes.MySQL, MariaDBConnection)>
+    Public Sub DataStore_SavesAndReloadsExecutionPlans(ByVal type As DataSourceTypes, ByVal connection As String)
+        Dim name As String = "store_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim storeConnection As String = CreateStoreDatabase(type, connection, name)
+        Try
+            DataStore.Open(type, storeConnection)
+            Dim store As New DataStoreScheduling
+            Assert.True(store.Load())
+            Dim plan As New DataExecutionPlan() With {.PlanName = "monthly", .Description = "orders by month"}
+            plan.PlanItems.Add(New DataExecutionPlanItem("query-guid") With {.ExecutionOrder = 1})
+            plan.GetDataDistincts().Add(New DataSetDistinct() With {.TableName = "orders", .ColumnName = "item"})
+            plan.GetDataFilters().Add(New DataSetFilter() With {.TableName = "orders", .SelectFilter = "qty > 3"})
+            store.DataExecutionPlans.Add(plan)
+            Assert.True(store.HasDataExecutionPlansChanged())
+            Assert.True(store.SaveDataExecutionPlans())
+            Assert.False(store.HasDataExecutionPlansChanged())
+
+            Dim loaded As New DataStoreScheduling
+            Assert.True(loaded.Load())
+            Dim reloaded As DataExecutionPlan = loaded.DataExecutionPlans.Single()
+            Assert.Equal("monthly", reloaded.PlanName)
+            Assert.Equal("orders by month", reloaded.Description)
+            Assert.Equal("query-guid", reloaded.PlanItems.Single().DataCommandQueryGUID)
+            Assert.Equal("item", reloaded.GetDataDistincts().Single().ColumnName)
+            Assert.Equal("orders", reloaded.GetDataDistincts().Single().TableName)
+            Assert.Equal("qty > 3", reloaded.GetDataFilters().Single().SelectFilter)
+            Assert.True(loaded.DeleteDataExecutionPlan("monthly"))
+            Assert.Equal(0, New DataStoreScheduling().DataExecutionPlansCount)
+        Finally
+            DataStore.Open(DataSourceTypes.None, Nothing)
+            Dim dal As New DataAccessLayer(type, connection)
+            dal.ExecuteNonQuery("DROP DATABASE " & name)
+            dal.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DataStore_OpensTheStoreItsSettingNames()
         Dim store As New DataStoreScheduling With {.Name = "MyStore"}

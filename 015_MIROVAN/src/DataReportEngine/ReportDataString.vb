@@ -131,7 +131,7 @@ Public Class ReportDataString
     ''' The Report Data String Enumeration of Functions to enumerate over when only input value given.
     ''' </summary>
     ''' <remarks></remarks>
-    <Flags()> _
+    <Flags(), System.Xml.Serialization.XmlType("ReportDataStringFunctions")> _
     Public Enum Functions As Integer
         ''' <summary>
         ''' Flags enum: each member is its own power of two, so several functions combine with Or.
@@ -176,6 +176,7 @@ Public Class ReportDataString
     ''' The Report Data String Character Position options for Left, Right, Trim, Set, Pad, Remove Prefix and Suffix.
     ''' </summary>
     ''' <remarks></remarks>
+    <System.Xml.Serialization.XmlType("ReportDataStringPositions")> _
     Public Enum StringPositions As Integer
         ''' <summary>
         ''' This is not a Flags enum. Both is 3, which equals Start Or End, but All (4) and Any (5)
@@ -194,6 +195,7 @@ Public Class ReportDataString
     ''' The Report Data String Character Mode.
     ''' </summary>
     ''' <remarks></remarks>
+    <System.Xml.Serialization.XmlType("ReportDataStringCharModes")> _
     Public Enum CharModes As Integer
         ''' <summary>
         ''' String is 0, so an unset CharMode or ReplaceMode treats Chars and Replace as literal

@@ -117,6 +117,7 @@ Public Class ReportRegularExpression
     ''' Members number from 0 in declaration order, and None is 0, the value of an unset field.
     ''' Binary serialization stores the number, so add new members only at the end.
     ''' </summary>
+    <System.Xml.Serialization.XmlType("ReportRegularExpressionFunctions")> _
     Public Enum RegularExpressionFunctions
         None
         Replace
