@@ -1000,7 +1000,10 @@ Imports SXS = System.Xml.Serialization
 
         Public Function GetHTMLReport() As String
 
-            Return Nothing
+            ' Each result table becomes an HTML table of the report engine's builder.
+            Dim data As DataSet = TryCast(m_resultsdata, DataSet)
+            If data Is Nothing Then Return Nothing
+            Return New DataReportEngine.HTMLReportBuilder().GetHTMLReport(data)
 
         End Function
 
@@ -1022,7 +1025,20 @@ Imports SXS = System.Xml.Serialization
 
         Public Function GetRSSFeed(Optional ByVal e As Boolean = True) As String
 
-            Return Nothing
+            ' An RSS 2.0 channel named after the query with one item per row of the first result
+            ' table: its first column is the item's title, all its columns its description. No
+            ' XSLT file is written (WriteRSSXSLT), so the feed names no style sheet.
+            Dim data As DataSet = TryCast(m_resultsdata, DataSet)
+            If data Is Nothing OrElse data.Tables.Count = 0 Then Return Nothing
+            Dim table As DataTable = data.Tables(0)
+            Dim text As Func(Of Object, String) = Function(v) Convert.ToString(v, System.Globalization.CultureInfo.InvariantCulture)
+            Dim channel As New XElement("channel", New XElement("title", If(String.IsNullOrEmpty(QueryName), table.TableName, QueryName)),
+                                        New XElement("description", If(Description, CommandText)), New XElement("lastBuildDate", Now.ToUniversalTime().ToString("r")))
+            For Each row As DataRow In table.Rows
+                channel.Add(New XElement("item", New XElement("title", If(table.Columns.Count = 0, "", text(row(0)))),
+                                         New XElement("description", String.Join("; ", table.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName & ": " & text(row(c)))))))
+            Next
+            Return New XDocument(New XElement("rss", New XAttribute("version", "2.0"), channel)).ToString()
 
         End Function
 

@@ -271,6 +271,39 @@ Public Class Issue31EngineTests
     End Sub
 
     <Fact>
+    Public Sub MainWindow_ShowsTheQueryResultAsHtmlReportAndRssFeed()
+        MIROVAN.IndigoDQM.AppUI.ShowDataAdmin()
+        Dim main As MIROVAN.IndigoDQM.frmDataAdmin = MIROVAN.IndigoDQM.AppUI.ReportingDataView
+        Dim member As Func(Of String, Object) = Function(name) GetType(MIROVAN.IndigoDQM.frmDataAdmin).GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(main)
+        Try
+            Dim tree As System.Windows.Forms.TreeView = DirectCast(member("DataQueriesTreeView"), System.Windows.Forms.TreeView)
+            Dim node As System.Windows.Forms.TreeNode = tree.Nodes(0).Nodes.Add("orders", "orders")
+            node.Tag = New DataCommandQuery(DataSourceTypes.CSV, OrdersCsv()) With {.QueryName = "big orders"}
+            tree.SelectedNode = node
+            DirectCast(member("CommandTextReport"), System.Windows.Forms.Control).Text = "SELECT item, qty FROM orders.csv WHERE qty > 3"
+            DirectCast(member("ExecuteQueryToolStripButton"), System.Windows.Forms.ToolStripItem).PerformClick()
+
+            Dim html As String = DirectCast(member("HtmlReportViewerControl"), MIROVAN.DataAssetDesigner.HTMLDataReportViewer).ReportText
+            Assert.Contains("<table", html)
+            Assert.Contains("pen, blue", html)
+            Assert.Contains("pad", html)
+            Assert.DoesNotContain("ink", html)
+
+            Dim feed As New System.Xml.XmlDocument
+            feed.LoadXml(DirectCast(member("RssDataReportViewer"), MIROVAN.DataAssetDesigner.HTMLDataReportViewer).ReportText)
+            Assert.Equal("big orders", feed.SelectSingleNode("/rss/channel/title").InnerText)
+            Dim items As System.Xml.XmlNodeList = feed.SelectNodes("/rss/channel/item")
+            Assert.Equal(2, items.Count)
+            Dim item As New MIROVAN.RSSFeedEngine.RSSItem
+            Assert.True(item.LoadXML(items(1)))
+            Assert.Equal("pad", item.Subject)
+            Assert.Equal("item: pad; qty: 7", item.Content)
+        Finally
+            main.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DataStore_OpensTheStoreItsSettingNames()
         Dim store As New DataStoreScheduling With {.Name = "MyStore"}
         Assert.True(store.Load())
