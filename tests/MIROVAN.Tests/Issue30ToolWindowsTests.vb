@@ -161,6 +161,9 @@ Public Class Issue30ToolWindowsTests
         Assert.NotNull(OpenedForm(Of MIROVAN.ContentEditor.TextComparerFilesForm)())
         Click(tools, "ToolsItemReportViewer")
         Assert.NotNull(OpenedForm(Of ReportViewerDialog)())
+        Click(tools, "ToolsItemReportDesigner")
+        Dim designer As Form = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.GetType().Name = "ReportDesignerForm")
+        Assert.NotEmpty(designer.Controls)
     End Sub
 
     <Fact>
