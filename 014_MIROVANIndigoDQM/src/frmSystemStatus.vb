@@ -82,7 +82,7 @@ Public Class frmSystemStatus
     ''' The data store connection's fields, its status and its encryption password's quality.
     ''' </summary>
     Private Sub LoadProperties()
-        Dim store = AppData.DataAssetStoreConnection
+        Dim store = AppData.DataAssetStore
         Me.txtName.Text = store.DatabaseName
         Me.txtType.Text = store.DataSourceType.ToString()
         Me.txtReference.Text = store.Reference
@@ -350,7 +350,7 @@ Public Class frmSystemStatus
 #Region "Quality Methods"
 
     Public Sub SetPasswordQuality()
-        Dim encryption As MIROVAN.UtilityLibrary.DataEncryption = AppData.DataAssetStoreConnection.DataEncryption
+        Dim encryption As MIROVAN.UtilityLibrary.DataEncryption = AppData.DataAssetStore.DataEncryption
         Dim quality As Integer = If(encryption Is Nothing, 0, encryption.Quality)
         Me.QualityBar.Value = Math.Max(Me.QualityBar.Minimum, Math.Min(Me.QualityBar.Maximum, quality))
         Me.lblPercentQuality.Text = quality & "%"

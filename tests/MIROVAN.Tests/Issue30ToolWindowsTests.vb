@@ -345,10 +345,12 @@ Public Class Issue30ToolWindowsTests
 
     <Fact>
     Public Sub SystemStatusShowsTheDataStoreAndTheSystemLog()
-        Dim before = AppData.DataAssetStoreConnection
-        Dim store As New MIROVAN.DataConnect.Core.DataStoreConnection With {.DatabaseName = "mirovan", .DataServerName = "127.0.0.1", .Reference = "DQM-7", .Organization = "Shop", .Description = "Test store", .ActivatedCount = 3}
+        Dim store = AppData.DataAssetStore
+        Dim before = {store.DatabaseName, store.DataServerName, store.Reference, store.Organization, store.Description}
+        Dim beforeCount = store.ActivatedCount, beforeEncryption = store.DataEncryption
+        store.DatabaseName = "mirovan" : store.DataServerName = "127.0.0.1" : store.Reference = "DQM-7" : store.Organization = "Shop" : store.Description = "Test store"
+        store.ActivatedCount = 3
         store.DataEncryption = New MIROVAN.UtilityLibrary.DataEncryption With {.Password = "Abc123!xyz"}
-        AppData.DataAssetStoreConnection = store
         Try
             AppEvents.OnLogUpdated("Store opened")
             AppUI.ShowSystemStatus()
@@ -365,7 +367,9 @@ Public Class Issue30ToolWindowsTests
             Click(status, "mnuViewRefresh")
             Assert.Equal("Shop 2", status.txtOrganization.Text)
         Finally
-            AppData.DataAssetStoreConnection = before
+            store.DatabaseName = before(0) : store.DataServerName = before(1) : store.Reference = before(2) : store.Organization = before(3) : store.Description = before(4)
+            store.ActivatedCount = beforeCount
+            store.DataEncryption = beforeEncryption
         End Try
     End Sub
 
