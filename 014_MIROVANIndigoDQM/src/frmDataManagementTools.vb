@@ -214,7 +214,7 @@ Partial Public Class frmDataManagementTools
     End Sub
 
     Private Sub mnuDetails_Click(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuListDetails.Click
-
+        lsvItems.View = View.Details
     End Sub
 
 
@@ -223,7 +223,8 @@ Partial Public Class frmDataManagementTools
     End Sub
 
     Private Sub HideStatusBar(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuViewHideStatusBar.Click
-
+        mnuViewHideStatusBar.Checked = Not mnuViewHideStatusBar.Checked
+        StatusBarStrip.Visible = mnuViewHideStatusBar.Checked
     End Sub
 
     Private Sub Themes_Click(ByVal sender As Object, ByVal ac As System.EventArgs)
@@ -316,7 +317,15 @@ Partial Public Class frmDataManagementTools
     End Sub
 
     Private Sub ListChartToExcel(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ListContextMenuItem12.Click
-
+        ' The list's table, as an Excel workbook under the name chosen.
+        If mData Is Nothing OrElse mData.Tables.Count = 0 Then Return
+        Using dialog As New SaveFileDialog With {.Filter = "Excel files (*.xlsx)|*.xlsx", .FileName = mData.Tables(0).TableName & ".xlsx"}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            Using book As New ClosedXML.Excel.XLWorkbook
+                book.Worksheets.Add(mData.Tables(0), mData.Tables(0).TableName)
+                book.SaveAs(dialog.FileName)
+            End Using
+        End Using
     End Sub
 
     Private Sub LogChartDataToExcel(ByVal sender As Object, ByVal ac As System.EventArgs)

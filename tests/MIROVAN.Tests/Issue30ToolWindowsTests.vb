@@ -136,9 +136,19 @@ Public Class Issue30ToolWindowsTests
         Assert.Equal("20", list.Items(1).SubItems(1).Text)
         Assert.Equal("2 Items", Member(Of ToolStripItem)(tools, "ItemsCountToolStripStatusLabel").Text)
 
+        Dim book As String = Path.Combine(Folder, "orders.xlsx")
+        AnswerFileDialogs(book)
+        Click(tools, "ListContextMenuItem12")
+        Using workbook As New ClosedXML.Excel.XLWorkbook(book)
+            Assert.Equal("20", workbook.Worksheet(1).Cell(3, 2).GetString())
+        End Using
+
         System.IO.File.WriteAllText(file, "<Orders><Order><Id>7</Id><Total>1</Total></Order></Orders>")
         Click(tools, "mnuViewRefresh")
         Assert.Equal("7", list.Items.Cast(Of ListViewItem)().Single().Text)
+
+        Click(tools, "mnuViewHideStatusBar")
+        Assert.False(Member(Of Control)(tools, "StatusBarStrip").Visible)
     End Sub
 
     <Fact>
