@@ -123,6 +123,55 @@ Partial Public Class DataFolderList
     End Property
 
     ''' <summary>
+    ''' The dialog options the folder dialogs set on this control (the folder's URI, drag and drop,
+    ''' folder add/explore, property view, the dialog's OK/Cancel buttons, password validation,
+    ''' editing a name, move mode), kept as given.
+    ''' </summary>
+    Public Property CanShowURI As Boolean
+    Public Property EnableDragDrop As Boolean
+    Public Property EnableFolderAdd As Boolean
+    Public Property EnableFolderExplore As Boolean
+    Public Property EnablePropertyView As Boolean
+    Public Property CancelButton As System.Windows.Forms.Button
+    Public Property OKButton As System.Windows.Forms.Button
+    Public Property PasswordValidationEnabled As Boolean
+    Public Property CanUserEditName As Boolean
+    Public Property DataFolderID As Integer
+    Public Property MoveMode As Boolean
+
+    ''' <summary>
+    ''' The type of folders shown by this control (the same as FolderType)
+    ''' </summary>
+    Public Property DataFolderType() As MIROVAN.DataAssetEngine.DataFolder.FolderTypes
+        Get
+            Return m_folderType
+        End Get
+        Set(ByVal value As MIROVAN.DataAssetEngine.DataFolder.FolderTypes)
+            m_folderType = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The nodes of the folder tree
+    ''' </summary>
+    Public ReadOnly Property Nodes() As TreeNodeCollection
+        Get
+            Return FolderTree.Nodes
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The selected nodes (the tree's one selected node, or none)
+    ''' </summary>
+    Public ReadOnly Property SelectedNodes() As List(Of TreeNode)
+        Get
+            Dim nodes As New List(Of TreeNode)
+            If FolderTree.SelectedNode IsNot Nothing Then nodes.Add(FolderTree.SelectedNode)
+            Return nodes
+        End Get
+    End Property
+
+    ''' <summary>
     ''' Determines if the folder contents are shown
     ''' </summary>
     Public Property ShowFolderContents() As Boolean

@@ -21,13 +21,6 @@ Public Class DataReport
   ''' </summary>
   <Browsable(False)> _
   Public Property DataFolderGUID As String
-    Get
-      Return Nothing
-    End Get
-    Set(ByVal Value As String)
-
-    End Set
-  End Property
 
   ''' <summary>
   ''' This override keeps storage in the base class. It exists to add attributes: XmlAttribute
@@ -145,10 +138,10 @@ Public Class DataReport
   <Description("The option to Save the Data Report.")> _
   Public Property SaveReport() As Boolean
     Get
-      Return True
+      Return m_SaveReport
     End Get
     Set(ByVal value As Boolean)
-      ' Do Nothing.
+      m_SaveReport = value
     End Set
   End Property
 
@@ -159,10 +152,10 @@ Public Class DataReport
   <Description("The option to Save the Data Report to a PDF File.")> _
   Public Property SaveReportToPDF() As Boolean
     Get
-      Return True
+      Return m_SaveReportToPDF
     End Get
     Set(ByVal value As Boolean)
-      ' Do Nothing.
+      m_SaveReportToPDF = value
     End Set
   End Property
 

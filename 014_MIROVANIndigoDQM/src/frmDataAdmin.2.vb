@@ -368,6 +368,52 @@ Partial Public Class frmDataAdmin
         Next
     End Sub
 
+    Private Sub NewDataReport_Click(sender As Object, e As System.EventArgs) Handles FileNewDataReportMenu.Click, NewDataReportMenu.Click
+        ShowDataReport(New MIROVAN.DataAssetEngine.DataReport)
+    End Sub
+
+    ''' <summary>
+    ''' The data report dialog on a report; on OK a new report joins the store and the store's
+    ''' reports are saved.
+    ''' </summary>
+    Public Sub ShowDataReport(ByVal report As MIROVAN.DataAssetEngine.DataReport)
+        Dim dialog As New frmDataReport
+        dialog.DataReport = report
+        If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+        If Not DataAssetStore.DataReports.Contains(report) Then DataAssetStore.DataReports.Add(report)
+        DataAssetStore.SaveDataReports()
+        RefreshData()
+    End Sub
+
+    Private Sub NewDataOutput_Click(sender As Object, e As System.EventArgs) Handles FileNewDataOutputMenu.Click, NewDataOutputMenu.Click
+        Dim dialog As New frmDataOutput
+        dialog.DataOutput = New MIROVAN.DataAssetEngine.DataOutput
+        dialog.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>
+    ''' The folder type of the explorer's open tree.
+    ''' </summary>
+    Private Function SelectedFolderType() As MIROVAN.DataAssetEngine.DataFolder.FolderTypes
+        Dim pages() As TabPage = {DataQueriesTabPage, DataSourcesTabPage, DataReportsTabPage, DataExecutionPlansTabPage, DataOutputsTabPage}
+        Return CType(Math.Max(0, Array.IndexOf(pages, ExplorerTabControl.SelectedTab)), MIROVAN.DataAssetEngine.DataFolder.FolderTypes)
+    End Function
+
+    Private Sub NewDataFolder_Click(sender As Object, e As System.EventArgs) Handles NewDataFolderMenu.Click
+        Dim dialog As New frmDataFolder
+        dialog.FolderType = SelectedFolderType()
+        dialog.LoadData()
+        dialog.ShowDialog(Me)
+    End Sub
+
+    Private Sub MoveItem_Click(sender As Object, e As System.EventArgs) Handles EditMoveMenu.Click, MoveToolStripButton.Click, TreeContextMoveMenu.Click
+        Dim dialog As New frmDataFolderSelect
+        dialog.FolderType = SelectedFolderType()
+        dialog.FolderMove = True
+        dialog.SetData()
+        dialog.ShowDialog(Me)
+    End Sub
+
     Private Sub CloseForm_Click(sender As Object, e As System.EventArgs) Handles FileCloseMenu.Click, FileExitMenu.Click, ExitToolStripButton.Click
         CloseForm()
     End Sub

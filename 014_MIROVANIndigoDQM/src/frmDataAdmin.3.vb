@@ -162,6 +162,8 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub HandleEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditToolStripButton.Click, FileEditMenu.Click, TreeContextEditMenu.Click, ToolsQueryDesignerMenu.Click, QueryDesignerToolStripButton.Click
+        ' A chosen report opens in the report dialog.
+        If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataReport AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataReport(DataSourcePropertyGrid.SelectedObject) : Return
         ' The chosen query (a new one when none is chosen), in the query designer.
         Dim designer As New DataQueryDesignerForm
         designer.DataCommand = If(DataCommandQuery, New MIROVAN.DataAssetEngine.DataCommandQuery)

@@ -56,6 +56,7 @@ Partial Class frmDataFolder
         '
         Me.tabDataFolder.Controls.Add(Me.tabDetails)
         Me.tabDataFolder.Controls.Add(Me.tabNotes)
+        Me.tabDataFolder.ImageList = New System.Windows.Forms.ImageList
         Me.tabDataFolder.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tabDataFolder.Location = New System.Drawing.Point(0, 0)
         Me.tabDataFolder.Name = "tabDataFolder"

@@ -157,6 +157,13 @@ Public Class frmDataFolderSelect
         Call UseRTLLanguage(Me)
     End Sub
 
+    ''' <summary>
+    ''' Lays the form out right to left where the user's language is written that way.
+    ''' </summary>
+    Private Sub UseRTLLanguage(ByVal frm As Form)
+        If Globalization.CultureInfo.CurrentUICulture.TextInfo.IsRightToLeft Then frm.RightToLeft = RightToLeft.Yes
+    End Sub
+
 #Region "Set and Reset Data"
 
     ''' <summary>

@@ -46,9 +46,11 @@ Public Class frmDataReport
     Private hDataReport As DataReport
     Public Property DataReport() As DataReport
         Get
-            Return Nothing
+            Return hDataReport
         End Get
         Set(value As DataReport)
+            hDataReport = value
+            LoadData()
         End Set
     End Property
 
@@ -112,10 +114,10 @@ Public Class frmDataReport
     Private pIsSaved As Boolean
     Public Property HasSaved() As Boolean
         Get
-            Return True
+            Return pIsSaved
         End Get
         Set(ByVal value As Boolean)
-
+            pIsSaved = value
         End Set
     End Property
 
@@ -145,7 +147,15 @@ Public Class frmDataReport
     ''' this binding.
     ''' </summary>
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
-
+        ' A report needs a name; the dialog stays open until it has one.
+        If txtName.Text.Trim = "" Then
+            MessageBox.Show(Me, "Enter a name for the data report.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            txtName.Focus()
+            Return
+        End If
+        SaveData()
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
     End Sub
 
     Private Sub btnRefreshData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -188,6 +198,25 @@ Public Class frmDataReport
     End Sub
 
     Public Sub LoadData()
+        ' The report's details into the dialog's fields.
+        If hDataReport Is Nothing Then Return
+        txtName.Text = hDataReport.ReportName
+        txtDescription.Text = hDataReport.Description
+        txtReference.Text = hDataReport.Reference
+        txtNotes.Text = hDataReport.Notes
+        chkEnabled.Checked = hDataReport.ReportEnabled
+        optReportSQL.Checked = hDataReport.ReportType = DataReport.ReportTypes.Report_SQL_RDL
+        optReportXSLT.Checked = hDataReport.ReportType = DataReport.ReportTypes.Report_XSLT
+        optReportDRS.Checked = Not (optReportSQL.Checked Or optReportXSLT.Checked)
+        optSharedReport.Checked = hDataReport.ReportSource = DataStore.ResourceSources.Shared_File
+        optEmbeddedReport.Checked = Not optSharedReport.Checked
+        txtReportFile.Text = If(optSharedReport.Checked, hDataReport.ReportFile, hDataReport.ReportText)
+        chkSaveHTMLReport.Checked = hDataReport.SaveReport
+        chkSaveHTMLReportToPDF.Checked = hDataReport.SaveReportToPDF
+        optSaveHTMLReportDirectory.Checked = hDataReport.SaveReportOption = DataQuery.SaveResultOptions.Data_Output_Directory
+        optSaveHTMLReportFile.Checked = Not optSaveHTMLReportDirectory.Checked
+        txtSaveHTMLReportLocation.Text = hDataReport.SaveReportLocation
+        Me.Text = If(hDataReport.ReportName = "", "New Data Report", "Data Report - " & hDataReport.ReportName)
     End Sub
 
     Private Sub SaveDocumentPUSH(Optional e As DataReport = Nothing)
@@ -196,7 +225,21 @@ Public Class frmDataReport
 
 
     Public Sub SaveData()
-
+        ' The dialog's fields into the report.
+        If hDataReport Is Nothing Then hDataReport = New DataReport
+        hDataReport.ReportName = txtName.Text.Trim
+        hDataReport.Description = txtDescription.Text
+        hDataReport.Reference = txtReference.Text
+        hDataReport.Notes = txtNotes.Text
+        hDataReport.ReportEnabled = chkEnabled.Checked
+        hDataReport.ReportType = If(optReportSQL.Checked, DataReport.ReportTypes.Report_SQL_RDL, If(optReportXSLT.Checked, DataReport.ReportTypes.Report_XSLT, DataReport.ReportTypes.Report_DQM_DRS))
+        hDataReport.ReportSource = If(optSharedReport.Checked, DataStore.ResourceSources.Shared_File, DataStore.ResourceSources.Embedded_Text)
+        If optSharedReport.Checked Then hDataReport.ReportFile = txtReportFile.Text Else hDataReport.ReportText = txtReportFile.Text
+        hDataReport.SaveReport = chkSaveHTMLReport.Checked
+        hDataReport.SaveReportToPDF = chkSaveHTMLReportToPDF.Checked
+        hDataReport.SaveReportOption = If(optSaveHTMLReportDirectory.Checked, DataQuery.SaveResultOptions.Data_Output_Directory, DataQuery.SaveResultOptions.Data_Output_File)
+        hDataReport.SaveReportLocation = txtSaveHTMLReportLocation.Text
+        pIsSaved = True
     End Sub
 #End Region
 
@@ -311,6 +354,8 @@ Public Class frmDataReport
     ''' Bound through Handles to cmdCancel, the same way the save handler is bound to cmdOK.
     ''' </summary>
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
+        Me.DialogResult = DialogResult.Cancel
+        Me.Close()
     End Sub
 
     Private Sub ImportLibraryTestOriginal()

@@ -25,6 +25,7 @@ Namespace DataAssetEngine
             Data_Execution_Plan_Folder
             Data_Output_Folder
             DataAsset
+            SnippetManager
         End Enum
 #End Region
 
@@ -154,6 +155,16 @@ Namespace DataAssetEngine
             Set(ByVal Value As String)
                 m_strFolderName = Value
             End Set
+        End Property
+
+        ''' <summary>
+        ''' The name the folder dialogs show (the folder's name).
+        ''' </summary>
+        <Browsable(False), XmlIgnore()> _
+        Public ReadOnly Property DisplayText() As String
+            Get
+                Return FolderName
+            End Get
         End Property
 
         ''' <summary>

@@ -43,6 +43,34 @@ Public Class TextReport
             Me.ContextMenuStrip = If(Value, TextContextMenuStrip, Nothing)
         End Set
     End Property
+
+    ''' <summary>
+    ''' The report's text (the same as Text)
+    ''' </summary>
+    <Browsable(False)> _
+    Public Property DocumentText() As String
+        Get
+            Return Me.Text
+        End Get
+        Set(ByVal Value As String)
+            Me.Text = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The editor and report settings the designers set (gutter and line colours, line style, the
+    ''' report binding), kept as given.
+    ''' </summary>
+    Public Property GutterMarginBackColor As System.Drawing.Color
+    Public Property LineColor As System.Drawing.Color
+    Public Property LineViewerStyle As ICSharpCode.TextEditor.Document.LineViewerStyle
+    Public Property Reportable As Boolean
+    Public Property ReportDataBind As Object
+    Public Property ReportDescription As String
+    Public Property ReportIsReportable As Boolean
+    Public Property ReportKey As String
+    Public Property ReportName As String
+
     Private Sub PrintDocument_BeginPrint(ByVal sender As Object, ByVal p As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument.BeginPrint
         RTXfinalPrint = 0
     End Sub
