@@ -28,6 +28,27 @@ Public Class AppUI
   Public Shared WithEvents DataMappingDesigner As frmDataMapping
 
   ''' <summary>
+  ''' The program's settings, read from their file on first use.
+  ''' </summary>
+  Private Shared mSettings As Configuration.Settings
+  Public Shared ReadOnly Property Settings As Configuration.Settings
+    Get
+      If mSettings Is Nothing Then
+        mSettings = New Configuration.Settings
+        mSettings.LoadAll()
+      End If
+      Return mSettings
+    End Get
+  End Property
+
+  ''' <summary>
+  ''' The pages of the Settings &amp; Options window, one tab each. A page is a UserControl with
+  ''' LoadSettings (and SaveSettings where it keeps its own values); an OptionsBase page is given
+  ''' the program's settings first.
+  ''' </summary>
+  Public Shared ReadOnly OptionPages As New List(Of Type) From {GetType(OptionsExecution), GetType(OptionsResults), GetType(OptionsPDF), GetType(OptionsEncryption)}
+
+  ''' <summary>
   ''' Runs once, before the first use of any shared member of this class.
   ''' </summary>
   Shared Sub New()
@@ -155,9 +176,12 @@ Public Class AppUI
   Private Shared Sub ShowDataView(ByVal reporting As Boolean)
     If ReportingDataView Is Nothing OrElse ReportingDataView.IsDisposed Then
       ReportingDataView = New frmDataAdmin
+      AppData.DataAssetStore.EnableScheduling(Settings.EnableScheduling)
     End If
     ReportingDataView.ReportingView = reporting
+    ReportingDataView.Settings = Settings
     ReportingDataView.Show()
+    ReportingDataView.ApplyLayout()
     ReportingDataView.BringToFront()
   End Sub
 
@@ -166,7 +190,59 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowExecutionSchedules()
+    ' The store's schedules, each with whether it is due now.
+    Dim lines As New List(Of String)
+    If AppData.DataAssetStore.DataSchedules IsNot Nothing Then
+      For Each item As MIROVAN.DataAssetEngine.DataSchedule In AppData.DataAssetStore.DataSchedules
+        Dim state As String = If(item.Schedule Is Nothing OrElse Not item.Schedule.Enabled, "disabled", If(item.Schedule.IsScheduleDue(), "due", "not due"))
+        lines.Add(item.Name & ": " & state)
+      Next
+    End If
+    If lines.Count = 0 Then lines.Add("The data store has no execution schedules.")
+    MessageBox.Show(ReportingDataView, String.Join(Environment.NewLine, lines), "Execution Schedules", MessageBoxButtons.OK, MessageBoxIcon.Information)
+  End Sub
 
+  ''' <summary>
+  ''' Shows the Settings &amp; Options window: a tab for each option page; OK saves each page into
+  ''' the settings and the settings to their file.
+  ''' </summary>
+  Public Shared Sub ShowSettingsAndOptions(Optional ByVal frmOwner As Form = Nothing)
+    Using host As New Form With {.Text = "Settings & Options", .Size = New Size(640, 600), .StartPosition = FormStartPosition.CenterParent}
+      Dim tabs As New TabControl With {.Dock = DockStyle.Fill}
+      Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
+      Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
+      Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK}
+      buttons.Controls.AddRange(New Control() {cancel, ok})
+      host.Controls.Add(tabs)
+      host.Controls.Add(buttons)
+      host.AcceptButton = ok
+      host.CancelButton = cancel
+      Dim pages As New List(Of Object)
+      For Each pageType As Type In OptionPages
+        Dim page As Object = Activator.CreateInstance(pageType)
+        If TypeOf page Is OptionsBase Then DirectCast(page, OptionsBase).Settings = Settings
+        page.LoadSettings()
+        Dim tab As New TabPage(pageType.Name.Replace("Options", "")) With {.AutoScroll = True}
+        DirectCast(page, Control).Dock = DockStyle.Fill
+        tab.Controls.Add(DirectCast(page, Control))
+        tabs.TabPages.Add(tab)
+        pages.Add(page)
+      Next
+      If host.ShowDialog(frmOwner) <> DialogResult.OK Then Return
+      For Each page As Object In pages
+        If page.GetType().GetMethod("SaveSettings") IsNot Nothing Then page.SaveSettings()
+      Next
+      Settings.SaveAll()
+    End Using
+    ApplySettings()
+  End Sub
+
+  ''' <summary>
+  ''' The settings take effect: scheduling of the store's plans, and the main window's results pages.
+  ''' </summary>
+  Public Shared Sub ApplySettings()
+    AppData.DataAssetStore.EnableScheduling(Settings.EnableScheduling)
+    If ReportingDataView IsNot Nothing AndAlso Not ReportingDataView.IsDisposed Then ReportingDataView.ApplyLayout()
   End Sub
 
   ''' <summary>

@@ -7,16 +7,26 @@ Public Class OptionsExecution
     End Sub
 
     ''' <summary>
-    ''' Copies checkbox states into the settings; the designer checks all three boxes, so untouched
-    ''' boxes set every flag True.
+    ''' Shows the settings in the checkboxes.
     ''' </summary>
     Public Sub LoadSettings()
 
 
+        chkEnableDataCommandAutoExecute.Checked = Settings.EnableDataCommandAutoExecute
+        chkEnableExecutionPlanAutoExecute.Checked = Settings.EnableExecutionPlanAutoExecute
+        chkScheduleUpdateViews.Checked = Settings.ScheduleUpdateViews
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Copies checkbox states into the settings.
+    ''' </summary>
+    Public Sub SaveSettings()
+
         Settings.EnableDataCommandAutoExecute = chkEnableDataCommandAutoExecute.Checked
         Settings.EnableExecutionPlanAutoExecute = chkEnableExecutionPlanAutoExecute.Checked
         Settings.ScheduleUpdateViews = chkScheduleUpdateViews.Checked
-
 
     End Sub
 

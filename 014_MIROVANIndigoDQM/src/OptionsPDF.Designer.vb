@@ -22,12 +22,21 @@ Partial Class OptionsPDF
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.PDFProperties = New EnhPropertyGrid.EnhPropertyGrid
+        Me.SuspendLayout()
+        '
+        'PDFProperties
+        '
+        Me.PDFProperties.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.PDFProperties.Name = "PDFProperties"
         '
         'OptionsPDF
         '
+        Me.Controls.Add(Me.PDFProperties)
         Me.DoubleBuffered = True
         Me.Name = "OptionsPDF"
         Me.Size = New System.Drawing.Size(856, 532)
+        Me.ResumeLayout(False)
 
     End Sub
 

@@ -31,6 +31,7 @@ Public Class OptionsPDF
     ''' </summary>
     Public Sub LoadSettings()
 
+        If PDFSettings Is Nothing AndAlso Settings IsNot Nothing Then PDFSettings = Settings.PDFSettings
         PDFProperties.SelectedObject = PDFSettings
         PDFProperties.BestFitColumns()
 

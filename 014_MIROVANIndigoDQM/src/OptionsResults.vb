@@ -61,6 +61,52 @@ Public Class OptionsResults
 
     Public Sub LoadSettings()
 
+        chkShowResultsDataGrid.Checked = Settings.ShowResultsDataGrid
+        chkShowResultsHTMLReport.Checked = Settings.ShowResultsHTMLReport
+        chkShowResultsRSSReport.Checked = Settings.ShowResultsRSSReport
+        chbShowXMLResults.Checked = Settings.ShowXMLResults
+        chbShowXMLWithFolding.Checked = Settings.ShowXMLWithFolding
+        chbShowXMLIndented.Checked = Settings.ShowXMLIndented
+        chbXMLShowEOLMarkers.Checked = Settings.ShowXMLEOLMarkers
+        chbXMLShowSpaces.Checked = Settings.ShowXMLSpaces
+        chbXMLShowTabs.Checked = Settings.ShowXMLTabs
+        chbXMLShowLineNumbers.Checked = Settings.ShowXMLLineNumbers
+        chbXMLShowMatchingBrackets.Checked = Settings.ShowXMLMatchingBracket
+        chbShowJSonResults.Checked = Settings.ShowJsonResults
+        chkJSonResultsWordWrap.Checked = Settings.WordWrapJsonResults
+        chbShowCSVResults.Checked = Settings.ShowCSVResults
+        chbCSVShowEOLMarkers.Checked = Settings.ShowCSVEOLMarkers
+        chbCSVShowTabs.Checked = Settings.ShowCSVTabs
+        chbCSVShowLineNumbers.Checked = Settings.ShowCSVLineNumbers
+        chbCSVShowMatchingBrackets.Checked = Settings.ShowCSVMatchingBracket
+        txtXMLTabIndent.Text = CStr(Settings.XMLTabIndent)
+        txtCSVTabIndent.Text = CStr(Settings.CSVTabIndent)
+
+    End Sub
+
+    Public Sub SaveSettings()
+
+        Settings.ShowResultsDataGrid = chkShowResultsDataGrid.Checked
+        Settings.ShowResultsHTMLReport = chkShowResultsHTMLReport.Checked
+        Settings.ShowResultsRSSReport = chkShowResultsRSSReport.Checked
+        Settings.ShowXMLResults = chbShowXMLResults.Checked
+        Settings.ShowXMLWithFolding = chbShowXMLWithFolding.Checked
+        Settings.ShowXMLIndented = chbShowXMLIndented.Checked
+        Settings.ShowXMLEOLMarkers = chbXMLShowEOLMarkers.Checked
+        Settings.ShowXMLSpaces = chbXMLShowSpaces.Checked
+        Settings.ShowXMLTabs = chbXMLShowTabs.Checked
+        Settings.ShowXMLLineNumbers = chbXMLShowLineNumbers.Checked
+        Settings.ShowXMLMatchingBracket = chbXMLShowMatchingBrackets.Checked
+        Settings.ShowJsonResults = chbShowJSonResults.Checked
+        Settings.WordWrapJsonResults = chkJSonResultsWordWrap.Checked
+        Settings.ShowCSVResults = chbShowCSVResults.Checked
+        Settings.ShowCSVEOLMarkers = chbCSVShowEOLMarkers.Checked
+        Settings.ShowCSVTabs = chbCSVShowTabs.Checked
+        Settings.ShowCSVLineNumbers = chbCSVShowLineNumbers.Checked
+        Settings.ShowCSVMatchingBracket = chbCSVShowMatchingBrackets.Checked
+        Settings.XMLTabIndent = CInt(Val(txtXMLTabIndent.Text))
+        Settings.CSVTabIndent = CInt(Val(txtCSVTabIndent.Text))
+
     End Sub
 
     Private Sub DatabaseOptionsControl_EnabledChanged(sender As Object, e As System.EventArgs) Handles Me.EnabledChanged

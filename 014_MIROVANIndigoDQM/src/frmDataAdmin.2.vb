@@ -370,6 +370,10 @@ Partial Public Class frmDataAdmin
         Next
     End Sub
 
+    Private Sub ShowSettingsAndOptions_Click(sender As Object, e As System.EventArgs) Handles ToolsSettingsMenu.Click, OptionsToolStripButton.Click
+        AppUI.ShowSettingsAndOptions(Me)
+    End Sub
+
     Private Sub NewDataReport_Click(sender As Object, e As System.EventArgs) Handles FileNewDataReportMenu.Click, NewDataReportMenu.Click
         ShowDataReport(New MIROVAN.DataAssetEngine.DataReport)
     End Sub
@@ -379,18 +383,20 @@ Partial Public Class frmDataAdmin
     ''' reports are saved.
     ''' </summary>
     Public Sub ShowDataReport(ByVal report As MIROVAN.DataAssetEngine.DataReport)
-        Dim dialog As New frmDataReport
-        dialog.DataReport = report
-        If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+        Using dialog As New frmDataReport
+            dialog.DataReport = report
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+        End Using
         If Not DataAssetStore.DataReports.Contains(report) Then DataAssetStore.DataReports.Add(report)
         DataAssetStore.SaveDataReports()
         RefreshData()
     End Sub
 
     Private Sub NewDataOutput_Click(sender As Object, e As System.EventArgs) Handles FileNewDataOutputMenu.Click, NewDataOutputMenu.Click
-        Dim dialog As New frmDataOutput
-        dialog.DataOutput = New MIROVAN.DataAssetEngine.DataOutput
-        dialog.ShowDialog(Me)
+        Using dialog As New frmDataOutput
+            dialog.DataOutput = New MIROVAN.DataAssetEngine.DataOutput
+            dialog.ShowDialog(Me)
+        End Using
     End Sub
 
     ''' <summary>
@@ -402,18 +408,20 @@ Partial Public Class frmDataAdmin
     End Function
 
     Private Sub NewDataFolder_Click(sender As Object, e As System.EventArgs) Handles NewDataFolderMenu.Click
-        Dim dialog As New frmDataFolder
-        dialog.FolderType = SelectedFolderType()
-        dialog.LoadData()
-        dialog.ShowDialog(Me)
+        Using dialog As New frmDataFolder
+            dialog.FolderType = SelectedFolderType()
+            dialog.LoadData()
+            dialog.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Sub MoveItem_Click(sender As Object, e As System.EventArgs) Handles EditMoveMenu.Click, MoveToolStripButton.Click, TreeContextMoveMenu.Click
-        Dim dialog As New frmDataFolderSelect
-        dialog.FolderType = SelectedFolderType()
-        dialog.FolderMove = True
-        dialog.SetData()
-        dialog.ShowDialog(Me)
+        Using dialog As New frmDataFolderSelect
+            dialog.FolderType = SelectedFolderType()
+            dialog.FolderMove = True
+            dialog.SetData()
+            dialog.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Sub CloseForm_Click(sender As Object, e As System.EventArgs) Handles FileCloseMenu.Click, FileExitMenu.Click, ExitToolStripButton.Click
@@ -559,7 +567,21 @@ Partial Public Class frmDataAdmin
 #Region " Private Methods & Routines  "
 
     Private Sub ConfigureDataViews()
-
+        ' The results pages that the settings show, in their order; the others are taken out.
+        If Settings Is Nothing Then Return
+        Dim pages As New List(Of KeyValuePair(Of TabPage, Boolean)) From {
+            New KeyValuePair(Of TabPage, Boolean)(DataResultsTabPage, Settings.ShowResultsDataGrid), New KeyValuePair(Of TabPage, Boolean)(XmlResultsTabPage, Settings.ShowXMLResults),
+            New KeyValuePair(Of TabPage, Boolean)(CsvResultsTabPage, Settings.ShowCSVResults), New KeyValuePair(Of TabPage, Boolean)(JsonResultsTabPage, Settings.ShowJsonResults),
+            New KeyValuePair(Of TabPage, Boolean)(RssResultsTabPage, Settings.ShowResultsRSSReport), New KeyValuePair(Of TabPage, Boolean)(HtmlResultsTabPage, Settings.ShowResultsHTMLReport)}
+        Dim index As Integer = 0
+        For Each page As KeyValuePair(Of TabPage, Boolean) In pages
+            If Not page.Value Then
+                ResultsTabControl.TabPages.Remove(page.Key)
+            Else
+                If Not ResultsTabControl.TabPages.Contains(page.Key) Then ResultsTabControl.TabPages.Insert(index, page.Key)
+                index += 1
+            End If
+        Next
     End Sub
 
     Private Sub ValidateDataSources()

@@ -441,7 +441,16 @@ Partial Public Class frmDataAdmin
     Private Sub HandleGridRowEnter2(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub ApplyLayout()
+    Friend Sub ApplyLayout()
+        ' The reporting view puts the reports tree and the Report page in front.
+        Me.Text = If(ReportingView, "Indigo DQM - Reporting View", "Indigo DQM - Data Administration")
+        ViewReportingModeMenu.Checked = ReportingView
+        ReportingViewToolStripButton.Checked = ReportingView
+        ConfigureDataViews()
+        If Not ReportingView Then Return
+        ExplorerTabControl.SelectedTab = DataReportsTabPage
+        OutputTabControl.SelectedTab = DataViewTabPage
+        ResultsTabControl.SelectedTab = DataReportTabPage
     End Sub
 
     Private Sub HandleProgressUpdate(ByVal sender As System.Object, ByVal e As System.EventArgs)

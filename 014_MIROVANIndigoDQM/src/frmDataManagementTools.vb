@@ -425,6 +425,10 @@ Partial Public Class frmDataManagementTools
         AppUI.ShowFileEncryptionTool(Me)
     End Sub
 
+    Private Sub ShowSettingsAndOptions(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemSettingsAndOptions.Click, OptionsToolStripButton.Click
+        AppUI.ShowSettingsAndOptions(Me)
+    End Sub
+
     Private Sub CloseWindow(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
         Me.Close()
     End Sub

@@ -228,7 +228,12 @@ Public Class frmSystemStatus
 
 #Region "Tools Menu Events"
 
-    Private Sub ToolsItemSettingsAndOptions_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub ToolsItemSettingsAndOptions_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles ToolsItemSettingsAndOptions.Click, OptionsToolStripButton.Click
+        AppUI.ShowSettingsAndOptions(Me)
+    End Sub
+
+    Private Sub ShowExecutionSchedules_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuViewExecutionSchedules.Click, ExecutionSchedulesToolStripButton.Click
+        AppUI.ShowExecutionSchedules()
     End Sub
 
     Private Sub ToolsItemDataStores_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)

@@ -42,7 +42,7 @@ Public Class Issue29PlansOptionsTests
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,
             Sub()
-                Dim form As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) f.Visible)
+                Dim form As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) f.Visible AndAlso f IsNot Main)
                 If form Is Nothing Then Return
                 timer.Stop()
                 act(form)
@@ -57,6 +57,20 @@ Public Class Issue29PlansOptionsTests
                 Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
                 If box Is Nothing Then Return
                 timer.Stop()
+                box.Controls.OfType(Of Button)().First().PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Presses OK on the next message box, handing back its text.</summary>
+    Private Shared Sub ReadMessageBox(ByVal seen As Action(Of String))
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                If box Is Nothing Then Return
+                timer.Stop()
+                seen(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
                 box.Controls.OfType(Of Button)().First().PerformClick()
             End Sub
         timer.Start()
@@ -110,6 +124,94 @@ Public Class Issue29PlansOptionsTests
         Finally
             store.DeleteDataReport(name)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAndOptionsSavesEachPageAndTheResultsPagesFollow()
+        Dim settings = AppUI.Settings
+        Dim results As TabControl = Member(Of TabControl)(Main, "ResultsTabControl")
+        Dim xmlPage As TabPage = Member(Of TabPage)(Main, "XmlResultsTabPage")
+        Dim wasPlanAuto As Boolean = settings.EnableExecutionPlanAutoExecute
+        Dim tabTexts As String = Nothing
+        Try
+            Assert.True(settings.ShowXMLResults)
+            Assert.Contains(xmlPage, results.TabPages.Cast(Of TabPage)())
+            OnNextForm(Of Form)(
+                Sub(host)
+                    Dim tabs As TabControl = host.Controls.OfType(Of TabControl)().Single()
+                    tabTexts = String.Join(",", tabs.TabPages.Cast(Of TabPage)().Select(Function(t) t.Text))
+                    Dim execution = tabs.TabPages(0).Controls.OfType(Of OptionsExecution)().Single()
+                    Assert.Equal(wasPlanAuto, execution.chkEnableExecutionPlanAutoExecute.Checked)
+                    execution.chkEnableExecutionPlanAutoExecute.Checked = Not wasPlanAuto
+                    tabs.TabPages(1).Controls.OfType(Of OptionsResults)().Single().chbShowXMLResults.Checked = False
+                    DirectCast(host.AcceptButton, Button).PerformClick()
+                End Sub)
+            Click("ToolsSettingsMenu")
+
+            Assert.Equal("Execution,Results,PDF,Encryption", tabTexts)
+            Assert.Equal(Not wasPlanAuto, settings.EnableExecutionPlanAutoExecute)
+            Assert.False(settings.ShowXMLResults)
+            Assert.DoesNotContain(xmlPage, results.TabPages.Cast(Of TabPage)())
+            ' The settings file keeps them.
+            Dim reread As New MIROVAN.IndigoDQM.Configuration.Settings
+            reread.LoadAll()
+            Assert.False(reread.ShowXMLResults)
+            Assert.Equal(Not wasPlanAuto, reread.EnableExecutionPlanAutoExecute)
+
+            ' Cancel keeps the settings as they were.
+            OnNextForm(Of Form)(
+                Sub(host)
+                    host.Controls.OfType(Of TabControl)().Single().TabPages(1).Controls.OfType(Of OptionsResults)().Single().chbShowXMLResults.Checked = True
+                    DirectCast(host.CancelButton, Button).PerformClick()
+                End Sub)
+            Click("OptionsToolStripButton")
+            Assert.False(settings.ShowXMLResults)
+        Finally
+            settings.ShowXMLResults = True
+            settings.EnableExecutionPlanAutoExecute = wasPlanAuto
+            settings.SaveAll()
+            AppUI.ApplySettings()
+        End Try
+        Assert.Equal(1, results.TabPages.IndexOf(xmlPage))
+    End Sub
+
+    <Fact>
+    Public Sub ExecutionSchedulesListsTheStoreSchedulesAndWhetherEachIsDue()
+        Dim store = AppData.DataAssetStore
+        Dim due As New MIROVAN.DataAssetEngine.DataSchedule With {.Name = "nightly export",
+            .Schedule = New MIROVAN.DataAssetEngine.DataScheduleBase With {.Enabled = True, .Task = MIROVAN.DataAssetEngine.DataScheduleBase.ScheduleTasks.Schedule_Once, .StartTime = Now.AddHours(-1)}}
+        Dim later As New MIROVAN.DataAssetEngine.DataSchedule With {.Name = "next year",
+            .Schedule = New MIROVAN.DataAssetEngine.DataScheduleBase With {.Enabled = True, .Task = MIROVAN.DataAssetEngine.DataScheduleBase.ScheduleTasks.Schedule_Once, .StartTime = Now.AddYears(1)}}
+        Dim off As New MIROVAN.DataAssetEngine.DataSchedule With {.Name = "switched off",
+            .Schedule = New MIROVAN.DataAssetEngine.DataScheduleBase With {.Enabled = False, .StartTime = Now.AddHours(-1)}}
+        For Each item In {due, later, off}
+            store.DataSchedules.Add(item)
+        Next
+        Dim text As String = Nothing
+        Try
+            ReadMessageBox(Sub(t) text = t)
+            Click("ViewExecutionSchedulesMenu")
+        Finally
+            For Each item In {due, later, off}
+                store.DataSchedules.Remove(item)
+            Next
+        End Try
+        Assert.Contains("nightly export: due", text)
+        Assert.Contains("next year: not due", text)
+        Assert.Contains("switched off: disabled", text)
+    End Sub
+
+    <Fact>
+    Public Sub ReportingViewPutsTheReportsAndTheReportPageInFront()
+        Click("ViewReportingModeMenu")
+        Assert.Equal("Indigo DQM - Reporting View", Main.Text)
+        Assert.Same(Member(Of TabPage)(Main, "DataReportsTabPage"), Member(Of TabControl)(Main, "ExplorerTabControl").SelectedTab)
+        Assert.Same(Member(Of TabPage)(Main, "DataReportTabPage"), Member(Of TabControl)(Main, "ResultsTabControl").SelectedTab)
+        Assert.True(Member(Of ToolStripMenuItem)(Main, "ViewReportingModeMenu").Checked)
+
+        Click("ToolsDataAdminMenu")
+        Assert.Equal("Indigo DQM - Data Administration", Main.Text)
+        Assert.False(Member(Of ToolStripMenuItem)(Main, "ViewReportingModeMenu").Checked)
     End Sub
 
 End Class

@@ -97,7 +97,7 @@ Namespace Configuration
         ''' <summary>
         ''' These four objects are Nothing on a new instance. SetDefaults creates only the PDF
         ''' settings and the settings store. The two data settings objects stay Nothing until
-        ''' assigned.
+        ''' assigned; they keep their own settings files, so this file leaves them out.
         ''' </summary>
         Private oPDFSettings As PDFDocument.Settings
         Private oSettingsStore As SettingsStore
@@ -478,6 +478,7 @@ Namespace Configuration
             End Set
         End Property
 
+        <XmlIgnore()> _
         Public Property DataSettings() As DataAssetEngine.Configuration.Settings
             Get
                 Return oDataSettings
@@ -487,6 +488,7 @@ Namespace Configuration
             End Set
         End Property
 
+        <XmlIgnore()> _
         Public Property DataStoreSettings() As DataConnect.Configuration.Settings
             Get
                 Return oDataStoreSettings

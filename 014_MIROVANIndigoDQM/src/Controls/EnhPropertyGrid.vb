@@ -69,7 +69,7 @@ Namespace Global.MIROVAN.EnhPropertyGrid
                 Return
             End If
             Dim location As PropertyInfo = view.GetType().GetProperty("SplitterLocation", flags)
-            If location IsNot Nothing Then location.SetValue(view, x, Nothing)
+            If location IsNot Nothing AndAlso location.CanWrite Then location.SetValue(view, x, Nothing)
         End Sub
 
     End Class
