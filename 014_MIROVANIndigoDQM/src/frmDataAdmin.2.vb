@@ -393,10 +393,21 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub NewDataOutput_Click(sender As Object, e As System.EventArgs) Handles FileNewDataOutputMenu.Click, NewDataOutputMenu.Click
+        ShowDataOutput(New MIROVAN.DataAssetEngine.DataOutput)
+    End Sub
+
+    ''' <summary>
+    ''' The data output dialog on an output; on OK a new output joins the store and the store's
+    ''' outputs are saved.
+    ''' </summary>
+    Public Sub ShowDataOutput(ByVal output As MIROVAN.DataAssetEngine.DataOutput)
         Using dialog As New frmDataOutput
-            dialog.DataOutput = New MIROVAN.DataAssetEngine.DataOutput
-            dialog.ShowDialog(Me)
+            dialog.DataOutput = output
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
         End Using
+        If Not DataAssetStore.DataOutputs.Contains(output) Then DataAssetStore.DataOutputs.Add(output)
+        DataAssetStore.SaveDataOutputs()
+        RefreshData()
     End Sub
 
     ''' <summary>

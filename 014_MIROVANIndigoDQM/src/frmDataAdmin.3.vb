@@ -164,6 +164,7 @@ Partial Public Class frmDataAdmin
     Private Sub HandleEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditToolStripButton.Click, FileEditMenu.Click, TreeContextEditMenu.Click, ToolsQueryDesignerMenu.Click, QueryDesignerToolStripButton.Click
         ' A chosen report opens in the report dialog.
         If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataReport AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataReport(DataSourcePropertyGrid.SelectedObject) : Return
+        If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataOutput AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataOutput(DataSourcePropertyGrid.SelectedObject) : Return
         ' The chosen query (a new one when none is chosen), in the query designer.
         Dim designer As New DataQueryDesignerForm
         designer.DataCommand = If(DataCommandQuery, New MIROVAN.DataAssetEngine.DataCommandQuery)

@@ -83,6 +83,7 @@ Public Class frmDataOutput
     ''' </summary>
     Private Sub Addins_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MyBase.Cursor = System.Windows.Forms.Cursors.WaitCursor
+        LoadData()
     End Sub
     Private Sub Addins_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         MyBase.Cursor = System.Windows.Forms.Cursors.Arrow
@@ -91,11 +92,15 @@ Public Class frmDataOutput
     ''' There is no Handles clause, so this runs only if it is attached with AddHandler; the same
     ''' applies to every handler here that lacks one.
     ''' </summary>
-    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         WriteDebug("frmDataOutput.cmdOK_Click")
+        If Not ValidateDataOutput() Then Return
+        SaveData()
+        Me.DialogResult = DialogResult.OK
     End Sub
-    Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         WriteDebug("frmDataOutput.cmdCancel_Click")
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub Addins_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
@@ -190,8 +195,49 @@ Public Class frmDataOutput
     End Sub
     Public Sub LoadData()
         WriteDebug("frmDataOutput.LoadData")
-
+        If DataOutput Is Nothing Then Return
+        mbIsLoading = True
+        txtName.Text = DataOutput.OutputName
+        txtDescription.Text = DataOutput.Description
+        txtReference.Text = DataOutput.Reference
+        txtNotes.Text = DataOutput.Notes
+        Me.Text = If(String.IsNullOrEmpty(DataOutput.OutputName), "New Data Output", "Data Output - " & DataOutput.OutputName)
+        chkSaveResultXML.Checked = DataOutput.SaveResultXML
+        chkSaveResultXSD.Checked = DataOutput.SaveResultXSD
+        LoadSaveOption(DataOutput.SaveResultXMLOption, DataOutput.SaveResultXMLLocation, optSaveResultXMLDirectory, optSaveResultXMLFile, txtSaveResultXMLLocation)
+        chkSaveResultJSon.Checked = DataOutput.SaveResultJSon
+        LoadSaveOption(DataOutput.SaveResultJSonOption, DataOutput.SaveResultJSonLocation, optSaveResultJSonDirectory, optSaveResultJSonFile, txtSaveResultJSonLocation)
+        chkSaveResultCSV.Checked = DataOutput.SaveResultCSV
+        txtResultCSVTableName.Text = DataOutput.SaveResultCSVTableName
+        LoadSaveOption(DataOutput.SaveResultCSVOption, DataOutput.SaveResultCSVLocation, optSaveResultCSVDirectory, optSaveResultCSVFile, txtSaveResultCSVLocation)
+        chkSaveResultXLSX.Checked = DataOutput.SaveResultXLSX
+        LoadSaveOption(DataOutput.SaveResultXLSXOption, DataOutput.SaveResultXLSXLocation, optSaveResultXLSXDirectory, optSaveResultXLSXFile, txtSaveResultXLSXLocation)
+        chkSaveHTMLReport.Checked = DataOutput.SaveHTMLReport
+        chkSaveHTMLReportToPDF.Checked = DataOutput.SaveHTMLReportToPDF
+        LoadSaveOption(DataOutput.SaveHTMLReportOption, DataOutput.SaveHTMLReportLocation, optSaveHTMLReportDirectory, optSaveHTMLReportFile, txtSaveHTMLReportLocation)
+        chkSaveRSSFeed.Checked = DataOutput.SaveRSSFeed
+        chkSaveRSSFeedWithXSLT.Checked = DataOutput.SaveRSSFeedWithXSLT
+        LoadSaveOption(DataOutput.SaveRSSFeedOption, DataOutput.SaveRSSFeedLocation, optSaveRSSFeedDirectory, optSaveRSSFeedFile, txtSaveRSSFeedLocation)
+        chkDataMigrationEnabled.Checked = DataOutput.DataMigrationEnabled
+        txtDataDestinationConnectionString.Text = DataOutput.DataDestinationConnectionString
+        cboDestinationTableName.Text = DataOutput.DataDestinationTableName
+        chkEnableDataMigrationLog.Checked = DataOutput.EnableDataMigrationLog
+        chkEnableDataMigrationWarning.Checked = DataOutput.EnableDataMigrationWarning
+        mbIsLoading = False
     End Sub
+
+    ''' <summary>
+    ''' One result's save option (file or directory) and location into its controls.
+    ''' </summary>
+    Private Sub LoadSaveOption(ByVal saveOption As DataQuery.SaveResultOptions, ByVal location As String, ByVal optDirectory As System.Windows.Forms.RadioButton, ByVal optFile As System.Windows.Forms.RadioButton, ByVal txtLocation As System.Windows.Forms.TextBox)
+        optDirectory.Checked = saveOption = DataQuery.SaveResultOptions.Data_Output_Directory
+        optFile.Checked = Not optDirectory.Checked
+        txtLocation.Text = location
+    End Sub
+
+    Private Function SaveOption(ByVal optDirectory As System.Windows.Forms.RadioButton) As DataQuery.SaveResultOptions
+        Return If(optDirectory.Checked, DataQuery.SaveResultOptions.Data_Output_Directory, DataQuery.SaveResultOptions.Data_Output_File)
+    End Function
     ''' <summary>
     ''' e is Optional and defaults to Nothing, and nothing reads it here, so callers may omit it.
     ''' </summary>
@@ -231,7 +277,41 @@ Public Class frmDataOutput
     End Sub
     Public Sub SaveData()
         WriteDebug("frmDataOutput.SaveData")
-
+        If DataOutput Is Nothing Then DataOutput = New DataOutput
+        mbIsSaving = True
+        DataOutput.OutputName = txtName.Text.Trim
+        DataOutput.Description = txtDescription.Text
+        DataOutput.Reference = txtReference.Text
+        DataOutput.Notes = txtNotes.Text
+        DataOutput.SaveResultXML = chkSaveResultXML.Checked
+        DataOutput.SaveResultXSD = chkSaveResultXSD.Checked
+        DataOutput.SaveResultXMLOption = SaveOption(optSaveResultXMLDirectory)
+        DataOutput.SaveResultXMLLocation = txtSaveResultXMLLocation.Text
+        DataOutput.SaveResultJSon = chkSaveResultJSon.Checked
+        DataOutput.SaveResultJSonOption = SaveOption(optSaveResultJSonDirectory)
+        DataOutput.SaveResultJSonLocation = txtSaveResultJSonLocation.Text
+        DataOutput.SaveResultCSV = chkSaveResultCSV.Checked
+        DataOutput.SaveResultCSVTableName = txtResultCSVTableName.Text
+        DataOutput.SaveResultCSVOption = SaveOption(optSaveResultCSVDirectory)
+        DataOutput.SaveResultCSVLocation = txtSaveResultCSVLocation.Text
+        DataOutput.SaveResultXLSX = chkSaveResultXLSX.Checked
+        DataOutput.SaveResultXLSXOption = SaveOption(optSaveResultXLSXDirectory)
+        DataOutput.SaveResultXLSXLocation = txtSaveResultXLSXLocation.Text
+        DataOutput.SaveHTMLReport = chkSaveHTMLReport.Checked
+        DataOutput.SaveHTMLReportToPDF = chkSaveHTMLReportToPDF.Checked
+        DataOutput.SaveHTMLReportOption = SaveOption(optSaveHTMLReportDirectory)
+        DataOutput.SaveHTMLReportLocation = txtSaveHTMLReportLocation.Text
+        DataOutput.SaveRSSFeed = chkSaveRSSFeed.Checked
+        DataOutput.SaveRSSFeedWithXSLT = chkSaveRSSFeedWithXSLT.Checked
+        DataOutput.SaveRSSFeedOption = SaveOption(optSaveRSSFeedDirectory)
+        DataOutput.SaveRSSFeedLocation = txtSaveRSSFeedLocation.Text
+        DataOutput.DataMigrationEnabled = chkDataMigrationEnabled.Checked
+        DataOutput.DataDestinationConnectionString = txtDataDestinationConnectionString.Text
+        DataOutput.DataDestinationTableName = cboDestinationTableName.Text
+        DataOutput.EnableDataMigrationLog = chkEnableDataMigrationLog.Checked
+        DataOutput.EnableDataMigrationWarning = chkEnableDataMigrationWarning.Checked
+        HasSaved = True
+        mbIsSaving = False
     End Sub
     ''' <summary>
     ''' e is Optional and defaults to Nothing, and nothing reads it here, so callers may omit it.
@@ -245,7 +325,11 @@ Public Class frmDataOutput
     ''' </summary>
     Private Function ValidateDataOutput() As Boolean
         WriteDebug("frmDataOutput.ValidateDataOutput")
-        Return True
+        ' An output needs a name.
+        If txtName.Text.Trim <> "" Then Return True
+        MessageBox.Show(Me, "Enter a name for the data output.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        txtName.Focus()
+        Return False
     End Function
     Private Sub SaveNotesData()
         WriteDebug("frmDataOutput.SaveNotesData")

@@ -214,4 +214,40 @@ Public Class Issue29PlansOptionsTests
         Assert.False(Member(Of ToolStripMenuItem)(Main, "ViewReportingModeMenu").Checked)
     End Sub
 
+    <Fact>
+    Public Sub NewDataOutputMakesAnOutputThatTheStoreKeeps()
+        Dim store = AppData.DataAssetStore
+        Dim name As String = "export " & Guid.NewGuid().ToString("N")
+        Dim nameless As Boolean = False
+        OnNextForm(Of frmDataOutput)(
+            Sub(dialog)
+                PressMessageBoxOK()
+                dialog.cmdOK.PerformClick()
+                nameless = dialog.Visible
+                dialog.txtName.Text = name
+                dialog.txtDescription.Text = "nightly files"
+                Member(Of CheckBox)(dialog, "chkSaveResultCSV").Checked = True
+                Member(Of RadioButton)(dialog, "optSaveResultCSVDirectory").Checked = True
+                dialog.txtSaveResultCSVLocation.Text = "/tmp/exports"
+                Member(Of CheckBox)(dialog, "chkSaveResultXML").Checked = False
+                dialog.cmdOK.PerformClick()
+            End Sub)
+        Click("FileNewDataOutputMenu")
+        Assert.True(nameless)
+
+        Dim output = store.DataOutputs.Single(Function(o) o.OutputName = name)
+        Try
+            Assert.Equal("nightly files", output.Description)
+            Assert.True(output.SaveResultCSV)
+            Assert.False(output.SaveResultXML)
+            Assert.Equal(MIROVAN.DataAssetEngine.DataQuery.SaveResultOptions.Data_Output_Directory, output.SaveResultCSVOption)
+            Dim reloaded As New MIROVAN.DataAssetEngine.DataStoreScheduling
+            reloaded.Load()
+            Assert.Equal("/tmp/exports", reloaded.DataOutputs.Single(Function(o) o.OutputName = name).SaveResultCSVLocation)
+            Assert.Contains(Member(Of TreeView)(Main, "DataOutputsTreeView").Nodes(0).Nodes.Cast(Of TreeNode)(), Function(n) n.Tag Is output)
+        Finally
+            store.DeleteDataOutput(name)
+        End Try
+    End Sub
+
 End Class
