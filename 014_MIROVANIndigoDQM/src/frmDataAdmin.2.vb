@@ -374,6 +374,42 @@ Partial Public Class frmDataAdmin
         AppUI.ShowSettingsAndOptions(Me)
     End Sub
 
+    ''' <summary>
+    ''' Runs the plan with the execution progress window; each step goes to the execution log, and
+    ''' the plan's results to the results pages.
+    ''' </summary>
+    Public Sub RunDataExecutionPlan(ByVal plan As MIROVAN.DataAssetEngine.DataExecutionPlan)
+        If ExecutionLogListView.Columns.Count = 0 Then
+            ExecutionLogListView.Columns.Add("Status", 180)
+            ExecutionLogListView.Columns.Add("Message", 420)
+        End If
+        ExecutionProgressForm = New frmExecutionProgress With {.ItemCaption = "steps of " & plan.PlanName, .TotalItems = 100}
+        ExecutionProgressForm.ProgressTitle.Text = "Executing " & plan.PlanName
+        ExecutionProgressForm.Show(Me)
+        ExecutionProgressForm.Initialize()
+        Dim progress As MIROVAN.DataAssetEngine.DataExecutionPlan.ExecuteProgressEventHandler =
+            Sub(sender, e)
+                ExecutionLogListView.Items.Add(New ListViewItem(New String() {e.ExecuteStatus, e.Message}))
+                ExecutionProgressForm.UpdateProgress(e.Message, e.ExecuteStatus, e.Progress)
+                Application.DoEvents()
+            End Sub
+        AddHandler plan.ExecuteProgress, progress
+        AddHandler ExecutionProgressForm.CancelExecute, Sub(sender, e) plan.CancelExecute()
+        Try
+            If plan.Execute() Then
+                ShowStatusMessage(plan.PlanName & ": " & plan.StatusMessage)
+            Else
+                ShowStatusMessage(plan.ExecuteError)
+            End If
+        Finally
+            RemoveHandler plan.ExecuteProgress, progress
+            ExecutionProgressForm.StopTimer()
+            ExecutionProgressForm.Close()
+            ExecutionProgressForm = Nothing
+        End Try
+        QueryTabControl.SelectedTab = ExecutionLogTabPage
+    End Sub
+
     Private Sub NewDataReport_Click(sender As Object, e As System.EventArgs) Handles FileNewDataReportMenu.Click, NewDataReportMenu.Click
         ShowDataReport(New MIROVAN.DataAssetEngine.DataReport)
     End Sub

@@ -231,6 +231,8 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub HandleStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExecuteQueryToolStripButton.Click, DataExecuteMenu.Click, TreeContextExecuteMenu.Click, ExecuteRunMenu.Click
+        ' A chosen execution plan runs with its progress window.
+        If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataExecutionPlan Then RunDataExecutionPlan(DataSourcePropertyGrid.SelectedObject) : Return
         ' The query box's text runs as the current query (a new one when none is chosen), on the
         ' chosen data source; the results fill the pages, an error goes to the Messages page.
         SetDataCommandQuery()

@@ -250,4 +250,38 @@ Public Class Issue29PlansOptionsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ExecuteOnAChosenPlanRunsItWithItsProgressWindowAndLog()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "issue29-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim csv As String = IO.Path.Combine(folder, "orders.csv")
+        IO.File.WriteAllText(csv, "id,item,qty" & vbLf & "1,pen,5" & vbLf & "2,ink,2" & vbLf & "3,pad,7" & vbLf)
+        Dim queries As New MIROVAN.DataAssetEngine.DataCommandQueries
+        queries.Add(New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, csv) With {.QueryName = "big orders", .GUID = "g1", .CommandText = "SELECT item FROM orders WHERE qty > 3"})
+        queries.Add(New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, csv) With {.QueryName = "all ids", .GUID = "g2", .CommandText = "SELECT id FROM orders"})
+        Dim plan As New MIROVAN.DataAssetEngine.DataExecutionPlan With {.PlanName = "orders plan", .DataCommandQueries = queries}
+        Dim progressShown As Boolean = False
+        AddHandler plan.ExecuteProgress, Sub(s, e) progressShown = progressShown OrElse Application.OpenForms.OfType(Of MIROVAN.DataAssetDesigner.frmExecutionProgress)().Any(Function(f) f.Visible)
+        Try
+            Member(Of PropertyGrid)(Main, "DataSourcePropertyGrid").SelectedObject = plan
+            Click("ExecuteQueryToolStripButton")
+
+            Assert.True(progressShown)
+            Assert.Empty(Application.OpenForms.OfType(Of MIROVAN.DataAssetDesigner.frmExecutionProgress)())
+            Dim logView As Object = Member(Of Object)(Main, "ExecutionLogListView")
+            Dim log = CType(logView.Items, IEnumerable).Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).ToList()
+            Assert.Contains("big orders: 2 rows", log)
+            Assert.Contains("all ids: 3 rows", log)
+            Assert.False(plan.HasError, plan.ExecuteError)
+
+            ' A plan whose query fails ends with its error.
+            queries.Add(New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, csv) With {.QueryName = "broken", .GUID = "g3", .CommandText = "SELECT nope FROM"})
+            Click("ExecuteQueryToolStripButton")
+            Assert.True(plan.HasError)
+            Assert.Contains("broken", Member(Of ToolStripItem)(Main, "ToolStripStatusLabel").Text)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
 End Class
