@@ -272,6 +272,8 @@ Public Class AppUI
     If ReportingDataView Is Nothing OrElse ReportingDataView.IsDisposed Then
       ReportingDataView = New frmDataAdmin
       AppData.DataAssetStore.EnableScheduling(Settings.EnableScheduling)
+      RemoveHandler AppData.DataAssetStore.ScheduleExecuteComplete, AddressOf DataAssetStore_ScheduleExecuteComplete
+      AddHandler AppData.DataAssetStore.ScheduleExecuteComplete, AddressOf DataAssetStore_ScheduleExecuteComplete
     End If
     ReportingDataView.ReportingView = reporting
     ReportingDataView.Settings = Settings
@@ -338,6 +340,15 @@ Public Class AppUI
   Public Shared Sub ApplySettings()
     AppData.DataAssetStore.EnableScheduling(Settings.EnableScheduling)
     If ReportingDataView IsNot Nothing AndAlso Not ReportingDataView.IsDisposed Then ReportingDataView.ApplyLayout()
+  End Sub
+
+  ''' <summary>
+  ''' After the store has run scheduled plans, the main window shows the store's items anew where
+  ''' the settings say views follow their data (Schedule Update Views).
+  ''' </summary>
+  Private Shared Sub DataAssetStore_ScheduleExecuteComplete(ByVal sender As Object, ByVal e As MIROVAN.DataAssetEngine.ScheduleExecuteCompleteEventArguments)
+    If Not Settings.ScheduleUpdateViews OrElse ReportingDataView Is Nothing OrElse ReportingDataView.IsDisposed OrElse Not ReportingDataView.IsHandleCreated Then Return
+    ReportingDataView.BeginInvoke(New MethodInvoker(Sub() ReportingDataView.RefreshData()))
   End Sub
 
   ''' <summary>

@@ -284,4 +284,46 @@ Public Class Issue29PlansOptionsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ADuePlanRunsOnItsScheduleAndTheMainWindowShowsTheStoreAnew()
+        Dim store = AppData.DataAssetStore
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "issue29-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim csv As String = IO.Path.Combine(folder, "orders.csv")
+        IO.File.WriteAllText(csv, "id,item,qty" & vbLf & "1,pen,5" & vbLf & "2,ink,2" & vbLf)
+        Dim queries As New MIROVAN.DataAssetEngine.DataCommandQueries
+        queries.Add(New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, csv) With {.QueryName = "ids", .GUID = "g1", .CommandText = "SELECT id FROM orders"})
+        Dim plan As New MIROVAN.DataAssetEngine.DataExecutionPlan With {.PlanName = "scheduled orders", .DataCommandQueries = queries}
+        plan.DataSchedule.Enabled = True
+        plan.DataSchedule.Task = MIROVAN.DataAssetEngine.DataScheduleBase.ScheduleTasks.Schedule_Once
+        plan.DataSchedule.StartTime = Now.AddMinutes(-1)
+        Dim waiting As New MIROVAN.DataAssetEngine.DataExecutionPlan With {.PlanName = "next year", .DataCommandQueries = queries}
+        waiting.DataSchedule.Enabled = True
+        waiting.DataSchedule.Task = MIROVAN.DataAssetEngine.DataScheduleBase.ScheduleTasks.Schedule_Once
+        waiting.DataSchedule.StartTime = Now.AddYears(1)
+        Dim added As New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "added " & Guid.NewGuid().ToString("N")}
+        Dim tree As TreeView = Member(Of TreeView)(Main, "DataQueriesTreeView")
+        Dim shown As Func(Of Boolean) = Function() tree.Nodes(0).Nodes.Cast(Of TreeNode)().Any(Function(n) n.Tag Is added)
+        store.DataExecutionPlans.Add(plan)
+        store.DataExecutionPlans.Add(waiting)
+        store.DataCommandQueries.Add(added)
+        Try
+            Assert.False(shown())
+            Dim until As Date = Now.AddSeconds(15)
+            Do While Now < until AndAlso Not (plan.DataSchedule.ExecutedCount > 0 AndAlso shown())
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop
+        Finally
+            store.DataExecutionPlans.Remove(plan)
+            store.DataExecutionPlans.Remove(waiting)
+            store.DataCommandQueries.Remove(added)
+            IO.Directory.Delete(folder, True)
+        End Try
+        Assert.Equal(1, plan.DataSchedule.ExecutedCount)
+        Assert.False(plan.HasError, plan.ExecuteError)
+        Assert.Equal(0, waiting.DataSchedule.ExecutedCount)
+        Assert.True(shown())
+    End Sub
+
 End Class
