@@ -60,11 +60,39 @@ Namespace DataReportDesigner
 #Region " Class Methods "
 
         Protected Overrides Sub GetRowDataItems()
-
+            Items("ID") = ID
+            Items("GUID") = GUID
+            Items("FolderGUID") = FolderGUID
+            Items("ReportName") = ReportName
+            Items("Description") = Description
+            Items("Reference") = Reference
+            Items("Notes") = Notes
+            Items("ReportEnabled") = ReportEnabled
+            Items("ReportSource") = ReportSource
+            Items("ReportFile") = ReportFile
+            Items("ReportText") = ReportText
+            Items("CreatedBy") = CreatedBy
+            Items("ModifiedBy") = ModifiedBy
+            Items("CreatedDate") = CreatedDate
+            Items("ModifiedDate") = ModifiedDate
         End Sub
 
         Protected Overrides Sub SetRowDataItems()
-
+            ID = GetRowDataValue("ID", ID)
+            GUID = GetRowDataValue("GUID", GUID)
+            FolderGUID = GetRowDataValue("FolderGUID", FolderGUID)
+            ReportName = GetRowDataValue("ReportName", ReportName)
+            Description = GetRowDataValue("Description", Description)
+            Reference = GetRowDataValue("Reference", Reference)
+            Notes = GetRowDataValue("Notes", Notes)
+            ReportEnabled = GetRowDataValue("ReportEnabled", ReportEnabled)
+            ReportSource = CType(GetRowDataValue("ReportSource", CInt(ReportSource)), ResourceSources)
+            ReportFile = GetRowDataValue("ReportFile", ReportFile)
+            ReportText = GetRowDataValue("ReportText", ReportText)
+            CreatedBy = GetRowDataValue("CreatedBy", CreatedBy)
+            ModifiedBy = GetRowDataValue("ModifiedBy", ModifiedBy)
+            CreatedDate = GetRowDataValue("CreatedDate", CreatedDate)
+            ModifiedDate = GetRowDataValue("ModifiedDate", ModifiedDate)
         End Sub
 
         Public Function SelectByFolder(ByVal f As String) As Boolean
@@ -96,10 +124,10 @@ Namespace DataReportDesigner
         <Browsable(False)>
         Public Property FolderGUID() As String
             Get
-                Return Nothing
+                Return mFolderGUID
             End Get
             Set(ByVal value As String)
-
+                mFolderGUID = value
             End Set
         End Property
 
@@ -120,10 +148,10 @@ Namespace DataReportDesigner
         <Description("The ID of the Report Template.")>
         Public Overrides Property ID As Integer
             Get
-                Return 0
+                Return MyBase.ID
             End Get
             Set(ByVal value As Integer)
-
+                MyBase.ID = value
             End Set
         End Property
 
@@ -138,10 +166,10 @@ Namespace DataReportDesigner
         <DisplayName("GUID")>
         Public Overrides Property GUID As String
             Get
-                Return Nothing
+                Return MyBase.GUID
             End Get
             Set(ByVal value As String)
-
+                MyBase.GUID = value
             End Set
         End Property
 
@@ -150,10 +178,10 @@ Namespace DataReportDesigner
         <DisplayName("Name")>
         Public Property ReportName() As String
             Get
-                Return Nothing
+                Return mReportName
             End Get
             Set(ByVal value As String)
-
+                mReportName = value
             End Set
         End Property
 
@@ -164,10 +192,10 @@ Namespace DataReportDesigner
         <Category("Report Template")>
         Public Property Description() As String
             Get
-                Return Nothing
+                Return mDescription
             End Get
             Set(ByVal value As String)
-
+                mDescription = value
             End Set
         End Property
 
@@ -176,10 +204,10 @@ Namespace DataReportDesigner
         <Description("The Report Template Reference.")>
         Public Property Reference() As String
             Get
-                Return Nothing
+                Return mReference
             End Get
             Set(ByVal value As String)
-
+                mReference = value
             End Set
         End Property
 
@@ -189,10 +217,10 @@ Namespace DataReportDesigner
         <DisplayName("Notes")>
         Public Property Notes() As String
             Get
-                Return Nothing
+                Return mNotes
             End Get
             Set(ByVal value As String)
-
+                mNotes = value
             End Set
         End Property
 
@@ -204,9 +232,10 @@ Namespace DataReportDesigner
         <DisplayName("Enabled")>
         Public Property ReportEnabled() As Boolean
             Get
-                Return True
+                Return mReportEnabled
             End Get
             Set(ByVal value As Boolean)
+                mReportEnabled = value
             End Set
         End Property
 
@@ -215,10 +244,10 @@ Namespace DataReportDesigner
         <Description("The Report Template Source.")>
         Public Property ReportSource() As ResourceSources
             Get
-                Return Nothing
+                Return mReportSource
             End Get
             Set(ByVal value As ResourceSources)
-
+                mReportSource = value
             End Set
         End Property
 
@@ -230,10 +259,10 @@ Namespace DataReportDesigner
         <Browsable(False)>
         Public Property ReportFile() As String
             Get
-                Return Nothing
+                Return mReportFile
             End Get
             Set(ByVal value As String)
-
+                mReportFile = value
             End Set
         End Property
 
@@ -251,10 +280,10 @@ Namespace DataReportDesigner
         <FileDialogFilter("DRS files (*.drs)|*.drs|DRT files (*.drt)|*.drt|XML files (*.xml)|*.xml|All files (*.*)|*.*")>
         Public Property FileURI() As DataURIBuilder
             Get
-                Return Nothing
+                Return mFileURI
             End Get
             Set(ByVal value As DataURIBuilder)
-
+                mFileURI = value
             End Set
         End Property
 
@@ -264,10 +293,10 @@ Namespace DataReportDesigner
         <EditorAttribute(GetType(ReportXMLEditor), GetType(UITypeEditor))>
         Public Property ReportText() As String
             Get
-                Return Nothing
+                Return mReportText
             End Get
             Set(ByVal value As String)
-
+                mReportText = value
             End Set
         End Property
 
@@ -285,10 +314,10 @@ Namespace DataReportDesigner
         <Description("The User Name of the Creator of the Report Template.")>
         Public Property CreatedBy() As String
             Get
-                Return Nothing
+                Return mCreatedBy
             End Get
             Set(ByVal value As String)
-
+                mCreatedBy = value
             End Set
         End Property
 
@@ -298,10 +327,10 @@ Namespace DataReportDesigner
         <Description("The User Name of the Modifier of the Report Template.")>
         Public Property ModifiedBy() As String
             Get
-                Return Nothing
+                Return mModifiedBy
             End Get
             Set(ByVal value As String)
-
+                mModifiedBy = value
             End Set
         End Property
 
@@ -320,10 +349,10 @@ Namespace DataReportDesigner
         <[ReadOnly](True)>
         Public Property CreatedDate() As Date
             Get
-                Return Nothing
+                Return mCreatedDate
             End Get
             Set(ByVal value As Date)
-
+                mCreatedDate = value
             End Set
         End Property
 
@@ -333,10 +362,10 @@ Namespace DataReportDesigner
         <[ReadOnly](True)>
         Public Property ModifiedDate() As Date
             Get
-                Return Nothing
+                Return mModifiedDate
             End Get
             Set(ByVal value As Date)
-
+                mModifiedDate = value
             End Set
         End Property
 
@@ -394,6 +423,11 @@ Namespace DataReportDesigner
         ''' </summary>
         Public Overrides Function LoadFolders(Optional ByVal strFileFolderURIFilter As String = "") As Boolean
 
+            ' The filter names the template store file; its folders replace the list.
+            Me.Clear()
+            For Each item As Object In ReportTemplates.ReadStore(strFileFolderURIFilter)
+                If TypeOf item Is ReportTemplateFolder Then Me.Add(DirectCast(item, ReportTemplateFolder))
+            Next
             Return True
 
         End Function
@@ -426,9 +460,65 @@ Namespace DataReportDesigner
 
         Public Function LoadFolders(Optional ByVal strFileFolderURIFilter As String = "") As Boolean
 
+            ' The filter names the template store file; its templates replace the list.
+            Me.Clear()
+            For Each item As Object In ReadStore(strFileFolderURIFilter)
+                If TypeOf item Is ReportTemplate Then Me.Add(DirectCast(item, ReportTemplate))
+            Next
             Return True
 
         End Function
+
+        ''' <summary>
+        ''' The folders and templates kept in the store file (none when there is no such file): a
+        ''' data set with a row for each folder and each template.
+        ''' </summary>
+        Public Shared Function ReadStore(ByVal storeFile As String) As Object()
+            Dim items As New List(Of Object)
+            If String.IsNullOrEmpty(storeFile) OrElse Not IO.File.Exists(storeFile) Then Return items.ToArray()
+            Dim store As New DataSet()
+            store.ReadXml(storeFile, XmlReadMode.ReadSchema)
+            If store.Tables.Contains("ReportTemplateFolder") Then
+                For Each row As DataRow In store.Tables("ReportTemplateFolder").Rows
+                    items.Add(New ReportTemplateFolder() With {.GUID = StoreText(row, "GUID"), .ParentGUID = StoreText(row, "ParentGUID"), .FolderName = StoreText(row, "FolderName"), .Description = StoreText(row, "Description")})
+                Next
+            End If
+            If store.Tables.Contains("ReportTemplate") Then
+                Dim table As DataTable = store.Tables("ReportTemplate")
+                For Each row As DataRow In table.Rows
+                    Dim one As New DataSet()
+                    one.Tables.Add(table.Clone())
+                    one.Tables(0).ImportRow(row)
+                    Dim template As New ReportTemplate()
+                    template.Import(one)
+                    items.Add(template)
+                Next
+            End If
+            Return items.ToArray()
+        End Function
+
+        Private Shared Function StoreText(ByVal row As DataRow, ByVal column As String) As String
+            If Not row.Table.Columns.Contains(column) OrElse TypeOf row(column) Is DBNull Then Return Nothing
+            Return CStr(row(column))
+        End Function
+
+        ''' <summary>
+        ''' Writes the folders and templates to the store file.
+        ''' </summary>
+        Public Shared Sub WriteStore(ByVal storeFile As String, ByVal folders As ReportFolders, ByVal templates As ReportTemplates)
+            Dim store As New DataSet("ReportTemplateStore")
+            Dim folderTable As DataTable = store.Tables.Add("ReportTemplateFolder")
+            For Each column As String In {"GUID", "ParentGUID", "FolderName", "Description"}
+                folderTable.Columns.Add(column, GetType(String))
+            Next
+            For Each folder As ReportFolder In folders
+                folderTable.Rows.Add(folder.GUID, folder.ParentGUID, folder.FolderName, folder.Description)
+            Next
+            For Each template As ReportTemplate In templates
+                store.Merge(template.Export())
+            Next
+            store.WriteXml(storeFile, XmlWriteMode.WriteSchema)
+        End Sub
 
         Public Function CloseConnections() As Boolean
             Return True

@@ -84,6 +84,13 @@ Public Class ReportTemplateForm
 
     Public Function CheckChanged() As Boolean
 
+        ' A template is saved only with a name.
+        If txtName.Text.Trim() = "" Then
+            MessageBox.Show("Please enter a name for the Report Template.", "Report Template", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            tabMain.SelectedTab = tabDetails
+            txtName.Focus()
+            Return False
+        End If
         Return True
 
     End Function
@@ -101,6 +108,18 @@ Public Class ReportTemplateForm
         mbHasLoaded = False
 
         Me.Cursor = Cursors.WaitCursor
+        If ReportTemplate Is Nothing Then ReportTemplate = New ReportTemplate() With {.ReportEnabled = True}
+        LoadDefaults()
+        txtName.Text = ReportTemplate.ReportName
+        txtDescription.Text = ReportTemplate.Description
+        txtReference.Text = ReportTemplate.Reference
+        txtNotes.Text = ReportTemplate.Notes
+        chkEnabled.Checked = ReportTemplate.ReportEnabled
+        optShared.Checked = (ReportTemplate.ReportSource = MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File)
+        optEmbedded.Checked = Not optShared.Checked
+        txtFile.Text = ReportTemplate.ReportFile
+        ReportTemplateText = ReportTemplate.ReportText
+        Me.Text = If(IsNew, "New Report Template", "Report Template - " & ReportTemplate.ReportName)
         mbHasLoaded = True
 
 
@@ -123,10 +142,22 @@ Public Class ReportTemplateForm
 
 
         If IsNew Then
-
+            ReportTemplate.GUID = Guid.NewGuid().ToString()
+            ReportTemplate.FolderGUID = ParentGUID
+            ReportTemplate.CreatedBy = Environment.UserName
+            ReportTemplate.CreatedDate = Now
         Else
-
+            ReportTemplate.ModifiedBy = Environment.UserName
+            ReportTemplate.ModifiedDate = Now
         End If
+        ReportTemplate.ReportName = txtName.Text.Trim()
+        ReportTemplate.Description = txtDescription.Text
+        ReportTemplate.Reference = txtReference.Text
+        ReportTemplate.Notes = txtNotes.Text
+        ReportTemplate.ReportEnabled = chkEnabled.Checked
+        ReportTemplate.ReportSource = If(optShared.Checked, MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File, MIROVAN.DataAssetEngine.DataStore.ResourceSources.Embedded_Text)
+        ReportTemplate.ReportFile = txtFile.Text
+        ReportTemplate.ReportText = ReportTemplateText
 
 
         Me.Cursor = Cursors.Default
@@ -245,7 +276,7 @@ Public Class ReportTemplateForm
 
     Public Property IsNew As Boolean
     Private mbFolderChanged As Boolean
-    Private Sub QuerySourceChanged(e As Object, p As EventArgs)
+    Private Sub QuerySourceChanged(e As Object, p As EventArgs) Handles optShared.CheckedChanged
 
         If HasLoaded Then
             ' After loading, a source change replaces OriginalData with the current template
@@ -258,7 +289,7 @@ Public Class ReportTemplateForm
 
 
     End Sub
-    Private Sub QueryChanged(e As Object, p As EventArgs)
+    Private Sub QueryChanged(e As Object, p As EventArgs) Handles txtName.TextChanged, txtDescription.TextChanged, txtReference.TextChanged, txtFile.TextChanged, chkEnabled.CheckedChanged
 
         If HasLoaded Then
 
@@ -295,6 +326,7 @@ Public Class ReportTemplateForm
         ' Order sets the image indexes: text_file is 0 and design is 1.
         ImageList1.Images.Add(My.Resources.text_file)
         ImageList1.Images.Add(My.Resources.design)
+        If Not HasLoaded Then LoadData()
 
     End Sub
     Private Function LoadQuery(ByVal sFile As String, Optional ByVal bIsVBSQL As Boolean = False) As Boolean
@@ -312,13 +344,38 @@ Public Class ReportTemplateForm
         ' Maximizing in Shown applies after the form is first displayed.
         Me.WindowState = FormWindowState.Maximized
     End Sub
+    Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
+        If Not CheckChanged() Then Exit Sub
+        SaveData()
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
     Private Sub FolderSelect1_FolderChanged() Handles FolderSelect1.Selected
 
     End Sub
 
 
     Private Sub btnReadRDL_Click(sender As Object, e As EventArgs) Handles btnReadRDL.Click
-
+        ' Reads the RDL definition of the report file into the template's embedded text.
+        If txtFile.Text.Trim() = "" Then
+            Using dlg As New OpenFileDialog()
+                dlg.Filter = "RDL files (*.rdl;*.drs;*.drt;*.xml)|*.rdl;*.drs;*.drt;*.xml|All files (*.*)|*.*"
+                If dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+                txtFile.Text = dlg.FileName
+            End Using
+        End If
+        Dim rdl As String
+        Try
+            rdl = IO.File.ReadAllText(txtFile.Text.Trim())
+            Xml.Linq.XDocument.Parse(rdl)
+        Catch ex As Exception
+            MessageBox.Show("The RDL definition could not be read: " & ex.Message, "Read RDL", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End Try
+        ReportTemplateText = rdl
+        optEmbedded.Checked = True
+        IsDirty = True
 
     End Sub
 

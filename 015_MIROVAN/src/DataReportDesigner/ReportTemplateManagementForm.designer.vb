@@ -5,6 +5,13 @@ Partial Class ReportTemplateManagementForm
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
     End Sub
 
     'Required by the Windows Form Designer
@@ -12,6 +19,157 @@ Partial Class ReportTemplateManagementForm
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.MainMenu1 = New System.Windows.Forms.MenuStrip()
+        Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileNew = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileNewItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileNewFolder = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileOpen = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileEdit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileDelete = New System.Windows.Forms.ToolStripMenuItem()
+        Me._mnuFileItem_3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFilePrintPreview = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFilePrint = New System.Windows.Forms.ToolStripMenuItem()
+        Me._mnuFileItem_13 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileExit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewMain = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewRefresh = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStrip = New System.Windows.Forms.ToolStrip()
+        Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.EditToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.DeleteToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.PrintToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.PrintToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.PrintPreviewToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.FindToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.RefreshToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.ExitToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
+        Me.trvFolders = New System.Windows.Forms.TreeView()
+        Me.lsvItems = New MIROVAN.EnhControls.EnhListView()
+        Me.StatusStrip = New System.Windows.Forms.StatusStrip()
+        Me.ItemCountToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.StorePathToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.MainMenu1.SuspendLayout()
+        Me.ToolStrip.SuspendLayout()
+        Me.SplitContainer1.Panel1.SuspendLayout()
+        Me.SplitContainer1.Panel2.SuspendLayout()
+        Me.SplitContainer1.SuspendLayout()
+        Me.StatusStrip.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuViewMain})
+        Me.MainMenu1.Name = "MainMenu1"
+        '
+        'mnuFile
+        '
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileOpen, Me.mnuFileEdit, Me.mnuFileDelete, Me._mnuFileItem_3, Me.mnuFilePrintPreview, Me.mnuFilePrint, Me._mnuFileItem_13, Me.mnuFileExit})
+        Me.mnuFile.Name = "mnuFile"
+        Me.mnuFile.Text = "&File"
+        Me.mnuFileNew.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNewItem, Me.mnuFileNewFolder})
+        Me.mnuFileNew.Name = "mnuFileNew"
+        Me.mnuFileNew.Text = "&New"
+        Me.mnuFileNewItem.Name = "mnuFileNewItem"
+        Me.mnuFileNewItem.Text = "Report &Template..."
+        Me.mnuFileNewFolder.Name = "mnuFileNewFolder"
+        Me.mnuFileNewFolder.Text = "&Folder..."
+        Me.mnuFileOpen.Name = "mnuFileOpen"
+        Me.mnuFileOpen.Text = "&Open"
+        Me.mnuFileEdit.Name = "mnuFileEdit"
+        Me.mnuFileEdit.Text = "&Edit..."
+        Me.mnuFileDelete.Name = "mnuFileDelete"
+        Me.mnuFileDelete.Text = "&Delete"
+        Me._mnuFileItem_3.Name = "_mnuFileItem_3"
+        Me.mnuFilePrintPreview.Name = "mnuFilePrintPreview"
+        Me.mnuFilePrintPreview.Text = "Print Pre&view..."
+        Me.mnuFilePrint.Name = "mnuFilePrint"
+        Me.mnuFilePrint.Text = "&Print..."
+        Me._mnuFileItem_13.Name = "_mnuFileItem_13"
+        Me.mnuFileExit.Name = "mnuFileExit"
+        Me.mnuFileExit.Text = "E&xit"
+        '
+        'mnuViewMain
+        '
+        Me.mnuViewMain.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuViewRefresh})
+        Me.mnuViewMain.Name = "mnuViewMain"
+        Me.mnuViewMain.Text = "&View"
+        Me.mnuViewRefresh.Name = "mnuViewRefresh"
+        Me.mnuViewRefresh.Text = "&Refresh"
+        '
+        'ToolStrip
+        '
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.EditToolStripButton, Me.DeleteToolStripButton, Me.PrintToolStripSeparator, Me.PrintToolStripButton, Me.PrintPreviewToolStripButton, Me.FindToolStripSeparator, Me.RefreshToolStripButton, Me.ExitToolStripButton})
+        Me.ToolStrip.Name = "ToolStrip"
+        Me.NewToolStripButton.Name = "NewToolStripButton"
+        Me.NewToolStripButton.Text = "New"
+        Me.EditToolStripButton.Name = "EditToolStripButton"
+        Me.EditToolStripButton.Text = "Edit"
+        Me.DeleteToolStripButton.Name = "DeleteToolStripButton"
+        Me.DeleteToolStripButton.Text = "Delete"
+        Me.PrintToolStripSeparator.Name = "PrintToolStripSeparator"
+        Me.PrintToolStripButton.Name = "PrintToolStripButton"
+        Me.PrintToolStripButton.Text = "Print"
+        Me.PrintPreviewToolStripButton.Name = "PrintPreviewToolStripButton"
+        Me.PrintPreviewToolStripButton.Text = "Preview"
+        Me.FindToolStripSeparator.Name = "FindToolStripSeparator"
+        Me.RefreshToolStripButton.Name = "RefreshToolStripButton"
+        Me.RefreshToolStripButton.Text = "Refresh"
+        Me.ExitToolStripButton.Name = "ExitToolStripButton"
+        Me.ExitToolStripButton.Text = "Exit"
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Panel1.Controls.Add(Me.trvFolders)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.lsvItems)
+        Me.SplitContainer1.Size = New System.Drawing.Size(760, 460)
+        Me.SplitContainer1.SplitterDistance = 220
+        '
+        'trvFolders
+        '
+        Me.trvFolders.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.trvFolders.HideSelection = False
+        Me.trvFolders.Name = "trvFolders"
+        '
+        'lsvItems
+        '
+        Me.lsvItems.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lsvItems.Name = "lsvItems"
+        '
+        'StatusStrip
+        '
+        Me.StatusStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemCountToolStripStatusLabel, Me.StorePathToolStripStatusLabel})
+        Me.StatusStrip.Name = "StatusStrip"
+        Me.ItemCountToolStripStatusLabel.Name = "ItemCountToolStripStatusLabel"
+        Me.StorePathToolStripStatusLabel.Name = "StorePathToolStripStatusLabel"
+        Me.StorePathToolStripStatusLabel.Spring = True
+        Me.StorePathToolStripStatusLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'ReportTemplateManagementForm
+        '
+        Me.ClientSize = New System.Drawing.Size(760, 540)
+        Me.Controls.Add(Me.SplitContainer1)
+        Me.Controls.Add(Me.ToolStrip)
+        Me.Controls.Add(Me.MainMenu1)
+        Me.Controls.Add(Me.StatusStrip)
+        Me.MainMenuStrip = Me.MainMenu1
+        Me.Name = "ReportTemplateManagementForm"
+        Me.Text = "Report Template Management"
+        Me.MainMenu1.ResumeLayout(False)
+        Me.MainMenu1.PerformLayout()
+        Me.ToolStrip.ResumeLayout(False)
+        Me.ToolStrip.PerformLayout()
+        Me.SplitContainer1.Panel1.ResumeLayout(False)
+        Me.SplitContainer1.Panel2.ResumeLayout(False)
+        Me.SplitContainer1.ResumeLayout(False)
+        Me.StatusStrip.ResumeLayout(False)
+        Me.StatusStrip.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
     End Sub
 
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer

@@ -22,6 +22,8 @@ Public Class ReportTemplateManagementForm
     ''' property.
     ''' </summary>
     Private mStorePathName As String
+    Private mFolders As New ReportTemplateFolders
+    Private mTemplates As New ReportTemplates
 
     ''' <summary>
     ''' Runs once per application domain, before the first instance is created or any Shared member
@@ -92,7 +94,9 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Private Sub Form_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-
+        If String.IsNullOrEmpty(StorePathName) Then StorePathName = DefaultStoreFile
+        SetupListColumns()
+        LoadData()
     End Sub
 
     Private Sub UpdateMenuState()
@@ -100,7 +104,7 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Private Sub trvFolders_AfterSelect(sender As System.Object, e As System.Windows.Forms.TreeViewEventArgs) Handles trvFolders.AfterSelect
-
+        LoadItems(e.Node)
     End Sub
 
     ''' <summary>
@@ -112,7 +116,7 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Private Sub OpenSelectedNode_Click(sender As System.Object, e As System.EventArgs)
-
+        OpenDesigner()
     End Sub
 
     Private Sub trvFolders_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles trvFolders.KeyDown
@@ -140,7 +144,20 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Public Sub LoadData()
-
+        ' The store file holds the template folders and the templates.
+        mIsLoading = True
+        Try
+            mFolders.LoadFolders(StorePathName)
+            mTemplates.LoadFolders(StorePathName)
+        Catch ex As Exception
+            mFolders.Clear()
+            mTemplates.Clear()
+            MessageBox.Show("The Report Template store could not be read: " & ex.Message, "Report Templates", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
+        LoadFolders()
+        mIsLoading = False
+        LoadItems(trvFolders.SelectedNode)
+        RefreshStatusBar()
     End Sub
 
     Private Sub LoadListColumns()
@@ -152,14 +169,20 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Private Sub ListItem_Activate(sender As System.Object, e As System.EventArgs)
-
+        EditItem()
     End Sub
 
     ''' <summary>
     ''' The node parameter may be omitted, in which case it is Nothing.
     ''' </summary>
     Private Sub LoadItems(Optional ByVal node As TreeNode = Nothing)
-
+        ' The templates of the selected folder; the root holds those of no folder.
+        lsvItems.Items.Clear()
+        Dim folderGUID As String = If(node Is Nothing OrElse node.Parent Is Nothing, "", node.Name)
+        For Each template As ReportTemplate In mTemplates
+            If If(template.FolderGUID, "") = folderGUID Then AddListItem(template)
+        Next
+        UpdateItemCount()
     End Sub
 
     Private Sub ResetListView()
@@ -167,19 +190,31 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Private Sub AddListItem(ByVal template As ReportTemplate)
-
+        Dim item As ListViewItem = lsvItems.Items.Add(template.ReportName)
+        item.Tag = template
+        UpdateListItem(template, item)
     End Sub
 
     Private Sub UpdateListItem(ByVal template As ReportTemplate, ByVal item As ListViewItem)
-
+        item.SubItems.Clear()
+        item.Text = template.ReportName
+        item.SubItems.Add(template.Description)
+        item.SubItems.Add(If(template.ReportSource = MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File, template.ReportFile, "Embedded"))
+        item.SubItems.Add(If(template.ModifiedDate = Date.MinValue, template.CreatedDate, template.ModifiedDate).ToString())
     End Sub
 
     Private Sub UpdateItemCount()
-
+        ItemCountToolStripStatusLabel.Text = String.Format("{0} templates", lsvItems.Items.Count)
     End Sub
 
     Private Sub SetupListColumns()
-
+        lsvItems.View = View.Details
+        lsvItems.FullRowSelect = True
+        lsvItems.Columns.Clear()
+        lsvItems.Columns.Add("Name", 180)
+        lsvItems.Columns.Add("Description", 240)
+        lsvItems.Columns.Add("Source", 120)
+        lsvItems.Columns.Add("Date", 140)
     End Sub
 
     Private Sub SaveListSettings()
@@ -191,11 +226,12 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Public Sub RefreshScreen()
-
+        LoadData()
     End Sub
 
     Public Sub RefreshStatusBar()
-
+        StorePathToolStripStatusLabel.Text = StorePathName
+        UpdateItemCount()
     End Sub
 
     Private Sub ShowOptions()
@@ -210,40 +246,42 @@ Public Class ReportTemplateManagementForm
     ''' The toolbar click handlers from here down have no Handles clause. They respond only after
     ''' AddHandler connects them to their buttons.
     ''' </summary>
-    Private Sub NewToolStripButton_Click(sender As System.Object, e As System.EventArgs)
-
+    Private Sub NewToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles NewToolStripButton.Click
+        NewItem()
     End Sub
 
-    Private Sub EditToolStripButton_Click(sender As System.Object, e As System.EventArgs)
-
+    Private Sub EditToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles EditToolStripButton.Click
+        EditItem()
     End Sub
 
-    Private Sub DeleteToolStripButton_Click(sender As System.Object, e As System.EventArgs)
-
+    Private Sub DeleteToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles DeleteToolStripButton.Click
+        DeleteItem()
     End Sub
 
-    Private Sub PrintToolStripButton_Click(sender As System.Object, e As System.EventArgs)
-
+    Private Sub PrintToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles PrintToolStripButton.Click
+        PrintItem()
     End Sub
 
-    Private Sub PrintPreviewToolStripButton_Click(sender As System.Object, e As System.EventArgs)
-
+    Private Sub PrintPreviewToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles PrintPreviewToolStripButton.Click
+        PrintPreviewItem()
     End Sub
 
     Private Sub PrintItem()
-
+        lsvItems.Title = "Report Templates"
+        lsvItems.Print()
     End Sub
 
     Private Sub PrintPreviewItem()
-
+        lsvItems.Title = "Report Templates"
+        lsvItems.PrintPreview()
     End Sub
 
-    Private Sub RefreshToolStripButton_Click(sender As System.Object, e As System.EventArgs)
-
+    Private Sub RefreshToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles RefreshToolStripButton.Click
+        RefreshScreen()
     End Sub
 
-    Private Sub ExitToolStripButton_Click(sender As System.Object, e As System.EventArgs)
-
+    Private Sub ExitToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles ExitToolStripButton.Click
+        Me.Close()
     End Sub
 
     Private Sub OptionsToolStripButton_Click(sender As System.Object, e As System.EventArgs)
@@ -277,19 +315,19 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Private Sub mnuFileNewFolder_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileNewFolder.Click
-
+        NewFolder()
     End Sub
 
     Private Sub mnuFileNewItem_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileNewItem.Click
-
+        NewItem()
     End Sub
 
     Private Sub mnuFileOpen_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileOpen.Click
-
+        OpenDesigner()
     End Sub
 
     Private Sub mnuFileEdit_Click(sender As Object, e As System.EventArgs) Handles mnuFileEdit.Click
-
+        EditItem()
     End Sub
 
     Private Sub EditSelected_Click(sender As System.Object, e As System.EventArgs)
@@ -297,19 +335,19 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Private Sub mnuFileDelete_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileDelete.Click
-
+        DeleteItem()
     End Sub
 
     Private Sub mnuFilePrint_Click(sender As System.Object, e As System.EventArgs) Handles mnuFilePrint.Click
-
+        PrintItem()
     End Sub
 
     Private Sub mnuFilePrintPreview_Click(sender As System.Object, e As System.EventArgs) Handles mnuFilePrintPreview.Click
-
+        PrintPreviewItem()
     End Sub
 
     Private Sub mnuFileExit_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileExit.Click
-
+        Me.Close()
     End Sub
 
 #End Region
@@ -330,8 +368,8 @@ Public Class ReportTemplateManagementForm
 
     End Sub
 
-    Private Sub RefreshView_Click(sender As System.Object, e As System.EventArgs)
-
+    Private Sub RefreshView_Click(sender As System.Object, e As System.EventArgs) Handles mnuViewRefresh.Click
+        RefreshScreen()
     End Sub
 
     Private Sub HelpAbout_Click(sender As System.Object, e As System.EventArgs)
@@ -490,16 +528,33 @@ Public Class ReportTemplateManagementForm
 
     End Sub
 
-    Private Sub ListDoubleClick(sender As System.Object, e As System.EventArgs)
-
+    Private Sub ListDoubleClick(sender As System.Object, e As System.EventArgs) Handles lsvItems.DoubleClick
+        EditItem()
     End Sub
 
     Private Sub EditItem()
-
+        If lsvItems.SelectedItems.Count = 0 Then Exit Sub
+        Dim item As ListViewItem = lsvItems.SelectedItems(0)
+        Using frm As New ReportTemplateForm()
+            frm.ReportTemplate = DirectCast(item.Tag, ReportTemplate)
+            frm.ParentGUID = frm.ReportTemplate.FolderGUID
+            frm.IsNew = False
+            If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                SaveStore()
+                UpdateListItem(frm.ReportTemplate, item)
+            End If
+        End Using
     End Sub
 
     Private Sub DeleteItem()
-
+        If lsvItems.SelectedItems.Count = 0 Then Exit Sub
+        Dim item As ListViewItem = lsvItems.SelectedItems(0)
+        Dim template As ReportTemplate = DirectCast(item.Tag, ReportTemplate)
+        If MessageBox.Show("Delete the Report Template '" & template.ReportName & "'?", "Delete Report Template", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then Exit Sub
+        mTemplates.Remove(template)
+        SaveStore()
+        lsvItems.Items.Remove(item)
+        UpdateItemCount()
     End Sub
 
     Private Sub ListProperties_Click(sender As System.Object, e As System.EventArgs)
@@ -543,7 +598,18 @@ Public Class ReportTemplateManagementForm
     ''' isCopy as False.
     ''' </summary>
     Public Sub NewItem(Optional ByVal template As ReportTemplate = Nothing, Optional ByVal isCopy As Boolean = False)
-
+        Using frm As New ReportTemplateForm()
+            frm.IsNew = True
+            frm.IsCopy = isCopy
+            frm.ParentGUID = If(trvFolders.SelectedNode Is Nothing OrElse trvFolders.SelectedNode.Parent Is Nothing, "", trvFolders.SelectedNode.Name)
+            frm.ReportTemplate = template
+            If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                mTemplates.Add(frm.ReportTemplate)
+                SaveStore()
+                AddListItem(frm.ReportTemplate)
+                UpdateItemCount()
+            End If
+        End Using
     End Sub
 
     Private Sub CreateItem()
@@ -559,7 +625,18 @@ Public Class ReportTemplateManagementForm
     ''' as False.
     ''' </summary>
     Public Sub NewFolder(Optional ByVal folder As ReportTemplateFolder = Nothing, Optional ByVal isCopy As Boolean = False)
-
+        Using frm As New ReportFolderForm()
+            frm.FolderType = ReportFolderForm.FolderTypes.Template
+            frm.IsNew = True
+            frm.ParentGUID = If(trvFolders.SelectedNode Is Nothing OrElse trvFolders.SelectedNode.Parent Is Nothing, "", trvFolders.SelectedNode.Name)
+            frm.ReportFolder = If(folder, New ReportTemplateFolder())
+            If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK AndAlso Not String.IsNullOrEmpty(frm.ReportFolder.FolderName) Then
+                Dim newFolder As New ReportTemplateFolder() With {.FolderName = frm.ReportFolder.FolderName, .Description = frm.ReportFolder.Description, .ParentGUID = frm.ParentGUID, .GUID = Guid.NewGuid().ToString(), .CreatedBy = Environment.UserName, .CreatedDate = Now}
+                mFolders.Add(newFolder)
+                SaveStore()
+                LoadFolders()
+            End If
+        End Using
     End Sub
 
     Public Sub EditFolder()
@@ -571,7 +648,11 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Public Sub LoadFolders()
-
+        trvFolders.Nodes.Clear()
+        Dim root As TreeNode = AddTreeNode(trvFolders, "", "Report Templates", StorePathName, Nothing, "ROOT")
+        LoadTreeLevel(trvFolders, "", "", Nothing, root)
+        root.ExpandAll()
+        trvFolders.SelectedNode = root
     End Sub
 
     ''' <summary>
@@ -579,7 +660,9 @@ Public Class ReportTemplateManagementForm
     ''' variable. sKey is typed Object and defaults to Nothing when omitted.
     ''' </summary>
     Private Function AddTreeNode(ByRef tree As TreeView, ByVal sID As String, ByVal sName As String, ByVal sDescription As String, ByVal mObj As Object, Optional ByVal sKey As Object = Nothing) As TreeNode
-        Return Nothing
+        Dim node As New TreeNode(sName) With {.Name = If(sKey Is Nothing, sID, CStr(sKey)), .ToolTipText = sDescription, .Tag = mObj}
+        tree.Nodes.Add(node)
+        Return node
     End Function
 
     Private Function FindTreeNode(ByRef tree As TreeView, ByVal sKey As String, ByVal parentNode As TreeNode) As TreeNode
@@ -595,7 +678,17 @@ Public Class ReportTemplateManagementForm
     ''' pass any type.
     ''' </summary>
     Private Function LoadTreeLevel(ByRef mTree As TreeView, ByVal sLevel As String, ByVal sParentID As String, ByVal sAppID As Object, Optional ByVal mParentNode As Object = Nothing) As Object
-        Return Nothing
+        ' The folders whose parent is sParentID, each with its own folders below it.
+        Dim parentNode As TreeNode = DirectCast(mParentNode, TreeNode)
+        For Each folder As ReportFolder In mFolders
+            If If(folder.ParentGUID, "") = sParentID Then
+                Dim node As TreeNode = parentNode.Nodes.Add(folder.GUID, folder.FolderName)
+                node.ToolTipText = folder.Description
+                node.Tag = folder
+                LoadTreeLevel(mTree, sLevel, folder.GUID, sAppID, node)
+            End If
+        Next
+        Return parentNode
     End Function
 
     Private Sub SaveTreeState()
@@ -687,7 +780,11 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Private Sub SaveStore()
-
+        Try
+            ReportTemplates.WriteStore(StorePathName, mFolders, mTemplates)
+        Catch ex As Exception
+            MessageBox.Show("The Report Template store could not be saved: " & ex.Message, "Report Templates", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
     End Sub
 
     Private Sub TemplateSelector_Click(sender As System.Object, e As System.EventArgs)
@@ -727,7 +824,9 @@ Public Class ReportTemplateManagementForm
     End Sub
 
     Private Sub OpenDesigner()
-
+        ' Opens the selected template's definition in the report designer.
+        If lsvItems.SelectedItems.Count = 0 Then Exit Sub
+        AppUI.ShowReportDesigner(DirectCast(lsvItems.SelectedItems(0).Tag, ReportTemplate).ReportText)
     End Sub
 
     Private Sub EditDesigner_Click(sender As System.Object, e As System.EventArgs)
