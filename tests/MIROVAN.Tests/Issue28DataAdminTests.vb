@@ -46,15 +46,22 @@ Public Class Issue28DataAdminTests
     ''' Open or Save.
     ''' </summary>
     Private Sub AnswerFileDialog(ByVal fileName As String)
+        ' Mono's file dialog may first say that its start folder (the desktop) does not exist: that
+        ' box is closed, then the name typed and Open or Save pressed.
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,
             Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
-                If dialog Is Nothing Then Return
-                timer.Stop()
-                Dim controls As List(Of Control) = AllControls(dialog)
-                controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+                Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+                Dim box As Form = forms.LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+                Dim dialog As Form = forms.LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
+                If box IsNot Nothing Then
+                    AllControls(box).OfType(Of Button)().First().PerformClick()
+                ElseIf dialog IsNot Nothing Then
+                    Dim controls As List(Of Control) = AllControls(dialog)
+                    controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                    controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+                    timer.Stop()
+                End If
             End Sub
         timer.Start()
     End Sub
@@ -274,6 +281,30 @@ Public Class Issue28DataAdminTests
         Assert.Equal("people by name", tree.SelectedNode.Text)
     End Sub
 
+    <Fact>
+    Public Sub ConnectMakesTheDialogsConnectionTheQueryBoxsSource()
+        Dim file As String = Path.Combine(Folder, "people.csv")
+        IO.File.WriteAllText(file, "Name,Age" & vbLf & "Ann,31" & vbLf & "Bob,42" & vbLf)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.OfType(Of MIROVAN.DataConnect.DataConnectionForm)().LastOrDefault()
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                Dim types = AllControls(dialog).OfType(Of ComboBox)().Single()
+                types.SelectedIndex = types.Items.Cast(Of Object)().ToList().FindIndex(Function(t) t.ToString() = "CSV")
+                AllControls(dialog).OfType(Of TextBox)().Single().Text = file
+                AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+            End Sub
+        timer.Start()
+
+        Click("ConnectToolStripButton")
+        Member(Of Control)("CommandTextReport").Text = "SELECT Name FROM people.csv"
+        Click("ExecuteQueryToolStripButton")
+
+        Assert.Equal("2 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
+    End Sub
+
     <Theory>
     <InlineData("ToolsXQueryDesignerMenu", GetType(MIROVAN.DataAssetDesigner.XQueryDesignerForm))>
     <InlineData("ToolsJsonQueryDesignerMenu", GetType(MIROVAN.DataAssetDesigner.JSonQueryDesignerForm))>
@@ -323,6 +354,23 @@ Public Class Issue28DataAdminTests
         Assert.Contains("""Ann""", Member(Of Control)("JsonDataResultsReport").Text)
         Assert.Contains("Name", Member(Of Control)("XmlDataSchemaControl").Text)
         Assert.Contains(":schema", Member(Of Control)("XmlDataSchemaControl").Text)
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteRunsTheQueryBoxOnTheDataSourceChosenInTheSourcesTree()
+        Dim file As String = Path.Combine(Folder, "people.csv")
+        IO.File.WriteAllText(file, "Name,Age" & vbLf & "Ann,31" & vbLf & "Bob,42" & vbLf)
+        Member(Of TabControl)("ExplorerTabControl").SelectedTab = Member(Of TabPage)("DataSourcesTabPage")
+        Dim tree = Member(Of TreeView)("DataSourcesTreeView")
+        Dim node = tree.Nodes(0).Nodes.Add("people", "people")
+        node.Tag = New MIROVAN.DataAssetEngine.DataSourceConnection(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, file)
+        tree.SelectedNode = node
+        Member(Of Control)("CommandTextReport").Text = "SELECT Name FROM people.csv WHERE Age > 40"
+
+        Click("ExecuteQueryToolStripButton")
+
+        Assert.Equal("1 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
+        Assert.Contains("<Name>Bob</Name>", Member(Of Control)("XmlDataResultsControl").Text)
     End Sub
 
     <Fact>
