@@ -79,6 +79,7 @@ Public Class Issue26TemplatesPublishingTests
                 Assert.True(manager.Visible)
                 Dim list = manager.lsvItems
                 Assert.Equal({"Plain"}, Names(list))
+                Assert.Equal({"Name", "Description", "Source", "Date"}, list.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToArray())
                 Assert.Equal(store, manager.StorePathToolStripStatusLabel.Text)
                 Dim salesNode = manager.trvFolders.Nodes(0).Nodes(0)
                 Assert.Equal("Sales", salesNode.Text)
@@ -98,6 +99,7 @@ Public Class Issue26TemplatesPublishingTests
                     manager.NewToolStripButton.PerformClick()
                 End Using
                 Assert.Equal({"Monthly", "Quarterly"}, Names(list))
+                Assert.Equal(4, list.Columns.Count)
                 Assert.Equal("By quarter", list.Items(1).SubItems(1).Text)
                 Dim saved As New ReportTemplates()
                 saved.LoadFolders(store)
@@ -120,6 +122,7 @@ Public Class Issue26TemplatesPublishingTests
                 Assert.Equal("Each quarter", saved.Single(Function(t) t.ReportName = "Quarterly").Description)
 
                 ' Open shows the template's definition in the designer.
+                list.Items(1).Selected = True
                 manager.mnuFileOpen.PerformClick()
                 Assert.Equal(Rdl, AppUI.ReportDesigner.ReportXML)
                 AppUI.ReportDesigner.Dispose()
@@ -128,7 +131,8 @@ Public Class Issue26TemplatesPublishingTests
                 list.Items(0).Selected = True
                 list.Items(1).Selected = False
                 Assert.Contains("Monthly", Answer(Sub() manager.mnuFileDelete.PerformClick(), DialogResult.No))
-                Assert.Equal(2, list.Items.Count)
+                Assert.Equal({"Monthly", "Quarterly"}, Names(list))
+                list.Items(0).Selected = True
                 Answer(Sub() manager.DeleteToolStripButton.PerformClick(), DialogResult.Yes)
                 Assert.Equal({"Quarterly"}, Names(list))
                 saved.LoadFolders(store)

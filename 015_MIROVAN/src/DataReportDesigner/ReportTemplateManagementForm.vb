@@ -95,7 +95,6 @@ Public Class ReportTemplateManagementForm
 
     Private Sub Form_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         If String.IsNullOrEmpty(StorePathName) Then StorePathName = DefaultStoreFile
-        SetupListColumns()
         LoadData()
     End Sub
 
@@ -176,7 +175,9 @@ Public Class ReportTemplateManagementForm
     ''' The node parameter may be omitted, in which case it is Nothing.
     ''' </summary>
     Private Sub LoadItems(Optional ByVal node As TreeNode = Nothing)
-        ' The templates of the selected folder; the root holds those of no folder.
+        ' The templates of the selected folder; the root holds those of no folder. Under Mono the
+        ' list's Refresh, which drops its columns, runs when a dialog disables the window.
+        SetupListColumns()
         lsvItems.Items.Clear()
         Dim folderGUID As String = If(node Is Nothing OrElse node.Parent Is Nothing, "", node.Name)
         For Each template As ReportTemplate In mTemplates
@@ -541,7 +542,7 @@ Public Class ReportTemplateManagementForm
             frm.IsNew = False
             If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 SaveStore()
-                UpdateListItem(frm.ReportTemplate, item)
+                LoadItems(trvFolders.SelectedNode)
             End If
         End Using
     End Sub
@@ -550,11 +551,11 @@ Public Class ReportTemplateManagementForm
         If lsvItems.SelectedItems.Count = 0 Then Exit Sub
         Dim item As ListViewItem = lsvItems.SelectedItems(0)
         Dim template As ReportTemplate = DirectCast(item.Tag, ReportTemplate)
-        If MessageBox.Show("Delete the Report Template '" & template.ReportName & "'?", "Delete Report Template", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then Exit Sub
-        mTemplates.Remove(template)
-        SaveStore()
-        lsvItems.Items.Remove(item)
-        UpdateItemCount()
+        If MessageBox.Show("Delete the Report Template '" & template.ReportName & "'?", "Delete Report Template", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            mTemplates.Remove(template)
+            SaveStore()
+        End If
+        LoadItems(trvFolders.SelectedNode)
     End Sub
 
     Private Sub ListProperties_Click(sender As System.Object, e As System.EventArgs)
@@ -606,8 +607,7 @@ Public Class ReportTemplateManagementForm
             If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 mTemplates.Add(frm.ReportTemplate)
                 SaveStore()
-                AddListItem(frm.ReportTemplate)
-                UpdateItemCount()
+                LoadItems(trvFolders.SelectedNode)
             End If
         End Using
     End Sub
