@@ -179,4 +179,64 @@ Public Class Issue26TemplatesPublishingTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The publish manager (AppUI.ShowReportPublishManagement) lists the publishes it is given;
+    ''' Publish builds the selected one's report and writes its HTML to its publish file, logging
+    ''' the run (a definition that can't be read is logged as an error and said); Delete asks first;
+    ''' the store file keeps the publishes and their logs, so Refresh shows them again.
+    ''' </summary>
+    <Fact>
+    Public Sub PublishManagement_PublishesAReportLogsEachRunAndDeletes()
+        Dim folderPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "i26p_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folderPath)
+        Dim definitionFile As String = IO.Path.Combine(folderPath, "sales.drs")
+        IO.File.WriteAllText(definitionFile, "<Reporting><Report><Name>Sales</Name><Title>Sales by region</Title></Report><ReportSections><ReportSection><ReportItems><ReportParagraph><Content>Quarter sales</Content></ReportParagraph></ReportItems></ReportSection></ReportSections></Reporting>")
+        Dim output As String = IO.Path.Combine(folderPath, "sales.html")
+        Dim oldStore As String = ReportPublishManagementForm.DefaultStoreFile
+        ReportPublishManagementForm.DefaultStoreFile = IO.Path.Combine(folderPath, "store")
+        Try
+            AppUI.ShowReportPublishManagement()
+            Dim manager = AppUI.ReportPublishManagement
+            Try
+                Assert.True(manager.Visible)
+                Dim list = manager.lsvItems
+                Assert.Equal(0, list.Items.Count)
+                manager.NewItem(New ReportPublish() With {.ReportName = "Sales", .Description = "Sales by region", .ReportSource = Global.MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File, .ReportFile = definitionFile, .PublishEnabled = True, .PublishLogging = True, .PublishLocation = ReportPublish.PublishLocations.File, .PublishFile = New Global.MIROVAN.DataReportEngine.PublishFile(New Uri(output))})
+                manager.NewItem(New ReportPublish() With {.ReportName = "Broken", .ReportText = "<Reporting><ReportSections>", .PublishEnabled = True, .PublishLogging = True, .PublishFile = New Global.MIROVAN.DataReportEngine.PublishFile(New Uri(IO.Path.Combine(folderPath, "broken.html")))})
+                Assert.Equal({"Sales", "Broken"}, Names(list))
+                Assert.Equal("2 publishes", manager.ItemCountToolStripStatusLabel.Text)
+
+                list.Items(0).Selected = True
+                manager.PublishToolStripButton.PerformClick()
+                Assert.Contains("<p>Quarter sales</p>", IO.File.ReadAllText(output))
+                Assert.Equal(1, manager.lsvLog.Items.Count)
+                Assert.Equal("Success", manager.lsvLog.Items(0).SubItems(1).Text)
+                Assert.NotEqual("", list.Items(0).SubItems(4).Text)
+
+                list.Items(0).Selected = False
+                list.Items(1).Selected = True
+                Assert.Contains("could not be published", Answer(Sub() manager.mnuFilePublish.PerformClick(), DialogResult.OK))
+                Assert.Equal("Error", manager.lsvLog.Items(0).SubItems(1).Text)
+                Assert.False(IO.File.Exists(IO.Path.Combine(folderPath, "broken.html")))
+
+                list.Items(1).Selected = True
+                Answer(Sub() manager.DeleteToolStripButton.PerformClick(), DialogResult.Yes)
+                Assert.Equal({"Sales"}, Names(list))
+
+                manager.RefreshToolStripButton.PerformClick()
+                Assert.Equal({"Sales"}, Names(list))
+                list.Items(0).Selected = True
+                Assert.Equal(1, manager.lsvLog.Items.Count)
+                Assert.Contains(output, manager.lsvLog.Items(0).SubItems(3).Text)
+                manager.mnuFileExit.PerformClick()
+                Assert.True(manager.IsDisposed)
+            Finally
+                manager.Dispose()
+            End Try
+        Finally
+            ReportPublishManagementForm.DefaultStoreFile = oldStore
+            IO.Directory.Delete(folderPath, True)
+        End Try
+    End Sub
+
 End Class

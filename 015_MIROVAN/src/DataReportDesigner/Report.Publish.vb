@@ -407,9 +407,53 @@ Public Class ReportPublish
 #Region " Overrides - report publishes "
 
    Protected Overrides Sub GetRowDataItems()
+      Items("ID") = ID
+      Items("GUID") = GUID
+      Items("FolderGUID") = FolderGUID
+      Items("ReportName") = ReportName
+      Items("Description") = Description
+      Items("Reference") = Reference
+      Items("Notes") = Notes
+      Items("ReportSource") = ReportSource
+      Items("ReportFile") = ReportFile
+      Items("ReportText") = ReportText
+      Items("PublishOrder") = PublishOrder
+      Items("PublishEnabled") = PublishEnabled
+      Items("PublishLogging") = PublishLogging
+      Items("PublishLocation") = PublishLocation
+      Items("PublishFileName") = If(PublishFile Is Nothing OrElse PublishFile.Uri Is Nothing, Nothing, PublishFile.Uri.LocalPath)
+      Items("PublishType") = If(PublishFile Is Nothing, DataReportEngine.PublishFile.PublishTypes.None, PublishFile.Type)
+      Items("CreatedBy") = CreatedBy
+      Items("ModifiedBy") = ModifiedBy
+      Items("CreatedDate") = CreatedDate
+      Items("ModifiedDate") = ModifiedDate
+      Items("LastPublishedBy") = LastPublishedBy
+      Items("LastPublishedDate") = LastPublishedDate
    End Sub
 
    Protected Overrides Sub SetRowDataItems()
+      ID = GetRowDataValue("ID", ID)
+      GUID = GetRowDataValue("GUID", GUID)
+      FolderGUID = GetRowDataValue("FolderGUID", FolderGUID)
+      ReportName = GetRowDataValue("ReportName", ReportName)
+      Description = GetRowDataValue("Description", Description)
+      Reference = GetRowDataValue("Reference", Reference)
+      Notes = GetRowDataValue("Notes", Notes)
+      ReportSource = CType(GetRowDataValue("ReportSource", CInt(ReportSource)), Global.MIROVAN.DataAssetEngine.DataStore.ResourceSources)
+      ReportFile = GetRowDataValue("ReportFile", ReportFile)
+      ReportText = GetRowDataValue("ReportText", ReportText)
+      PublishOrder = GetRowDataValue("PublishOrder", PublishOrder)
+      PublishEnabled = GetRowDataValue("PublishEnabled", PublishEnabled)
+      PublishLogging = GetRowDataValue("PublishLogging", PublishLogging)
+      PublishLocation = CType(GetRowDataValue("PublishLocation", CInt(PublishLocation)), PublishLocations)
+      Dim fileName As String = GetRowDataValue(Of String)("PublishFileName", Nothing)
+      If fileName IsNot Nothing Then PublishFile = New DataReportEngine.PublishFile(New Uri(fileName)) With {.Type = CType(GetRowDataValue("PublishType", 0), DataReportEngine.PublishFile.PublishTypes)}
+      CreatedBy = GetRowDataValue("CreatedBy", CreatedBy)
+      ModifiedBy = GetRowDataValue("ModifiedBy", ModifiedBy)
+      CreatedDate = GetRowDataValue("CreatedDate", CreatedDate)
+      ModifiedDate = GetRowDataValue("ModifiedDate", ModifiedDate)
+      LastPublishedBy = GetRowDataValue("LastPublishedBy", LastPublishedBy)
+      LastPublishedDate = GetRowDataValue("LastPublishedDate", LastPublishedDate)
    End Sub
 
 #End Region

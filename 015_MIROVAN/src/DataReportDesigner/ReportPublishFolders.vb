@@ -49,6 +49,11 @@ Public Class ReportPublishFolders
 #Region "  Follow Me "
 
    Public Overrides Function LoadFolders(Optional ByVal e As String = "") As Boolean
+      ' e names the publish store file; its folders replace the list.
+      Me.Clear()
+      For Each item As Object In ReportPublishes.ReadStore(e)
+         If TypeOf item Is ReportPublishFolder Then Me.Add(DirectCast(item, ReportPublishFolder))
+      Next
       Return True
    End Function
 

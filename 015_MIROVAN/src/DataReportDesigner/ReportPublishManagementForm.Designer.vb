@@ -6,7 +6,13 @@ Partial Class ReportPublishManagementForm
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
     End Sub
 
     'Required by the Windows Form Designer
@@ -17,7 +23,171 @@ Partial Class ReportPublishManagementForm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-
+        Me.components = New System.ComponentModel.Container()
+        Me.MainMenu1 = New System.Windows.Forms.MenuStrip()
+        Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileNew = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileNewItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileDelete = New System.Windows.Forms.ToolStripMenuItem()
+        Me._mnuFileItem_3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFilePublish = New System.Windows.Forms.ToolStripMenuItem()
+        Me._mnuFileItem_13 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileExit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewMain = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewRefresh = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStrip = New System.Windows.Forms.ToolStrip()
+        Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.DeleteToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.PrintToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.PublishToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.FindToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.RefreshToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.ExitToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
+        Me.trvFolders = New System.Windows.Forms.TreeView()
+        Me.SplitContainer2 = New System.Windows.Forms.SplitContainer()
+        Me.lsvItems = New MIROVAN.EnhControls.EnhListView()
+        Me.lsvLog = New MIROVAN.EnhControls.EnhListView()
+        Me.lblLog = New System.Windows.Forms.Label()
+        Me.StatusStrip = New System.Windows.Forms.StatusStrip()
+        Me.ItemCountToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.StorePathToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.MainMenu1.SuspendLayout()
+        Me.ToolStrip.SuspendLayout()
+        Me.SplitContainer1.Panel1.SuspendLayout()
+        Me.SplitContainer1.Panel2.SuspendLayout()
+        Me.SplitContainer1.SuspendLayout()
+        Me.SplitContainer2.Panel1.SuspendLayout()
+        Me.SplitContainer2.Panel2.SuspendLayout()
+        Me.SplitContainer2.SuspendLayout()
+        Me.StatusStrip.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuViewMain})
+        Me.MainMenu1.Name = "MainMenu1"
+        '
+        'mnuFile
+        '
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileDelete, Me._mnuFileItem_3, Me.mnuFilePublish, Me._mnuFileItem_13, Me.mnuFileExit})
+        Me.mnuFile.Name = "mnuFile"
+        Me.mnuFile.Text = "&File"
+        Me.mnuFileNew.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNewItem})
+        Me.mnuFileNew.Name = "mnuFileNew"
+        Me.mnuFileNew.Text = "&New"
+        Me.mnuFileNewItem.Name = "mnuFileNewItem"
+        Me.mnuFileNewItem.Text = "Report &Publish..."
+        Me.mnuFileDelete.Name = "mnuFileDelete"
+        Me.mnuFileDelete.Text = "&Delete"
+        Me._mnuFileItem_3.Name = "_mnuFileItem_3"
+        Me.mnuFilePublish.Name = "mnuFilePublish"
+        Me.mnuFilePublish.Text = "P&ublish"
+        Me._mnuFileItem_13.Name = "_mnuFileItem_13"
+        Me.mnuFileExit.Name = "mnuFileExit"
+        Me.mnuFileExit.Text = "E&xit"
+        '
+        'mnuViewMain
+        '
+        Me.mnuViewMain.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuViewRefresh})
+        Me.mnuViewMain.Name = "mnuViewMain"
+        Me.mnuViewMain.Text = "&View"
+        Me.mnuViewRefresh.Name = "mnuViewRefresh"
+        Me.mnuViewRefresh.Text = "&Refresh"
+        '
+        'ToolStrip
+        '
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.DeleteToolStripButton, Me.PrintToolStripSeparator, Me.PublishToolStripButton, Me.FindToolStripSeparator, Me.RefreshToolStripButton, Me.ExitToolStripButton})
+        Me.ToolStrip.Name = "ToolStrip"
+        Me.NewToolStripButton.Name = "NewToolStripButton"
+        Me.NewToolStripButton.Text = "New"
+        Me.DeleteToolStripButton.Name = "DeleteToolStripButton"
+        Me.DeleteToolStripButton.Text = "Delete"
+        Me.PrintToolStripSeparator.Name = "PrintToolStripSeparator"
+        Me.PublishToolStripButton.Name = "PublishToolStripButton"
+        Me.PublishToolStripButton.Text = "Publish"
+        Me.FindToolStripSeparator.Name = "FindToolStripSeparator"
+        Me.RefreshToolStripButton.Name = "RefreshToolStripButton"
+        Me.RefreshToolStripButton.Text = "Refresh"
+        Me.ExitToolStripButton.Name = "ExitToolStripButton"
+        Me.ExitToolStripButton.Text = "Exit"
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Panel1.Controls.Add(Me.trvFolders)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.SplitContainer2)
+        Me.SplitContainer1.Size = New System.Drawing.Size(760, 460)
+        Me.SplitContainer1.SplitterDistance = 200
+        '
+        'trvFolders
+        '
+        Me.trvFolders.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.trvFolders.HideSelection = False
+        Me.trvFolders.Name = "trvFolders"
+        '
+        'SplitContainer2
+        '
+        Me.SplitContainer2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer2.Name = "SplitContainer2"
+        Me.SplitContainer2.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.SplitContainer2.Panel1.Controls.Add(Me.lsvItems)
+        Me.SplitContainer2.Panel2.Controls.Add(Me.lsvLog)
+        Me.SplitContainer2.Panel2.Controls.Add(Me.lblLog)
+        Me.SplitContainer2.Size = New System.Drawing.Size(556, 460)
+        Me.SplitContainer2.SplitterDistance = 260
+        '
+        'lsvItems
+        '
+        Me.lsvItems.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lsvItems.Name = "lsvItems"
+        '
+        'lsvLog
+        '
+        Me.lsvLog.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lsvLog.Name = "lsvLog"
+        '
+        'lblLog
+        '
+        Me.lblLog.Dock = System.Windows.Forms.DockStyle.Top
+        Me.lblLog.Name = "lblLog"
+        Me.lblLog.Size = New System.Drawing.Size(556, 18)
+        Me.lblLog.Text = "Publish Log"
+        '
+        'StatusStrip
+        '
+        Me.StatusStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemCountToolStripStatusLabel, Me.StorePathToolStripStatusLabel})
+        Me.StatusStrip.Name = "StatusStrip"
+        Me.ItemCountToolStripStatusLabel.Name = "ItemCountToolStripStatusLabel"
+        Me.StorePathToolStripStatusLabel.Name = "StorePathToolStripStatusLabel"
+        Me.StorePathToolStripStatusLabel.Spring = True
+        Me.StorePathToolStripStatusLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'ReportPublishManagementForm
+        '
+        Me.ClientSize = New System.Drawing.Size(760, 540)
+        Me.Controls.Add(Me.SplitContainer1)
+        Me.Controls.Add(Me.ToolStrip)
+        Me.Controls.Add(Me.MainMenu1)
+        Me.Controls.Add(Me.StatusStrip)
+        Me.MainMenuStrip = Me.MainMenu1
+        Me.Name = "ReportPublishManagementForm"
+        Me.Text = "Report Distribution"
+        Me.MainMenu1.ResumeLayout(False)
+        Me.MainMenu1.PerformLayout()
+        Me.ToolStrip.ResumeLayout(False)
+        Me.ToolStrip.PerformLayout()
+        Me.SplitContainer1.Panel1.ResumeLayout(False)
+        Me.SplitContainer1.Panel2.ResumeLayout(False)
+        Me.SplitContainer1.ResumeLayout(False)
+        Me.SplitContainer2.Panel1.ResumeLayout(False)
+        Me.SplitContainer2.Panel2.ResumeLayout(False)
+        Me.SplitContainer2.ResumeLayout(False)
+        Me.StatusStrip.ResumeLayout(False)
+        Me.StatusStrip.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
     End Sub
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
     Friend WithEvents trvFolders As System.Windows.Forms.TreeView

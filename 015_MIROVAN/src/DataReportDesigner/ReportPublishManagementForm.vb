@@ -18,6 +18,8 @@ Public Class ReportPublishManagementForm
     Private LastNodeName As String
     Private XmlFileName As String
     Private StoreDocument As DataEngine.Core.DataSource
+    Private Folders As New ReportPublishFolders
+    Private Publishes As New ReportPublishes
 
     ''' <summary>
     ''' Shared constructor. Runs once per application domain, before the first instance is created
@@ -39,23 +41,26 @@ Public Class ReportPublishManagementForm
 
     Public Property DataSource As DataEngine.Core.DataSource
         Get
-            Return Nothing
+            Return StoreDocument
         End Get
         Set(value As DataEngine.Core.DataSource)
+            StoreDocument = value
         End Set
     End Property
 
     Public Property StorePathName As String
         Get
-            Return Nothing
+            Return XmlFileName
         End Get
         Set(value As String)
+            XmlFileName = value
         End Set
     End Property
 
     Public ReadOnly Property SelectedItem As ListViewItem
         Get
-            Return Nothing
+            If lsvItems.SelectedItems.Count = 0 Then Return Nothing
+            Return lsvItems.SelectedItems(0)
         End Get
     End Property
 
@@ -88,6 +93,10 @@ Public Class ReportPublishManagementForm
     ''' Runs once, before the form is first shown.
     ''' </summary>
     Private Sub ReportPublishManagementForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The store file sits in the default store folder.
+        If String.IsNullOrEmpty(StorePathName) Then StorePathName = DefaultStoreFile & "\ReportPublishes.xml"
+        AddHandler lsvItems.ListView.SelectedIndexChanged, AddressOf lsvItems_SelectedIndexChanged
+        LoadData()
     End Sub
 
     Private Sub InitializeUi()
@@ -97,7 +106,8 @@ Public Class ReportPublishManagementForm
     ''' e.Action is ByMouse, ByKeyboard or Unknown. Unknown covers selection set from code, so
     ''' handlers triggered by code also reach here.
     ''' </summary>
-    Private Sub trvFolders_AfterSelect(sender As Object, e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub trvFolders_AfterSelect(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles trvFolders.AfterSelect
+        LoadItems()
     End Sub
 
     Private Sub trvFolders_AfterExpand(sender As Object, e As System.EventArgs)
@@ -129,15 +139,50 @@ Public Class ReportPublishManagementForm
     End Sub
 
     Public Sub LoadData()
+        Loading = True
+        Try
+            Folders.LoadFolders(StorePathName)
+            Publishes.LoadFolders(StorePathName)
+            StoreLoaded = True
+        Catch ex As Exception
+            Folders.Clear()
+            Publishes.Clear()
+            StoreLoaded = False
+            MessageBox.Show("The Report Publish store could not be read: " & ex.Message, "Report Distribution", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
+        LoadFolders()
+        Loading = False
+        LoadItems()
+        RefreshStatusBar()
     End Sub
 
     Private Sub LoadItems()
+        ' The publishes of the selected folder in their publish order; the root holds those of no
+        ' folder. The list's columns are set each time, as Mono's list Refresh drops them.
+        SetupItemColumns()
+        lsvItems.Items.Clear()
+        Dim node As TreeNode = trvFolders.SelectedNode
+        Dim folderGUID As String = If(node Is Nothing OrElse node.Parent Is Nothing, "", node.Name)
+        For Each publish As ReportPublish In Publishes.OrderBy(Function(p) p.PublishOrder)
+            If If(publish.FolderGUID, "") = folderGUID Then AddReport(publish)
+        Next
+        UpdateItemCount()
+        LoadLogItems()
     End Sub
 
     Private Sub LoadLogItems()
+        SetupLogColumns()
+        lsvLog.Items.Clear()
+        If SelectedItem Is Nothing Then Exit Sub
+        Dim publish As ReportPublish = DirectCast(SelectedItem.Tag, ReportPublish)
+        If publish.Logs Is Nothing Then Exit Sub
+        For Each log As PublishLog In publish.Logs.OrderByDescending(Function(l) l.TimeStamp)
+            AddLog(log)
+        Next
     End Sub
 
     Private Sub lsvItems_DoubleClick(sender As Object, e As System.EventArgs)
+        PublishItem()
     End Sub
 
     Private Sub SelectTreeNode(Optional ByVal aNode As TreeNode = Nothing)
@@ -147,9 +192,15 @@ Public Class ReportPublishManagementForm
     End Sub
 
     Private Sub AddReport(ByVal aReportPublish As ReportPublish)
+        Dim item As ListViewItem = lsvItems.Items.Add(aReportPublish.ReportName)
+        item.Tag = aReportPublish
+        PopulateLine(aReportPublish, item)
     End Sub
 
     Private Sub AddLog(ByVal aPublishLog As PublishLog)
+        Dim item As ListViewItem = lsvLog.Items.Add(aPublishLog.TimeStamp.ToString())
+        item.Tag = aPublishLog
+        PopulateLine(aPublishLog, item)
     End Sub
 
     ''' <summary>
@@ -158,6 +209,12 @@ Public Class ReportPublishManagementForm
     ''' cast.
     ''' </summary>
     Public Sub PopulateLine(ByVal aReportPublish As ReportPublish, ByVal aItem As ListViewItem)
+        aItem.SubItems.Clear()
+        aItem.Text = aReportPublish.ReportName
+        aItem.SubItems.Add(aReportPublish.Description)
+        aItem.SubItems.Add(If(aReportPublish.PublishEnabled, "Yes", "No"))
+        aItem.SubItems.Add(If(aReportPublish.PublishFile Is Nothing OrElse aReportPublish.PublishFile.Uri Is Nothing, "", aReportPublish.PublishFile.Uri.LocalPath))
+        aItem.SubItems.Add(If(aReportPublish.LastPublishedDate = DateTime.MinValue, "", aReportPublish.LastPublishedDate.ToString()))
     End Sub
 
     ''' <summary>
@@ -165,15 +222,36 @@ Public Class ReportPublishManagementForm
     ''' well.
     ''' </summary>
     Public Sub PopulateLine(ByVal aPublishLog As PublishLog, ByVal aItem As ListViewItem)
+        aItem.SubItems.Clear()
+        aItem.Text = aPublishLog.TimeStamp.ToString()
+        aItem.SubItems.Add(aPublishLog.Status.ToString())
+        aItem.SubItems.Add(aPublishLog.Type.ToString())
+        aItem.SubItems.Add(aPublishLog.Details)
     End Sub
 
     Public Sub LoadLog()
+        LoadLogItems()
     End Sub
 
     Private Sub SetupItemColumns()
+        lsvItems.View = View.Details
+        lsvItems.FullRowSelect = True
+        lsvItems.Columns.Clear()
+        lsvItems.Columns.Add("Report", 160)
+        lsvItems.Columns.Add("Description", 200)
+        lsvItems.Columns.Add("Enabled", 60)
+        lsvItems.Columns.Add("Publish File", 200)
+        lsvItems.Columns.Add("Last Published", 140)
     End Sub
 
     Private Sub SetupLogColumns()
+        lsvLog.View = View.Details
+        lsvLog.FullRowSelect = True
+        lsvLog.Columns.Clear()
+        lsvLog.Columns.Add("Date", 140)
+        lsvLog.Columns.Add("Status", 80)
+        lsvLog.Columns.Add("Type", 60)
+        lsvLog.Columns.Add("Details", 320)
     End Sub
 
     Private Sub SaveItemColumns()
@@ -183,15 +261,19 @@ Public Class ReportPublishManagementForm
     End Sub
 
     Private Sub UpdateItemCount()
+        ItemCountToolStripStatusLabel.Text = String.Format("{0} publishes", lsvItems.Items.Count)
     End Sub
 
 #End Region
 
 
     Public Sub RefreshScreen()
+        LoadData()
     End Sub
 
     Public Sub RefreshStatusBar()
+        StorePathToolStripStatusLabel.Text = StorePathName
+        UpdateItemCount()
     End Sub
 
     Private Sub EnableMenus()
@@ -215,22 +297,32 @@ Public Class ReportPublishManagementForm
     Private Sub mnuEditInvertSelection_Click(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuViewRefresh.Click
+        RefreshScreen()
     End Sub
 
     Private Sub lsvItems_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
     End Sub
 
     Private Sub DeleteItem()
+        If SelectedItem Is Nothing Then Exit Sub
+        Dim publish As ReportPublish = DirectCast(SelectedItem.Tag, ReportPublish)
+        If MessageBox.Show("Delete the Report Publish '" & publish.ReportName & "'?", "Delete Report Publish", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            Publishes.Remove(publish)
+            SaveStore()
+        End If
+        LoadItems()
     End Sub
 
-    Private Sub mnuFileDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuFileDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileDelete.Click
+        DeleteItem()
     End Sub
 
     Private Sub mnuFileEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
+        Me.Close()
     End Sub
 
     Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -269,7 +361,8 @@ Public Class ReportPublishManagementForm
     Private Sub mnuHelpLicenseInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub mnuFileNewItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuFileNewItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileNewItem.Click
+        NewItem()
     End Sub
 
     Private Sub mnuFileNewFolder_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -300,13 +393,16 @@ Public Class ReportPublishManagementForm
     Private Sub ListContextMenuItem12_Click(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub ExitToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExitToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripButton.Click
+        Me.Close()
     End Sub
 
-    Private Sub RefreshToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshToolStripButton.Click
+        RefreshScreen()
     End Sub
 
-    Private Sub NewToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub NewToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click
+        NewItem()
     End Sub
 
     Private Sub EditItem()
@@ -345,7 +441,8 @@ Public Class ReportPublishManagementForm
     Private Sub OptionsToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub DeleteToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DeleteToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteToolStripButton.Click
+        DeleteItem()
     End Sub
 
     Private Sub ExportListContextMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -450,6 +547,25 @@ Public Class ReportPublishManagementForm
     ''' effect on callers in other assemblies until they are rebuilt.
     ''' </summary>
     Public Sub NewItem(Optional ByVal aReportPublish As ReportPublish = Nothing, Optional ByVal aCopy As Boolean = False)
+        ' A new publish of a report definition file; its output goes beside it as HTML.
+        If aReportPublish Is Nothing Then
+            Using dlg As New OpenFileDialog()
+                dlg.Title = "New Report Publish"
+                dlg.Filter = "Report files (*.drs;*.drt;*.xml)|*.drs;*.drt;*.xml|All files (*.*)|*.*"
+                If dlg.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then LoadItems() : Exit Sub
+                aReportPublish = New ReportPublish() With {.ReportName = IO.Path.GetFileNameWithoutExtension(dlg.FileName), .ReportSource = Global.MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File, .ReportFile = dlg.FileName, .PublishEnabled = True, .PublishLogging = True, .PublishLocation = ReportPublish.PublishLocations.File, .PublishFile = New DataReportEngine.PublishFile(New Uri(IO.Path.ChangeExtension(dlg.FileName, ".html"))) With {.Type = DataReportEngine.PublishFile.PublishTypes.HTML}}
+            End Using
+        End If
+        Dim node As TreeNode = trvFolders.SelectedNode
+        aReportPublish.GUID = Guid.NewGuid().ToString()
+        aReportPublish.FolderGUID = If(node Is Nothing OrElse node.Parent Is Nothing, "", node.Name)
+        aReportPublish.PublishOrder = Publishes.Count
+        aReportPublish.CreatedBy = Environment.UserName
+        aReportPublish.CreatedDate = Now
+        If aReportPublish.Logs Is Nothing Then aReportPublish.Logs = New PublishLogs()
+        Publishes.Add(aReportPublish)
+        SaveStore()
+        LoadItems()
     End Sub
 
     Private Sub DeleteFolder()
@@ -472,6 +588,25 @@ Public Class ReportPublishManagementForm
     End Sub
 
     Public Sub LoadFolders()
+        trvFolders.Nodes.Clear()
+        Dim root As TreeNode = trvFolders.Nodes.Add("ROOT", "Report Publishes")
+        root.ToolTipText = StorePathName
+        AddFolderNodes(root, "")
+        root.ExpandAll()
+        trvFolders.SelectedNode = root
+    End Sub
+
+    ''' <summary>
+    ''' Adds below the node the folders whose parent is the given folder, each with its own.
+    ''' </summary>
+    Private Sub AddFolderNodes(ByVal aNode As TreeNode, ByVal aParentGUID As String)
+        For Each folder As ReportFolder In Folders
+            If If(folder.ParentGUID, "") = aParentGUID Then
+                Dim node As TreeNode = aNode.Nodes.Add(folder.GUID, folder.FolderName)
+                node.Tag = folder
+                AddFolderNodes(node, folder.GUID)
+            End If
+        Next
     End Sub
 
     ''' <summary>
@@ -541,15 +676,54 @@ Public Class ReportPublishManagementForm
     End Sub
 
     Private Sub SaveStore()
+        Try
+            ReportPublishes.WriteStore(StorePathName, Folders, Publishes)
+        Catch ex As Exception
+            MessageBox.Show("The Report Publish store could not be saved: " & ex.Message, "Report Distribution", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
     End Sub
 
-    Private Sub mnuFilePublish_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuFilePublish_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFilePublish.Click
+        PublishItem()
     End Sub
 
     Private Sub PublishItem()
+        ' Builds the selected publish's report and writes its HTML to the publish file; the run is
+        ' logged (when the publish logs) and the store saved.
+        If SelectedItem Is Nothing Then Exit Sub
+        Dim publish As ReportPublish = DirectCast(SelectedItem.Tag, ReportPublish)
+        Dim log As New PublishLog() With {.GUID = Guid.NewGuid().ToString(), .Name = publish.ReportName, .TimeStamp = Now, .Type = DataReportEngine.PublishFile.PublishTypes.HTML}
+        Try
+            If Not publish.PublishEnabled Then Throw New InvalidOperationException("The Report Publish is not enabled.")
+            If publish.PublishFile Is Nothing OrElse publish.PublishFile.Uri Is Nothing Then Throw New InvalidOperationException("The Report Publish has no publish file.")
+            Dim definition As String = If(publish.ReportSource = Global.MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File, IO.File.ReadAllText(publish.ReportFile), publish.ReportText)
+            Dim reporting As New DataReportEngine.Reporting()
+            If Not reporting.LoadReport(definition) Then Throw New InvalidOperationException("The report definition could not be read.")
+            reporting.Build()
+            publish.PublishFile.Text = reporting.GetHTML()
+            publish.PublishFile.LastDate = log.TimeStamp
+            publish.LastPublishedBy = Environment.UserName
+            publish.LastPublishedDate = log.TimeStamp
+            log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Success
+            log.Details = "Published to " & publish.PublishFile.Uri.LocalPath
+        Catch ex As Exception
+            log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error
+            log.Details = ex.Message
+        End Try
+        If publish.PublishLogging Then
+            If publish.Logs Is Nothing Then publish.Logs = New PublishLogs()
+            publish.Logs.Add(log)
+        End If
+        SaveStore()
+        Dim index As Integer = SelectedItem.Index
+        LoadItems()
+        lsvItems.Items(index).Selected = True
+        LoadLogItems()
+        If log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error Then MessageBox.Show("The report could not be published: " & log.Details, "Report Distribution", MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
 
-    Private Sub PublishToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PublishToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PublishToolStripButton.Click
+        PublishItem()
     End Sub
 
     Private Sub PublishContextMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -678,6 +852,7 @@ Public Class ReportPublishManagementForm
     End Sub
 
     Private Sub lsvItems_SelectedIndexChanged(sender As Object, e As System.EventArgs)
+        If Not Loading Then LoadLogItems()
     End Sub
 
     Private Sub ClearLog(Optional ByVal aAll As Boolean = False)
