@@ -43,7 +43,7 @@ Public Class ReportPublishes
       Dim items As New List(Of Object)
       If String.IsNullOrEmpty(storeFile) OrElse Not IO.File.Exists(storeFile) Then Return items.ToArray()
       Dim store As New DataSet()
-      store.ReadXml(storeFile, XmlReadMode.ReadSchema)
+      store.ReadXml(storeFile, XmlReadMode.Auto)
       If store.Tables.Contains("ReportPublishFolder") Then
          For Each row As DataRow In store.Tables("ReportPublishFolder").Rows
             items.Add(New ReportPublishFolder() With {.GUID = StoreText(row, "GUID"), .ParentGUID = StoreText(row, "ParentGUID"), .FolderName = StoreText(row, "FolderName"), .Description = StoreText(row, "Description")})

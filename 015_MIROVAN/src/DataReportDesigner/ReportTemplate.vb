@@ -477,7 +477,7 @@ Namespace DataReportDesigner
             Dim items As New List(Of Object)
             If String.IsNullOrEmpty(storeFile) OrElse Not IO.File.Exists(storeFile) Then Return items.ToArray()
             Dim store As New DataSet()
-            store.ReadXml(storeFile, XmlReadMode.ReadSchema)
+            store.ReadXml(storeFile, XmlReadMode.Auto)
             If store.Tables.Contains("ReportTemplateFolder") Then
                 For Each row As DataRow In store.Tables("ReportTemplateFolder").Rows
                     items.Add(New ReportTemplateFolder() With {.GUID = StoreText(row, "GUID"), .ParentGUID = StoreText(row, "ParentGUID"), .FolderName = StoreText(row, "FolderName"), .Description = StoreText(row, "Description")})
