@@ -121,6 +121,19 @@ Public Class Issue26TemplatesPublishingTests
                 saved.LoadFolders(store)
                 Assert.Equal("Each quarter", saved.Single(Function(t) t.ReportName = "Quarterly").Description)
 
+                ' Closing the editor with a change asks to save it; Yes saves it.
+                list.Items(1).Selected = True
+                Dim asked As String = Nothing
+                Using OnWindow("ReportTemplateForm", Sub(f)
+                                                         DirectCast(f, ReportTemplateForm).txtReference.Text = "Q-1"
+                                                         asked = Answer(Sub() f.Close(), DialogResult.Yes)
+                                                     End Sub)
+                    manager.EditToolStripButton.PerformClick()
+                End Using
+                Assert.Contains("save changes", asked)
+                saved.LoadFolders(store)
+                Assert.Equal("Q-1", saved.Single(Function(t) t.ReportName = "Quarterly").Reference)
+
                 ' Open shows the template's definition in the designer.
                 list.Items(1).Selected = True
                 manager.mnuFileOpen.PerformClick()

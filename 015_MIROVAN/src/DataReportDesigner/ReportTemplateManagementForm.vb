@@ -540,7 +540,8 @@ Public Class ReportTemplateManagementForm
             frm.ReportTemplate = DirectCast(item.Tag, ReportTemplate)
             frm.ParentGUID = frm.ReportTemplate.FolderGUID
             frm.IsNew = False
-            If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+            frm.ShowDialog(Me)
+            If frm.HasSaved Then
                 SaveStore()
                 LoadItems(trvFolders.SelectedNode)
             End If
@@ -604,7 +605,8 @@ Public Class ReportTemplateManagementForm
             frm.IsCopy = isCopy
             frm.ParentGUID = If(trvFolders.SelectedNode Is Nothing OrElse trvFolders.SelectedNode.Parent Is Nothing, "", trvFolders.SelectedNode.Name)
             frm.ReportTemplate = template
-            If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+            frm.ShowDialog(Me)
+            If frm.HasSaved Then
                 mTemplates.Add(frm.ReportTemplate)
                 SaveStore()
                 LoadItems(trvFolders.SelectedNode)
