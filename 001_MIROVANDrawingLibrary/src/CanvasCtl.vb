@@ -305,7 +305,13 @@ Partial Public Class CanvasCtl
         SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint, True)
 
         Using g As Graphics = Me.CreateGraphics()
-            Dim g2 As Graphics = m_PrintDocument.PrinterSettings.CreateMeasurementGraphics()
+            Dim g2 As Graphics
+            Try
+                g2 = m_PrintDocument.PrinterSettings.CreateMeasurementGraphics()
+            Catch ex As NotImplementedException
+                ' No printer measurement on this platform (Mono): the screen measures the page.
+                g2 = g
+            End Try
             Dim pageSize, screenSize As SizeF
             Dim pw, ph As Single
 

@@ -202,6 +202,7 @@ Partial Public Class DrawingDesignerForm
     ''' </summary>
     Public Sub OpenMRUFile(ByVal filename As String) Implements UtilityLibrary.IMRUClient.OpenMRUFile
         CanvasCtl.Deserialize(IO.File.ReadAllBytes(filename))
+        GraphicsProperties.SelectedObject = CanvasCtl.Canvas
         m_filename = filename
         FileNameStatusLabel.Text = filename
     End Sub

@@ -302,20 +302,9 @@ Partial Public Class DrawingDesignerForm
     ''' </summary>
     Public Sub New()
         InitializeComponent()
-        ' The canvas control measures text on the printer as it is made; where the platform can't
-        ' (Mono: NotImplementedException), the window opens without it and says why.
-        Try
-            CanvasCtl = New MIROVAN.DrawingLibrary.CanvasCtl With {.Name = "CanvasCtl", .Dock = DockStyle.Fill, .ContextMenuStrip = GraphicsContextMenuStrip}
-            pnlCanvas.Controls.Add(CanvasCtl)
-            GraphicsProperties.SelectedObject = CanvasCtl.Canvas
-        Catch ex As NotImplementedException
-            FileNameStatusLabel.Text = "No drawing canvas: " & ex.Message
-            For Each item As ToolStripItem In New ToolStripItem() {mnuFileNew, mnuFileOpen, mnuFileSave, mnuFileSaveAs, mnuEdit, mnuInsert}
-                item.Enabled = False
-            Next
-            _toolStrip.Enabled = False
-            GraphicsToolStrip.Enabled = False
-        End Try
+        CanvasCtl = New MIROVAN.DrawingLibrary.CanvasCtl With {.Name = "CanvasCtl", .Dock = DockStyle.Fill, .BackColor = Color.White, .ContextMenuStrip = GraphicsContextMenuStrip}
+        pnlCanvas.Controls.Add(CanvasCtl)
+        GraphicsProperties.SelectedObject = CanvasCtl.Canvas
     End Sub
 
     <System.Diagnostics.DebuggerStepThrough()> _
@@ -379,7 +368,7 @@ Partial Public Class DrawingDesignerForm
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer With {.Name = "SplitContainer1", .Dock = DockStyle.Fill}
         Me.pnlCanvas = New System.Windows.Forms.Panel With {.Name = "pnlCanvas", .Dock = DockStyle.Fill, .BackColor = Color.White}
         Me.GraphicsProperties = New System.Windows.Forms.PropertyGrid With {.Name = "GraphicsProperties", .Dock = DockStyle.Fill}
-        Me.pnlOKCancel = New System.Windows.Forms.Panel With {.Name = "pnlOKCancel", .Dock = DockStyle.Bottom, .Height = 36}
+        Me.pnlOKCancel = New System.Windows.Forms.Panel With {.Name = "pnlOKCancel", .Dock = DockStyle.Bottom, .Size = New Size(784, 36)}
         Me.btnOK = New System.Windows.Forms.Button With {.Name = "btnOK", .Text = "&OK", .Anchor = AnchorStyles.Top Or AnchorStyles.Right, .Location = New Point(620, 6), .Size = New Size(75, 23)}
         Me.btnCancel = New System.Windows.Forms.Button With {.Name = "btnCancel", .Text = "&Cancel", .Anchor = AnchorStyles.Top Or AnchorStyles.Right, .Location = New Point(700, 6), .Size = New Size(75, 23)}
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip With {.Name = "StatusStrip1"}

@@ -305,30 +305,69 @@ Public Class Issue38ContentEditorTests
         End Using
     End Sub
 
+    ' Answers the next file dialog with the file name, as a user types it and presses Save or Open.
+    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                Dim controls As New List(Of Control)
+                Dim pending As New Queue(Of Control)({dialog})
+                While pending.Count > 0
+                    For Each c As Control In pending.Dequeue().Controls
+                        controls.Add(c)
+                        pending.Enqueue(c)
+                    Next
+                End While
+                controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
     ''' <summary>
-    ''' The drawing designer lays out its menus, tool strips, canvas panel and properties. Its
-    ''' canvas control can't be made under Mono (no printer measurement), so the window says so
-    ''' and keeps the canvas commands off.
+    ''' The report manager's Tools > Shape Designer opens the drawing designer over 001's canvas: a
+    ''' rectangle dragged with its tool is drawn on the canvas, File > Save writes the drawing, and a
+    ''' designer opened again reads it back with File > Open.
     ''' </summary>
     <Fact>
-    Public Sub DrawingDesigner_LaysOutItsWindowAndSaysWhenTheCanvasIsMissing()
-        Using designer As New DrawingDesignerForm()
-            designer.Show()
-            Dim menu = designer.MainMenuStrip
-            Assert.Equal({"&File", "&Edit", "&Insert"}, menu.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray())
-            Dim fileMenu = DirectCast(menu.Items("mnuFile"), ToolStripMenuItem)
-            Assert.NotNull(fileMenu.DropDownItems("mnuFileOpen"))
-            Assert.NotNull(fileMenu.DropDownItems("mnuFileSave"))
-            Assert.NotNull(designer.Controls.Find("pnlCanvas", True).FirstOrDefault())
-            Assert.NotNull(designer.Controls.Find("GraphicsProperties", True).FirstOrDefault())
+    Public Sub DrawingDesigner_DrawsAShapeSavesAndReopensTheDrawing()
+        Dim drawingFile As String = Path.Combine(Path.GetTempPath(), "i38-" & Guid.NewGuid().ToString("N") & ".drw")
+        Dim onMouse = Function(name As String) GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic)
+        Using manager As New MIROVAN.DataReportDesigner.ReportManagementTools()
+            manager.Show()
+            Try
+                manager.ToolsItemDrawingDesigner.PerformClick()
+                Dim designer As Form = Application.OpenForms("DrawingDesignerForm")
+                Dim canvas = Find(Of MIROVAN.DrawingLibrary.CanvasCtl)(designer, "CanvasCtl")
+                DirectCast(designer.Controls("GraphicsToolStrip"), ToolStrip).Items("RectBtn").PerformClick()
+                onMouse("OnMouseDown").Invoke(canvas, {New MouseEventArgs(MouseButtons.Left, 1, 20, 30, 0)})
+                onMouse("OnMouseUp").Invoke(canvas, {New MouseEventArgs(MouseButtons.Left, 1, 140, 110, 0)})
+                Assert.IsType(Of MIROVAN.DrawingLibrary.Rect)(canvas.Canvas.Shapes(0))
+                Using drawn As New Bitmap(canvas.Width, canvas.Height)
+                    canvas.Canvas.Draw(Graphics.FromImage(drawn), 0, 0, 1)
+                    Assert.NotEqual(0, drawn.GetPixel(20, 45).A)
+                    Assert.Equal(0, drawn.GetPixel(80, 70).A)
+                End Using
 
-            Dim status = DirectCast(designer.Controls("StatusStrip1"), StatusStrip).Items("FileNameStatusLabel")
-            Assert.StartsWith("No drawing canvas", status.Text)
-            Assert.False(menu.Items("mnuInsert").Enabled)
-            Assert.False(fileMenu.DropDownItems("mnuFileSave").Enabled)
+                AnswerFileDialog(drawingFile)
+                DirectCast(designer.MainMenuStrip.Items("mnuFile"), ToolStripMenuItem).DropDownItems("mnuFileSave").PerformClick()
+                designer.Close()
+                Assert.True(File.Exists(drawingFile))
 
-            Find(Of Button)(designer, "btnCancel").PerformClick()
-            Assert.Equal(DialogResult.Cancel, designer.DialogResult)
+                manager.ToolsItemDrawingDesigner.PerformClick()
+                designer = Application.OpenForms("DrawingDesignerForm")
+                AnswerFileDialog(drawingFile)
+                DirectCast(designer.MainMenuStrip.Items("mnuFile"), ToolStripMenuItem).DropDownItems("mnuFileOpen").PerformClick()
+                Dim shapes = Find(Of MIROVAN.DrawingLibrary.CanvasCtl)(designer, "CanvasCtl").Canvas.Shapes
+                Assert.Equal(1, shapes.Count)
+                Assert.Equal(New Rectangle(20, 30, 120, 80), New Rectangle(shapes(0).PosX, shapes(0).PosY, shapes(0).Width, shapes(0).Height))
+                designer.Close()
+            Finally
+                File.Delete(drawingFile)
+            End Try
         End Using
     End Sub
 
