@@ -144,11 +144,11 @@ Public Class frmDataFolder
 
 #End Region
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Me.Close()
     End Sub
 
-    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Me.Close()
     End Sub
 
