@@ -312,6 +312,11 @@ Partial Public Class frmDataAdmin
         passwords.Show(Me)
     End Sub
 
+    Private Sub ShowLicenseInformation_Click(sender As Object, e As System.EventArgs) Handles HelpLicenseInfoMenu.Click
+        Dim license As New LicenseDialog.LicenseForm
+        license.Show(Me)
+    End Sub
+
     Private Sub ShowReportViewer_Click(sender As Object, e As System.EventArgs) Handles ToolsReportViewerMenu.Click, PreviewReportButton.Click
         ' The results of the current query, as a data set.
         Dim viewer As New ReportViewerDialog

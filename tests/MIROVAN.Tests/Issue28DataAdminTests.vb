@@ -317,6 +317,7 @@ Public Class Issue28DataAdminTests
     <InlineData("ToolsReportViewerMenu", GetType(MIROVAN.DataAssetDesigner.ReportViewerDialog))>
     <InlineData("FilePropertiesMenu", GetType(frmPropertiesPage))>
     <InlineData("NewToolStripButton", GetType(MIROVAN.DataAssetDesigner.DataQueryDesignerForm))>
+    <InlineData("HelpLicenseInfoMenu", GetType(LicenseDialog.LicenseForm))>
     Public Sub TheToolItemsOpenTheirWindows(ByVal item As String, ByVal window As Type)
         Click(item)
 
