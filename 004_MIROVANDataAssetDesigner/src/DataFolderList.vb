@@ -29,7 +29,7 @@ Partial Public Class DataFolderList
 
     Public Event Expand(ByVal lWidth As Integer, ByVal lHeight As Integer)
     Public Event Collapse(ByVal lWidth As Integer, ByVal lHeight As Integer)
-    Public Event Selected()
+    Public Event Selected(ByVal sender As Object, ByVal e As System.EventArgs)
     ''' <summary>
     ''' NodeClick and NodeClicked are separate events. A handler of one never receives the other, so
     ''' a subscriber must pick the form it expects.
@@ -517,6 +517,7 @@ Partial Public Class DataFolderList
     ''' casting e to TreeViewEventArgs.
     ''' </summary>
     Private Sub FolderTree_AfterSelect(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FolderTree.AfterSelect
+        RaiseEvent Selected(Me, e)
     End Sub
 
     ''' <summary>

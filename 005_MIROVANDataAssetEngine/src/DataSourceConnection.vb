@@ -110,6 +110,16 @@ Public Class DataSourceConnection
 			MyBase.DataSourceName = value
 		End Set
 	End Property
+
+	''' <summary>
+	''' The connection that the connection manager opens for the data source (its connection string).
+	''' </summary>
+	<Browsable(False), XmlIgnore()> _
+	Public ReadOnly Property Connection() As String
+		Get
+			Return ConnectionString
+		End Get
+	End Property
 #End Region
 
 #Region "Data Link"
@@ -430,6 +440,7 @@ Public Class DataSourceConnection
 	End Sub
 	Protected Overrides Sub SetRowDataItems()
 		MyBase.SetRowDataItems()
+		DataSourceName = GetRowDataValue(NameOf(DataSourceName), DataSourceName)
 		ID = GetRowDataValue(NameOf(ID), ID)
 		GUID = GetRowDataValue(NameOf(GUID), GUID)
 		' The source's type is kept by its name.

@@ -312,6 +312,13 @@ Partial Public Class frmDataAdmin
         passwords.Show(Me)
     End Sub
 
+    Private Sub ShowNewDataSource_Click(sender As Object, e As System.EventArgs) Handles FileNewDataSourceMenu.Click, NewDataSourceMenu.Click
+        ' A new data source, defined in the data source window; once kept in the store, the Sources tree shows it.
+        Dim source As New frmDataSource
+        source.IsNew = True
+        If source.ShowDialog(Me) = DialogResult.OK Then RefreshData()
+    End Sub
+
     Private Sub ShowLicenseInformation_Click(sender As Object, e As System.EventArgs) Handles HelpLicenseInfoMenu.Click
         Dim license As New LicenseDialog.LicenseForm
         license.Show(Me)

@@ -362,10 +362,7 @@ Partial Class frmDataSource
         Me.txtNotes.Location = New System.Drawing.Point(3, 113)
         Me.txtNotes.Name = "txtNotes"
         Me.txtNotes.Padding = New System.Windows.Forms.Padding(6)
-        Me.txtNotes.Password = ""
         Me.txtNotes.ReadOnly = True
-        Me.txtNotes.ShowStatusBar = False
-        Me.txtNotes.ShowToolbar = False
         Me.txtNotes.Size = New System.Drawing.Size(690, 409)
         Me.txtNotes.TabIndex = 5
         '

@@ -41,7 +41,7 @@ Public Class frmDataSource
     txtServerName.KeyUp, txtServerName.MouseUp,
     txtDatabase.KeyUp, txtDatabase.MouseUp,
     chkEncryptConnectionString.KeyUp, chkEncryptConnectionString.MouseUp,
-    FolderSelect1.FolderSelected,
+    FolderSelect1.Selected,
     chkDataRawEncrypted.KeyUp, chkDataRawEncrypted.MouseUp,
     txtDataRawText.TextChanged, txtDataRawFile.KeyUp, txtDataRawFile.MouseUp,
     optDataRawFile.KeyUp, optDataRawFile.MouseUp,
@@ -77,6 +77,98 @@ Public Class frmDataSource
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    Private Sub frmDataSource_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The data source (a new one when none is given) in the fields; the store's data source
+        ' folders in the folder list. OK and Cancel show when the window is a dialog.
+        isLoading = True
+        If Me.DataSource Is Nothing Then Me.DataSource = New MIROVAN.DataAssetEngine.DataSourceConnection(CType(CInt(Me.DataSourceType), MIROVAN.DataEngine.Core.DataSourceTypes))
+        Me.OriginalData = Me.DataSource
+        Dim store As DataStore = AppData.DataAssetStore
+        Me.FolderSelect1.DataFolders = store.DataSourceFolders
+        Me.FolderSelect1.FolderType = DataFolder.FolderTypes.Data_Source_Folder
+        Me.FolderSelect1.LoadData()
+        LoadData()
+        Me.cmdOK.Visible = Me.Modal
+        Me.cmdCancel.Visible = Me.Modal
+        Me.HasLoaded = True
+        Me.HasSaved = True
+        isLoading = False
+    End Sub
+
+    ''' <summary>
+    ''' Shows the data source: its name, type, server or file's folder, database, connection string and notes.
+    ''' </summary>
+    Private Sub LoadData()
+        Me.Text = "Data Source - " & Me.DataSource.DataSourceName
+        Me.txtName.Text = Me.DataSource.DataSourceName
+        Me.txtDescription.Text = Me.DataSource.Description
+        Me.txtReference.Text = Me.DataSource.Reference
+        Me.txtNotes.Text = Me.DataSource.Notes
+        Me.chkEnabled.Checked = Me.DataSource.DataEnabled
+        Me.chkEncryptConnectionString.Checked = Me.DataSource.EncryptConnectionString
+        LoadConnectionData()
+    End Sub
+
+    Private Sub LoadConnectionData()
+        Me.txtType.Text = Me.DataSource.DataSourceType.ToString()
+        Me.txtServerName.Text = New MIROVAN.DataEngine.Core.DataSource(Me.DataSource.DataSourceType, Me.DataSource.ConnectionString).Location
+        Me.txtDatabase.Text = Me.DataSource.DatabaseName
+        Me.txtConnectionString.Text = Me.DataSource.ConnectionString
+    End Sub
+
+    ''' <summary>
+    ''' Writes the fields into the data source and keeps it in the data store (a new one is added to
+    ''' the store's data sources).
+    ''' </summary>
+    Private Function SaveData() As Boolean
+        isSaving = True
+        Me.DataSource.DataSourceName = Me.txtName.Text
+        Me.DataSource.Description = Me.txtDescription.Text
+        Me.DataSource.Reference = Me.txtReference.Text
+        Me.DataSource.Notes = Me.txtNotes.Text
+        Me.DataSource.DataEnabled = Me.chkEnabled.Checked
+        Me.DataSource.EncryptConnectionString = Me.chkEncryptConnectionString.Checked
+        Me.DataSource.DatabaseName = Me.txtDatabase.Text
+        If Me.FolderSelect1.FolderSelected Then Me.DataSource.DataFolderGUID = Me.FolderSelect1.SelectedGUID
+        Dim store As DataStore = AppData.DataAssetStore
+        If Not store.DataSources.Contains(Me.DataSource) Then store.DataSources.Add(Me.DataSource)
+        Me.HasSaved = store.SaveDataSources()
+        Me.IsNew = Me.IsNew AndAlso Not Me.HasSaved
+        isSaving = False
+        Return Me.HasSaved
+    End Function
+
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        If SaveData() Then
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Me.DialogResult = DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    Private Sub btnEditConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditConnection.Click
+        ' The connection dialog, on the data source's type and connection string; what it gives
+        ' back becomes the data source's type, database and connection string.
+        Dim dialog As New MIROVAN.DataConnect.DataConnectDialog
+        dialog.DataSourceType = CType(CInt(Me.DataSource.DataSourceType), DataSourceTypes)
+        dialog.ConnectionString = Me.DataSource.ConnectionString
+        If dialog.ShowDialog(Me) = DialogResult.OK Then
+            Me.DataSource.DataSourceType = CType(CInt(dialog.DataSourceType), MIROVAN.DataEngine.Core.DataSourceTypes)
+            Me.DataSource.ConnectionString = dialog.ConnectionString
+            Me.DataSource.DatabaseName = dialog.Database
+            LoadConnectionData()
+            Me.HasSaved = False
+        End If
+    End Sub
+
+    Private Sub btnTestConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestConnection.Click
+        If TestConnection() Then MessageBox.Show(Me, "Test Connection Succeeded", "Test Connection", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     Private Function TestConnection() As Boolean

@@ -413,6 +413,159 @@ Public Class Issue28DataAdminTests
         Assert.DoesNotContain("Check passed", messages.Text)
     End Sub
 
+    ''' <summary>
+    ''' Runs the steps in order, as a user takes them, each once its window is there (a step may
+    ''' open a dialog; the next steps then run inside it). After a minute the open windows close.
+    ''' </summary>
+    Private Sub RunSteps(ByVal ParamArray steps As Tuple(Of Func(Of Boolean), Action)())
+        RunSteps(New Queue(Of Tuple(Of Func(Of Boolean), Action))(steps), Stopwatch.StartNew())
+    End Sub
+
+    Private Sub RunSteps(ByVal queue As Queue(Of Tuple(Of Func(Of Boolean), Action)), ByVal clock As Stopwatch)
+        ' A timer of its own for the steps after each one: a step that opens a dialog waits in it.
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                If queue.Count = 0 Then
+                    timer.Stop()
+                ElseIf clock.Elapsed.TotalSeconds > 60 Then
+                    timer.Stop()
+                    For Each form As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot Main).ToList()
+                        form.Close()
+                    Next
+                ElseIf queue.Peek().Item1.Invoke() Then
+                    timer.Stop()
+                    Dim act As Action = queue.Dequeue().Item2
+                    RunSteps(queue, clock)
+                    act.Invoke()
+                End If
+            End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Function [Step](ByVal ready As Func(Of Boolean), ByVal act As Action) As Tuple(Of Func(Of Boolean), Action)
+        Return Tuple.Create(ready, act)
+    End Function
+
+    ''' <summary>A Friend control of a window.</summary>
+    Private Shared Function Part(Of T)(ByVal window As Form, ByVal name As String) As T
+        Return DirectCast(window.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(window), T)
+    End Function
+
+    ''' <summary>The caption and the text of a message box (Mono draws its text).</summary>
+    Private Shared Function MessageBoxText(ByVal box As Form) As String
+        Dim text = box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Return box.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(box)))
+    End Function
+
+    Private Shared Function MessageBoxOpen() As Form
+        Return Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+    End Function
+
+    ''' <summary>Chooses the type and types the file in the connection dialog, then presses OK.</summary>
+    Private Shared Sub AnswerConnectionDialog(ByVal type As String, ByVal file As String)
+        Dim dialog As Form = Application.OpenForms.OfType(Of MIROVAN.DataConnect.DataConnectionForm)().Last()
+        Dim types = AllControls(dialog).OfType(Of ComboBox)().Single()
+        types.SelectedIndex = types.Items.Cast(Of Object)().ToList().FindIndex(Function(t) t.ToString() = type)
+        AllControls(dialog).OfType(Of TextBox)().Single().Text = file
+        AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub NewDataSourceDefinesACsvSourceTestsItsFileAndKeepsItInTheStore()
+        Dim file As String = Path.Combine(Folder, "people.csv")
+        IO.File.WriteAllText(file, "Name,Age" & vbLf & "Ann,31" & vbLf & "Bob,42" & vbLf)
+        Dim name As String = "people " & Guid.NewGuid().ToString("N")
+        Dim window As frmDataSource = Nothing
+        Dim answer As String = Nothing
+        RunSteps(
+            [Step](Function() OpenedForm(Of frmDataSource)() IsNot Nothing AndAlso OpenedForm(Of frmDataSource)().Visible,
+                   Sub()
+                       window = OpenedForm(Of frmDataSource)()
+                       window.txtName.Text = name
+                       Part(Of Button)(window, "btnEditConnection").PerformClick()
+                   End Sub),
+            [Step](Function() Application.OpenForms.OfType(Of MIROVAN.DataConnect.DataConnectionForm)().Any(), Sub() AnswerConnectionDialog("CSV", file)),
+            [Step](Function() window.txtConnectionString.Text = file, Sub() Part(Of Button)(window, "btnTestConnection").PerformClick()),
+            [Step](Function() MessageBoxOpen() IsNot Nothing,
+                   Sub()
+                       answer = MessageBoxText(MessageBoxOpen())
+                       AllControls(MessageBoxOpen()).OfType(Of Button)().First().PerformClick()
+                   End Sub),
+            [Step](Function() MessageBoxOpen() Is Nothing, Sub() window.cmdOK.PerformClick()))
+
+        Click("FileNewDataSourceMenu")
+        Try
+            Assert.Equal("CSV", window.txtType.Text)
+            Assert.Equal("Test Connection: Test Connection Succeeded", answer)
+            Click("ReloadToolStripButton")
+            Dim node = Member(Of TreeView)("DataSourcesTreeView").Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = name)
+            Dim source = DirectCast(node.Tag, MIROVAN.DataAssetEngine.DataSourceConnection)
+            Assert.Equal(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, source.DataSourceType)
+            Assert.Equal(file, source.ConnectionString)
+        Finally
+            AppData.DataAssetStore.DeleteDataSource(name)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TestConnectionOfAMissingFileShowsTheErrorBoxAndCancelKeepsNothing()
+        Dim file As String = Path.Combine(Folder, "missing.csv")
+        Dim count As Integer = AppData.DataAssetStore.DataSources.Count
+        Dim window As frmDataSource = Nothing
+        Dim texts As String() = Nothing
+        RunSteps(
+            [Step](Function() OpenedForm(Of frmDataSource)() IsNot Nothing AndAlso OpenedForm(Of frmDataSource)().Visible,
+                   Sub()
+                       window = OpenedForm(Of frmDataSource)()
+                       Part(Of Button)(window, "btnEditConnection").PerformClick()
+                   End Sub),
+            [Step](Function() Application.OpenForms.OfType(Of MIROVAN.DataConnect.DataConnectionForm)().Any(), Sub() AnswerConnectionDialog("CSV", file)),
+            [Step](Function() window.txtConnectionString.Text = file, Sub() Part(Of Button)(window, "btnTestConnection").PerformClick()),
+            [Step](Function() OpenedForm(Of frmError)() IsNot Nothing,
+                   Sub()
+                       Dim box As frmError = OpenedForm(Of frmError)()
+                       texts = {"GroupBox1", "GroupBox2", "GroupBox3"}.Select(Function(g) Part(Of GroupBox)(box, g).Controls(0).Text).ToArray()
+                       box.Close()
+                   End Sub),
+            [Step](Function() OpenedForm(Of frmError)() Is Nothing, Sub() window.cmdCancel.PerformClick()))
+
+        Click("NewDataSourceMenu")
+
+        Assert.Equal("Data Connection Test Failed", texts(0))
+        Assert.Equal("There was an error connecting to the Data Source using the Connection String", texts(1))
+        Assert.Contains("The Connection String is: " & file, texts(2))
+        Assert.Contains("does not exist", texts(2))
+        Assert.Equal(count, AppData.DataAssetStore.DataSources.Count)
+    End Sub
+
+    <Fact>
+    Public Sub TestConnectionOpensAPostgreSQLSourceAndShowsTheServersRefusal()
+        Dim source As New MIROVAN.DataAssetEngine.DataSourceConnection(MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, Issue31EngineTests.PostgreConnection)
+        Dim answer As String = Nothing
+        Dim details As String = Nothing
+        Using window As New frmDataSource With {.DataSource = source}
+            window.Show(Main)
+            Assert.Equal("127.0.0.1", window.txtServerName.Text)
+            RunSteps([Step](Function() MessageBoxOpen() IsNot Nothing,
+                            Sub()
+                                answer = MessageBoxText(MessageBoxOpen())
+                                AllControls(MessageBoxOpen()).OfType(Of Button)().First().PerformClick()
+                            End Sub))
+            Part(Of Button)(window, "btnTestConnection").PerformClick()
+            Assert.Equal("Test Connection: Test Connection Succeeded", answer)
+
+            source.ConnectionString = Issue31EngineTests.PostgreConnection.Replace("Password=mirovan", "Password=wrong")
+            RunSteps([Step](Function() OpenedForm(Of frmError)() IsNot Nothing,
+                            Sub()
+                                details = Part(Of GroupBox)(OpenedForm(Of frmError)(), "GroupBox3").Controls(0).Text
+                                OpenedForm(Of frmError)().Close()
+                            End Sub))
+            Part(Of Button)(window, "btnTestConnection").PerformClick()
+            Assert.Contains("password", details)
+        End Using
+    End Sub
+
     Private Shared Function PeopleTable() As DataTable
         Dim table As New DataTable("people")
         table.Columns.Add("Name")
