@@ -131,6 +131,7 @@ Partial Class frmDataSource
         Me.tabDetails.Controls.Add(Me.lblConnection)
         Me.tabDetails.Controls.Add(Me.txtConnectionString)
         Me.tabDetails.Controls.Add(Me.btnEditConnection)
+        Me.tabDetails.Controls.Add(Me.btnTestConnection)
         Me.tabDetails.Controls.Add(Me.lblDatabase)
         Me.tabDetails.Controls.Add(Me.txtDatabase)
         Me.tabDetails.Controls.Add(Me.lblServerName)

@@ -478,10 +478,12 @@ Public Class Issue28DataAdminTests
         Dim name As String = "people " & Guid.NewGuid().ToString("N")
         Dim window As frmDataSource = Nothing
         Dim answer As String = Nothing
+        Dim placedOn As Form = Nothing
         RunSteps(
             [Step](Function() OpenedForm(Of frmDataSource)() IsNot Nothing AndAlso OpenedForm(Of frmDataSource)().Visible,
                    Sub()
                        window = OpenedForm(Of frmDataSource)()
+                       placedOn = Part(Of Button)(window, "btnTestConnection").FindForm()
                        window.txtName.Text = name
                        Part(Of Button)(window, "btnEditConnection").PerformClick()
                    End Sub),
@@ -496,6 +498,7 @@ Public Class Issue28DataAdminTests
 
         Click("FileNewDataSourceMenu")
         Try
+            Assert.Same(window, placedOn)
             Assert.Equal("CSV", window.txtType.Text)
             Assert.Equal("Test Connection: Test Connection Succeeded", answer)
             Click("ReloadToolStripButton")
