@@ -678,6 +678,9 @@ Partial Public Class frmDataAdmin
         Dim table As DataTable = TryCast(data, DataTable)
         If table Is Nothing AndAlso TypeOf data Is DataSet AndAlso DirectCast(data, DataSet).Tables.Count > 0 Then table = DirectCast(data, DataSet).Tables(0)
         DataBindingSource.DataSource = table
+        ' Under Mono the grid shows its binding source's new table only when it is bound anew.
+        DataTableResultsGrid.DataSource = Nothing
+        DataTableResultsGrid.DataSource = DataBindingSource
         DataSetResultsGrid.DataSource = data
         ResultsRowCountLabel.Text = If(table Is Nothing, 0, table.Rows.Count) & " Rows"
         XmlDataResultsControl.Text = If(query Is Nothing, "", query.ResultXML)

@@ -350,6 +350,8 @@ Public Class Issue28DataAdminTests
         Assert.Equal("3 Rows", Member(Of ToolStripItem)("ResultsRowCountLabel").Text)
         Dim table = DirectCast(Member(Of BindingSource)("DataBindingSource").DataSource, DataTable)
         Assert.Equal({"Ann", "Bob", "Cy"}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Name"))))
+        Dim grid As DataGridView = Member(Of DataGridView)("DataTableResultsGrid")
+        Assert.Equal(3, grid.Rows.Count)
         Assert.Contains("<Name>Bob</Name>", Member(Of Control)("XmlDataResultsControl").Text)
         Assert.Contains("Cy", Member(Of Control)("CsvDataResultsWrapper").Text)
         Assert.Contains("""Ann""", Member(Of Control)("JsonDataResultsReport").Text)
