@@ -59,20 +59,20 @@ Public Class ReportItemFolderList
     Public Overloads Property FolderType() As ReportItemFolder.FolderTypes
 
         Get
-
+            Return _FolderType
         End Get
         Set(ByVal Value As ReportItemFolder.FolderTypes)
-
+            _FolderType = Value
         End Set
 
     End Property
 
     Public Overloads Property RootText() As String
         Get
-
+            Return _RootText
         End Get
         Set(ByVal Value As String)
-
+            _RootText = Value
         End Set
     End Property
 
@@ -114,10 +114,10 @@ Public Class ReportItemFolderList
 
     Public Overloads Property Reporting() As Reporting
         Get
-
+            Return _Reporting
         End Get
         Set(ByVal Value As Reporting)
-
+            _Reporting = Value
         End Set
     End Property
 
@@ -252,12 +252,25 @@ Public Class ReportItemFolderList
 
     Public Sub LoadData()
 
-
+        FillTreeView()
 
     End Sub
 
+    ''' <summary>
+    ''' One node per report folder of the folder type: the report's own folders, or the
+    ''' application's when the report has none; each keyed by its GUID, its tag its index.
+    ''' </summary>
     Private Sub FillTreeView()
-
+        FolderTree.Nodes.Clear()
+        Dim folders As ReportItemFolders = Nothing
+        If Me.Reporting IsNot Nothing Then folders = Me.Reporting.ReportFolders
+        If folders Is Nothing Then folders = MainWindow.AppReportFolders
+        For Each folder As ReportItemFolder In folders
+            If folder.FolderType = Me.FolderType Then
+                AddTreeNode(folder.Name, folder.GUID, folder.Description, CStr(folders.IndexOf(folder)))
+            End If
+        Next
+        If FolderTree.Nodes.Count > 0 Then FolderTree.SelectedNode = FolderTree.Nodes(0)
     End Sub
 
     Private Sub UpdateTreeView()
@@ -268,7 +281,10 @@ Public Class ReportItemFolderList
     ''' nTag and nKeyText default to empty strings when the caller leaves them out.
     ''' </summary>
     Public Function AddTreeNode(ByVal nName As String, ByVal nKey As String, ByVal nToolTip As String, Optional ByVal nTag As String = "", Optional ByVal nKeyText As String = "") As TreeNode
-
+        Dim node As TreeNode = FolderTree.Nodes.Add(nKey, nName)
+        node.ToolTipText = nToolTip
+        node.Tag = nTag
+        Return node
     End Function
 
     Public Sub RemoveNode()

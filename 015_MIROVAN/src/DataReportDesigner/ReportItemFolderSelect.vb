@@ -187,6 +187,9 @@ Public Class ReportItemFolderSelect
 
     Private Sub InitData()
 
+        Me.FolderSelect1.Reporting = Me.Reporting
+        Me.FolderSelect1.FolderType = Me.FolderType
+
     End Sub
 
     Private Sub SetPreviewLayout()
@@ -194,6 +197,9 @@ Public Class ReportItemFolderSelect
     End Sub
 
     Public Sub SetData()
+
+        InitData()
+        Me.FolderSelect1.LoadData()
 
     End Sub
 

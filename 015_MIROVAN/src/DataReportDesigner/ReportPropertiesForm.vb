@@ -163,6 +163,10 @@ Public Class ReportPropertiesForm
     End Sub
 
     Public Sub Initialize()
+        ' The grid shows the item the engine object holds.
+        ReportItem = TryCast(mobjEngineClass, ReportBase)
+        ReportItems = New Object() {ReportItem}
+        Properties.SelectedObject = ReportItem
     End Sub
 
     Public Sub SetIsDirty(Optional e As Boolean = True)
@@ -193,7 +197,7 @@ Public Class ReportPropertiesForm
         ' The load also runs with no file chosen when booLoading is set.
         If (String.IsNullOrEmpty(SelectedFile) = False) OrElse (booLoading = True) Then
             'Make sure to pass as binary
-            mobjEngineClass.Deserialize(BinaryDataToDataClass(ContextData, SelectedFile))
+            mobjEngineClass = CType(mobjEngineClass.Deserialize(BinaryDataToDataClass(ContextData, SelectedFile)), EngineClassBase)
 
             Initialize()
 
@@ -252,10 +256,10 @@ Public Class ReportPropertiesForm
                                                              Exit Sub
                                                          End If
 
-                                                         DisplayFileSaveDialog(mobjEngineClass, "Binary Document|*.bin|Encrypted XML Document|*.xml|Encrypted JSON Document|*.json")
+                                                         SelectedFile = DisplayFileSaveDialog(mobjEngineClass, "Binary Document|*.bin|Encrypted XML Document|*.xml|Encrypted JSON Document|*.json")
 
-                                                         ' SelectedFile is not passed to the save dialog, so
-                                                         ' the title shows the last opened file name.
+                                                         ' The title shows the file written ("" when the dialog
+                                                         ' was cancelled).
                                                          Text = "Report Properties :: " & SelectedFile
 
                                                          SetIsDirty(False)
@@ -391,8 +395,9 @@ Public Class ReportPropertiesForm
         Cursor = Cursors.Default
 
         ' Runs after RefreshUI, so the grid is bound to ReportItem last, and ReportItems holds
-        ' just that one item.
-        ReportItems = ReportItem
+        ' just that one item; the engine object loads and saves it.
+        mobjEngineClass = ReportItem
+        ReportItems = New Object() {ReportItem}
         Properties.SelectedObject = ReportItem
 
     End Sub
