@@ -3,6 +3,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports MIROVAN.DataReportDesigner
 Imports MIROVAN.DataReportEngine
+Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>
 ''' IndigoDRD's chart designer, fragment library, report properties window and folder windows,
@@ -51,6 +52,59 @@ Public Class Issue27ChartFragmentsFoldersTests
         Next
         Return found
     End Function
+
+    ''' <summary>
+    ''' The chart designer, opened as the report manager's Tools menu opens it: series and areas
+    ''' made and edited through the grid and the XML tab, saved, opened again; a broken definition
+    ''' is reported; the preview runs to what the chart control can draw here.
+    ''' </summary>
+    <Fact>
+    Public Sub ChartDesigner_EditsSavesAndOpensDefinition()
+        Dim file As String = Path.Combine(TempFolder(), "sales chart.xml")
+        AppUI.ShowChartDesigner()
+        Dim form As ReportChartDesignForm = Application.OpenForms.OfType(Of ReportChartDesignForm)().Last()
+        Try
+            Dim grid As PropertyGrid = form.ChartAppearanceProperties
+            form.btnEditSeries.PerformClick()
+            form.mnuEditChartSeries.PerformClick()
+            Dim second As Series = DirectCast(grid.SelectedObject, Series)
+            Assert.Equal("Series2", second.Name)
+            Assert.Equal("ChartArea1", second.ChartArea)
+            Assert.Contains("Name=""Series2""", form.ChartXML)
+
+            ' the XML tab's edit is taken on Refresh, and previewed
+            form.XmlChartEditor.Text = form.ChartXML.Replace("Name=""Series2""", "Name=""Series2"" ChartType=""Pie""")
+            form.RefreshToolStripButton.PerformClick()
+            Dim preview As String = form.LabelMessage.Text
+            Assert.True(preview.StartsWith("Preview: 2 series in 1 areas") OrElse preview.StartsWith("The chart preview can't be drawn here"), preview)
+
+            AnswerFileDialog(file)
+            form.mnuFileSaveChartAs.PerformClick()
+            Assert.Contains("ChartType=""Pie""", IO.File.ReadAllText(file))
+            Assert.Equal(file, form.FileNameStatusLabel.Text)
+
+            form.mnuFileNewChart.PerformClick()
+            Assert.Null(grid.SelectedObject)
+            Assert.DoesNotContain("Series1", form.ChartXML)
+
+            AnswerFileDialog(file)
+            form.OpenToolStripButton.PerformClick()
+            Assert.Equal("Series1", DirectCast(grid.SelectedObject, Series).Name)
+            form.btnEditSeries.PerformClick()
+            Dim opened As Series = DirectCast(grid.SelectedObject, Series)
+            Assert.Equal("Series2", opened.Name)
+            Assert.Equal(SeriesChartType.Pie, opened.ChartType)
+            form.btnEditAreas.PerformClick()
+            Assert.Equal("ChartArea1", DirectCast(grid.SelectedObject, ChartArea).Name)
+
+            ' a broken definition is reported, not thrown
+            form.XmlChartEditor.Text = "<Chart><Series>"
+            form.mnuViewRefresh.PerformClick()
+            Assert.StartsWith("The chart definition is not valid XML", form.LabelMessage.Text)
+        Finally
+            form.Close()
+        End Try
+    End Sub
 
     ''' <summary>
     ''' The properties window shows its report item in the grid, saves it to the file chosen and

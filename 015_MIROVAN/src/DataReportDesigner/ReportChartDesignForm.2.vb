@@ -64,6 +64,9 @@ Partial Public Class ReportChartDesignForm
 
     ' chart elements
     Public Property ChartTitles As MIROVAN.DataReportEngine.Charts.Titles
+    ' the chart definition as the grid edits it and ChartXML holds it: its areas and series
+    Private ReadOnly m_ChartAreas As New List(Of ChartArea)
+    Private ReadOnly m_ChartSeries As New List(Of DataVisualization.Charting.Series)
     ''' <summary>
     ''' Read-only and returns the chart control's own SeriesCollection object rather than a copy, so
     ''' adding, removing or editing series through this property changes the displayed chart
@@ -82,8 +85,8 @@ Partial Public Class ReportChartDesignForm
     Public Property CanConnect As Boolean
     Public Property ShowOKCancel As Boolean
 
-    Private Sub ReportChartDesignForm_Load(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub ReportChartDesignForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        LoadChart()
     End Sub
 
     Private Sub ReportChartDesignForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
@@ -136,12 +139,119 @@ Partial Public Class ReportChartDesignForm
 
 	#Region " Load Data "
 
+	''' <summary>
+	''' Previews the chart definition on the report data (DataTable) or, without it, on sample
+	''' points. Where the chart control can't draw (Mono's charting is not implemented), the
+	''' message says so.
+	''' </summary>
 	Public Sub LoadData()
-
+        Try
+            DataChart.Series.Clear()
+            DataChart.ChartAreas.Clear()
+            ReadChartXml(WriteChartXml(), DataChart.ChartAreas, DataChart.Series)
+            If Me.DataTable IsNot Nothing Then
+                DataChart.DataSource = Me.DataTable
+                DataChart.DataBind()
+            Else
+                For Each item As DataVisualization.Charting.Series In DataChart.Series
+                    For point As Integer = 1 To 5
+                        item.Points.AddXY(point, point * (DataChart.Series.IndexOf(item) + 1))
+                    Next
+                Next
+            End If
+            SetStatus(String.Format("Preview: {0} series in {1} areas", DataChart.Series.Count, DataChart.ChartAreas.Count), Color.Black)
+        Catch ex As Exception
+            SetStatus("The chart preview can't be drawn here: " & ex.Message, Color.Red)
+        End Try
     End Sub
 
+	''' <summary>
+	''' Loads a chart definition (ChartXML) into the areas and series the grid edits, and previews it.
+	''' </summary>
 	Public Sub LoadData(ByVal xml As String)
+        Me.ChartXML = xml
+        Try
+            ReadChartXml(xml, m_ChartAreas, m_ChartSeries)
+            LoadData()
+        Catch ex As Xml.XmlException
+            SetStatus("The chart definition is not valid XML: " & ex.Message, Color.Red)
+        End Try
+        XmlChartEditor.Text = xml
+        ChartAppearanceProperties.SelectedObject = If(m_ChartSeries.Count > 0, CObj(m_ChartSeries(0)), If(m_ChartAreas.Count > 0, m_ChartAreas(0), Nothing))
+    End Sub
 
+    ''' <summary>
+    ''' Fills areas and series from a chart definition: a Chart element holding ChartAreas/ChartArea
+    ''' and Series/Series elements, each property an attribute (as the chart serializer writes them).
+    ''' </summary>
+    Private Shared Sub ReadChartXml(ByVal xml As String, ByVal areas As IList(Of ChartArea), ByVal series As IList(Of DataVisualization.Charting.Series))
+        areas.Clear()
+        series.Clear()
+        If String.IsNullOrWhiteSpace(xml) Then Exit Sub
+        Dim chart As XElement = XDocument.Parse(xml).Root
+        For Each element As XElement In chart.Elements("ChartAreas").Elements("ChartArea")
+            areas.Add(SetChartElement(New ChartArea(), element))
+        Next
+        For Each element As XElement In chart.Elements("Series").Elements("Series")
+            series.Add(SetChartElement(New DataVisualization.Charting.Series(), element))
+        Next
+    End Sub
+
+    Private Shared Function SetChartElement(Of T)(ByVal item As T, ByVal element As XElement) As T
+        For Each attribute As XAttribute In element.Attributes()
+            Dim prop As System.ComponentModel.PropertyDescriptor = System.ComponentModel.TypeDescriptor.GetProperties(item)(attribute.Name.LocalName)
+            If prop IsNot Nothing AndAlso Not prop.IsReadOnly Then prop.SetValue(item, prop.Converter.ConvertFromInvariantString(attribute.Value))
+        Next
+        Return item
+    End Function
+
+    ''' <summary>
+    ''' The chart definition of the areas and series (each property that differs from a new one's
+    ''' and converts to text, as an attribute); it is kept in ChartXML and shown in the XML tab.
+    ''' </summary>
+    Private Function WriteChartXml() As String
+        Dim chart As New XElement("Chart",
+                                  New XElement("ChartAreas", m_ChartAreas.Select(Function(area) GetChartElement("ChartArea", area, New ChartArea()))),
+                                  New XElement("Series", m_ChartSeries.Select(Function(item) GetChartElement("Series", item, New DataVisualization.Charting.Series()))))
+        Me.ChartXML = chart.ToString()
+        XmlChartEditor.Text = Me.ChartXML
+        Return Me.ChartXML
+    End Function
+
+    Private Shared Function GetChartElement(ByVal name As String, ByVal item As Object, ByVal defaultItem As Object) As XElement
+        Dim element As New XElement(name)
+        For Each prop As System.ComponentModel.PropertyDescriptor In System.ComponentModel.TypeDescriptor.GetProperties(item)
+            If prop.IsReadOnly OrElse Not prop.IsBrowsable OrElse Not prop.Converter.CanConvertFrom(GetType(String)) Then Continue For
+            Try
+                Dim value As Object = prop.GetValue(item)
+                If value Is Nothing Then Continue For
+                Dim text As String = prop.Converter.ConvertToInvariantString(value)
+                Dim defaultValue As Object = prop.GetValue(defaultItem)
+                If defaultValue IsNot Nothing AndAlso text = prop.Converter.ConvertToInvariantString(defaultValue) Then Continue For
+                element.SetAttributeValue(prop.Name, text)
+            Catch ex As Exception
+                ' a property the chart can't give as text stays out of the definition
+            End Try
+        Next
+        Return element
+    End Function
+
+    ''' <summary>
+    ''' The item after the one the grid shows; past the last one, a new item made and added.
+    ''' </summary>
+    Private Function NextChartItem(Of T)(ByVal items As List(Of T), ByVal makeItem As Func(Of T)) As T
+        Dim index As Integer = If(TypeOf ChartAppearanceProperties.SelectedObject Is T, items.IndexOf(CType(ChartAppearanceProperties.SelectedObject, T)), -1)
+        If index + 1 < items.Count Then Return items(index + 1)
+        Dim item As T = makeItem()
+        items.Add(item)
+        m_IsDirty = True
+        WriteChartXml()
+        Return item
+    End Function
+
+    Private Sub ChartAppearanceProperties_PropertyValueChanged(ByVal s As Object, ByVal e As PropertyValueChangedEventArgs) Handles ChartAppearanceProperties.PropertyValueChanged
+        m_IsDirty = True
+        WriteChartXml()
     End Sub
 
         ' fill the grid with data
@@ -167,31 +277,52 @@ Partial Public Class ReportChartDesignForm
 	#End Region
 
     Private Sub SetStatus(ByVal message As String, ByVal color As Color)
-
+        LabelMessage.ForeColor = color
+        LabelMessage.Text = message
     End Sub
 
     Private Sub LoadFields()
 
     End Sub
 
+    ''' <summary>
+    ''' Writes the chart definition to its file (asks for one when it has none).
+    ''' </summary>
     Public Sub SaveData()
-
+        If String.IsNullOrEmpty(m_ChartFileName) Then
+            ExportData()
+            Exit Sub
+        End If
+        IO.File.WriteAllText(m_ChartFileName, WriteChartXml())
+        m_IsDirty = False
+        FileNameStatusLabel.Text = m_ChartFileName
     End Sub
 
-    Private Sub SaveMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub SaveMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveChart.Click, SaveToolStripButton.Click
+        SaveData()
     End Sub
 
-    Private Sub RefreshMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    ''' <summary>
+    ''' Takes the definition as edited in the XML tab, then previews it.
+    ''' </summary>
+    Private Sub RefreshMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click
+        LoadData(XmlChartEditor.Text)
     End Sub
 
     Private Sub ExportData()
-
+        Using dialog As New SaveFileDialog()
+            dialog.Filter = "Chart files (*.xml)|*.xml|All files (*.*)|*.*"
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            m_ChartFileName = dialog.FileName
+        End Using
+        SaveData()
     End Sub
 
     Private Sub ImportData()
-
+        Using dialog As New OpenFileDialog()
+            dialog.Filter = "Chart files (*.xml)|*.xml|All files (*.*)|*.*"
+            If dialog.ShowDialog(Me) = DialogResult.OK Then OpenMRUFile(dialog.FileName)
+        End Using
     End Sub
 
     Public Sub CopyToClipboard()
@@ -247,11 +378,12 @@ Partial Public Class ReportChartDesignForm
 
 	End Sub
 
-	Private Sub mnuEditChartAreas_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditChartAreas.Click
-
+	Private Sub mnuEditChartAreas_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditChartAreas.Click, btnEditAreas.Click
+        ChartAppearanceProperties.SelectedObject = NextChartItem(m_ChartAreas, Function() New ChartArea("ChartArea" & (m_ChartAreas.Count + 1)))
 	End Sub
-	Private Sub mnuEditChartSeries_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditChartSeries.Click
-
+	Private Sub mnuEditChartSeries_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditChartSeries.Click, btnEditSeries.Click
+        If m_ChartAreas.Count = 0 Then m_ChartAreas.Add(New ChartArea("ChartArea1"))
+        ChartAppearanceProperties.SelectedObject = NextChartItem(m_ChartSeries, Function() New DataVisualization.Charting.Series("Series" & (m_ChartSeries.Count + 1)) With {.ChartArea = m_ChartAreas(0).Name})
 	End Sub
 	Private Sub mnuEditChartLegends_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditChartLegends.Click
 

@@ -9,7 +9,10 @@ Partial Public Class ReportChartDesignForm
     ''' Starts a new chart from the given design XML (an empty one when none is given).
     ''' </summary>
     Public Sub NewFile(Optional ByVal designXml As String = "")
-        Me.ChartXML = designXml
+        m_ChartFileName = ""
+        FileNameStatusLabel.Text = ""
+        LoadData(designXml)
+        m_IsDirty = False
     End Sub
 
     ''' <summary>
@@ -17,10 +20,24 @@ Partial Public Class ReportChartDesignForm
     ''' </summary>
     Public Sub OpenMRUFile(ByVal filename As String) Implements IMRUClient.OpenMRUFile
         NewFile(IO.File.ReadAllText(filename))
+        m_ChartFileName = filename
+        FileNameStatusLabel.Text = filename
     End Sub
 
-    Private Sub CloseButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CloseButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnOK.Click, btnCancel.Click
+        Me.Close()
+    End Sub
 
+    Private Sub mnuFileNewChart_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileNewChart.Click, NewToolStripButton.Click
+        NewFile()
+    End Sub
+
+    Private Sub mnuFileOpenChart_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenChart.Click, OpenToolStripButton.Click
+        ImportData()
+    End Sub
+
+    Private Sub mnuFileSaveChartAs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveChartAs.Click
+        ExportData()
     End Sub
 
 

@@ -21,6 +21,196 @@ Partial Public Class ReportChartDesignForm
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.MainMenu1 = New System.Windows.Forms.MenuStrip()
+        Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileNewChart = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileOpenChart = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileSaveChart = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileSaveChartAs = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator9 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFileExit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEdit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditChart = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditChartSeries = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditChartAreas = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewMain = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewRefresh = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStrip = New System.Windows.Forms.ToolStrip()
+        Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.OpenToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.SaveToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.RefreshToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.ExitToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
+        Me.ChartAppearanceProperties = New System.Windows.Forms.PropertyGrid()
+        Me.btnEditSeries = New System.Windows.Forms.Button()
+        Me.btnEditAreas = New System.Windows.Forms.Button()
+        Me.tabChartView = New System.Windows.Forms.TabControl()
+        Me.tabChartPreview = New System.Windows.Forms.TabPage()
+        Me.DataChart = New System.Windows.Forms.DataVisualization.Charting.Chart()
+        Me.LabelMessage = New System.Windows.Forms.TextBox()
+        Me.tabChartXML = New System.Windows.Forms.TabPage()
+        Me.XmlChartEditor = New ICSharpCode.XmlEditor.XmlEditorControl()
+        Me.pnlOKCancel = New System.Windows.Forms.Panel()
+        Me.btnOK = New System.Windows.Forms.Button()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.StatusBarStrip = New System.Windows.Forms.StatusStrip()
+        Me.FileNameStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.SuspendLayout()
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuEdit, Me.mnuViewMain})
+        Me.MainMenu1.Name = "MainMenu1"
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNewChart, Me.mnuFileOpenChart, Me.mnuFileSaveChart, Me.mnuFileSaveChartAs, Me.ToolStripSeparator9, Me.mnuFileExit})
+        Me.mnuFile.Name = "mnuFile"
+        Me.mnuFile.Text = "&File"
+        Me.mnuFileNewChart.Name = "mnuFileNewChart"
+        Me.mnuFileNewChart.Text = "&New Chart"
+        Me.mnuFileOpenChart.Name = "mnuFileOpenChart"
+        Me.mnuFileOpenChart.Text = "&Open Chart..."
+        Me.mnuFileSaveChart.Name = "mnuFileSaveChart"
+        Me.mnuFileSaveChart.Text = "&Save Chart"
+        Me.mnuFileSaveChartAs.Name = "mnuFileSaveChartAs"
+        Me.mnuFileSaveChartAs.Text = "Save Chart &As..."
+        Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
+        Me.mnuFileExit.Name = "mnuFileExit"
+        Me.mnuFileExit.Text = "E&xit"
+        Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEditChart, Me.mnuEditChartSeries, Me.mnuEditChartAreas})
+        Me.mnuEdit.Name = "mnuEdit"
+        Me.mnuEdit.Text = "&Edit"
+        Me.mnuEditChart.Name = "mnuEditChart"
+        Me.mnuEditChart.Text = "&Chart"
+        Me.mnuEditChartSeries.Name = "mnuEditChartSeries"
+        Me.mnuEditChartSeries.Text = "Chart &Series"
+        Me.mnuEditChartAreas.Name = "mnuEditChartAreas"
+        Me.mnuEditChartAreas.Text = "Chart &Areas"
+        Me.mnuViewMain.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuViewRefresh})
+        Me.mnuViewMain.Name = "mnuViewMain"
+        Me.mnuViewMain.Text = "&View"
+        Me.mnuViewRefresh.Name = "mnuViewRefresh"
+        Me.mnuViewRefresh.Text = "&Refresh"
+        '
+        'ToolStrip
+        '
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.OpenToolStripButton, Me.SaveToolStripButton, Me.RefreshToolStripButton, Me.ExitToolStripButton})
+        Me.ToolStrip.Name = "ToolStrip"
+        Me.NewToolStripButton.Name = "NewToolStripButton"
+        Me.NewToolStripButton.Text = "New"
+        Me.OpenToolStripButton.Name = "OpenToolStripButton"
+        Me.OpenToolStripButton.Text = "Open"
+        Me.SaveToolStripButton.Name = "SaveToolStripButton"
+        Me.SaveToolStripButton.Text = "Save"
+        Me.RefreshToolStripButton.Name = "RefreshToolStripButton"
+        Me.RefreshToolStripButton.Text = "Refresh"
+        Me.ExitToolStripButton.Name = "ExitToolStripButton"
+        Me.ExitToolStripButton.Text = "Exit"
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Panel1.Controls.Add(Me.ChartAppearanceProperties)
+        Me.SplitContainer1.Panel1.Controls.Add(Me.btnEditAreas)
+        Me.SplitContainer1.Panel1.Controls.Add(Me.btnEditSeries)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.tabChartView)
+        Me.SplitContainer1.Size = New System.Drawing.Size(784, 460)
+        Me.SplitContainer1.SplitterDistance = 280
+        '
+        'ChartAppearanceProperties
+        '
+        Me.ChartAppearanceProperties.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ChartAppearanceProperties.Name = "ChartAppearanceProperties"
+        '
+        'btnEditSeries
+        '
+        Me.btnEditSeries.Dock = System.Windows.Forms.DockStyle.Top
+        Me.btnEditSeries.Name = "btnEditSeries"
+        Me.btnEditSeries.Text = "Edit Series"
+        '
+        'btnEditAreas
+        '
+        Me.btnEditAreas.Dock = System.Windows.Forms.DockStyle.Top
+        Me.btnEditAreas.Name = "btnEditAreas"
+        Me.btnEditAreas.Text = "Edit Areas"
+        '
+        'tabChartView
+        '
+        Me.tabChartView.Controls.Add(Me.tabChartPreview)
+        Me.tabChartView.Controls.Add(Me.tabChartXML)
+        Me.tabChartView.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabChartView.Name = "tabChartView"
+        Me.tabChartPreview.Controls.Add(Me.DataChart)
+        Me.tabChartPreview.Controls.Add(Me.LabelMessage)
+        Me.tabChartPreview.Name = "tabChartPreview"
+        Me.tabChartPreview.Text = "Chart Preview"
+        Me.DataChart.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataChart.Name = "DataChart"
+        Me.LabelMessage.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.LabelMessage.Multiline = True
+        Me.LabelMessage.Name = "LabelMessage"
+        Me.LabelMessage.ReadOnly = True
+        Me.LabelMessage.Size = New System.Drawing.Size(400, 48)
+        Me.tabChartXML.Controls.Add(Me.XmlChartEditor)
+        Me.tabChartXML.Name = "tabChartXML"
+        Me.tabChartXML.Text = "Chart XML"
+        Me.XmlChartEditor.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XmlChartEditor.Name = "XmlChartEditor"
+        '
+        'pnlOKCancel
+        '
+        Me.pnlOKCancel.Controls.Add(Me.btnOK)
+        Me.pnlOKCancel.Controls.Add(Me.btnCancel)
+        Me.pnlOKCancel.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlOKCancel.Name = "pnlOKCancel"
+        Me.pnlOKCancel.Size = New System.Drawing.Size(784, 36)
+        Me.btnOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnOK.Location = New System.Drawing.Point(616, 6)
+        Me.btnOK.Name = "btnOK"
+        Me.btnOK.Text = "OK"
+        Me.btnCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.Location = New System.Drawing.Point(700, 6)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Text = "Cancel"
+        '
+        'StatusBarStrip
+        '
+        Me.StatusBarStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileNameStatusLabel})
+        Me.StatusBarStrip.Name = "StatusBarStrip"
+        Me.FileNameStatusLabel.Name = "FileNameStatusLabel"
+        '
+        'ReportChartDesignForm
+        '
+        Me.ClientSize = New System.Drawing.Size(784, 561)
+        Me.Controls.Add(Me.SplitContainer1)
+        Me.Controls.Add(Me.pnlOKCancel)
+        Me.Controls.Add(Me.ToolStrip)
+        Me.Controls.Add(Me.MainMenu1)
+        Me.Controls.Add(Me.StatusBarStrip)
+        Me.MainMenuStrip = Me.MainMenu1
+        Me.Name = "ReportChartDesignForm"
+        Me.Text = "Report Chart Designer"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+
     ''' <summary>
     ''' These fields are declared WithEvents, so any Handles clause naming one is bound to whatever
     ''' object the field holds at the moment. Assigning a new control to a field detaches those
