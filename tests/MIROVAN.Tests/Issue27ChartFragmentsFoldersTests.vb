@@ -54,6 +54,127 @@ Public Class Issue27ChartFragmentsFoldersTests
     End Function
 
     ''' <summary>
+    ''' Answers the next folder window with the given name, as a user types it and presses OK.
+    ''' </summary>
+    Private Shared Sub AnswerFolderForm(ByVal name As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim form As ReportFolderForm = Application.OpenForms.OfType(Of ReportFolderForm)().LastOrDefault()
+                If form Is Nothing OrElse Not form.Visible Then Return
+                timer.Stop()
+                form.txtName.Text = name
+                form.txtReference.Text = "REF-" & name
+                form.cmdOK.PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Function NodeTexts(ByVal nodes As TreeNodeCollection) As String()
+        Return nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The fragment library, opened as the Tools menu opens it: folders made (named in the folder
+    ''' window) and edited, a fragment made from a file, the folder's items listed, a folder
+    ''' deleted, the store saved and read again; a store file that isn't XML is reported.
+    ''' </summary>
+    <Fact>
+    Public Sub FragmentLibrary_MakesEditsDeletesAndSavesFoldersAndFragments()
+        Dim folder As String = TempFolder()
+        Dim fragmentFile As String = Path.Combine(folder, "header.xml")
+        IO.File.WriteAllText(fragmentFile, "<Paragraph>Sales header</Paragraph>")
+        Dim defaultStore As String = ReportFragmentLibraryForm.DefaultStoreFile
+        ReportFragmentLibraryForm.DefaultStoreFile = Path.Combine(folder, "store", "Fragments.ENF")
+        Try
+            CheckFragmentLibrary(fragmentFile)
+        Finally
+            ReportFragmentLibraryForm.DefaultStoreFile = defaultStore
+        End Try
+    End Sub
+
+    Private Sub CheckFragmentLibrary(ByVal fragmentFile As String)
+        AppUI.ShowReportFragmentLibrary()
+        Dim form As ReportFragmentLibraryForm = Application.OpenForms.OfType(Of ReportFragmentLibraryForm)().Last()
+        Try
+            Dim tree As TreeView = form.trvFolders
+            Dim root As TreeNode = tree.Nodes(0)
+            Assert.Equal("Fragments.ENF", root.Text)
+            Assert.Equal(0, root.Nodes.Count)
+
+            AnswerFolderForm("Sales")
+            form.mnuFileNewFolder.PerformClick()
+            AnswerFolderForm("Staff")
+            form.mnuFileNewFolder.PerformClick()
+            Assert.Equal({"Sales", "Staff"}, NodeTexts(tree.Nodes(0).Nodes))
+
+            tree.SelectedNode = tree.Nodes(0).Nodes(0)
+            AnswerFolderForm("Regional")
+            form.mnuFileNewFolder.PerformClick()
+            AnswerFileDialog(fragmentFile)
+            form.mnuFileNewItem.PerformClick()
+            Dim sales As TreeNode = tree.Nodes(0).Nodes(0)
+            Assert.Equal({"Regional", "header"}, NodeTexts(sales.Nodes))
+            tree.SelectedNode = sales
+            Assert.Equal({"Regional", "header"}, form.lsvItems.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+            Assert.Equal("<Paragraph>Sales header</Paragraph>", DirectCast(sales.Nodes(1).Tag, ReportFragment).ReportText)
+
+            AnswerFolderForm("Sales 2026")
+            form.TreeEditContextMenuItem.PerformClick()
+            Assert.Equal("Sales 2026", tree.Nodes(0).Nodes(0).Text)
+
+            tree.SelectedNode = tree.Nodes(0).Nodes(1)
+            form.mnuFileDelete.PerformClick()
+            Assert.Equal({"Sales 2026"}, NodeTexts(tree.Nodes(0).Nodes))
+            form.mnuFileSave.PerformClick()
+        Finally
+            form.Close()
+        End Try
+
+        AppUI.ShowReportFragmentLibrary()
+        form = Application.OpenForms.OfType(Of ReportFragmentLibraryForm)().Last()
+        Try
+            Dim sales As TreeNode = form.trvFolders.Nodes(0).Nodes.Cast(Of TreeNode)().Single()
+            Assert.Equal("REF-Sales 2026", DirectCast(sales.Tag, ReportFragmentFolder).Reference)
+            Assert.Equal({"Regional", "header"}, NodeTexts(sales.Nodes))
+        Finally
+            form.Close()
+        End Try
+
+        ' a store file that is no store is reported, and the library starts empty
+        IO.File.WriteAllText(ReportFragmentLibraryForm.DefaultStoreFile, "not a store")
+        Dim message As String = CaptureMessage(Sub() AppUI.ShowReportFragmentLibrary())
+        form = Application.OpenForms.OfType(Of ReportFragmentLibraryForm)().Last()
+        form.Close()
+        Assert.Contains("can't be read", message)
+        Assert.Equal(0, form.trvFolders.Nodes(0).Nodes.Count)
+    End Sub
+
+    ''' <summary>
+    ''' Runs action, which shows a message box, and returns the box's text after closing it.
+    ''' </summary>
+    Private Shared Function CaptureMessage(ByVal action As Action) As String
+        Dim seen As String = Nothing
+        Using poll As New Timer()
+            poll.Interval = 200
+            AddHandler poll.Tick, Sub()
+                                      For Each f As Form In Application.OpenForms
+                                          If f.GetType().Name = "MessageBoxForm" Then
+                                              Dim textField = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                              seen = f.Text & vbLf & If(textField Is Nothing, "", CStr(textField.GetValue(f)))
+                                              poll.Stop()
+                                              f.Close()
+                                              Exit For
+                                          End If
+                                      Next
+                                  End Sub
+            poll.Start()
+            action()
+        End Using
+        Return seen
+    End Function
+
+    ''' <summary>
     ''' The chart designer, opened as the report manager's Tools menu opens it: series and areas
     ''' made and edited through the grid and the XML tab, saved, opened again; a broken definition
     ''' is reported; the preview runs to what the chart control can draw here.

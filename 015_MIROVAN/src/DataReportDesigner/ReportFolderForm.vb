@@ -14,13 +14,19 @@ Public Class ReportFolderForm
 
     Private _isLoading As Boolean
 
-    Private Sub ReportFolderForm_Load(ByVal e As System.Object, ByVal p As System.EventArgs)
+    Private Sub ReportFolderForm_Load(ByVal e As System.Object, ByVal p As System.EventArgs) Handles MyBase.Load
+        LoadData()
     End Sub
 
-    Private Sub cmdOK_Click(ByVal e As System.Object, ByVal p As System.EventArgs)
+    Private Sub cmdOK_Click(ByVal e As System.Object, ByVal p As System.EventArgs) Handles cmdOK.Click
+        SaveData()
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
     End Sub
 
-    Private Sub cmdCancel_Click(ByVal e As System.Object, ByVal p As System.EventArgs)
+    Private Sub cmdCancel_Click(ByVal e As System.Object, ByVal p As System.EventArgs) Handles cmdCancel.Click
+        Me.DialogResult = DialogResult.Cancel
+        Me.Close()
     End Sub
 
     Private Sub ReportFolderForm_FormClosing(ByVal e As System.Object, ByVal p As System.Windows.Forms.FormClosingEventArgs)
@@ -42,21 +48,42 @@ Public Class ReportFolderForm
         Return True
     End Function
 
+    ''' <summary>
+    ''' A folder to edit where none was given: the default folder, or a new one.
+    ''' </summary>
     Public Sub LoadDefaults()
-
+        If Me.ReportFolder Is Nothing Then Me.ReportFolder = If(Me.DefaultFolder, New ReportFolder())
     End Sub
 
+    ''' <summary>
+    ''' Shows the folder's name, description, reference and notes.
+    ''' </summary>
     Public Sub LoadData()
-
+        _isLoading = True
+        LoadDefaults()
+        txtName.Text = Me.ReportFolder.FolderName
+        txtDescription.Text = Me.ReportFolder.Description
+        txtReference.Text = Me.ReportFolder.Reference
+        txtNotes.Text = Me.ReportFolder.Notes
+        Me.Text = If(Me.IsNew, "New Report Folder", "Report Folder - " & Me.ReportFolder.FolderName)
+        HasLoaded = True
+        _isLoading = False
     End Sub
 
     Private Sub LoadRoot()
 
     End Sub
 
+    ''' <summary>
+    ''' Puts the fields back into the folder.
+    ''' </summary>
     Public Sub SaveData()
-
-
+        Me.ReportFolder.FolderName = txtName.Text.Trim()
+        Me.ReportFolder.Description = txtDescription.Text
+        Me.ReportFolder.Reference = txtReference.Text
+        Me.ReportFolder.Notes = txtNotes.Text
+        HasSaved = True
+        IsDirty = False
     End Sub
 
     Private Sub FillFolderList()

@@ -345,7 +345,7 @@ Partial Class ReportFragmentLibraryForm
         '
         Me.mnuFileDelete.Image = Global.MIROVAN.My.Resources.Resources.Blank
         Me.mnuFileDelete.Name = "mnuFileDelete"
-        Me.mnuFileDelete.Text = "E&xit"
+        Me.mnuFileDelete.Text = "&Delete"
         '
         '_mnuFileItem_3
         '

@@ -43,6 +43,9 @@ Partial Public Class ReportFragmentLibraryForm
     Private m_sStorePathName As String
     Private m_DataSource As MIROVAN.DataEngine.Core.DataSource
     Private m_sFindText As String
+    ' the store's folders and fragments
+    Private ReadOnly m_Folders As New List(Of ReportFragmentFolder)
+    Private ReadOnly m_Fragments As New List(Of ReportFragment)
 
     ''' <summary>
     ''' Get/Set the Data Source for this instance
@@ -71,6 +74,7 @@ Partial Public Class ReportFragmentLibraryForm
         End Get
         Set(ByVal value As String)
             m_sStorePathName = value
+            m_sStorePathName_Changed()
         End Set
     End Property
 
@@ -78,23 +82,107 @@ Partial Public Class ReportFragmentLibraryForm
 
 #Region "Public Sub routines"
 
+    ''' <summary>
+    ''' Shows the store again: its folder tree, the selected folder's list and the status bar.
+    ''' </summary>
     Public Sub RefreshScreen()
+        Dim selectedKey As String = If(trvFolders.SelectedNode Is Nothing, Nothing, trvFolders.SelectedNode.Name)
+        LoadFolders()
+        Dim node As TreeNode = If(selectedKey Is Nothing, Nothing, GetTreeNode(selectedKey))
+        If node IsNot Nothing Then trvFolders.SelectedNode = node
+        RefreshStatusBar()
     End Sub
 
+    ''' <summary>
+    ''' The tree node of a folder or fragment GUID (the store's node for the store path).
+    ''' </summary>
     Public Function GetTreeNode(ByVal Key As String) As TreeNode
-        Return Nothing
+        Return trvFolders.Nodes.Find(Key, True).FirstOrDefault()
     End Function
 
+    ''' <summary>
+    ''' Adds a fragment to the selected folder: the one given, or one made from an XML file the
+    ''' user picks (its name the file's, its text the file's). Silent adds it without asking.
+    ''' </summary>
     Public Sub NewItem(Optional ByVal Fragment As ReportFragment = Nothing, Optional ByVal Silent As Boolean = False)
+        If Fragment Is Nothing Then
+            If Silent Then Exit Sub
+            Using dialog As New OpenFileDialog()
+                dialog.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
+                If dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                Fragment = New ReportFragment() With {.FragmentName = Path.GetFileNameWithoutExtension(dialog.FileName),
+                                                      .ReportFile = dialog.FileName,
+                                                      .ReportText = File.ReadAllText(dialog.FileName),
+                                                      .ReportEnabled = True}
+            End Using
+        End If
+        If String.IsNullOrEmpty(Fragment.GUID) Then Fragment.GUID = Guid.NewGuid().ToString()
+        If Fragment.FolderGUID Is Nothing Then Fragment.FolderGUID = SelectedFolderGUID()
+        Fragment.CreatedDate = Now
+        Fragment.CreatedBy = Environment.UserName
+        m_Fragments.Add(Fragment)
+        IsDirty = True
+        RefreshScreen()
     End Sub
 
+    ''' <summary>
+    ''' Adds a folder under the selected folder: the one given, or a new one the user names in the
+    ''' folder window. Silent adds it without asking.
+    ''' </summary>
     Public Sub NewFolder(Optional ByVal Folder As ReportFragmentFolder = Nothing, Optional ByVal Silent As Boolean = False)
+        If Folder Is Nothing Then Folder = New ReportFragmentFolder() With {.FolderName = "New Folder"}
+        If String.IsNullOrEmpty(Folder.GUID) Then Folder.GUID = Guid.NewGuid().ToString()
+        If Folder.ParentGUID Is Nothing Then Folder.ParentGUID = SelectedFolderGUID()
+        If Not Silent AndAlso Not ShowFolderForm(Folder, True) Then Exit Sub
+        Folder.CreatedDate = Now
+        Folder.CreatedBy = Environment.UserName
+        m_Folders.Add(Folder)
+        IsDirty = True
+        RefreshScreen()
     End Sub
 
+    ''' <summary>
+    ''' Edits the selected folder in the folder window.
+    ''' </summary>
     Public Sub EditFolder()
+        If trvFolders.SelectedNode Is Nothing OrElse Not TypeOf trvFolders.SelectedNode.Tag Is ReportFragmentFolder Then Exit Sub
+        Dim folder As ReportFragmentFolder = CType(trvFolders.SelectedNode.Tag, ReportFragmentFolder)
+        If Not ShowFolderForm(folder, False) Then Exit Sub
+        folder.ModifiedDate = Now
+        folder.ModifiedBy = Environment.UserName
+        IsDirty = True
+        RefreshScreen()
     End Sub
 
+    Private Function ShowFolderForm(ByVal folder As ReportFragmentFolder, ByVal isNew As Boolean) As Boolean
+        Using form As New ReportFolderForm()
+            form.FolderType = ReportFolderForm.FolderTypes.Fragment
+            form.ReportFolder = folder
+            form.IsNew = isNew
+            Return form.ShowDialog(Me) = DialogResult.OK
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The GUID of the selected folder ("" for the store itself).
+    ''' </summary>
+    Private Function SelectedFolderGUID() As String
+        Dim node As TreeNode = trvFolders.SelectedNode
+        If node IsNot Nothing AndAlso TypeOf node.Tag Is ReportFragment Then node = node.Parent
+        If node IsNot Nothing AndAlso TypeOf node.Tag Is ReportFragmentFolder Then Return CType(node.Tag, ReportFragmentFolder).GUID
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' Fills the tree: the store's node, its folders and, in each, its fragments.
+    ''' </summary>
     Public Sub LoadFolders()
+        trvFolders.Nodes.Clear()
+        Dim root As TreeNode = trvFolders.Nodes.Add(StorePathName, Path.GetFileName(StorePathName), 0, 0)
+        root.Tag = Me.DataSource
+        RefreshTree(root)
+        root.Expand()
+        trvFolders.SelectedNode = root
     End Sub
 
     Public Sub ShowNewMDBReportFragmentWizard()
@@ -173,15 +261,121 @@ Partial Public Class ReportFragmentLibraryForm
 
 #Region "Click Events"
 
-    Private Sub mnuFileDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileDelete.Click
+    ''' <summary>
+    ''' Deletes the items selected in the list (or, with none, the selected folder), a folder with
+    ''' what it holds.
+    ''' </summary>
+    Private Sub mnuFileDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileDelete.Click, DeleteToolStripButton.Click
+        Dim items As New List(Of Object)
+        For Each item As ListViewItem In lsvItems.SelectedItems
+            items.Add(item.Tag)
+        Next
+        If items.Count = 0 AndAlso trvFolders.SelectedNode IsNot Nothing AndAlso TypeOf trvFolders.SelectedNode.Tag Is ReportFragmentFolder Then
+            items.Add(trvFolders.SelectedNode.Tag)
+            trvFolders.SelectedNode = trvFolders.SelectedNode.Parent
+        End If
+        For Each item As Object In items
+            DeleteItem(item)
+        Next
+        If items.Count > 0 Then
+            IsDirty = True
+            RefreshScreen()
+        End If
+    End Sub
+
+    Private Sub DeleteItem(ByVal item As Object)
+        If TypeOf item Is ReportFragment Then m_Fragments.Remove(CType(item, ReportFragment))
+        If TypeOf item Is ReportFragmentFolder Then
+            Dim folder As ReportFragmentFolder = CType(item, ReportFragmentFolder)
+            m_Folders.Remove(folder)
+            m_Fragments.RemoveAll(Function(fragment) fragment.FolderGUID = folder.GUID)
+            For Each child As ReportFragmentFolder In m_Folders.Where(Function(f) f.ParentGUID = folder.GUID).ToArray()
+                DeleteItem(child)
+            Next
+        End If
     End Sub
 
 #End Region
 
 #Region "Loading Storage Data"
 
+    ''' <summary>
+    ''' Reads the store file's folders and fragments (an empty store where there is no file yet)
+    ''' and shows them.
+    ''' </summary>
     Public Sub LoadData()
+        Loading = True
+        If String.IsNullOrEmpty(StorePathName) Then StorePathName = DefaultStoreFile
+        If Me.DataSource Is Nothing Then Me.DataSource = New MIROVAN.DataEngine.Core.DataSource(DataEngine.Core.DataSourceTypes.XML, StorePathName)
+        Try
+            ReadStore(StorePathName, m_Folders, m_Fragments)
+        Catch ex As Exception
+            ShowError("The fragment store " & StorePathName & " can't be read", If(ex.InnerException, ex))
+        End Try
+        IsDirty = False
+        LoadFolders()
+        Loading = False
     End Sub
+
+    ''' <summary>
+    ''' Reads a store file: a ReportFragmentStore element holding the folders and fragments, each
+    ''' of their own properties an element.
+    ''' </summary>
+    Public Shared Sub ReadStore(ByVal storeFile As String, ByVal folders As IList(Of ReportFragmentFolder), ByVal fragments As IList(Of ReportFragment))
+        folders.Clear()
+        fragments.Clear()
+        If Not File.Exists(storeFile) Then Exit Sub
+        Dim store As XElement = XDocument.Load(storeFile).Root
+        For Each element As XElement In store.Elements("ReportFragmentFolder")
+            folders.Add(FromElement(Of ReportFragmentFolder)(element))
+        Next
+        For Each element As XElement In store.Elements("ReportFragment")
+            fragments.Add(FromElement(Of ReportFragment)(element))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Writes the folders and fragments to a store file.
+    ''' </summary>
+    Public Shared Sub WriteStore(ByVal storeFile As String, ByVal folders As IEnumerable(Of ReportFragmentFolder), ByVal fragments As IEnumerable(Of ReportFragment))
+        Dim store As New XElement("ReportFragmentStore")
+        For Each folder As ReportFragmentFolder In folders
+            store.Add(ToElement(folder))
+        Next
+        For Each fragment As ReportFragment In fragments
+            store.Add(ToElement(fragment))
+        Next
+        Directory.CreateDirectory(Path.GetDirectoryName(storeFile))
+        store.Save(storeFile)
+    End Sub
+
+    Private Shared Function ToElement(ByVal item As Object) As XElement
+        Dim element As New XElement(item.GetType().Name)
+        For Each prop As Reflection.PropertyInfo In StoreProperties(item.GetType())
+            Dim value As Object = prop.GetValue(item, Nothing)
+            If value IsNot Nothing Then element.Add(New XElement(prop.Name, ComponentModel.TypeDescriptor.GetConverter(prop.PropertyType).ConvertToInvariantString(value)))
+        Next
+        Return element
+    End Function
+
+    Private Shared Function FromElement(Of T As New)(ByVal element As XElement) As T
+        Dim item As New T()
+        For Each prop As Reflection.PropertyInfo In StoreProperties(GetType(T))
+            Dim value As XElement = element.Element(prop.Name)
+            If value IsNot Nothing Then prop.SetValue(item, ComponentModel.TypeDescriptor.GetConverter(prop.PropertyType).ConvertFromInvariantString(value.Value), Nothing)
+        Next
+        Return item
+    End Function
+
+    ''' <summary>
+    ''' The properties a folder or fragment keeps in the store: its own read/write ones, those the
+    ''' XML leaves out (XmlIgnore) excepted.
+    ''' </summary>
+    Private Shared Function StoreProperties(ByVal type As Type) As IEnumerable(Of Reflection.PropertyInfo)
+        Return type.GetProperties().Where(Function(p) p.CanRead AndAlso p.CanWrite AndAlso p.GetIndexParameters().Length = 0 AndAlso
+                                              (p.DeclaringType Is GetType(ReportFolder) OrElse p.DeclaringType Is GetType(ReportFragment)) AndAlso
+                                              Not p.IsDefined(GetType(Xml.Serialization.XmlIgnoreAttribute), True))
+    End Function
 #End Region
 
     ''' <summary>
@@ -192,12 +386,13 @@ Partial Public Class ReportFragmentLibraryForm
         sender.Clicked()
     End Sub
 
-    Private Sub mnuFileSave_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileSave.Click
-
+    Private Sub mnuFileSave_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click
+        WriteStore(StorePathName, m_Folders, m_Fragments)
+        IsDirty = False
     End Sub
 
     Private Sub ReportFragmentLibraryForm_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
-
+        LoadData()
     End Sub
 
 #Region "List Events"
@@ -209,7 +404,22 @@ Partial Public Class ReportFragmentLibraryForm
 
 #Region "Form Load "
 
+    ''' <summary>
+    ''' Fills a node (the store's, or a folder's) with its sub folders and fragments.
+    ''' </summary>
     Private Sub RefreshTree(Optional ByVal TreeNode As TreeNode = Nothing)
+        If TreeNode Is Nothing Then TreeNode = trvFolders.SelectedNode
+        If TreeNode Is Nothing Then Exit Sub
+        TreeNode.Nodes.Clear()
+        Dim parentGUID As String = If(TypeOf TreeNode.Tag Is ReportFragmentFolder, CType(TreeNode.Tag, ReportFragmentFolder).GUID, "")
+        For Each folder As ReportFragmentFolder In m_Folders.Where(Function(f) If(f.ParentGUID, "") = parentGUID)
+            Dim node As TreeNode = TreeNode.Nodes.Add(folder.GUID, folder.FolderName, 0, 0)
+            node.Tag = folder
+            RefreshTree(node)
+        Next
+        For Each fragment As ReportFragment In m_Fragments.Where(Function(f) If(f.FolderGUID, "") = parentGUID)
+            TreeNode.Nodes.Add(fragment.GUID, fragment.FragmentName, 1, 1).Tag = fragment
+        Next
     End Sub
 
     ''' <summary>
@@ -264,8 +474,16 @@ Partial Public Class ReportFragmentLibraryForm
 
 #Region "Menu Click Events"
 
-    Private Sub mnuFileNewFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNewFolder.Click
+    Private Sub mnuFileNewFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNewFolder.Click, NewFolderToolStripMenuItem.Click, TreeNewContextMenuItem.Click
+        NewFolder()
+    End Sub
 
+    Private Sub mnuFileNewItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNewItem.Click, NewItemToolStripMenuItem.Click, NewItemContextMenuItem.Click
+        NewItem()
+    End Sub
+
+    Private Sub TreeEditContextMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeEditContextMenuItem.Click
+        EditFolder()
     End Sub
 
 #End Region
@@ -282,8 +500,8 @@ Partial Public Class ReportFragmentLibraryForm
 
 #End Region
 
-    Private Sub btnRefreshList_Click(sender As System.Object, e As System.EventArgs)
-
+    Private Sub btnRefreshList_Click(sender As System.Object, e As System.EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click
+        RefreshScreen()
     End Sub
 
 End Class
