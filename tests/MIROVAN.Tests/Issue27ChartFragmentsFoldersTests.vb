@@ -70,6 +70,76 @@ Public Class Issue27ChartFragmentsFoldersTests
         timer.Start()
     End Sub
 
+    ''' <summary>
+    ''' Answers the next move window by picking the folder of that name and pressing Move.
+    ''' </summary>
+    Private Shared Sub AnswerFolderMove(ByVal folderName As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim form As ReportFolderMove = Application.OpenForms.OfType(Of ReportFolderMove)().LastOrDefault()
+                If form Is Nothing OrElse Not form.Visible Then Return
+                timer.Stop()
+                Dim tree As TreeView = form.FolderSelect1.FolderTree
+                tree.SelectedNode = AllNodes(tree.Nodes).First(Function(n) n.Text = folderName)
+                form.cmdOK.PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Function AllNodes(ByVal nodes As TreeNodeCollection) As List(Of TreeNode)
+        Dim found As New List(Of TreeNode)
+        For Each node As TreeNode In nodes
+            found.Add(node)
+            found.AddRange(AllNodes(node.Nodes))
+        Next
+        Return found
+    End Function
+
+    ''' <summary>
+    ''' The folder picker lists the fragment store's folders under their parents and hands back the
+    ''' one picked; the move window's Cancel returns Cancel and takes no folder.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportFolderSelectAndMove_ListFoldersAndReturnThePicked()
+        Dim store As String = Path.Combine(TempFolder(), "Fragments.ENF")
+        Dim sales As New ReportFragmentFolder() With {.GUID = "g-sales", .ID = 7, .FolderName = "Sales", .ParentGUID = ""}
+        Dim regional As New ReportFragmentFolder() With {.GUID = "g-regional", .ID = 8, .FolderName = "Regional", .ParentGUID = "g-sales"}
+        Dim staff As New ReportFragmentFolder() With {.GUID = "g-staff", .ID = 9, .FolderName = "Staff", .ParentGUID = ""}
+        ReportFragmentLibraryForm.WriteStore(store, {regional, sales, staff}, New ReportFragment() {})
+        Dim source As New Global.MIROVAN.DataEngine.Core.DataSource(Global.MIROVAN.DataEngine.Core.DataSourceTypes.XML, store)
+
+        Using form As New Global.MIROVAN.DataReportDesigner.ReportFolderSelect()
+            form.FolderType = ReportFolderForm.FolderTypes.Fragment
+            form.DataSource = source
+            form.Show()
+            Dim tree As TreeView = form.FolderSelect1.FolderTree
+            Assert.Equal({"Folders", "Sales", "Regional", "Staff"}, AllNodes(tree.Nodes).Select(Function(n) n.Text).ToArray())
+            tree.SelectedNode = AllNodes(tree.Nodes)(2)
+            form.cmdOK.PerformClick()
+            Assert.Equal(DialogResult.OK, form.DialogResult)
+            Assert.Equal("Regional", form.FolderSelected)
+            Assert.Equal("g-regional", form.FolderGUID)
+            Assert.Equal(8, form.FolderID)
+            Assert.Equal(2, form.FolderLevel)
+        End Using
+
+        Using form As New ReportFolderMove()
+            form.FolderType = ReportFolderForm.FolderTypes.Fragment
+            form.DataSource = source
+            Dim timer As New Timer With {.Interval = 200}
+            AddHandler timer.Tick, Sub()
+                                       If Not form.Visible Then Return
+                                       timer.Stop()
+                                       form.FolderSelect1.FolderTree.SelectedNode = form.FolderSelect1.FolderTree.Nodes(0).Nodes(1)
+                                       form.cmdCancel.PerformClick()
+                                   End Sub
+            timer.Start()
+            Assert.Equal(DialogResult.Cancel, form.ShowDialog())
+            Assert.Equal("", form.FolderGUID)
+        End Using
+    End Sub
+
     Private Shared Function NodeTexts(ByVal nodes As TreeNodeCollection) As String()
         Return nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
     End Function
@@ -123,9 +193,16 @@ Public Class Issue27ChartFragmentsFoldersTests
             form.TreeEditContextMenuItem.PerformClick()
             Assert.Equal("Sales 2026", tree.Nodes(0).Nodes(0).Text)
 
+            ' the fragment moved to the store's top through the move window
+            tree.SelectedNode = tree.Nodes(0).Nodes(0)
+            form.lsvItems.Items(1).Selected = True
+            AnswerFolderMove("Folders")
+            form.MoveToolStripButton.PerformClick()
+            Assert.Equal({"Sales 2026", "Staff", "header"}, NodeTexts(tree.Nodes(0).Nodes))
+
             tree.SelectedNode = tree.Nodes(0).Nodes(1)
             form.mnuFileDelete.PerformClick()
-            Assert.Equal({"Sales 2026"}, NodeTexts(tree.Nodes(0).Nodes))
+            Assert.Equal({"Sales 2026", "header"}, NodeTexts(tree.Nodes(0).Nodes))
             form.mnuFileSave.PerformClick()
         Finally
             form.Close()
@@ -134,9 +211,10 @@ Public Class Issue27ChartFragmentsFoldersTests
         AppUI.ShowReportFragmentLibrary()
         form = Application.OpenForms.OfType(Of ReportFragmentLibraryForm)().Last()
         Try
-            Dim sales As TreeNode = form.trvFolders.Nodes(0).Nodes.Cast(Of TreeNode)().Single()
+            Assert.Equal({"Sales 2026", "header"}, NodeTexts(form.trvFolders.Nodes(0).Nodes))
+            Dim sales As TreeNode = form.trvFolders.Nodes(0).Nodes(0)
             Assert.Equal("REF-Sales 2026", DirectCast(sales.Tag, ReportFragmentFolder).Reference)
-            Assert.Equal({"Regional", "header"}, NodeTexts(sales.Nodes))
+            Assert.Equal({"Regional"}, NodeTexts(sales.Nodes))
         Finally
             form.Close()
         End Try

@@ -29,6 +29,30 @@ Partial Class ReportFolderList
     'Required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.FolderTree = New System.Windows.Forms.TreeView()
+        Me.FolderImages = New System.Windows.Forms.ImageList(Me.components)
+        Me.SuspendLayout()
+        '
+        'FolderImages
+        '
+        Me.FolderImages.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
+        Me.FolderImages.ImageSize = New System.Drawing.Size(16, 16)
+        '
+        'FolderTree
+        '
+        Me.FolderTree.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.FolderTree.HideSelection = False
+        Me.FolderTree.ImageList = Me.FolderImages
+        Me.FolderTree.Name = "FolderTree"
+        Me.FolderTree.TabIndex = 0
+        '
+        'ReportFolderList
+        '
+        Me.Controls.Add(Me.FolderTree)
+        Me.Name = "ReportFolderList"
+        Me.Size = New System.Drawing.Size(300, 200)
+        Me.ResumeLayout(False)
     End Sub
 
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip

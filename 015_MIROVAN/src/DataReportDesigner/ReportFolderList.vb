@@ -115,7 +115,7 @@ Public Class ReportFolderList
     End Function
 
     Public Sub LoadData()
-
+        LoadFolderTree()
     End Sub
     Public ReadOnly Property SelectedImageKey As String
     Public ReadOnly Property SelectedText As String
@@ -124,13 +124,42 @@ Public Class ReportFolderList
 
     End Sub
 
+    ''' <summary>
+    ''' Lists the folders of the folder type: the fragment folders of the fragment store (the data
+    ''' source's file, or the default store); the other folder types have no store here.
+    ''' </summary>
     Private Sub LoadFolderTree()
-
+        Dim folders As New ReportFragmentFolders()
+        If Me.FolderType = ReportFolderForm.FolderTypes.Fragment Then
+            Dim storeFolders As New List(Of ReportFragmentFolder)
+            Dim storeFile As String = If(Me.DataSource Is Nothing, ReportFragmentLibraryForm.DefaultStoreFile, Me.DataSource.ConnectionString)
+            ReportFragmentLibraryForm.ReadStore(storeFile, storeFolders, New List(Of ReportFragment))
+            For Each folder As ReportFragmentFolder In storeFolders
+                folders.Add(folder)
+            Next
+        End If
+        UpdateFolderTree(folders)
     End Sub
 
+    ''' <summary>
+    ''' The root node, and under it each folder under its parent, keyed by GUID.
+    ''' </summary>
     Private Sub UpdateFolderTree(ByVal folders As ReportFolders)
-
-
+        FolderTree.Nodes.Clear()
+        FolderTree.Nodes.Add("", If(String.IsNullOrEmpty(Me.RootText), "Folders", Me.RootText)).Tag = "0"
+        Dim added As Boolean = True
+        Do While added
+            added = False
+            For Each folder As ReportFolder In folders
+                If FolderTree.Nodes.Find(folder.GUID, True).Length = 0 AndAlso FolderTree.Nodes.Find(If(folder.ParentGUID, ""), True).Length > 0 Then
+                    AddTreeNode(CStr(folder.ID), folder.FolderName, folder.GUID, folder.Description, If(folder.ParentGUID, ""))
+                    added = True
+                End If
+            Next
+        Loop
+        FolderTree.ExpandAll()
+        FolderTree.SelectedNode = FolderTree.Nodes(0)
+        UpdateSelectedText()
     End Sub
 
 
@@ -140,8 +169,15 @@ Public Class ReportFolderList
 
     Public ReadOnly Property SelectedToolTip As String
 
+    ''' <summary>
+    ''' Adds a folder's node under the node keyed node (the root for "").
+    ''' </summary>
     Public Function AddTreeNode(ByVal id As String, ByVal nodeText As String, ByVal key As String, Optional toolTip As String = "", Optional node As String = "") As TreeNode
-
+        Dim parent As TreeNode = FolderTree.Nodes.Find(node, True).FirstOrDefault()
+        Dim added As TreeNode = If(parent Is Nothing, FolderTree.Nodes, parent.Nodes).Add(key, nodeText)
+        added.ToolTipText = toolTip
+        added.Tag = id
+        Return added
     End Function
 
     Public Sub RemoveNode()
@@ -154,15 +190,29 @@ Public Class ReportFolderList
 
     End Sub
 
+    ''' <summary>
+    ''' Takes the selected node's text, GUID (its key), ID (its tag), index and level.
+    ''' </summary>
     Private Sub UpdateSelectedText()
-
+        Dim node As TreeNode = FolderTree.SelectedNode
+        _SelectedNode = node
+        If node Is Nothing Then Exit Sub
+        _SelectedText = node.Text
+        _SelectedKey = node.Name
+        _SelectedToolTip = node.ToolTipText
+        _SelectedID = CInt(Val(node.Tag))
+        _IsSelected = True
+        Me.SelectedGUID = node.Name
+        Me.SelectedIndex = node.Index
+        Me.SelectedLevel = node.Level
     End Sub
 
     Private Sub FolderTree_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 
     End Sub
 
-    Private Sub FolderTree_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub FolderTree_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles FolderTree.AfterSelect
+        UpdateSelectedText()
         ' Raised from AfterSelect, so the tree has already committed the new selection when
         ' listeners run.
         RaiseEvent Selected(New NodeClickEventArgs(e.Node))

@@ -138,9 +138,8 @@ Public Class ReportFolderMove
 
     End Sub
     Private Sub ReportFolderMove_Closing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' This overrides any DialogResult set before closing, so ShowDialog returns Cancel however
-        ' the form was closed, including through the Move button.
-        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        ' Closed other than by its buttons (the title bar), the dialog returns Cancel.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.None Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
     Private Sub ReportFolderMove_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
 
@@ -148,7 +147,25 @@ Public Class ReportFolderMove
     Private Sub UserControl1_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Validated
     End Sub
     Private Sub FluidLayoutDialog_Load1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        GetData()
+    End Sub
 
+    ''' <summary>
+    ''' Takes the folder picked in the list and closes with OK.
+    ''' </summary>
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        Me.FolderSelected = Me.FolderSelect1.SelectedText
+        Me.FolderGUID = Me.FolderSelect1.SelectedGUID
+        Me.FolderID = Me.FolderSelect1.SelectedID
+        Me.FolderIndex = Me.FolderSelect1.SelectedIndex
+        Me.FolderLevel = Me.FolderSelect1.SelectedLevel
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
     End Sub
 #Region " Procedures "
 
@@ -156,6 +173,7 @@ Public Class ReportFolderMove
     ''' Loads the folders of the data source into the folder list.
     ''' </summary>
     Private Sub GetData()
+        Me.FolderSelect1.FolderType = Me.FolderType
         Me.FolderSelect1.DataSource = Me.DataSource
         Me.FolderSelect1.LoadData()
     End Sub

@@ -152,7 +152,25 @@ Public Class ReportFolderSelect
     Private Sub UserControl1_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Validated
     End Sub
     Private Sub FluidLayoutDialog_Load1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        GetData()
+    End Sub
 
+    ''' <summary>
+    ''' Takes the folder picked in the list and closes with OK.
+    ''' </summary>
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        Me.FolderSelected = Me.FolderSelect1.SelectedText
+        Me.FolderGUID = Me.FolderSelect1.SelectedGUID
+        Me.FolderID = Me.FolderSelect1.SelectedID
+        Me.FolderIndex = Me.FolderSelect1.SelectedIndex
+        Me.FolderLevel = Me.FolderSelect1.SelectedLevel
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
     End Sub
 
 #Region " Procedures "
@@ -161,6 +179,7 @@ Public Class ReportFolderSelect
     ''' Loads the folders of the data source into the folder list.
     ''' </summary>
     Private Sub GetData()
+        Me.FolderSelect1.FolderType = Me.FolderType
         Me.FolderSelect1.DataSource = Me.DataSource
         Me.FolderSelect1.LoadData()
     End Sub

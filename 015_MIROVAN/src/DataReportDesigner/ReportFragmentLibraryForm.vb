@@ -482,6 +482,32 @@ Partial Public Class ReportFragmentLibraryForm
         NewItem()
     End Sub
 
+    ''' <summary>
+    ''' Moves the items selected in the list (or, with none, the selected folder) to the folder
+    ''' picked in the move window.
+    ''' </summary>
+    Private Sub MoveToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveToolStripButton.Click, mnuEditMove.Click, MoveItemContextMenuItem.Click, TreeMoveToolStripMenuItem.Click
+        Dim items As New List(Of Object)
+        For Each item As ListViewItem In lsvItems.SelectedItems
+            items.Add(item.Tag)
+        Next
+        If items.Count = 0 AndAlso trvFolders.SelectedNode IsNot Nothing AndAlso TypeOf trvFolders.SelectedNode.Tag Is ReportFragmentFolder Then items.Add(trvFolders.SelectedNode.Tag)
+        If items.Count = 0 Then Exit Sub
+        ' the move window lists the folders as the store file holds them
+        WriteStore(StorePathName, m_Folders, m_Fragments)
+        Using move As New ReportFolderMove()
+            move.FolderType = ReportFolderForm.FolderTypes.Fragment
+            move.DataSource = Me.DataSource
+            If move.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            For Each item As Object In items
+                If TypeOf item Is ReportFragment Then CType(item, ReportFragment).FolderGUID = move.FolderGUID
+                If TypeOf item Is ReportFragmentFolder AndAlso CType(item, ReportFragmentFolder).GUID <> move.FolderGUID Then CType(item, ReportFragmentFolder).ParentGUID = move.FolderGUID
+            Next
+        End Using
+        IsDirty = True
+        RefreshScreen()
+    End Sub
+
     Private Sub TreeEditContextMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeEditContextMenuItem.Click
         EditFolder()
     End Sub
