@@ -183,6 +183,8 @@ Partial Public Class ReportFragmentLibraryForm
         RefreshTree(root)
         root.Expand()
         trvFolders.SelectedNode = root
+        ' the list follows the selection also where the tree has no handle yet to raise AfterSelect
+        trvFolders_AfterSelect(trvFolders, New TreeViewEventArgs(root))
     End Sub
 
     Public Sub ShowNewMDBReportFragmentWizard()
@@ -392,6 +394,8 @@ Partial Public Class ReportFragmentLibraryForm
     End Sub
 
     Private Sub ReportFragmentLibraryForm_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+        ' the list shows its items in details view, under one column of names
+        lsvItems.Columns.Add("Name", 240)
         LoadData()
     End Sub
 
