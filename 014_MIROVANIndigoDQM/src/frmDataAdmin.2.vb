@@ -370,6 +370,107 @@ Partial Public Class frmDataAdmin
         Next
     End Sub
 
+    Private Sub ShowSettingsAndOptions_Click(sender As Object, e As System.EventArgs) Handles ToolsSettingsMenu.Click, OptionsToolStripButton.Click
+        AppUI.ShowSettingsAndOptions(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the plan with the execution progress window; each step goes to the execution log, and
+    ''' the plan's results to the results pages.
+    ''' </summary>
+    Public Sub RunDataExecutionPlan(ByVal plan As MIROVAN.DataAssetEngine.DataExecutionPlan)
+        If ExecutionLogListView.Columns.Count = 0 Then
+            ExecutionLogListView.Columns.Add("Status", 180)
+            ExecutionLogListView.Columns.Add("Message", 420)
+        End If
+        ExecutionProgressForm = New frmExecutionProgress With {.ItemCaption = "steps of " & plan.PlanName, .TotalItems = 100}
+        ExecutionProgressForm.ProgressTitle.Text = "Executing " & plan.PlanName
+        ExecutionProgressForm.Show(Me)
+        ExecutionProgressForm.Initialize()
+        Dim progress As MIROVAN.DataAssetEngine.DataExecutionPlan.ExecuteProgressEventHandler =
+            Sub(sender, e)
+                ExecutionLogListView.Items.Add(New ListViewItem(New String() {e.ExecuteStatus, e.Message}))
+                ExecutionProgressForm.UpdateProgress(e.Message, e.ExecuteStatus, e.Progress)
+                Application.DoEvents()
+            End Sub
+        AddHandler plan.ExecuteProgress, progress
+        AddHandler ExecutionProgressForm.CancelExecute, Sub(sender, e) plan.CancelExecute()
+        Try
+            If plan.Execute() Then
+                ShowStatusMessage(plan.PlanName & ": " & plan.StatusMessage)
+            Else
+                ShowStatusMessage(plan.ExecuteError)
+            End If
+        Finally
+            RemoveHandler plan.ExecuteProgress, progress
+            ExecutionProgressForm.StopTimer()
+            ExecutionProgressForm.Close()
+            ExecutionProgressForm = Nothing
+        End Try
+        QueryTabControl.SelectedTab = ExecutionLogTabPage
+    End Sub
+
+    Private Sub NewDataReport_Click(sender As Object, e As System.EventArgs) Handles FileNewDataReportMenu.Click, NewDataReportMenu.Click
+        ShowDataReport(New MIROVAN.DataAssetEngine.DataReport)
+    End Sub
+
+    ''' <summary>
+    ''' The data report dialog on a report; on OK a new report joins the store and the store's
+    ''' reports are saved.
+    ''' </summary>
+    Public Sub ShowDataReport(ByVal report As MIROVAN.DataAssetEngine.DataReport)
+        Using dialog As New frmDataReport
+            dialog.DataReport = report
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+        End Using
+        If Not DataAssetStore.DataReports.Contains(report) Then DataAssetStore.DataReports.Add(report)
+        DataAssetStore.SaveDataReports()
+        RefreshData()
+    End Sub
+
+    Private Sub NewDataOutput_Click(sender As Object, e As System.EventArgs) Handles FileNewDataOutputMenu.Click, NewDataOutputMenu.Click
+        ShowDataOutput(New MIROVAN.DataAssetEngine.DataOutput)
+    End Sub
+
+    ''' <summary>
+    ''' The data output dialog on an output; on OK a new output joins the store and the store's
+    ''' outputs are saved.
+    ''' </summary>
+    Public Sub ShowDataOutput(ByVal output As MIROVAN.DataAssetEngine.DataOutput)
+        Using dialog As New frmDataOutput
+            dialog.DataOutput = output
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+        End Using
+        If Not DataAssetStore.DataOutputs.Contains(output) Then DataAssetStore.DataOutputs.Add(output)
+        DataAssetStore.SaveDataOutputs()
+        RefreshData()
+    End Sub
+
+    ''' <summary>
+    ''' The folder type of the explorer's open tree.
+    ''' </summary>
+    Private Function SelectedFolderType() As MIROVAN.DataAssetEngine.DataFolder.FolderTypes
+        Dim pages() As TabPage = {DataQueriesTabPage, DataSourcesTabPage, DataReportsTabPage, DataExecutionPlansTabPage, DataOutputsTabPage}
+        Return CType(Math.Max(0, Array.IndexOf(pages, ExplorerTabControl.SelectedTab)), MIROVAN.DataAssetEngine.DataFolder.FolderTypes)
+    End Function
+
+    Private Sub NewDataFolder_Click(sender As Object, e As System.EventArgs) Handles NewDataFolderMenu.Click
+        Using dialog As New frmDataFolder
+            dialog.FolderType = SelectedFolderType()
+            dialog.LoadData()
+            dialog.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub MoveItem_Click(sender As Object, e As System.EventArgs) Handles EditMoveMenu.Click, MoveToolStripButton.Click, TreeContextMoveMenu.Click
+        Using dialog As New frmDataFolderSelect
+            dialog.FolderType = SelectedFolderType()
+            dialog.FolderMove = True
+            dialog.SetData()
+            dialog.ShowDialog(Me)
+        End Using
+    End Sub
+
     Private Sub CloseForm_Click(sender As Object, e As System.EventArgs) Handles FileCloseMenu.Click, FileExitMenu.Click, ExitToolStripButton.Click
         CloseForm()
     End Sub
@@ -513,7 +614,21 @@ Partial Public Class frmDataAdmin
 #Region " Private Methods & Routines  "
 
     Private Sub ConfigureDataViews()
-
+        ' The results pages that the settings show, in their order; the others are taken out.
+        If Settings Is Nothing Then Return
+        Dim pages As New List(Of KeyValuePair(Of TabPage, Boolean)) From {
+            New KeyValuePair(Of TabPage, Boolean)(DataResultsTabPage, Settings.ShowResultsDataGrid), New KeyValuePair(Of TabPage, Boolean)(XmlResultsTabPage, Settings.ShowXMLResults),
+            New KeyValuePair(Of TabPage, Boolean)(CsvResultsTabPage, Settings.ShowCSVResults), New KeyValuePair(Of TabPage, Boolean)(JsonResultsTabPage, Settings.ShowJsonResults),
+            New KeyValuePair(Of TabPage, Boolean)(RssResultsTabPage, Settings.ShowResultsRSSReport), New KeyValuePair(Of TabPage, Boolean)(HtmlResultsTabPage, Settings.ShowResultsHTMLReport)}
+        Dim index As Integer = 0
+        For Each page As KeyValuePair(Of TabPage, Boolean) In pages
+            If Not page.Value Then
+                ResultsTabControl.TabPages.Remove(page.Key)
+            Else
+                If Not ResultsTabControl.TabPages.Contains(page.Key) Then ResultsTabControl.TabPages.Insert(index, page.Key)
+                index += 1
+            End If
+        Next
     End Sub
 
     Private Sub ValidateDataSources()
