@@ -252,4 +252,58 @@ Public Class Issue26TemplatesPublishingTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The publish manager's Edit opens the publishing window over its publishes, each checked when
+    ''' enabled; Publish with none checked says so; Publish keeps each check as the publish's Publish
+    ''' Enabled and publishes the checked ones on its worker, and the manager saves them to its store.
+    ''' </summary>
+    <Fact>
+    Public Sub PublishingWindow_KeepsChecksAsEnabledAndPublishesTheCheckedOnes()
+        Dim folderPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "i26w_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folderPath)
+        Dim oldStore As String = ReportPublishManagementForm.DefaultStoreFile
+        ReportPublishManagementForm.DefaultStoreFile = IO.Path.Combine(folderPath, "store")
+        Try
+            AppUI.ShowReportPublishManagement()
+            Dim manager = AppUI.ReportPublishManagement
+            Try
+                For Each name As String In {"North", "South"}
+                    manager.NewItem(New ReportPublish() With {.ReportName = name, .ReportText = "<Reporting><ReportSections><ReportSection><ReportItems><ReportParagraph><Content>" & name & " sales</Content></ReportParagraph></ReportItems></ReportSection></ReportSections></Reporting>", .PublishEnabled = True, .PublishLogging = True, .PublishFile = New Global.MIROVAN.DataReportEngine.PublishFile(New Uri(IO.Path.Combine(folderPath, name & ".html")))})
+                Next
+                Dim seen As New List(Of String)
+                Using poll = OnWindow("ReportPublishingForm", Sub(f)
+                                                                  Dim w = DirectCast(f, ReportPublishingForm)
+                                                                  seen.Add(String.Join(",", w.lsvItems.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & "=" & i.Checked)))
+                                                                  w.chkSelectAll.Checked = True
+                                                                  w.chkSelectAll.Checked = False
+                                                                  w.btnExecute.PerformClick()
+                                                                  seen.Add(w.ToolStripStatusLabel1.Text)
+                                                                  w.lsvItems.Items(0).Checked = True
+                                                                  w.btnExecute.PerformClick()
+                                                                  Dim until As Date = Now.AddSeconds(60)
+                                                                  Do While w.Publishing AndAlso Now < until
+                                                                      Application.DoEvents()
+                                                                      Threading.Thread.Sleep(20)
+                                                                  Loop
+                                                                  seen.Add(w.ToolStripStatusLabel1.Text & " " & w.lsvItems.Items(0).SubItems(2).Text)
+                                                                  w.btnClose.PerformClick()
+                                                              End Sub)
+                    manager.EditToolStripButton.PerformClick()
+                End Using
+                Assert.Equal({"North=True,South=True", "No report publish is checked.", "Published 1 of 1. Success"}, seen)
+                Assert.Contains("<p>North sales</p>", IO.File.ReadAllText(IO.Path.Combine(folderPath, "North.html")))
+                Assert.False(IO.File.Exists(IO.Path.Combine(folderPath, "South.html")))
+                Dim stored As New ReportPublishes()
+                stored.LoadFolders(manager.StorePathName)
+                Assert.Equal({True, False}, stored.Select(Function(p) p.PublishEnabled).ToArray())
+                Assert.Equal(1, stored(0).Logs.Count)
+            Finally
+                manager.Dispose()
+            End Try
+        Finally
+            ReportPublishManagementForm.DefaultStoreFile = oldStore
+            IO.Directory.Delete(folderPath, True)
+        End Try
+    End Sub
+
 End Class

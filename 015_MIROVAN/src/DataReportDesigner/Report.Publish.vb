@@ -458,6 +458,40 @@ Public Class ReportPublish
 
 #End Region
 
+#Region " Publishing - report publish "
+
+   ''' <summary>
+   ''' Builds the report (its shared file or embedded text) and writes its HTML to the publish file;
+   ''' the run's log, added to Logs when the publish logs, is returned (an error run says why).
+   ''' </summary>
+   Public Function Publish() As PublishLog
+      Dim log As New PublishLog() With {.GUID = System.Guid.NewGuid().ToString(), .Name = ReportName, .TimeStamp = Now, .Type = DataReportEngine.PublishFile.PublishTypes.HTML}
+      Try
+         If Not PublishEnabled Then Throw New InvalidOperationException("The Report Publish is not enabled.")
+         If PublishFile Is Nothing OrElse PublishFile.Uri Is Nothing Then Throw New InvalidOperationException("The Report Publish has no publish file.")
+         Dim definition As String = If(ReportSource = Global.MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File, IO.File.ReadAllText(ReportFile), ReportText)
+         Dim reporting As New DataReportEngine.Reporting()
+         If Not reporting.LoadReport(definition) Then Throw New InvalidOperationException("The report definition could not be read.")
+         reporting.Build()
+         PublishFile.Text = reporting.GetHTML()
+         PublishFile.LastDate = log.TimeStamp
+         LastPublishedBy = Environment.UserName
+         LastPublishedDate = log.TimeStamp
+         log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Success
+         log.Details = "Published to " & PublishFile.Uri.LocalPath
+      Catch ex As Exception
+         log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error
+         log.Details = ex.Message
+      End Try
+      If PublishLogging Then
+         If Logs Is Nothing Then Logs = New PublishLogs()
+         Logs.Add(log)
+      End If
+      Return log
+   End Function
+
+#End Region
+
 #Region " Necessary Overrides - Report Publishes Collection "
 
    Public Overloads Function SelectByFolder(ByVal e As String) As Boolean

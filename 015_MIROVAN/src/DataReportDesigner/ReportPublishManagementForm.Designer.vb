@@ -37,6 +37,7 @@ Partial Class ReportPublishManagementForm
         Me.mnuViewRefresh = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStrip = New System.Windows.Forms.ToolStrip()
         Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.EditToolStripButton = New System.Windows.Forms.ToolStripButton()
         Me.DeleteToolStripButton = New System.Windows.Forms.ToolStripButton()
         Me.PrintToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
         Me.PublishToolStripButton = New System.Windows.Forms.ToolStripButton()
@@ -97,10 +98,12 @@ Partial Class ReportPublishManagementForm
         '
         'ToolStrip
         '
-        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.DeleteToolStripButton, Me.PrintToolStripSeparator, Me.PublishToolStripButton, Me.FindToolStripSeparator, Me.RefreshToolStripButton, Me.ExitToolStripButton})
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.EditToolStripButton, Me.DeleteToolStripButton, Me.PrintToolStripSeparator, Me.PublishToolStripButton, Me.FindToolStripSeparator, Me.RefreshToolStripButton, Me.ExitToolStripButton})
         Me.ToolStrip.Name = "ToolStrip"
         Me.NewToolStripButton.Name = "NewToolStripButton"
         Me.NewToolStripButton.Text = "New"
+        Me.EditToolStripButton.Name = "EditToolStripButton"
+        Me.EditToolStripButton.Text = "Edit"
         Me.DeleteToolStripButton.Name = "DeleteToolStripButton"
         Me.DeleteToolStripButton.Text = "Delete"
         Me.PrintToolStripSeparator.Name = "PrintToolStripSeparator"

@@ -406,9 +406,22 @@ Public Class ReportPublishManagementForm
     End Sub
 
     Private Sub EditItem()
+        ' The publishing window lists the folder's publishes, checked when enabled; its run keeps
+        ' each one's check as its Publish Enabled and publishes the checked ones.
+        If lsvItems.Items.Count = 0 Then Exit Sub
+        Using frm As New ReportPublishingForm()
+            frm.PublishItems = lsvItems.Items
+            frm.PublishFolder = IO.Path.GetDirectoryName(StorePathName)
+            frm.LoadData()
+            frm.RefreshScreen()
+            frm.ShowDialog(Me)
+        End Using
+        SaveStore()
+        LoadItems()
     End Sub
 
-    Private Sub EditToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EditToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EditToolStripButton.Click
+        EditItem()
     End Sub
 
     Private Sub PropertiesToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -688,32 +701,10 @@ Public Class ReportPublishManagementForm
     End Sub
 
     Private Sub PublishItem()
-        ' Builds the selected publish's report and writes its HTML to the publish file; the run is
-        ' logged (when the publish logs) and the store saved.
+        ' Publishes the selected publish (ReportPublish.Publish) and saves the store.
         If SelectedItem Is Nothing Then Exit Sub
         Dim publish As ReportPublish = DirectCast(SelectedItem.Tag, ReportPublish)
-        Dim log As New PublishLog() With {.GUID = Guid.NewGuid().ToString(), .Name = publish.ReportName, .TimeStamp = Now, .Type = DataReportEngine.PublishFile.PublishTypes.HTML}
-        Try
-            If Not publish.PublishEnabled Then Throw New InvalidOperationException("The Report Publish is not enabled.")
-            If publish.PublishFile Is Nothing OrElse publish.PublishFile.Uri Is Nothing Then Throw New InvalidOperationException("The Report Publish has no publish file.")
-            Dim definition As String = If(publish.ReportSource = Global.MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File, IO.File.ReadAllText(publish.ReportFile), publish.ReportText)
-            Dim reporting As New DataReportEngine.Reporting()
-            If Not reporting.LoadReport(definition) Then Throw New InvalidOperationException("The report definition could not be read.")
-            reporting.Build()
-            publish.PublishFile.Text = reporting.GetHTML()
-            publish.PublishFile.LastDate = log.TimeStamp
-            publish.LastPublishedBy = Environment.UserName
-            publish.LastPublishedDate = log.TimeStamp
-            log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Success
-            log.Details = "Published to " & publish.PublishFile.Uri.LocalPath
-        Catch ex As Exception
-            log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error
-            log.Details = ex.Message
-        End Try
-        If publish.PublishLogging Then
-            If publish.Logs Is Nothing Then publish.Logs = New PublishLogs()
-            publish.Logs.Add(log)
-        End If
+        Dim log As PublishLog = publish.Publish()
         SaveStore()
         Dim index As Integer = SelectedItem.Index
         LoadItems()

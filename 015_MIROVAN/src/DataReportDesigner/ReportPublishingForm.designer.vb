@@ -200,21 +200,6 @@ Partial Class ReportPublishingForm
         resources.ApplyResources(Me.lsvItems, "lsvItems")
         Me.lsvItems.MultiSelect = False
         Me.lsvItems.Name = "lsvItems"
-        Me.lsvItems.OwnerDraw = True
-        Me.lsvItems.ResultsReady = False
-        Me.lsvItems.Results = Nothing
-        Me.lsvItems.ResultsReadOnly = CType(resources.GetObject("lsvItems.ResultsReadOnly"), Boolean())
-        Me.lsvItems.SelectedTableName = Nothing
-        Me.lsvItems.ResultsColumns = CType(resources.GetObject("lsvItems.ResultsColumns"), System.Collections.Generic.List(Of MIROVAN.EnhControls.ReportColumnFormat))
-        Me.lsvItems.ColorColumnHeader = System.Drawing.Color.White
-        Me.lsvItems.ColorGridLine = System.Drawing.Color.FromArgb(CType(CType(205, Byte), Integer), CType(CType(227, Byte), Integer), CType(CType(253, Byte), Integer))
-        Me.lsvItems.ColorOddLines = System.Drawing.Color.White
-        Me.lsvItems.ColorOddText = System.Drawing.Color.FromArgb(CType(CType(75, Byte), Integer), CType(CType(75, Byte), Integer), CType(CType(75, Byte), Integer))
-        Me.lsvItems.ColorEvenLines = System.Drawing.Color.FromArgb(CType(CType(249, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(252, Byte), Integer))
-        Me.lsvItems.ColorEvenText = System.Drawing.Color.FromArgb(CType(CType(88, Byte), Integer), CType(CType(88, Byte), Integer), CType(CType(88, Byte), Integer))
-        Me.lsvItems.ColorSelectBackground = System.Drawing.Color.FromArgb(CType(CType(158, Byte), Integer), CType(CType(183, Byte), Integer), CType(CType(227, Byte), Integer))
-        Me.lsvItems.ColorSelectText = System.Drawing.Color.FromArgb(CType(CType(51, Byte), Integer), CType(CType(51, Byte), Integer), CType(CType(51, Byte), Integer))
-        Me.lsvItems.ResultsRenameDictionary = CType(resources.GetObject("lsvItems.ResultsRenameDictionary"), System.Collections.Generic.Dictionary(Of String, String))
         '
         'btnCancel
         '

@@ -58,6 +58,7 @@ Public Class ReportPublishingForm
     Dim m_PublishEx As Exception
 
     Dim wasError As Boolean = False
+    Dim PublishedCount As Integer
 
     Dim m_PublishFile As DataReportEngine.PublishFile
     Dim m_PublishGUID As String
@@ -241,11 +242,11 @@ Public Class ReportPublishingForm
     End Sub
 
     Private Sub SelectAllItems()
-
+        lsvItems.CheckListItems(True)
     End Sub
 
     Private Sub ClearAllItems()
-
+        lsvItems.CheckListItems(False)
     End Sub
 
     ''' <summary>
@@ -291,7 +292,7 @@ Public Class ReportPublishingForm
         Catch ex As Exception
             ' On failure, any handlers attached before the exception remain attached and
             ' FormLoaded stays False.
-            rptDesigner.LogError(ex)
+            ShowError("The publishing window could not be loaded", ex)
             Exit Sub
         End Try
 
@@ -300,61 +301,107 @@ Public Class ReportPublishingForm
     End Sub
 
     Private Sub LoadItems()
-
+        ' The publishes of the list it is given, each checked when its publish is enabled.
+        lsvItems.View = View.Details
+        lsvItems.Columns.Clear()
+        lsvItems.Columns.Add("Report", 150)
+        lsvItems.Columns.Add("Publish File", 230)
+        lsvItems.Columns.Add("Status", 130)
+        lsvItems.Items.Clear()
+        If PublishItems Is Nothing Then Exit Sub
+        For Each source As ListViewItem In PublishItems
+            Dim publish As ReportPublish = DirectCast(source.Tag, ReportPublish)
+            Dim item As ListViewItem = lsvItems.Items.Add(publish.ReportName)
+            item.Tag = publish
+            item.SubItems.Add(If(publish.PublishFile Is Nothing OrElse publish.PublishFile.Uri Is Nothing, "", publish.PublishFile.Uri.LocalPath))
+            item.SubItems.Add("")
+            item.Checked = publish.PublishEnabled
+        Next
+        lblSelectInfo.Text = String.Format("{0} report publishes", lsvItems.Items.Count)
     End Sub
 
     Public Overloads Sub RefreshScreen()
-
+        LoadItems()
     End Sub
 
-    Private Sub ExecuteToolStripMenuRun_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExecuteToolStripMenuRun_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExecuteToolStripMenuRun.Click
         ' The menu item reuses the button's handler, so both paths share one entry point. The
         ' sender passed on is the menu item, not btnExecute.
         btnExecute_Click(sender, e)
     End Sub
 
-    Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExecute.Click
+        StartPublish()
     End Sub
 
     Private Sub StartPublish()
-
+        ' Each publish keeps its check as Publish Enabled; the checked ones are published on the worker.
+        If IsPublishing OrElse Not FormLoaded Then Exit Sub
+        Dim checkedPublishes As New List(Of ReportPublish)
+        For Each item As ListViewItem In lsvItems.Items
+            Dim publish As ReportPublish = DirectCast(item.Tag, ReportPublish)
+            publish.PublishEnabled = item.Checked
+            item.SubItems(2).Text = If(item.Checked, "Waiting", "")
+            If item.Checked Then checkedPublishes.Add(publish)
+        Next
+        PublishCancel = False
+        CancelRunning = False
+        PublishErrors = False
+        PublishOK = False
+        PublishDo = checkedPublishes.Count > 0
+        If Not PublishDo Then ToolStripStatusLabel1.Text = "No report publish is checked." : Exit Sub
+        PublishedCount = 0
+        ProgressBar1.Maximum = checkedPublishes.Count
+        IsPublishing = True
+        btnExecute.Enabled = False
+        tmrUpdate.Enabled = True
+        bwkPublish.RunWorkerAsync(checkedPublishes)
     End Sub
 
     Private Sub StopPublish()
-
+        ' Each item shows its publish's last run; the store is saved by the publish manager.
+        tmrUpdate.Enabled = False
+        IsPublishing = False
+        btnExecute.Enabled = True
+        For Each item As ListViewItem In lsvItems.Items
+            Dim publish As ReportPublish = DirectCast(item.Tag, ReportPublish)
+            If item.Checked AndAlso publish.Logs IsNot Nothing AndAlso publish.Logs.Count > 0 Then item.SubItems(2).Text = publish.Logs(publish.Logs.Count - 1).Status.ToString()
+        Next
+        PublishOK = Not PublishErrors AndAlso Not PublishCancel
+        ToolStripStatusLabel1.Text = String.Format("Published {0} of {1}{2}", PublishedCount, ProgressBar1.Maximum, If(PublishErrors, ", with errors: " & PublishEx.Message, "."))
     End Sub
 
     Private Sub UpdateProgress()
-
+        ProgressBar1.Value = Math.Min(PublishedCount, ProgressBar1.Maximum)
+        ToolStripStatusLabel1.Text = String.Format("Publishing {0} of {1}", PublishedCount + 1, ProgressBar1.Maximum)
     End Sub
 
-    Private Sub ListContextMenuSelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub ListContextMenuSelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListContextMenuSelectAll.Click
+        SelectAllItems()
     End Sub
 
-    Private Sub ListContextMenuClear_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub ListContextMenuClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListContextMenuClear.Click
+        ClearAllItems()
     End Sub
 
-    Private Sub ToolStripAbort_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub ToolStripAbort_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelToolStripMenuItem1.Click
+        CancelPublish()
     End Sub
 
     Private Sub tmrUpdate_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
-
+        UpdateProgress()
     End Sub
 
     Private Sub bwkPublish_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.EventArgs)
-
+        StopPublish()
     End Sub
 
-    Private Sub ListContextMenuRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub ListContextMenuRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListContextMenuRefresh.Click
+        RefreshScreen()
     End Sub
 
-    Private Sub chkSelectAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub chkSelectAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSelectAll.CheckedChanged
+        If chkSelectAll.Checked Then SelectAllItems() Else ClearAllItems()
     End Sub
 
     Private Sub lsvItems_DrawColumnHeader(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawListViewColumnHeaderEventArgs)
@@ -374,7 +421,15 @@ Public Class ReportPublishingForm
     End Sub
 
     Private Sub bwkPublish_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-
+        For Each publish As ReportPublish In DirectCast(e.Argument, List(Of ReportPublish))
+            If PublishCancel Then Exit For
+            Dim log As PublishLog = publish.Publish()
+            If log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error Then
+                PublishErrors = True
+                PublishEx = New InvalidOperationException(publish.ReportName & ": " & log.Details)
+            End If
+            PublishedCount += 1
+        Next
     End Sub
 End Class
 End Namespace
