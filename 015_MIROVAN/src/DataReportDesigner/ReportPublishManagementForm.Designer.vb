@@ -28,6 +28,7 @@ Partial Class ReportPublishManagementForm
         Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuFileNew = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuFileNewItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileEdit = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuFileDelete = New System.Windows.Forms.ToolStripMenuItem()
         Me._mnuFileItem_3 = New System.Windows.Forms.ToolStripSeparator()
         Me.mnuFilePublish = New System.Windows.Forms.ToolStripMenuItem()
@@ -71,7 +72,7 @@ Partial Class ReportPublishManagementForm
         '
         'mnuFile
         '
-        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileDelete, Me._mnuFileItem_3, Me.mnuFilePublish, Me._mnuFileItem_13, Me.mnuFileExit})
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileEdit, Me.mnuFileDelete, Me._mnuFileItem_3, Me.mnuFilePublish, Me._mnuFileItem_13, Me.mnuFileExit})
         Me.mnuFile.Name = "mnuFile"
         Me.mnuFile.Text = "&File"
         Me.mnuFileNew.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNewItem})
@@ -79,6 +80,8 @@ Partial Class ReportPublishManagementForm
         Me.mnuFileNew.Text = "&New"
         Me.mnuFileNewItem.Name = "mnuFileNewItem"
         Me.mnuFileNewItem.Text = "Report &Publish..."
+        Me.mnuFileEdit.Name = "mnuFileEdit"
+        Me.mnuFileEdit.Text = "&Edit..."
         Me.mnuFileDelete.Name = "mnuFileDelete"
         Me.mnuFileDelete.Text = "&Delete"
         Me._mnuFileItem_3.Name = "_mnuFileItem_3"

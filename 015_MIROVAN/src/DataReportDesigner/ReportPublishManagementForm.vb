@@ -318,7 +318,8 @@ Public Class ReportPublishManagementForm
         DeleteItem()
     End Sub
 
-    Private Sub mnuFileEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuFileEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileEdit.Click
+        EditItem()
     End Sub
 
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
