@@ -28,6 +28,7 @@ Partial Class ReportPublishManagementForm
         Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuFileNew = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuFileNewItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileEdit = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuFileDelete = New System.Windows.Forms.ToolStripMenuItem()
         Me._mnuFileItem_3 = New System.Windows.Forms.ToolStripSeparator()
         Me.mnuFilePublish = New System.Windows.Forms.ToolStripMenuItem()
@@ -37,6 +38,7 @@ Partial Class ReportPublishManagementForm
         Me.mnuViewRefresh = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStrip = New System.Windows.Forms.ToolStrip()
         Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.EditToolStripButton = New System.Windows.Forms.ToolStripButton()
         Me.DeleteToolStripButton = New System.Windows.Forms.ToolStripButton()
         Me.PrintToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
         Me.PublishToolStripButton = New System.Windows.Forms.ToolStripButton()
@@ -70,7 +72,7 @@ Partial Class ReportPublishManagementForm
         '
         'mnuFile
         '
-        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileDelete, Me._mnuFileItem_3, Me.mnuFilePublish, Me._mnuFileItem_13, Me.mnuFileExit})
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileEdit, Me.mnuFileDelete, Me._mnuFileItem_3, Me.mnuFilePublish, Me._mnuFileItem_13, Me.mnuFileExit})
         Me.mnuFile.Name = "mnuFile"
         Me.mnuFile.Text = "&File"
         Me.mnuFileNew.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNewItem})
@@ -78,6 +80,8 @@ Partial Class ReportPublishManagementForm
         Me.mnuFileNew.Text = "&New"
         Me.mnuFileNewItem.Name = "mnuFileNewItem"
         Me.mnuFileNewItem.Text = "Report &Publish..."
+        Me.mnuFileEdit.Name = "mnuFileEdit"
+        Me.mnuFileEdit.Text = "&Edit..."
         Me.mnuFileDelete.Name = "mnuFileDelete"
         Me.mnuFileDelete.Text = "&Delete"
         Me._mnuFileItem_3.Name = "_mnuFileItem_3"
@@ -97,10 +101,12 @@ Partial Class ReportPublishManagementForm
         '
         'ToolStrip
         '
-        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.DeleteToolStripButton, Me.PrintToolStripSeparator, Me.PublishToolStripButton, Me.FindToolStripSeparator, Me.RefreshToolStripButton, Me.ExitToolStripButton})
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.EditToolStripButton, Me.DeleteToolStripButton, Me.PrintToolStripSeparator, Me.PublishToolStripButton, Me.FindToolStripSeparator, Me.RefreshToolStripButton, Me.ExitToolStripButton})
         Me.ToolStrip.Name = "ToolStrip"
         Me.NewToolStripButton.Name = "NewToolStripButton"
         Me.NewToolStripButton.Text = "New"
+        Me.EditToolStripButton.Name = "EditToolStripButton"
+        Me.EditToolStripButton.Text = "Edit"
         Me.DeleteToolStripButton.Name = "DeleteToolStripButton"
         Me.DeleteToolStripButton.Text = "Delete"
         Me.PrintToolStripSeparator.Name = "PrintToolStripSeparator"
