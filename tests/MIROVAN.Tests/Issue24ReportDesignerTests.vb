@@ -105,7 +105,8 @@ Public Class Issue24ReportDesignerTests
     End Sub
 
     ''' <summary>
-    ''' The item tree: new items of each kind go under the selected item; copy and paste, cut,
+    ''' The item tree: new items of each kind go under the selected section or group, or beside
+    ''' another selected item (where the engine builds them); copy and paste, cut,
     ''' delete and move up/down change the report XML, and the first item cannot move up.
     ''' </summary>
     <Fact>
@@ -136,13 +137,13 @@ Public Class Issue24ReportDesignerTests
             designer.mnuCopyToolStripMenuItem.PerformClick()
             designer.trvReport.SelectedNode = root().Nodes(1).Nodes(1)
             designer.mnuPasteToolStripMenuItem.PerformClick()
-            Assert.Equal("Reporting(Report: R,ReportSection: Section1(ReportChart: Chart1,ReportDataTable: DataTable1(ReportChart: Chart1)))", NodeTexts(designer.trvReport.Nodes))
+            Assert.Equal("Reporting(Report: R,ReportSection: Section1(ReportChart: Chart1,ReportDataTable: DataTable1,ReportChart: Chart1))", NodeTexts(designer.trvReport.Nodes))
 
             designer.trvReport.SelectedNode = root().Nodes(1)
             designer.CutTreeContextMenu.PerformClick()
             Assert.Equal("Reporting(Report: R)", NodeTexts(designer.trvReport.Nodes))
             designer.PasteTreeContextMenu.PerformClick()
-            designer.trvReport.SelectedNode = root().Nodes(1).Nodes(1).Nodes(0)
+            designer.trvReport.SelectedNode = root().Nodes(1).Nodes(2)
             designer.mnuDeleteReportItem.PerformClick()
             Assert.Equal("Reporting(Report: R,ReportSection: Section1(ReportChart: Chart1,ReportDataTable: DataTable1))", NodeTexts(designer.trvReport.Nodes))
             Dim xml As New Xml.XmlDocument()

@@ -558,13 +558,17 @@ Partial Public Class ReportDesignerForm
 
     ''' <summary>
     ''' The list a new or pasted item of the given element name goes in: a section in the report's
-    ''' sections, any other item in the items of the selected item. Nothing (with a message) when
-    ''' no section or other item is selected to hold it.
+    ''' sections, any other item in the items of the selected section or group (the engine builds
+    ''' only theirs), or beside another selected item. Nothing (with a message) when no section or
+    ''' other item is selected to hold it.
     ''' </summary>
     Private Function ItemListFor(ByVal elementName As String) As Xml.XmlElement
         Dim root As Xml.XmlElement = m_reportDocument.DocumentElement
         Dim owner As Xml.XmlElement = If(elementName = "ReportSection", root, SelectedElement)
         Dim listName As String = If(elementName = "ReportSection", "ReportSections", "ReportItems")
+        Do While listName = "ReportItems" AndAlso owner IsNot Nothing AndAlso owner IsNot root AndAlso owner.Name <> "ReportSection" AndAlso owner.Name <> "ReportGroup"
+            owner = ParentItem(owner)
+        Loop
         If owner Is Nothing OrElse owner Is root AndAlso listName = "ReportItems" OrElse owner.Name = "Report" AndAlso ParentItem(owner) Is root Then
             ToolStripStatus.Text = "Select a section or another report item to hold the new item."
             Return Nothing
