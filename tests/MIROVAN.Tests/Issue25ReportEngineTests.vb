@@ -69,8 +69,8 @@ Public Class Issue25ReportEngineTests
     End Sub
 
     ''' <summary>
-    ''' A definition that isn't XML is refused and logged; a table the data lacks is logged as
-    ''' missing in the output, while the rest of the report still builds.
+    ''' A definition that isn't XML is refused and logged; a table the data lacks is marked as
+    ''' missing in the output and as an error in the build log, while the rest of the report still builds.
     ''' </summary>
     <Fact>
     Public Sub LoadReport_RefusesBrokenDefinitionAndMarksMissingTable()
@@ -82,6 +82,8 @@ Public Class Issue25ReportEngineTests
         Dim html As String = reporting.GetHTML()
         Assert.Contains("No data table Stock", html)
         Assert.Contains("<td>South</td>", html)
+        Assert.Contains(reporting.Report.Log.Values, Function(i) i.Name = "ReportDataTable" AndAlso i.Status = ReportBuildItem.BuildStatuses.Error AndAlso i.Details.EndsWith("No data table Stock"))
+        Assert.Contains(reporting.Report.Log.Values, Function(i) i.Name = "ReportDataTable" AndAlso i.Status = ReportBuildItem.BuildStatuses.Success)
     End Sub
 
     ''' <summary>

@@ -1124,6 +1124,7 @@ Namespace DataReportEngine
             Dim html As New StringBuilder()
             If container.ReportItems IsNot Nothing Then
                 For Each item As ReportBase In container.ReportItems
+                    Dim start As Integer = html.Length
                     Try
                         If (TypeOf item Is ReportParagraphing AndAlso Not DirectCast(item, ReportParagraphing).RuleToBoolean()) OrElse
                            (TypeOf item Is ReportItem AndAlso Not DirectCast(item, ReportItem).RuleToBoolean()) Then
@@ -1154,6 +1155,12 @@ Namespace DataReportEngine
                             Continue For
                         End If
                         html.Append(Environment.NewLine)
+                        ' An item that writes its error in place of its output (no data table, no image file) is logged as an error.
+                        Dim output As String = html.ToString(start, html.Length - start)
+                        If output.StartsWith("<p class=""ReportError"">") Then
+                            m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Error, "The report item could not be built.", System.Web.HttpUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(output, "<[^>]+>", "")).Trim())
+                            Continue For
+                        End If
                         m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Success, "Report item built.")
                     Catch ex As Exception
                         m_Report.Log.Write(item.GetType().Name, ReportBuildItem.BuildStatuses.Error, "The report item could not be built.", ex.Message)
