@@ -171,6 +171,15 @@ Public Class Issue23IndigoDRDTests
                 Assert.Equal("<Report><Name>Staff</Name></Report>", AppUI.ReportDesigner.ReportXML)
                 AppUI.ReportDesigner.Dispose()
 
+                ' A double-click on a report in the list opens it as well.
+                Dim inner As ListView = list.Controls.OfType(Of ListView)().First()
+                inner.Items(1).Selected = False
+                inner.Items(0).Selected = True
+                inner.FocusedItem = inner.Items(0)
+                GetType(Control).GetMethod("OnMouseDoubleClick", Flags).Invoke(inner, New Object() {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+                Assert.Equal("<Report><Name>Sales</Name></Report>", AppUI.ReportDesigner.ReportXML)
+                AppUI.ReportDesigner.Dispose()
+
                 Global.MIROVAN.DataAssetEngine.DataStore.Open(Global.MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, connection.Replace("Password=mirovan", "Password=wrong"))
                 manager.RefreshToolStripButton.PerformClick()
                 Assert.Equal(0, list.Items.Count)

@@ -278,6 +278,13 @@ Public Class ReportManagementTools
         ShowItemProperties()
     End Sub
 
+    ''' <summary>
+    ''' The list raises ItemActivate for a double-click or Enter on a report (not DoubleClick).
+    ''' </summary>
+    Private Sub lsvItems_ItemActivate(ByVal ID As Integer) Handles lsvItems.ItemActivate
+        ShowItemProperties()
+    End Sub
+
     Private Sub ShowDetailsToolStripButton_Click(sender As Object, e As EventArgs) Handles DetailsIconsToolStripButton.Click
         SetLargeIcons(False)
     End Sub
