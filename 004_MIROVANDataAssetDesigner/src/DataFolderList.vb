@@ -29,7 +29,7 @@ Partial Public Class DataFolderList
 
     Public Event Expand(ByVal lWidth As Integer, ByVal lHeight As Integer)
     Public Event Collapse(ByVal lWidth As Integer, ByVal lHeight As Integer)
-    Public Event Selected()
+    Public Event Selected(ByVal sender As Object, ByVal e As System.EventArgs)
     ''' <summary>
     ''' NodeClick and NodeClicked are separate events. A handler of one never receives the other, so
     ''' a subscriber must pick the form it expects.
@@ -120,6 +120,55 @@ Partial Public Class DataFolderList
         Set(ByVal value As MIROVAN.DataAssetEngine.DataFolder.FolderTypes)
             m_folderType = value
         End Set
+    End Property
+
+    ''' <summary>
+    ''' The dialog options the folder dialogs set on this control (the folder's URI, drag and drop,
+    ''' folder add/explore, property view, the dialog's OK/Cancel buttons, password validation,
+    ''' editing a name, move mode), kept as given.
+    ''' </summary>
+    Public Property CanShowURI As Boolean
+    Public Property EnableDragDrop As Boolean
+    Public Property EnableFolderAdd As Boolean
+    Public Property EnableFolderExplore As Boolean
+    Public Property EnablePropertyView As Boolean
+    Public Property CancelButton As System.Windows.Forms.Button
+    Public Property OKButton As System.Windows.Forms.Button
+    Public Property PasswordValidationEnabled As Boolean
+    Public Property CanUserEditName As Boolean
+    Public Property DataFolderID As Integer
+    Public Property MoveMode As Boolean
+
+    ''' <summary>
+    ''' The type of folders shown by this control (the same as FolderType)
+    ''' </summary>
+    Public Property DataFolderType() As MIROVAN.DataAssetEngine.DataFolder.FolderTypes
+        Get
+            Return m_folderType
+        End Get
+        Set(ByVal value As MIROVAN.DataAssetEngine.DataFolder.FolderTypes)
+            m_folderType = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The nodes of the folder tree
+    ''' </summary>
+    Public ReadOnly Property Nodes() As TreeNodeCollection
+        Get
+            Return FolderTree.Nodes
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The selected nodes (the tree's one selected node, or none)
+    ''' </summary>
+    Public ReadOnly Property SelectedNodes() As List(Of TreeNode)
+        Get
+            Dim nodes As New List(Of TreeNode)
+            If FolderTree.SelectedNode IsNot Nothing Then nodes.Add(FolderTree.SelectedNode)
+            Return nodes
+        End Get
     End Property
 
     ''' <summary>
@@ -517,6 +566,7 @@ Partial Public Class DataFolderList
     ''' casting e to TreeViewEventArgs.
     ''' </summary>
     Private Sub FolderTree_AfterSelect(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FolderTree.AfterSelect
+        RaiseEvent Selected(Me, e)
     End Sub
 
     ''' <summary>

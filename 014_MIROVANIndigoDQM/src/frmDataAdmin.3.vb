@@ -162,6 +162,9 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub HandleEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditToolStripButton.Click, FileEditMenu.Click, TreeContextEditMenu.Click, ToolsQueryDesignerMenu.Click, QueryDesignerToolStripButton.Click
+        ' A chosen report opens in the report dialog.
+        If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataReport AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataReport(DataSourcePropertyGrid.SelectedObject) : Return
+        If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataOutput AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataOutput(DataSourcePropertyGrid.SelectedObject) : Return
         ' The chosen query (a new one when none is chosen), in the query designer.
         Dim designer As New DataQueryDesignerForm
         designer.DataCommand = If(DataCommandQuery, New MIROVAN.DataAssetEngine.DataCommandQuery)
@@ -228,6 +231,8 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub HandleStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExecuteQueryToolStripButton.Click, DataExecuteMenu.Click, TreeContextExecuteMenu.Click, ExecuteRunMenu.Click
+        ' A chosen execution plan runs with its progress window.
+        If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataExecutionPlan Then RunDataExecutionPlan(DataSourcePropertyGrid.SelectedObject) : Return
         ' The query box's text runs as the current query (a new one when none is chosen), on the
         ' chosen data source; the results fill the pages, an error goes to the Messages page.
         SetDataCommandQuery()
@@ -439,7 +444,16 @@ Partial Public Class frmDataAdmin
     Private Sub HandleGridRowEnter2(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub ApplyLayout()
+    Friend Sub ApplyLayout()
+        ' The reporting view puts the reports tree and the Report page in front.
+        Me.Text = If(ReportingView, "Indigo DQM - Reporting View", "Indigo DQM - Data Administration")
+        ViewReportingModeMenu.Checked = ReportingView
+        ReportingViewToolStripButton.Checked = ReportingView
+        ConfigureDataViews()
+        If Not ReportingView Then Return
+        ExplorerTabControl.SelectedTab = DataReportsTabPage
+        OutputTabControl.SelectedTab = DataViewTabPage
+        ResultsTabControl.SelectedTab = DataReportTabPage
     End Sub
 
     Private Sub HandleProgressUpdate(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -407,10 +407,88 @@ Public Class ReportPublish
 #Region " Overrides - report publishes "
 
    Protected Overrides Sub GetRowDataItems()
+      Items("ID") = ID
+      Items("GUID") = GUID
+      Items("FolderGUID") = FolderGUID
+      Items("ReportName") = ReportName
+      Items("Description") = Description
+      Items("Reference") = Reference
+      Items("Notes") = Notes
+      Items("ReportSource") = ReportSource
+      Items("ReportFile") = ReportFile
+      Items("ReportText") = ReportText
+      Items("PublishOrder") = PublishOrder
+      Items("PublishEnabled") = PublishEnabled
+      Items("PublishLogging") = PublishLogging
+      Items("PublishLocation") = PublishLocation
+      Items("PublishFileName") = If(PublishFile Is Nothing OrElse PublishFile.Uri Is Nothing, Nothing, PublishFile.Uri.LocalPath)
+      Items("PublishType") = If(PublishFile Is Nothing, DataReportEngine.PublishFile.PublishTypes.None, PublishFile.Type)
+      Items("CreatedBy") = CreatedBy
+      Items("ModifiedBy") = ModifiedBy
+      Items("CreatedDate") = CreatedDate
+      Items("ModifiedDate") = ModifiedDate
+      Items("LastPublishedBy") = LastPublishedBy
+      Items("LastPublishedDate") = LastPublishedDate
    End Sub
 
    Protected Overrides Sub SetRowDataItems()
+      ID = GetRowDataValue("ID", ID)
+      GUID = GetRowDataValue("GUID", GUID)
+      FolderGUID = GetRowDataValue("FolderGUID", FolderGUID)
+      ReportName = GetRowDataValue("ReportName", ReportName)
+      Description = GetRowDataValue("Description", Description)
+      Reference = GetRowDataValue("Reference", Reference)
+      Notes = GetRowDataValue("Notes", Notes)
+      ReportSource = CType(GetRowDataValue("ReportSource", CInt(ReportSource)), Global.MIROVAN.DataAssetEngine.DataStore.ResourceSources)
+      ReportFile = GetRowDataValue("ReportFile", ReportFile)
+      ReportText = GetRowDataValue("ReportText", ReportText)
+      PublishOrder = GetRowDataValue("PublishOrder", PublishOrder)
+      PublishEnabled = GetRowDataValue("PublishEnabled", PublishEnabled)
+      PublishLogging = GetRowDataValue("PublishLogging", PublishLogging)
+      PublishLocation = CType(GetRowDataValue("PublishLocation", CInt(PublishLocation)), PublishLocations)
+      Dim fileName As String = GetRowDataValue(Of String)("PublishFileName", Nothing)
+      If fileName IsNot Nothing Then PublishFile = New DataReportEngine.PublishFile(New Uri(fileName)) With {.Type = CType(GetRowDataValue("PublishType", 0), DataReportEngine.PublishFile.PublishTypes)}
+      CreatedBy = GetRowDataValue("CreatedBy", CreatedBy)
+      ModifiedBy = GetRowDataValue("ModifiedBy", ModifiedBy)
+      CreatedDate = GetRowDataValue("CreatedDate", CreatedDate)
+      ModifiedDate = GetRowDataValue("ModifiedDate", ModifiedDate)
+      LastPublishedBy = GetRowDataValue("LastPublishedBy", LastPublishedBy)
+      LastPublishedDate = GetRowDataValue("LastPublishedDate", LastPublishedDate)
    End Sub
+
+#End Region
+
+#Region " Publishing - report publish "
+
+   ''' <summary>
+   ''' Builds the report (its shared file or embedded text) and writes its HTML to the publish file;
+   ''' the run's log, added to Logs when the publish logs, is returned (an error run says why).
+   ''' </summary>
+   Public Function Publish() As PublishLog
+      Dim log As New PublishLog() With {.GUID = System.Guid.NewGuid().ToString(), .Name = ReportName, .TimeStamp = Now, .Type = DataReportEngine.PublishFile.PublishTypes.HTML}
+      Try
+         If Not PublishEnabled Then Throw New InvalidOperationException("The Report Publish is not enabled.")
+         If PublishFile Is Nothing OrElse PublishFile.Uri Is Nothing Then Throw New InvalidOperationException("The Report Publish has no publish file.")
+         Dim definition As String = If(ReportSource = Global.MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File, IO.File.ReadAllText(ReportFile), ReportText)
+         Dim reporting As New DataReportEngine.Reporting()
+         If Not reporting.LoadReport(definition) Then Throw New InvalidOperationException("The report definition could not be read.")
+         reporting.Build()
+         PublishFile.Text = reporting.GetHTML()
+         PublishFile.LastDate = log.TimeStamp
+         LastPublishedBy = Environment.UserName
+         LastPublishedDate = log.TimeStamp
+         log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Success
+         log.Details = "Published to " & PublishFile.Uri.LocalPath
+      Catch ex As Exception
+         log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error
+         log.Details = ex.Message
+      End Try
+      If PublishLogging Then
+         If Logs Is Nothing Then Logs = New PublishLogs()
+         Logs.Add(log)
+      End If
+      Return log
+   End Function
 
 #End Region
 
