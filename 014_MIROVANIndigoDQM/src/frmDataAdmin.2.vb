@@ -446,6 +446,29 @@ Partial Public Class frmDataAdmin
         RefreshData()
     End Sub
 
+    Private Sub NewDataExecutionPlan_Click(sender As Object, e As System.EventArgs) Handles FileNewDataExecutionPlanMenu.Click, NewExecutionMenu.Click
+        ShowDataExecutionPlan(New MIROVAN.DataAssetEngine.DataExecutionPlan)
+    End Sub
+
+    ''' <summary>
+    ''' The plan window on a plan; on OK the edited plan takes the plan's place in the store (a new
+    ''' one joins it), and the store's plans and the plan's outputs are saved.
+    ''' </summary>
+    Public Sub ShowDataExecutionPlan(ByVal plan As MIROVAN.DataAssetEngine.DataExecutionPlan)
+        Dim edited As MIROVAN.DataAssetEngine.DataExecutionPlan
+        Using dialog As New frmDataExecutionPlan
+            dialog.DataExecutionPlan = plan
+            dialog.LoadData()
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            edited = dialog.DataExecutionPlan
+        End Using
+        Dim index As Integer = DataAssetStore.DataExecutionPlans.IndexOf(plan)
+        If index >= 0 Then DataAssetStore.DataExecutionPlans(index) = edited Else DataAssetStore.DataExecutionPlans.Add(edited)
+        DataAssetStore.SaveDataExecutionPlans()
+        edited.SaveDataOutputs()
+        RefreshData()
+    End Sub
+
     ''' <summary>
     ''' The folder type of the explorer's open tree.
     ''' </summary>

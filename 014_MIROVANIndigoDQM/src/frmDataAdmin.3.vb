@@ -165,6 +165,7 @@ Partial Public Class frmDataAdmin
         ' A chosen report opens in the report dialog.
         If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataReport AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataReport(DataSourcePropertyGrid.SelectedObject) : Return
         If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataOutput AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataOutput(DataSourcePropertyGrid.SelectedObject) : Return
+        If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataExecutionPlan AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataExecutionPlan(DataSourcePropertyGrid.SelectedObject) : Return
         ' The chosen query (a new one when none is chosen), in the query designer.
         Dim designer As New DataQueryDesignerForm
         designer.DataCommand = If(DataCommandQuery, New MIROVAN.DataAssetEngine.DataCommandQuery)

@@ -84,35 +84,35 @@ Partial Public Class frmDataExecutionPlan
     Public Property DataExecutionPlanID() As Integer
         Get
             ' This reads through DataExecutionPlan, so it throws if no working copy exists.
-            Return Me.DataExecutionPlan.IntKey
+            Return Me.DataExecutionPlan.ID
         End Get
         Set(ByVal value As Integer)
-            Me.DataExecutionPlan.IntKey = value
+            Me.DataExecutionPlan.ID = value
         End Set
     End Property
 
     Public Property DataExecutionPlanGUID() As String
         Get
             ' This throws if no working copy exists.
-            Return Me.DataExecutionPlan.ObjectID.ToString
+            Return Me.DataExecutionPlan.GUID
         End Get
         Set(ByVal value As String)
             '   Converted test for null to use TypeOf().Is instead of a "Try... Catch"
             If value Is Nothing Then
             ElseIf TypeOf value Is System.String Then
                 Dim x As Guid
-                Dim xValid As Boolean = Guid.TryParse(value, x)
+                Dim xValid As Boolean = System.Guid.TryParse(value, x)
                 If xValid Then
                     '   Then convert value.
-                    Me.DataExecutionPlan.ObjectID = x
+                    Me.DataExecutionPlan.GUID = x.ToString
                 Else
-                    ' A string that is not a valid Guid clears ObjectID rather than keeping the
+                    ' A string that is not a valid Guid clears GUID rather than keeping the
                     ' previous value.
-                    Me.DataExecutionPlan.ObjectID = Nothing
+                    Me.DataExecutionPlan.GUID = Nothing
 
                 End If
             Else
-                Me.DataExecutionPlan.ObjectID = Nothing
+                Me.DataExecutionPlan.GUID = Nothing
 
             End If
         End Set
@@ -123,8 +123,8 @@ Partial Public Class frmDataExecutionPlan
             Return Me.CurrentDataExecutionPlanCopy
         End Get
         Set(ByVal value As DataAssetEngine.DataExecutionPlan)
-            ' This stores into a different field from the one the getter reads, so assigning a
-            ' plan does not change what is read back.
+            ' This stores the plan given; the getter reads the working copy that LoadData makes
+            ' of it, so assigning a plan does not change what is read back until LoadData.
             Me.DataExecutionPlanCopy = value
         End Set
     End Property
@@ -234,16 +234,6 @@ Partial Public Class frmDataExecutionPlan
         ' This call is required by the designer.
         InitializeComponent()
 
-        ' A failure while subscribing is swallowed, so the form still constructs but may miss
-        ' routing or data-update notifications.
-        Try
-            ' Add any initialization after the InitializeComponent() call.
-            AddHandler DataConnect.Documents.ContentPanel.GotoMDINewDocumentEvent, AddressOf Me.RouteMessage
-            AddHandler DataConnect.Documents.ContentPanel.DataUpdateEvent, AddressOf Me.My_DataUpdate
-        Catch ex As Exception
-        Finally
-
-        End Try
 
     End Sub
 
@@ -275,10 +265,35 @@ Partial Public Class frmDataExecutionPlan
 
 #Region "  Menu & Form Events  "
 
-    Private Sub OnDataOutputsAddClick(e As Object, ac As EventArgs)
+    Private Sub OnDataOutputsAddClick(e As Object, ac As EventArgs) Handles DataOutputsAddContextMenu.Click
+        ' The outputs chosen in the select window join the plan's outputs.
+        Using dialog As New frmSelectDataOutputs
+            Dim chosen As IEnumerable = Nothing
+            ' The select window drops its selection once closed, so it is read while it closes.
+            AddHandler dialog.FormClosing, Sub() chosen = dialog.SelectedItems
+            Me.LastScreen = dialog
+            If dialog.ShowDialog(Me) = DialogResult.OK AndAlso chosen IsNot Nothing Then
+                For Each output As DataOutput In chosen
+                    Me.ucDataCommandsGrid.AddDataOutput(output)
+                Next
+                Me.CheckChanged()
+            End If
+            Me.LastScreen = Nothing
+        End Using
     End Sub
 
-    Private Sub OnDataCommandsAddClick(e As Object, ac As EventArgs)
+    Private Sub OnDataCommandsAddClick(e As Object, ac As EventArgs) Handles DataCommandsAddContextMenu.Click
+        ' The queries chosen in the select window join the plan's queries.
+        Using dialog As New frmSelectDataQueries
+            Me.LastScreen = dialog
+            If dialog.ShowDialog(Me) = DialogResult.OK AndAlso dialog.SelectedItems IsNot Nothing Then
+                For Each query As DataCommandQuery In dialog.SelectedItems
+                    Me.ListView1.Items.Add(New ListViewItem(query.QueryName) With {.Tag = query})
+                Next
+                Me.CheckChanged()
+            End If
+            Me.LastScreen = Nothing
+        End Using
     End Sub
 
     Private Sub OnDataOutputsEditClick(e As Object, ac As EventArgs)
@@ -328,6 +343,7 @@ Partial Public Class frmDataExecutionPlan
 #Region "  Screen - Private & Public  "
 
     Private Sub ValidateInputs()
+        If Me.txtName.Text.Trim = "" Then MessageBox.Show("Please enter a name for the Data Execution Plan.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
 
     Private Sub UpdateButtons()
@@ -337,9 +353,18 @@ Partial Public Class frmDataExecutionPlan
     End Sub
 
     Private Sub BindDataOutputs()
+        Me.ucDataCommandsGrid.PopulateDataOutputGrid()
     End Sub
 
     Private Sub BindDataCommands()
+        ' The plan's items, in their order, name queries of its own list or else of the store.
+        Me.ListView1.Items.Clear()
+        If Me.DataExecutionPlan Is Nothing Then Exit Sub
+        Dim queries As IEnumerable = If(CType(Me.DataExecutionPlan.DataCommandQueries, IEnumerable), AppData.DataAssetStore.DataCommandQueries)
+        For Each item As DataExecutionPlanItem In Me.DataExecutionPlan.PlanItems.Cast(Of DataExecutionPlanItem).OrderBy(Function(i) i.ExecutionOrder)
+            Dim query As DataCommandQuery = queries.Cast(Of DataCommandQuery).FirstOrDefault(Function(q) q.GUID = item.DataCommandQueryGUID)
+            If query IsNot Nothing Then Me.ListView1.Items.Add(New ListViewItem(query.QueryName) With {.Tag = query})
+        Next
     End Sub
 
     Private Sub ResetExecutionState()
@@ -348,9 +373,9 @@ Partial Public Class frmDataExecutionPlan
     Public Sub LoadData()
         Try
             ' Reloading starts by discarding the working copy. The reload then rebuilds it from
-            ' DataExecutionPlan.
+            ' the plan given to DataExecutionPlan.
             Me.CurrentDataExecutionPlanCopy = Nothing
-            Me.CurrentDataExecutionPlanCopy = ObjectCopier.Clone(Me.DataExecutionPlan)
+            Me.CurrentDataExecutionPlanCopy = ObjectCopier.Clone(Me.DataExecutionPlanCopy)
 
             ' Query selections from a previous load are dropped.
             Me.SelectedDataCommandQueries = Nothing
@@ -521,6 +546,165 @@ Partial Public Class frmDataExecutionPlan
 
     Private Sub OnScheduleRemoved(e As DataAssetEngine.DataScheduleBase)
     End Sub
+
+#End Region
+
+#Region "  Members the screen drives  "
+
+    Private mGUID As String
+    Public Property GUID() As String
+        Get
+            Return Me.mGUID
+        End Get
+        Set(ByVal value As String)
+            Me.mGUID = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The select window open over this one, if any.
+    ''' </summary>
+    Private LastScreen As System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' The plan given to DataExecutionPlan, and the working copy that LoadData makes of it.
+    ''' </summary>
+    Private DataExecutionPlanCopy As DataAssetEngine.DataExecutionPlan
+    Private CurrentDataExecutionPlanCopy As DataAssetEngine.DataExecutionPlan
+
+    Private InProcessUpdate As Boolean
+    Private InDesignMode As Boolean
+    Private TimedExecutionSchedule As DataAssetEngine.DataScheduleBase
+
+    Public Enum DataExecutionPlanEditModeTypeEnum
+        All = 0
+        DataCommand = 1
+        DataCommandQuery = 2
+    End Enum
+
+    Public Property DataExecutionPlanEditMode As DataExecutionPlanEditModeTypeEnum = DataExecutionPlanEditModeTypeEnum.All
+
+    Private Sub ToggleDataCommandsMoveCommands(ByVal enabled As Boolean)
+        Me.DataCommandsMoveTopContextMenu.Enabled = enabled
+        Me.DataCommandsMoveBottomContextMenu.Enabled = enabled
+    End Sub
+
+    Private Sub ToggleDataOutputsMoveItems(ByVal enabled As Boolean)
+        Me.DataOutputsEditContextMenu.Enabled = enabled
+    End Sub
+
+    Private Sub ToggleDataCommandSpecificItems(ByVal enabled As Boolean)
+        Me.DataCommandsEditContextMenu.Enabled = enabled
+    End Sub
+
+    ''' <summary>
+    ''' Shows the plan's name, timeout, queries and outputs.
+    ''' </summary>
+    Private Sub PopulateDataExecutionPlanProviderComboBox()
+        If Me.DataExecutionPlan Is Nothing Then Exit Sub
+        Me.txtName.Text = Me.DataExecutionPlan.PlanName
+        If Me.DataExecutionPlan.CommandTimeout > 0 Then Me.cboCommandTimeout.Text = CStr(Me.DataExecutionPlan.CommandTimeout)
+        Me.BindDataCommands()
+        Me.BindDataOutputs()
+    End Sub
+
+    Private Sub GotoLastView()
+        Me.ActiveControl = Me.txtName
+    End Sub
+
+    ''' <summary>
+    ''' The plan's queries, in the list's order, become its items.
+    ''' </summary>
+    Private Sub SaveScreen()
+        Dim items As New DataExecutionPlanItems(Me.DataExecutionPlan)
+        For Each row As ListViewItem In Me.ListView1.Items
+            items.Add(New DataExecutionPlanItem(DirectCast(row.Tag, DataCommandQuery).GUID) With {.ExecutionOrder = row.Index, .IsEnabled = True})
+        Next
+        Me.DataExecutionPlan.PlanItems = items
+    End Sub
+
+    ''' <summary>
+    ''' The plan's queries and outputs, in the lists' order.
+    ''' </summary>
+    Private Sub SaveGridScreen()
+        Me.SaveScreen()
+        Me.ucDataCommandsGrid.SaveDataOutputGrid(Me.DataExecutionPlan)
+    End Sub
+
+    Private Sub SetProperties(ByVal plan As DataAssetEngine.DataExecutionPlan)
+        plan.PlanName = Me.txtName.Text.Trim
+        plan.Description = Me.ucAssetDescription.Value
+        If IsNumeric(Me.cboCommandTimeout.Text) Then plan.CommandTimeout = CInt(Me.cboCommandTimeout.Text)
+    End Sub
+
+    Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
+        ' A plan needs a name; without one the window stays open.
+        Me.ValidateInputs()
+        If Me.txtName.Text.Trim = "" Then Exit Sub
+        Me.SaveData()
+        If Me.HasSaved Then Me.DialogResult = DialogResult.OK
+    End Sub
+
+    ''' <summary>
+    ''' Copies a plan for editing: a new plan object holding the same values.
+    ''' </summary>
+    Private NotInheritable Class ObjectCopier
+        Public Shared Function Clone(ByVal plan As DataAssetEngine.DataExecutionPlan) As DataAssetEngine.DataExecutionPlan
+            Return DirectCast(MIROVAN.UtilityLibrary.EngineClassBase.Clone(plan), DataAssetEngine.DataExecutionPlan)
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The plan's description box.
+    ''' </summary>
+    Friend Class AssetDescriptionBox
+        Inherits System.Windows.Forms.TextBox
+
+        Public Property GridNameSpace As String
+        Public Property GridName As String
+
+        Public Property Value As String
+            Get
+                Return Me.Text
+            End Get
+            Set(ByVal value As String)
+                Me.Text = value
+            End Set
+        End Property
+    End Class
+
+    ''' <summary>
+    ''' The plan's outputs, each row holding its DataOutput.
+    ''' </summary>
+    Friend Class DataOutputGrid
+        Inherits System.Windows.Forms.ListView
+
+        ''' <summary>
+        ''' Lists the outputs of the plan's output items (read from its data folder the first time).
+        ''' </summary>
+        Public Sub PopulateDataOutputGrid()
+            Me.Items.Clear()
+            Dim plan As DataAssetEngine.DataExecutionPlan = DirectCast(Me.FindForm(), frmDataExecutionPlan).DataExecutionPlan
+            If plan Is Nothing Then Exit Sub
+            If plan.DataOutputItems Is Nothing Then plan.LoadDataOutputs()
+            For Each item As DataOutputItem In plan.DataOutputItems.Cast(Of DataOutputItem).OrderBy(Function(i) i.ExecutionOrder)
+                Dim output As DataOutput = AppData.DataAssetStore.DataOutputs.Cast(Of DataOutput).FirstOrDefault(Function(o) o.GUID = item.DataOutputGUID)
+                If output IsNot Nothing Then Me.AddDataOutput(output)
+            Next
+        End Sub
+
+        Public Sub AddDataOutput(ByVal output As DataOutput)
+            Me.Items.Add(New ListViewItem(output.OutputName) With {.Tag = output})
+        End Sub
+
+        Public Sub SaveDataOutputGrid(ByVal plan As DataAssetEngine.DataExecutionPlan)
+            Dim items As New DataOutputItems(plan)
+            For Each row As ListViewItem In Me.Items
+                items.Add(New DataOutputItem(DirectCast(row.Tag, DataOutput).GUID) With {.ExecutionOrder = row.Index})
+            Next
+            plan.DataOutputItems = items
+        End Sub
+    End Class
 
 #End Region
 

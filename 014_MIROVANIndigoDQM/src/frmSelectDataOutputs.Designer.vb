@@ -143,7 +143,6 @@ Partial Class frmSelectDataOutputs
         Me.lsvItems.Margin = New System.Windows.Forms.Padding(4)
         Me.lsvItems.MultiSelect = False
         Me.lsvItems.Name = "lsvItems"
-        Me.lsvItems.SortColumn = CType(resources.GetObject("lsvItems.SortColumn"), System.Collections.IComparer)
         Me.lsvItems.Size = New System.Drawing.Size(510, 645)
         Me.lsvItems.TabIndex = 6
         Me.lsvItems.View = System.Windows.Forms.View.Details
@@ -173,32 +172,7 @@ Partial Class frmSelectDataOutputs
         'SmallIcons
         '
         Me.SmallIcons.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
-        Me.SmallIcons.ImageStream = CType(resources.GetObject("SmallIcons.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.SmallIcons.TransparentColor = System.Drawing.Color.Transparent
-        Me.SmallIcons.Images.SetKeyName(0, "error.ico")
-        Me.SmallIcons.Images.SetKeyName(1, "connect.png")
-        Me.SmallIcons.Images.SetKeyName(2, "disconnect.png")
-        Me.SmallIcons.Images.SetKeyName(3, "content04.png")
-        Me.SmallIcons.Images.SetKeyName(4, "content02.png")
-        Me.SmallIcons.Images.SetKeyName(5, "refresh.png")
-        Me.SmallIcons.Images.SetKeyName(6, "approved.png")
-        Me.SmallIcons.Images.SetKeyName(7, "connect2.ico")
-        Me.SmallIcons.Images.SetKeyName(8, "disconnect2.ico")
-        Me.SmallIcons.Images.SetKeyName(9, "registry_search.ico")
-        Me.SmallIcons.Images.SetKeyName(10, "dataasset.ico")
-        Me.SmallIcons.Images.SetKeyName(11, "no_######.ico")
-        Me.SmallIcons.Images.SetKeyName(12, "online.ico")
-        Me.SmallIcons.Images.SetKeyName(13, "offline.ico")
-        Me.SmallIcons.Images.SetKeyName(14, "history.ico")
-        Me.SmallIcons.Images.SetKeyName(15, "no_######.ico")
-        Me.SmallIcons.Images.SetKeyName(16, "no_######.ico")
-        Me.SmallIcons.Images.SetKeyName(17, "key.png")
-        Me.SmallIcons.Images.SetKeyName(18, "expand.png")
-        Me.SmallIcons.Images.SetKeyName(19, "collapse.png")
-        Me.SmallIcons.Images.SetKeyName(20, "new_report.ico")
-        Me.SmallIcons.Images.SetKeyName(21, "report.ico")
-        Me.SmallIcons.Images.SetKeyName(22, "owner.ico")
-        Me.SmallIcons.Images.SetKeyName(23, "analytics.png")
         '
         'ListContextMenu
         '

@@ -50,7 +50,6 @@ Public Class frmSelectDataOutputs
 #End Region
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        MIROVAN.ControlExtensions.dockPanelFormControl(Me)
         Me.Close()
     End Sub
 
@@ -78,7 +77,9 @@ Public Class frmSelectDataOutputs
     Private Sub frmSelectDataOutputs_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'OUT: check the startup connection object
-        If IsNothing(gCn) Then
+        Me.mDataStore = AppData.DataAssetStore
+        If Me.lsvItems.Columns.Count = 0 Then Me.lsvItems.Columns.Add("Name", 300)
+        If IsNothing(Me.mDataStore) Then
             MessageBox.Show("Startup Connection Object is invalid, application will now shutdown!", "Critical Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' Application.Exit does not end this method, so the lines below still run before
             ' shutdown.
@@ -125,7 +126,7 @@ Public Class frmSelectDataOutputs
                args(0) = mDataStore
 
                'OUT: return value from search method
-               Return gCurrentSession.SearchConfig.SearchDatastore.Search( _
+               Return SearchDatastore( _
                                                                                 args, _
                                                                                 name, _
                                                                                 ref, _
@@ -190,7 +191,37 @@ Public Class frmSelectDataOutputs
     End Function
 
     Private Sub AddSearchResult(ByVal ObjectToSearch As DataAssetEngine.DataOutput)
+        Me.AddListViewItem(ObjectToSearch, New ListViewItem(ObjectToSearch.OutputName) With {.Tag = ObjectToSearch})
+    End Sub
 
+    ''' <summary>
+    ''' Runs the search and shows how long it took.
+    ''' </summary>
+    Private Function mTimedMethod(ByVal method As Func(Of List(Of Object))) As List(Of Object)
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Dim result As List(Of Object) = method()
+        Me.Text = "Select Data Outputs (" & watch.ElapsedMilliseconds & " ms)"
+        Return result
+    End Function
+
+    ''' <summary>
+    ''' The store's outputs whose name and/or reference hold the given text (an empty text is no
+    ''' condition); Nothing when none fits.
+    ''' </summary>
+    Private Function SearchDatastore(ByVal args() As Object, ByVal name As String, ByVal ref As String, ByVal searchAnd As Boolean, ByVal searchOr As Boolean, ByVal caseSensitive As Boolean, ByVal partialMatch As Boolean) As List(Of Object)
+        Dim fits As Func(Of String, String, Boolean) = Function(value, text) Not String.IsNullOrEmpty(text) AndAlso If(partialMatch, InStr(value, text, If(caseSensitive, CompareMethod.Binary, CompareMethod.Text)) > 0, String.Equals(value, text, If(caseSensitive, StringComparison.Ordinal, StringComparison.OrdinalIgnoreCase)))
+        Dim found As New List(Of Object)
+        For Each output As DataAssetEngine.DataOutput In DirectCast(args(0), DataAssetEngine.DataStore).DataOutputs
+            Dim byName As Boolean = fits(output.OutputName, name), byReference As Boolean = fits(output.Reference, ref)
+            If If(searchAnd AndAlso Not searchOr, (byName OrElse String.IsNullOrEmpty(name)) AndAlso (byReference OrElse String.IsNullOrEmpty(ref)), byName OrElse byReference) Then found.Add(output)
+        Next
+        Return If(found.Count = 0, Nothing, found)
+    End Function
+
+    Private Sub InvertSelectedItemsInListview(ByVal list As MIROVAN.EnhControls.EnhListView)
+        For Each item As ListViewItem In list.Items
+            item.Selected = Not item.Selected
+        Next
     End Sub
 
     ''' <summary>
@@ -329,8 +360,11 @@ Public Class frmSelectDataOutputs
 
     End Sub
 
-    Private Sub SelectListContextMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectListContextMenuItem.Click
-
+    Private Sub SelectListContextMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectListContextMenuItem.Click, btnSelect.Click
+        ' The chosen outputs are handed back through SelectedItems.
+        If Me.lsvItems.SelectedItems.Count = 0 Then Exit Sub
+        Me.mEnumerator = Me.lsvItems.SelectedItems.Cast(Of ListViewItem).Select(Function(i) DirectCast(i.Tag, DataAssetEngine.DataOutput)).ToArray
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectAllToolStripMenuItem.Click

@@ -198,12 +198,10 @@ Partial Class frmSelectDataQueries
         Me.lsvItems.Activation = System.Windows.Forms.ItemActivation.OneClick
         Me.lsvItems.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lsvItems.BorderWidth = 1
         Me.lsvItems.FullRowSelect = True
         Me.lsvItems.HideSelection = False
         Me.lsvItems.Location = New System.Drawing.Point(8, 96)
         Me.lsvItems.Name = "lsvItems"
-        Me.lsvItems.ShowGlyph = True
         Me.lsvItems.Size = New System.Drawing.Size(446, 248)
         Me.lsvItems.TabIndex = 40
         Me.lsvItems.UseCompatibleStateImageBehavior = False
@@ -217,7 +215,6 @@ Partial Class frmSelectDataQueries
         Me.StatusBarStrip.Size = New System.Drawing.Size(464, 24)
         Me.StatusBarStrip.TabIndex = 502
         Me.StatusBarStrip.Text = "sbStatusBar"
-        Me.StatusBarStrip.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'ItemsToolStripStatusLabel
         '
@@ -235,27 +232,7 @@ Partial Class frmSelectDataQueries
         '
         'SmallIcons
         '
-        Me.SmallIcons.ImageStream = CType(resources.GetObject("SmallIcons.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.SmallIcons.TransparentColor = System.Drawing.Color.Gray
-        Me.SmallIcons.Images.SetKeyName(0, "")
-        Me.SmallIcons.Images.SetKeyName(1, "")
-        Me.SmallIcons.Images.SetKeyName(2, "")
-        Me.SmallIcons.Images.SetKeyName(3, "")
-        Me.SmallIcons.Images.SetKeyName(4, "")
-        Me.SmallIcons.Images.SetKeyName(5, "")
-        Me.SmallIcons.Images.SetKeyName(6, "folder.bmp")
-        Me.SmallIcons.Images.SetKeyName(7, "closedfolder.bmp")
-        Me.SmallIcons.Images.SetKeyName(8, "openfolder.bmp")
-        Me.SmallIcons.Images.SetKeyName(9, "")
-        Me.SmallIcons.Images.SetKeyName(10, "")
-        Me.SmallIcons.Images.SetKeyName(11, "")
-        Me.SmallIcons.Images.SetKeyName(12, "")
-        Me.SmallIcons.Images.SetKeyName(13, "")
-        Me.SmallIcons.Images.SetKeyName(14, "")
-        Me.SmallIcons.Images.SetKeyName(15, "")
-        Me.SmallIcons.Images.SetKeyName(16, "")
-        Me.SmallIcons.Images.SetKeyName(17, "")
-        Me.SmallIcons.Images.SetKeyName(18, "")
         '
         'ListContextMenu
         '

@@ -42,10 +42,13 @@ Public Class frmSelectDataQueries
         lsvItems.View = View.Details
 
         'Display active data store name.
-        If Engine.ActiveStore Is Nothing = False Then
+        If AppData.DataAssetStore Is Nothing = False Then
             ' With no active store, the label keeps its single-space text.
-            StoreNameToolStripStatusLabel.Text = "Store: " & Engine.ActiveStore.Path
+            StoreNameToolStripStatusLabel.Text = "Store: " & AppData.DataAssetStore.GetDataName()
         End If
+        dsActiveStore = AppData.DataAssetStore
+        SetupDisplay()
+        PopulateQueriesList()
     End Sub
 
     Private Sub PopulateQueriesList()
@@ -57,7 +60,7 @@ Public Class frmSelectDataQueries
 
         ' The store is read from Engine at each search, not from dsActiveStore, so a store change
         ' between searches is picked up.
-        Dim dsStore As DataAssetEngine.DataStore = Engine.ActiveStore
+        Dim dsStore As DataAssetEngine.DataStore = AppData.DataAssetStore
 
         If txtName.Text = "" Then
             mstrCrit = ""
@@ -72,8 +75,7 @@ Public Class frmSelectDataQueries
 
         ' The name criterion gets a trailing "*" only when wildcards are on and the name box is
         ' not empty, so "Sales" becomes "Sales*" and an empty box stays "".
-        FillQueriesList(dsStore.DataCommandQueries(lblSearchName.Text, mstrCrit,
-                                                    txtReference.Text, txtDate.Text, txtExecutedBy.Text))
+        FillQueriesList(dsStore.DataCommandQueries, mstrCrit)
 
 
         'Remember selected items
@@ -86,7 +88,7 @@ Public Class frmSelectDataQueries
             ' Each element is converted to DataCommandQuery here, so an element of any other type
             ' throws InvalidCastException.
             For Each dc In CType(SelectedItems, Collections.IEnumerable)
-                selectedNames(count) = dc.Name
+                selectedNames(count) = dc.QueryName
                 count = count + 1
             Next
 
@@ -129,7 +131,7 @@ Public Class frmSelectDataQueries
     Private Sub InsertTreeQueryRow(ByVal FromQuery As DataCommandQuery)
         Dim rowRec As ListViewItem
 
-        sysBlankRow(rowRec, Me.lsvItems, False)
+        rowRec = Me.lsvItems.Items.Add("")
 
         Me.FilLQuery(FromQuery, rowRec)
 
@@ -139,7 +141,7 @@ Public Class frmSelectDataQueries
         ' The row keeps the query object in Tag and the query name in Text; the name is what
         ' reselection compares against.
         ToItem.Tag = FromQuery
-        ToItem.Text = FromQuery.Name
+        ToItem.Text = FromQuery.QueryName
 
     End Sub
 
@@ -294,8 +296,18 @@ Public Class frmSelectDataQueries
 
     End Sub
 
-    Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect.Click, SelectListContextMenuItem.Click
+        SelectedItems = lsvItems.SelectedItems.Cast(Of ListViewItem).Select(Function(i) DirectCast(i.Tag, DataCommandQuery)).ToList()
+        DialogResult = DialogResult.OK
+    End Sub
 
+    ' Lists the store's queries whose name fits the criterion (a trailing "*" is a wildcard).
+    Private Sub FillQueriesList(ByVal queries As DataCommandQueries, ByVal criterion As String)
+        lsvItems.Items.Clear()
+        For Each query As DataCommandQuery In queries
+            If criterion = "" OrElse LCase(query.QueryName) Like LCase(criterion) Then InsertTreeQueryRow(query)
+        Next
+        RefreshItems()
     End Sub
 
 

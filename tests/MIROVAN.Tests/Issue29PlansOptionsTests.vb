@@ -326,4 +326,95 @@ Public Class Issue29PlansOptionsTests
         Assert.True(shown())
     End Sub
 
+    <Fact>
+    Public Sub NewDataExecutionPlanTakesQueriesAndOutputsFromTheSelectWindowsAndTheStoreKeepsIt()
+        Dim store = AppData.DataAssetStore
+        Dim tag As String = Guid.NewGuid().ToString("N")
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "issue29-" & tag)
+        IO.Directory.CreateDirectory(folder)
+        Dim csv As String = IO.Path.Combine(folder, "orders.csv")
+        IO.File.WriteAllText(csv, "id,item,qty" & vbLf & "1,pen,5" & vbLf & "2,ink,2" & vbLf & "3,pad,7" & vbLf)
+        Dim big As New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, csv) With {.QueryName = "plan big " & tag, .CommandText = "SELECT item FROM orders WHERE qty > 3"}
+        Dim ids As New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, csv) With {.QueryName = "plan ids " & tag, .CommandText = "SELECT id FROM orders"}
+        Dim output As New MIROVAN.DataAssetEngine.DataOutput With {.OutputName = "plan out " & tag}
+        store.DataCommandQueries.Add(big)
+        store.DataCommandQueries.Add(ids)
+        store.SaveDataCommandQueries()
+        store.DataOutputs.Add(output)
+        store.SaveDataOutputs()
+        Dim name As String = "plan " & tag
+        Dim nameless As Boolean = False, emptySearch As String = Nothing
+        Try
+            OnNextForm(Of frmDataExecutionPlan)(
+                Sub(dialog)
+                    ' OK without a name warns and keeps the window open.
+                    PressMessageBoxOK()
+                    Member(Of Button)(dialog, "cmdOK").PerformClick()
+                    nameless = dialog.Visible
+                    Member(Of TextBox)(dialog, "txtName").Text = name
+                    Member(Of TextBox)(dialog, "ucAssetDescription").Text = "orders run"
+                    OnNextForm(Of frmSelectDataQueries)(
+                        Sub(choose)
+                            Dim lsv As Object = Member(Of Object)(choose, "lsvItems")
+                            For Each row As ListViewItem In CType(lsv.Items, IEnumerable)
+                                row.Selected = row.Text.EndsWith(tag)
+                            Next
+                            Member(Of Button)(choose, "btnSelect").PerformClick()
+                        End Sub)
+                    Member(Of ToolStripItem)(dialog, "DataCommandsAddContextMenu").PerformClick()
+                    OnNextForm(Of frmSelectDataOutputs)(
+                        Sub(choose)
+                            ' A search with nothing to look for is refused with a message.
+                            ReadMessageBox(Sub(text) emptySearch = text)
+                            Member(Of Button)(choose, "cmdSearch").PerformClick()
+                            Member(Of TextBox)(choose, "txtName").Text = tag
+                            Member(Of Button)(choose, "cmdSearch").PerformClick()
+                            Dim lsv As Object = Member(Of Object)(choose, "lsvItems")
+                            CType(lsv.Items, IEnumerable).Cast(Of ListViewItem)().Single().Selected = True
+                            Member(Of Button)(choose, "btnSelect").PerformClick()
+                        End Sub)
+                    Member(Of ToolStripItem)(dialog, "DataOutputsAddContextMenu").PerformClick()
+                    Member(Of Button)(dialog, "cmdOK").PerformClick()
+                End Sub)
+            Click("FileNewDataExecutionPlanMenu")
+            Assert.True(nameless)
+            Assert.Contains("Filter is Empty", emptySearch)
+            Dim plan = store.DataExecutionPlans.Single(Function(p) p.PlanName = name)
+            Assert.Equal("orders run", plan.Description)
+            Assert.Equal({big.GUID, ids.GUID}, plan.PlanItems.Cast(Of MIROVAN.DataAssetEngine.DataExecutionPlanItem)().OrderBy(Function(i) i.ExecutionOrder).Select(Function(i) i.DataCommandQueryGUID).ToArray())
+            Dim reloaded As New MIROVAN.DataAssetEngine.DataStoreScheduling
+            reloaded.Load()
+            Dim saved = reloaded.DataExecutionPlans.Single(Function(p) p.PlanName = name)
+            Assert.Equal(2, saved.PlanItems.Count)
+            Assert.True(saved.LoadDataOutputs())
+            Assert.Equal(output.GUID, saved.DataOutputItems.Cast(Of MIROVAN.DataAssetEngine.DataOutputItem)().Single().DataOutputGUID)
+
+            ' Edit shows the plan with its queries and outputs; the plan it keeps runs its queries.
+            Member(Of PropertyGrid)(Main, "DataSourcePropertyGrid").SelectedObject = plan
+            Dim shown As String() = Nothing
+            OnNextForm(Of frmDataExecutionPlan)(
+                Sub(dialog)
+                    shown = {Member(Of TextBox)(dialog, "txtName").Text, Member(Of ListView)(dialog, "ListView1").Items.Count.ToString(), Member(Of ListView)(dialog, "ucDataCommandsGrid").Items.Count.ToString()}
+                    Member(Of TextBox)(dialog, "ucAssetDescription").Text = "orders run, edited"
+                    Member(Of Button)(dialog, "cmdOK").PerformClick()
+                End Sub)
+            Click("FileEditMenu")
+            Assert.Equal({name, "2", "1"}, shown)
+            plan = store.DataExecutionPlans.Single(Function(p) p.PlanName = name)
+            Assert.Equal("orders run, edited", plan.Description)
+            Member(Of PropertyGrid)(Main, "DataSourcePropertyGrid").SelectedObject = plan
+            Click("ExecuteQueryToolStripButton")
+            Assert.False(plan.HasError, plan.ExecuteError)
+            Dim log = CType(Member(Of Object)(Main, "ExecutionLogListView").Items, IEnumerable).Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).ToList()
+            Assert.Contains(big.QueryName & ": 2 rows", log)
+            Assert.Contains(ids.QueryName & ": 3 rows", log)
+        Finally
+            store.DeleteDataExecutionPlan(name)
+            store.DeleteDataOutput(output.OutputName)
+            store.DeleteDataCommandQuery(big.QueryName)
+            store.DeleteDataCommandQuery(ids.QueryName)
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
 End Class
