@@ -125,7 +125,7 @@ Public Class OptionsDataStore
     ''' Flags the options as changed before anything else, so the change still counts when reading
     ''' the item throws below.
     ''' </summary>
-    Private Sub FondGlyphStoreProperties_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs)
+    Private Sub FondGlyphStoreProperties_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles DataStoreProperties.PropertyValueChanged
         SetOptionsChanged()
 
         ' The label is upper-cased before comparing, so the match ignores case but the literal
@@ -145,6 +145,14 @@ Public Class OptionsDataStore
 
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Keeps Connect On Open and the connection string in the store's setting.
+    ''' </summary>
+    Public Sub SaveSettings()
+        gDefaultDatasourceAutoConnect = CBool(Me.DataStoreProperties.PropertiesBrowser("AutoConnect"))
+        gCon.SetADODatasourceItem(gDefaultDatasourceName, CStr(Me.DataStoreProperties.PropertiesBrowser("ServerAddress")))
     End Sub
 
     Private Sub BrowseButton_Click(sender As Object, e As System.EventArgs) Handles BrowseButton.Click

@@ -382,7 +382,7 @@ Partial Public Class frmDataAdmin
         Next
     End Sub
 
-    Private Sub ShowSettingsAndOptions_Click(sender As Object, e As System.EventArgs) Handles ToolsSettingsMenu.Click, OptionsToolStripButton.Click
+    Private Sub ShowSettingsAndOptions_Click(sender As Object, e As System.EventArgs) Handles ToolsSettingsMenu.Click, OptionsToolStripButton.Click, ToolsDataStoresMenu.Click, ToolsDataStoreSourceMenu.Click, DataStoresToolStripButton.Click
         AppUI.ShowSettingsAndOptions(Me)
     End Sub
 

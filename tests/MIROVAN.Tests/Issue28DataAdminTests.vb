@@ -580,4 +580,39 @@ Public Class Issue28DataAdminTests
         Return table
     End Function
 
+    <Fact>
+    Public Sub DataStoresShowsTheStoresConnectionAndOkKeepsTheChangedOne()
+        Dim was As String = gDefaultDatasourceConnStr
+        Dim changed As String = "Host=127.0.0.1;Port=5432;Username=mirovan;Password=mirovan;Database=mirovan;Timeout=7"
+        Dim shown As String = Nothing, shownType As String = Nothing
+        Try
+            For Each item In {"ToolsDataStoresMenu", "DataStoresToolStripButton"}
+                Dim timer As New Timer With {.Interval = 200}
+                AddHandler timer.Tick,
+                    Sub()
+                        Dim host As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Text = "Settings & Options")
+                        If host Is Nothing Then Return
+                        timer.Stop()
+                        Dim page As OptionsDataStore = AllControls(host).OfType(Of OptionsDataStore)().Single()
+                        Dim bag As Object = page.DataStoreProperties.SelectedObject
+                        Dim props = System.ComponentModel.TypeDescriptor.GetProperties(bag)
+                        shown = CStr(props("ServerAddress").GetValue(bag))
+                        shownType = CStr(props("DataStoreType").GetValue(bag))
+                        Assert.True(props("DataStoreType").IsReadOnly)
+                        props("ServerAddress").SetValue(bag, changed)
+                        DirectCast(host.AcceptButton, Button).PerformClick()
+                    End Sub
+                timer.Start()
+                Click(item)
+            Next
+
+            Assert.Equal(changed, shown)
+            Assert.Equal("Data Source is a Postgre SQL Database", shownType)
+            ' The store's own setting (DataStoreConnectionString) keeps it.
+            Assert.Equal(changed, gDefaultDatasourceConnStr)
+        Finally
+            gDefaultDatasourceConnStr = was
+        End Try
+    End Sub
+
 End Class

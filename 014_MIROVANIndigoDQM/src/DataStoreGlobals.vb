@@ -1,0 +1,143 @@
+Imports System.Security.Cryptography
+Imports StoreSettings = MIROVAN.DataAssetEngine.My.MySettings
+
+''' <summary>
+''' The globals of the option pages: the active data store profile. The store's type and
+''' connection string are the DataStoreType / DataStoreConnectionString settings that
+''' DataStore.Initialize reads, so a change here is the one the store opens next.
+''' </summary>
+Public Module DataStoreGlobals
+
+    ''' <summary>
+    ''' The store kinds the option pages treat apart; a store of any other kind is a server store.
+    ''' </summary>
+    Public Enum gConEnumDatastoreType
+        eMemCache = -1
+        eAccessDB = Global.MIROVAN.DataConnect.Core.DataSourceTypes.Microsoft_Access
+    End Enum
+
+    Public gCon As New DataStoreProfiles
+    Public gDefaultDatasourceAutoConnect As Boolean
+    Public gDefaultDataEncryptionType As CipherMode = CipherMode.CBC
+    Public gAutoSaveHashTables As Boolean
+
+    Public Property gDefaultDatasourceName As String
+        Get
+            Return If(Configuration.Settings.DefaultDataStore, "")
+        End Get
+        Set(value As String)
+            Configuration.Settings.DefaultDataStore = value
+        End Set
+    End Property
+
+    Public Property gDefaultDatasourceFilePath As String
+        Get
+            Return Configuration.Settings.DefaultDataStoreFile
+        End Get
+        Set(value As String)
+            Configuration.Settings.DefaultDataStoreFile = value
+        End Set
+    End Property
+
+    Public Property gDefaultDataStoreType As Global.MIROVAN.DataConnect.Core.DataSourceTypes
+        Get
+            Return CType([Enum].Parse(GetType(Global.MIROVAN.DataConnect.Core.DataSourceTypes), StoreSettings.Default.DataStoreType), Global.MIROVAN.DataConnect.Core.DataSourceTypes)
+        End Get
+        Set(value As Global.MIROVAN.DataConnect.Core.DataSourceTypes)
+            StoreSettings.Default.DataStoreType = value.ToString
+        End Set
+    End Property
+
+    Public Property gDefaultDatasourceConnStr As String
+        Get
+            Return StoreSettings.Default.DataStoreConnectionString
+        End Get
+        Set(value As String)
+            StoreSettings.Default.DataStoreConnectionString = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Set when an option page's value changes; the page's SaveSettings keeps it.
+    ''' </summary>
+    Public gOptionsChanged As Boolean
+
+    Public Sub SetOptionsChanged()
+        gOptionsChanged = True
+    End Sub
+
+    Public Function GetDataStoreTypeDescription(ByVal StoreType As Global.MIROVAN.DataConnect.Core.DataSourceTypes) As String
+        Dim field As Reflection.FieldInfo = GetType(Global.MIROVAN.DataConnect.Core.DataSourceTypes).GetField(StoreType.ToString)
+        If field Is Nothing Then Return StoreType.ToString
+        Dim desc As ComponentModel.DescriptionAttribute = CType(Attribute.GetCustomAttribute(field, GetType(ComponentModel.DescriptionAttribute)), ComponentModel.DescriptionAttribute)
+        Return If(desc Is Nothing, StoreType.ToString, desc.Description)
+    End Function
+
+    Public Function GetCipherModeDescription(ByVal Mode As CipherMode) As String
+        Select Case Mode
+            Case CipherMode.CBC : Return "Cipher Block Chaining (CBC)"
+            Case CipherMode.ECB : Return "Electronic Codebook (ECB)"
+            Case CipherMode.OFB : Return "Output Feedback (OFB)"
+            Case CipherMode.CFB : Return "Cipher Feedback (CFB)"
+            Case CipherMode.CTS : Return "Cipher Text Stealing (CTS)"
+        End Select
+        Return Mode.ToString
+    End Function
+
+    ''' <summary>
+    ''' The named data profiles: the active one's connection is the store's setting.
+    ''' </summary>
+    Public Class DataStoreProfiles
+
+        Public Sub SetADODatasourceItem(ByVal Name As String, ByVal ConnectionString As String)
+            gDefaultDatasourceName = Name
+            gDefaultDatasourceConnStr = ConnectionString
+            ' Kept, so the next start (and the next store made) opens this profile.
+            StoreSettings.Default.Save()
+        End Sub
+
+        Public Sub SetADODatasourceAutoLoad(ByVal Name As String, ByVal FilePath As String)
+            gDefaultDatasourceName = Name
+            gDefaultDatasourceFilePath = FilePath
+        End Sub
+
+    End Class
+
+End Module
+
+''' <summary>
+''' The data profile's cipher: AES in the profile's cipher mode.
+''' </summary>
+Public Class MIROVANServiceCipher
+
+    Public ReadOnly Property Cipher As System.Security.Cryptography.Aes
+
+    Public Sub New()
+        Cipher = System.Security.Cryptography.Aes.Create()
+        Cipher.Mode = gDefaultDataEncryptionType
+    End Sub
+
+End Class
+
+''' <summary>
+''' The data profile wizard. BuildTree takes the active profile as its starting point.
+''' </summary>
+Public Class DataProfileWizardDialog
+    Inherits Form
+
+    Public Property CanCancel As Boolean
+    Public Property DataProfileName As String
+    Public Property xmlDataCommandFile As String
+    Public Property ConnectionString As String
+    Public Property DataStoreType As Global.MIROVAN.DataConnect.Core.DataSourceTypes
+    Public Property DataEncryption As CipherMode
+
+    Public Sub BuildTree()
+        DataProfileName = gDefaultDatasourceName
+        xmlDataCommandFile = gDefaultDatasourceFilePath
+        ConnectionString = gDefaultDatasourceConnStr
+        DataStoreType = gDefaultDataStoreType
+        DataEncryption = gDefaultDataEncryptionType
+    End Sub
+
+End Class
