@@ -458,18 +458,37 @@ Partial Public Class frmDataAdmin
         Using dialog As New frmDataFolder
             dialog.FolderType = SelectedFolderType()
             dialog.LoadData()
-            dialog.ShowDialog(Me)
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            StoreFolders()(dialog.FolderType).Add(dialog.DataFolder)
+            DataAssetStore.SaveDataFolders(dialog.FolderType)
         End Using
+        RefreshData()
     End Sub
+
+    ''' <summary>
+    ''' The store's folder lists, in the order of the folder types.
+    ''' </summary>
+    Private Function StoreFolders() As MIROVAN.DataAssetEngine.DataFolders()
+        Return {DataAssetStore.DataQueryFolders, DataAssetStore.DataSourceFolders, DataAssetStore.DataReportFolders, DataAssetStore.DataExecutionPlanFolders, DataAssetStore.DataOutputFolders}
+    End Function
 
     Private Sub MoveItem_Click(sender As Object, e As System.EventArgs) Handles EditMoveMenu.Click, MoveToolStripButton.Click, TreeContextMoveMenu.Click
         Using dialog As New frmDataFolderSelect
             dialog.FolderType = SelectedFolderType()
             dialog.FolderMove = True
             dialog.SetData()
-            dialog.ShowDialog(Me)
+            ' The chosen item of the open tree goes into the chosen folder; its kind is saved.
+            Dim item As Object = If(ExplorerTrees()(dialog.FolderType).SelectedNode Is Nothing, Nothing, ExplorerTrees()(dialog.FolderType).SelectedNode.Tag)
+            If item Is Nothing OrElse TypeOf item Is MIROVAN.DataAssetEngine.DataFolder OrElse TypeOf item Is MIROVAN.DataAssetEngine.DataCommandQuery OrElse dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            CallByName(item, "DataFolderGUID", CallType.Let, dialog.ParentGUID)
+            CallByName(DataAssetStore, {"SaveDataCommandQueries", "SaveDataSources", "SaveDataReports", "SaveDataExecutionPlans", "SaveDataOutputs"}(dialog.FolderType), CallType.Method, False)
         End Using
+        RefreshData()
     End Sub
+
+    Private Function ExplorerTrees() As TreeView()
+        Return {DataQueriesTreeView, DataSourcesTreeView, DataReportsTreeView, DataExecutionPlansTreeView, DataOutputsTreeView}
+    End Function
 
     Private Sub CloseForm_Click(sender As Object, e As System.EventArgs) Handles FileCloseMenu.Click, FileExitMenu.Click, ExitToolStripButton.Click
         CloseForm()
@@ -531,9 +550,19 @@ Partial Public Class frmDataAdmin
         ClearTreeViews()
         For i As Integer = 0 To trees.Length - 1
             Dim root As TreeNode = AddTreeNode(trees(i), roots(i), Nothing)
+            ' The kind's folders, each under its parent folder (else the root), and the items under their folder.
+            For Each folder As MIROVAN.DataAssetEngine.DataFolder In StoreFolders()(i)
+                AddTreeNodeWithData(trees(i), folder.GUID, folder.FolderName, DataStore.DataFoldersRootName, folder, root)
+            Next
+            For Each folder As MIROVAN.DataAssetEngine.DataFolder In StoreFolders()(i)
+                Dim node As TreeNode = root.Nodes(folder.GUID)
+                Dim parent As TreeNode = If(String.IsNullOrEmpty(folder.ParentGUID), Nothing, root.Nodes.Find(folder.ParentGUID, True).FirstOrDefault())
+                If parent IsNot Nothing AndAlso parent IsNot node Then node.Remove() : parent.Nodes.Add(node)
+            Next
             If items(i) IsNot Nothing Then
                 For Each item As Object In items(i)
-                    AddTreeNodeWithData(trees(i), CStr(item.GUID), CStr(CallByName(item, names(i), CallType.Get)), roots(i), item, root)
+                    Dim folderNode As TreeNode = If(i = 0 OrElse String.IsNullOrEmpty(item.DataFolderGUID), Nothing, root.Nodes.Find(CStr(item.DataFolderGUID), True).FirstOrDefault())
+                    AddTreeNodeWithData(trees(i), CStr(item.GUID), CStr(CallByName(item, names(i), CallType.Get)), roots(i), item, If(folderNode, root))
                     count += 1
                 Next
             End If

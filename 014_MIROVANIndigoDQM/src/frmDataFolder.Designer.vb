@@ -180,7 +180,6 @@ Partial Class frmDataFolder
         Me.cmdCancel.TabIndex = 9
         Me.cmdCancel.Text = "C"
         Me.cmdCancel.UseVisualStyleBackColor = False
-        Me.cmdCancel.Visible = False
         '
         'cmdOK
         '
@@ -192,7 +191,6 @@ Partial Class frmDataFolder
         Me.cmdOK.TabIndex = 8
         Me.cmdOK.Text = "O"
         Me.cmdOK.UseVisualStyleBackColor = False
-        Me.cmdOK.Visible = False
         '
         'txtName
         '

@@ -149,6 +149,7 @@ Public Class frmDataFolder
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        SaveData()
         Me.Close()
     End Sub
 
@@ -215,13 +216,23 @@ Public Class frmDataFolder
     End Sub
 
     Private Sub LoadRootAndChildren(Optional ByVal e As DataFolder = Nothing)
-
-
-
+        ' The store's folders of the dialog's type; the new folder goes under the one chosen.
+        Dim store = AppData.DataAssetStore
+        FolderSelect1.FolderType = FolderType
+        FolderSelect1.DataFolders = {store.DataQueryFolders, store.DataSourceFolders, store.DataReportFolders, store.DataExecutionPlanFolders, store.DataOutputFolders}(FolderType)
+        FolderSelect1.LoadData()
     End Sub
 
     Public Sub SaveData()
-
+        ' The fields into the folder (a new one of the dialog's type under the chosen folder).
+        If _DataFolder Is Nothing Then _DataFolder = New DataFolder With {.FolderType = FolderType, .ParentGUID = FolderSelect1.SelectedGUID, .CreatedDate = Now}
+        _DataFolder.FolderName = txtName.Text
+        _DataFolder.Description = txtDesription.Text
+        _DataFolder.Reference = txtReference.Text
+        _DataFolder.IsHidden = chkIsHidden.Checked
+        _DataFolder.Notes = txtNotes.Text
+        _DataFolder.ModifiedDate = Now
+        _Saved = True
     End Sub
 
     Private Sub InitialiseNewData()

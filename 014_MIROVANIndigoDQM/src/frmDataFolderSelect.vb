@@ -169,7 +169,7 @@ Public Class frmDataFolderSelect
     ''' <summary>
     ''' Call after setting FolderType and FolderMove, since both are read here. Each call adds
     ''' another root node, so calling twice duplicates it. Folder types other than SnippetManager
-    ''' get no root node.
+    ''' get the store's folders of the type under a root node.
     ''' </summary>
     Public Sub SetData()
         Select Case _folder_type
@@ -178,6 +178,12 @@ Public Class frmDataFolderSelect
                 Dim rn = New TreeNode(My.Resources.ROOT_FOLDER)
                 rn.Tag = System.Guid.Empty.ToString
                 Me.FolderSelect1.Nodes.Add(rn)
+            Case Else
+                ' the store's folders of the type, under a root whose tag ("") is no folder
+                Dim store = AppData.DataAssetStore
+                Me.FolderSelect1.FolderType = _folder_type
+                Me.FolderSelect1.DataFolders = {store.DataQueryFolders, store.DataSourceFolders, store.DataReportFolders, store.DataExecutionPlanFolders, store.DataOutputFolders}(_folder_type)
+                Me.FolderSelect1.LoadData()
         End Select
 
         If FolderMove Then
