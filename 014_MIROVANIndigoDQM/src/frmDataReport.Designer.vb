@@ -508,7 +508,7 @@ Partial Class frmDataReport
         Me.pnlReportSave.Controls.Add(Me.btnHTMLReportLocation)
         Me.pnlReportSave.Controls.Add(Me.lblHTMLReportLocation)
         Me.pnlReportSave.Controls.Add(Me.txtSaveHTMLReportLocation)
-        Me.pnlReportSave.Location = New System.Drawing.Point(7, 353)
+        Me.pnlReportSave.Location = New System.Drawing.Point(7, 580)
         Me.pnlReportSave.Name = "pnlReportSave"
         Me.pnlReportSave.Size = New System.Drawing.Size(621, 196)
         Me.pnlReportSave.TabIndex = 20
@@ -649,7 +649,7 @@ Partial Class frmDataReport
         'frmDataReport
         '
         Me.BackColor = System.Drawing.SystemColors.Control
-        Me.ClientSize = New System.Drawing.Size(634, 582)
+        Me.ClientSize = New System.Drawing.Size(634, 780)
         Me.Controls.Add(Me.pnlReportSave)
         Me.Controls.Add(Me.FolderSelect1)
         Me.Controls.Add(Me.pnlRDLReportType)

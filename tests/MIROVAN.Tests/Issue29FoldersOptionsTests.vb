@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports MIROVAN.IndigoDQM
@@ -100,6 +101,21 @@ Public Class Issue29FoldersOptionsTests
             store.DataReportFolders.Remove(folder)
             store.SaveDataFolders(MIROVAN.DataAssetEngine.DataFolder.FolderTypes.Data_Report_Folder)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheDataReportDialogShowsItsNameBoxClearOfTheSaveOptions()
+        Dim covered As Boolean = True
+        OnNextForm(Of frmDataReport)(
+            Sub(dialog)
+                Dim nameBox As Rectangle = dialog.txtName.RectangleToScreen(dialog.txtName.ClientRectangle)
+                Dim options As Control = Member(Of Control)(dialog, "pnlReportSave")
+                covered = options.RectangleToScreen(options.ClientRectangle).IntersectsWith(nameBox) OrElse
+                          Not dialog.RectangleToScreen(dialog.ClientRectangle).Contains(options.RectangleToScreen(options.ClientRectangle))
+                dialog.cmdCancel.PerformClick()
+            End Sub)
+        Member(Of ToolStripItem)(Main, "FileNewDataReportMenu").PerformClick()
+        Assert.False(covered)
     End Sub
 
 End Class
