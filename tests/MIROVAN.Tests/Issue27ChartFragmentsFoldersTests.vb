@@ -373,4 +373,43 @@ Public Class Issue27ChartFragmentsFoldersTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The item folder move dialog lists the folders of its type and moves the report's items of
+    ''' that type (not the others) into the folder picked on OK.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItemFolderMove_MovesItemsOfTypeIntoPickedFolder()
+        Dim made As New List(Of ReportItemFolder)
+        For Each name As String In {"Rates", "Totals"}
+            Dim folder As New ReportItemFolder() With {.FolderType = ReportItemFolder.FolderTypes.Constants}
+            MainWindow.AppReportFolders.Add(folder)
+            folder.Name = name
+            made.Add(folder)
+        Next
+        Try
+            Dim reporting As New Reporting()
+            Dim rate As New ReportConstant()
+            Dim query As New ReportQuery()
+            reporting.ReportItems.Add(rate)
+            reporting.ReportItems.Add(query)
+            Using form As New ReportItemFolderMove()
+                form.Reporting = reporting
+                form.FolderType = ReportItemFolder.FolderTypes.Constants
+                form.SetData()
+                form.Show()
+                Dim tree As TreeView = form.FolderSelect1.FolderTree
+                Assert.Equal({"Rates", "Totals"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                tree.SelectedNode = tree.Nodes(1)
+                form.cmdOK.PerformClick()
+                Assert.Equal(made(1).GUID, rate.FolderGUID)
+                Assert.Equal("Totals", reporting.GetFolderNames(ReportItemFolder.FolderTypes.Constants))
+                Assert.Equal("", reporting.GetFolderNames(ReportItemFolder.FolderTypes.Queries))
+            End Using
+        Finally
+            For Each folder As ReportItemFolder In made
+                MainWindow.AppReportFolders.Remove(folder)
+            Next
+        End Try
+    End Sub
+
 End Class

@@ -65,7 +65,8 @@ Public Class ReportItemFolderMove
     End Property
 
     ''' <summary>
-    ''' Target folder for the move. Zero counts as unset and is replaced in cmdOK_Click.
+    ''' Target folder for the move (its index in the folder list). cmdOK_Click sets it from the
+    ''' folder chosen in FolderSelect1.
     ''' </summary>
     Public Property FolderID() As Integer
         Get
@@ -145,11 +146,9 @@ Public Class ReportItemFolderMove
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.Click
 
-        ' A zero ID is replaced with 1004, so ItemMove never gets zero from this dialog.
-        If mintSelectedFolderID = 0 Then mintSelectedFolderID = 1004
+        ' The target ID is the folder chosen in FolderSelect1.
+        If Me.FolderSelect1.SelectedNode IsNot Nothing Then mintSelectedFolderID = Me.FolderSelect1.SelectedID
 
-        ' The target ID comes only from FolderID. This handler does not read the FolderSelect1
-        ' selection.
         mobjReporting.ReportItems.ItemMove(Me.FolderType, mintSelectedFolderID)
 
         Me.lblCurrentFolder.Text = "Current Folder:  " & mobjReporting.GetFolderNames(CType(Me.FolderType, ReportItemFolder.FolderTypes))
@@ -187,6 +186,9 @@ Public Class ReportItemFolderMove
 
     Private Sub InitData()
 
+        Me.FolderSelect1.Reporting = Me.Reporting
+        Me.FolderSelect1.FolderType = Me.FolderType
+
     End Sub
 
     Private Sub SetPreviewLayout()
@@ -194,6 +196,10 @@ Public Class ReportItemFolderMove
     End Sub
 
     Public Sub SetData()
+
+        InitData()
+        Me.FolderSelect1.LoadData()
+        Me.lblCurrentFolder.Text = "Current Folder:  " & mobjReporting.GetFolderNames(Me.FolderType)
 
     End Sub
 

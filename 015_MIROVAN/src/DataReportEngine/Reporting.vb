@@ -77,6 +77,7 @@ Namespace DataReportEngine
         Private m_DesignView As Boolean
         Private m_ReportFont As String
         Private m_ReportFolders As ReportItemFolders
+        Private m_ReportItems As New ReportItems()
         Private m_ReportSections As ReportSections
         Private m_RDL As XmlDocument
 
@@ -306,11 +307,39 @@ Namespace DataReportEngine
         <Browsable(False)>
         Public Property ReportFolders As ReportItemFolders
             Get
-                Return Nothing
+                Return m_ReportFolders
             End Get
             Set(value As ReportItemFolders)
+                m_ReportFolders = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' The report items being worked on (such as the item to move into a folder). They are moved
+        ''' among the report's folders, or the application's when the report has none.
+        ''' </summary>
+        <XmlIgnore>
+        <Browsable(False)>
+        Public ReadOnly Property ReportItems As ReportItems
+            Get
+                m_ReportItems.Folders = If(m_ReportFolders, MainWindow.AppReportFolders)
+                Return m_ReportItems
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The names of the folders of the folder type that hold the report items of that type.
+        ''' </summary>
+        Public Function GetFolderNames(ByVal folderType As ReportItemFolder.FolderTypes) As String
+            Dim folders As ReportItemFolders = Me.ReportItems.Folders
+            Dim names As New List(Of String)
+            For Each item As Object In m_ReportItems
+                If Not DataReportEngine.ReportItems.FolderItemTypes(folderType).IsInstanceOfType(item) Then Continue For
+                Dim folder As ReportItemFolder = folders.GetItem(item.FolderGUID)
+                If folder IsNot Nothing AndAlso Not names.Contains(folder.Name) Then names.Add(folder.Name)
+            Next
+            Return String.Join(", ", names)
+        End Function
 
         ''' <summary>
         ''' This property has no XmlIgnore, so XmlSerializer writes and reads it by its name. The
@@ -1378,6 +1407,31 @@ Namespace DataReportEngine
             Report_Globals
             Report_Running_Totals
         End Enum
+
+    End Class
+
+    Partial Public Class ReportItems
+
+        ''' <summary>
+        ''' The report item type each folder type holds (by the FolderTypes value).
+        ''' </summary>
+        Friend Shared ReadOnly FolderItemTypes As Type() = {GetType(ReportConstant), GetType(ReportQuery), GetType(ReportCondition)}
+
+        ''' <summary>
+        ''' The folders the items are moved among (handed on by Reporting.ReportItems).
+        ''' </summary>
+        <NonSerialized>
+        Friend Folders As ReportItemFolders
+
+        ''' <summary>
+        ''' Moves the items of the folder type into the folder with the ID (its index in the folders).
+        ''' </summary>
+        Public Sub ItemMove(ByVal folderType As ReportItemFolder.FolderTypes, ByVal folderID As Integer)
+            Dim folderGUID As String = Me.Folders.GetFolderGUID(Me.Folders(folderID))
+            For Each item As Object In Me
+                If FolderItemTypes(folderType).IsInstanceOfType(item) Then item.FolderGUID = folderGUID
+            Next
+        End Sub
 
     End Class
 End Namespace
