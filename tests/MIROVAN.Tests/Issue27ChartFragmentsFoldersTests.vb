@@ -339,6 +339,23 @@ Public Class Issue27ChartFragmentsFoldersTests
     End Sub
 
     ''' <summary>
+    ''' The properties window's buttons, bars and panes sit side by side, none over another.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportProperties_ControlsDoNotOverlap()
+        Using form As New ReportPropertiesForm()
+            form.Show()
+            Application.DoEvents()
+            Dim shown As Control() = form.Controls.Cast(Of Control)().Where(Function(c) c.Visible).ToArray()
+            For Each first As Control In shown
+                For Each other As Control In shown
+                    If first IsNot other Then Assert.False(first.Bounds.IntersectsWith(other.Bounds), first.Name & " overlaps " & other.Name)
+                Next
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The item folder picker lists the folders of its type and hands back the one picked on OK.
     ''' </summary>
     <Fact>

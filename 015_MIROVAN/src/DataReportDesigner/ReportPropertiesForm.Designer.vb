@@ -122,7 +122,6 @@ Partial Class ReportPropertiesForm
         '
         Me.Panel1.Controls.Add(Me.btnSave)
         Me.Panel1.Controls.Add(Me.btnOpen)
-        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Left
         Me.Panel1.Location = New System.Drawing.Point(0, 0)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(90, 35)
@@ -131,7 +130,6 @@ Partial Class ReportPropertiesForm
         'Panel2
         '
         Me.Panel2.Controls.Add(Me.btnDesigner)
-        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Right
         Me.Panel2.Location = New System.Drawing.Point(191, 0)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(96, 35)
@@ -149,8 +147,8 @@ Partial Class ReportPropertiesForm
         '
         'SplitContainer1
         '
-        Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Top
-        Me.SplitContainer1.Location = New System.Drawing.Point(0, 35)
+        Me.SplitContainer1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.SplitContainer1.Location = New System.Drawing.Point(0, 70)
         Me.SplitContainer1.Name = "SplitContainer1"
         '
         'SplitContainer1.Panel1
@@ -160,7 +158,7 @@ Partial Class ReportPropertiesForm
         'SplitContainer1.Panel2
         '
         Me.SplitContainer1.Panel2.Controls.Add(Me.SplitContainer2)
-        Me.SplitContainer1.Size = New System.Drawing.Size(580, 326)
+        Me.SplitContainer1.Size = New System.Drawing.Size(580, 335)
         Me.SplitContainer1.SplitterDistance = 298
         Me.SplitContainer1.TabIndex = 29
         Me.SplitContainer1.TabStop = False
@@ -367,7 +365,7 @@ Partial Class ReportPropertiesForm
         '
         Me.btnDataMapping.Location = New System.Drawing.Point(3, 36)
         Me.btnDataMapping.Name = "btnDataMapping"
-        Me.btnDataMapping.Size = New System.Drawing.Size(46, 30)
+        Me.btnDataMapping.Size = New System.Drawing.Size(34, 30)
         Me.btnDataMapping.TabIndex = 34
         Me.btnDataMapping.Text = "..."
         '
