@@ -339,6 +339,23 @@ Public Class Issue27ChartFragmentsFoldersTests
     End Sub
 
     ''' <summary>
+    ''' The properties window's buttons, bars and panes sit side by side, none over another.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportProperties_ControlsDoNotOverlap()
+        Using form As New ReportPropertiesForm()
+            form.Show()
+            Application.DoEvents()
+            Dim shown As Control() = form.Controls.Cast(Of Control)().Where(Function(c) c.Visible).ToArray()
+            For Each first As Control In shown
+                For Each other As Control In shown
+                    If first IsNot other Then Assert.False(first.Bounds.IntersectsWith(other.Bounds), first.Name & " overlaps " & other.Name)
+                Next
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The item folder picker lists the folders of its type and hands back the one picked on OK.
     ''' </summary>
     <Fact>
@@ -365,6 +382,45 @@ Public Class Issue27ChartFragmentsFoldersTests
                 Assert.Equal("Staff queries", form.FolderSelected)
                 Assert.Equal(made(1).GUID, form.FolderGUID)
                 Assert.Equal(1, form.FolderID)
+            End Using
+        Finally
+            For Each folder As ReportItemFolder In made
+                MainWindow.AppReportFolders.Remove(folder)
+            Next
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The item folder move dialog lists the folders of its type and moves the report's items of
+    ''' that type (not the others) into the folder picked on OK.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportItemFolderMove_MovesItemsOfTypeIntoPickedFolder()
+        Dim made As New List(Of ReportItemFolder)
+        For Each name As String In {"Rates", "Totals"}
+            Dim folder As New ReportItemFolder() With {.FolderType = ReportItemFolder.FolderTypes.Constants}
+            MainWindow.AppReportFolders.Add(folder)
+            folder.Name = name
+            made.Add(folder)
+        Next
+        Try
+            Dim reporting As New Reporting()
+            Dim rate As New ReportConstant()
+            Dim query As New ReportQuery()
+            reporting.ReportItems.Add(rate)
+            reporting.ReportItems.Add(query)
+            Using form As New ReportItemFolderMove()
+                form.Reporting = reporting
+                form.FolderType = ReportItemFolder.FolderTypes.Constants
+                form.SetData()
+                form.Show()
+                Dim tree As TreeView = form.FolderSelect1.FolderTree
+                Assert.Equal({"Rates", "Totals"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+                tree.SelectedNode = tree.Nodes(1)
+                form.cmdOK.PerformClick()
+                Assert.Equal(made(1).GUID, rate.FolderGUID)
+                Assert.Equal("Totals", reporting.GetFolderNames(ReportItemFolder.FolderTypes.Constants))
+                Assert.Equal("", reporting.GetFolderNames(ReportItemFolder.FolderTypes.Queries))
             End Using
         Finally
             For Each folder As ReportItemFolder In made
