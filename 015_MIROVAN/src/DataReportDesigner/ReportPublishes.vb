@@ -46,7 +46,7 @@ Public Class ReportPublishes
       store.ReadXml(storeFile, XmlReadMode.Auto)
       If store.Tables.Contains("ReportPublishFolder") Then
          For Each row As DataRow In store.Tables("ReportPublishFolder").Rows
-            items.Add(New ReportPublishFolder() With {.GUID = StoreText(row, "GUID"), .ParentGUID = StoreText(row, "ParentGUID"), .FolderName = StoreText(row, "FolderName"), .Description = StoreText(row, "Description")})
+            items.Add(New ReportPublishFolder() With {.GUID = ReportTemplates.StoreText(row, "GUID"), .ParentGUID = ReportTemplates.StoreText(row, "ParentGUID"), .FolderName = ReportTemplates.StoreText(row, "FolderName"), .Description = ReportTemplates.StoreText(row, "Description")})
          Next
       End If
       If store.Tables.Contains("ReportPublish") Then
@@ -60,8 +60,8 @@ Public Class ReportPublishes
             publish.Logs = New PublishLogs()
             If store.Tables.Contains("PublishLog") Then
                For Each logRow As DataRow In store.Tables("PublishLog").Rows
-                  If StoreText(logRow, "PublishGUID") = publish.GUID Then
-                     publish.Logs.Add(New PublishLog() With {.GUID = StoreText(logRow, "GUID"), .Name = StoreText(logRow, "Name"), .Details = StoreText(logRow, "Details"), .Version = StoreText(logRow, "Version"), .Notes = StoreText(logRow, "Notes"), .Status = CType(logRow("Status"), ReportBuildItem.BuildStatuses), .Type = CType(logRow("Type"), PublishFile.PublishTypes), .TimeStamp = CDate(logRow("TimeStamp"))})
+                  If ReportTemplates.StoreText(logRow, "PublishGUID") = publish.GUID Then
+                     publish.Logs.Add(New PublishLog() With {.GUID = ReportTemplates.StoreText(logRow, "GUID"), .Name = ReportTemplates.StoreText(logRow, "Name"), .Details = ReportTemplates.StoreText(logRow, "Details"), .Version = ReportTemplates.StoreText(logRow, "Version"), .Notes = ReportTemplates.StoreText(logRow, "Notes"), .Status = CType(logRow("Status"), ReportBuildItem.BuildStatuses), .Type = CType(logRow("Type"), PublishFile.PublishTypes), .TimeStamp = CDate(logRow("TimeStamp"))})
                   End If
                Next
             End If
@@ -71,23 +71,12 @@ Public Class ReportPublishes
       Return items.ToArray()
    End Function
 
-   Private Shared Function StoreText(ByVal row As DataRow, ByVal column As String) As String
-      If Not row.Table.Columns.Contains(column) OrElse TypeOf row(column) Is DBNull Then Return Nothing
-      Return CStr(row(column))
-   End Function
-
    ''' <summary>
    ''' Writes the folders, publishes and their logs to the store file.
    ''' </summary>
    Public Shared Sub WriteStore(ByVal storeFile As String, ByVal folders As ReportFolders, ByVal publishes As ReportPublishes)
       Dim store As New DataSet("ReportPublishStore")
-      Dim folderTable As DataTable = store.Tables.Add("ReportPublishFolder")
-      For Each column As String In {"GUID", "ParentGUID", "FolderName", "Description"}
-         folderTable.Columns.Add(column, GetType(String))
-      Next
-      For Each folder As ReportFolder In folders
-         folderTable.Rows.Add(folder.GUID, folder.ParentGUID, folder.FolderName, folder.Description)
-      Next
+      ReportTemplates.AddFolderTable(store, "ReportPublishFolder", folders)
       Dim logTable As DataTable = store.Tables.Add("PublishLog")
       For Each column As String In {"PublishGUID", "GUID", "Name", "Details", "Version", "Notes"}
          logTable.Columns.Add(column, GetType(String))

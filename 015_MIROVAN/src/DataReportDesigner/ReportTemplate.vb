@@ -497,7 +497,7 @@ Namespace DataReportDesigner
             Return items.ToArray()
         End Function
 
-        Private Shared Function StoreText(ByVal row As DataRow, ByVal column As String) As String
+        Friend Shared Function StoreText(ByVal row As DataRow, ByVal column As String) As String
             If Not row.Table.Columns.Contains(column) OrElse TypeOf row(column) Is DBNull Then Return Nothing
             Return CStr(row(column))
         End Function
@@ -507,17 +507,24 @@ Namespace DataReportDesigner
         ''' </summary>
         Public Shared Sub WriteStore(ByVal storeFile As String, ByVal folders As ReportFolders, ByVal templates As ReportTemplates)
             Dim store As New DataSet("ReportTemplateStore")
-            Dim folderTable As DataTable = store.Tables.Add("ReportTemplateFolder")
+            AddFolderTable(store, "ReportTemplateFolder", folders)
+            For Each template As ReportTemplate In templates
+                store.Merge(template.Export())
+            Next
+            store.WriteXml(storeFile, XmlWriteMode.WriteSchema)
+        End Sub
+
+        ''' <summary>
+        ''' Adds a table of the given name to the store with a row for each folder.
+        ''' </summary>
+        Friend Shared Sub AddFolderTable(ByVal store As DataSet, ByVal tableName As String, ByVal folders As ReportFolders)
+            Dim folderTable As DataTable = store.Tables.Add(tableName)
             For Each column As String In {"GUID", "ParentGUID", "FolderName", "Description"}
                 folderTable.Columns.Add(column, GetType(String))
             Next
             For Each folder As ReportFolder In folders
                 folderTable.Rows.Add(folder.GUID, folder.ParentGUID, folder.FolderName, folder.Description)
             Next
-            For Each template As ReportTemplate In templates
-                store.Merge(template.Export())
-            Next
-            store.WriteXml(storeFile, XmlWriteMode.WriteSchema)
         End Sub
 
         Public Function CloseConnections() As Boolean
