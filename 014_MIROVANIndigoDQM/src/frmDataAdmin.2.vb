@@ -335,6 +335,86 @@ Partial Public Class frmDataAdmin
         viewer.Show(Me)
     End Sub
 
+    ''' <summary>
+    ''' The current query's results as a data set (Nothing while there are none).
+    ''' </summary>
+    Private Function ResultsDataSet() As DataSet
+        Dim table As DataTable = TryCast(DataBindingSource.DataSource, DataTable)
+        If table Is Nothing Then Return Nothing
+        If table.DataSet IsNot Nothing Then Return table.DataSet
+        Dim data As New DataSet
+        data.Tables.Add(table.Copy())
+        Return data
+    End Function
+
+    Private Sub ShowDataExport_Click(sender As Object, e As System.EventArgs) Handles FileExportWizardMenu.Click, DataExportMenu.Click, TreeContextExportMenu.Click
+        ' The results, in the export dialog.
+        Dim data As DataSet = ResultsDataSet()
+        If data Is Nothing Then
+            ShowStatusMessage("There are no results to export")
+            Return
+        End If
+        DataExportForm = New DataExportForm With {.DataSet = data}
+        If DataExportForm.ShowDialog(Me) = DialogResult.OK Then ShowStatusMessage("Exported to " & DataExportForm.FileName)
+    End Sub
+
+    Private Sub ShowDataFilters_Click(sender As Object, e As System.EventArgs) Handles DataFiltersMenu.Click, DataFilterToolStripButton.Click, DataGridContextDataFilterMenu.Click, ToolsDataFilteringMenu.Click
+        ' The results in the data view, where they are filtered.
+        Dim view As New DataViewForm With {.DataSource = ResultsDataSet()}
+        view.Show(Me)
+    End Sub
+
+    Private Sub ShowDrawingDesigner_Click(sender As Object, e As System.EventArgs) Handles ToolsDrawingDesignerMenu.Click
+        Dim designer As New MIROVAN.ContentEditor.DrawingDesignerForm
+        designer.Show(Me)
+    End Sub
+
+    Private Sub ShowContentEditor_Click(sender As Object, e As System.EventArgs) Handles ToolsContentEditorMenu.Click
+        AppUI.ShowHTMLEditor()
+    End Sub
+
+    Private Sub ShowTextEditor_Click(sender As Object, e As System.EventArgs) Handles ToolsTextEditorMenu.Click, ToolsUtilityTextEditorMenu.Click
+        ' Plain text opens and saves as such in the rich text editor.
+        AppUI.ShowRTFEditor()
+    End Sub
+
+    Private Sub ShowXmlEditor_Click(sender As Object, e As System.EventArgs) Handles ToolsXmlEditorMenu.Click, ToolsXslEditorMenu.Click, ToolsXsdEditorMenu.Click
+        ' XSL and XSD files are XML, edited, checked and saved in the XML explorer's editor.
+        Dim explorer As New XMLExplorerForm
+        explorer.Show(Me)
+    End Sub
+
+    Private Sub ShowJsonEditor_Click(sender As Object, e As System.EventArgs) Handles ToolsJsonEditorMenu.Click
+        Dim designer As New JSonQueryDesignerForm
+        designer.Show(Me)
+    End Sub
+
+    Private Sub ShowAbout_Click(sender As Object, e As System.EventArgs) Handles HelpAboutMenu.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowAbout()
+    End Sub
+
+    Private Sub ShowHardwareID_Click(sender As Object, e As System.EventArgs) Handles HelpHardwareIdMenu.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
+    End Sub
+
+    Private Sub SaveResultsText_Click(sender As Object, e As System.EventArgs) Handles SaveHtmlMenu.Click, mnuFileSaveSchema.Click
+        ' The results' HTML report, or their XML schema, to the file the save dialog names.
+        If DataCommandQuery Is Nothing OrElse DataCommandQuery.ResultData Is Nothing Then
+            ShowStatusMessage("There are no results to save")
+            Return
+        End If
+        Dim html As Boolean = sender Is SaveHtmlMenu
+        SaveFileDialog.Filter = If(html, "HTML files (*.html)|*.html", "XSD files (*.xsd)|*.xsd") & "|All files (*.*)|*.*"
+        SaveFileDialog.DefaultExt = If(html, "html", "xsd")
+        If SaveFileDialog.ShowDialog(Me) <> DialogResult.OK Then Return
+        System.IO.File.WriteAllText(SaveFileDialog.FileName, If(html, DataCommandQuery.GetHTMLReport(), DataCommandQuery.ResultXSD))
+        ShowStatusMessage("Saved " & SaveFileDialog.FileName)
+    End Sub
+
+    Private Sub SizeGridColumns_Click(sender As Object, e As System.EventArgs) Handles ViewAutoSizeColumnHeaderMenu.Click, ViewAutoSizeCellWidthMenu.Click
+        DataTableResultsGrid.AutoResizeColumns(If(sender Is ViewAutoSizeColumnHeaderMenu, DataGridViewAutoSizeColumnsMode.ColumnHeader, DataGridViewAutoSizeColumnsMode.AllCells))
+    End Sub
+
     Private Sub ShowProperties_Click(sender As Object, e As System.EventArgs) Handles FilePropertiesMenu.Click, PropertiesToolStripButtonMenu.Click, TreeContextPropertiesMenu.Click
         ' The chosen item's properties, or the store's when no item is chosen.
         Dim page As New frmPropertiesPage

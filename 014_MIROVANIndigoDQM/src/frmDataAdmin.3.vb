@@ -183,16 +183,47 @@ Partial Public Class frmDataAdmin
         ToolStripStatusLabel.Text = ""
     End Sub
 
-    Private Sub HandleSelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleSelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditSelectAllMenu.Click, ViewTextSelectAllMenu.Click, EditTextSelectAllMenu.Click, TextSelectMenu.Click, ExecuteSelectAllMenu.Click, DataGridContextSelectAllMenu.Click
+        Dim target As Control = CommandTarget(sender)
+        If TypeOf target Is TextBoxBase Then DirectCast(target, TextBoxBase).SelectAll()
+        If TypeOf target Is DataGridView Then DirectCast(target, DataGridView).SelectAll()
     End Sub
+
+    ''' <summary>
+    ''' The control an Edit command acts on: the one a context menu was opened on, else the focused
+    ''' one; within a text editor control, its text box.
+    ''' </summary>
+    Private Function CommandTarget(ByVal sender As Object) As Control
+        Dim menu As ContextMenuStrip = TryCast(DirectCast(sender, ToolStripItem).Owner, ContextMenuStrip)
+        Dim target As Control = If(menu Is Nothing, Nothing, menu.SourceControl)
+        If target Is Nothing Then target = Me.ActiveControl
+        Do While TypeOf target Is ContainerControl AndAlso DirectCast(target, ContainerControl).ActiveControl IsNot Nothing
+            target = DirectCast(target, ContainerControl).ActiveControl
+        Loop
+        If target IsNot Nothing AndAlso Not TypeOf target Is TextBoxBase AndAlso Not TypeOf target Is DataGridView Then
+            Dim boxes As New List(Of Control) From {target}
+            For index As Integer = 0 To Integer.MaxValue
+                If index >= boxes.Count Then Exit For
+                If TypeOf boxes(index) Is TextBoxBase Then Return boxes(index)
+                boxes.AddRange(boxes(index).Controls.OfType(Of Control)())
+            Next
+        End If
+        Return target
+    End Function
 
     Private Sub HandlePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditCopy.Click, CopyToolStripButton.Click, ViewTextCopyMenu.Click, EditTextCopyMenu.Click, TextCopyMenu.Click, ExecuteCopyMenu.Click, DataGridContextCopyMenu.Click
+        ' The selected text, or the selected cells of a grid.
+        Dim target As Control = CommandTarget(sender)
+        If TypeOf target Is TextBoxBase AndAlso DirectCast(target, TextBoxBase).SelectionLength > 0 Then Clipboard.SetText(DirectCast(target, TextBoxBase).SelectedText)
+        If TypeOf target Is DataGridView AndAlso DirectCast(target, DataGridView).GetCellCount(DataGridViewElementStates.Selected) > 0 Then Clipboard.SetDataObject(DirectCast(target, DataGridView).GetClipboardContent())
     End Sub
 
-    Private Sub HandlePasteClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandlePasteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditTextPasteMenu.Click
+        Dim target As Control = CommandTarget(sender)
+        If TypeOf target Is TextBoxBase AndAlso Not DirectCast(target, TextBoxBase).ReadOnly Then DirectCast(target, TextBoxBase).Paste()
     End Sub
 
     Private Sub HandleUndoClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -432,11 +463,20 @@ Partial Public Class frmDataAdmin
     Private Sub HandleTableSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleViewChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewResultsDataMenu.Click, ViewResultsXmlMenu.Click, ViewResultsCsvMenu.Click, ViewResultsJsonMenu.Click, ViewResultsRssMenu.Click, ViewResultsHtmlMenu.Click, ViewDataReportMenu.Click
+    Private Sub HandleViewChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewResultsDataMenu.Click, ViewResultsTreeMenu.Click, ViewResultsXmlMenu.Click, ViewResultsCsvMenu.Click, ViewResultsJsonMenu.Click, ViewResultsRssMenu.Click, ViewResultsHtmlMenu.Click, ViewDataReportMenu.Click
         ' Each View > ... Results item brings up its page of the results.
-        Dim pages As New Dictionary(Of Object, TabPage) From {{ViewResultsDataMenu, DataResultsTabPage}, {ViewResultsXmlMenu, XmlResultsTabPage}, {ViewResultsCsvMenu, CsvResultsTabPage}, {ViewResultsJsonMenu, JsonResultsTabPage}, {ViewResultsRssMenu, RssResultsTabPage}, {ViewResultsHtmlMenu, HtmlResultsTabPage}, {ViewDataReportMenu, DataReportTabPage}}
+        Dim pages As New Dictionary(Of Object, TabPage) From {{ViewResultsDataMenu, DataResultsTabPage}, {ViewResultsTreeMenu, DataResultsTabPage}, {ViewResultsXmlMenu, XmlResultsTabPage}, {ViewResultsCsvMenu, CsvResultsTabPage}, {ViewResultsJsonMenu, JsonResultsTabPage}, {ViewResultsRssMenu, RssResultsTabPage}, {ViewResultsHtmlMenu, HtmlResultsTabPage}, {ViewDataReportMenu, DataReportTabPage}}
         OutputTabControl.SelectedTab = DataViewTabPage
         ResultsTabControl.SelectedTab = pages(sender)
+        ' Tree Results shows the results' XML as a tree on the Data page, Data Results the grid.
+        If sender IsNot ViewResultsTreeMenu AndAlso sender IsNot ViewResultsDataMenu Then Return
+        Dim tree As Boolean = sender Is ViewResultsTreeMenu
+        Dim document As New System.Xml.XmlDocument
+        If tree AndAlso DataCommandQuery IsNot Nothing AndAlso Not String.IsNullOrEmpty(DataCommandQuery.ResultXML) Then document.LoadXml(DataCommandQuery.ResultXML)
+        If tree Then XmlDataTreeView.XmlDocument = document
+        XmlDataTreeView.Visible = tree
+        DataTableResultsGrid.Visible = Not tree
+        ViewResultsTreeMenu.Checked = tree
     End Sub
 
     Private Sub HandleLoadStepWizardClick(ByVal sender As System.Object, ByVal e As System.EventArgs)

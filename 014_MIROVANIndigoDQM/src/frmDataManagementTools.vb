@@ -197,8 +197,8 @@ Partial Public Class frmDataManagementTools
 
 #Region " View Stuff "
 
-    Private Sub ShowListAsLargeIcons(ByVal sender As Object, ByVal ac As System.EventArgs)
-
+    Private Sub ShowListAsLargeIcons(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuViewLargeIcons.Click, LargeIconsToolStripButton.Click
+        lsvItems.View = View.LargeIcon
     End Sub
 
     Private Sub ShowListAsSmallIcons(ByVal sender As Object, ByVal ac As System.EventArgs)
@@ -213,7 +213,7 @@ Partial Public Class frmDataManagementTools
 
     End Sub
 
-    Private Sub mnuDetails_Click(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuListDetails.Click
+    Private Sub mnuDetails_Click(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuListDetails.Click, DetailsIconsToolStripButton.Click
         lsvItems.View = View.Details
     End Sub
 
@@ -252,16 +252,19 @@ Partial Public Class frmDataManagementTools
 
     End Sub
 
-    Private Sub ShowTextEditor(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemTextEditor.Click
-
+    Private Sub ShowTextEditor(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemTextEditor.Click, ToolsItemUtilityTextEditor.Click
+        ' Plain text opens and saves as such in the rich text editor.
+        AppUI.ShowRTFEditor()
     End Sub
 
-    Private Sub ShowXmlEditor(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemXMLEditor.Click
-
+    Private Sub ShowXmlEditor(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemXMLEditor.Click, ToolsItemXSLEditor.Click, ToolsItemXSDEditor.Click
+        ' XSL and XSD files are XML, edited, checked and saved in the XML explorer's editor.
+        Dim explorer As New XMLExplorerForm
+        explorer.Show(Me)
     End Sub
 
     Private Sub ContentEd(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemContentEditor.Click
-
+        AppUI.ShowHTMLEditor()
     End Sub
 
     Private Sub ScriptEd(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemScriptEditor.Click
@@ -378,8 +381,8 @@ Partial Public Class frmDataManagementTools
     End Sub
 
 
-    Private Sub ShowSystemReport(ByVal sender As Object, ByVal ac As System.EventArgs)
-
+    Private Sub ShowSystemReport(ByVal sender As Object, ByVal ac As System.EventArgs) Handles SystemReportToolStripMenuItem.Click, SystemReportToolStripButton.Click
+        AppUI.ShowSystemStatus()
     End Sub
 
     Private Sub ViewAESEncryptionSettings(ByVal sender As Object, ByVal ac As EventArgs) Handles mnuSecurityAESSettings.Click
@@ -465,7 +468,7 @@ Partial Public Class frmDataManagementTools
         AppUI.ShowFileEncryptionTool(Me)
     End Sub
 
-    Private Sub ShowJSonQueryDesigner(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemJSonQueryDesigner.Click
+    Private Sub ShowJSonQueryDesigner(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemJSonQueryDesigner.Click, ToolsItemJSonEditor.Click
         Dim designer As New JSonQueryDesignerForm
         designer.Show(Me)
     End Sub
@@ -473,6 +476,29 @@ Partial Public Class frmDataManagementTools
     Private Sub ShowXMLExplorer(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemXMLExplorer.Click
         Dim explorer As New XMLExplorerForm
         explorer.Show(Me)
+    End Sub
+
+    Private Sub ShowWebScrapingDesigner(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemWebScrapingDesigner.Click
+        Dim designer As New WebscrapeDesignForm
+        designer.Show(Me)
+    End Sub
+
+    Private Sub ShowPasswords(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuManagementPassword.Click
+        Dim passwords As New PasswordManagementForm
+        passwords.Show(Me)
+    End Sub
+
+    Private Sub ShowAbout(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuHelpAbout.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowAbout()
+    End Sub
+
+    Private Sub ShowHardwareID(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuHelpHardwareID.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
+    End Sub
+
+    Private Sub ShowLicenseInformation(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuHelpLicenseInfo.Click
+        Dim license As New LicenseDialog.LicenseForm
+        license.Show(Me)
     End Sub
 
     Private Sub ShowFilePackages(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuManagementFilePackage.Click
@@ -490,7 +516,7 @@ Partial Public Class frmDataManagementTools
         designer.Show(Me)
     End Sub
 
-    Private Sub ShowSettingsAndOptions(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemSettingsAndOptions.Click, OptionsToolStripButton.Click
+    Private Sub ShowSettingsAndOptions(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemSettingsAndOptions.Click, OptionsToolStripButton.Click, ToolsItemDataStores.Click, ToolsItemDataStoreSource.Click
         AppUI.ShowSettingsAndOptions(Me)
     End Sub
 

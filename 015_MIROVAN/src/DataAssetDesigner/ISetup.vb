@@ -15,7 +15,7 @@ Namespace DataAssetDesigner
         End Sub
 
         Public Shared Sub ShowHardwareID()
-
+            ISetupBase.ShowHardwareID(New ISetup())
         End Sub
 
         ''' <summary>
@@ -26,8 +26,11 @@ Namespace DataAssetDesigner
 
         End Function
 
+        ''' <summary>
+        ''' The About box of the program that runs.
+        ''' </summary>
         Public Shared Sub ShowAbout()
-
+            ISetupBase.ShowAbout()
         End Sub
 
         Public Shared Function GetAppCount() As Integer

@@ -7,20 +7,7 @@ Partial Public Class AppUI
     Public Shared WithEvents ReportTemplateSelection As ReportTemplateSelectionForm
     Public Shared WithEvents ReportFragmentSelection As ReportFragmentSelectionForm
 
-    Public Shared Sub ShowFileEncryptionTool(Optional parentForm As Form = Nothing)
-        Dim viewer As New FileEncryptionTool
 
-        ' With parentForm left as Nothing the tool is shown without an owner.
-        viewer.Show(parentForm)
-    End Sub
-
-    Public Shared Sub ShowEncryptionSettings()
-        Dim viewer As New MIROVAN.DataReportDesigner.SQLEncryptionSettings
-        viewer.StartPosition = FormStartPosition.CenterScreen
-        viewer.Show()
-        viewer.BringToFront()
-
-    End Sub
 
     ''' <summary>
     ''' parentForm and targetControl are used only when the form is created; a reused form keeps its

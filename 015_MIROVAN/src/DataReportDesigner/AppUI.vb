@@ -89,6 +89,22 @@ Partial Public Class AppUI
 
     End Sub
 
+    ''' <summary>
+    ''' The file encryption tool: encrypts a file the user picks (the data encryption tool's
+    ''' Encrypt File).
+    ''' </summary>
+    Public Shared Sub ShowFileEncryptionTool(Optional parentForm As Form = Nothing)
+        ' With parentForm left as Nothing the tool is shown without an owner.
+        UtilityLibrary.UI.ShowFileEncrypt(parentForm)
+    End Sub
+
+    ''' <summary>
+    ''' The encryption settings, in the encryption properties dialog.
+    ''' </summary>
+    Public Shared Sub ShowEncryptionSettings()
+        UtilityLibrary.UI.ShowEncryptionProperties(New UtilityLibrary.DataEncryption)
+    End Sub
+
     Public Shared Sub ShowChartDesigner(Optional designXml As String = "")
         Dim viewer As New ReportChartDesignForm
         viewer.StartPosition = FormStartPosition.CenterScreen
@@ -194,6 +210,11 @@ Partial Public Class AppUI
     Public Shared Sub ShowRecentReportFiles(Optional parentForm As Form = Nothing)
         If ReportRecentFiles Is Nothing OrElse ReportRecentFiles.IsDisposed Then
             ReportRecentFiles = New UtilityLibrary.RecentFilesForm
+            ' The report designer's recent files, from where the designer keeps them.
+            Dim recent As New UtilityLibrary.MRUFileManager()
+            recent.Initialize("Software\MIROVAN\IndigoDRD\ReportDesigner\MRU")
+            recent.LoadFromRegistry()
+            ReportRecentFiles.MRUFile = recent
             ReportRecentFiles.Show(parentForm)
         Else
             ReportRecentFiles.BringToFront()

@@ -330,7 +330,9 @@ Public Class ReportManagementTools
     Private Sub ToolsItemTextEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemTextEditor.Click
     End Sub
 
-    Private Sub ToolsItemXMLEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemXMLEditor.Click
+    Private Sub ToolsItemXMLEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemXMLEditor.Click, ToolsItemXSLEditor.Click
+        ' XSL and XSD files are XML, edited, checked and saved in the XML explorer's editor.
+        AppUI.ShowDataAssetTool("XMLExplorerForm", Me)
     End Sub
 
     Private Sub ToolsItemScriptEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemScriptEditor.Click
@@ -354,21 +356,25 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemDataFiltering_Click(sender As Object, e As EventArgs) Handles ToolsItemDataFiltering.Click
+        AppUI.ShowDataAssetTool("DataViewForm", Me)
     End Sub
 
     Private Sub ToolsItemBase64Image_Click(sender As Object, e As EventArgs) Handles ToolsItemBase64Image.Click
     End Sub
 
     Private Sub ToolsItemDataViewEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemDataViewEditor.Click
+        AppUI.ShowDataAssetTool("DataViewForm", Me)
     End Sub
 
     Private Sub ToolsItemCSVEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemCSVEditor.Click
     End Sub
 
     Private Sub ToolsItemDataTreeView_Click(sender As Object, e As EventArgs) Handles ToolsItemDataTreeView.Click
+        AppUI.ShowDataAssetTool("DataViewForm", Me)
     End Sub
 
     Private Sub ToolsItemXSDEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemXSDEditor.Click
+        AppUI.ShowDataAssetTool("XMLExplorerForm", Me)
     End Sub
 
     Private Sub ToolsItemDrawingDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemDrawingDesigner.Click
@@ -377,6 +383,7 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemJSonEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemJSonEditor.Click
+        AppUI.ShowDataAssetTool("JSonQueryDesignerForm", Me)
     End Sub
 
     Private Sub ToolsItemRTFEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemRTFEditor.Click
@@ -402,7 +409,7 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub mnuSecurityAESSettings_Click(sender As Object, e As EventArgs) Handles mnuSecurityAESSettings.Click
-        UtilityLibrary.UI.ShowEncryptionProperties(New UtilityLibrary.DataEncryption)
+        AppUI.ShowEncryptionSettings()
     End Sub
 
     Private Sub mnuLicensingReportFile_Click(sender As Object, e As EventArgs) Handles mnuLicensingReportFile.Click
@@ -452,6 +459,7 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub mnuSecurityFileEncryptionTool_Click(sender As Object, e As EventArgs) Handles mnuSecurityFileEncryptionTool.Click
+        AppUI.ShowFileEncryptionTool(Me)
     End Sub
 
     Private Sub ToolsItemWebScrapingDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemWebScrapingDesigner.Click
@@ -459,6 +467,7 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemDataSheetsEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemDataSheetsEditor.Click
+        AppUI.ShowDataAssetTool("DataViewForm", Me)
     End Sub
 
     Private Sub ToolsItemTextCleaner_Click(sender As Object, e As EventArgs) Handles ToolsItemTextCleaner.Click
