@@ -347,8 +347,9 @@ Partial Public Class frmDataManagementTools
 
 #Region " Management "
 
-    Private Sub ManageFilePackages(ByVal sender As Object, ByVal ac As System.EventArgs) Handles _mnuToolsErrorLog.Click
-
+    Private Sub ManageFilePackages(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuManagementFilePackage.Click
+        Dim packages As New FilePackageManagerForm
+        packages.Show(Me)
     End Sub
 
     Private Sub raDateRange(ByVal sender As Object, ByVal ac As System.EventArgs)
@@ -499,11 +500,6 @@ Partial Public Class frmDataManagementTools
     Private Sub ShowLicenseInformation(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuHelpLicenseInfo.Click
         Dim license As New LicenseDialog.LicenseForm
         license.Show(Me)
-    End Sub
-
-    Private Sub ShowFilePackages(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuManagementFilePackage.Click
-        Dim packages As New FilePackageManagerForm
-        packages.Show(Me)
     End Sub
 
     Private Sub ShowTextComparer(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemTextComparer.Click

@@ -143,14 +143,57 @@ Public Class Issue43MenuJoinsTests
     End Sub
 
     ''' <summary>
-    ''' Tools window: Web Scraping Designer, Passwords, the XSL editor and Data Stores open the
-    ''' windows the main window opens for the same items.
+    ''' The newest e-mail message kept by Outlook (its stand-in here): its subject and its body.
+    ''' </summary>
+    Private Shared Function NewestMessage() As String()
+        Dim latest = New DirectoryInfo(Outlook.MailItem.DraftsFolder).GetFiles("*.eml").OrderBy(Function(f) f.Name).Last()
+        Dim parts = File.ReadAllText(latest.FullName).Split({vbCrLf & vbCrLf}, 2, StringSplitOptions.None)
+        Dim subject = parts(0).Split({vbCrLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("Subject: ")).Substring(9)
+        Return {subject, Text.Encoding.UTF8.GetString(Convert.FromBase64String(parts(1)))}
+    End Function
+
+    ''' <summary>
+    ''' Main window: Send > Results without results says so; Send > Query and Send > Results put the
+    ''' query's text and its results (CSV) in a new e-mail message named after the query.
+    ''' </summary>
+    <Fact>
+    Public Sub SendPutsTheQueryAndItsResultsInAnEmailMessage()
+        Dim source As String = Path.Combine(Folder, "cities.csv")
+        File.WriteAllText(source, "City,Land" & vbCrLf & "Oslo,Norway" & vbCrLf & "Lyon,France" & vbCrLf)
+        AppUI.ShowDataAdmin()
+        Dim main As frmDataAdmin = AppUI.ReportingDataView
+        Try
+            Dim tree = Member(Of TreeView)(main, "DataQueriesTreeView")
+            Dim node = tree.Nodes(0).Nodes.Add("cities", "cities")
+            node.Tag = New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, source) With {.QueryName = "Cities"}
+            tree.SelectedNode = node
+            Member(Of TextBoxBase)(main, "CommandTextReport").Text = "SELECT City, Land FROM cities.csv"
+            Click(main, "FileSendResultsMenu")
+            Assert.Equal("There are no results to send", Member(Of ToolStripItem)(main, "ToolStripStatusLabel").Text)
+
+            Click(main, "FileSendQueryMenu")
+            Dim message = NewestMessage()
+            Assert.Equal({"Cities", "SELECT City, Land FROM cities.csv"}, message)
+
+            Click(main, "ExecuteQueryToolStripButton")
+            Click(main, "FileSendResultsMenu")
+            message = NewestMessage()
+            Assert.Equal("Cities results", message(0))
+            Assert.Contains("Lyon,France", message(1))
+        Finally
+            main.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tools window: Web Scraping Designer, Passwords, the XSL editor, File Packages and Data Stores
+    ''' open the windows the main window opens for the same items.
     ''' </summary>
     <Fact>
     Public Sub ToolsWindowItemsOpenTheirWindows()
         AppUI.ShowDataManagementTools()
         Dim tools As frmDataManagementTools = AppUI.DataManagementTools
-        For Each item In {Tuple.Create("ToolsItemWebScrapingDesigner", "WebscrapeDesignForm"), Tuple.Create("mnuManagementPassword", "PasswordManagementForm"), Tuple.Create("ToolsItemXSLEditor", "XMLExplorerForm")}
+        For Each item In {Tuple.Create("ToolsItemWebScrapingDesigner", "WebscrapeDesignForm"), Tuple.Create("mnuManagementPassword", "PasswordManagementForm"), Tuple.Create("ToolsItemXSLEditor", "XMLExplorerForm"), Tuple.Create("mnuManagementFilePackage", "FilePackageManagerForm")}
             Click(tools, item.Item1)
             Assert.True(Opened(item.Item2) IsNot Nothing, item.Item1 & " opens " & item.Item2)
         Next

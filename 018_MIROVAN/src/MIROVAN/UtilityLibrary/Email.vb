@@ -20,14 +20,21 @@ Public Class Email
                            Optional ByVal Subject As String = "",
                            Optional ByVal MessageBody As String = "",
                            Optional ByVal Flag1 As String = "")
-
+        ' A new Outlook mail message (olMailItem), shown for the user to complete and send.
+        Dim message As Object = StartOutlook().CreateItem(0)
+        message.To = RecipientTo
+        message.Subject = Subject
+        message.Body = MessageBody
+        If Flag1 <> "" Then message.FlagRequest = Flag1
+        message.Display()
     End Sub
 
     ''' <summary>
     ''' Starts out look and returns the outlook object.
     ''' </summary>
     Public Shared Function StartOutlook() As Object
-
+        If IsAppRunning("OUTLOOK") Then Return GetObject(, "Outlook.Application")
+        Return CreateObject("Outlook.Application")
     End Function
 
     ''' <summary>
@@ -35,7 +42,7 @@ Public Class Email
     ''' </summary>
     ''' <returns>Boolean</returns>
     Public Shared Function IsAppRunning(ByVal appName As String) As Boolean
-
+        Return Process.GetProcessesByName(appName).Length > 0
     End Function
 
     ''' <summary>
