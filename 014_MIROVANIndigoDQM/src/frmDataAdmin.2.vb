@@ -412,15 +412,17 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub SendByEmail_Click(sender As Object, e As System.EventArgs) Handles FileSendQueryMenu.Click, FileSendResultsMenu.Click
-        ' The query's text, or its results as CSV, in a new e-mail message named after the query.
+        ' The query's text, or its results as CSV, in a new e-mail message named after the query
+        ' ("Query" while it has no name).
         Dim query As Boolean = sender Is FileSendQueryMenu
         If Not query AndAlso (DataCommandQuery Is Nothing OrElse DataCommandQuery.ResultData Is Nothing) Then
             ShowStatusMessage("There are no results to send")
             Return
         End If
         Dim name As String = If(DataCommandQuery Is Nothing, "", DataCommandQuery.GetDataName())
-        MIROVAN.UtilityLibrary.Email.Send(Subject:=If(query, name, name & " results"), MessageBody:=If(query, CommandTextReport.Text, DataCommandQuery.ResultCSV))
-        ShowStatusMessage("E-mail message made: " & If(query, name, name & " results"))
+        Dim subject As String = If(String.IsNullOrEmpty(name), "Query", name) & If(query, "", " results")
+        MIROVAN.UtilityLibrary.Email.Send(Subject:=subject, MessageBody:=If(query, CommandTextReport.Text, DataCommandQuery.ResultCSV))
+        ShowStatusMessage("E-mail message made: " & subject)
     End Sub
 
     Private Sub SizeGridColumns_Click(sender As Object, e As System.EventArgs) Handles ViewAutoSizeColumnHeaderMenu.Click, ViewAutoSizeCellWidthMenu.Click
