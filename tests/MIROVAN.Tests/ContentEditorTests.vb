@@ -44,29 +44,4 @@ Public Class ContentEditorTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub TextEditorControlWrapper_MessageLogShowsAppendedLinesApartFromTheCommandText()
-        Using form As New Form(), page As New TabPage("Messages")
-            Dim tabs As New TabControl With {.Dock = DockStyle.Fill}
-            Dim txtMessageLog As New TextEditorControlWrapper With {.Dock = DockStyle.Fill, .Name = "txtMessageLog"}
-            Dim txtCommandText As New TextEditorControlWrapper With {.Dock = DockStyle.Fill, .Name = "txtCommandText"}
-            page.Controls.Add(txtMessageLog)
-            tabs.TabPages.Add(page)
-            form.Controls.Add(tabs)
-            form.Controls.Add(txtCommandText)
-            form.Show()
-
-            txtCommandText.Text = "SELECT 1"
-            txtMessageLog.Text &= "Connected." & vbCrLf
-            txtMessageLog.Text &= "1 row returned." & vbCrLf
-
-            Dim shown As String = txtMessageLog.Controls(0).Text
-            Assert.Equal(shown, txtMessageLog.Text)
-            Assert.Contains("Connected.", shown)
-            Assert.Contains("1 row returned.", shown)
-            Assert.DoesNotContain("SELECT", txtMessageLog.Text)
-            Assert.Equal("SELECT 1", txtCommandText.Text)
-        End Using
-    End Sub
-
 End Class

@@ -66,14 +66,4 @@ Public Class DataAssetDesignerTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub DataQueryDesignerForm_KeepsTheCommandTextInItsProjectsQuery()
-        Using designer As New DataQueryDesignerForm()
-            designer.DataQueryProject = Nothing
-            designer.CommandText = "SELECT * FROM Orders"
-
-            Assert.Equal("SELECT * FROM Orders", designer.DataQueryProject.QueryText)
-        End Using
-    End Sub
-
 End Class

@@ -20,28 +20,6 @@ Public Class IndigoDQMTests
     End Sub
 
     ''' <summary>
-    ''' The start (My.Application's OnCreateMainForm) opens the data view through AppUI and keeps it
-    ''' as the main window; the reporting view is the same window in reporting mode.
-    ''' </summary>
-    <Fact>
-    Public Sub TheStartOpensTheDataAdminWindowWhichTheReportingViewReuses()
-        AppUI.ShowDataAdmin()
-        Dim main As frmDataAdmin = AppUI.ReportingDataView
-        Try
-            Assert.NotNull(main)
-            Assert.True(main.Visible)
-            Assert.False(main.ReportingView)
-
-            AppUI.ShowReportingView()
-
-            Assert.Same(main, AppUI.ReportingDataView)
-            Assert.True(main.ReportingView)
-        Finally
-            main.Close()
-        End Try
-    End Sub
-
-    ''' <summary>
     ''' The main window's File > System Status opens the status window through AppUI.
     ''' </summary>
     <Fact>

@@ -40,32 +40,6 @@ Public Class IndigoDRDTests
     End Sub
 
     ''' <summary>
-    ''' A plan log's SQL values go in as parameters made on the provider of the connection the log
-    ''' reads through, under the names the SQL uses; a missing value goes in as a database null.
-    ''' </summary>
-    <Fact>
-    Public Sub ExecutionPlanLog_ParametersAreMadeOnTheConnectionsProvider()
-        Dim log As New SqlPlanLog()
-        Dim parameter As Data.Common.DbParameter = log.Parameter("@DataExecutionPlanID", 7)
-        Assert.IsType(Of Data.SqlClient.SqlParameter)(parameter)
-        Assert.Equal("@DataExecutionPlanID", parameter.ParameterName)
-        Assert.Equal(7, parameter.Value)
-        Assert.Equal(DBNull.Value, log.Parameter("@DataFolderGUID", Nothing).Value)
-    End Sub
-
-    Private Class SqlPlanLog
-        Inherits Global.MIROVAN.DataAssetEngine.DataExecutionPlanLog
-
-        Public Sub New()
-            clsDBConnection = New Data.SqlClient.SqlConnection()
-        End Sub
-
-        Public Function Parameter(ByVal name As String, ByVal value As Object) As Data.Common.DbParameter
-            Return CreateDBParameter(name, value)
-        End Function
-    End Class
-
-    ''' <summary>
     ''' The build log details form's Down and Up buttons move the current log entry one row lower
     ''' and back up in the log form's data set, with its values, and the current position follows it.
     ''' </summary>

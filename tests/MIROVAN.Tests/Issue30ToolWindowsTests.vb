@@ -126,6 +126,7 @@ Public Class Issue30ToolWindowsTests
         System.IO.File.WriteAllText(file, "<Orders><Order><Id>1</Id><Total>9.5</Total></Order><Order><Id>2</Id><Total>20</Total></Order></Orders>")
         AppUI.ShowDataManagementTools()
         Dim tools As frmDataManagementTools = AppUI.DataManagementTools
+        Assert.Equal("Data Management Tools", Member(Of MIROVAN.EnhControls.TitleBar)(tools, "TitleBar1").Title.Text)
 
         AnswerFileDialog(file)
         Click(tools, "mnuFileOpen")

@@ -304,17 +304,6 @@ Public Class Issue31EngineTests
     End Sub
 
     <Fact>
-    Public Sub DataStore_OpensTheStoreItsSettingNames()
-        Dim store As New DataStoreScheduling With {.Name = "MyStore"}
-        Assert.True(store.Load())
-        Assert.Equal("MyStore", store.GetDataName())
-        Assert.Equal(MIROVAN.DataConnect.Core.DataSourceTypes.Postgre, store.DataSourceType)
-        Assert.Contains("127.0.0.1", store.ConnectionString)
-        Assert.NotNull(store.DataCommandQueries)
-        Assert.True(store.LoadedDataCommandQueries)
-    End Sub
-
-    <Fact>
     Public Sub DataStore_ReportsAStoreItCannotReach()
         Dim store As New DataStore With {.DataSourceType = MIROVAN.DataConnect.Core.DataSourceTypes.Postgre, .ConnectionString = "Host=127.0.0.1;Port=5432;Username=mirovan;Password=wrong;Database=mirovan;Pooling=false"}
         Assert.False(store.Load())

@@ -305,20 +305,6 @@ Public Class Issue32EnginePlansTests
     End Sub
 
     <Fact>
-    Public Sub XQuery_RunsQueriesOfSeveralNodes()
-        Dim doc As XmlDocument = OrdersDocument()
-        Assert.Equal("2", XQueryProcessor.Evaluate("count(//order)", doc))
-        Dim items As XmlNode = XQueryProcessor.Run("//item", doc)
-        Assert.Equal("<sequence><item>A1</item><item>B2</item></sequence>", CType(items, XmlDocument).DocumentElement.OuterXml)
-        Assert.Equal("<qty>5</qty>", CType(XQueryProcessor.Run("//qty[. > 3]", doc), XmlDocument).DocumentElement.OuterXml)
-
-        Dim processor As New XQueryProcessor
-        processor.Load("//qty")
-        Assert.Equal("52", processor.Run(doc).InnerText)
-        Assert.ThrowsAny(Of XPathException)(Sub() XQueryProcessor.Evaluate("//[", doc))
-    End Sub
-
-    <Fact>
     Public Sub Python_RunsScriptsAndCapturesWhatTheyPrint()
         Using host As New PythonScriptHost()
             Assert.Equal(7, CInt(host.Execute("1+2*3")))

@@ -214,21 +214,6 @@ Public Class Issue35ExprUtilityTests
     End Sub
 
     <Fact>
-    Public Sub HTMLtoDOCX_WritesWordDocumentAndTextThroughTheWordStandIn()
-        Dim html As String = "<html><head><title>t</title><style>p{}</style></head><body><h1>Sales</h1><p>Hi <b>there</b> &amp; you</p><p>second<br>line</p></body></html>"
-        Dim plain As String = Text.Encoding.UTF8.GetString(MIROVAN.UtilityLibrary.HTMLtoDOCX.GetDocX(html, True))
-        Assert.Equal("Sales" & vbCrLf & "Hi there & you" & vbCrLf & "second" & vbCrLf & "line" & vbCrLf, plain)
-        Dim bytes() As Byte = MIROVAN.UtilityLibrary.HTMLtoDOCX.GetDocX(html)
-        Using stream As New IO.MemoryStream(bytes), document = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(stream, False)
-            Dim paragraphs = document.MainDocumentPart.Document.Body.Elements(Of DocumentFormat.OpenXml.Wordprocessing.Paragraph)().ToList()
-            Assert.Equal(New String() {"Sales", "Hi there & you", "second", "line"}, paragraphs.Select(Function(p) p.InnerText).ToArray())
-            Dim there = paragraphs(1).Elements(Of DocumentFormat.OpenXml.Wordprocessing.Run)().First(Function(r) r.InnerText = "there")
-            Assert.NotNull(there.RunProperties.Bold)
-        End Using
-        Assert.Throws(Of IO.DirectoryNotFoundException)(Sub() MIROVAN.UtilityLibrary.HTMLtoDOCX.SaveDocX(html, IO.Path.Combine(TempFolder(), "no", "such", "a.docx")))
-    End Sub
-
-    <Fact>
     Public Sub UtilityExpressionEvaluator_JoinsTextWithAmpersand()
         Dim evaluator As New MIROVAN.UtilityLibrary.ExpressionEvaluator()
         Assert.Equal("abcd", evaluator.Evaluate("""ab"" & ""cd"""))

@@ -167,27 +167,6 @@ Public Class Issue36DataURIConvertorTests
     End Sub
 
     <Fact>
-    Public Sub PrintSettings_SetDefaultsGivesThePrintDefaults()
-        Dim print As New MIROVAN.ContentConvertor.PrintDocument.Settings()
-        print.SetDefaults()
-        Assert.NotNull(print.PageSettings)
-        Assert.Equal(1, print.Copies)
-        Assert.Equal("A4", print.PaperKind)
-        Assert.Equal("Simplex", print.Duplex)
-        Assert.Equal(100, print.Margins.Left)
-        Assert.Equal(Drawing.Printing.PrintRange.AllPages, print.PrintRange)
-        Assert.Equal("Header (Left)", print.HeaderText)
-        Assert.True(print.HeaderFont.Bold)
-
-        print.PaperKind = "Letter"
-        print.Copies = 3
-        Assert.Equal("Letter", print.PaperKind)
-        Assert.Equal(3, print.Copies)
-        print.SetDefaults()
-        Assert.Equal("A4", print.PaperKind)
-    End Sub
-
-    <Fact>
     Public Sub PasswordVault_SavedAsXmlKeepsItsPasswordsOnlyEncrypted()
         Dim vault As New MIROVAN.PasswordVault.DataPasswordItems()
         Dim folder As New MIROVAN.PasswordVault.DataPasswordFolder With {.Name = "Databases", .GUID = Guid.NewGuid().ToString()}

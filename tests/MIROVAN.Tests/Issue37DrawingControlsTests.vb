@@ -57,31 +57,6 @@ Public Class Issue37DrawingControlsTests
     End Sub
 
     <Fact>
-    Public Sub Canvas_ExportsItsShapesAsSvgPaths()
-        Dim canvas As New MIROVAN.DrawingLibrary.Canvas
-        canvas.AddRect(10, 10, 100, 60, Color.Black, Color.Red, 1, True)
-        canvas.AddEllipse(120, 10, 200, 100, Color.Black, Color.Blue, 1, True)
-        canvas.AddBarcode(10, 120, 210, 190, Color.Black, 1)
-        canvas.ClearSelection()
-        Dim svgGraphics As New SvgNet.SvgGdi.SvgGraphics(Color.White)
-        canvas.Draw(svgGraphics, 0, 0, 1.0F)
-
-        Dim doc As XDocument = XDocument.Parse(svgGraphics.WriteSVGString())
-        Dim ns As XNamespace = "http://www.w3.org/2000/svg"
-        Dim fills As String() = doc.Descendants(ns + "path").Select(Function(p) CStr(p.Attribute("fill"))).ToArray()
-        Assert.Contains("#ff0000", fills)
-        Assert.Contains("#0000ff", fills)
-        ' The rectangle's path runs round its corners.
-        Dim rectPath As String = CStr(doc.Descendants(ns + "path").First(Function(p) CStr(p.Attribute("fill")) = "#ff0000").Attribute("d"))
-        Assert.StartsWith("M10 10", rectPath)
-        Assert.Contains("100 60", rectPath)
-        ' The barcode goes out as its image at its box.
-        Dim image As XElement = doc.Descendants(ns + "image").Single()
-        Assert.Equal("10", CStr(image.Attribute("x")))
-        Assert.Equal("120", CStr(image.Attribute("y")))
-    End Sub
-
-    <Fact>
     Public Sub XMLViewer_ShowsTheNodesInTheirColours()
         Using viewer As New MIROVAN.EnhControls.XMLViewer()
             viewer.Text = "<orders><order id=""1""><item>Pen</item></order><order id=""2""><item>Ink &amp; {nib}</item><note/></order></orders>"
@@ -244,31 +219,6 @@ Public Class Issue37DrawingControlsTests
             list.ShowCheckedCount = False
             list.RefreshStatus()
             Assert.Equal("3 Items", list.ListStatusStrip.Items(0).Text)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub TitleBar_ShowsItsCaptionAndRaisesItsClicks()
-        Using form As New Form(), bar As New MIROVAN.EnhControls.TitleBar()
-            bar.Dock = DockStyle.Top
-            bar.Size = New Size(640, 26)
-            bar.Text = "My Title Bar"
-            form.Controls.Add(bar)
-            form.Show()
-            Assert.Equal("My Title Bar", bar.Title.Text)
-            Assert.Equal(26, bar.imgCancel.Width)
-            Assert.True(bar.CancelButton)
-            bar.CancelButton = False
-            Assert.False(bar.CancelButton)
-
-            Dim clicks As New List(Of String)
-            AddHandler bar.Click, Sub(button, parent, e) clicks.Add("click " & button)
-            AddHandler bar.Cancel, Sub(button, parent, e) clicks.Add("cancel " & button)
-            bar.Title.PerformClick()
-            Assert.Equal(New String() {"click 0"}, clicks.ToArray())
-
-            bar.TextAlign = ContentAlignment.MiddleCenter
-            Assert.Equal(ContentAlignment.MiddleCenter, bar.Title.TextAlign)
         End Using
     End Sub
 

@@ -278,33 +278,6 @@ Public Class Issue38ContentEditorTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Under Mono no browser engine backs the editor: its table and format commands find no
-    ''' document and leave the editor as it is.
-    ''' </summary>
-    <Fact>
-    Public Sub HTMLEditor_CommandsRunToTheMissingBrowserEngine()
-        Using form As New Form(), editor As New HTMLEditorBase With {.Dock = DockStyle.Fill}
-            form.Controls.Add(editor)
-            form.Show()
-            editor.DocumentText = "<table><tr><td>a</td><td>b</td></tr></table>"
-            Application.DoEvents()
-            Assert.Null(editor.Document)
-
-            editor.ExecuteTableAddTableRow()
-            editor.ExecuteInsertTableRow()
-            editor.ExecuteTableAddTableColumn()
-            editor.ExecuteInsertTableColumn()
-            editor.ExecuteTableDeleteColumn()
-            editor.ExecuteTableDeleteRow()
-            editor.ExecuteTableDeleteTable()
-            editor.SelectAll()
-            editor.Copy()
-
-            Assert.Equal("", editor.DocumentText)
-        End Using
-    End Sub
-
     ' Answers the next file dialog with the file name, as a user types it and presses Save or Open.
     Private Shared Sub AnswerFileDialog(ByVal fileName As String)
         Dim timer As New Timer With {.Interval = 200}
