@@ -814,9 +814,10 @@ Partial Public Class ReportDesignerForm
 End Class
 
 ''' <summary>
-''' A report item of the designer's tree as the item property grid shows it: each value its element
-''' holds (a child element with text only) is a text property of that name, written back into the
-''' element when the grid commits an edit.
+''' A report item of the designer's tree as the item property grid shows it: each simple (text,
+''' number, Boolean, enum) property of the engine's class of the item, as the engine reads it from a
+''' child element of that name, and each other value the element holds (a child element with text
+''' only); an edit is written back into the element, creating the child element when it is missing.
 ''' </summary>
 Friend Class ReportItemProperties
     Inherits CustomTypeDescriptor
@@ -829,10 +830,42 @@ Friend Class ReportItemProperties
 
     Public Overrides Function GetProperties() As PropertyDescriptorCollection
         Dim list As New List(Of PropertyDescriptor)
+        Dim item As Object = EngineItem()
+        If item IsNot Nothing Then
+            For Each engineProperty As PropertyDescriptor In TypeDescriptor.GetProperties(item)
+                If engineProperty.IsReadOnly OrElse Not engineProperty.IsBrowsable OrElse Not IsSimpleType(engineProperty.PropertyType) Then Continue For
+                Dim child As Xml.XmlElement = Element(engineProperty.Name)
+                If child IsNot Nothing AndAlso child.SelectSingleNode("*") IsNot Nothing Then Continue For
+                list.Add(New ValueProperty(Element, engineProperty.Name, engineProperty, engineProperty.GetValue(item)))
+            Next
+        End If
         For Each child As Xml.XmlElement In Element.ChildNodes.OfType(Of Xml.XmlElement)()
-            If child.SelectSingleNode("*") Is Nothing Then list.Add(New ValueProperty(child))
+            If child.SelectSingleNode("*") Is Nothing AndAlso Not list.Exists(Function(p) p.Name = child.Name) Then list.Add(New ValueProperty(Element, child.Name, Nothing, Nothing))
         Next
         Return New PropertyDescriptorCollection(list.ToArray())
+    End Function
+
+    ''' <summary>
+    ''' A new object of the engine's class that the element names (by its element name or
+    ''' xsi:type, as the engine's LoadReport reads it), or Nothing where the engine has none.
+    ''' </summary>
+    Private Function EngineItem() As Object
+        Dim typeName As String = Element.GetAttribute("type", "http://www.w3.org/2001/XMLSchema-instance")
+        If String.IsNullOrEmpty(typeName) Then typeName = Element.LocalName
+        Dim itemType As Type = GetType(ReportBase).Assembly.GetType("MIROVAN.DataReportEngine." & typeName)
+        If itemType Is Nothing OrElse itemType.IsAbstract OrElse itemType.GetConstructor(Type.EmptyTypes) Is Nothing Then Return Nothing
+        Try
+            Return Activator.CreateInstance(itemType)
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The kinds of value the engine reads from a child element's text.
+    ''' </summary>
+    Private Shared Function IsSimpleType(ByVal type As Type) As Boolean
+        Return type Is GetType(String) OrElse type.IsPrimitive OrElse type.IsEnum OrElse type Is GetType(Decimal) OrElse type Is GetType(DateTime)
     End Function
 
     Public Overrides Function GetProperties(ByVal attributes() As Attribute) As PropertyDescriptorCollection
@@ -847,15 +880,28 @@ Friend Class ReportItemProperties
         Return Element.Name
     End Function
 
+    ''' <summary>
+    ''' One value of the item, kept as the text of the child element of its name; typed and
+    ''' described as the engine's property of that name where there is one.
+    ''' </summary>
     Private Class ValueProperty
         Inherits PropertyDescriptor
 
-        Private ReadOnly m_value As Xml.XmlElement
+        Private ReadOnly m_element As Xml.XmlElement
+        Private ReadOnly m_engineProperty As PropertyDescriptor
+        Private ReadOnly m_default As Object
 
-        Public Sub New(ByVal value As Xml.XmlElement)
-            MyBase.New(value.Name, New Attribute() {New CategoryAttribute(CType(value.ParentNode, Xml.XmlElement).Name)})
-            m_value = value
+        Public Sub New(ByVal element As Xml.XmlElement, ByVal name As String, ByVal engineProperty As PropertyDescriptor, ByVal defaultValue As Object)
+            MyBase.New(name, ValueAttributes(element, engineProperty))
+            m_element = element
+            m_engineProperty = engineProperty
+            m_default = defaultValue
         End Sub
+
+        Private Shared Function ValueAttributes(ByVal element As Xml.XmlElement, ByVal engineProperty As PropertyDescriptor) As Attribute()
+            If engineProperty Is Nothing Then Return New Attribute() {New CategoryAttribute(element.Name)}
+            Return New Attribute() {New CategoryAttribute(engineProperty.Category), New DescriptionAttribute(engineProperty.Description), New DisplayNameAttribute(engineProperty.DisplayName)}
+        End Function
 
         Public Overrides ReadOnly Property ComponentType As Type
             Get
@@ -871,7 +917,13 @@ Friend Class ReportItemProperties
 
         Public Overrides ReadOnly Property PropertyType As Type
             Get
-                Return GetType(String)
+                Return If(m_engineProperty Is Nothing, GetType(String), m_engineProperty.PropertyType)
+            End Get
+        End Property
+
+        Private ReadOnly Property Value As Xml.XmlElement
+            Get
+                Return m_element(Name)
             End Get
         End Property
 
@@ -883,15 +935,23 @@ Friend Class ReportItemProperties
         End Sub
 
         Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
-            Return False
+            Return Value IsNot Nothing
         End Function
 
         Public Overrides Function GetValue(ByVal component As Object) As Object
-            Return m_value.InnerText
+            If Value Is Nothing Then Return m_default
+            If PropertyType Is GetType(String) Then Return Value.InnerText
+            Try
+                Return Converter.ConvertFromInvariantString(Value.InnerText)
+            Catch ex As Exception
+                Return m_default
+            End Try
         End Function
 
         Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
-            m_value.InnerText = If(CStr(value), "")
+            Dim child As Xml.XmlElement = Me.Value
+            If child Is Nothing Then child = CType(m_element.AppendChild(m_element.OwnerDocument.CreateElement(Name)), Xml.XmlElement)
+            child.InnerText = If(value Is Nothing, "", If(TypeOf value Is String, CStr(value), Converter.ConvertToInvariantString(value)))
             OnValueChanged(component, EventArgs.Empty)
         End Sub
     End Class

@@ -1,0 +1,83 @@
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Windows.Forms
+Imports MIROVAN.DataReportDesigner
+
+Public Class Issue47DesignerEditorsTests
+    Inherits LicensedTest
+
+    ''' <summary>
+    ''' Opens the designer as the tray's Rule Builder item does (AppUI.ShowReportDesigner).
+    ''' </summary>
+    Private Shared Function OpenDesigner() As ReportDesignerForm
+        If AppUI.ReportManagementTools IsNot Nothing AndAlso AppUI.ReportManagementTools.IsDisposed Then AppUI.ReportManagementTools = Nothing
+        AppUI.ShowReportDesigner()
+        Return AppUI.ReportDesigner
+    End Function
+
+    Private Shared Sub CloseDesigner()
+        If AppUI.ReportDesigner IsNot Nothing AndAlso Not AppUI.ReportDesigner.IsDisposed Then
+            AppUI.ReportDesigner.Close()
+            AppUI.ReportDesigner.Dispose()
+        End If
+    End Sub
+
+    Private Shared Function GridProperty(ByVal designer As ReportDesignerForm, ByVal name As String) As PropertyDescriptor
+        Return TypeDescriptor.GetProperties(designer.ItemProperties.SelectedObject).Find(name, False)
+    End Function
+
+    ''' <summary>
+    ''' Sets a value in the item grid as a user's edit does: the grid commits it to the property and
+    ''' raises its PropertyValueChanged.
+    ''' </summary>
+    Private Shared Sub SetGridValue(ByVal designer As ReportDesignerForm, ByVal name As String, ByVal value As Object)
+        Dim item As Object = designer.ItemProperties.SelectedObject
+        Dim prop As PropertyDescriptor = TypeDescriptor.GetProperties(item).Find(name, False)
+        Dim oldValue As Object = prop.GetValue(item)
+        prop.SetValue(item, value)
+        GetType(PropertyGrid).GetMethod("OnPropertyValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(designer.ItemProperties, New Object() {New PropertyValueChangedEventArgs(designer.ItemProperties.SelectedGridItem, oldValue)})
+    End Sub
+
+    ''' <summary>
+    ''' A new paragraph and a new data table show their engine properties in the item grid (with
+    ''' the engine's defaults and types); setting Content, TableName and a Boolean there writes them
+    ''' into the report XML, and the build uses them.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemGrid_ShowsAndSetsEachItemTypesProperties()
+        Dim data As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".xml")
+        File.WriteAllText(data, "<Sales><Orders><Id>1</Id><Amount>10</Amount></Orders><Orders><Id>2</Id><Amount>20</Amount></Orders></Sales>")
+        Dim designer = OpenDesigner()
+        Try
+            designer.NewFile("<Reporting><Report><Name>R</Name></Report><ReportSections><ReportSection><Name>S</Name></ReportSection></ReportSections></Reporting>")
+            designer.trvReport.SelectedNode = designer.trvReport.Nodes(0).Nodes(1)
+            designer.NewReportParagraphToolStripMenuItem.PerformClick()
+            Assert.Null(GridProperty(designer, "Content").GetValue(designer.ItemProperties.SelectedObject))
+            SetGridValue(designer, "Content", "Quarterly sales")
+            Assert.Contains("<Content>Quarterly sales</Content>", designer.XmlReport.Text)
+
+            designer.trvReport.SelectedNode = designer.trvReport.Nodes(0).Nodes(1)
+            designer.NewReportDataTableToolStripMenuItem.PerformClick()
+            Dim hidden = GridProperty(designer, "Hidden")
+            Assert.Equal(GetType(Boolean), hidden.PropertyType)
+            Assert.Equal(False, hidden.GetValue(designer.ItemProperties.SelectedObject))
+            Assert.True(GridProperty(designer, "OutputType").PropertyType.IsEnum)
+            SetGridValue(designer, "TableName", "Orders")
+            SetGridValue(designer, "Hidden", True)
+            Assert.Contains("<TableName>Orders</TableName>", designer.XmlReport.Text)
+            Assert.Contains("<Hidden>True</Hidden>", designer.XmlReport.Text)
+            Assert.Equal(True, GridProperty(designer, "Hidden").GetValue(designer.ItemProperties.SelectedObject))
+            SetGridValue(designer, "Hidden", False)
+
+            designer.OpenDataSource(data)
+            designer.mnuBuildRun.PerformClick()
+            Dim html As String = designer.DRSReportViewer.ReportText
+            Assert.Contains("Quarterly sales", html)
+            Assert.Contains("20", html)
+        Finally
+            CloseDesigner()
+            File.Delete(data)
+        End Try
+    End Sub
+
+End Class
