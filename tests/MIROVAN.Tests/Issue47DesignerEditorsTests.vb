@@ -80,4 +80,78 @@ Public Class Issue47DesignerEditorsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Once a visible window of the type name opens (a dialog the next call shows), runs handle on it.
+    ''' </summary>
+    Private Shared Function OnWindow(ByVal typeName As String, ByVal handle As Action(Of Form)) As Timer
+        Dim poll As New Timer() With {.Interval = 100}
+        AddHandler poll.Tick, Sub()
+                                  For Each f As Form In Application.OpenForms
+                                      If f.GetType().Name = typeName AndAlso f.Visible Then
+                                          poll.Stop()
+                                          handle(f)
+                                          Exit For
+                                      End If
+                                  Next
+                              End Sub
+        poll.Start()
+        Return poll
+    End Function
+
+    ''' <summary>
+    ''' Edit > Move to Folder on a chosen constant opens the item folder move window over the
+    ''' report's constant folders; the folder picked there is written as the constant's FolderGUID.
+    ''' A paragraph, or a rule with no rule folder, is not moved.
+    ''' </summary>
+    <Fact>
+    Public Sub MoveToFolder_MovesTheChosenItemIntoThePickedFolder()
+        Dim designer = OpenDesigner()
+        Try
+            designer.NewFile("<Reporting><Report><Name>R</Name></Report><ReportFolders>" &
+                             "<ReportItemFolder><ItemKey>f-rates</ItemKey><Name>Rates</Name><FolderType>Constants</FolderType></ReportItemFolder>" &
+                             "<ReportItemFolder><ItemKey>f-totals</ItemKey><Name>Totals</Name><FolderType>Constants</FolderType></ReportItemFolder>" &
+                             "<ReportItemFolder><ItemKey>f-q</ItemKey><Name>Lookups</Name><FolderType>Queries</FolderType></ReportItemFolder></ReportFolders>" &
+                             "<ReportSections><ReportSection><Name>S</Name><ReportItems><ReportConstant><Name>VAT</Name></ReportConstant><ReportCondition><Name>Big</Name></ReportCondition><ReportParagraph><Name>P</Name></ReportParagraph></ReportItems></ReportSection></ReportSections></Reporting>")
+            Dim section As TreeNode = designer.trvReport.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "ReportSection: S")
+            designer.trvReport.SelectedNode = section.Nodes(2)
+            designer.mnuEditMoveToolStripMenuItem.PerformClick()
+            Assert.StartsWith("Select a constant, query or rule", designer.ToolStripStatus.Text)
+            designer.trvReport.SelectedNode = section.Nodes(1)
+            designer.MoveTreeContextMenu.PerformClick()
+            Assert.StartsWith("The report has no rules folder", designer.ToolStripStatus.Text)
+
+            Dim listed As String = Nothing
+            Using OnWindow("ReportItemFolderMove", Sub(f)
+                                                       Dim move = CType(f, ReportItemFolderMove)
+                                                       listed = String.Join(",", move.FolderSelect1.FolderTree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                                                       move.FolderSelect1.FolderTree.SelectedNode = move.FolderSelect1.FolderTree.Nodes(1)
+                                                       move.cmdOK.PerformClick()
+                                                   End Sub)
+                designer.trvReport.SelectedNode = section.Nodes(0)
+                designer.mnuEditMoveToolStripMenuItem.PerformClick()
+            End Using
+            Assert.Equal("Rates,Totals", listed)
+            Dim saved As New Xml.XmlDocument()
+            saved.LoadXml(designer.XmlReport.Text)
+            Assert.Equal("f-totals", saved.SelectSingleNode("//ReportConstant/FolderGUID").InnerText)
+            Assert.Equal("Moved to folder Totals.", designer.ToolStripStatus.Text)
+        Finally
+            CloseDesigner()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The report folder move window shows its Move and Cancel buttons, so a move can be confirmed.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportFolderMove_ShowsItsMoveAndCancelButtons()
+        Using move As New ReportFolderMove()
+            move.Show()
+            Assert.Same(move, move.cmdOK.FindForm())
+            Assert.Same(move, move.cmdCancel.FindForm())
+            Assert.True(move.cmdOK.Visible AndAlso move.cmdOK.Width > 0)
+            Assert.Equal("Move", move.cmdOK.Text)
+        End Using
+    End Sub
+
 End Class

@@ -152,8 +152,62 @@ Partial Public Class ReportDesignerForm
     Private Sub OnSubreportMenuClick(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub OnReportFolderMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    ''' <summary>
+    ''' Moves the chosen constant, query or rule into a report item folder picked in the item
+    ''' folder move window: the report's own folders (its ReportFolders) or the application's.
+    ''' </summary>
+    Private Sub OnReportFolderMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MoveTreeContextMenu.Click, mnuEditMoveToolStripMenuItem.Click
+        Dim element As Xml.XmlElement = SelectedElement
+        Dim folderType As Integer = If(element Is Nothing, -1, Array.IndexOf(New String() {"ReportConstant", "ReportQuery", "ReportCondition"}, element.Name))
+        If folderType < 0 Then
+            ToolStripStatus.Text = "Select a constant, query or rule to move into a folder."
+            Exit Sub
+        End If
+        Dim report As New MIROVAN.DataReportEngine.Reporting()
+        report.ReportFolders = ReportFoldersOf(m_reportDocument)
+        Dim folders As ReportItemFolders = report.ReportItems.Folders
+        If Not folders.Cast(Of ReportItemFolder).Any(Function(f) f.FolderType = CType(folderType, ReportItemFolder.FolderTypes)) Then
+            ToolStripStatus.Text = "The report has no " & CType(folderType, ReportItemFolder.FolderTypes).ToString().ToLower() & " folder to move the item into."
+            Exit Sub
+        End If
+        Dim item As Object = Activator.CreateInstance(ReportItemFolderTypes(folderType))
+        report.ReportItems.Add(item)
+        Using form As New ReportItemFolderMove()
+            form.Reporting = report
+            form.FolderType = CType(folderType, ReportItemFolder.FolderTypes)
+            form.SetData()
+            form.ShowDialog(Me)
+        End Using
+        If String.IsNullOrEmpty(item.FolderGUID) Then Exit Sub
+        Dim folderGUID As Xml.XmlElement = element("FolderGUID")
+        If folderGUID Is Nothing Then folderGUID = CType(element.AppendChild(m_reportDocument.CreateElement("FolderGUID")), Xml.XmlElement)
+        folderGUID.InnerText = item.FolderGUID
+        ReportDocumentChanged(element)
+        ToolStripStatus.Text = "Moved to folder " & folders.GetItem(item.FolderGUID).Name & "."
     End Sub
+
+    Private Shared ReadOnly ReportItemFolderTypes As Type() = {GetType(ReportConstant), GetType(ReportQuery), GetType(ReportCondition)}
+
+    ''' <summary>
+    ''' The report item folders the report XML holds (ReportFolders/ReportItemFolder: Name,
+    ''' FolderType, Description, and its GUID as ItemKey), or Nothing when it holds none.
+    ''' </summary>
+    Private Shared Function ReportFoldersOf(ByVal document As Xml.XmlDocument) As ReportItemFolders
+        Dim elements As Xml.XmlNodeList = document.SelectNodes("/*/ReportFolders/ReportItemFolder")
+        If elements.Count = 0 Then Return Nothing
+        Dim folders As New ReportItemFolders()
+        For Each folderElement As Xml.XmlElement In elements
+            Dim folder As New ReportItemFolder()
+            Dim key As Xml.XmlNode = If(folderElement.SelectSingleNode("ItemKey"), folderElement.SelectSingleNode("GUID"))
+            folder.ItemKey = If(key Is Nothing OrElse key.InnerText = "", Guid.NewGuid().ToString(), key.InnerText)
+            Dim folderType As Xml.XmlNode = folderElement.SelectSingleNode("FolderType")
+            If folderType IsNot Nothing Then folder.FolderType = CType([Enum].Parse(GetType(ReportItemFolder.FolderTypes), folderType.InnerText, True), ReportItemFolder.FolderTypes)
+            folders.Add(folder)
+            folder.Name = folderElement.SelectSingleNode("Name")?.InnerText
+            folder.Description = folderElement.SelectSingleNode("Description")?.InnerText
+        Next
+        Return folders
+    End Function
 
     Private Sub RefreshReportFolders()
     End Sub
@@ -394,7 +448,7 @@ Partial Public Class ReportDesignerForm
 
     Private Sub RefreshMenus()
         Dim hasItem As Boolean = trvReport.SelectedNode IsNot Nothing AndAlso trvReport.SelectedNode.Parent IsNot Nothing
-        For Each item As ToolStripItem In New ToolStripItem() {mnuCutToolStripMenuItem, mnuCopyToolStripMenuItem, mnuDeleteReportItem, mnuMoveUpToolStripMenuItem, mnuMoveDownToolStripMenuItem, CutTreeContextMenu, CopyTreeContextMenu, DeleteTreeContextMenu, MoveUpTreeContextMenu, MoveDownTreeContextMenu}
+        For Each item As ToolStripItem In New ToolStripItem() {mnuCutToolStripMenuItem, mnuCopyToolStripMenuItem, mnuDeleteReportItem, mnuMoveUpToolStripMenuItem, mnuMoveDownToolStripMenuItem, CutTreeContextMenu, CopyTreeContextMenu, DeleteTreeContextMenu, MoveUpTreeContextMenu, MoveDownTreeContextMenu, mnuEditMoveToolStripMenuItem, MoveTreeContextMenu}
             item.Enabled = hasItem
         Next
         mnuPasteToolStripMenuItem.Enabled = ReportCutCopyNode IsNot Nothing AndAlso m_reportDocument IsNot Nothing

@@ -49,6 +49,7 @@ Partial Class ReportDesignerForm
         Me.ToolStripSeparator10 = New System.Windows.Forms.ToolStripSeparator()
         Me.mnuMoveUpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuMoveDownToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditMoveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuBuild = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuBuildRun = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuBuildReload = New System.Windows.Forms.ToolStripMenuItem()
@@ -106,6 +107,7 @@ Partial Class ReportDesignerForm
         Me.TreeCopyPasteToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
         Me.MoveUpTreeContextMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.MoveDownTreeContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MoveTreeContextMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
         Me.SplitContainer2 = New System.Windows.Forms.SplitContainer()
         Me.SplitContainer3 = New System.Windows.Forms.SplitContainer()
@@ -275,7 +277,7 @@ Partial Class ReportDesignerForm
         '
         'mnuEdit
         '
-        Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNewReportItem, Me.ToolStripSeparator14, Me.mnuCutToolStripMenuItem, Me.mnuCopyToolStripMenuItem, Me.mnuPasteToolStripMenuItem, Me.mnuDeleteReportItem, Me.ToolStripSeparator10, Me.mnuMoveUpToolStripMenuItem, Me.mnuMoveDownToolStripMenuItem})
+        Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNewReportItem, Me.ToolStripSeparator14, Me.mnuCutToolStripMenuItem, Me.mnuCopyToolStripMenuItem, Me.mnuPasteToolStripMenuItem, Me.mnuDeleteReportItem, Me.ToolStripSeparator10, Me.mnuMoveUpToolStripMenuItem, Me.mnuMoveDownToolStripMenuItem, Me.mnuEditMoveToolStripMenuItem})
         Me.mnuEdit.Name = "mnuEdit"
         Me.mnuEdit.Size = New System.Drawing.Size(46, 20)
         Me.mnuEdit.Text = "&Edit"
@@ -332,6 +334,12 @@ Partial Class ReportDesignerForm
         Me.mnuMoveDownToolStripMenuItem.Name = "mnuMoveDownToolStripMenuItem"
         Me.mnuMoveDownToolStripMenuItem.Size = New System.Drawing.Size(200, 22)
         Me.mnuMoveDownToolStripMenuItem.Text = "Move Do&wn"
+        '
+        'mnuEditMoveToolStripMenuItem
+        '
+        Me.mnuEditMoveToolStripMenuItem.Name = "mnuEditMoveToolStripMenuItem"
+        Me.mnuEditMoveToolStripMenuItem.Size = New System.Drawing.Size(200, 22)
+        Me.mnuEditMoveToolStripMenuItem.Text = "Move to &Folder..."
         '
         'mnuBuild
         '
@@ -642,7 +650,7 @@ Partial Class ReportDesignerForm
         '
         'TreeViewContextMenu
         '
-        Me.TreeViewContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CutTreeContextMenu, Me.CopyTreeContextMenu, Me.PasteTreeContextMenu, Me.DeleteTreeContextMenu, Me.TreeCopyPasteToolStripSeparator, Me.MoveUpTreeContextMenu, Me.MoveDownTreeContextMenu})
+        Me.TreeViewContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CutTreeContextMenu, Me.CopyTreeContextMenu, Me.PasteTreeContextMenu, Me.DeleteTreeContextMenu, Me.TreeCopyPasteToolStripSeparator, Me.MoveUpTreeContextMenu, Me.MoveDownTreeContextMenu, Me.MoveTreeContextMenu})
         Me.TreeViewContextMenu.Name = "TreeViewContextMenu"
         Me.TreeViewContextMenu.Size = New System.Drawing.Size(141, 142)
         '
@@ -686,6 +694,12 @@ Partial Class ReportDesignerForm
         Me.MoveDownTreeContextMenu.Name = "MoveDownTreeContextMenu"
         Me.MoveDownTreeContextMenu.Size = New System.Drawing.Size(140, 22)
         Me.MoveDownTreeContextMenu.Text = "Move Do&wn"
+        '
+        'MoveTreeContextMenu
+        '
+        Me.MoveTreeContextMenu.Name = "MoveTreeContextMenu"
+        Me.MoveTreeContextMenu.Size = New System.Drawing.Size(140, 22)
+        Me.MoveTreeContextMenu.Text = "Move to &Folder..."
         '
         'SplitContainer1
         '

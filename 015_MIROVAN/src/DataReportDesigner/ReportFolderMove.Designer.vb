@@ -36,6 +36,7 @@ Partial Class ReportFolderMove
         Me.lblMoveTo = New System.Windows.Forms.Button()
         Me.lblSource = New System.Windows.Forms.Label()
         Me.FolderSelect1 = New MIROVAN.DataReportDesigner.ReportFolderList()
+        Me.tlpButtons = New System.Windows.Forms.TableLayoutPanel()
         CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SplitContainer1.Panel1.SuspendLayout()
         Me.SplitContainer1.Panel2.SuspendLayout()
@@ -201,6 +202,20 @@ Partial Class ReportFolderMove
         Me.FolderSelect1.Size = New System.Drawing.Size(362, 233)
         Me.FolderSelect1.TabIndex = 0
         '
+        'tlpButtons
+        '
+        Me.tlpButtons.ColumnCount = 2
+        Me.tlpButtons.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 92.0!))
+        Me.tlpButtons.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 92.0!))
+        Me.tlpButtons.Controls.Add(Me.cmdOK, 0, 0)
+        Me.tlpButtons.Controls.Add(Me.cmdCancel, 1, 0)
+        Me.tlpButtons.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.tlpButtons.Name = "tlpButtons"
+        Me.tlpButtons.RowCount = 1
+        Me.tlpButtons.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 26.0!))
+        Me.tlpButtons.Size = New System.Drawing.Size(362, 26)
+        Me.tlpButtons.TabIndex = 17
+        '
         'ReportFolderMove
         '
         Me.AcceptButton = Me.cmdOK
@@ -209,6 +224,7 @@ Partial Class ReportFolderMove
         Me.CancelButton = Me.cmdCancel
         Me.ClientSize = New System.Drawing.Size(370, 437)
         Me.Controls.Add(Me.SplitContainer1)
+        Me.Controls.Add(Me.tlpButtons)
         Me.Margin = New System.Windows.Forms.Padding(2)
         Me.Name = "ReportFolderMove"
         Me.Padding = New System.Windows.Forms.Padding(4)
@@ -234,5 +250,6 @@ Partial Class ReportFolderMove
     Friend WithEvents lblMoveTo As System.Windows.Forms.Button
     Friend WithEvents lblSource As System.Windows.Forms.Label
     Friend WithEvents FolderSelect1 As ReportFolderList
+    Friend WithEvents tlpButtons As System.Windows.Forms.TableLayoutPanel
 End Class
 End Namespace
