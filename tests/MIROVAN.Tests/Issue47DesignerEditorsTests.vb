@@ -154,4 +154,47 @@ Public Class Issue47DesignerEditorsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Build log > Details on a chosen entry shows that entry in the details window; Down and Up
+    ''' move it through the log, Copy adds a copy, and at the first entry Up is off.
+    ''' </summary>
+    <Fact>
+    Public Sub BuildLogDetails_ShowsTheChosenEntryAndMovesAndCopiesIt()
+        Dim designer = OpenDesigner()
+        Try
+            designer.NewFile("<Reporting><Report><Name>R</Name></Report><ReportSections><ReportSection><Name>S</Name><ReportItems><ReportDataTable><Name>T</Name><TableName>drd_absent</TableName></ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>")
+            designer.mnuBuildRun.PerformClick()
+            designer.ShowBuildLogToolStripMenuItem.PerformClick()
+            Dim log As ReportBuildLogForm = Application.OpenForms.OfType(Of ReportBuildLogForm)().Last()
+            Dim rows = log.ReportDataSet.Tables(0)
+            Assert.True(rows.Rows.Count >= 2)
+            log.lsvBuildLog.Items(1).Selected = True
+            log.DetailsToolStripMenuItem.PerformClick()
+            Dim details As ReportBuildLogDetailsForm = log.rptInfoForm
+            Dim chosen = rows.Rows(1)
+            Assert.Equal(chosen("Name").ToString(), details.txtName.Text)
+            Assert.Equal(chosen("Details").ToString(), details.txtDetails.Text)
+            Assert.Equal(chosen("GUID").ToString(), details.txtGUID.Text)
+            Assert.Equal(chosen("Status").ToString(), details.txtStatus.Text)
+            Assert.NotEqual("", details.txtDateStamp.Text)
+
+            Dim entry As String = String.Join("|", chosen.ItemArray)
+            details.cmdUp.PerformClick()
+            Assert.Equal(entry, String.Join("|", rows.Rows(0).ItemArray))
+            Assert.Equal(chosen("Details").ToString(), details.txtDetails.Text)
+            Assert.False(details.cmdUp.Enabled)
+            details.cmdDown.PerformClick()
+            Assert.Equal(entry, String.Join("|", rows.Rows(1).ItemArray))
+            Assert.True(details.cmdUp.Enabled)
+            Dim count As Integer = rows.Rows.Count
+            details.cmdCopy.PerformClick()
+            Assert.Equal(count + 1, rows.Rows.Count)
+            Assert.Equal(details.txtName.Text, rows.Rows(count)("Name").ToString())
+            details.Close()
+            log.Close()
+        Finally
+            CloseDesigner()
+        End Try
+    End Sub
+
 End Class

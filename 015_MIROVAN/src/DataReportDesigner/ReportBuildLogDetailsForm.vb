@@ -38,6 +38,13 @@ Public Class ReportBuildLogDetailsForm
         Set(value As ReportBuildLogForm)
             pForm = value
             If value IsNot Nothing Then UserControlFastCode11.GridDataDetails.DataSource = value.BindingSourceReportInfo
+            If value Is Nothing Then Exit Property
+            ' The boxes show the log form's current entry.
+            For Each binding In New KeyValuePair(Of TextBox, String)() {New KeyValuePair(Of TextBox, String)(txtName, "Name"), New KeyValuePair(Of TextBox, String)(txtNumber, "Number"), New KeyValuePair(Of TextBox, String)(txtDetails, "Details"), New KeyValuePair(Of TextBox, String)(txtDateStamp, "DateStamp"), New KeyValuePair(Of TextBox, String)(txtGUID, "GUID"), New KeyValuePair(Of TextBox, String)(txtStatus, "Status")}
+                binding.Key.DataBindings.Clear()
+                binding.Key.DataBindings.Add("Text", value.BindingSourceReportInfo, binding.Value)
+            Next
+            AddHandler value.BindingSourceReportInfo.PositionChanged, AddressOf OnLogPositionChanged
         End Set
         Get
             Return pForm
@@ -141,6 +148,10 @@ Public Class ReportBuildLogDetailsForm
         Call UpdateNavButtons()
     End Sub
 
+    Private Sub OnLogPositionChanged(ByVal sender As Object, ByVal e As EventArgs)
+        UpdateNavButtons()
+    End Sub
+
     Private Sub UpdateNavButtons()
         ' The table count is checked first so Tables(0) is never indexed when the data set has no
         ' tables.
@@ -165,6 +176,7 @@ Public Class ReportBuildLogDetailsForm
 
         ' Clears the owner's reference so the owner no longer holds this closed form.
         If LogForm Is Nothing Then Exit Sub
+        RemoveHandler LogForm.BindingSourceReportInfo.PositionChanged, AddressOf OnLogPositionChanged
         LogForm.rptInfoForm = Nothing
 
 
@@ -182,6 +194,9 @@ Public Class ReportBuildLogDetailsForm
 
 
         Me.cmdOK.Enabled = False
+        If LogForm Is Nothing Then Exit Sub
+        EnableDetailFields()
+        UpdateNavButtons()
 
 
 
