@@ -716,12 +716,15 @@ Imports System.Xml.Serialization
             Rectangle = Nothing
         End If
         Dim m_shape2do As Shape
+        ' The removals are kept as one undo record, so one Undo restores every shape deleted
+        ' together; they come back at the top of the paint order.
+        Dim records As New List(Of ShapeBuffer)
         For Each m_shape2do In vect
             Me.m_Shapes.Remove(m_shape2do)
-            ' Each removal is its own "D" record. One Undo restores one shape, and it comes back
-            ' at the top of the paint order.
-            storeDo("D", m_shape2do)
+            records.Add(New ShapeBuffer(m_shape2do, m_shape2do.Copy, If(m_shape2do.Undo Is Nothing, Nothing, m_shape2do.Undo.Copy), "D"))
         Next
+        If undoB Is Nothing Then InitUndoBuff()
+        If records.Count > 0 Then undoB.add2Buff(records)
         SetIsDirty()
     End Sub
 
@@ -1031,9 +1034,7 @@ Imports System.Xml.Serialization
     End Sub
 
     Public Sub Undo()
-        Dim sb As ShapeBuffer
-        sb = CType(undoB.Undo(), ShapeBuffer)
-        If Not sb Is Nothing Then
+        For Each sb As ShapeBuffer In UndoRecords(undoB.Undo())
             Select Case sb.Option
                 Case "U"
                     ' The old state is copied into the same object rather than swapping the
@@ -1046,15 +1047,13 @@ Imports System.Xml.Serialization
                     ' order, wherever it stood before the delete.
                     m_Shapes.Add(sb.Reference)
             End Select
-        End If
+        Next
         ' Dirty is raised even when the buffer had nothing to undo.
         SetIsDirty()
     End Sub
 
     Public Sub Redo()
-        Dim sb As ShapeBuffer
-        sb = CType(undoB.Redo(), ShapeBuffer)
-        If Not sb Is Nothing Then
+        For Each sb As ShapeBuffer In UndoRecords(undoB.Redo())
             Select Case sb.Option
                 Case "U"
                     sb.Reference.CopyFrom(sb.NewShape)
@@ -1064,9 +1063,20 @@ Imports System.Xml.Serialization
                 Case "D"
                     m_Shapes.Remove(sb.Reference)
             End Select
-        End If
+        Next
         SetIsDirty()
     End Sub
+
+    ''' <summary>
+    ''' The shape records of an undo buffer item: one record, or the records of shapes deleted
+    ''' together; none for Nothing.
+    ''' </summary>
+    Private Shared Function UndoRecords(ByVal item As Object) As List(Of ShapeBuffer)
+        If TypeOf item Is List(Of ShapeBuffer) Then Return CType(item, List(Of ShapeBuffer))
+        Dim records As New List(Of ShapeBuffer)
+        If item IsNot Nothing Then records.Add(CType(item, ShapeBuffer))
+        Return records
+    End Function
 
     Private Function countSelected() As Integer
         Dim counter As Integer = 0

@@ -243,13 +243,56 @@ Partial Public Class DrawingDesignerForm
     ''' A shape button or Insert item picks the canvas's drawing tool: the next drag on the canvas
     ''' draws that shape.
     ''' </summary>
-    Private Sub ShapeTool_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectBtn.Click, RectBtn.Click, ElipseBtn.Click, RRectBtn.Click, LineBtn.Click, ArcBtn.Click, StarBtn.Click, TriangleBtn.Click, DiamondBtn.Click, PieBtn.Click, CylBtn.Click, mnuInsertRect.Click, mnuInsertCircle.Click, mnuInsertRRect.Click, mnuInsertLine.Click, mnuInsertArc.Click, mnuInsertStar.Click, mnuInsertTriangle.Click, mnuInsertDiamond.Click, mnuInsertPie.Click, mnuInsertCylinder.Click
+    Private Sub ShapeTool_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectBtn.Click, RectBtn.Click, ElipseBtn.Click, RRectBtn.Click, LineBtn.Click, ArcBtn.Click, StarBtn.Click, TriangleBtn.Click, DiamondBtn.Click, PieBtn.Click, CylBtn.Click, mnuInsertRect.Click, mnuInsertCircle.Click, mnuInsertRRect.Click, mnuInsertLine.Click, mnuInsertArc.Click, mnuInsertStar.Click, mnuInsertTriangle.Click, mnuInsertDiamond.Click, mnuInsertPie.Click, mnuInsertCylinder.Click,
+            SimpleTextBtn.Click, mnuInsertText.Click, ImageFromFileBtn.Click, mnuInsertImage.Click, ImageFromBase64Btn.Click, InsertBase64ToolStripMenuItem.Click, GaugeBtn.Click, mnuInsertGauge.Click,
+            BarcodeBtn.Click, mnuInsertBarcode.Click, QrCodeBtn.Click, mnuInsertQRCode.Click, BlockBarBtn.Click, mnuInsertBlockBar.Click, ClockBtn.Click, mnuInsertClock.Click
         Dim tools As New Dictionary(Of Object, String) From {
             {SelectBtn, "select"}, {RectBtn, "DR"}, {ElipseBtn, "ELL"}, {RRectBtn, "DRR"}, {LineBtn, "LI"}, {ArcBtn, "ARC"},
             {StarBtn, "STR"}, {TriangleBtn, "TR"}, {DiamondBtn, "DM"}, {PieBtn, "PIE"}, {CylBtn, "CYL"},
             {mnuInsertRect, "DR"}, {mnuInsertCircle, "ELL"}, {mnuInsertRRect, "DRR"}, {mnuInsertLine, "LI"}, {mnuInsertArc, "ARC"},
-            {mnuInsertStar, "STR"}, {mnuInsertTriangle, "TR"}, {mnuInsertDiamond, "DM"}, {mnuInsertPie, "PIE"}, {mnuInsertCylinder, "CYL"}}
+            {mnuInsertStar, "STR"}, {mnuInsertTriangle, "TR"}, {mnuInsertDiamond, "DM"}, {mnuInsertPie, "PIE"}, {mnuInsertCylinder, "CYL"},
+            {SimpleTextBtn, "STB"}, {mnuInsertText, "STB"}, {ImageFromFileBtn, "IB"}, {mnuInsertImage, "IB"}, {ImageFromBase64Btn, "B64"}, {InsertBase64ToolStripMenuItem, "B64"},
+            {GaugeBtn, "GAUGE"}, {mnuInsertGauge, "GAUGE"}, {BarcodeBtn, "BARCODE"}, {mnuInsertBarcode, "BARCODE"}, {QrCodeBtn, "QRCODE"}, {mnuInsertQRCode, "QRCODE"},
+            {BlockBarBtn, "BLOCKBAR"}, {mnuInsertBlockBar, "BLOCKBAR"}, {ClockBtn, "CLOCK"}, {mnuInsertClock, "CLOCK"}}
         CanvasCtl.Option = tools(sender)
+    End Sub
+
+    ''' <summary>
+    ''' The text of a new text box drawn with the text tool, asked for in the content window.
+    ''' </summary>
+    Private Sub CanvasCtl_EditText(ByRef text As String) Handles CanvasCtl.EditText
+        Using form As New InsertContentForm(text)
+            If form.ShowDialog(Me) = DialogResult.OK Then text = form.Content.Text
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The Base64 text of a new Base64 image, asked for in the content window.
+    ''' </summary>
+    Private Shared Sub OnOpenBase64Form(ByRef content As String, ByRef result As DialogResult)
+        Using form As New InsertContentForm(content)
+            form.Text = "Base64 Image"
+            result = form.ShowDialog()
+            If result = DialogResult.OK Then content = form.Content.Text.Trim()
+        End Using
+    End Sub
+
+    Private Sub DrawingDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        AddHandler MIROVAN.DrawingLibrary.EventSink.OpenBase64Form, AddressOf OnOpenBase64Form
+    End Sub
+
+    Private Sub DrawingDesignerForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        RemoveHandler MIROVAN.DrawingLibrary.EventSink.OpenBase64Form, AddressOf OnOpenBase64Form
+    End Sub
+
+    ''' <summary>
+    ''' Saves the drawing as an SVG file (the canvas's SVG output).
+    ''' </summary>
+    Private Sub mnuFileSaveSVG_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveSVG.Click
+        Using dialog As New SaveFileDialog With {.Filter = "SVG files (*.svg)|*.svg|All files (*.*)|*.*"}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            IO.File.WriteAllText(dialog.FileName, CanvasCtl.GetSVGString())
+        End Using
     End Sub
 
     Private Sub NavigateToUri(ByVal uri As System.Uri)

@@ -339,6 +339,15 @@ Partial Public Class DrawingDesignerForm
         Me.mnuInsertDiamond = New System.Windows.Forms.ToolStripMenuItem("&Diamond") With {.Name = "mnuInsertDiamond"}
         Me.mnuInsertPie = New System.Windows.Forms.ToolStripMenuItem("&Pie") With {.Name = "mnuInsertPie"}
         Me.mnuInsertCylinder = New System.Windows.Forms.ToolStripMenuItem("&Cylinder") With {.Name = "mnuInsertCylinder"}
+        Me.mnuInsertText = New System.Windows.Forms.ToolStripMenuItem("Te&xt") With {.Name = "mnuInsertText"}
+        Me.mnuInsertImage = New System.Windows.Forms.ToolStripMenuItem("&Image...") With {.Name = "mnuInsertImage"}
+        Me.InsertBase64ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("Image from &Base64...") With {.Name = "InsertBase64ToolStripMenuItem"}
+        Me.mnuInsertGauge = New System.Windows.Forms.ToolStripMenuItem("&Gauge") With {.Name = "mnuInsertGauge"}
+        Me.mnuInsertBarcode = New System.Windows.Forms.ToolStripMenuItem("Bar&code") With {.Name = "mnuInsertBarcode"}
+        Me.mnuInsertQRCode = New System.Windows.Forms.ToolStripMenuItem("&QR Code") With {.Name = "mnuInsertQRCode"}
+        Me.mnuInsertBlockBar = New System.Windows.Forms.ToolStripMenuItem("Bloc&k Bar") With {.Name = "mnuInsertBlockBar"}
+        Me.mnuInsertClock = New System.Windows.Forms.ToolStripMenuItem("Cloc&k") With {.Name = "mnuInsertClock"}
+        Me.mnuFileSaveSVG = New System.Windows.Forms.ToolStripMenuItem("Save as S&VG...") With {.Name = "mnuFileSaveSVG"}
         Me._toolStrip = New System.Windows.Forms.ToolStrip With {.Name = "_toolStrip"}
         Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton("New") With {.Name = "NewToolStripButton"}
         Me.OpenToolStripButton = New System.Windows.Forms.ToolStripButton("Open") With {.Name = "OpenToolStripButton"}
@@ -355,6 +364,16 @@ Partial Public Class DrawingDesignerForm
         Me.DiamondBtn = New System.Windows.Forms.ToolStripButton("Diamond") With {.Name = "DiamondBtn"}
         Me.PieBtn = New System.Windows.Forms.ToolStripButton("Pie") With {.Name = "PieBtn"}
         Me.CylBtn = New System.Windows.Forms.ToolStripButton("Cylinder") With {.Name = "CylBtn"}
+        Me.textMnu = New System.Windows.Forms.ToolStripDropDownButton("Text") With {.Name = "textMnu"}
+        Me.SimpleTextBtn = New System.Windows.Forms.ToolStripMenuItem("Plain Text") With {.Name = "SimpleTextBtn"}
+        Me.ImageBtn = New System.Windows.Forms.ToolStripDropDownButton("Image") With {.Name = "ImageBtn"}
+        Me.ImageFromFileBtn = New System.Windows.Forms.ToolStripMenuItem("From File...") With {.Name = "ImageFromFileBtn"}
+        Me.ImageFromBase64Btn = New System.Windows.Forms.ToolStripMenuItem("From Base64...") With {.Name = "ImageFromBase64Btn"}
+        Me.GaugeBtn = New System.Windows.Forms.ToolStripButton("Gauge") With {.Name = "GaugeBtn"}
+        Me.BarcodeBtn = New System.Windows.Forms.ToolStripButton("Barcode") With {.Name = "BarcodeBtn"}
+        Me.QrCodeBtn = New System.Windows.Forms.ToolStripButton("QR Code") With {.Name = "QrCodeBtn"}
+        Me.BlockBarBtn = New System.Windows.Forms.ToolStripButton("Block Bar") With {.Name = "BlockBarBtn"}
+        Me.ClockBtn = New System.Windows.Forms.ToolStripButton("Clock") With {.Name = "ClockBtn"}
         Me.GraphicsContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components) With {.Name = "GraphicsContextMenuStrip"}
         Me.UndoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("&Undo") With {.Name = "UndoToolStripMenuItem"}
         Me.RedoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("&Redo") With {.Name = "RedoToolStripMenuItem"}
@@ -380,15 +399,17 @@ Partial Public Class DrawingDesignerForm
         '
         'MainMenu1
         '
-        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileOpen, Me.mnuFileSave, Me.mnuFileSaveAs, Me._mnuFileItem_13, Me.mnuFileClose})
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileOpen, Me.mnuFileSave, Me.mnuFileSaveAs, Me.mnuFileSaveSVG, Me._mnuFileItem_13, Me.mnuFileClose})
         Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEditUndo, Me.mnuEditRedo, Me.mnuEditUndoSeperator, Me.mnuEditCut, Me.mnuEditCopy, Me.mnuEditPaste, Me.mnuEditDelete, Me._mnuEditItem_3, Me.mnuEditSelectAll})
-        Me.mnuInsert.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuInsertRect, Me.mnuInsertCircle, Me.mnuInsertRRect, Me.mnuInsertLine, Me.mnuInsertArc, Me.mnuInsertStar, Me.mnuInsertTriangle, Me.mnuInsertDiamond, Me.mnuInsertPie, Me.mnuInsertCylinder})
+        Me.mnuInsert.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuInsertRect, Me.mnuInsertCircle, Me.mnuInsertRRect, Me.mnuInsertLine, Me.mnuInsertArc, Me.mnuInsertStar, Me.mnuInsertTriangle, Me.mnuInsertDiamond, Me.mnuInsertPie, Me.mnuInsertCylinder, Me.mnuInsertText, Me.mnuInsertImage, Me.InsertBase64ToolStripMenuItem, Me.mnuInsertGauge, Me.mnuInsertBarcode, Me.mnuInsertQRCode, Me.mnuInsertBlockBar, Me.mnuInsertClock})
         Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuEdit, Me.mnuInsert})
         '
         '_toolStrip and GraphicsToolStrip
         '
         Me._toolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.OpenToolStripButton, Me.SaveToolStripButton})
-        Me.GraphicsToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SelectBtn, Me.RectBtn, Me.ElipseBtn, Me.RRectBtn, Me.LineBtn, Me.ArcBtn, Me.StarBtn, Me.TriangleBtn, Me.DiamondBtn, Me.PieBtn, Me.CylBtn})
+        Me.GraphicsToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SelectBtn, Me.RectBtn, Me.ElipseBtn, Me.RRectBtn, Me.LineBtn, Me.ArcBtn, Me.StarBtn, Me.TriangleBtn, Me.DiamondBtn, Me.PieBtn, Me.CylBtn, Me.textMnu, Me.ImageBtn, Me.GaugeBtn, Me.BarcodeBtn, Me.QrCodeBtn, Me.BlockBarBtn, Me.ClockBtn})
+        Me.textMnu.DropDownItems.Add(Me.SimpleTextBtn)
+        Me.ImageBtn.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ImageFromFileBtn, Me.ImageFromBase64Btn})
         Me.GraphicsContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UndoToolStripMenuItem, Me.RedoToolStripMenuItem, Me.UndoToolStripSeparator, Me.CutToolStripMenuItem, Me.CopyToolStripMenuItem, Me.PasteToolStripMenuItem, Me.DeleteToolStripMenuItem, Me.ToolStripSeparator16, Me.SelectAllToolStripMenuItem})
         '
         'SplitContainer1: the canvas, and the properties of the drawing

@@ -197,4 +197,82 @@ Public Class Issue47DesignerEditorsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The drawing designer (report manager Tools > Shape Designer) has the text, image, gauge,
+    ''' barcode, block bar and clock tools: each draws its shape where it is dragged (the text tool
+    ''' asks for its text); Select All, Delete and one Undo bring back all the shapes deleted
+    ''' together; File > Save as SVG writes the canvas's SVG.
+    ''' </summary>
+    <Fact>
+    Public Sub DrawingDesigner_NewToolsDrawTheirShapesAndUndoRestoresAllDeleted()
+        Dim svgFile As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".svg")
+        Dim onMouse = Function(name As String) GetType(Control).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Using manager As New MIROVAN.DataReportDesigner.ReportManagementTools()
+            manager.Show()
+            Try
+                manager.ToolsItemDrawingDesigner.PerformClick()
+                Dim designer As Form = Application.OpenForms("DrawingDesignerForm")
+                Dim canvas = DirectCast(designer.Controls.Find("CanvasCtl", True)(0), MIROVAN.DrawingLibrary.CanvasCtl)
+                Dim tools = DirectCast(designer.Controls("GraphicsToolStrip"), ToolStrip)
+                Dim drag = Sub(tool As ToolStripItem, x As Integer)
+                               tool.PerformClick()
+                               onMouse("OnMouseDown").Invoke(canvas, {New MouseEventArgs(MouseButtons.Left, 1, x, 20, 0)})
+                               onMouse("OnMouseUp").Invoke(canvas, {New MouseEventArgs(MouseButtons.Left, 1, x + 60, 80, 0)})
+                           End Sub
+                drag(tools.Items("GaugeBtn"), 10)
+                drag(tools.Items("BarcodeBtn"), 80)
+                drag(tools.Items("BlockBarBtn"), 150)
+                drag(tools.Items("ClockBtn"), 220)
+                Using OnWindow("InsertContentForm", Sub(f)
+                                                        DirectCast(f, MIROVAN.ContentEditor.InsertContentForm).Content.Text = "Hello canvas"
+                                                        DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                                    End Sub)
+                    drag(DirectCast(tools.Items("textMnu"), ToolStripDropDownButton).DropDownItems("SimpleTextBtn"), 290)
+                End Using
+                Dim shapes = canvas.Canvas.Shapes
+                Assert.Equal({"Gauge", "Barcode", "BlockBar", "Clock", "TextBox"}, shapes.Cast(Of Object).Select(Function(s) s.GetType().Name).ToArray())
+                Assert.Equal("Hello canvas", CType(shapes(4), MIROVAN.DrawingLibrary.TextBox).Text)
+
+                Dim edit = DirectCast(designer.MainMenuStrip.Items("mnuEdit"), ToolStripMenuItem)
+                edit.DropDownItems("mnuEditSelectAll").PerformClick()
+                edit.DropDownItems("mnuEditDelete").PerformClick()
+                Assert.Equal(0, shapes.Count)
+                edit.DropDownItems("mnuEditUndo").PerformClick()
+                Assert.Equal(5, shapes.Count)
+                edit.DropDownItems("mnuEditRedo").PerformClick()
+                Assert.Equal(0, shapes.Count)
+                edit.DropDownItems("mnuEditUndo").PerformClick()
+
+                AnswerSaveDialog(svgFile)
+                DirectCast(designer.MainMenuStrip.Items("mnuFile"), ToolStripMenuItem).DropDownItems("mnuFileSaveSVG").PerformClick()
+                Assert.Contains("<svg", File.ReadAllText(svgFile))
+                Assert.Contains("<path", File.ReadAllText(svgFile))
+                designer.Close()
+            Finally
+                File.Delete(svgFile)
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Sub AnswerSaveDialog(ByVal fileName As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                Dim boxes = New List(Of Control)
+                Dim pending As New Queue(Of Control)({dialog})
+                While pending.Count > 0
+                    For Each c As Control In pending.Dequeue().Controls
+                        boxes.Add(c)
+                        pending.Enqueue(c)
+                    Next
+                End While
+                boxes.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                boxes.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
 End Class
