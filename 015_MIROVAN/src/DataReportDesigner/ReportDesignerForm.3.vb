@@ -152,8 +152,62 @@ Partial Public Class ReportDesignerForm
     Private Sub OnSubreportMenuClick(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub OnReportFolderMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    ''' <summary>
+    ''' Moves the chosen constant, query or rule into a report item folder picked in the item
+    ''' folder move window: the report's own folders (its ReportFolders) or the application's.
+    ''' </summary>
+    Private Sub OnReportFolderMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MoveTreeContextMenu.Click, mnuEditMoveToolStripMenuItem.Click
+        Dim element As Xml.XmlElement = SelectedElement
+        Dim folderType As Integer = If(element Is Nothing, -1, Array.IndexOf(New String() {"ReportConstant", "ReportQuery", "ReportCondition"}, element.Name))
+        If folderType < 0 Then
+            ToolStripStatus.Text = "Select a constant, query or rule to move into a folder."
+            Exit Sub
+        End If
+        Dim report As New MIROVAN.DataReportEngine.Reporting()
+        report.ReportFolders = ReportFoldersOf(m_reportDocument)
+        Dim folders As ReportItemFolders = report.ReportItems.Folders
+        If Not folders.Cast(Of ReportItemFolder).Any(Function(f) f.FolderType = CType(folderType, ReportItemFolder.FolderTypes)) Then
+            ToolStripStatus.Text = "The report has no " & CType(folderType, ReportItemFolder.FolderTypes).ToString().ToLower() & " folder to move the item into."
+            Exit Sub
+        End If
+        Dim item As Object = Activator.CreateInstance(ReportItemFolderTypes(folderType))
+        report.ReportItems.Add(item)
+        Using form As New ReportItemFolderMove()
+            form.Reporting = report
+            form.FolderType = CType(folderType, ReportItemFolder.FolderTypes)
+            form.SetData()
+            form.ShowDialog(Me)
+        End Using
+        If String.IsNullOrEmpty(item.FolderGUID) Then Exit Sub
+        Dim folderGUID As Xml.XmlElement = element("FolderGUID")
+        If folderGUID Is Nothing Then folderGUID = CType(element.AppendChild(m_reportDocument.CreateElement("FolderGUID")), Xml.XmlElement)
+        folderGUID.InnerText = item.FolderGUID
+        ReportDocumentChanged(element)
+        ToolStripStatus.Text = "Moved to folder " & folders.GetItem(item.FolderGUID).Name & "."
     End Sub
+
+    Private Shared ReadOnly ReportItemFolderTypes As Type() = {GetType(ReportConstant), GetType(ReportQuery), GetType(ReportCondition)}
+
+    ''' <summary>
+    ''' The report item folders the report XML holds (ReportFolders/ReportItemFolder: Name,
+    ''' FolderType, Description, and its GUID as ItemKey), or Nothing when it holds none.
+    ''' </summary>
+    Private Shared Function ReportFoldersOf(ByVal document As Xml.XmlDocument) As ReportItemFolders
+        Dim elements As Xml.XmlNodeList = document.SelectNodes("/*/ReportFolders/ReportItemFolder")
+        If elements.Count = 0 Then Return Nothing
+        Dim folders As New ReportItemFolders()
+        For Each folderElement As Xml.XmlElement In elements
+            Dim folder As New ReportItemFolder()
+            Dim key As Xml.XmlNode = If(folderElement.SelectSingleNode("ItemKey"), folderElement.SelectSingleNode("GUID"))
+            folder.ItemKey = If(key Is Nothing OrElse key.InnerText = "", Guid.NewGuid().ToString(), key.InnerText)
+            Dim folderType As Xml.XmlNode = folderElement.SelectSingleNode("FolderType")
+            If folderType IsNot Nothing Then folder.FolderType = CType([Enum].Parse(GetType(ReportItemFolder.FolderTypes), folderType.InnerText, True), ReportItemFolder.FolderTypes)
+            folders.Add(folder)
+            folder.Name = folderElement.SelectSingleNode("Name")?.InnerText
+            folder.Description = folderElement.SelectSingleNode("Description")?.InnerText
+        Next
+        Return folders
+    End Function
 
     Private Sub RefreshReportFolders()
     End Sub
@@ -394,7 +448,7 @@ Partial Public Class ReportDesignerForm
 
     Private Sub RefreshMenus()
         Dim hasItem As Boolean = trvReport.SelectedNode IsNot Nothing AndAlso trvReport.SelectedNode.Parent IsNot Nothing
-        For Each item As ToolStripItem In New ToolStripItem() {mnuCutToolStripMenuItem, mnuCopyToolStripMenuItem, mnuDeleteReportItem, mnuMoveUpToolStripMenuItem, mnuMoveDownToolStripMenuItem, CutTreeContextMenu, CopyTreeContextMenu, DeleteTreeContextMenu, MoveUpTreeContextMenu, MoveDownTreeContextMenu}
+        For Each item As ToolStripItem In New ToolStripItem() {mnuCutToolStripMenuItem, mnuCopyToolStripMenuItem, mnuDeleteReportItem, mnuMoveUpToolStripMenuItem, mnuMoveDownToolStripMenuItem, CutTreeContextMenu, CopyTreeContextMenu, DeleteTreeContextMenu, MoveUpTreeContextMenu, MoveDownTreeContextMenu, mnuEditMoveToolStripMenuItem, MoveTreeContextMenu}
             item.Enabled = hasItem
         Next
         mnuPasteToolStripMenuItem.Enabled = ReportCutCopyNode IsNot Nothing AndAlso m_reportDocument IsNot Nothing
@@ -814,9 +868,10 @@ Partial Public Class ReportDesignerForm
 End Class
 
 ''' <summary>
-''' A report item of the designer's tree as the item property grid shows it: each value its element
-''' holds (a child element with text only) is a text property of that name, written back into the
-''' element when the grid commits an edit.
+''' A report item of the designer's tree as the item property grid shows it: each simple (text,
+''' number, Boolean, enum) property of the engine's class of the item, as the engine reads it from a
+''' child element of that name, and each other value the element holds (a child element with text
+''' only); an edit is written back into the element, creating the child element when it is missing.
 ''' </summary>
 Friend Class ReportItemProperties
     Inherits CustomTypeDescriptor
@@ -829,10 +884,42 @@ Friend Class ReportItemProperties
 
     Public Overrides Function GetProperties() As PropertyDescriptorCollection
         Dim list As New List(Of PropertyDescriptor)
+        Dim item As Object = EngineItem()
+        If item IsNot Nothing Then
+            For Each engineProperty As PropertyDescriptor In TypeDescriptor.GetProperties(item)
+                If engineProperty.IsReadOnly OrElse Not engineProperty.IsBrowsable OrElse Not IsSimpleType(engineProperty.PropertyType) Then Continue For
+                Dim child As Xml.XmlElement = Element(engineProperty.Name)
+                If child IsNot Nothing AndAlso child.SelectSingleNode("*") IsNot Nothing Then Continue For
+                list.Add(New ValueProperty(Element, engineProperty.Name, engineProperty, engineProperty.GetValue(item)))
+            Next
+        End If
         For Each child As Xml.XmlElement In Element.ChildNodes.OfType(Of Xml.XmlElement)()
-            If child.SelectSingleNode("*") Is Nothing Then list.Add(New ValueProperty(child))
+            If child.SelectSingleNode("*") Is Nothing AndAlso Not list.Exists(Function(p) p.Name = child.Name) Then list.Add(New ValueProperty(Element, child.Name, Nothing, Nothing))
         Next
         Return New PropertyDescriptorCollection(list.ToArray())
+    End Function
+
+    ''' <summary>
+    ''' A new object of the engine's class that the element names (by its element name or
+    ''' xsi:type, as the engine's LoadReport reads it), or Nothing where the engine has none.
+    ''' </summary>
+    Private Function EngineItem() As Object
+        Dim typeName As String = Element.GetAttribute("type", "http://www.w3.org/2001/XMLSchema-instance")
+        If String.IsNullOrEmpty(typeName) Then typeName = Element.LocalName
+        Dim itemType As Type = GetType(ReportBase).Assembly.GetType("MIROVAN.DataReportEngine." & typeName)
+        If itemType Is Nothing OrElse itemType.IsAbstract OrElse itemType.GetConstructor(Type.EmptyTypes) Is Nothing Then Return Nothing
+        Try
+            Return Activator.CreateInstance(itemType)
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The kinds of value the engine reads from a child element's text.
+    ''' </summary>
+    Private Shared Function IsSimpleType(ByVal type As Type) As Boolean
+        Return type Is GetType(String) OrElse type.IsPrimitive OrElse type.IsEnum OrElse type Is GetType(Decimal) OrElse type Is GetType(DateTime)
     End Function
 
     Public Overrides Function GetProperties(ByVal attributes() As Attribute) As PropertyDescriptorCollection
@@ -847,15 +934,28 @@ Friend Class ReportItemProperties
         Return Element.Name
     End Function
 
+    ''' <summary>
+    ''' One value of the item, kept as the text of the child element of its name; typed and
+    ''' described as the engine's property of that name where there is one.
+    ''' </summary>
     Private Class ValueProperty
         Inherits PropertyDescriptor
 
-        Private ReadOnly m_value As Xml.XmlElement
+        Private ReadOnly m_element As Xml.XmlElement
+        Private ReadOnly m_engineProperty As PropertyDescriptor
+        Private ReadOnly m_default As Object
 
-        Public Sub New(ByVal value As Xml.XmlElement)
-            MyBase.New(value.Name, New Attribute() {New CategoryAttribute(CType(value.ParentNode, Xml.XmlElement).Name)})
-            m_value = value
+        Public Sub New(ByVal element As Xml.XmlElement, ByVal name As String, ByVal engineProperty As PropertyDescriptor, ByVal defaultValue As Object)
+            MyBase.New(name, ValueAttributes(element, engineProperty))
+            m_element = element
+            m_engineProperty = engineProperty
+            m_default = defaultValue
         End Sub
+
+        Private Shared Function ValueAttributes(ByVal element As Xml.XmlElement, ByVal engineProperty As PropertyDescriptor) As Attribute()
+            If engineProperty Is Nothing Then Return New Attribute() {New CategoryAttribute(element.Name)}
+            Return New Attribute() {New CategoryAttribute(engineProperty.Category), New DescriptionAttribute(engineProperty.Description), New DisplayNameAttribute(engineProperty.DisplayName)}
+        End Function
 
         Public Overrides ReadOnly Property ComponentType As Type
             Get
@@ -871,7 +971,13 @@ Friend Class ReportItemProperties
 
         Public Overrides ReadOnly Property PropertyType As Type
             Get
-                Return GetType(String)
+                Return If(m_engineProperty Is Nothing, GetType(String), m_engineProperty.PropertyType)
+            End Get
+        End Property
+
+        Private ReadOnly Property Value As Xml.XmlElement
+            Get
+                Return m_element(Name)
             End Get
         End Property
 
@@ -883,15 +989,23 @@ Friend Class ReportItemProperties
         End Sub
 
         Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
-            Return False
+            Return Value IsNot Nothing
         End Function
 
         Public Overrides Function GetValue(ByVal component As Object) As Object
-            Return m_value.InnerText
+            If Value Is Nothing Then Return m_default
+            If PropertyType Is GetType(String) Then Return Value.InnerText
+            Try
+                Return Converter.ConvertFromInvariantString(Value.InnerText)
+            Catch ex As Exception
+                Return m_default
+            End Try
         End Function
 
         Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
-            m_value.InnerText = If(CStr(value), "")
+            Dim child As Xml.XmlElement = Me.Value
+            If child Is Nothing Then child = CType(m_element.AppendChild(m_element.OwnerDocument.CreateElement(Name)), Xml.XmlElement)
+            child.InnerText = If(value Is Nothing, "", If(TypeOf value Is String, CStr(value), Converter.ConvertToInvariantString(value)))
             OnValueChanged(component, EventArgs.Empty)
         End Sub
     End Class
