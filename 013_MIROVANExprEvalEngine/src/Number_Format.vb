@@ -159,7 +159,8 @@ Public Class NumberFormat
     End Enum
 
     Private _decimalPlaces As Integer
-    Private _leadingDigit As TriState
+    ' Unset, the leading digit follows the culture (0.50); TriState's zero member is False (.50).
+    Private _leadingDigit As TriState = TriState.UseDefault
     Private _useParensForNegative As TriState
     Private _groupDigits As TriState
     Private _notation As Notations

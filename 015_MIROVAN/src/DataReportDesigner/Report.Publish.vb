@@ -461,7 +461,8 @@ Public Class ReportPublish
 #Region " Publishing - report publish "
 
    ''' <summary>
-   ''' Builds the report (its shared file or embedded text) and writes its HTML to the publish file;
+   ''' Builds the report (its shared file or embedded text) on its data source, as the designer's
+   ''' Build does, and writes its HTML to the publish file;
    ''' the run's log, added to Logs when the publish logs, is returned (an error run says why).
    ''' </summary>
    Public Function Publish() As PublishLog
@@ -472,6 +473,7 @@ Public Class ReportPublish
          Dim definition As String = If(ReportSource = Global.MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File, IO.File.ReadAllText(ReportFile), ReportText)
          Dim reporting As New DataReportEngine.Reporting()
          If Not reporting.LoadReport(definition) Then Throw New InvalidOperationException("The report definition could not be read.")
+         reporting.LoadData()
          reporting.Build()
          PublishFile.Text = reporting.GetHTML()
          PublishFile.LastDate = log.TimeStamp

@@ -752,7 +752,7 @@ Partial Public Class ReportDesignerForm
                 ToolStripStatus.Text = "The report could not be loaded: see the build log."
                 Exit Sub
             End If
-            If m_dataSet IsNot Nothing Then rptEngineObject.LoadData(m_dataSet)
+            If m_dataSet IsNot Nothing Then rptEngineObject.LoadData(m_dataSet) Else rptEngineObject.LoadData()
             rptEngineObject.Build()
             Dim html As String = rptEngineObject.GetHTML()
             reportExecuted = True

@@ -439,9 +439,10 @@ Namespace DataReportEngine
          Description("The Data Connection of the Report Data Source."), DisplayName("Data Connection")>
         Public Overloads Property DataFile() As String
             Get
-                Return Nothing
+                Return _dataFile
             End Get
             Set(ByVal Value As String)
+                _dataFile = Value
             End Set
         End Property
 
@@ -454,9 +455,10 @@ Namespace DataReportEngine
          Description("The Report Data Source Type.")>
         Public Overloads Property DataType() As DataTypes
             Get
-                Return Nothing
+                Return _dataType
             End Get
             Set(ByVal Value As DataTypes)
+                _dataType = Value
             End Set
         End Property
 
@@ -1738,12 +1740,29 @@ Namespace DataReportEngine
         ''' </summary>
         Public Overloads Sub LoadData()
 
+            If Not String.IsNullOrEmpty(DataFile) Then LoadDataSource()
+
         End Sub
 
         ''' <summary>
-        ''' Loads and Validates the Data Source.
+        ''' Loads and Validates the Data Source: the Data File read as its Data Type.
         ''' </summary>
         Public Overloads Sub LoadDataSource()
+
+            If Not IO.File.Exists(DataFile) Then
+                Log.Write("LoadData", ReportBuildItem.BuildStatuses.Error, "No data file " & DataFile)
+                Exit Sub
+            End If
+            Select Case DataType
+                Case DataTypes.CSV_WithHeader, DataTypes.CSV_NoHeader
+                    LoadCSV(DataFile)
+                Case DataTypes.XLS_WithHeader, DataTypes.XLS_NoHeader, DataTypes.XLSX_WithHeader, DataTypes.XLSX_NoHeader
+                    LoadXLSX()
+                Case DataTypes.JSon
+                    LoadJSon()
+                Case Else
+                    LoadXMLDocument(DataFile)
+            End Select
 
         End Sub
 
@@ -1764,7 +1783,7 @@ Namespace DataReportEngine
         ''' Gets a Table Name from the File Path.
         ''' </summary>
         Public Overloads Shared Function GetTableName(ByVal e As String) As String
-            Return Nothing
+            Return IO.Path.GetFileNameWithoutExtension(e)
         End Function
 
         ''' <summary>
@@ -1795,7 +1814,7 @@ Namespace DataReportEngine
         ''' <param name="e">The Location of the File.</param>
         Public Overloads Sub LoadData(ByVal e As String)
 
-            LoadXMLDocument(e)
+            If DataType > DataTypes.XML_Document Then LoadData(e, DataType.ToString()) Else LoadXMLDocument(e)
 
         End Sub
 
@@ -1808,25 +1827,79 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Loads the Report Data from the Data File.
         ''' </summary>
-        ''' <param name="e">The Data.</param>
-        ''' <param name="p">The Schema.</param>
+        ''' <param name="e">The Data File.</param>
+        ''' <param name="p">The Data Type of the File: a DataTypes name or its start ("CSV", "XLSX", "JSon", "XML").</param>
         Public Overloads Sub LoadData(ByVal e As String, ByVal p As String)
+
+            DataFile = e
+            DataType = [Enum].GetValues(GetType(DataTypes)).Cast(Of DataTypes)().FirstOrDefault(Function(t) t.ToString().StartsWith(p, StringComparison.OrdinalIgnoreCase))
+            LoadDataSource()
 
         End Sub
 
+        ''' <summary>
+        ''' Loads the worksheets of the Excel Data File, one table each, its first row the column
+        ''' names where the Data Type has a header.
+        ''' </summary>
         Public Overloads Sub LoadXLSX()
+            Dim header As Boolean = DataType = DataTypes.XLSX_WithHeader OrElse DataType = DataTypes.XLS_WithHeader
+            Dim data As New DataSet(GetTableName(DataFile))
+            Using stream As IO.Stream = IO.File.OpenRead(DataFile), reader As IExcelDataReader = ExcelReaderFactory.CreateReader(stream)
+                Do
+                    Dim table As DataTable = data.Tables.Add(reader.Name)
+                    While reader.Read()
+                        If table.Columns.Count = 0 Then
+                            For index As Integer = 0 To reader.FieldCount - 1
+                                Dim name As String = If(header, Convert.ToString(reader.GetValue(index)), "")
+                                table.Columns.Add(If(name = "" OrElse table.Columns.Contains(name), "Column" & (index + 1), name))
+                            Next
+                            If header Then Continue While
+                        End If
+                        Dim values(table.Columns.Count - 1) As Object
+                        For index As Integer = 0 To Math.Min(reader.FieldCount, table.Columns.Count) - 1
+                            values(index) = If(reader.GetValue(index) Is Nothing, DBNull.Value, CObj(Convert.ToString(reader.GetValue(index), Globalization.CultureInfo.InvariantCulture)))
+                        Next
+                        table.Rows.Add(values)
+                    End While
+                Loop While reader.NextResult()
+            End Using
+            LoadData(data)
         End Sub
 
         Public Overloads Sub DecompressZIPPackage()
         End Sub
 
+        ''' <summary>
+        ''' Loads the JSon Data File: an object of named row arrays gives one table each, an array
+        ''' of rows one table named after the file.
+        ''' </summary>
         Private Sub LoadJSon()
+            Dim text As String = IO.File.ReadAllText(DataFile)
+            Dim data As DataSet
+            If text.TrimStart().StartsWith("[") Then
+                data = New DataSet(GetTableName(DataFile))
+                Dim table As DataTable = Newtonsoft.Json.JsonConvert.DeserializeObject(Of DataTable)(text)
+                table.TableName = GetTableName(DataFile)
+                data.Tables.Add(table)
+            Else
+                data = Newtonsoft.Json.JsonConvert.DeserializeObject(Of DataSet)(text)
+                data.DataSetName = GetTableName(DataFile)
+            End If
+            LoadData(data)
         End Sub
 
         Private Sub LoadCSV(ByVal e As String)
+            LoadCSV(e, GetTableName(e))
         End Sub
 
+        ''' <summary>
+        ''' Loads the CSV Data File as the table p, its first row the column names where the Data
+        ''' Type has a header.
+        ''' </summary>
         Private Sub LoadCSV(ByVal e As String, ByVal p As String)
+            Dim csv As New MIROVAN.DataEngine.Core.DataCSV() With {.TableName = p, .DataName = p}
+            csv.LoadFile(e, DataType <> DataTypes.CSV_NoHeader)
+            LoadData(csv.DataSet)
         End Sub
 
         Private Sub LoadHTML(ByVal e As String)

@@ -614,7 +614,8 @@ Namespace DataReportEngine
         End Sub
 
         Public Sub LoadData()
-
+            m_IsBuilt = False
+            m_Report.LoadData()
         End Sub
 
         Public Sub LoadData(value As String)
@@ -623,7 +624,8 @@ Namespace DataReportEngine
         End Sub
 
         Public Sub LoadData(value As String, format As String)
-
+            m_IsBuilt = False
+            m_Report.LoadData(value, format)
         End Sub
 
         Public Sub LoadData(value As Object)

@@ -1,0 +1,129 @@
+Imports System.Data
+Imports System.IO
+Imports MIROVAN.DataReportEngine
+Imports MIROVAN.DataReportDesigner
+
+''' <summary>
+''' Reports on file data (CSV, JSON, XLSX), publishing with the report's data, report number
+''' formats and the report properties window.
+''' </summary>
+Public Class Issue48ReportDataTests
+    Inherits LicensedTest
+
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i48-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+    End Sub
+
+    Private Function WriteFile(ByVal name As String, ByVal text As String) As String
+        Dim file As String = Path.Combine(m_Folder, name)
+        IO.File.WriteAllText(file, text)
+        Return file
+    End Function
+
+    ''' <summary>
+    ''' A report definition whose data source is the given file, read as the given data type, with
+    ''' one data table item for the table named.
+    ''' </summary>
+    Private Shared Function Definition(ByVal dataFile As String, ByVal dataType As String, ByVal table As String) As String
+        Return "<Reporting><Report><Name>Sales</Name><DataFile>" & dataFile & "</DataFile><DataType>" & dataType & "</DataType></Report>" &
+            "<ReportSections><ReportSection><ReportItems><ReportDataTable><TableName>" & table & "</TableName></ReportDataTable>" &
+            "</ReportItems></ReportSection></ReportSections></Reporting>"
+    End Function
+
+    Private Shared Function BuildHTML(ByVal rdl As String) As String
+        Dim reporting As New Reporting()
+        Assert.True(reporting.LoadReport(rdl))
+        reporting.LoadData()
+        reporting.Build()
+        Return reporting.GetHTML()
+    End Function
+
+    ''' <summary>
+    ''' Build a report on file data: a definition naming a CSV, JSON or XLSX data file and its type
+    ''' builds with the file's rows.
+    ''' </summary>
+    <Fact>
+    Public Sub Build_ReadsTheReportsCsvJsonAndXlsxDataFiles()
+        Dim csv As String = WriteFile("sales.csv", "Region,Amount" & vbLf & "North,15.5" & vbLf & """South, East"",3" & vbLf)
+        Dim html As String = BuildHTML(Definition(csv, "CSV_WithHeader", "sales"))
+        Assert.Contains("<tr><th>Region</th><th>Amount</th></tr>", html)
+        Assert.Contains("<tr><td>North</td><td>15.5</td></tr>", html)
+        Assert.Contains("<tr><td>South, East</td><td>3</td></tr>", html)
+
+        Dim json As String = WriteFile("staff.json", "{""Staff"":[{""Name"":""Ada"",""Age"":31},{""Name"":""Bo"",""Age"":45}]}")
+        html = BuildHTML(Definition(json, "JSon", "Staff"))
+        Assert.Contains("<tr><td>Ada</td><td>31</td></tr>", html)
+        Assert.Contains("<tr><td>Bo</td><td>45</td></tr>", html)
+
+        Dim xlsx As String = Path.Combine(m_Folder, "stock.xlsx")
+        Using book As New ClosedXML.Excel.XLWorkbook()
+            Dim sheet = book.Worksheets.Add("Stock")
+            sheet.Cell(1, 1).Value = "Item" : sheet.Cell(1, 2).Value = "Count"
+            sheet.Cell(2, 1).Value = "Cleat" : sheet.Cell(2, 2).Value = 2
+            sheet.Cell(3, 1).Value = "Rope" : sheet.Cell(3, 2).Value = 7
+            book.SaveAs(xlsx)
+        End Using
+        html = BuildHTML(Definition(xlsx, "XLSX_WithHeader", "Stock"))
+        Assert.Contains("<tr><th>Item</th><th>Count</th></tr>", html)
+        Assert.Contains("<tr><td>Rope</td><td>7</td></tr>", html)
+    End Sub
+
+    ''' <summary>
+    ''' LoadData with a data type name (or its start) reads the file as that type; without a header
+    ''' the columns are numbered; a JSON array is one table named after the file; a missing data
+    ''' file is logged as an error and the report still builds without its table.
+    ''' </summary>
+    <Fact>
+    Public Sub LoadData_ReadsByTypeNameAndLogsAMissingFile()
+        Dim csv As String = WriteFile("plain.csv", "a,1" & vbLf & "b,2" & vbLf)
+        Dim reporting As New Reporting()
+        reporting.LoadData(csv, "CSV_NoHeader")
+        Dim table As DataTable = CType(reporting.Report.DataSource, DataSet).Tables("plain")
+        Assert.Equal({"Column1", "Column2"}, table.Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName).ToArray())
+        Assert.Equal(2, table.Rows.Count)
+
+        Dim json As String = WriteFile("rows.json", "[{""k"":""x""},{""k"":""y""}]")
+        reporting.LoadData(json, "json")
+        Assert.Equal(2, CType(reporting.Report.DataSource, DataSet).Tables("rows").Rows.Count)
+
+        Dim html As String = BuildHTML(Definition(Path.Combine(m_Folder, "missing.csv"), "CSV_WithHeader", "missing"))
+        Assert.Contains("No data table missing", html)
+        Dim missing As New Reporting()
+        missing.LoadReport(Definition(Path.Combine(m_Folder, "missing.csv"), "CSV_WithHeader", "missing"))
+        missing.LoadData()
+        Assert.True(missing.Report.Log.HasErrors)
+    End Sub
+
+    ''' <summary>
+    ''' Publishing: a publish of a report on a CSV file writes the HTML with the file's rows.
+    ''' </summary>
+    <Fact>
+    Public Sub Publish_BuildsTheReportWithItsData()
+        Dim csv As String = WriteFile("regions.csv", "Region,Amount" & vbLf & "North,15.5" & vbLf & "West,8" & vbLf)
+        Dim rdl As String = WriteFile("regions.xml", Definition(csv, "CSV_WithHeader", "regions"))
+        Dim publish As New ReportPublish() With {.ReportName = "regions", .ReportSource = Global.MIROVAN.DataAssetEngine.DataStore.ResourceSources.Shared_File,
+            .ReportFile = rdl, .PublishEnabled = True, .PublishFile = New PublishFile(New Uri(Path.Combine(m_Folder, "regions.html"))) With {.Type = PublishFile.PublishTypes.HTML}}
+
+        Dim log = publish.Publish()
+
+        Assert.Equal(ReportBuildItem.BuildStatuses.Success, log.Status)
+        Dim html As String = File.ReadAllText(Path.Combine(m_Folder, "regions.html"))
+        Assert.Contains("<tr><td>West</td><td>8</td></tr>", html)
+        Assert.DoesNotContain("No data table", html)
+    End Sub
+
+    ''' <summary>
+    ''' Report number format: a fraction keeps its leading zero unless the format turns it off.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportNumberFormat_KeepsTheLeadingZero()
+        Dim format As New ReportNumberFormat() With {.DecimalPlaces = 2}
+        Assert.Equal("0.50", format.Format("0.5"))
+        Assert.Equal("-0.25", format.Format("-0.25"))
+        format.LeadingDigit = TriState.False
+        Assert.Equal(".50", format.Format("0.5"))
+    End Sub
+
+End Class
