@@ -126,4 +126,91 @@ Public Class Issue48ReportDataTests
         Assert.Equal(".50", format.Format("0.5"))
     End Sub
 
+    ''' <summary>
+    ''' Answers the next file dialog with the given file name, as a user types it and presses
+    ''' Open or Save.
+    ''' </summary>
+    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
+        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                Dim controls As New List(Of Windows.Forms.Control)
+                Dim collect As Action(Of Windows.Forms.Control) = Nothing
+                collect = Sub(c)
+                              For Each child As Windows.Forms.Control In c.Controls
+                                  controls.Add(child)
+                                  collect(child)
+                              Next
+                          End Sub
+                collect(dialog)
+                controls.OfType(Of Windows.Forms.ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = Windows.Forms.ComboBoxStyle.DropDown).Text = fileName
+                controls.OfType(Of Windows.Forms.Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Report properties: Support > Create Support File opens the window with no item; Open reads
+    ''' the report item a file holds into the grid, Publish writes its HTML, Save writes it back.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportProperties_OpensPublishesAndSavesAReportItemFile()
+        Dim source As String = Path.Combine(m_Folder, "note.xml")
+        Dim text As New ReportText() With {.Content = "Harbour closed on Sunday"}
+        text.Serialize(source)
+        AppUI.ShowReportLicenseFile()
+        Dim form As ReportPropertiesForm = Windows.Forms.Application.OpenForms.OfType(Of ReportPropertiesForm)().Single()
+        Try
+            Assert.Null(form.ReportItem)
+            Assert.False(form.btnPublish.Enabled)
+
+            AnswerFileDialog(source)
+            form.btnOpen.PerformClick()
+            Dim item As ReportText = Assert.IsType(Of ReportText)(form.ReportItem)
+            Assert.Equal("Harbour closed on Sunday", item.Content)
+            Assert.Equal("Report Properties :: " & source, form.Text)
+            Assert.True(form.btnPublish.Enabled)
+
+            item.Content = "Harbour open"
+            AnswerFileDialog(Path.Combine(m_Folder, "note.html"))
+            form.btnPublish.PerformClick()
+            Assert.Contains("<p>Harbour open</p>", File.ReadAllText(Path.Combine(m_Folder, "note.html")))
+
+            AnswerFileDialog(Path.Combine(m_Folder, "saved.xml"))
+            form.btnSave.PerformClick()
+            Assert.Equal("Harbour open", CType(New ReportText().Deserialize(File.ReadAllText(Path.Combine(m_Folder, "saved.xml"))), ReportText).Content)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The image of a report imaging item, as the properties window previews it: its embedded
+    ''' Base64 picture, its QR code, its picture file; none for a missing file.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportImagingGetImage_DrawsTheImageOfItsType()
+        Dim png As String
+        Using bitmap As New System.Drawing.Bitmap(3, 2), stream As New MemoryStream()
+            bitmap.Save(stream, System.Drawing.Imaging.ImageFormat.Png)
+            png = Convert.ToBase64String(stream.ToArray())
+            File.WriteAllBytes(Path.Combine(m_Folder, "dot.png"), stream.ToArray())
+        End Using
+        Dim imaging As New ReportImaging() With {.ImageType = ReportImaging.ImageTypes.Base64, .Base64 = png}
+        Assert.Equal(New System.Drawing.Size(3, 2), imaging.GetImage().Size)
+
+        imaging = New ReportImaging() With {.ImageType = ReportImaging.ImageTypes.QRCode, .QRCode = New ReportQRCode()}
+        Assert.Null(ReportImaging.GetImage(imaging))
+        imaging.QRCode.Value = "https://example.org/harbour"
+        Assert.True(ReportImaging.GetImage(imaging).Width > 20)
+
+        imaging = New ReportImaging() With {.ImageType = ReportImaging.ImageTypes.Picture, .ContentFile = New ReportImageFile() With {.URI = Path.Combine(m_Folder, "dot.png")}}
+        Assert.Equal(3, ReportImaging.GetImage(imaging).Width)
+        imaging.ContentFile.URI = Path.Combine(m_Folder, "nosuch.png")
+        Assert.Null(ReportImaging.GetImage(imaging))
+    End Sub
+
 End Class

@@ -197,6 +197,7 @@ Partial Class ReportPropertiesForm
         '
         'ImagePreview
         '
+        Me.ImagePreview.ContextMenuStrip = Me.ImageContextMenuStrip
         Me.ImagePreview.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ImagePreview.Location = New System.Drawing.Point(0, 0)
         Me.ImagePreview.Name = "ImagePreview"

@@ -167,6 +167,8 @@ Public Class ReportPropertiesForm
         ReportItem = TryCast(mobjEngineClass, ReportBase)
         ReportItems = New Object() {ReportItem}
         Properties.SelectedObject = ReportItem
+        RefreshUI()
+        RefreshImage()
     End Sub
 
     Public Sub SetIsDirty(Optional e As Boolean = True)
@@ -189,7 +191,10 @@ Public Class ReportPropertiesForm
 
     Public Sub LoadData()
         If mobjEngineClass Is Nothing Then
-            SelectedFile = DisplayFileOpenDialog(Properties, BinariseData:=True, DefaultExtensionType:=mobjEngineClass.TypeClassName)
+            SelectedFile = DisplayFileOpenDialog(Properties, BinariseData:=True, DefaultExtensionType:="xml")
+            ' With no item given, the file's root element names the report item it holds.
+            If Not String.IsNullOrEmpty(SelectedFile) Then mobjEngineClass = NewReportItem(SelectedFile)
+            If mobjEngineClass Is Nothing Then SelectedFile = ""
         Else
             SelectedFile = DisplayFileOpenDialog(Properties, BinariseData:=True, DefaultExtensionType:=mobjEngineClass.GetType.Name)
         End If
@@ -212,6 +217,27 @@ Public Class ReportPropertiesForm
         Text = "Report Properties :: " & SelectedFile
 
     End Sub
+
+    ''' <summary>
+    ''' A new report item of the type that the file's root element names (as a report definition
+    ''' names its items), or Nothing, said, when the file holds none.
+    ''' </summary>
+    Private Function NewReportItem(ByVal file As String) As EngineClassBase
+        Dim root As String = Nothing
+        Try
+            Using reader As XmlReader = XmlReader.Create(file)
+                reader.MoveToContent()
+                root = reader.LocalName
+            End Using
+        Catch ex As XmlException
+        End Try
+        Dim itemType As Type = If(String.IsNullOrEmpty(root), Nothing, GetType(ReportBase).Assembly.GetType("MIROVAN.DataReportEngine." & root))
+        If itemType Is Nothing OrElse itemType.IsAbstract OrElse Not GetType(ReportBase).IsAssignableFrom(itemType) Then
+            MessageBox.Show("The file holds no report item: " & file, "Report Properties", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return Nothing
+        End If
+        Return CType(Activator.CreateInstance(itemType), EngineClassBase)
+    End Function
 
     Private Sub LoadBatchData()
 
@@ -337,12 +363,31 @@ Public Class ReportPropertiesForm
 
     End Sub
 
+    ''' <summary>
+    ''' The preview shows the image that an imaging item draws from its current properties.
+    ''' </summary>
     Private Sub RefreshImage()
-
+        Dim imaging As ReportImaging = TryCast(ReportItem, ReportImaging)
+        ImagePreview.Image = If(imaging Is Nothing, Nothing, ReportImaging.GetImage(imaging))
     End Sub
 
+    ''' <summary>
+    ''' The lower grid edits the image of the item's image type (its QR code, barcode, gauge or
+    ''' shape), or the imaging item itself.
+    ''' </summary>
     Private Sub ShowImageProperties()
-
+        Dim imaging As ReportImaging = TryCast(ReportItem, ReportImaging)
+        If imaging Is Nothing Then Exit Sub
+        Dim image As Object = Nothing
+        Select Case imaging.ImageType
+            Case ReportImaging.ImageTypes.QRCode : image = imaging.QRCode
+            Case ReportImaging.ImageTypes.Barcode : image = imaging.Barcode
+            Case ReportImaging.ImageTypes.Gauge : image = imaging.Gauge
+            Case ReportImaging.ImageTypes.Shape : image = imaging.Shape
+        End Select
+        OpeningImageProperties = True
+        ImageProperties.SelectedObject = If(image, imaging)
+        OpeningImageProperties = False
     End Sub
 
 #End Region
@@ -408,8 +453,8 @@ Public Class ReportPropertiesForm
 
 
     Private Sub RefreshUI(ByVal Optional e As Boolean = True)
-
-
+        btnPublish.Visible = ShowPublish
+        btnPublish.Enabled = Publish AndAlso ReportItem IsNot Nothing
     End Sub
 
     Private Sub ShowRDLSettings()
@@ -421,7 +466,7 @@ Public Class ReportPropertiesForm
     End Sub
 
     Private Sub btnPreview_Click(sender As Object, e As EventArgs) Handles btnPreview.Click
-
+        Preview()
     End Sub
 
 #End Region
@@ -432,12 +477,12 @@ Public Class ReportPropertiesForm
         RefreshImage()
     End Sub
 
-    Private Sub CopyImageToBufferToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CopyImageToBufferToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyImageToolStripMenuItem.Click
         CopyImage()
     End Sub
 
     Public Sub CopyImage()
-
+        If ImagePreview.Image IsNot Nothing Then Clipboard.SetImage(ImagePreview.Image)
     End Sub
 
     Private Sub RDLImagesManagerToolStripMenuItem_Click(sender As Object, e As EventArgs)
@@ -456,9 +501,31 @@ Public Class ReportPropertiesForm
 
 #Region " Code Refactoring Regions "
 
+    ''' <summary>
+    ''' Shows the item's HTML, built by the report engine as a report of one section, in a viewer
+    ''' window.
+    ''' </summary>
     Private Sub Preview()
-
+        If ReportItem Is Nothing Then Exit Sub
+        Dim viewer As New HTMLDataReportViewer() With {.Dock = DockStyle.Fill}
+        Dim window As New Form() With {.Text = "Report Preview :: " & ReportItem.GetType().Name, .Size = New Size(640, 480)}
+        window.Controls.Add(viewer)
+        viewer.LoadHTML(GetItemReporting().GetHTML())
+        window.Show(Me)
     End Sub
+
+    ''' <summary>
+    ''' The report engine holding the item as the one item of its one section, built.
+    ''' </summary>
+    Private Function GetItemReporting() As MIROVAN.DataReportEngine.Reporting
+        Dim engine As New MIROVAN.DataReportEngine.Reporting()
+        Dim section As New ReportSection() With {.ReportItems = New ReportItems()}
+        section.ReportItems.Add(ReportItem)
+        engine.ReportSections.Add(section)
+        ReportItem.SetReport(engine.Report)
+        engine.Build()
+        Return engine
+    End Function
 
 #End Region
 
@@ -491,7 +558,13 @@ Public Class ReportPropertiesForm
 
 #Region " Parse Documents "
 
+    ''' <summary>
+    ''' Publishes the item: its HTML, built as the preview builds it, to the HTML file chosen.
+    ''' </summary>
     Private Sub btnPublish_Click(sender As Object, e As EventArgs) Handles btnPublish.Click
+        Using dialog As New SaveFileDialog() With {.Filter = "HTML Document|*.html"}
+            If dialog.ShowDialog(Me) = DialogResult.OK Then GetItemReporting().SaveHTML(dialog.FileName)
+        End Using
     End Sub
 
 #End Region

@@ -553,7 +553,9 @@ Public Class ReportImaging
     ''' </remarks>
     Private Function ReadFile(ByVal File As String) As Image
 
-        Return Nothing
+        Using stream As IO.Stream = IO.File.OpenRead(File), image As Image = Image.FromStream(stream)
+            Return New Bitmap(image)
+        End Using
     End Function
     ''' <summary>
     ''' Get Image Format.
@@ -626,7 +628,7 @@ Public Class ReportImaging
 
         ' The instance form reads this item. The shared overloads take the item or a gauge
         ' explicitly, and the argument type picks which one runs.
-        Return Nothing
+        Return GetImage(Me)
     End Function
     ''' <summary>
     ''' Return the Report Image.
@@ -634,6 +636,23 @@ Public Class ReportImaging
     ''' <param name="pImage">Report Image.</param>
     Public Shared Function GetImage(ByVal pImage As ReportImaging) As Image
 
+        ' The image of the item's image type, as ToOutput writes it; Nothing where it has none.
+        Select Case pImage.ImageType
+            Case ImageTypes.Base64
+                If String.IsNullOrEmpty(pImage.Base64) Then Return Nothing
+                Return Image.FromStream(New MemoryStream(Convert.FromBase64String(pImage.Base64)))
+            Case ImageTypes.QRCode
+                Dim code As String = If(pImage.QRCode Is Nothing, "", pImage.QRCode.GetBase64())
+                If code = "" Then Return Nothing
+                Return Image.FromStream(New MemoryStream(Convert.FromBase64String(code)))
+            Case ImageTypes.Barcode
+                Return If(pImage.Barcode Is Nothing, Nothing, pImage.Barcode.GetImage())
+            Case ImageTypes.Gauge
+                Return If(pImage.Gauge Is Nothing, Nothing, GetImage(pImage.Gauge))
+            Case ImageTypes.Picture
+                If pImage.ContentFile Is Nothing OrElse Not IO.File.Exists(pImage.ContentFile.URI) Then Return Nothing
+                Return pImage.ReadFile(pImage.ContentFile.URI)
+        End Select
         Return Nothing
     End Function
     ''' <summary>
@@ -642,7 +661,7 @@ Public Class ReportImaging
     ''' <param name="pGauge">Report Gauge.</param>
     Public Shared Function GetImage(ByVal pGauge As ReportGaugeBase) As Image
 
-        Return Nothing
+        Return pGauge.GetImage()
     End Function
     ''' <summary>
     ''' Return the Report Image Size.
