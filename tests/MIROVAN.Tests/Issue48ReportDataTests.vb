@@ -9,11 +9,16 @@ Imports MIROVAN.DataReportDesigner
 ''' </summary>
 Public Class Issue48ReportDataTests
     Inherits LicensedTest
+    Implements IDisposable
 
     Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i48-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(m_Folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(m_Folder, True)
     End Sub
 
     Private Function WriteFile(ByVal name As String, ByVal text As String) As String
