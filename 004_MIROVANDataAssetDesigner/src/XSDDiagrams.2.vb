@@ -38,6 +38,8 @@ Partial Public Class XSDDiagrams
 		InitializeComponent()
 
 		' Add any initialization after the InitializeComponent() call.
+		' The schemas the panel loads are the set that CompileXSD compiles.
+		Me.XmlSchemaSet = Me.pnlXsd.XmlSchemas
 
 	End Sub
 
@@ -107,6 +109,13 @@ Partial Public Class XSDDiagrams
 		End Get
 	End Property
 
+	Private Sub RefreshFileName()
+
+		' The panel holds the name of the file its schema came from.
+		Me._FileName = Me.pnlXsd.FileName
+
+	End Sub
+
 #End Region
 
 #Region "REMOVED RECENT FILES PROPERTY"
@@ -160,6 +169,21 @@ Partial Public Class XSDDiagrams
 	End Sub
 
 #Region "Open|Save"
+
+	Private Sub OpenToolStripMenuButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click
+
+		Dim dlg As New OpenFileDialog
+		dlg.Filter = "Xml Scheme File(*.xsd)|*.xsd|All Files(*.*)|*.*"
+
+		If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+			Me.edSchemaErrors.Clear()
+			Me.LoadXSD(dlg.FileName)
+			Me.CompileXSD()
+
+		End If
+
+	End Sub
 
 	Private Sub SaveToolStripMenuButtonClick(sender As Object, e As EventArgs)
 		SaveFile(Me.FileName)
@@ -288,6 +312,8 @@ Partial Public Class XSDDiagrams
 
 	Private Sub SetTextboxCode()
 
+		Me.XSDEditor.Text = File.ReadAllText(Me._DocFilePath)
+
 	End Sub
 
 	Private Sub ClearTextboxCode()
@@ -370,7 +396,7 @@ Partial Public Class XSDDiagrams
 
 #Region "Validate"
 
-	Private Sub ValidateClick(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub ValidateClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFormatValidate.Click
 
 		CompileXSD()
 
@@ -401,6 +427,38 @@ Partial Public Class XSDDiagrams
 			AddSchema(XmlSchemaSet)
 
 		End If
+
+	End Sub
+
+	''' <summary>
+	''' Draws the global elements of a compiled schema set, each with its attributes and children,
+	''' and lists them.
+	''' </summary>
+	Private Sub AddSchema(ByVal schemas As XmlSchemaSet)
+
+		m_Schema = New XSDDiagram.Schema
+		m_Diagram = New XSDDiagram.Rendering.Diagram
+		m_ElementsByName = New Dictionary(Of String, XSDDiagram.XSDObject)
+		Me.listViewElements.Items.Clear()
+
+		For Each element As XmlSchemaElement In schemas.GlobalElements.Values
+
+			AddSchemaElement(element, Nothing, Nothing, Nothing)
+
+		Next
+
+		Me.Drawing1.Diagram = m_Diagram
+		m_DiagramLoaded = True
+		Fit_to_Page(True)
+
+	End Sub
+
+	Private Sub AddSchemaElement(ByVal element As XmlSchemaElement, ByVal parent As XmlSchemaObject, ByVal node As TreeNode, ByVal bounds As LayoutBounds)
+
+		Dim item As XSDDiagram.XSDObject = m_Schema.Add(element)
+		m_ElementsByName(item.Name) = item
+		m_Diagram.Add(item)
+		Me.listViewElements.Items.Add(New ListViewItem(New String() {item.Name, item.Type, item.Namespace}))
 
 	End Sub
 
@@ -450,12 +508,15 @@ Partial Public Class XSDDiagrams
 		' An upper bound of Count - 1 gives an empty array when the fragment has no child
 		' nodes.
 		Dim result As XmlNode() = New XmlNode(nodes.Count - 1) {}
-		nodes.CopyTo(result, 0)
+		For i As Integer = 0 To nodes.Count - 1 : result(i) = nodes(i) : Next
 		Return result
 
 	End Function
 
-	Private Sub ValidationEventHandler(ByVal sender As Object, ByVal e As ValidationEventArgs)
+	Private Sub ValidationEventHandler(ByVal sender As Object, ByVal e As ValidationEventArgs) Handles XmlSchemaSet.ValidationEventHandler
+
+		Me.m_HasErrors = True
+		Me.edSchemaErrors.AppendText(e.Message & Environment.NewLine)
 
 	End Sub
 
@@ -464,7 +525,7 @@ Partial Public Class XSDDiagrams
 
 	End Sub
 
-	Private Sub PrintToolStripButton_Click(sender As Object, e As EventArgs)
+	Private Sub PrintToolStripButton_Click(sender As Object, e As EventArgs) Handles PrintToolStripButton.Click, mnuFilePrint.Click
 
 		btnPrint_Click(sender, e)
 
@@ -508,6 +569,22 @@ Partial Public Class XSDDiagrams
 		' printed.
 		Array.Clear(PgArray, 0, PgsAcross * PgsDown * 2)
 		Fit_to_Page(False)
+
+	End Sub
+
+	''' <summary>
+	''' How many pages of pageWidth by pageHeight the drawing (width by height at the given zoom,
+	''' from left, top) takes across and down at full size, and the percentage that fits it on one.
+	''' </summary>
+	Private Sub NumberOfPges(ByVal left As Integer, ByVal top As Integer, ByVal pageWidth As Integer, ByVal pageHeight As Integer,
+							 ByVal width As Integer, ByVal height As Integer, ByVal zoom As Single,
+							 ByRef percent As Single, ByRef across As Integer, ByRef down As Integer)
+
+		Dim fullWidth As Single = Math.Max(1.0F, (width - left) / zoom)
+		Dim fullHeight As Single = Math.Max(1.0F, (height - top) / zoom)
+		across = CInt(Math.Ceiling(fullWidth / pageWidth))
+		down = CInt(Math.Ceiling(fullHeight / pageHeight))
+		percent = Math.Min(100.0F, 100.0F * Math.Min(pageWidth / fullWidth, pageHeight / fullHeight))
 
 	End Sub
 

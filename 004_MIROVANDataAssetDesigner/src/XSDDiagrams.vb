@@ -331,6 +331,18 @@ Partial Public Class XSDDiagrams
     Private m_StringToPrint As String
     Private m_DocToPrint As System.Drawing.Printing.PrintDocument
     Private m_PrintSettings As System.Drawing.Printing.PrinterSettings
+    Friend WithEvents pdDoc As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    ''' <summary>
+    ''' The page table of a print: pages across and down, two integers per page, the page count,
+    ''' the page being printed and the text in front of its number.
+    ''' </summary>
+    Private PgsAcross As Integer
+    Private PgsDown As Integer
+    Private PgArray As Integer()
+    Private AllPages As Integer
+    Private npgs As Integer
+    Private PNumberLabel As String
 #End Region
 
 #Region " XSD Variables "
@@ -346,8 +358,8 @@ Partial Public Class XSDDiagrams
     Private m_DocumentChanged As Boolean
     Private m_Loading As Boolean
     Private m_Compiled As Boolean
-    Private m_FileName As String
-    Private m_FilePath As String
+    Private _FileName As String
+    Private _DocFilePath As String
     Private m_UpdateEditor As Boolean 'always true except when being called from snippets
     Private m_CancelXsdEvents As Boolean 'flag to know if the user canceled handling XSD data events
     Private m_HasErrors As Boolean
@@ -373,6 +385,13 @@ Partial Public Class XSDDiagrams
     Private m_ContextualMenuDiagramItem As XSDDiagram.Rendering.DiagramItem
     Private m_DiagramLoaded As Boolean
     Private m_DataNamespace As MIROVAN.DataEngine.Core.DataNamespace
+    ''' <summary>
+    ''' The panel that holds the loaded schemas and scrolls the drawing of their diagram.
+    ''' </summary>
+    Friend WithEvents pnlXsd As XSDDiagrams.XsdPanel
+    Friend WithEvents Drawing1 As XSDDiagrams.DiagramDrawing
+    Friend WithEvents BindingSource1 As System.Windows.Forms.BindingSource
+    Private DiagramURI As String
 #End Region
 
 #Region " AnyElementEventInfo Declares "
@@ -380,5 +399,230 @@ Partial Public Class XSDDiagrams
 #End Region
 
     Public _wfes As System.Windows.Forms.Design.IWindowsFormsEditorService
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.MainMenu1 = New System.Windows.Forms.MenuStrip()
+        Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileOpen = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator10 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuFilePrint = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFormat = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFormatValidate = New System.Windows.Forms.ToolStripMenuItem()
+        Me._toolStrip = New System.Windows.Forms.ToolStrip()
+        Me.OpenToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.PrintToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.splitContainerMain = New System.Windows.Forms.SplitContainer()
+        Me.listViewElements = New System.Windows.Forms.ListView()
+        Me.columnHeaderElementListName = New System.Windows.Forms.ColumnHeader()
+        Me.columnHeaderElementListType = New System.Windows.Forms.ColumnHeader()
+        Me.columnHeaderElementListNamespace = New System.Windows.Forms.ColumnHeader()
+        Me.tabView = New System.Windows.Forms.TabControl()
+        Me.tabDiagram = New System.Windows.Forms.TabPage()
+        Me.pnlXsd = New XSDDiagrams.XsdPanel()
+        Me.Drawing1 = New XSDDiagrams.DiagramDrawing()
+        Me.tabXSD = New System.Windows.Forms.TabPage()
+        Me.XSDEditor = New ICSharpCode.XmlEditor.XmlEditorControl()
+        Me.edSchemaErrors = New System.Windows.Forms.TextBox()
+        Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
+        Me.FileNameStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.pdDoc = New System.Drawing.Printing.PrintDocument()
+        Me.PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog()
+        Me.BindingSource1 = New System.Windows.Forms.BindingSource(Me.components)
+        Me.MainMenu1.SuspendLayout()
+        Me._toolStrip.SuspendLayout()
+        Me.splitContainerMain.Panel1.SuspendLayout()
+        Me.splitContainerMain.Panel2.SuspendLayout()
+        Me.splitContainerMain.SuspendLayout()
+        Me.tabView.SuspendLayout()
+        Me.tabDiagram.SuspendLayout()
+        Me.pnlXsd.SuspendLayout()
+        Me.tabXSD.SuspendLayout()
+        Me.StatusStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuFormat})
+        Me.MainMenu1.Name = "MainMenu1"
+        '
+        'mnuFile
+        '
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileOpen, Me.ToolStripSeparator10, Me.mnuFilePrint})
+        Me.mnuFile.Name = "mnuFile"
+        Me.mnuFile.Text = "&File"
+        '
+        'mnuFileOpen
+        '
+        Me.mnuFileOpen.Name = "mnuFileOpen"
+        Me.mnuFileOpen.Text = "&Open..."
+        '
+        'mnuFilePrint
+        '
+        Me.mnuFilePrint.Name = "mnuFilePrint"
+        Me.mnuFilePrint.Text = "&Print..."
+        '
+        'mnuFormat
+        '
+        Me.mnuFormat.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFormatValidate})
+        Me.mnuFormat.Name = "mnuFormat"
+        Me.mnuFormat.Text = "F&ormat"
+        '
+        'mnuFormatValidate
+        '
+        Me.mnuFormatValidate.Name = "mnuFormatValidate"
+        Me.mnuFormatValidate.Text = "&Validate"
+        '
+        '_toolStrip
+        '
+        Me._toolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripButton, Me.PrintToolStripButton})
+        Me._toolStrip.Name = "_toolStrip"
+        '
+        'OpenToolStripButton
+        '
+        Me.OpenToolStripButton.Name = "OpenToolStripButton"
+        Me.OpenToolStripButton.Text = "Open"
+        '
+        'PrintToolStripButton
+        '
+        Me.PrintToolStripButton.Name = "PrintToolStripButton"
+        Me.PrintToolStripButton.Text = "Print"
+        '
+        'splitContainerMain
+        '
+        Me.splitContainerMain.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.splitContainerMain.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.splitContainerMain.Name = "splitContainerMain"
+        Me.splitContainerMain.Size = New System.Drawing.Size(900, 466)
+        Me.splitContainerMain.Panel1.Controls.Add(Me.listViewElements)
+        Me.splitContainerMain.Panel2.Controls.Add(Me.tabView)
+        Me.splitContainerMain.SplitterDistance = 260
+        '
+        'listViewElements
+        '
+        Me.listViewElements.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.columnHeaderElementListName, Me.columnHeaderElementListType, Me.columnHeaderElementListNamespace})
+        Me.listViewElements.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.listViewElements.FullRowSelect = True
+        Me.listViewElements.Name = "listViewElements"
+        Me.listViewElements.View = System.Windows.Forms.View.Details
+        '
+        'columnHeaderElementListName
+        '
+        Me.columnHeaderElementListName.Text = "Name"
+        Me.columnHeaderElementListName.Width = 100
+        '
+        'columnHeaderElementListType
+        '
+        Me.columnHeaderElementListType.Text = "Type"
+        Me.columnHeaderElementListType.Width = 80
+        '
+        'columnHeaderElementListNamespace
+        '
+        Me.columnHeaderElementListNamespace.Text = "Namespace"
+        Me.columnHeaderElementListNamespace.Width = 120
+        '
+        'tabView
+        '
+        Me.tabView.Controls.Add(Me.tabDiagram)
+        Me.tabView.Controls.Add(Me.tabXSD)
+        Me.tabView.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabView.Name = "tabView"
+        '
+        'tabDiagram
+        '
+        Me.tabDiagram.Controls.Add(Me.pnlXsd)
+        Me.tabDiagram.Name = "tabDiagram"
+        Me.tabDiagram.Text = "Diagram"
+        '
+        'pnlXsd
+        '
+        Me.pnlXsd.AutoScroll = True
+        Me.pnlXsd.BackColor = System.Drawing.SystemColors.Window
+        Me.pnlXsd.Controls.Add(Me.Drawing1)
+        Me.pnlXsd.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlXsd.Name = "pnlXsd"
+        '
+        'Drawing1
+        '
+        Me.Drawing1.Document = Me.pdDoc
+        Me.Drawing1.Location = New System.Drawing.Point(0, 0)
+        Me.Drawing1.Name = "Drawing1"
+        '
+        'tabXSD
+        '
+        Me.tabXSD.Controls.Add(Me.XSDEditor)
+        Me.tabXSD.Name = "tabXSD"
+        Me.tabXSD.Text = "XSD"
+        '
+        'XSDEditor
+        '
+        Me.XSDEditor.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XSDEditor.IsReadOnly = True
+        Me.XSDEditor.Name = "XSDEditor"
+        '
+        'edSchemaErrors
+        '
+        Me.edSchemaErrors.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.edSchemaErrors.Multiline = True
+        Me.edSchemaErrors.Name = "edSchemaErrors"
+        Me.edSchemaErrors.ReadOnly = True
+        Me.edSchemaErrors.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.edSchemaErrors.Size = New System.Drawing.Size(900, 60)
+        '
+        'StatusStrip1
+        '
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileNameStatusLabel})
+        Me.StatusStrip1.Name = "StatusStrip1"
+        '
+        'FileNameStatusLabel
+        '
+        Me.FileNameStatusLabel.Name = "FileNameStatusLabel"
+        '
+        'PrintPreviewDialog1
+        '
+        Me.PrintPreviewDialog1.Document = Me.pdDoc
+        Me.PrintPreviewDialog1.Name = "PrintPreviewDialog1"
+        '
+        'XSDDiagrams
+        '
+        Me.ClientSize = New System.Drawing.Size(900, 600)
+        Me.Controls.Add(Me.splitContainerMain)
+        Me.Controls.Add(Me.edSchemaErrors)
+        Me.Controls.Add(Me.StatusStrip1)
+        Me.Controls.Add(Me._toolStrip)
+        Me.Controls.Add(Me.MainMenu1)
+        Me.MainMenuStrip = Me.MainMenu1
+        Me.Name = "XSDDiagrams"
+        Me.Text = "XSD Diagrams"
+        Me.MainMenu1.ResumeLayout(False)
+        Me.MainMenu1.PerformLayout()
+        Me._toolStrip.ResumeLayout(False)
+        Me._toolStrip.PerformLayout()
+        Me.splitContainerMain.Panel1.ResumeLayout(False)
+        Me.splitContainerMain.Panel2.ResumeLayout(False)
+        Me.splitContainerMain.ResumeLayout(False)
+        Me.tabView.ResumeLayout(False)
+        Me.tabDiagram.ResumeLayout(False)
+        Me.pnlXsd.ResumeLayout(False)
+        Me.tabXSD.ResumeLayout(False)
+        Me.StatusStrip1.ResumeLayout(False)
+        Me.StatusStrip1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
 
 End Class

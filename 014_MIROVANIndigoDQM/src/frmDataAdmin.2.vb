@@ -292,6 +292,11 @@ Partial Public Class frmDataAdmin
         explorer.Show(Me)
     End Sub
 
+    Private Sub ShowXSDDiagrams_Click(sender As Object, e As System.EventArgs) Handles ToolsXsdDiagramsMenu.Click
+        Dim diagrams As New XSDDiagrams
+        diagrams.Show(Me)
+    End Sub
+
     Private Sub ShowDataView_Click(sender As Object, e As System.EventArgs) Handles ToolsDataViewEditorMenu.Click, ToolsDataSheetsEditorMenu.Click, ToolsDataTreeViewMenu.Click
         Dim view As New DataViewForm
         view.Show(Me)

@@ -391,6 +391,11 @@ Partial Public Class frmDataManagementTools
         view.Show(Me)
     End Sub
 
+    Private Sub ToolsItemXSDDiagrams_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemXSDDiagrams.Click
+        Dim diagrams As New XSDDiagrams
+        diagrams.Show(Me)
+    End Sub
+
     Private Sub ToolsItemDataFiltering_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemDataFiltering.Click
         Dim view As New DataViewForm
         view.Show(Me)
