@@ -64,8 +64,9 @@ Partial Public Class XSDDiagrams
         Private _Schema As System.Xml.Schema.XmlSchema
 
         ''' <summary>
-        ''' Adds the schema in the file (a path or URI) to XmlSchemas; problems go to the set's
-        ''' ValidationEventHandler. A first load scrolls back to the top, a refresh stays where it is.
+        ''' Adds the schema in the file (a path or URI) to XmlSchemas; what is wrong with the schema goes
+        ''' to the set's ValidationEventHandler, while a file that is no XML throws its XmlException. A
+        ''' first load scrolls back to the top, a refresh stays where it is.
         ''' </summary>
         Public Sub LoadXmlSchema(ByVal fileName As String, ByVal targetNamespace As String, ByVal refresh As Boolean)
             Me._Schema = Me.XmlSchemas.Add(If(targetNamespace = "", Nothing, targetNamespace), fileName)
