@@ -586,6 +586,8 @@ Imports SXS = System.Xml.Serialization
             ' The command (the given one, else the query's own) must be there, and on a file
             ' source it must read as a SELECT or an XPath expression.
             Dim command As String = If(String.IsNullOrEmpty(e), GetDataCommand(), e)
+            ' The error of an earlier Check or Execute does not stand for this one.
+            If HasError Then m_value = ExecuteStatus.Ready
             Try
                 If String.IsNullOrWhiteSpace(command) Then Throw New ArgumentException("The Data Command Text is empty.")
                 If DataProcessing.IsDataFile(m_datasource) OrElse m_datasource = DataEngine.Core.DataSourceTypes.Dir_To_XML Then
@@ -884,6 +886,9 @@ Imports SXS = System.Xml.Serialization
                 DoLoadResult(e)
                 m_value = ExecuteStatus.Completed
                 UpdateExecuteStatus("Completed: " & ResultRows & " Rows")
+            Else
+                ' A failed run leaves no result, not even the data read before the error.
+                ClearResult()
             End If
             ExecutedCount += 1
             LastExecutedDate = m_Finish

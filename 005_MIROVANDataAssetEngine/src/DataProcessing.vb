@@ -439,6 +439,7 @@ Public Class DataProcessing
                 Case Else
                     Throw New NotSupportedException("The Data Source Type " & _DataImportBase.DataSourceType.ToString & " is not a Data File.")
             End Select
+            If _DataImportBase.DataSourceType <> DataSourceTypes.Dir_To_XML Then SetNumberColumns(_DataSet)
             _DataSet.AcceptChanges()
             DataResult = _DataSet
             m_HasLoaded = True
@@ -458,6 +459,41 @@ Public Class DataProcessing
     End Function
 
 #Region "Data Repositoy Functions "
+
+    ''' <summary>
+    ''' A file gives its values as text. A text column whose every value reads back the same as a
+    ''' whole or decimal number becomes a number column (an empty value no value), so a filter or
+    ''' an order compares its values as numbers.
+    ''' </summary>
+    Private Shared Sub SetNumberColumns(ByVal ds As DataSet)
+        Dim culture As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
+        For Each _Table As DataTable In ds.Tables
+            For Each _Column As DataColumn In _Table.Columns.Cast(Of DataColumn).ToList()
+                If _Column.DataType IsNot GetType(String) OrElse Not _Table.Columns.CanRemove(_Column) OrElse
+                   (_Column.ColumnMapping <> MappingType.Element AndAlso _Column.ColumnMapping <> MappingType.Attribute) Then Continue For
+                Dim _Values As List(Of String) = _Table.Rows.Cast(Of DataRow).Select(Function(r) If(r.IsNull(_Column), "", CStr(r(_Column)).Trim)).ToList()
+                If _Values.All(Function(v) v = "") Then Continue For
+                Dim _Long As Long, _Decimal As Decimal
+                Dim _Type As Type = Nothing
+                If _Values.All(Function(v) v = "" OrElse (Long.TryParse(v, System.Globalization.NumberStyles.AllowLeadingSign, culture, _Long) AndAlso _Long.ToString(culture) = v)) Then
+                    _Type = GetType(Long)
+                ElseIf _Values.All(Function(v) v = "" OrElse (Decimal.TryParse(v, System.Globalization.NumberStyles.Number And Not System.Globalization.NumberStyles.AllowThousands, culture, _Decimal) AndAlso _Decimal.ToString(culture) = v)) Then
+                    _Type = GetType(Decimal)
+                Else
+                    Continue For
+                End If
+                Dim _Number As New DataColumn(_Column.ColumnName & "_" & Guid.NewGuid.ToString("N"), _Type) With {.ColumnMapping = _Column.ColumnMapping}
+                _Table.Columns.Add(_Number)
+                For _Index As Integer = 0 To _Table.Rows.Count - 1
+                    If _Values(_Index) <> "" Then _Table.Rows(_Index)(_Number) = Convert.ChangeType(_Values(_Index), _Type, culture)
+                Next
+                Dim _Name As String = _Column.ColumnName, _Ordinal As Integer = _Column.Ordinal
+                _Table.Columns.Remove(_Column)
+                _Number.ColumnName = _Name
+                _Number.SetOrdinal(_Ordinal)
+            Next
+        Next
+    End Sub
 
     Public Shared Function GetXSD(ByVal ds As DataSet) As String
         Try
