@@ -160,6 +160,10 @@ Public Class DataStore
                 ConnectionString = My.Settings.DataStoreConnectionString
             End If
         End If
+        ' The store's database and server, as its connection names them.
+        Dim source As New Global.MIROVAN.DataEngine.Core.DataSource(CType(CInt(DataSourceType), Global.MIROVAN.DataEngine.Core.DataSourceTypes), ConnectionString)
+        DatabaseName = source.Name
+        DataServerName = source.Location
         If m_DataCommandQueries Is Nothing Then m_DataCommandQueries = New DataCommandQueries
         If m_DataSources Is Nothing Then m_DataSources = New DataSourceConnections
         If m_DataReports Is Nothing Then m_DataReports = New DataReports
@@ -890,11 +894,14 @@ Public Class DataStore
 
     Public Function GetDataName() As String
 
-        Return Name
+        ' The store's own name, else the name of its database.
+        If Not m_HasInitialized Then Initialize()
+        Return If(String.IsNullOrEmpty(Name), DatabaseName, Name)
     End Function
 
     Public Function GetDataServerName() As String
 
+        If Not m_HasInitialized Then Initialize()
         Return DataServerName
     End Function
 

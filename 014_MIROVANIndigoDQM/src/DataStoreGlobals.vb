@@ -21,12 +21,15 @@ Public Module DataStoreGlobals
     Public gDefaultDataEncryptionType As CipherMode = CipherMode.CBC
     Public gAutoSaveHashTables As Boolean
 
+    ''' <summary>
+    ''' The name of the program's data store (by default its database's name).
+    ''' </summary>
     Public Property gDefaultDatasourceName As String
         Get
-            Return If(Configuration.Settings.DefaultDataStore, "")
+            Return If(AppData.DataAssetStore.GetDataName(), "")
         End Get
         Set(value As String)
-            Configuration.Settings.DefaultDataStore = value
+            AppData.DataAssetStore.Name = value
         End Set
     End Property
 
@@ -92,6 +95,9 @@ Public Module DataStoreGlobals
         Public Sub SetADODatasourceItem(ByVal Name As String, ByVal ConnectionString As String)
             gDefaultDatasourceName = Name
             gDefaultDatasourceConnStr = ConnectionString
+            ' Mono writes a setting that was never set as blank, so the store's type is set again
+            ' before the settings are kept.
+            StoreSettings.Default.DataStoreType = StoreSettings.Default.DataStoreType
             ' Kept, so the next start (and the next store made) opens this profile.
             StoreSettings.Default.Save()
         End Sub
