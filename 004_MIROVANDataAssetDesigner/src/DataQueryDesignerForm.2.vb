@@ -441,6 +441,14 @@ Partial Public Class DataQueryDesignerForm
         CommandText = txtCommandText.Text
         DataQueryProject.DataSourceType = DataSourceType
         DataQueryProject.ConnectionString = ConnectionString
+        ' The designer's query takes the command on its source (a query in its place, with its
+        ' name, when the source differs).
+        If DataCommand Is Nothing OrElse DataCommand.ResultDataType <> DataSourceType OrElse DataCommand.ConnectionString <> ConnectionString Then
+            Dim query As New DataAssetEngine.DataCommandQuery(DataSourceType, ConnectionString)
+            If DataCommand IsNot Nothing Then query.QueryName = DataCommand.QueryName : query.GUID = DataCommand.GUID
+            DataCommand = query
+        End If
+        DataCommand.CommandText = CommandText
     End Sub
 
     Private Sub ResetEditors()
@@ -685,6 +693,20 @@ Partial Public Class DataQueryDesignerForm
     End Function
 
     Private Sub ApplyChanges()
+    End Sub
+
+    ''' <summary>
+    ''' OK keeps the editors in the designer's query and closes the designer; Cancel closes it.
+    ''' </summary>
+    Private Sub btnOK_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnOK.Click
+        SaveEditors()
+        DialogResult = DialogResult.OK
+        Close()
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCancel.Click
+        DialogResult = DialogResult.Cancel
+        Close()
     End Sub
 
     Private Function SaveChanges() As Boolean

@@ -708,7 +708,24 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub SaveDataQueries()
-
+        ' The current query joins the store when it is new, named after its data (numbered when
+        ' that name is taken); then the store's queries are saved.
+        Dim queries As DataCommandQueries = DataAssetStore.DataCommandQueries
+        Dim query As MIROVAN.DataAssetEngine.DataCommandQuery = DataCommandQuery
+        If query Is Nothing Then Return
+        If Not queries.Contains(query) Then
+            If String.IsNullOrEmpty(query.QueryName) Then
+                Dim name As String = New MIROVAN.DataEngine.Core.DataSource(query.ResultDataType, query.ConnectionString).Name
+                query.QueryName = name
+                Dim number As Integer = 1
+                While queries.Any(Function(q) q.QueryName = query.QueryName)
+                    number += 1
+                    query.QueryName = name & " " & number
+                End While
+            End If
+            queries.Add(query)
+        End If
+        DataAssetStore.SaveDataCommandQueries()
     End Sub
 
     Private Sub ResetDataQueries()

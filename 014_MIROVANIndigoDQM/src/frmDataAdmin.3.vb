@@ -44,8 +44,12 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub HandleSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click, FileSaveMenu.Click
-        ' The query box's text goes into the current query, then the store saves its items.
-        If DataCommandQuery IsNot Nothing Then DataCommandQuery.CommandText = CommandTextReport.Text
+        ' The query box's text goes into the current query (a new one on the chosen source), which
+        ' joins the store when it is new; then the store saves its items.
+        If CommandTextReport.Text.Trim <> "" Then
+            SetDataCommandQuery()
+            SaveDataQueries()
+        End If
         DataAssetStore.Save()
         ShowStatusMessage("Saved " & DataAssetStore.GetDataName())
         RefreshData()
@@ -156,8 +160,26 @@ Partial Public Class frmDataAdmin
 
     Private Sub HandleNewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click, FileNewDataQueryMenu.Click, NewDataQueryMenu.Click
         ' A new query, in the query designer.
+        ShowDataQueryDesigner(New MIROVAN.DataAssetEngine.DataCommandQuery)
+    End Sub
+
+    ''' <summary>
+    ''' The query designer on a query. Closed with OK, or after its project was saved, the
+    ''' designer's query takes the given one's place in the store (a new one joins it), and the
+    ''' store's queries are saved.
+    ''' </summary>
+    Private Sub ShowDataQueryDesigner(ByVal query As MIROVAN.DataAssetEngine.DataCommandQuery)
         Dim designer As New DataQueryDesignerForm
-        designer.DataCommand = New MIROVAN.DataAssetEngine.DataCommandQuery
+        designer.DataCommand = query
+        AddHandler designer.FormClosed,
+            Sub(sender, e)
+                If designer.DialogResult <> DialogResult.OK AndAlso (designer.DialogResult = DialogResult.Cancel OrElse designer.FileName = "") Then Return
+                Dim index As Integer = DataAssetStore.DataCommandQueries.IndexOf(query)
+                If index >= 0 Then DataAssetStore.DataCommandQueries(index) = designer.DataCommand
+                DataCommandQuery = designer.DataCommand
+                SaveDataQueries()
+                RefreshData()
+            End Sub
         designer.Show(Me)
     End Sub
 
@@ -167,9 +189,7 @@ Partial Public Class frmDataAdmin
         If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataOutput AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataOutput(DataSourcePropertyGrid.SelectedObject) : Return
         If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataExecutionPlan AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataExecutionPlan(DataSourcePropertyGrid.SelectedObject) : Return
         ' The chosen query (a new one when none is chosen), in the query designer.
-        Dim designer As New DataQueryDesignerForm
-        designer.DataCommand = If(DataCommandQuery, New MIROVAN.DataAssetEngine.DataCommandQuery)
-        designer.Show(Me)
+        ShowDataQueryDesigner(If(DataCommandQuery, New MIROVAN.DataAssetEngine.DataCommandQuery))
     End Sub
 
     Private Sub HandleSearchClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -242,10 +262,12 @@ Partial Public Class frmDataAdmin
                 UpdateDataViews(True)
                 ShowStatusMessage(DataCommandQuery.StatusMessage)
             Else
+                UpdateDataViews()
                 ShowStatusMessage(DataCommandQuery.ExecuteError)
                 OutputTabControl.SelectedTab = MessageLogTabPage
             End If
         Catch ex As Exception
+            UpdateDataViews()
             ShowStatusMessage(ex.Message)
             OutputTabControl.SelectedTab = MessageLogTabPage
         End Try
@@ -503,7 +525,15 @@ Partial Public Class frmDataAdmin
     Private Sub HandleImportCompleted(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleQueryExecuted(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleQueryExecuted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataCommandQuery.Executed, DataExecutionPlan.Executed
+        ' Each run of the current query or plan goes to the system log, with its outcome or error.
+        Dim query As MIROVAN.DataAssetEngine.DataCommandQuery = TryCast(sender, MIROVAN.DataAssetEngine.DataCommandQuery)
+        Dim plan As MIROVAN.DataAssetEngine.DataExecutionPlan = TryCast(sender, MIROVAN.DataAssetEngine.DataExecutionPlan)
+        If query IsNot Nothing Then
+            Global.MIROVAN.IndigoDQM.AppEvents.OnLogUpdated(Now & " Executed " & query.QueryName & ": " & If(query.HasError, "Error: " & query.ExecuteError, query.ResultRows & " Rows"))
+        ElseIf plan IsNot Nothing Then
+            Global.MIROVAN.IndigoDQM.AppEvents.OnLogUpdated(Now & " Executed " & plan.PlanName & ": " & If(plan.HasError, "Error: " & plan.ExecuteError, plan.StatusMessage))
+        End If
     End Sub
 
     Private Sub HandleExportDropDownItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileExportXmlMenu.Click, FileExportCsvMenu.Click, FileExportJsonMenu.Click, FileExportXlsxMenu.Click, ExportResultsXmlToolStripButton.Click, ExportResultsCsvToolStripButton.Click, ExportResultsJsonToolStripButton.Click, ExportResultsXlsxToolStripButton.Click, FileExportGridXmlMenu.Click, FileExportGridCsvMenu.Click, FileExportGridJsonMenu.Click, FileExportGridXlsxMenu.Click, ExportGridXmlToolStripButton.Click, ExportGridCsvToolStripButton.Click, ExportGridJsonToolStripButton.Click, ExportGridXlsxToolStripButton.Click, DataGridContextExportXmlMenu.Click, DataGridContextExportCsvMenu.Click, DataGridContextExportJsonMenu.Click, DataGridContextExportXlsxMenu.Click
