@@ -165,8 +165,8 @@ Partial Public Class frmDataAdmin
 
     ''' <summary>
     ''' The query designer on a query. Closed with OK, or after its project was saved, the
-    ''' designer's query takes the given one's place in the store (a new one joins it), and the
-    ''' store's queries are saved.
+    ''' designer's query (when it has a command) takes the given one's place in the store (a new
+    ''' one joins it), and the store's queries are saved.
     ''' </summary>
     Private Sub ShowDataQueryDesigner(ByVal query As MIROVAN.DataAssetEngine.DataCommandQuery)
         Dim designer As New DataQueryDesignerForm
@@ -174,6 +174,7 @@ Partial Public Class frmDataAdmin
         AddHandler designer.FormClosed,
             Sub(sender, e)
                 If designer.DialogResult <> DialogResult.OK AndAlso (designer.DialogResult = DialogResult.Cancel OrElse designer.FileName = "") Then Return
+                If designer.DataCommand Is Nothing OrElse String.IsNullOrWhiteSpace(designer.DataCommand.CommandText) Then Return
                 Dim index As Integer = DataAssetStore.DataCommandQueries.IndexOf(query)
                 If index >= 0 Then DataAssetStore.DataCommandQueries(index) = designer.DataCommand
                 DataCommandQuery = designer.DataCommand

@@ -105,7 +105,7 @@ Public Class Issue42QueriesStoreTests
     End Sub
 
     <Fact>
-    Public Sub SaveKeepsTheQueryBoxOnTheChosenSourceAsANewQueryButNotAnEmptyOne()
+    Public Sub SaveKeepsTheQueryBoxOnTheChosenSourceAsANewQueryButNoEmptyOne()
         Dim store = AppData.DataAssetStore
         Dim file As String = CsvFile("name,qty", "Ann,2")
         ChooseSource(file)
@@ -125,6 +125,10 @@ Public Class Issue42QueriesStoreTests
         Dim designer = Application.OpenForms.OfType(Of MIROVAN.DataAssetDesigner.DataQueryDesignerForm)().Last()
         designer.txtCommandText.Text = "SELECT 1"
         designer.btnCancel.PerformClick()
+        Assert.Equal(count + 1, store.DataQueryCount)
+        ' Nor does one closed with OK before anything was typed.
+        Click("NewToolStripButton")
+        Application.OpenForms.OfType(Of MIROVAN.DataAssetDesigner.DataQueryDesignerForm)().Last().btnOK.PerformClick()
         Assert.Equal(count + 1, store.DataQueryCount)
     End Sub
 
