@@ -118,7 +118,17 @@ Partial Public Class frmDataManagementTools
     Public Sub LoadData()
         ' The open XML file's records as a table: a column per field, an item per record.
         Dim data As New DataSet
-        data.ReadXml(mFileName)
+        Try
+            data.ReadXml(mFileName)
+        Catch ex As System.Xml.XmlException
+            ' A file that isn't XML leaves the list as it was; the error dialog says why.
+            Dim ERR As New frmError
+            ERR.txtCaption.Text = "Data File Load Failed"
+            ERR.txtMessage.Text = "The file " & mFileName & " could not be read as XML data"
+            ERR.txtDetails.Text = ex.Message
+            ERR.ShowDialog(Me)
+            Return
+        End Try
         mData = data
         lsvItems.BeginUpdate()
         lsvItems.Items.Clear()

@@ -30,7 +30,9 @@ Partial Class frmPropertiesPage
         Me.btnSave = New System.Windows.Forms.Button()
         Me.btnOpen = New System.Windows.Forms.Button()
         Me.btnXML = New System.Windows.Forms.Button()
+        Me.Panel3 = New System.Windows.Forms.Panel()
         Me.Panel1.SuspendLayout()
+        Me.Panel3.SuspendLayout()
         Me.Panel2.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -80,9 +82,19 @@ Partial Class frmPropertiesPage
         Me.Properties.Size = New System.Drawing.Size(382, 412)
         Me.Properties.TabIndex = 0
         '
+        'Panel3
+        '
+        Me.Panel3.Controls.Add(Me.btnSave)
+        Me.Panel3.Controls.Add(Me.btnOpen)
+        Me.Panel3.Controls.Add(Me.btnXML)
+        Me.Panel3.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel3.Location = New System.Drawing.Point(0, 0)
+        Me.Panel3.Name = "Panel3"
+        Me.Panel3.Size = New System.Drawing.Size(382, 25)
+        Me.Panel3.TabIndex = 2
+        '
         'btnSave
         '
-        Me.btnSave.Enabled = False
         Me.btnSave.Image = Global.MIROVAN.IndigoDQM.My.Resources.Resources.Save16
         Me.btnSave.Location = New System.Drawing.Point(70, 0)
         Me.btnSave.Name = "btnSave"
@@ -92,7 +104,6 @@ Partial Class frmPropertiesPage
         '
         'btnOpen
         '
-        Me.btnOpen.Enabled = False
         Me.btnOpen.Image = Global.MIROVAN.IndigoDQM.My.Resources.Resources.Open16
         Me.btnOpen.Location = New System.Drawing.Point(35, 0)
         Me.btnOpen.Name = "btnOpen"
@@ -102,7 +113,6 @@ Partial Class frmPropertiesPage
         '
         'btnXML
         '
-        Me.btnXML.Enabled = False
         Me.btnXML.Image = Global.MIROVAN.IndigoDQM.My.Resources.Resources.EnterXML16
         Me.btnXML.Location = New System.Drawing.Point(0, 0)
         Me.btnXML.Name = "btnXML"
@@ -116,14 +126,13 @@ Partial Class frmPropertiesPage
         Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(382, 495)
         Me.Controls.Add(Me.Panel2)
+        Me.Controls.Add(Me.Panel3)
         Me.Controls.Add(Me.Panel1)
-        Me.Controls.Add(Me.btnSave)
-        Me.Controls.Add(Me.btnOpen)
-        Me.Controls.Add(Me.btnXML)
         Me.Name = "frmPropertiesPage"
         Me.Text = "Properties"
         Me.Panel1.ResumeLayout(False)
         Me.Panel2.ResumeLayout(False)
+        Me.Panel3.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
@@ -131,6 +140,7 @@ Partial Class frmPropertiesPage
     Public WithEvents btnOK As System.Windows.Forms.Button
     Public WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents Properties As MIROVAN.EnhPropertyGrid.EnhPropertyGrid
     Friend WithEvents btnXML As System.Windows.Forms.Button
     Public WithEvents btnSave As System.Windows.Forms.Button

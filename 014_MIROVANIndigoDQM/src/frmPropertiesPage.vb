@@ -121,8 +121,9 @@ Public Class frmPropertiesPage
 	End Sub
 
 	''' <summary>
-	''' Writes the object shown back to the XML file it was opened from, if any, and the page is
-	''' no longer dirty.
+	''' Writes the object shown back to the XML file it was opened from, if any, else keeps the
+	''' data store's items (the store shown, or the item of it shown) in the store; the page is
+	''' then no longer dirty.
 	''' </summary>
 	Public Overloads Sub SaveData()
 		If m_selectedObject IsNot Nothing AndAlso Not String.IsNullOrEmpty(m_sOpenLocation) Then
@@ -130,6 +131,8 @@ Public Class frmPropertiesPage
 			Using writer As New System.IO.StreamWriter(m_sOpenLocation)
 				serializer.Serialize(writer, m_selectedObject)
 			End Using
+		ElseIf m_selectedObject IsNot Nothing Then
+			AppData.DataAssetStore.Save()
 		End If
 		SetIsDirty(False)
 	End Sub
@@ -141,14 +144,49 @@ Public Class frmPropertiesPage
 	End Function
 
 	Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
-		SaveData()
+		Try
+			SaveData()
+			Close()
+		Catch ex As Exception
+			DoErrorLog(ex.Message, "btnOK_Click")
+			MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+		End Try
+	End Sub
+
+	''' <summary>
+	''' Writes the object shown to an XML file the user names; that file is then the one the page
+	''' writes back to.
+	''' </summary>
+	Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+		Try
+			If m_selectedObject Is Nothing Then Exit Sub
+			Dim dlg As New SaveFileDialog
+			dlg.Filter = "ReportPack (*." & extIDQM & ")|*." & extIDQM & "|All Files (*.*)|*.*"
+			dlg.FileName = m_sOpenLocation
+			If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
+				m_sOpenLocation = dlg.FileName
+				SaveData()
+			End If
+		Catch ex As Exception
+			DoErrorLog(ex.Message, "btnSave_Click")
+		End Try
 	End Sub
 
 	Private Sub btnXML_Click(sender As Object, e As EventArgs) Handles btnXML.Click
 		Try
-
+			' The object shown, as the XML its type writes, in the XML explorer.
+			If m_selectedObject Is Nothing Then Exit Sub
+			Dim serializer As New System.Xml.Serialization.XmlSerializer(m_selectedObject.GetType())
+			Using writer As New System.IO.StringWriter
+				serializer.Serialize(writer, m_selectedObject)
+				m_sOriginalXML = writer.ToString()
+			End Using
+			Dim explorer As New XMLExplorerForm
+			explorer.DataXML = m_sOriginalXML
+			explorer.Show(Me)
 		Catch ex As Exception
-
+			DoErrorLog(ex.Message, "btnXML_Click")
+			MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 	End Sub
 
@@ -172,7 +210,7 @@ Public Class frmPropertiesPage
 	''' Confirms before calling DoRestart; answering No leaves every property as it is, and any
 	''' error is logged rather than raised.
 	''' </summary>
-	Private Sub btnClear_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+	Private Sub btnClear_Click(sender As Object, e As EventArgs)
 		Try
 			If MessageBox.Show("Are You sure you want to clear all current properties", "Confirm", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 				DoRestart()

@@ -107,11 +107,41 @@ Public Class frmSystemStatus
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' The store's details and the system log, as they print, in the print preview.
+    ''' </summary>
     Private Sub PreviewStore()
+        Call printPrintContent(Me.GetPrintDocument())
+        Using preview As New PrintPreviewDialog
+            preview.Document = Me.doc
+            preview.ShowDialog(Me)
+        End Using
     End Sub
 
+    ''' <summary>
+    ''' Once the user agrees, deletes every item the data store holds (queries, sources, reports,
+    ''' plans, outputs, schedules and folders) and keeps the emptied store.
+    ''' </summary>
     Private Sub DeleteStore()
+        Dim store = AppData.DataAssetStore
+        If MessageBox.Show(Me, "Delete every item of the data store " & store.GetDataName() & "?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> DialogResult.Yes Then Return
+        store.Clear()
+        store.Save()
+        Global.MIROVAN.IndigoDQM.AppEvents.OnLogUpdated("Data store " & store.GetDataName() & " emptied")
+        Call LoadProperties()
     End Sub
+
+    ''' <summary>
+    ''' The window's print document, made on first use with the printer settings chosen so far.
+    ''' </summary>
+    Private Function GetPrintDocument() As PrintDocument
+        If Me.doc Is Nothing Then
+            Me.doc = New PrintDocument
+            Me.doc.DocumentName = Me.Text
+            If Me.printsettings IsNot Nothing Then Me.doc.PrinterSettings = Me.printsettings
+        End If
+        Return Me.doc
+    End Function
 
     Private Sub ResizeMe()
     End Sub
@@ -122,21 +152,38 @@ Public Class frmSystemStatus
 
     'File and toolbar menu options
 
-    Private Sub OpenMenu()
-        ' DoEvents runs before the cursor reset here, which is the reverse of LoadData. Queued
-        ' messages, including clicks that could start another menu action, are processed while the
-        ' earlier pointer is still shown. SaveMenu and DeleteMenu follow the same order.
+    ''' <summary>
+    ''' A file the user chooses (a store saved as XML, a log), shown in the log view.
+    ''' </summary>
+    Private Sub OpenMenu() Handles mnuFileOpen.Click, OpenToolStripButton.Click, OpenListContextMenuItem.Click
+        Using dialog As New System.Windows.Forms.OpenFileDialog
+            dialog.Filter = "XML files (*.xml)|*.xml|Log files (*.log;*.txt)|*.log;*.txt|All files (*.*)|*.*"
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            Me.Cursor = Cursors.WaitCursor
+            Me.txtSystemLog.Text = File.ReadAllText(dialog.FileName)
+        End Using
         Application.DoEvents()
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub SaveMenu()
+    ''' <summary>
+    ''' The data store's items, saved as one XML file the user names.
+    ''' </summary>
+    Private Sub SaveMenu() Handles mnuFileSave.Click, SaveToolStripButton.Click, SaveListContextMenuItem.Click
+        Using dialog As New System.Windows.Forms.SaveFileDialog
+            dialog.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
+            dialog.FileName = AppData.DataAssetStore.GetDataName() & ".xml"
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            Me.Cursor = Cursors.WaitCursor
+            AppData.DataAssetStore.SaveXML(dialog.FileName)
+        End Using
         Application.DoEvents()
         Me.Cursor = Cursors.Default
     End Sub
 
 
-    Private Sub DeleteMenu()
+    Private Sub DeleteMenu() Handles DeleteToolStripButton.Click
+        Call DeleteStore()
         Application.DoEvents()
         Me.Cursor = Cursors.Default
     End Sub
@@ -173,13 +220,24 @@ Public Class frmSystemStatus
     Private Sub DropDownColor_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
     End Sub
 
-    Private Sub mnuFilePrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuFilePrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePrintPreview.Click, PrintPreviewToolStripButton.Click
+        Call PrintPreviewMenu()
     End Sub
 
-    Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click, PrintToolStripButton.Click
+        ' The store's details and the system log, on the printer the user chooses.
+        Call printPrintContent(Me.GetPrintDocument())
+        Using dialog As New PrintDialog
+            dialog.Document = Me.doc
+            If dialog.ShowDialog(Me) = DialogResult.OK Then Me.doc.Print()
+        End Using
     End Sub
 
-    Private Sub mnuFilePageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuFilePageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePageSetup.Click
+        Using dialog As New PageSetupDialog
+            dialog.Document = Me.GetPrintDocument()
+            If dialog.ShowDialog(Me) = DialogResult.OK Then Me.printsettings = Me.doc.PrinterSettings
+        End Using
     End Sub
 
     Private Sub frmSystemStatus_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -243,11 +301,49 @@ Public Class frmSystemStatus
 
 #Region "Printing Functions"
 
+    ''' <summary>
+    ''' Sets the document to print the store's details and the system log, line after line, page
+    ''' after page.
+    ''' </summary>
     Private Sub printPrintContent(ByVal sender As PrintDocument)
+        Dim lines As New List(Of String)
+        lines.Add(Me.Text)
+        lines.Add("")
+        Dim labels As Label() = {Me.lblName, Me.lblType, Me.lblReference, Me.lblServer, Me.lblOrganization, Me.lblDescription, Me.lblActivatedDate, Me.lblActivatedCount, Me.lblStatus}
+        Dim values As TextBox() = {Me.txtName, Me.txtType, Me.txtReference, Me.txtServer, Me.txtOrganization, Me.txtDescription, Me.txtActivatedDate, Me.txtActivatedCount, Me.txtStatus}
+        For index As Integer = 0 To labels.Length - 1
+            lines.Add(labels(index).Text & " " & values(index).Text)
+        Next
+        lines.Add(Me.lblQuality.Text & " " & Me.lblPercentQuality.Text)
+        lines.Add(Me.Label41.Text & " " & Me.lblDataEncryption.Text)
+        lines.Add("")
+        lines.Add(Me.tabLog.Text)
+        lines.AddRange(Me.txtSystemLog.Text.Replace(vbCrLf, vbLf).Split(ChrW(10)))
 
+        Me.printLines = lines
+        Me.printLine = 0
+        RemoveHandler sender.PrintPage, AddressOf PrintPageLines
+        AddHandler sender.PrintPage, AddressOf PrintPageLines
+    End Sub
+
+    Private printLines As List(Of String)
+    Private printLine As Integer
+
+    Private Sub PrintPageLines(ByVal sender As Object, ByVal ev As PrintPageEventArgs)
+        Using font As New Font("Monospace", 9)
+            Dim y As Single = ev.MarginBounds.Top
+            Dim height As Single = font.GetHeight(ev.Graphics)
+            While Me.printLine < Me.printLines.Count AndAlso y + height <= ev.MarginBounds.Bottom
+                ev.Graphics.DrawString(Me.printLines(Me.printLine), font, Brushes.Black, ev.MarginBounds.Left, y)
+                y += height
+                Me.printLine += 1
+            End While
+        End Using
+        ev.HasMorePages = Me.printLine < Me.printLines.Count
     End Sub
 
     Private Sub PrintPreviewMenu()
+        Call PreviewStore()
         Me.Cursor = Cursors.Default
     End Sub
 
@@ -365,10 +461,16 @@ Public Class frmSystemStatus
     Private Sub CleanDatastoreMenu(ByVal e As System.Object, ByVal ac As System.EventArgs)
     End Sub
 
-    Private Sub CleanToolStripMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    ''' <summary>
+    ''' Clean Log: the system log kept so far, and its view, start empty again.
+    ''' </summary>
+    Private Sub CleanToolStripMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles CleanToolStripMenuItem.Click
+        Global.MIROVAN.IndigoDQM.AppEvents.EventLog.Clear()
+        Me.txtSystemLog.Text = ""
     End Sub
 
-    Private Sub CleanToolStripButton_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub CleanToolStripButton_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles CleanToolStripButton.Click
+        Call CleanToolStripMenuItem_Click(e, ac)
     End Sub
 
 #End Region

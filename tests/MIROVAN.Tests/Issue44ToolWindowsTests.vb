@@ -1,0 +1,177 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MIROVAN.IndigoDQM
+
+''' <summary>
+''' The IndigoDQM tool windows of issue 44 (properties page, system status, data tools, RSS feeds),
+''' opened as the program opens them and driven through their own menus and buttons.
+''' </summary>
+Public Class Issue44ToolWindowsTests
+    Inherits LicensedTest
+    Implements IDisposable
+
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue44-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            form.Close()
+        Next
+        Directory.Delete(Folder, True)
+    End Sub
+
+    ''' <summary>A member of a window (its controls and menu items are Friend).</summary>
+    Private Shared Function Member(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Return DirectCast(owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(owner), T)
+    End Function
+
+    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
+        Member(Of ToolStripItem)(owner, name).PerformClick()
+    End Sub
+
+    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
+        Dim found As New List(Of Control)
+        For Each child As Control In parent.Controls
+            found.Add(child)
+            found.AddRange(AllControls(child))
+        Next
+        Return found
+    End Function
+
+    ''' <summary>
+    ''' Answers the next window that fits (a dialog the click opens) as a user would: the action is
+    ''' done on it once it shows.
+    ''' </summary>
+    Private Shared Sub Answer(ByVal fits As Func(Of Form, Boolean), ByVal action As Action(Of Form))
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso fits(f))
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                action(dialog)
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Types the file name into the next file dialog and presses Open or Save.</summary>
+    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
+        Answer(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+               Sub(dialog)
+                   Dim controls As List(Of Control) = AllControls(dialog)
+                   controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                   controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+               End Sub)
+    End Sub
+
+    ''' <summary>Presses the button of the next message box.</summary>
+    Private Shared Sub AnswerMessageBox(ByVal button As String)
+        Answer(Function(f) f.GetType().Name.Contains("MessageBox"),
+               Sub(box) AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub PropertiesPageKeepsAGridEditInTheStoreAndClosesOnApply()
+        Dim store = AppData.DataAssetStore
+        Dim name As String = "props " & Guid.NewGuid().ToString("N")
+        AppUI.ShowDataAdmin()
+        Dim main As frmDataAdmin = AppUI.ReportingDataView
+        store.DataCommandQueries.Add(New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = name, .CommandText = "SELECT 1"})
+        Try
+            Click(main, "RefreshToolStripButton")
+            Dim tree As TreeView = Member(Of TreeView)(main, "DataQueriesTreeView")
+            tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = name)
+            Click(main, "FilePropertiesMenu")
+            Dim page As frmPropertiesPage = Application.OpenForms.OfType(Of frmPropertiesPage)().Last()
+            Assert.True(page.btnOpen.Visible AndAlso page.btnOpen.Enabled AndAlso page.btnSave.Enabled)
+            Assert.Equal(0, page.btnSave.Top)
+
+            Dim grid As PropertyGrid = Member(Of PropertyGrid)(page, "Properties")
+            Dim descriptor = System.ComponentModel.TypeDescriptor.GetProperties(grid.SelectedObject)("CommandText")
+            descriptor.SetValue(grid.SelectedObject, "SELECT 2")
+            page.btnOK.PerformClick()
+            Assert.True(page.IsDisposed)
+
+            Click(main, "ReloadToolStripButton")
+            Dim saved = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = name)
+            Assert.Equal("SELECT 2", DirectCast(saved.Tag, MIROVAN.DataAssetEngine.DataCommandQuery).CommandText)
+        Finally
+            store.DeleteDataCommandQuery(name)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PropertiesPageSaveWritesTheObjectToTheFileNamed()
+        Dim file As String = Path.Combine(Folder, "saved.idqm")
+        Dim page As New frmPropertiesPage
+        page.SelectedObject = New Issue30ToolWindowsTests.SampleSettings With {.Name = "kept", .Count = 3}
+        page.Show()
+        AnswerFileDialog(file)
+        page.btnSave.PerformClick()
+        Using reader As New StreamReader(file)
+            Assert.Equal("kept", DirectCast(New Xml.Serialization.XmlSerializer(GetType(Issue30ToolWindowsTests.SampleSettings)).Deserialize(reader), Issue30ToolWindowsTests.SampleSettings).Name)
+        End Using
+        Assert.Equal("Properties for SampleSettings", page.Text)
+    End Sub
+
+    <Fact>
+    Public Sub DataToolsShowsAFileThatIsNotXmlInTheErrorWindowAndKeepsTheList()
+        Dim good As String = Path.Combine(Folder, "items.xml"), bad As String = Path.Combine(Folder, "bad.xml")
+        File.WriteAllText(good, "<Items><Item><Id>1</Id></Item><Item><Id>2</Id></Item></Items>")
+        File.WriteAllText(bad, "this is no XML")
+        AppUI.ShowDataManagementTools()
+        Dim tools As frmDataManagementTools = AppUI.DataManagementTools
+        AnswerFileDialog(good)
+        Click(tools, "mnuFileOpen")
+
+        Dim message As String = Nothing
+        AnswerFileDialog(bad)
+        Answer(Function(f) TypeOf f Is frmError,
+               Sub(f)
+                   message = Member(Of TextBox)(f, "txtMessage").Text
+                   f.Close()
+               End Sub)
+        Click(tools, "mnuFileOpen")
+
+        Assert.Contains("bad.xml", message)
+        Assert.Equal(2, Member(Of Object)(tools, "lsvItems").ListView.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub SystemStatusSavesTheStoreAsXmlOpensAFileIntoTheLogAndCleansTheLog()
+        Dim store = AppData.DataAssetStore
+        Dim name As String = "status " & Guid.NewGuid().ToString("N")
+        Dim query As New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = name}
+        If store.DataCommandQueries Is Nothing Then store.DataCommandQueries = New MIROVAN.DataAssetEngine.DataCommandQueries
+        store.DataCommandQueries.Add(query)
+        Try
+            AppUI.ShowSystemStatus()
+            Dim status As frmSystemStatus = AppUI.SystemStatus
+            Dim log As Control = Member(Of Control)(status, "txtSystemLog")
+            Dim file As String = Path.Combine(Folder, "store.xml")
+            AnswerFileDialog(file)
+            Click(status, "mnuFileSave")
+            Assert.Contains(name, System.IO.File.ReadAllText(file))
+
+            AnswerFileDialog(file)
+            Click(status, "OpenToolStripButton")
+            Assert.Contains(name, log.Text)
+
+            AnswerMessageBox("No")
+            Click(status, "DeleteToolStripButton")
+            Assert.Contains(query, store.DataCommandQueries.Cast(Of Object)())
+
+            AppEvents.OnLogUpdated("before clean")
+            Click(status, "CleanToolStripMenuItem")
+            Assert.Equal("", log.Text)
+            Assert.Equal("", AppEvents.EventLog.ToString())
+        Finally
+            store.DataCommandQueries.Remove(query)
+        End Try
+    End Sub
+
+End Class
