@@ -88,16 +88,20 @@ Partial Public Class frmFeedMain
 
 #End Region
 
-    Private Sub frmFeedMain_Load(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub frmFeedMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        ' The feed store kept in the settings' folder, its feeds in the tree.
+        If Me.Settings Is Nothing Then Me.Settings = AppUI.Settings
+        AddHandler Me.lsvItems.ListView.DoubleClick, AddressOf lsvItems_DoubleClick
+        Me.InitializeView()
+        Me.LoadFeedStore()
     End Sub
 
     Private Sub frmFeedMain_Shown(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
 
-    Private Sub frmFeedMain_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
-
+    Private Sub frmFeedMain_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If Me.FeedStore IsNot Nothing Then Me.SaveFeedStore()
     End Sub
 
     Private Sub frmFeedMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
@@ -109,11 +113,15 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub InitializeView()
-
+        Me.lsvItems.Columns.Clear()
+        Me.lsvItems.Columns.Add("Title", 300)
+        Me.lsvItems.Columns.Add("Date", 160)
+        Me.lsvItems.Columns.Add("Author", 120)
+        Me.lsvItems.Columns.Add("Status", 80)
     End Sub
 
-    Private Sub trvFeeds_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs)
-
+    Private Sub trvFeeds_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles trvFeeds.AfterSelect
+        Me.ShowSelectedNode(e.Node)
     End Sub
 
     Private Sub trvFeeds_GotFocus(ByVal sender As Object, ByVal e As EventArgs)
@@ -157,15 +165,30 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub ClearFeedTree()
-
+        Me.trvFeeds.Nodes.Clear()
+        Me.lsvItems.Items.Clear()
+        mCurrentFeed = Nothing
     End Sub
 
     Public Sub LoadFeedStore()
-
+        ' The store file's folder is the settings' last folder, else the settings' own folder.
+        mLoading = True
+        Me.FeedStore = New FeedStore
+        Me.FeedStore.FileName = Me.Settings.RSSFeedStoreFile
+        Me.FeedStore.PathName = If(Me.Settings.General.LastFolder <> "", Me.Settings.General.LastFolder, IO.Path.GetDirectoryName(Me.Settings.AppDataSettingsFilePath))
+        Me.FeedStore.Load()
+        Me.LoadFeedTree()
+        mLoading = False
     End Sub
 
     Private Sub LoadFeedTree()
-
+        Me.ClearFeedTree()
+        Dim root As TreeNode = Me.AddTreeNode(Nothing, "Feeds", "", Me.FeedStore)
+        For Each feed As FeedRSS In Me.FeedStore.FeedItems.OfType(Of FeedRSS)()
+            Me.AddTreeNode(root, If(feed.Name <> "", feed.Name, feed.GetName()), feed.GUID, feed)
+        Next
+        root.Expand()
+        Me.RefreshStatusBar()
     End Sub
 
     Private Sub LoadFeedFolders()
@@ -185,7 +208,9 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Function AddTreeNode(ByVal parentNode As TreeNode, ByVal text As String, ByVal key As String, ByVal tag As Object, Optional ByVal options As Object = Nothing) As TreeNode
-        Return Nothing
+        Dim node As New TreeNode(text) With {.Name = key, .Tag = tag}
+        If parentNode Is Nothing Then Me.trvFeeds.Nodes.Add(node) Else parentNode.Nodes.Add(node)
+        Return node
     End Function
 
     Private Sub ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -193,8 +218,8 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub ShowSelectedNode(Optional ByVal node As TreeNode = Nothing)
-        ' Activate brings this form to the front and gives it input focus.
-        Me.Activate()
+        If node Is Nothing Then node = Me.trvFeeds.SelectedNode
+        If node IsNot Nothing AndAlso TypeOf node.Tag Is FeedRSS Then Me.ShowFeed(node.Name)
     End Sub
 
     Private Sub RefreshItemList()
@@ -202,7 +227,26 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub ShowFeed(ByVal key As String, Optional ByVal reload As Boolean = False)
-
+        ' The feed's latest items (merged with its local copy), or the local copy when the feed
+        ' can't be reached.
+        Dim node As TreeNode = Me.GetTreeNode(key)
+        If node Is Nothing Then Return
+        mCurrentFeed = DirectCast(node.Tag, FeedRSS)
+        mCurrentKey = key
+        If reload OrElse Not mCurrentFeed.IsLoaded Then
+            Me.Cursor = Cursors.WaitCursor
+            If mCurrentFeed.Load() Then
+                mCurrentFeed.Merge()
+                Me.ToolStripStatusLabel2.Text = "Loaded " & mCurrentFeed.URL
+            ElseIf mCurrentFeed.LoadXML(mCurrentFeed.GetLocalPathNameRSS()) Then
+                Me.ToolStripStatusLabel2.Text = "Could not load " & mCurrentFeed.URL & "; showing the copy kept"
+            Else
+                Me.ToolStripStatusLabel2.Text = "Could not load " & mCurrentFeed.URL
+            End If
+            Me.Cursor = Cursors.Default
+        End If
+        If mCurrentFeed.Name = "" AndAlso mCurrentFeed.GetChannelTitle() <> "" Then node.Text = mCurrentFeed.GetChannelTitle()
+        Me.ShowFeedItems(mCurrentFeed)
     End Sub
 
     Private Sub ShowFeedItem(ByVal key As String)
@@ -210,7 +254,19 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub ShowFeedItems(ByVal feed As FeedRSS)
-
+        Me.lsvItems.Items.Clear()
+        If feed IsNot Nothing AndAlso feed.RSS IsNot Nothing Then
+            For Each item As RSSItem In feed.RSS.Items
+                Dim listItem As New ListViewItem(If(item.Subject, item.Link))
+                listItem.SubItems.Add(If(item.PubDate, ""))
+                listItem.SubItems.Add(If(item.Author, ""))
+                listItem.SubItems.Add(item.GetStatusText())
+                listItem.Tag = item
+                Me.lsvItems.Items.Add(listItem)
+            Next
+        End If
+        Me.UpdateTitleBar()
+        Me.RefreshStatusBar()
     End Sub
 
     Public Function LoadItemRSS(ByVal channels As RSSChannels) As Boolean
@@ -238,7 +294,7 @@ Partial Public Class frmFeedMain
     End Sub
 
     Public Sub RefreshStatusBar()
-
+        Me.ToolStripStatusLabel1.Text = Me.lsvItems.Items.Count & " Items"
     End Sub
 
     Private Sub UpdateMenus()
@@ -249,7 +305,8 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click
+        Me.SaveFeedStore()
 
     End Sub
 
@@ -257,8 +314,8 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub mnuFileSaveHTML_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileSaveHTML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveHTML.Click
+        Me.SaveAsHTML()
     End Sub
 
     Private Sub mnuFilePrintPreview_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -270,7 +327,7 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub SaveFeedStore()
-
+        Me.FeedStore.Save()
     End Sub
 
     Private Sub SaveFeedStoreAs()
@@ -278,7 +335,19 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub SaveAsHTML()
+        ' The feed shown, as an HTML page the user names.
+        If mCurrentFeed Is Nothing OrElse Not mCurrentFeed.IsLoaded Then Return
+        Using dialog As New SaveFileDialog With {.Filter = "HTML files (*.html)|*.html|All files (*.*)|*.*", .FileName = mCurrentFeed.GetLocalFileNameHTML()}
+            If dialog.ShowDialog(Me) = DialogResult.OK Then mCurrentFeed.SaveHTML(dialog.FileName)
+        End Using
+    End Sub
 
+    Private Sub mnuFileSaveXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveXML.Click
+        ' The feed shown, as an RSS 2.0 file the user names.
+        If mCurrentFeed Is Nothing OrElse Not mCurrentFeed.IsLoaded Then Return
+        Using dialog As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*", .FileName = mCurrentFeed.GetLocalFileNameRSS()}
+            If dialog.ShowDialog(Me) = DialogResult.OK Then mCurrentFeed.SaveXML(dialog.FileName)
+        End Using
     End Sub
 
     Private Sub PrintPreviewFeed()
@@ -293,8 +362,8 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
+        Me.Close()
     End Sub
 
     Private Sub mnuEditCopy_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -321,8 +390,8 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click, TreeRefreshContextMenuItem.Click
+        Me.ReloadSelectedFeed()
     End Sub
 
     Public Sub ShowFindDialog()
@@ -341,12 +410,20 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub mnuToolsFeedStore_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuToolsFeedStore_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuToolsFeedStore.Click, FeedStoreToolStripMenuItem.Click
+        Me.ShowFeedStoreDialog()
     End Sub
 
     Private Sub ShowFeedStoreDialog()
-
+        ' The store's folder and its properties; the feeds of the store as it is afterwards.
+        Dim dialog As New frmFeedStore With {.Settings = Me.Settings, .FeedStore = Me.FeedStore}
+        dialog.ShowDialog(Me)
+        If Me.FeedStore.PathName <> Me.Settings.General.LastFolder AndAlso Me.FeedStore.PathName <> "" Then
+            Me.Settings.General.LastFolder = Me.FeedStore.PathName
+            Me.Settings.SaveAll()
+            Me.SaveFeedStore()
+        End If
+        Me.LoadFeedTree()
     End Sub
 
     Private Sub ShowOptionsDialog()
@@ -393,8 +470,8 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub mnuFileNewFeedRSS_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileNewFeedRSS_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileNewFeedRSS.Click, WebFeedToolStripMenuItem.Click, NewToolStripButton.Click, TreeNewContextMenuItem.Click
+        Me.EditWebFeed(Nothing, True)
     End Sub
 
     Private Sub mnuFileNewFolder_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -407,6 +484,36 @@ Partial Public Class frmFeedMain
     ''' caller variable.
     ''' </summary>
     Private Function EditWebFeed(Optional ByRef feed As FeedRSS = Nothing, Optional ByVal isNew As Boolean = False) As Boolean
+        ' The feed's details in the web feed window; a new feed with an address joins the store.
+        If isNew Then feed = New FeedRSS With {.GUID = Guid.NewGuid().ToString()}
+        If feed Is Nothing Then Return False
+        Dim oldURL As String = feed.URL
+        Dim dialog As New frmFeedRSS With {.FeedItem = feed, .IsNew = isNew}
+        dialog.LoadData()
+        dialog.ShowDialog(Me)
+        dialog.Dispose()
+        If feed.URL = "" Then Return False
+        If feed.URL <> oldURL Then
+            If Not feed.IsValidURL() Then
+                MessageBox.Show(Me, "Not a feed address: " & feed.URL, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                feed.URL = oldURL
+                Return False
+            End If
+            If Me.FeedExists(feed.URL) Then
+                MessageBox.Show(Me, "The feed store already holds " & feed.URL, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                feed.URL = oldURL
+                Return False
+            End If
+            feed.Clear()
+        End If
+        If isNew Then
+            feed.Parent = Me.FeedStore
+            Me.FeedStore.FeedItems.Add(feed)
+        End If
+        Me.SaveFeedStore()
+        Me.LoadFeedTree()
+        Dim node As TreeNode = Me.GetTreeNode(feed.GUID)
+        If node IsNot Nothing Then Me.trvFeeds.SelectedNode = node
         Return True
     End Function
 
@@ -427,21 +534,38 @@ Partial Public Class frmFeedMain
     End Function
 
     Private Sub OpenFeedItem(Optional ByVal item As FeedItem = Nothing)
-
+        ' The item (title, date, author, link and content) in the HTML viewer; it is read now.
+        If item Is Nothing AndAlso Me.lsvItems.SelectedItems.Count > 0 Then item = TryCast(Me.lsvItems.SelectedItems(0).Tag, FeedItem)
+        Dim rssItem As RSSItem = TryCast(item, RSSItem)
+        If rssItem Is Nothing Then Return
+        Dim table As New DataTable("Item")
+        For Each column As String In {"Title", "Date", "Author", "Link", "Content"}
+            table.Columns.Add(column)
+        Next
+        table.Rows.Add(rssItem.Subject, rssItem.PubDate, rssItem.Author, rssItem.Link, rssItem.Content)
+        Dim data As New DataSet
+        data.Tables.Add(table)
+        If mReportViewer IsNot Nothing AndAlso Not mReportViewer.IsDisposed Then mReportViewer.Close()
+        mReportViewer = New MIROVAN.DataAssetDesigner.HTMLReportViewerDialog With {.DataSet = data, .Text = rssItem.Subject}
+        mReportViewer.Show(Me)
+        rssItem.Status = RSSItem.RSSItemStatuses.RSS_Item_Status_Read
+        Me.lsvItems.SelectedItems(0).SubItems(3).Text = rssItem.GetStatusText()
     End Sub
 
     Public Function GetTreeNode(ByVal key As String) As TreeNode
-
-        GetTreeNode = Nothing
-
+        Dim found As TreeNode() = Me.trvFeeds.Nodes.Find(key, True)
+        GetTreeNode = If(found.Length > 0, found(0), Nothing)
     End Function
 
     Private Function GetSelectedKey() As String
-        Return Nothing
+        If Me.trvFeeds.SelectedNode Is Nothing Then Return Nothing
+        Return Me.trvFeeds.SelectedNode.Name
     End Function
 
     Private Sub EditSelected()
-
+        If Me.trvFeeds.SelectedNode Is Nothing Then Return
+        Dim feed As FeedRSS = TryCast(Me.trvFeeds.SelectedNode.Tag, FeedRSS)
+        If feed IsNot Nothing Then Me.EditWebFeed(feed)
     End Sub
 
     ''' <summary>
@@ -452,20 +576,20 @@ Partial Public Class frmFeedMain
         Return True
     End Function
 
-    Private Sub mnuFileEdit_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileEdit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileEdit.Click, EditToolStripButton.Click, TreeEditContextMenuItem.Click
+        Me.EditSelected()
     End Sub
 
-    Private Sub mnuFileDelete_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileDelete.Click, DeleteToolStripButton.Click, TreeDeleteContextMenuItem.Click
+        Me.DeleteSelected()
     End Sub
 
     Private Sub mnuFileProperties_Click(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
 
-    Private Sub mnuFileGetLatestReload_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileGetLatestReload_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileGetLatestReload.Click, ReloadToolStripMenuItem.Click
+        Me.ReloadSelectedFeed()
     End Sub
 
     Private Sub DownloadFeeds(ByVal mode As Integer)
@@ -480,8 +604,8 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub mnuFileGetLatestMerge_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileGetLatestMerge_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileGetLatestMerge.Click, MergeToolStripMenuItem.Click
+        Me.MergeSelectedFeed()
     End Sub
 
     Private Sub mnuFileExport_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -520,8 +644,8 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub SelectListContextMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub SelectListContextMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectListContextMenuItem.Click
+        Me.OpenSelectedItem()
     End Sub
 
     Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -593,7 +717,15 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub DeleteSelected()
-
+        ' The feed chosen in the tree, and its local copy, once the user agrees.
+        If Me.trvFeeds.SelectedNode Is Nothing Then Return
+        Dim feed As FeedRSS = TryCast(Me.trvFeeds.SelectedNode.Tag, FeedRSS)
+        If feed Is Nothing Then Return
+        If MessageBox.Show(Me, "Delete the feed " & Me.trvFeeds.SelectedNode.Text & "?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Return
+        Me.FeedStore.FeedItems.Remove(feed)
+        feed.DeleteLocal()
+        Me.SaveFeedStore()
+        Me.LoadFeedTree()
     End Sub
 
     Private Sub WebFeedToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -605,7 +737,8 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub ReloadSelectedFeed()
-
+        Dim key As String = Me.GetSelectedKey()
+        If key <> "" Then Me.ShowFeed(key, True)
     End Sub
 
     Private Sub ReloadToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -621,7 +754,10 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub MergeSelectedFeed()
-
+        ' The feed's items with those of its local copy, kept as the new local copy.
+        If mCurrentFeed Is Nothing Then Return
+        If Not mCurrentFeed.IsLoaded Then mCurrentFeed.Load()
+        If mCurrentFeed.Merge() Then Me.ShowFeedItems(mCurrentFeed)
     End Sub
 
     Private Sub MoveSelected()
@@ -701,15 +837,15 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub OpenSelectedItem()
-
+        Me.OpenFeedItem()
     End Sub
 
     Private Sub OpenUrl(ByVal url As String, Optional ByVal title As String = "")
 
     End Sub
 
-    Private Sub OpenSelectedToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub OpenSelectedToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OpenSelectedToolStripButton.Click
+        Me.OpenSelectedItem()
     End Sub
 
     Private Sub LoadWebBrowser()
@@ -765,7 +901,10 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Function FeedExists(ByVal url As String) As Boolean
-        Return True
+        For Each feed As FeedRSS In Me.FeedStore.FeedItems.OfType(Of FeedRSS)()
+            If String.Equals(feed.URL, url, StringComparison.OrdinalIgnoreCase) Then Return True
+        Next
+        Return False
     End Function
 
     Private Sub lsvItems_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
@@ -773,7 +912,7 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub lsvItems_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
-
+        Me.OpenSelectedItem()
     End Sub
 
     Private Sub tmrAutoSave_Tick(ByVal sender As Object, ByVal e As EventArgs)
@@ -813,7 +952,7 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub UpdateTitleBar()
-
+        Me.TitleBar1.Text = If(mCurrentFeed Is Nothing, "RSS Feeds", If(mCurrentFeed.Name <> "", mCurrentFeed.Name, mCurrentFeed.GetName()))
     End Sub
 
     Private Sub TreeContextMenu_Opening(ByVal sender As Object, ByVal e As CancelEventArgs)

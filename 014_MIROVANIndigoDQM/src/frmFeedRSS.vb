@@ -20,7 +20,7 @@ Public Class frmFeedRSS
             Me.FeedItem.Name = Me.txtName.Text
             Me.FeedItem.Description = Me.txtDescription.Text
             Me.FeedItem.URL = Me.txtURL.Text
-            Me.FeedItem.UserName = Me.txtUser.Text
+            Me.FeedItem.User = Me.txtUser.Text
             Me.FeedItem.Password = Me.txtPassword.Text
             ' gFeedItem is set only by LoadData, so a feed assigned without loading is written
             ' back but not flagged as changed.
@@ -132,7 +132,7 @@ Public Class frmFeedRSS
                 Me.txtName.Text = Me.gFeedItem.Name
                 Me.txtDescription.Text = Me.gFeedItem.Description
                 Me.txtURL.Text = Me.gFeedItem.URL
-                Me.txtUser.Text = Me.gFeedItem.UserName
+                Me.txtUser.Text = Me.gFeedItem.User
                 Me.txtPassword.Text = Me.gFeedItem.Password
 
                 Me.ResumeLayout()

@@ -162,10 +162,13 @@ Public Class frmFeedStore
     End Sub
 
     Private Sub SetTooltips()
-        Me.ToolTip1.SetToolTip(Me.cmdCancel, Me.Settings.Tooltips.CloseWindow)
-        Me.ToolTip1.SetToolTip(Me.cmdOK, Me.Settings.Tooltips.CloseWindow)
-        Me.ToolTip1.SetToolTip(Me.btnPathName, Me.Settings.Tooltips.BrowseFeedStoreFolder)
-        Me.ToolTip1.SetToolTip(Me.txtPathName, Me.Settings.Tooltips.FeedStoreFolder)
+        ' The texts are the form's resources; the settings' ToolTips says whether they show.
+        Dim resources As New System.Resources.ResourceManager("MIROVAN.IndigoDQM.frmFeedStore", System.Reflection.Assembly.GetExecutingAssembly)
+        Me.ToolTip1.Active = Me.Settings.ToolTips <> TriState.False
+        Me.ToolTip1.SetToolTip(Me.cmdCancel, resources.GetString("Tooltips.CloseWindow"))
+        Me.ToolTip1.SetToolTip(Me.cmdOK, resources.GetString("Tooltips.CloseWindow"))
+        Me.ToolTip1.SetToolTip(Me.btnPathName, resources.GetString("Tooltips.BrowseFeedStoreFolder"))
+        Me.ToolTip1.SetToolTip(Me.txtPathName, resources.GetString("Tooltips.FeedStoreFolder"))
 
     End Sub
 

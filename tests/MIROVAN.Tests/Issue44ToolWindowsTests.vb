@@ -20,6 +20,8 @@ Public Class Issue44ToolWindowsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
             form.Close()
+            ' Under the test runner the feed window's close is not carried out; it goes anyway.
+            If Not form.IsDisposed Then form.Dispose()
         Next
         Directory.Delete(Folder, True)
     End Sub
@@ -171,6 +173,92 @@ Public Class Issue44ToolWindowsTests
             Assert.Equal("", AppEvents.EventLog.ToString())
         Finally
             store.DataCommandQueries.Remove(query)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next web feed window: its name and address typed, then OK.
+    ''' </summary>
+    Private Shared Sub AnswerWebFeed(ByVal name As String, ByVal url As String)
+        Answer(Function(f) TypeOf f Is frmFeedRSS,
+               Sub(f)
+                   Member(Of TextBox)(f, "txtName").Text = name
+                   Member(Of TextBox)(f, "txtURL").Text = url
+                   Member(Of Button)(f, "cmdOK").PerformClick()
+               End Sub)
+    End Sub
+
+    Private Shared Function WriteFeed(ByVal file As String, ByVal title As String, ParamArray items As String()) As String
+        System.IO.File.WriteAllText(file, "<rss version=""2.0""><channel><title>" & title & "</title><link>http://shop/</link><description>d</description>" &
+                                    String.Concat(items.Select(Function(i) "<item><title>" & i & "</title><link>http://shop/" & i & "</link><description>about " & i & "</description></item>")) & "</channel></rss>")
+        Return New Uri(file).AbsoluteUri
+    End Function
+
+    <Fact>
+    Public Sub RssFeedsAddsShowsOpensEditsAndDeletesFeedsAndKeepsThemAcrossARestart()
+        Dim before As String = AppUI.Settings.General.LastFolder
+        AppUI.Settings.General.LastFolder = Folder
+        Try
+            Dim shop As String = WriteFeed(Path.Combine(Folder, "shop.xml"), "Shop News", "Opening", "Sale")
+            Dim stock As String = WriteFeed(Path.Combine(Folder, "stock.xml"), "Stock", "Apples", "Pears", "Plums")
+            AppUI.ShowRSSFeeds()
+            Dim feeds As frmFeedMain = AppUI.RSSFeeds
+            Dim tree As TreeView = Member(Of TreeView)(feeds, "trvFeeds")
+            Dim list As ListView = Member(Of Object)(feeds, "lsvItems").ListView
+            Dim titles As Func(Of String()) = Function() list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+            AnswerWebFeed("Shop", shop)
+            Click(feeds, "mnuFileNewFeedRSS")
+            Assert.Equal({"Opening", "Sale"}, titles())
+            AnswerWebFeed("Stock", stock)
+            Click(feeds, "mnuFileNewFeedRSS")
+            Assert.Equal({"Apples", "Pears", "Plums"}, titles())
+            Assert.Equal({"Shop", "Stock"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+
+            list.Items(1).Selected = True
+            Click(feeds, "SelectListContextMenuItem")
+            Assert.Equal("Pears", Application.OpenForms.OfType(Of MIROVAN.DataAssetDesigner.HTMLReportViewerDialog)().Last().Text)
+
+            ' The feed drops an item: reloaded, the item kept in its local copy stays.
+            WriteFeed(Path.Combine(Folder, "stock.xml"), "Stock", "Apples", "Figs")
+            Click(feeds, "mnuFileGetLatestReload")
+            Assert.Equal({"Apples", "Figs", "Pears", "Plums"}, titles().OrderBy(Function(t) t).ToArray())
+
+            AnswerWebFeed("Stock room", stock)
+            Click(feeds, "mnuFileEdit")
+            tree.SelectedNode = tree.Nodes(0).Nodes(0)
+            AnswerMessageBox("Yes")
+            Click(feeds, "mnuFileDelete")
+            ' A restart: the window goes (under the test runner its close is not carried out).
+            feeds.Dispose()
+
+            AppUI.ShowRSSFeeds()
+            tree = Member(Of TreeView)(AppUI.RSSFeeds, "trvFeeds")
+            Assert.Equal({"Stock room"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+        Finally
+            AppUI.Settings.General.LastFolder = before
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RssFeedsRefusesAnAddressTwiceAndOneThatIsNoFeedAddress()
+        Dim before As String = AppUI.Settings.General.LastFolder
+        AppUI.Settings.General.LastFolder = Folder
+        Try
+            Dim shop As String = WriteFeed(Path.Combine(Folder, "shop.xml"), "Shop News", "Opening")
+            AppUI.ShowRSSFeeds()
+            Dim feeds As frmFeedMain = AppUI.RSSFeeds
+            Dim tree As TreeView = Member(Of TreeView)(feeds, "trvFeeds")
+            AnswerWebFeed("Shop", shop)
+            Click(feeds, "mnuFileNewFeedRSS")
+            AnswerWebFeed("Again", shop)
+            AnswerMessageBox("OK")
+            Click(feeds, "mnuFileNewFeedRSS")
+            AnswerWebFeed("Typo", "not a url")
+            AnswerMessageBox("OK")
+            Click(feeds, "mnuFileNewFeedRSS")
+            Assert.Equal({"Shop"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+        Finally
+            AppUI.Settings.General.LastFolder = before
         End Try
     End Sub
 

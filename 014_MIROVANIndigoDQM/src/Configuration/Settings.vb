@@ -402,6 +402,11 @@ Namespace Configuration
             End Set
         End Property
 
+        ''' <summary>
+        ''' The general settings: the folder last chosen (the RSS feed store's folder).
+        ''' </summary>
+        Public Property General As New GeneralSettings
+
         ' ##############################################################################
         Public Property EnableScheduling() As Boolean
             Get

@@ -345,6 +345,30 @@ Public Class FeedItem
     End Sub
 
 
+    <System.ComponentModel.DisplayName("Name"), _
+      System.ComponentModel.Category("Feed Item"), _
+      System.ComponentModel.Description("The Name of the Feed Item.")> _
+    Public Property Name() As String
+        Get
+            Return mTitle
+        End Get
+        Set(ByVal Value As String)
+            mTitle = Value
+        End Set
+    End Property
+
+    <System.ComponentModel.DisplayName("Description"), _
+      System.ComponentModel.Category("Feed Item"), _
+      System.ComponentModel.Description("The Description of the Feed Item.")> _
+    Public Property Description() As String
+        Get
+            Return mDescription
+        End Get
+        Set(ByVal Value As String)
+            mDescription = Value
+        End Set
+    End Property
+
     <System.Xml.Serialization.XmlIgnore(), System.ComponentModel.Browsable(False)> _
     Public Property Parent() As FeedItem
         Get

@@ -154,6 +154,12 @@ Namespace MIROVAN.RSSFeedEngine
         End Property
 
         '''<summary>
+        '''Gets or sets the Feed's Image, shown beside its details.
+        '''</summary>
+        <Browsable(False), XmlIgnore()> _
+        Public Property Image() As System.Drawing.Image
+
+        '''<summary>
         '''Gets or sets the Custom CSS File.
         '''</summary>
         <Category("Feed Style"), DisplayName("CSS File")> _
@@ -362,35 +368,36 @@ Namespace MIROVAN.RSSFeedEngine
         '''Gets the Local Path of the Feed RSS Item.
         '''</summary>
         Public Function GetLocalPath() As String
-            Return Nothing
+            ' A folder of its own (named by the feed's GUID) under the user's local feeds folder.
+            Return System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "MIROVAN", "Feeds", Me.GUID)
         End Function
 
         '''<summary>
         '''Gets the HTML Local File Name of the Feed RSS.
         '''</summary>
         Public Function GetLocalFileNameHTML() As String
-            Return Nothing
+            Return "feed.html"
         End Function
 
         '''<summary>
         '''Gets the RSS Local File Name of the Feed.
         '''</summary>
         Public Function GetLocalFileNameRSS() As String
-            Return Nothing
+            Return "feed.xml"
         End Function
 
         '''<summary>
         '''Gets the RSS Local Path and File Name of the Feed.
         '''</summary>
         Public Function GetLocalPathNameRSS() As String
-            Return Nothing
+            Return System.IO.Path.Combine(Me.GetLocalPath(), Me.GetLocalFileNameRSS())
         End Function
 
         '''<summary>
         '''Gets the HTML Local Path and File Name of the Feed.
         '''</summary>
         Public Function GetLocalPathNameHTML() As String
-            Return Nothing
+            Return System.IO.Path.Combine(Me.GetLocalPath(), Me.GetLocalFileNameHTML())
         End Function
 
         '''<summary>
@@ -461,15 +468,22 @@ Namespace MIROVAN.RSSFeedEngine
         '''Loads the XML Serialized Feed RSS Item.
         '''</summary>
         Public Function LoadXML(ByVal e As String) As Boolean
-            Return True
+            ' The feed as SaveXML wrote it (an RSS 2.0 file).
+            Return Me.LoadLocal(e)
         End Function
 
         '''<summary>
         '''Merges the Feed RSS with the Local Files if any.
         '''</summary>
         Public Function Merge() As Boolean
-            ' Both Merge overloads always return True. The overload that takes a FeedRSS does not
-            ' read its argument.
+            ' The items of the local copy that the feed no longer gives are kept, then the
+            ' merged feed becomes the local copy. False when the feed is not loaded.
+            If Me.FRSS Is Nothing Then Return False
+            If System.IO.File.Exists(Me.GetLocalPathNameRSS()) Then
+                Dim local As New FeedRSS
+                If local.LoadLocal(Me.GetLocalPathNameRSS()) Then Me.Merge(local)
+            End If
+            Me.SaveXML()
             Return True
         End Function
 
@@ -477,6 +491,11 @@ Namespace MIROVAN.RSSFeedEngine
         '''Merges the Feed RSS with the Local Files if any.
         '''</summary>
         Public Function Merge(ByVal e As FeedRSS) As Boolean
+            ' Adds the items of the other feed whose link this feed does not hold yet.
+            If Me.FRSS Is Nothing OrElse e Is Nothing OrElse e.RSS Is Nothing Then Return False
+            For Each item As RSSItem In e.RSS.Items
+                If Me.FRSS.Items.GetItemByLink(item.Link) Is Nothing Then Me.FRSS.Items.Add(item)
+            Next
             Return True
         End Function
 
@@ -484,13 +503,18 @@ Namespace MIROVAN.RSSFeedEngine
         '''Saves the Feed in HTML Format.
         '''</summary>
         Public Function SaveHTML() As Boolean
-            Return True
+            Me.CreateLocalFolder()
+            Return Me.SaveHTML(Me.GetLocalPathNameHTML())
         End Function
 
         '''<summary>
         '''Saves the Feed in HTML Format.
         '''</summary>
         Public Function SaveHTML(ByVal e As String) As Boolean
+            ' False when the feed is not loaded.
+            Dim html As String = Me.GetHTML()
+            If html Is Nothing Then Return False
+            System.IO.File.WriteAllText(e, html, Encoding.UTF8)
             Return True
         End Function
 
@@ -534,26 +558,50 @@ Namespace MIROVAN.RSSFeedEngine
         '''Saves the Feed in XML Format.
         '''</summary>
         Public Sub SaveXML()
+            Me.CreateLocalFolder()
+            Me.SaveXML(Me.GetLocalPathNameRSS())
         End Sub
 
         '''<summary>
         '''Saves the Feed in XML Format.
         '''</summary>
         Public Sub SaveXML(ByVal e As String, Optional ByVal ac As String = "")
+            ' The channel and all its items as an RSS 2.0 file (ac: another channel title).
+            If Me.FRSS Is Nothing Then Return
+            Dim items As New StringBuilder
+            For Each item As RSSItem In Me.FRSS.Items
+                items.Append(item.GetXML())
+            Next
+            Dim doc As New System.Xml.XmlDocument
+            doc.LoadXml("<rss version=""2.0""><channel/></rss>")
+            Dim channel As System.Xml.XmlElement = doc.DocumentElement.FirstChild
+            channel.AppendChild(doc.CreateElement("title")).InnerText = If(ac <> "", ac, If(Me.FRSS.Title, ""))
+            channel.AppendChild(doc.CreateElement("link")).InnerText = If(Me.FRSS.Link, "")
+            channel.AppendChild(doc.CreateElement("description")).InnerText = If(Me.FRSS.Description, "")
+            Dim fragment As System.Xml.XmlDocumentFragment = doc.CreateDocumentFragment()
+            fragment.InnerXml = items.ToString()
+            channel.AppendChild(fragment)
+            doc.Save(e)
         End Sub
 
         '''<summary>
         '''Creates Local Folder.
         '''</summary>
         Public Sub CreateLocalFolder()
+            System.IO.Directory.CreateDirectory(Me.GetLocalPath())
         End Sub
 
         '''<summary>
         '''Deletes Local Data of the Feed.
         '''</summary>
         Public Function DeleteLocal() As Boolean
-            ' This always reports success, and no local data is touched here.
-            Return True
+            ' The feed's local folder and its files; True when none is left.
+            Try
+                If System.IO.Directory.Exists(Me.GetLocalPath()) Then System.IO.Directory.Delete(Me.GetLocalPath(), True)
+                Return True
+            Catch ex As System.IO.IOException
+                Return False
+            End Try
         End Function
 
         '''<summary>

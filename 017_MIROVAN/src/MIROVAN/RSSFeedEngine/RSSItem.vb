@@ -515,6 +515,17 @@ Public Class RSSItem
 
         Dim strXML As New System.Text.StringBuilder
 
+        ' The item as an RSS 2.0 item element, the elements LoadXML reads back.
+        Using writer As System.Xml.XmlWriter = System.Xml.XmlWriter.Create(strXML, New System.Xml.XmlWriterSettings With {.OmitXmlDeclaration = True, .ConformanceLevel = System.Xml.ConformanceLevel.Fragment})
+            writer.WriteStartElement("item")
+            For Each element As String() In {New String() {"title", Me.rrsi_Subject}, New String() {"link", Me.rrsi_Link}, New String() {"description", Me.rrsi_Content},
+                                             New String() {"pubDate", Me.rrsi_PubDate}, New String() {"author", Me.rrsi_Author}, New String() {"category", Me.rrsi_Category},
+                                             New String() {"comments", Me.rrsi_Comments}, New String() {"source", Me.rrsi_Source}}
+                If element(1) IsNot Nothing Then writer.WriteElementString(element(0), element(1))
+            Next
+            writer.WriteEndElement()
+        End Using
+
         Return strXML.ToString
 
     End Function
