@@ -693,6 +693,11 @@ Partial Public Class frmDataAdmin
                 index += 1
             End If
         Next
+        ' The results views take the settings' options of the same meaning.
+        JsonDataResultsReport.WordWrap = Settings.WordWrapJsonResults
+        XmlDataResultsControl.Indent = Settings.ShowXMLIndented
+        XmlDataResultsControl.ShowLineNumbers = Settings.ShowXMLLineNumbers
+        XmlDataResultsControl.ShowSpaces = Settings.ShowXMLSpaces
     End Sub
 
     Private Sub ValidateDataSources()

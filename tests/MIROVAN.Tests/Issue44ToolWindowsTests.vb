@@ -262,4 +262,28 @@ Public Class Issue44ToolWindowsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ResultsPageWordWrapAndXmlOptionsReachTheMainWindowsResultsViews()
+        Dim settings = AppUI.Settings
+        Dim before = {settings.WordWrapJsonResults, settings.ShowXMLLineNumbers}
+        AppUI.ShowDataAdmin()
+        Dim main As frmDataAdmin = AppUI.ReportingDataView
+        Try
+            Answer(Function(f) f.Text = "Settings & Options",
+                   Sub(f)
+                       Dim page As OptionsResults = AllControls(f).OfType(Of OptionsResults)().Single()
+                       Member(Of CheckBox)(page, "chkJSonResultsWordWrap").Checked = Not before(0)
+                       Member(Of CheckBox)(page, "chbXMLShowLineNumbers").Checked = Not before(1)
+                       AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                   End Sub)
+            Click(main, "ToolsSettingsMenu")
+            Assert.Equal(Not before(0), main.JsonDataResultsReport.WordWrap)
+            Assert.Equal(Not before(1), main.XmlDataResultsControl.ShowLineNumbers)
+        Finally
+            settings.WordWrapJsonResults = before(0)
+            settings.ShowXMLLineNumbers = before(1)
+            settings.SaveAll()
+        End Try
+    End Sub
+
 End Class
