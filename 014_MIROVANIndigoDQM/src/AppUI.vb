@@ -46,7 +46,7 @@ Public Class AppUI
   ''' LoadSettings (and SaveSettings where it keeps its own values); an OptionsBase page is given
   ''' the program's settings first.
   ''' </summary>
-  Public Shared ReadOnly OptionPages As New List(Of Type) From {GetType(OptionsExecution), GetType(OptionsResults), GetType(OptionsPDF), GetType(OptionsEncryption), GetType(OptionsDataStore)}
+  Public Shared ReadOnly OptionPages As New List(Of Type) From {GetType(OptionsExecution), GetType(OptionsResults), GetType(OptionsPDF), GetType(OptionsEncryption), GetType(OptionsDataStore), GetType(OptionsDefaults)}
 
   ''' <summary>
   ''' Runs once, before the first use of any shared member of this class.

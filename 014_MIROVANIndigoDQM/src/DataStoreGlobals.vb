@@ -76,6 +76,64 @@ Public Module DataStoreGlobals
         Return If(desc Is Nothing, StoreType.ToString, desc.Description)
     End Function
 
+    ''' <summary>
+    ''' The font of new surfaces: the program's default font, whose family and size are settings.
+    ''' </summary>
+    Public Property gDefaultCodeNameFont As Font
+        Get
+            Return AppUI.Settings.GetDefaultFont()
+        End Get
+        Set(value As Font)
+            AppUI.Settings.DefaultFontFamily = value.Name
+            AppUI.Settings.DefaultFontSize = value.SizeInPoints
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The font of query results: the font of the main window's results grid.
+    ''' </summary>
+    Public ReadOnly Property gDefaultDAMAResultFontName As Font
+        Get
+            Return fEditor.DataTableResultsGrid.Font
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The code viewer: the main window, whose XML results editor shows the code of results. Where
+    ''' it is not open (the options opened from another window) it is opened.
+    ''' </summary>
+    Public ReadOnly Property fEditor As frmDataAdmin
+        Get
+            If AppUI.ReportingDataView Is Nothing OrElse AppUI.ReportingDataView.IsDisposed Then AppUI.ShowDataAdmin()
+            Return AppUI.ReportingDataView
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Fills a box with the data store types, by their descriptions.
+    ''' The chosen item stays chosen.
+    ''' </summary>
+    Public Sub PopulateDataStores(ByVal Combo As ComboBox)
+        Dim selected As Object = Combo.SelectedItem
+        Combo.Items.Clear()
+        For Each StoreType As Global.MIROVAN.DataConnect.Core.DataSourceTypes In [Enum].GetValues(GetType(Global.MIROVAN.DataConnect.Core.DataSourceTypes))
+            Combo.Items.Add(GetDataStoreTypeDescription(StoreType))
+        Next
+        Combo.SelectedItem = selected
+    End Sub
+
+    ''' <summary>
+    ''' Fills a box with the font families of this machine. The text shown stays.
+    ''' </summary>
+    Public Sub PopulateFonts(ByVal Combo As ComboBox)
+        Dim text As String = Combo.Text
+        Combo.Items.Clear()
+        For Each family As FontFamily In FontFamily.Families
+            Combo.Items.Add(family.Name)
+        Next
+        Combo.Text = text
+    End Sub
+
     Public Function GetCipherModeDescription(ByVal Mode As CipherMode) As String
         Select Case Mode
             Case CipherMode.CBC : Return "Cipher Block Chaining (CBC)"
@@ -101,6 +159,14 @@ Public Module DataStoreGlobals
             ' Kept, so the next start (and the next store made) opens this profile.
             StoreSettings.Default.Save()
         End Sub
+
+        ''' <summary>
+        ''' The type of the named profile, by its description; "" for a name that is no profile.
+        ''' </summary>
+        Public Function GetADODatasourceTypeByName(ByVal Name As String) As String
+            If Name <> gDefaultDatasourceName Then Return ""
+            Return GetDataStoreTypeDescription(gDefaultDataStoreType)
+        End Function
 
         Public Sub SetADODatasourceAutoLoad(ByVal Name As String, ByVal FilePath As String)
             gDefaultDatasourceName = Name

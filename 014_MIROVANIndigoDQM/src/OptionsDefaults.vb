@@ -33,7 +33,7 @@ Public Class OptionsDefaults
 
     ''' <summary>
     ''' Setting SelectedItem matches against items already in the combo, so the combo must be filled
-    ''' first. The whole page is disabled at the end, so values show but cannot be edited.
+    ''' first (LoadSettings does). The store's type is shown but set on the DataStore page.
     ''' </summary>
     Private Sub LoadOptions()
 
@@ -58,14 +58,45 @@ Public Class OptionsDefaults
         Me.DataSourceTypeCombo.SelectedItem = gDefaultEngineType
 
         'Get Dimmed Out
-        Me.Enabled = False
+        Me.DataSourceTypeCombo.Enabled = False
 
     End Sub
 
     Public Sub LoadSettings()
 
+        Call BuildDSTypeCombo()
+        Call BuildDefaultFontCombo()
         Call LoadOptions()
 
+
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the font of new surfaces named in the font box, in the default font's size.
+    ''' </summary>
+    Public Sub SaveSettings()
+
+        If Me.cmbDefaultFont.Text <> "" Then gDefaultCodeNameFont = New Font(Me.cmbDefaultFont.Text, gDefaultCodeNameFont.SizeInPoints)
+
+    End Sub
+
+#End Region
+
+#Region " Preferences "
+
+    ''' <summary>
+    ''' Shows a preference in the page's control for it; the page has one for the font of new
+    ''' surfaces, and none for the code viewer's and the results' fonts.
+    ''' </summary>
+    Private Sub SetPropertyValueFromPrefMon(ByVal Group As String, ByVal Name As String, ByVal Value As String)
+
+        If Name = "Default Font for New Surfaces" Then Me.cmbDefaultFont.Text = Value
+
+    End Sub
+
+    Private Sub SetPreference(ByVal Section As String, ByVal Category As String, ByVal Name As String, ByVal Value As String)
+
+        SetPropertyValueFromPrefMon(Section, Name, Value)
 
     End Sub
 

@@ -508,6 +508,15 @@ Partial Public Class frmDataAdmin
     Private Sub HandleGridRowEnter2(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
+    ''' <summary>
+    ''' The code viewer's editor (the option pages read its font): the XML results editor.
+    ''' </summary>
+    Friend ReadOnly Property CodeEditor1 As Control
+        Get
+            Return XmlDataResultsControl
+        End Get
+    End Property
+
     Friend Sub ApplyLayout()
         ' The reporting view puts the reports tree and the Report page in front.
         Me.Text = If(ReportingView, "Indigo DQM - Reporting View", "Indigo DQM - Data Administration")

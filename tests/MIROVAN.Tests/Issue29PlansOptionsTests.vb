@@ -148,7 +148,7 @@ Public Class Issue29PlansOptionsTests
                 End Sub)
             Click("ToolsSettingsMenu")
 
-            Assert.Equal("Execution,Results,PDF,Encryption,DataStore", tabTexts)
+            Assert.Equal("Execution,Results,PDF,Encryption,DataStore,Defaults", tabTexts)
             Assert.Equal(Not wasPlanAuto, settings.EnableExecutionPlanAutoExecute)
             Assert.False(settings.ShowXMLResults)
             Assert.DoesNotContain(xmlPage, results.TabPages.Cast(Of TabPage)())

@@ -286,4 +286,30 @@ Public Class Issue44ToolWindowsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub DefaultsPageShowsTheStoreTypeAndKeepsTheFontOfNewSurfacesInTheSettingsFile()
+        Dim settings = AppUI.Settings
+        Dim before As String = settings.DefaultFontFamily
+        AppUI.ShowDataAdmin()
+        Dim main As frmDataAdmin = AppUI.ReportingDataView
+        Dim shownType As String = Nothing
+        Try
+            Answer(Function(f) f.Text = "Settings & Options",
+                   Sub(f)
+                       Dim page As OptionsDefaults = AllControls(f).OfType(Of OptionsDefaults)().Single()
+                       shownType = Member(Of ComboBox)(page, "DataSourceTypeCombo").Text
+                       page.cmbDefaultFont.Text = "DejaVu Sans"
+                       AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                   End Sub)
+            Click(main, "ToolsSettingsMenu")
+            Assert.Equal(GetDataStoreTypeDescription(gDefaultDataStoreType), shownType)
+            Dim reread As New MIROVAN.IndigoDQM.Configuration.Settings
+            reread.LoadAll()
+            Assert.Equal("DejaVu Sans", reread.DefaultFontFamily)
+        Finally
+            settings.DefaultFontFamily = before
+            settings.SaveAll()
+        End Try
+    End Sub
+
 End Class
