@@ -134,7 +134,6 @@ Partial Class frmSearchDataQueries
         'fraSearch
         '
         Me.fraSearch.BackColor = System.Drawing.Color.Transparent
-        Me.fraSearch.Controls.Add(Me.MonthView1)
         Me.fraSearch.Controls.Add(Me.btnDate)
         Me.fraSearch.Controls.Add(Me.txtDate)
         Me.fraSearch.Controls.Add(Me.cmdNewSearch)
@@ -144,16 +143,20 @@ Partial Class frmSearchDataQueries
         Me.fraSearch.Controls.Add(Me.lblDate)
         Me.fraSearch.Controls.Add(Me.Label1)
         Me.fraSearch.Controls.Add(Me.lblSearchName)
-        Me.fraSearch.Location = New System.Drawing.Point(584, 264)
+        Me.fraSearch.Controls.Add(Me.lblExecutedBy)
+        Me.fraSearch.Controls.Add(Me.txtExecutedBy)
+        Me.fraSearch.Controls.Add(Me.optSearchAnd)
+        Me.fraSearch.Controls.Add(Me.optSearchOr)
+        Me.fraSearch.Dock = System.Windows.Forms.DockStyle.Top
         Me.fraSearch.Name = "fraSearch"
-        Me.fraSearch.Size = New System.Drawing.Size(184, 88)
+        Me.fraSearch.Size = New System.Drawing.Size(992, 56)
         Me.fraSearch.TabIndex = 20
         Me.fraSearch.TabStop = False
         Me.fraSearch.Text = "Search"
         '
         'MonthView1
         '
-        Me.MonthView1.Location = New System.Drawing.Point(-1528, 26)
+        Me.MonthView1.Location = New System.Drawing.Point(48, 105)
         Me.MonthView1.MaxSelectionCount = 1
         Me.MonthView1.Name = "MonthView1"
         Me.MonthView1.TabIndex = 12
@@ -162,7 +165,7 @@ Partial Class frmSearchDataQueries
         'btnDate
         '
         Me.btnDate.Image = Global.MIROVAN.IndigoDQM.My.Resources.ChooseDates
-        Me.btnDate.Location = New System.Drawing.Point(96, 40)
+        Me.btnDate.Location = New System.Drawing.Point(150, 18)
         Me.btnDate.Name = "btnDate"
         Me.btnDate.Size = New System.Drawing.Size(24, 24)
         Me.btnDate.TabIndex = 5
@@ -170,18 +173,21 @@ Partial Class frmSearchDataQueries
         '
         'txtDate
         '
-        Me.txtDate.Location = New System.Drawing.Point(24, 42)
+        Me.txtDate.Location = New System.Drawing.Point(48, 20)
         Me.txtDate.Name = "txtDate"
-        Me.txtDate.Size = New System.Drawing.Size(72, 20)
+        Me.txtDate.Size = New System.Drawing.Size(100, 20)
         Me.txtDate.TabIndex = 4
         '
         'cmdNewSearch
         '
         Me.cmdNewSearch.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.cmdNewSearch.Image = Global.MIROVAN.IndigoDQM.My.Resources.NewSearch
-        Me.cmdNewSearch.Location = New System.Drawing.Point(56, 16)
+        Me.cmdNewSearch.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdNewSearch.Location = New System.Drawing.Point(640, 16)
         Me.cmdNewSearch.Name = "cmdNewSearch"
-        Me.cmdNewSearch.Size = New System.Drawing.Size(24, 24)
+        Me.cmdNewSearch.Size = New System.Drawing.Size(100, 28)
+        Me.cmdNewSearch.Text = "New Search"
+        Me.cmdNewSearch.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdNewSearch.TabIndex = 1
         Me.cmdNewSearch.UseVisualStyleBackColor = True
         '
@@ -189,9 +195,12 @@ Partial Class frmSearchDataQueries
         '
         Me.cmdSearch.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.cmdSearch.Image = Global.MIROVAN.IndigoDQM.My.Resources.DoSearch
-        Me.cmdSearch.Location = New System.Drawing.Point(120, 16)
+        Me.cmdSearch.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdSearch.Location = New System.Drawing.Point(544, 16)
         Me.cmdSearch.Name = "cmdSearch"
-        Me.cmdSearch.Size = New System.Drawing.Size(24, 24)
+        Me.cmdSearch.Size = New System.Drawing.Size(88, 28)
+        Me.cmdSearch.Text = "Search"
+        Me.cmdSearch.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.cmdSearch.TabIndex = 2
         Me.cmdSearch.UseVisualStyleBackColor = True
         '
@@ -202,6 +211,7 @@ Partial Class frmSearchDataQueries
         Me.txtReference.Size = New System.Drawing.Size(24, 20)
         Me.txtReference.TabIndex = 0
         Me.txtReference.Text = "1"
+        Me.txtReference.Visible = False
         '
         'txtName
         '
@@ -214,7 +224,7 @@ Partial Class frmSearchDataQueries
         'lblDate
         '
         Me.lblDate.AutoSize = True
-        Me.lblDate.Location = New System.Drawing.Point(8, 46)
+        Me.lblDate.Location = New System.Drawing.Point(8, 23)
         Me.lblDate.Name = "lblDate"
         Me.lblDate.Size = New System.Drawing.Size(30, 13)
         Me.lblDate.TabIndex = 11
@@ -269,7 +279,7 @@ Partial Class frmSearchDataQueries
         Me.ItemsToolStripStatusLabel.AutoToolTip = True
         Me.ItemsToolStripStatusLabel.Name = "ItemsToolStripStatusLabel"
         Me.ItemsToolStripStatusLabel.Size = New System.Drawing.Size(118, 15)
-        Me.ItemsToolStripStatusLabel.Text = "ItemsToolStripStatusLabel"
+        Me.ItemsToolStripStatusLabel.Text = "0 Items"
         Me.ItemsToolStripStatusLabel.ToolTipText = "Status Text"
         '
         'ProgressBar1
@@ -773,15 +783,15 @@ Partial Class frmSearchDataQueries
         '
         'txtExecutedBy
         '
-        Me.txtExecutedBy.Location = New System.Drawing.Point(24, 72)
+        Me.txtExecutedBy.Location = New System.Drawing.Point(266, 20)
         Me.txtExecutedBy.Name = "txtExecutedBy"
-        Me.txtExecutedBy.Size = New System.Drawing.Size(20, 20)
+        Me.txtExecutedBy.Size = New System.Drawing.Size(150, 20)
         Me.txtExecutedBy.TabIndex = 2
         '
         'lblExecutedBy
         '
         Me.lblExecutedBy.AutoSize = True
-        Me.lblExecutedBy.Location = New System.Drawing.Point(8, 76)
+        Me.lblExecutedBy.Location = New System.Drawing.Point(186, 23)
         Me.lblExecutedBy.Name = "lblExecutedBy"
         Me.lblExecutedBy.Size = New System.Drawing.Size(64, 13)
         Me.lblExecutedBy.TabIndex = 13
@@ -789,18 +799,18 @@ Partial Class frmSearchDataQueries
         '
         'optSearchOr
         '
-        Me.optSearchOr.Location = New System.Drawing.Point(16, 40)
+        Me.optSearchOr.Location = New System.Drawing.Point(484, 18)
         Me.optSearchOr.Name = "optSearchOr"
-        Me.optSearchOr.Size = New System.Drawing.Size(40, 24)
+        Me.optSearchOr.Size = New System.Drawing.Size(44, 24)
         Me.optSearchOr.TabIndex = 3
         Me.optSearchOr.Text = "Or"
         '
         'optSearchAnd
         '
         Me.optSearchAnd.Checked = True
-        Me.optSearchAnd.Location = New System.Drawing.Point(16, 16)
+        Me.optSearchAnd.Location = New System.Drawing.Point(430, 18)
         Me.optSearchAnd.Name = "optSearchAnd"
-        Me.optSearchAnd.Size = New System.Drawing.Size(40, 24)
+        Me.optSearchAnd.Size = New System.Drawing.Size(52, 24)
         Me.optSearchAnd.TabIndex = 0
         Me.optSearchAnd.TabStop = True
         Me.optSearchAnd.Text = "And"
@@ -822,7 +832,7 @@ Partial Class frmSearchDataQueries
         Me.StoreNameToolStripStatusLabel.AutoSize = False
         Me.StoreNameToolStripStatusLabel.Name = "StoreNameToolStripStatusLabel"
         Me.StoreNameToolStripStatusLabel.Size = New System.Drawing.Size(350, 15)
-        Me.StoreNameToolStripStatusLabel.Text = "<StoreName>"
+        Me.StoreNameToolStripStatusLabel.Text = ""
         Me.StoreNameToolStripStatusLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.StoreNameToolStripStatusLabel.ToolTipText = "Name of the store that holds the current search/list of items."
         '
@@ -831,7 +841,7 @@ Partial Class frmSearchDataQueries
         Me.ComputerNameToolStripStatusLabel.AutoSize = False
         Me.ComputerNameToolStripStatusLabel.Name = "ComputerNameToolStripStatusLabel"
         Me.ComputerNameToolStripStatusLabel.Size = New System.Drawing.Size(350, 15)
-        Me.ComputerNameToolStripStatusLabel.Text = "<ComputerName>"
+        Me.ComputerNameToolStripStatusLabel.Text = System.Environment.MachineName
         Me.ComputerNameToolStripStatusLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.ComputerNameToolStripStatusLabel.ToolTipText = "Name of the Computer connected to."
         '
@@ -921,11 +931,12 @@ Partial Class frmSearchDataQueries
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(992, 689)
-        Me.Controls.Add(Me.fraSearch)
+        Me.Controls.Add(Me.MonthView1)
         Me.Controls.Add(Me.lsvItems)
+        Me.Controls.Add(Me.fraSearch)
         Me.Controls.Add(Me.StatusBarStrip)
-        Me.Controls.Add(Me.MainMenu1)
         Me.Controls.Add(Me.ToolStrip)
+        Me.Controls.Add(Me.MainMenu1)
         Me.Name = "frmSearchDataQueries"
         Me.Text = "Search Data Queries"
         Me.fraSearch.ResumeLayout(False)

@@ -182,13 +182,17 @@ Partial Public Class frmSearchDataQueries
 
         Dim structFile As System.IO.FileInfo
 
-        ' FileInfo only parses the path and does not need the file to exist. An empty or null command file
-        ' name throws here instead.
-        structFile = New System.IO.FileInfo(dataCmdQuery.CommandFile)
+        ' A query kept in the store alone (no command file) shows its name.
+        If String.IsNullOrEmpty(dataCmdQuery.CommandFile) Then
+            itmTemp.Text = dataCmdQuery.QueryName
+        Else
+            ' FileInfo only parses the path and does not need the file to exist.
+            structFile = New System.IO.FileInfo(dataCmdQuery.CommandFile)
 
-        ' Shows only the last part of the path, so "C:\Queries\daily.sql" appears as "daily.sql".
-        ' Two queries with the same file name in different folders look the same in the list.
-        itmTemp.Text = structFile.Name
+            ' Shows only the last part of the path, so "C:\Queries\daily.sql" appears as "daily.sql".
+            ' Two queries with the same file name in different folders look the same in the list.
+            itmTemp.Text = structFile.Name
+        End If
         ' The query object is kept on the item so later handlers can get it back from the selected
         ' row.
         itmTemp.Tag = dataCmdQuery
@@ -220,10 +224,14 @@ Partial Public Class frmSearchDataQueries
 
     Private Sub UpdateDataStoreConnection()
         m_AppStore = AppData.DataAssetStore
+        Me.StoreNameToolStripStatusLabel.Text = m_AppStore.GetDataName()
     End Sub
 #End Region
 
-    Private Sub btnDate_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnDate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDate.Click
+        ' The calendar opens below the date box, or closes.
+        Me.MonthView1.Visible = Not Me.MonthView1.Visible
+        Me.MonthView1.BringToFront()
     End Sub
 
     Private Sub MonthView1_DateSelected(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthView1.DateChanged
@@ -427,7 +435,7 @@ Partial Public Class frmSearchDataQueries
 
     Private Sub frmSearchDataQueries_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        Call Me.UpdateToolStrip()
+        Call Me.InitializeForm()
     End Sub
 
     Private Sub lblDate_TextChanged2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblDate.TextChanged

@@ -312,4 +312,45 @@ Public Class Issue44ToolWindowsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SearchDataQueriesFindsTheStoresQueriesByDateAndUserWithAndOrAndNamesTheStoreAndComputer()
+        Dim store = AppData.DataAssetStore
+        Dim day As New Date(2026, 12, 15)
+        Dim queries = {New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "i44 ann", .CreatedBy = "ann", .CreatedDate = day},
+                       New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "i44 bob", .CreatedBy = "bob", .CreatedDate = day, .CommandFile = "/q/bob.sql"},
+                       New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "i44 old", .CreatedBy = "ann", .CreatedDate = day.AddYears(-1)}}
+        AppUI.ShowDataAdmin()
+        If store.DataCommandQueries Is Nothing Then store.DataCommandQueries = New MIROVAN.DataAssetEngine.DataCommandQueries
+        For Each query In queries
+            store.DataCommandQueries.Add(query)
+        Next
+        Try
+            Click(AppUI.ReportingDataView, "SearchDataQueriesMenu")
+            Dim search As frmSearchDataQueries = AppUI.SearchDataQueries
+            Dim list As ListView = Member(Of Object)(search, "lsvItems").ListView
+            Dim found As Func(Of String()) = Function() list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray()
+            Assert.Same(search.fraSearch, search.txtExecutedBy.Parent)
+            Assert.Equal(store.GetDataName(), Member(Of ToolStripItem)(search, "StoreNameToolStripStatusLabel").Text)
+            Assert.Equal(Environment.MachineName, Member(Of ToolStripItem)(search, "ComputerNameToolStripStatusLabel").Text)
+
+            search.txtDate.Text = "2026-12-15"
+            search.txtExecutedBy.Text = "ANN"
+            search.cmdSearch.PerformClick()
+            Assert.Equal({"i44 ann"}, found())
+            Member(Of RadioButton)(search, "optSearchOr").Checked = True
+            search.cmdSearch.PerformClick()
+            Assert.Equal({"bob.sql", "i44 ann", "i44 old"}, found())
+            Assert.Equal("3 Items", Member(Of ToolStripItem)(search, "ItemsToolStripStatusLabel").Text)
+
+            search.txtDate.Text = "not a date"
+            search.cmdSearch.PerformClick()
+            Assert.Empty(found())
+            Assert.Equal("Not a date: not a date", Member(Of ToolStripItem)(search, "ItemsToolStripStatusLabel").Text)
+        Finally
+            For Each query In queries
+                store.DataCommandQueries.Remove(query)
+            Next
+        End Try
+    End Sub
+
 End Class
