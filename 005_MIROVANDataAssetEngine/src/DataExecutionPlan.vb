@@ -1871,10 +1871,10 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
             .Item("EnableAutoExecute") = Me._EnableAutoExecute
 
             ' The properties are used here, not the fields, so the lazy getters create a
-            ' default schedule and script before ToString runs. These columns therefore never
-            ' receive Nothing.
-            .Item("DataSchedule") = Me.DataSchedule.ToString()
-            .Item("DataScript") = Me.DataScript.ToString()
+            ' default schedule and script before they are written. Both are kept as their XML,
+            ' which SetRowDataItems reads back through GetDataField.
+            .Item("DataSchedule") = ToXml(Me.DataSchedule)
+            .Item("DataScript") = ToXml(Me.DataScript)
 
             ' Script / Process.
             .Item("ExecuteScript") = Me._ExecuteScript

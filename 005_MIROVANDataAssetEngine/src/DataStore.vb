@@ -310,7 +310,8 @@ Public Class DataStore
 
     ''' <summary>
     ''' Writes the list's items as the rows of a store table (of one folder type), each under its
-    ''' GUID (a new one where it has none) and name; False when the store can't be written.
+    ''' GUID (a new one where it has none) and name, with an ID of its own (the next free one where
+    ''' it has none); False when the store can't be written.
     ''' </summary>
     Private Function SaveItems(ByVal table As String, ByVal items As IList, ByVal getName As Func(Of Object, String), Optional ByVal folderType As Integer = -1) As Boolean
         Dim dal As DataAccessLayer = Nothing
@@ -321,6 +322,7 @@ Public Class DataStore
             dal.ExecuteNonQuery("DELETE FROM " & table & If(folderType >= 0, " WHERE folder_type = @folder_type", ""))
             For Each item As EngineDataClassBase In items
                 If String.IsNullOrEmpty(item.GUID) Then item.GUID = System.Guid.NewGuid().ToString()
+                If item.ID = 0 Then item.ID = items.Cast(Of EngineDataClassBase).Max(Function(i) i.ID) + 1
                 dal.ClearCommand()
                 dal.AddParameter("@item_guid", item.GUID)
                 dal.AddParameter("@item_name", getName(item))

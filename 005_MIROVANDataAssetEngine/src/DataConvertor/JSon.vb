@@ -49,7 +49,8 @@ Public NotInheritable Class JSon
 
     Public Shared Function XmlToJSON(
       ByVal xml As System.Xml.XmlDocument) As String
-        Return Newtonsoft.Json.JsonConvert.SerializeXmlNode(xml, Newtonsoft.Json.Formatting.Indented, True)
+        ' The root element's content, without the XML declaration beside it.
+        Return Newtonsoft.Json.JsonConvert.SerializeXmlNode(xml.DocumentElement, Newtonsoft.Json.Formatting.Indented, True)
     End Function
 
 #End Region
