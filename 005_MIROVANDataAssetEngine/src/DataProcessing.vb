@@ -436,6 +436,30 @@ Public Class DataProcessing
                     _DataSet.DataSetName = "Directory"
                     _DataSet.Tables.Add(_Table)
                     DataRaw = _DataSet.GetXml
+                Case DataSourceTypes.Web_Service_XML
+                    ' The web service's XML is read from its address (http or a file).
+                    Using _Client As New Net.WebClient With {.Encoding = Encoding.UTF8}
+                        DataRaw = _Client.DownloadString(_DataImportBase.DataSourceURI)
+                    End Using
+                    _DataSet.ReadXml(New IO.StringReader(DataRaw))
+                Case DataSourceTypes.Web_Scraper_Single, DataSourceTypes.Web_Scraper_Multi
+                    ' The page (or each page the file lists) is scraped by the crawler and its HTML
+                    ' read as XML, the pages together under one WebScraper element.
+                    Dim _Addresses As IEnumerable(Of String) = If(_DataImportBase.DataSourceType = DataSourceTypes.Web_Scraper_Single, {_DataImportBase.DataSourceURI},
+                        IO.File.ReadAllLines(_DataImportBase.DataSourceURI).Where(Function(_Line) _Line.Trim <> ""))
+                    Dim _Pages As New XmlDocument
+                    _Pages.AppendChild(_Pages.CreateElement("WebScraper"))
+                    For Each _Address As String In _Addresses
+                        m_CrawlRootUri = _Address.Trim
+                        Dim _Result As CrawlResult = New PoliteWebCrawler(New CrawlConfiguration With {.MaxPagesToCrawl = 1}).Crawl(New Uri(m_CrawlRootUri))
+                        If _Result.ErrorOccurred Then Throw _Result.ErrorException
+                        If _Result.CrawledPages(0).WebException IsNot Nothing Then Throw _Result.CrawledPages(0).WebException
+                        Dim _Page As New XmlDocument
+                        _Page.LoadXml(DataConvertor.HTML.HTMLToXML(_Result.CrawledPages(0).HtmlDocument))
+                        _Pages.DocumentElement.AppendChild(_Pages.ImportNode(_Page.DocumentElement, True))
+                    Next
+                    DataRaw = _Pages.OuterXml
+                    _DataSet.ReadXml(New IO.StringReader(DataRaw))
                 Case Else
                     Throw New NotSupportedException("The Data Source Type " & _DataImportBase.DataSourceType.ToString & " is not a Data File.")
             End Select

@@ -45,6 +45,37 @@ Public Class Issue45EngineDesignersTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Serves the given pages (path to text) on loopback while the body runs; the body gets the
+    ''' server's address.
+    ''' </summary>
+    Private Shared Sub WithWebServer(ByVal pages As Dictionary(Of String, String), ByVal body As Action(Of String))
+        Dim address As String = "http://127.0.0.1:" & New Random().Next(20000, 40000) & "/"
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add(address)
+        listener.Start()
+        Dim serve As New Threading.Thread(
+            Sub()
+                While listener.IsListening
+                    Try
+                        Dim context As Net.HttpListenerContext = listener.GetContext()
+                        Dim page As String = Nothing
+                        context.Response.StatusCode = If(pages.TryGetValue(context.Request.Url.AbsolutePath, page), 200, 404)
+                        Dim bytes As Byte() = Text.Encoding.UTF8.GetBytes(If(page, "not found"))
+                        context.Response.OutputStream.Write(bytes, 0, bytes.Length)
+                        context.Response.Close()
+                    Catch ex As Exception
+                    End Try
+                End While
+            End Sub) With {.IsBackground = True}
+        serve.Start()
+        Try
+            body(address)
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
+
 #Region "Engine"
 
     <Fact>
@@ -95,6 +126,33 @@ Public Class Issue45EngineDesignersTests
         Dim parsed As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(withDeclaration)
         Assert.Equal({"Widget", "Gadget"}, parsed("order").Select(Function(o) CStr(o("item"))).ToArray())
         Assert.Equal(withDeclaration, DataConvertor.JSon.XmlToJSON(body))
+    End Sub
+
+    <Fact>
+    Public Sub Query_ReadsAWebServicesXMLAndScrapesWebPages()
+        Dim pages As New Dictionary(Of String, String) From {
+            {"/orders.xml", "<?xml version=""1.0""?><orders><order><item>Widget</item><qty>4</qty></order><order><item>Gadget</item><qty>7</qty></order><order><item>Gizmo</item><qty>1</qty></order></orders>"},
+            {"/a.html", "<html><body><h1>Shop A</h1><table><tr><td>Widget</td><td>4</td></tr><tr><td>Gadget</td><td>7</td></tr></table></body></html>"},
+            {"/b.html", "<html><body><h1>Shop B</h1><p>Gizmo&nbsp;sold out</p></body></html>"}}
+        WithWebServer(pages,
+            Sub(address)
+                Dim service As New DataCommandQuery(DataSourceTypes.Web_Service_XML, address & "orders.xml") With {.CommandText = "SELECT item FROM order WHERE qty > 3 ORDER BY qty DESC"}
+                Assert.True(service.Execute(), service.ExecuteError)
+                Assert.Equal({"Gadget", "Widget"}, DirectCast(service.ResultData, DataSet).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("item"))).ToArray())
+
+                Dim scraper As New DataCommandQuery(DataSourceTypes.Web_Scraper_Single, address & "a.html") With {.CommandText = "//tr/td[1]"}
+                Assert.True(scraper.Execute(), scraper.ExecuteError)
+                Assert.Equal({"Widget", "Gadget"}, DirectCast(scraper.ResultData, DataSet).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+
+                Dim list As String = WriteFile("pages.txt", address & "a.html" & vbLf & address & "b.html" & vbLf)
+                Dim many As New DataCommandQuery(DataSourceTypes.Web_Scraper_Multi, list) With {.CommandText = "//h1"}
+                Assert.True(many.Execute(), many.ExecuteError)
+                Assert.Equal({"Shop A", "Shop B"}, DirectCast(many.ResultData, DataSet).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+
+                Dim missing As New DataCommandQuery(DataSourceTypes.Web_Scraper_Single, address & "gone.html") With {.CommandText = "//h1"}
+                Assert.False(missing.Execute())
+                Assert.Contains("404", missing.ExecuteError)
+            End Sub)
     End Sub
 
 #End Region
