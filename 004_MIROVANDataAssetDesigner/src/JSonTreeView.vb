@@ -154,9 +154,6 @@ Partial Public Class JSonTreeView
                     this_path &= "(" & index & ")"
 
                     AddObjectNodes(o_token, this_path, nodes)
-
-                    ' Only the first object element is walked; later elements add no paths.
-                    Exit For
                 End If
 
             Next

@@ -1837,4 +1837,70 @@ Partial Public Class WebscrapeDesignForm
 		m_sFilename = fileName
 	End Sub
 
+	''' <summary>
+	''' Go: the page of the address is scraped by the crawler and shown as HTML, as its XML and as
+	''' the XML tree; an error goes to the status.
+	''' </summary>
+	Private Sub btnURL_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnURL.Click, btnOpenWebPage.Click, mnuFileOpenWebPage.Click, RefreshToolStripButton.Click, mnuViewRefresh.Click
+		Dim address As String = cboURL.Text.Trim
+		If address = "" Then Return
+		Try
+			Dim result As Abot.Poco.CrawlResult = New Abot.Crawler.PoliteWebCrawler(New Abot.Poco.CrawlConfiguration With {.MaxPagesToCrawl = 1}).Crawl(New Uri(address))
+			If result.ErrorOccurred Then Throw result.ErrorException
+			If result.CrawledPages(0).WebException IsNot Nothing Then Throw result.CrawledPages(0).WebException
+			m_xmlDocument = New XmlDocument
+			m_xmlDocument.LoadXml(MIROVAN.DataAssetEngine.DataConvertor.HTML.HTMLToXML(result.CrawledPages(0).HtmlDocument))
+		Catch ex As Exception
+			lblDataFilter.Text = "Error: " & ex.Message
+			Return
+		End Try
+		m_sCurrentURL = address
+		If Not cboURL.Items.Contains(address) Then cboURL.Items.Insert(0, address)
+		XmlDataTree.XmlDocument = m_xmlDocument
+		XmlDataResults.Text = m_xmlDocument.OuterXml
+		FileNameStatusLabel.Text = address
+		lblDataFilter.Text = "Scraped " & address
+		Try
+			WebBrowser1.DocumentText = m_xmlDocument.DocumentElement.OuterXml
+		Catch ex As Exception
+			' Without a browser engine the page shows only as its XML and tree.
+		End Try
+	End Sub
+
+	''' <summary>
+	''' The path of the node selected in the page's tree shows in the XPath box.
+	''' </summary>
+	Private Sub XmlDataTree_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles XmlDataTree.AfterSelect
+		Dim node As TreeNode = If(e.Node.Nodes.Count = 0 AndAlso e.Node.Parent IsNot Nothing, e.Node.Parent, e.Node)
+		txtHTMLXPath.Text = "/" & node.FullPath & If(node Is e.Node, "", "/text()")
+	End Sub
+
+	Private Sub btnCopyXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyHTMLXPath.Click, btnCopyXPath.Click
+		Dim box As TextBox = If(sender Is btnCopyXPath, txtDiagramXPath, txtHTMLXPath)
+		If box.Text <> "" Then Clipboard.SetText(box.Text)
+	End Sub
+
+	''' <summary>
+	''' Open: the XPath runs in the XQuery designer over the page's XML.
+	''' </summary>
+	Private Sub btnOpenXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOpenHTMLXPath.Click, btnOpenXPath.Click
+		If m_xmlDocument Is Nothing Then Return
+		Dim designer As New XQueryDesignerForm With {.DataXML = m_xmlDocument.OuterXml}
+		designer.txtCommandText.Text = If(sender Is btnOpenXPath, txtDiagramXPath, txtHTMLXPath).Text
+		designer.Show(Me)
+	End Sub
+
+	''' <summary>
+	''' OK closes the window with DialogResult OK for its caller; Cancel and Exit close it.
+	''' </summary>
+	Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+		Me.DialogResult = DialogResult.OK
+		Me.Close()
+	End Sub
+
+	Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click, mnuFileExit.Click, ExitToolStripButton.Click
+		Me.DialogResult = DialogResult.Cancel
+		Me.Close()
+	End Sub
+
 End Class

@@ -157,4 +157,66 @@ Public Class Issue45EngineDesignersTests
 
 #End Region
 
+#Region "Designers"
+
+    <Fact>
+    Public Sub JSonQueryDesigner_ListsEveryItemOfTheDataAndShowsEveryResult()
+        Dim designer As New MIROVAN.DataAssetDesigner.JSonQueryDesignerForm With {.DataJSon = "{""orders"":[{""item"":""Widget"",""qty"":4},{""item"":""Gadget"",""qty"":7},{""item"":""Gizmo"",""qty"":2}]}"}
+        designer.Show()
+        Try
+            Dim paths As String() = designer.JSonDataTree.Nodes.Cast(Of Windows.Forms.TreeNode)().Select(Function(n) n.Text).ToArray()
+            Assert.Equal({"orders(0).item", "orders(0).qty", "orders(1).item", "orders(1).qty", "orders(2).item", "orders(2).qty"}, paths)
+
+            designer.CommandText = "//orders[qty<5]/item"
+            designer.btnExecute.PerformClick()
+            Assert.Equal("2 item(s) returned.", designer.lblStatus.Text)
+            Dim result = Newtonsoft.Json.Linq.JObject.Parse(designer.JSonDataResults.Text)
+            Assert.Equal({"Widget", "Gizmo"}, result("result")("item").Select(Function(t) t.ToString()).ToArray())
+        Finally
+            designer.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WebScrapingDesigner_ScrapesThePageOfItsAddressAndOpensAnXPathOfIt()
+        Dim pages As New Dictionary(Of String, String) From {
+            {"/shop.html", "<html><body><h1>Shop</h1><ul><li>Widget</li><li>Gadget</li></ul></body></html>"}}
+        WithWebServer(pages,
+            Sub(address)
+                Dim designer As New MIROVAN.DataAssetDesigner.WebscrapeDesignForm
+                designer.Show()
+                Try
+                    designer.cboURL.Text = address & "missing.html"
+                    designer.btnURL.PerformClick()
+                    Assert.StartsWith("Error:", designer.lblDataFilter.Text)
+                    Assert.Contains("404", designer.lblDataFilter.Text)
+
+                    designer.cboURL.Text = address & "shop.html"
+                    designer.btnURL.PerformClick()
+                    Assert.Equal("Scraped " & address & "shop.html", designer.lblDataFilter.Text)
+                    Assert.Contains("<li>Gadget</li>", designer.XmlDataResults.Text)
+                    Assert.Equal(address & "shop.html", designer.cboURL.Items(0))
+                    designer.tabView.SelectedTab = designer.tabTree
+                    Dim html As Windows.Forms.TreeNode = designer.XmlDataTree.Nodes(0)
+                    designer.XmlDataTree.SelectedNode = html.Nodes(0).Nodes(1).Nodes(1)
+                    Assert.Equal("/html/body/ul/li", designer.txtHTMLXPath.Text)
+
+                    designer.tabView.SelectedTab = designer.tabHTML
+                    designer.btnOpenHTMLXPath.PerformClick()
+                    Dim xquery = Windows.Forms.Application.OpenForms.OfType(Of MIROVAN.DataAssetDesigner.XQueryDesignerForm)().Last()
+                    Assert.Equal("/html/body/ul/li", xquery.txtCommandText.Text)
+                    xquery.btnExecute.PerformClick()
+                    Assert.Equal("<li>Widget</li> <li>Gadget</li>", xquery.ResultXML)
+                    xquery.Close()
+
+                    designer.btnOK.PerformClick()
+                    Assert.Equal(Windows.Forms.DialogResult.OK, designer.DialogResult)
+                Finally
+                    designer.Close()
+                End Try
+            End Sub)
+    End Sub
+
+#End Region
+
 End Class
