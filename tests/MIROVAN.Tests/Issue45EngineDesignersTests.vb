@@ -217,6 +217,125 @@ Public Class Issue45EngineDesignersTests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Acts on the next window that the test opens modally (as a user fills it in and presses OK).
+    ''' </summary>
+    Private Shared Sub WhenOpen(ByVal find As Func(Of Windows.Forms.Form, Boolean), ByVal act As Action(Of Windows.Forms.Form))
+        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                Dim window As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().LastOrDefault(find)
+                If window Is Nothing Then Return
+                timer.Stop()
+                act(window)
+            End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Function Controls(ByVal parent As Windows.Forms.Control) As List(Of Windows.Forms.Control)
+        Dim found As New List(Of Windows.Forms.Control)
+        For Each child As Windows.Forms.Control In parent.Controls
+            found.Add(child)
+            found.AddRange(Controls(child))
+        Next
+        Return found
+    End Function
+
+    ''' <summary>
+    ''' Types the file name into the next file dialog and presses Open or Save (after closing Mono's
+    ''' note that the start folder is missing, where it shows one).
+    ''' </summary>
+    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
+        WhenOpen(Function(f) f.GetType().FullName.Contains("CommonDialog") OrElse f.GetType().Name.Contains("MessageBox"),
+            Sub(dialog)
+                If dialog.GetType().Name.Contains("MessageBox") Then
+                    Controls(dialog).OfType(Of Windows.Forms.Button)().First().PerformClick()
+                    AnswerFileDialog(fileName)
+                    Return
+                End If
+                Controls(dialog).OfType(Of Windows.Forms.ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = Windows.Forms.ComboBoxStyle.DropDown).Text = fileName
+                Controls(dialog).OfType(Of Windows.Forms.Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Adds a password through New > Password, filling its settings in the password window.
+    ''' </summary>
+    Private Shared Sub NewPassword(ByVal manager As MIROVAN.DataAssetDesigner.PasswordManagementForm, ByVal name As String, ByVal user As String, ByVal password As String)
+        WhenOpen(Function(f) f.Text = "Password - New Password",
+            Sub(window)
+                Dim item = DirectCast(Controls(window).OfType(Of Windows.Forms.PropertyGrid)().Single().SelectedObject, MIROVAN.PasswordVault.DataPassword)
+                item.Name = name
+                item.UserLogin = user
+                item.Password = password
+                item.WebsiteURL = "http://" & name & ".local"
+                Controls(window).OfType(Of Windows.Forms.Button)().First(Function(b) b.Text = "OK").PerformClick()
+            End Sub)
+        manager.NewFileToolStripButton.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub PasswordManager_KeepsPasswordsInFoldersAndSavesAndOpensTheVaultFile()
+        Dim vault As String = Path.Combine(m_Folder, "vault.xml")
+        Dim manager As New MIROVAN.DataAssetDesigner.PasswordManagementForm
+        manager.Show()
+        Try
+            WhenOpen(Function(f) TypeOf f Is MIROVAN.DataAssetDesigner.PasswordFolderForm,
+                Sub(window)
+                    Dim folderWindow = DirectCast(window, MIROVAN.DataAssetDesigner.PasswordFolderForm)
+                    folderWindow.txtName.Text = "Sales"
+                    folderWindow.cmdOK.PerformClick()
+                End Sub)
+            manager.NewFolderToolStripButton.PerformClick()
+            Assert.Equal("Sales", manager.trvExplorer.SelectedNode.Text)
+            NewPassword(manager, "salesdb", "ann", "Pg$ecret1")
+            NewPassword(manager, "mail", "bob", "w3b")
+            Assert.Equal(2, manager.PasswordStore.Count)
+            Assert.All(manager.PasswordStore, Sub(p) Assert.Equal("Sales", p.Parent.Name))
+            Assert.Equal({"salesdb", "mail"}, manager.lsvItems.Items.Cast(Of Windows.Forms.ListViewItem)().Select(Function(i) i.Text).ToArray())
+            Assert.Equal("Items: 2", manager.StatusItemsCount.Text)
+
+            manager.lsvItems.Items(0).Selected = True
+            Assert.Contains("Password: *********", manager.txtPasswordDetails.Text)
+            manager.chkShowPassword.Checked = True
+            Assert.Contains("Password: Pg$ecret1", manager.txtPasswordDetails.Text)
+            manager.btnCopyUser.PerformClick()
+            Assert.Equal("User copied.", Controls(manager).First(Function(c) c.Name = "lblStatus").Text)
+            Assert.Equal("ann", Windows.Forms.Clipboard.GetText())
+
+            manager.lsvItems.Items(0).Selected = False
+            manager.lsvItems.Items(1).Selected = True
+            manager.DeleteToolStripButton.PerformClick()
+            Assert.Equal({"salesdb"}, manager.PasswordStore.Select(Function(p) p.Name).ToArray())
+
+            AnswerFileDialog(vault)
+            manager.SaveToolStripButton.PerformClick()
+            Assert.Equal("Saved " & vault, Controls(manager).First(Function(c) c.Name = "lblStatus").Text)
+            Assert.DoesNotContain("Pg$ecret1", File.ReadAllText(vault))
+        Finally
+            manager.Close()
+        End Try
+
+        Dim reopened As New MIROVAN.DataAssetDesigner.PasswordManagementForm
+        reopened.Show()
+        Try
+            AnswerFileDialog(WriteFile("broken.xml", "<DataPasswordItems><unclosed>"))
+            reopened.OpenFileToolStripButton.PerformClick()
+            Assert.StartsWith("Error:", Controls(reopened).First(Function(c) c.Name = "lblStatus").Text)
+
+            AnswerFileDialog(vault)
+            reopened.OpenFileToolStripButton.PerformClick()
+            Assert.Equal("Sales", reopened.trvExplorer.Nodes.Cast(Of Windows.Forms.TreeNode)().Single().Text)
+            reopened.trvExplorer.SelectedNode = reopened.trvExplorer.Nodes(0)
+            Dim kept As MIROVAN.PasswordVault.DataPassword = reopened.PasswordStore.Single()
+            Assert.Equal({"salesdb", "ann", "Pg$ecret1"}, {kept.Name, kept.UserLogin, kept.Password})
+            Assert.Same(reopened.trvExplorer.Nodes(0).Tag, kept.Parent)
+            Assert.Equal("salesdb", reopened.lsvItems.Items.Cast(Of Windows.Forms.ListViewItem)().Single().Text)
+        Finally
+            reopened.Close()
+        End Try
+    End Sub
+
 #End Region
 
 End Class
