@@ -64,11 +64,10 @@ Partial Public Class PasswordManagementForm
 
     Private Sub PasswordManagementForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         If PasswordStore Is Nothing Then PasswordStore = New DataPasswordStore
-        If lsvItems.Columns.Count = 0 Then
-            lsvItems.Columns.Add("Name", 160)
-            lsvItems.Columns.Add("User Login", 120)
-            lsvItems.Columns.Add("Website URL", 200)
-        End If
+        lsvItems.Columns.Clear()
+        lsvItems.Columns.Add("Name", 160)
+        lsvItems.Columns.Add("User Login", 120)
+        lsvItems.Columns.Add("Website URL", 200)
         ' The list control holds a list view: its selection shows the details, a double click edits.
         AddHandler lsvItems.ListView.ItemSelectionChanged, AddressOf lsvItems_ItemSelectionChanged
         AddHandler lsvItems.ListView.DoubleClick, AddressOf EditPassword_Click
