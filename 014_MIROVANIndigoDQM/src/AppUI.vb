@@ -289,12 +289,17 @@ Public Class AppUI
   ''' </summary>
   ''' <remarks></remarks>
   Public Shared Sub ShowExecutionSchedules()
-    ' The store's schedules, each with whether it is due now.
+    ' The store's schedules and its plans' schedules (those the store runs), each with whether it is due now.
     Dim lines As New List(Of String)
+    Dim describe = Function(schedule As MIROVAN.DataAssetEngine.DataScheduleBase) If(schedule Is Nothing OrElse Not schedule.Enabled, "disabled", If(schedule.IsScheduleDue(), "due", "not due"))
     If AppData.DataAssetStore.DataSchedules IsNot Nothing Then
       For Each item As MIROVAN.DataAssetEngine.DataSchedule In AppData.DataAssetStore.DataSchedules
-        Dim state As String = If(item.Schedule Is Nothing OrElse Not item.Schedule.Enabled, "disabled", If(item.Schedule.IsScheduleDue(), "due", "not due"))
-        lines.Add(item.Name & ": " & state)
+        lines.Add(item.Name & ": " & describe(item.Schedule))
+      Next
+    End If
+    If AppData.DataAssetStore.DataExecutionPlans IsNot Nothing Then
+      For Each plan As MIROVAN.DataAssetEngine.DataExecutionPlan In AppData.DataAssetStore.DataExecutionPlans
+        lines.Add(plan.PlanName & ": " & describe(plan.DataSchedule))
       Next
     End If
     If lines.Count = 0 Then lines.Add("The data store has no execution schedules.")

@@ -353,4 +353,37 @@ Public Class Issue44ToolWindowsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ExecutionSchedulesListsThePlansKeptInTheStoreEachAsDueNotDueOrDisabled()
+        Dim store = AppData.DataAssetStore
+        AppUI.ShowDataAdmin()
+        Dim names = {"i44 plan due " & Guid.NewGuid().ToString("N"), "i44 plan later " & Guid.NewGuid().ToString("N"), "i44 plan off " & Guid.NewGuid().ToString("N")}
+        Dim starts = {Now.AddHours(-1), Now.AddYears(1), Now.AddHours(-1)}
+        For index As Integer = 0 To 2
+            Dim plan As New MIROVAN.DataAssetEngine.DataExecutionPlan With {.PlanName = names(index)}
+            plan.DataSchedule.Enabled = index < 2
+            plan.DataSchedule.Task = MIROVAN.DataAssetEngine.DataScheduleBase.ScheduleTasks.Schedule_Once
+            plan.DataSchedule.StartTime = starts(index)
+            store.DataExecutionPlans.Add(plan)
+        Next
+        Dim text As String = Nothing
+        Try
+            store.SaveDataExecutionPlans()
+            store.LoadDataExecutionPlans()
+            Answer(Function(f) f.GetType().Name.Contains("MessageBox"),
+                   Sub(box)
+                       text = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
+                       AllControls(box).OfType(Of Button)().First().PerformClick()
+                   End Sub)
+            Click(AppUI.ReportingDataView, "ViewExecutionSchedulesMenu")
+        Finally
+            For Each name In names
+                store.DeleteDataExecutionPlan(name)
+            Next
+        End Try
+        Assert.Contains(names(0) & ": due", text)
+        Assert.Contains(names(1) & ": not due", text)
+        Assert.Contains(names(2) & ": disabled", text)
+    End Sub
+
 End Class
