@@ -193,6 +193,40 @@ Public Class Issue48ReportDataTests
     End Sub
 
     ''' <summary>
+    ''' Report properties on an image item: a picture item saved to a file opens in the window with
+    ''' its image in the preview, and an edited picture is saved back.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportProperties_OpensEditsAndSavesAnImageItem()
+        Dim png As Func(Of Integer, String) =
+            Function(width)
+                Using bitmap As New System.Drawing.Bitmap(width, 2), stream As New MemoryStream()
+                    bitmap.Save(stream, System.Drawing.Imaging.ImageFormat.Png)
+                    Return Convert.ToBase64String(stream.ToArray())
+                End Using
+            End Function
+        Dim source As String = Path.Combine(m_Folder, "logo.xml")
+        Dim imaging As New ReportImaging() With {.ImageType = ReportImaging.ImageTypes.Base64, .Base64 = png(3)}
+        imaging.Serialize(source)
+        AppUI.ShowReportLicenseFile()
+        Dim form As ReportPropertiesForm = Windows.Forms.Application.OpenForms.OfType(Of ReportPropertiesForm)().Single()
+        Try
+            AnswerFileDialog(source)
+            form.btnOpen.PerformClick()
+            Dim item As ReportImaging = Assert.IsType(Of ReportImaging)(form.ReportItem)
+            Assert.Equal(3, form.ImagePreview.Image.Width)
+
+            item.Base64 = png(7)
+            AnswerFileDialog(Path.Combine(m_Folder, "logo2.xml"))
+            form.btnSave.PerformClick()
+            Dim saved = CType(New ReportImaging().Deserialize(File.ReadAllText(Path.Combine(m_Folder, "logo2.xml"))), ReportImaging)
+            Assert.Equal(7, saved.GetImage().Width)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The image of a report imaging item, as the properties window previews it: its embedded
     ''' Base64 picture, its QR code, its picture file; none for a missing file.
     ''' </summary>

@@ -80,6 +80,7 @@ Namespace DataReportEngine
 		''' The values are fixed explicitly and None is 3, not 0, so a default or Nothing QueryTypes
 		''' value is XQuery.
 		''' </summary>
+		<XmlType("ReportDataColumnQueryTypes")>
 		Public Enum QueryTypes
 			XQuery = 0
 			Python = 1

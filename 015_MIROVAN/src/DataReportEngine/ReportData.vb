@@ -795,6 +795,7 @@ Namespace DataReportEngine
         ''' The XmlSerializer writes enum members by name, so renaming a member breaks saved
         ''' reports. The integer values matter only where the enum is cast.
         ''' </summary>
+        <XmlType("ReportDataStatisticOperations")>
         Public Enum Operations As Integer
             None = 0
             Anova = 1

@@ -20,7 +20,7 @@ Namespace DataReportEngine
         <Category("Report Expression")> _
         <Title("Report Fields")> _
         <ItemName("ReportField")> _
-        Public Overloads Property Fields As ReportBaseFields
+        Public Overloads Property Fields As ReportFieldings
 
 #End Region
 

@@ -52,7 +52,7 @@ Namespace DataReportEngine
         <ItemName("ReportExpression")>
         <Category("Report Field")>
         <Title("Report Expressions")>
-        Public Property Expressions As ReportExpressionItems = Nothing
+        Public Property Expressions As ReportExpressionBaseItems = Nothing
 
         ''' <summary>
         ''' The Report Fields for the Report Field.
@@ -62,7 +62,7 @@ Namespace DataReportEngine
         <ItemName("ReportField")>
         <Category("Report Field")>
         <Title("Report Fields")>
-        Public Property Fields As ReportFieldings
+        Public Property Fields As ReportBaseFields
 
         ''' <summary>
         ''' The converter lets the grid expand the expression's properties, and the editor opens the

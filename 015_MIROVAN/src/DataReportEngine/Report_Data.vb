@@ -235,6 +235,7 @@ Namespace DataReportEngine
         ''' </summary>
         <Category("Data Filter"), DisplayName("Compare Method")>
         <Description("The Compare Method for the Data Manipulator Filter.")>
+        <XmlIgnore()>
         Public Property CompareMethod As CompareMethod
             Get
                 Return Nothing
