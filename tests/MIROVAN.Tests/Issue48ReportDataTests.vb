@@ -252,4 +252,49 @@ Public Class Issue48ReportDataTests
         Assert.Null(ReportImaging.GetImage(imaging))
     End Sub
 
+    ''' <summary>
+    ''' HTML to PDF from the designer: before a build the PDF commands are off; after Build, Save
+    ''' PDF writes the report's PDF, Publish Report > PDF writes it with its HTML, and Build >
+    ''' Section PDF writes the PDF of the chosen item's section alone.
+    ''' </summary>
+    <Fact>
+    Public Sub Designer_SavesPublishesAndBuildsSectionPDFs()
+        Dim csv As String = WriteFile("fees.csv", "Port,Fee" & vbLf & "North,15.5" & vbLf & "West,8" & vbLf)
+        AppUI.ShowReportDesigner()
+        Dim designer As ReportDesignerForm = AppUI.ReportDesigner
+        Try
+            designer.NewFile("<Reporting><Report><Name>Fees</Name><DataFile>" & csv & "</DataFile><DataType>CSV_WithHeader</DataType></Report><ReportSections>" &
+                "<ReportSection><ReportItems><ReportParagraph><Content>Harbour fees</Content></ReportParagraph></ReportItems></ReportSection>" &
+                "<ReportSection><ReportItems><ReportDataTable><TableName>fees</TableName></ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>")
+            Assert.False(designer.mnuFileSavePDF.Enabled)
+            designer.ExecuteToolStripButton.PerformClick()
+            Assert.True(designer.mnuFileSavePDF.Enabled)
+
+            AnswerFileDialog(Path.Combine(m_Folder, "fees.pdf"))
+            designer.mnuFileSavePDF.PerformClick()
+            Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(m_Folder, "fees.pdf")), 0, 4))
+            Assert.False(File.Exists(Path.Combine(m_Folder, "fees.html")))
+
+            AnswerFileDialog(Path.Combine(m_Folder, "published.pdf"))
+            designer.mnuFilePublishPDF.PerformClick()
+            Assert.True(File.Exists(Path.Combine(m_Folder, "published.pdf")))
+            Assert.Contains("<tr><td>West</td><td>8</td></tr>", File.ReadAllText(Path.Combine(m_Folder, "published.html")))
+
+            designer.trvReport.SelectedNode = AllNodes(designer.trvReport.Nodes).First(Function(n) CType(n.Tag, Xml.XmlElement).Name = "ReportDataTable")
+            AnswerFileDialog(Path.Combine(m_Folder, "section.pdf"))
+            designer.mnuBuildSectionPDF.PerformClick()
+            Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(m_Folder, "section.pdf")), 0, 4))
+            Dim page As String = designer.Reporting.BuildPDF(designer.Reporting.ReportSections(1)).Objects.Single().HtmlText
+            Assert.Contains("<tr><td>North</td><td>15.5</td></tr>", page)
+            Assert.DoesNotContain("Harbour fees", page)
+        Finally
+            designer.Close()
+            designer.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function AllNodes(ByVal nodes As Windows.Forms.TreeNodeCollection) As IEnumerable(Of Windows.Forms.TreeNode)
+        Return nodes.Cast(Of Windows.Forms.TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    End Function
+
 End Class

@@ -402,6 +402,9 @@ Partial Public Class ReportDesignerForm
         mnuNewReportItem.Enabled = m_reportDocument IsNot Nothing
         mnuFileCloseDataSource.Enabled = m_dataSet IsNot Nothing
         ShowBuildLogToolStripMenuItem.Enabled = Reporting IsNot Nothing
+        mnuFileSavePDF.Enabled = Reporting IsNot Nothing
+        mnuFilePublishReport.Enabled = Reporting IsNot Nothing
+        mnuBuildSectionPDF.Enabled = Reporting IsNot Nothing AndAlso Reporting.ReportSections.Count > 0
         RefreshToolbars()
     End Sub
 
@@ -491,6 +494,32 @@ Partial Public Class ReportDesignerForm
         Using dialog As New SaveFileDialog()
             dialog.Filter = "HTML files (*.html)|*.html|All files (*.*)|*.*"
             If dialog.ShowDialog(Me) = DialogResult.OK Then IO.File.WriteAllText(dialog.FileName, If(DRSReportViewer.ReportText, ""))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Saves the built report as a PDF; publishing it also writes its HTML beside the PDF.
+    ''' </summary>
+    Private Sub OnSavePDFClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSavePDF.Click, mnuFilePublishPDF.Click
+        Using dialog As New SaveFileDialog()
+            dialog.Filter = "PDF files (*.pdf)|*.pdf|All files (*.*)|*.*"
+            If dialog.ShowDialog(Me) = DialogResult.OK Then Reporting.SavePDF(dialog.FileName, sender Is mnuFileSavePDF)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Saves the PDF of the built report's section that holds the chosen item (the first section
+    ''' when the chosen item is in none).
+    ''' </summary>
+    Private Sub OnBuildSectionPDFClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuBuildSectionPDF.Click
+        Dim element As Xml.XmlNode = SelectedElement
+        Do While element IsNot Nothing AndAlso Not (element.ParentNode IsNot Nothing AndAlso element.ParentNode.Name = "ReportSections")
+            element = element.ParentNode
+        Loop
+        Dim index As Integer = If(element Is Nothing, 0, element.ParentNode.SelectNodes("*").Cast(Of Xml.XmlNode)().ToList().IndexOf(element))
+        Using dialog As New SaveFileDialog()
+            dialog.Filter = "PDF files (*.pdf)|*.pdf|All files (*.*)|*.*"
+            If dialog.ShowDialog(Me) = DialogResult.OK Then IO.File.WriteAllBytes(dialog.FileName, Reporting.GetPDF(Reporting.ReportSections(index)))
         End Using
     End Sub
 

@@ -239,6 +239,30 @@ Partial Class ReportDesignerForm
         Me.mnuFileSaveHTML.Size = New System.Drawing.Size(200, 22)
         Me.mnuFileSaveHTML.Text = "Save HTML..."
         '
+        'mnuFileSavePDF
+        '
+        Me.mnuFileSavePDF = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileSavePDF.Name = "mnuFileSavePDF"
+        Me.mnuFileSavePDF.Size = New System.Drawing.Size(200, 22)
+        Me.mnuFileSavePDF.Text = "Save PDF..."
+        Me.mnuFile.DropDownItems.Insert(Me.mnuFile.DropDownItems.IndexOf(Me.mnuFileSaveHTML) + 1, Me.mnuFileSavePDF)
+        '
+        'mnuFilePublishReport
+        '
+        Me.mnuFilePublishReport = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFilePublishPDF = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFilePublishReport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFilePublishPDF})
+        Me.mnuFilePublishReport.Name = "mnuFilePublishReport"
+        Me.mnuFilePublishReport.Size = New System.Drawing.Size(200, 22)
+        Me.mnuFilePublishReport.Text = "Publish Report"
+        Me.mnuFile.DropDownItems.Insert(Me.mnuFile.DropDownItems.IndexOf(Me.mnuFileSavePDF) + 1, Me.mnuFilePublishReport)
+        '
+        'mnuFilePublishPDF
+        '
+        Me.mnuFilePublishPDF.Name = "mnuFilePublishPDF"
+        Me.mnuFilePublishPDF.Size = New System.Drawing.Size(200, 22)
+        Me.mnuFilePublishPDF.Text = "PDF..."
+        '
         'mnuFilePrintToolStripSeparator
         '
         Me.mnuFilePrintToolStripSeparator.Name = "mnuFilePrintToolStripSeparator"
@@ -339,6 +363,14 @@ Partial Class ReportDesignerForm
         Me.mnuBuild.Name = "mnuBuild"
         Me.mnuBuild.Size = New System.Drawing.Size(46, 20)
         Me.mnuBuild.Text = "&Build"
+        '
+        'mnuBuildSectionPDF
+        '
+        Me.mnuBuildSectionPDF = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBuildSectionPDF.Name = "mnuBuildSectionPDF"
+        Me.mnuBuildSectionPDF.Size = New System.Drawing.Size(200, 22)
+        Me.mnuBuildSectionPDF.Text = "Section PDF..."
+        Me.mnuBuild.DropDownItems.Insert(Me.mnuBuild.DropDownItems.IndexOf(Me.mnuBuildValidate) + 1, Me.mnuBuildSectionPDF)
         '
         'mnuBuildRun
         '

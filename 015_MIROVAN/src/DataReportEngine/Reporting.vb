@@ -1041,8 +1041,11 @@ Namespace DataReportEngine
 
 
         Public Function BuildPDF(base As ReportSectionBase) As HtmlToPdfDocument
-            Return Nothing
-
+            ' One section's document: the report's title over that section's own page.
+            Dim pdfDocument As New HtmlToPdfDocument()
+            pdfDocument.GlobalSettings.DocumentTitle = If(m_Report.Title, m_Report.Name)
+            pdfDocument.Objects.Add(GetSectionSettings(base))
+            Return pdfDocument
         End Function
 
         ''' <summary>
@@ -1087,7 +1090,7 @@ Namespace DataReportEngine
         End Function
 
         Public Function GetPDF(base As ReportSectionBase) As Byte()
-            Return Nothing
+            Return GetPDF(BuildPDF(base))
         End Function
 
         Public Function GetPDFPageCount(PDF As Byte()) As Integer
@@ -1109,12 +1112,16 @@ Namespace DataReportEngine
         End Function
 
         Private Function GetSectionSettings(base As ReportSectionBase) As ObjectSettings
-            Return Nothing
-
+            Dim settings As New ObjectSettings()
+            GetPDFSettings(settings, base)
+            Return settings
         End Function
 
+        ''' <summary>
+        ''' The section's page: its items built on the report's data, in the report's page.
+        ''' </summary>
         Private Sub GetPDFSettings(settings As ObjectSettings, base As ReportSectionBase)
-
+            settings.HtmlText = GetPage("<div class=""ReportSection"">" & Environment.NewLine & BuildItems(base) & "</div>" & Environment.NewLine, True)
         End Sub
 
 
@@ -1302,10 +1309,14 @@ Namespace DataReportEngine
         Public Function GetHTML(Optional full As Boolean = True) As String
             If Not m_IsBuilt Then Build()
             If Not full Then Return bodyHTML.ToString()
+            Return GetPage(bodyHTML.ToString(), full)
+        End Function
+
+        Private Function GetPage(body As String, full As Boolean) As String
             Return "<!DOCTYPE html>" & Environment.NewLine & "<html><head><meta charset=""utf-8""/><title>" &
                 System.Web.HttpUtility.HtmlEncode(If(m_Report.Title, m_Report.Name)) & "</title>" & Environment.NewLine &
                 "<style>" & GetCSS(full) & "</style></head>" & Environment.NewLine & GetBodyTag() & Environment.NewLine &
-                bodyHTML.ToString() & GetFooter() & "</body></html>"
+                body & GetFooter() & "</body></html>"
         End Function
 #End Region
 
