@@ -227,6 +227,33 @@ Public Class Issue48ReportDataTests
     End Sub
 
     ''' <summary>
+    ''' A gauge item's image, as the properties window's image panel shows it: the needle points at
+    ''' the gauge's value along the base arc (50 of 0 to 100 on a 270 degree arc from 135 degrees:
+    ''' straight up); a gauge without a size has none.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportProperties_ShowsAGaugeItemsImage()
+        Dim gauge As New ReportGaugeBase() With {.Size = New ReportDrawing.Size(100, 100), .MinValue = 0, .MaxValue = 100, .BaseArcStart = 135, .BaseArcSweep = 270,
+            .BaseArcRadius = 40, .BaseArcWidth = 2, .NeedleRadius = 35, .NeedleWidth = 3, .NeedleType = ReportGaugeBase.NeedleTypes.Thin, .NeedleColor2HTML = "#FF0000", .Content = "50"}
+        Dim source As String = Path.Combine(m_Folder, "gauge.xml")
+        Dim imaging As New ReportImaging() With {.ImageType = ReportImaging.ImageTypes.Gauge, .Gauge = gauge}
+        imaging.Serialize(source)
+        AppUI.ShowReportLicenseFile()
+        Dim form As ReportPropertiesForm = Windows.Forms.Application.OpenForms.OfType(Of ReportPropertiesForm)().Single()
+        Try
+            AnswerFileDialog(source)
+            form.btnOpen.PerformClick()
+            Dim image As System.Drawing.Bitmap = Assert.IsType(Of System.Drawing.Bitmap)(form.ImagePreview.Image)
+            Assert.Equal(New System.Drawing.Size(100, 100), image.Size)
+            Assert.Equal(System.Drawing.Color.Red.ToArgb(), image.GetPixel(50, 25).ToArgb())
+            Assert.NotEqual(System.Drawing.Color.Red.ToArgb(), image.GetPixel(75, 50).ToArgb())
+        Finally
+            form.Dispose()
+        End Try
+        Assert.Null(New ReportGaugeBase().GetImage())
+    End Sub
+
+    ''' <summary>
     ''' The image of a report imaging item, as the properties window previews it: its embedded
     ''' Base64 picture, its QR code, its picture file; none for a missing file.
     ''' </summary>

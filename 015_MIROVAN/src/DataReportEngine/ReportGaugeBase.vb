@@ -1276,12 +1276,93 @@ Public Class ReportGaugeBase
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' Draws the gauge in its Size around its Center (the middle when none is set): the ranges and
+    ''' the base arc, the major and minor scale lines with the numbers of the major ones, the needle
+    ''' at the gauge's Value and the captions. Values run from MinValue to MaxValue along the base
+    ''' arc's sweep. A gauge without a size has no image.
+    ''' </summary>
     Public Function GetImage() As System.Drawing.Image
 
         Dim _bmp As Bitmap = Nothing
-
+        If Size Is Nothing OrElse Size.Width <= 0 OrElse Size.Height <= 0 Then Return _bmp
+        _bmp = New Bitmap(Size.Width, Size.Height)
+        Dim cx As Single = If(Center Is Nothing, Size.Width / 2.0F, Center.X)
+        Dim cy As Single = If(Center Is Nothing, Size.Height / 2.0F, Center.Y)
+        Dim angle As Func(Of Single, Single) = Function(v) BaseArcStart + If(MaxValue = MinValue, 0, (v - MinValue) / (MaxValue - MinValue) * BaseArcSweep)
+        Dim onCircle As Func(Of Single, Single, PointF) = Function(a, r) New PointF(cx + r * CSng(Math.Cos(a * Math.PI / 180)), cy + r * CSng(Math.Sin(a * Math.PI / 180)))
+        Using g As Graphics = Graphics.FromImage(_bmp)
+            g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+            g.Clear(GaugeColor(Colour, HTMLBackColor, Color.White))
+            If Ranges IsNot Nothing Then
+                For Each range As GaugeRange In Ranges
+                    If Not range.Enabled OrElse range.OuterRadius <= 0 Then Continue For
+                    Dim start As Single = angle(range.StartValue), sweep As Single = angle(range.EndValue) - angle(range.StartValue)
+                    Using path As New Drawing2D.GraphicsPath(), brush As New SolidBrush(GaugeColor(range.Color, range.HTMLColor, Color.LightGray))
+                        path.AddArc(cx - range.OuterRadius, cy - range.OuterRadius, 2 * range.OuterRadius, 2 * range.OuterRadius, start, sweep)
+                        If range.InnerRadius > 0 Then path.AddArc(cx - range.InnerRadius, cy - range.InnerRadius, 2 * range.InnerRadius, 2 * range.InnerRadius, start + sweep, -sweep) Else path.AddLine(onCircle(start + sweep, range.OuterRadius), New PointF(cx, cy))
+                        path.CloseFigure()
+                        g.FillPath(brush, path)
+                    End Using
+                Next
+            End If
+            If BaseArcRadius > 0 AndAlso BaseArcWidth > 0 Then
+                Using pen As New Pen(GaugeColor(BaseArcColor, BaseArcColorHTML, Color.Gray), BaseArcWidth)
+                    g.DrawArc(pen, cx - BaseArcRadius, cy - BaseArcRadius, 2 * BaseArcRadius, 2 * BaseArcRadius, BaseArcStart, BaseArcSweep)
+                End Using
+            End If
+            If ScaleLinesMajorStepValue > 0 AndAlso MaxValue > MinValue Then
+                Using major As New Pen(GaugeColor(ScaleLinesMajorColor, ScaleLinesMajorColorHTML, Color.Black), Math.Max(1, ScaleLinesMajorWidth)),
+                      minor As New Pen(GaugeColor(ScaleLinesMinorColor, ScaleLinesMinorColorHTML, Color.Gray), Math.Max(1, ScaleLinesMinorWidth)),
+                      numbers As New SolidBrush(GaugeColor(ScaleNumbersColor, ScaleNumbersColorHTML, Color.Black)),
+                      font As Drawing.Font = New Drawing.Font(FontFamily.GenericSansSerif, 8)
+                    Dim value As Single = MinValue
+                    Do While value <= MaxValue + ScaleLinesMajorStepValue / 1000
+                        Dim a As Single = angle(value)
+                        If ScaleLinesMajorOuterRadius > 0 Then g.DrawLine(major, onCircle(a, ScaleLinesMajorInnerRadius), onCircle(a, ScaleLinesMajorOuterRadius))
+                        If ScaleNumbersRadius > 0 Then
+                            Dim text As String = value.ToString(If(String.IsNullOrEmpty(ScaleNumbersFormat), "0", ScaleNumbersFormat))
+                            Dim at As PointF = onCircle(a, ScaleNumbersRadius), measure As SizeF = g.MeasureString(text, font)
+                            g.DrawString(text, font, numbers, at.X - measure.Width / 2, at.Y - measure.Height / 2)
+                        End If
+                        For line As Integer = 1 To ScaleLinesMinorNumOf
+                            Dim minorValue As Single = value + line * ScaleLinesMajorStepValue / (ScaleLinesMinorNumOf + 1)
+                            If minorValue < MaxValue AndAlso ScaleLinesMinorOuterRadius > 0 Then g.DrawLine(minor, onCircle(angle(minorValue), ScaleLinesMinorInnerRadius), onCircle(angle(minorValue), ScaleLinesMinorOuterRadius))
+                        Next
+                        value += ScaleLinesMajorStepValue
+                    Loop
+                End Using
+            End If
+            Dim needleValue As Single
+            If NeedleRadius > 0 AndAlso Single.TryParse(Content, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, needleValue) Then
+                needleValue = Math.Min(MaxValue, Math.Max(MinValue, needleValue))
+                Dim needleColor As Color = GaugeColor(NeedleColor2, NeedleColor2HTML, Color.FromName(NeedleColor1.ToString()))
+                Using pen As New Pen(needleColor, Math.Max(1, If(NeedleType = NeedleTypes.Thick, NeedleWidth * 2, NeedleWidth))), hub As New SolidBrush(needleColor)
+                    g.DrawLine(pen, New PointF(cx, cy), onCircle(angle(needleValue), NeedleRadius))
+                    g.FillEllipse(hub, cx - pen.Width, cy - pen.Width, 2 * pen.Width, 2 * pen.Width)
+                End Using
+            End If
+            If Captions IsNot Nothing Then
+                For Each caption As GaugeCaption In Captions
+                    If String.IsNullOrEmpty(caption.Text) Then Continue For
+                    Using brush As New SolidBrush(GaugeColor(caption.Color, caption.HTMLColor, Color.Black)), font As Drawing.Font = If(caption.Font Is Nothing, New Drawing.Font(FontFamily.GenericSansSerif, 8), CType(caption.Font.Clone(), Drawing.Font))
+                        g.DrawString(caption.Text, font, brush, caption.Left, caption.Top)
+                    End Using
+                Next
+            End If
+        End Using
         Return _bmp
 
+    End Function
+
+    ''' <summary>
+    ''' A colour of the gauge: the colour set in the grid, else the text form that its file keeps,
+    ''' else the given one.
+    ''' </summary>
+    Private Shared Function GaugeColor(ByVal value As Color, ByVal html As String, ByVal fallback As Color) As Color
+        If Not value.IsEmpty Then Return value
+        If Not String.IsNullOrEmpty(html) Then Return ColorTranslator.FromHtml(html)
+        Return fallback
     End Function
 
     Public Function GetBase64() As String
