@@ -193,6 +193,67 @@ Public Class Issue48ReportDataTests
     End Sub
 
     ''' <summary>
+    ''' Report properties on an image item: a picture item saved to a file opens in the window with
+    ''' its image in the preview, and an edited picture is saved back.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportProperties_OpensEditsAndSavesAnImageItem()
+        Dim png As Func(Of Integer, String) =
+            Function(width)
+                Using bitmap As New System.Drawing.Bitmap(width, 2), stream As New MemoryStream()
+                    bitmap.Save(stream, System.Drawing.Imaging.ImageFormat.Png)
+                    Return Convert.ToBase64String(stream.ToArray())
+                End Using
+            End Function
+        Dim source As String = Path.Combine(m_Folder, "logo.xml")
+        Dim imaging As New ReportImaging() With {.ImageType = ReportImaging.ImageTypes.Base64, .Base64 = png(3)}
+        imaging.Serialize(source)
+        AppUI.ShowReportLicenseFile()
+        Dim form As ReportPropertiesForm = Windows.Forms.Application.OpenForms.OfType(Of ReportPropertiesForm)().Single()
+        Try
+            AnswerFileDialog(source)
+            form.btnOpen.PerformClick()
+            Dim item As ReportImaging = Assert.IsType(Of ReportImaging)(form.ReportItem)
+            Assert.Equal(3, form.ImagePreview.Image.Width)
+
+            item.Base64 = png(7)
+            AnswerFileDialog(Path.Combine(m_Folder, "logo2.xml"))
+            form.btnSave.PerformClick()
+            Dim saved = CType(New ReportImaging().Deserialize(File.ReadAllText(Path.Combine(m_Folder, "logo2.xml"))), ReportImaging)
+            Assert.Equal(7, saved.GetImage().Width)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A gauge item's image, as the properties window's image panel shows it: the needle points at
+    ''' the gauge's value along the base arc (50 of 0 to 100 on a 270 degree arc from 135 degrees:
+    ''' straight up); a gauge without a size has none.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportProperties_ShowsAGaugeItemsImage()
+        Dim gauge As New ReportGaugeBase() With {.Size = New ReportDrawing.Size(100, 100), .MinValue = 0, .MaxValue = 100, .BaseArcStart = 135, .BaseArcSweep = 270,
+            .BaseArcRadius = 40, .BaseArcWidth = 2, .NeedleRadius = 35, .NeedleWidth = 3, .NeedleType = ReportGaugeBase.NeedleTypes.Thin, .NeedleColor2HTML = "#FF0000", .Content = "50"}
+        Dim source As String = Path.Combine(m_Folder, "gauge.xml")
+        Dim imaging As New ReportImaging() With {.ImageType = ReportImaging.ImageTypes.Gauge, .Gauge = gauge}
+        imaging.Serialize(source)
+        AppUI.ShowReportLicenseFile()
+        Dim form As ReportPropertiesForm = Windows.Forms.Application.OpenForms.OfType(Of ReportPropertiesForm)().Single()
+        Try
+            AnswerFileDialog(source)
+            form.btnOpen.PerformClick()
+            Dim image As System.Drawing.Bitmap = Assert.IsType(Of System.Drawing.Bitmap)(form.ImagePreview.Image)
+            Assert.Equal(New System.Drawing.Size(100, 100), image.Size)
+            Assert.Equal(System.Drawing.Color.Red.ToArgb(), image.GetPixel(50, 25).ToArgb())
+            Assert.NotEqual(System.Drawing.Color.Red.ToArgb(), image.GetPixel(75, 50).ToArgb())
+        Finally
+            form.Dispose()
+        End Try
+        Assert.Null(New ReportGaugeBase().GetImage())
+    End Sub
+
+    ''' <summary>
     ''' The image of a report imaging item, as the properties window previews it: its embedded
     ''' Base64 picture, its QR code, its picture file; none for a missing file.
     ''' </summary>
@@ -217,5 +278,50 @@ Public Class Issue48ReportDataTests
         imaging.ContentFile.URI = Path.Combine(m_Folder, "nosuch.png")
         Assert.Null(ReportImaging.GetImage(imaging))
     End Sub
+
+    ''' <summary>
+    ''' HTML to PDF from the designer: before a build the PDF commands are off; after Build, Save
+    ''' PDF writes the report's PDF, Publish Report > PDF writes it with its HTML, and Build >
+    ''' Section PDF writes the PDF of the chosen item's section alone.
+    ''' </summary>
+    <Fact>
+    Public Sub Designer_SavesPublishesAndBuildsSectionPDFs()
+        Dim csv As String = WriteFile("fees.csv", "Port,Fee" & vbLf & "North,15.5" & vbLf & "West,8" & vbLf)
+        AppUI.ShowReportDesigner()
+        Dim designer As ReportDesignerForm = AppUI.ReportDesigner
+        Try
+            designer.NewFile("<Reporting><Report><Name>Fees</Name><DataFile>" & csv & "</DataFile><DataType>CSV_WithHeader</DataType></Report><ReportSections>" &
+                "<ReportSection><ReportItems><ReportParagraph><Content>Harbour fees</Content></ReportParagraph></ReportItems></ReportSection>" &
+                "<ReportSection><ReportItems><ReportDataTable><TableName>fees</TableName></ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>")
+            Assert.False(designer.mnuFileSavePDF.Enabled)
+            designer.ExecuteToolStripButton.PerformClick()
+            Assert.True(designer.mnuFileSavePDF.Enabled)
+
+            AnswerFileDialog(Path.Combine(m_Folder, "fees.pdf"))
+            designer.mnuFileSavePDF.PerformClick()
+            Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(m_Folder, "fees.pdf")), 0, 4))
+            Assert.False(File.Exists(Path.Combine(m_Folder, "fees.html")))
+
+            AnswerFileDialog(Path.Combine(m_Folder, "published.pdf"))
+            designer.mnuFilePublishPDF.PerformClick()
+            Assert.True(File.Exists(Path.Combine(m_Folder, "published.pdf")))
+            Assert.Contains("<tr><td>West</td><td>8</td></tr>", File.ReadAllText(Path.Combine(m_Folder, "published.html")))
+
+            designer.trvReport.SelectedNode = AllNodes(designer.trvReport.Nodes).First(Function(n) CType(n.Tag, Xml.XmlElement).Name = "ReportDataTable")
+            AnswerFileDialog(Path.Combine(m_Folder, "section.pdf"))
+            designer.mnuBuildSectionPDF.PerformClick()
+            Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(m_Folder, "section.pdf")), 0, 4))
+            Dim page As String = designer.Reporting.BuildPDF(designer.Reporting.ReportSections(1)).Objects.Single().HtmlText
+            Assert.Contains("<tr><td>North</td><td>15.5</td></tr>", page)
+            Assert.DoesNotContain("Harbour fees", page)
+        Finally
+            designer.Close()
+            designer.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function AllNodes(ByVal nodes As Windows.Forms.TreeNodeCollection) As IEnumerable(Of Windows.Forms.TreeNode)
+        Return nodes.Cast(Of Windows.Forms.TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    End Function
 
 End Class
