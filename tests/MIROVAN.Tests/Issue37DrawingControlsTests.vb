@@ -171,7 +171,7 @@ Public Class Issue37DrawingControlsTests
             bar.PreviousNode()
             Assert.Equal("Ink", tree.SelectedNode.Nodes(0).Text)
             bar.RootNode()
-            Assert.Same(MIROVAN.LinqExtensions.XPathFoundation.LinkedNode(document.SelectSingleNode("/orders/order[2]")), tree.SelectedNode)
+            Assert.Same(MIROVAN.LinqExtensions.XPathFoundation.LinkedNode(document.SelectSingleNode("/orders")), tree.SelectedNode)
         End Using
     End Sub
 

@@ -317,25 +317,19 @@ Public Class XPathNavBar
 #End Region
 
     ''' <summary>
-    ''' Steps to the parent of the selection. A top-level selection goes to the first top-level
-    ''' node, and no selection goes to the first node if there is one.
+    ''' Goes to the root: the top-level node above the selection, or the first node if there is
+    ''' no selection.
     ''' </summary>
     Public Sub RootNode()
         Dim dir As TreeNode
 
         If m_XmlTreeView IsNot Nothing Then
             If m_XmlTreeView.SelectedNode IsNot Nothing Then
-                If m_XmlTreeView.SelectedNode.Parent Is Nothing Then
-                    dir = m_XmlTreeView.Nodes.Item(0)
-                Else
-                    dir = m_XmlTreeView.SelectedNode.Parent
-                End If
-
-                If dir Is Nothing Then
-                    Exit Sub
-                Else
-                    m_XmlTreeView.SelectedNode = dir
-                End If
+                dir = m_XmlTreeView.SelectedNode
+                Do While dir.Parent IsNot Nothing
+                    dir = dir.Parent
+                Loop
+                m_XmlTreeView.SelectedNode = dir
 
             Else
                 If m_XmlTreeView.Nodes.Count > 0 Then
