@@ -142,7 +142,13 @@ Partial Friend Class LicenseForm
   Private Sub GenerateLicenseKey_Click(ByVal sender As Object, ByVal e As System.EventArgs)
   End Sub
 
-  Private Sub cmdLicense_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdLicense_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicense.Click
+    ' Without a licence the way to one is the licence request; the list then shows the licence
+    ' as it stands.
+    Using request As New MIROVAN.UtilityLibrary.frmLicenseRequest()
+      request.ShowDialog(Me)
+    End Using
+    RefreshLicenseList()
   End Sub
 
   Private Sub cmdSendLicense_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSendLicense.Click
