@@ -24,25 +24,34 @@ End Namespace
 Namespace Global.LicensingModel
     ''' <summary>
     ''' Connection helpers that 007's ServerConnectionSource reaches through the licensing system's
-    ''' provider class. Plain stand-ins: the check reads the control's connection string, the form
-    ''' edits the options in a property grid. They grant no licence.
+    ''' provider class. Plain stand-ins: the check opens the control's connection, the form edits
+    ''' the options in a property grid. They grant no licence.
     ''' </summary>
     Partial Public Class DataStoreLicenseProvider
 
         ''' <summary>
-        ''' True when the connection control holds a connection string; with showMessage the result
-        ''' is shown to the user.
+        ''' Opens the connection that the connection control's string describes, through the Firebird
+        ''' provider registered on this machine (the provider of its caller, 007's Firebird
+        ''' ServerConnectionSource), and closes it again: True when it opened; with showMessage the
+        ''' outcome, or the reason it failed, is shown to the user.
         ''' </summary>
         Public Shared Function ValidateConnectionProperties(ByVal connectionControl As Object, ByVal showMessage As Boolean) As Boolean
-            Dim connectionString As Object = Nothing
-            Dim prop = connectionControl?.GetType().GetProperty("ConnectionString")
-            If prop IsNot Nothing Then connectionString = prop.GetValue(connectionControl, Nothing)
-            Dim valid As Boolean = Not String.IsNullOrEmpty(TryCast(connectionString, String))
+            Dim failure As Exception = Nothing
+            Try
+                Dim prop = connectionControl?.GetType().GetProperty("ConnectionString")
+                Dim connectionString As String = If(prop Is Nothing, Nothing, CStr(prop.GetValue(connectionControl, Nothing)))
+                Using connection As System.Data.Common.DbConnection = System.Data.Common.DbProviderFactories.GetFactory("FirebirdSql.Data.FirebirdClient").CreateConnection()
+                    connection.ConnectionString = connectionString
+                    connection.Open()
+                End Using
+            Catch ex As Exception
+                failure = ex
+            End Try
             If showMessage Then
-                MessageBox.Show(If(valid, "Test Connection Succeeded", "Test Connection Failed"), "Test Connection",
-                                MessageBoxButtons.OK, If(valid, MessageBoxIcon.Information, MessageBoxIcon.Warning))
+                MessageBox.Show(If(failure Is Nothing, "Test Connection Succeeded", "Test Connection Failed" & Environment.NewLine & failure.Message), "Test Connection",
+                                MessageBoxButtons.OK, If(failure Is Nothing, MessageBoxIcon.Information, MessageBoxIcon.Warning))
             End If
-            Return valid
+            Return failure Is Nothing
         End Function
 
         ''' <summary>

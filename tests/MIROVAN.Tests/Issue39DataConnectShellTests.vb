@@ -240,8 +240,6 @@ Public Class Issue39DataConnectShellTests
             server.ConnectionString = "Host=127.0.0.1;Port=3050;Database=sales;User=SYSDBA;Password=pw"
             Assert.Equal("sales@127.0.0.1", server.GetConnectionDescription())
             Assert.Equal("DataSource=127.0.0.1;Port=3050;Database=sales;User=SYSDBA;Password=pw", server.ConnectionString)
-            ' Reading IsValid runs the check without a message box that would wait on the user.
-            Assert.True(server.IsValid)
 
             sql.ConnectionString = "Data Source=127.0.0.1,1;Initial Catalog=sales;User ID=sa;Password=pw;Connect Timeout=2"
             Assert.True(sql.Controls.Count > 0)

@@ -89,9 +89,9 @@ Partial Friend Class ServerConnectionSource
     <System.ComponentModel.Browsable(False)> _
     Public Overrides ReadOnly Property IsValid() As Boolean
         Get
-            ' Each read runs the connection check without a message, so reading it never waits on
-            ' the user.
-            Return LicensingModel.DataStoreLicenseProvider.ValidateConnectionProperties(Me, False)
+            ' Each read runs a full connection test. Browsable(False) keeps the property grid from
+            ' showing it and triggering that test.
+            Return TestConnection()
         End Get
     End Property
 
