@@ -213,6 +213,28 @@ Namespace MIROVAN.DataConnect
     ' DataConnectionBase.
     _ConnectionString = DataConnection.ConnectionString
 
+    ' Server, database and user as the connection string names them (a file source: its folder
+    ' and file name); an empty string names none.
+    _ServerName = Nothing
+    _Database = Nothing
+    _UserID = Nothing
+    If String.IsNullOrEmpty(_ConnectionString) Then Exit Sub
+    Dim source As New MIROVAN.DataEngine.Core.DataSource(CType(CInt(_DataSourceType), MIROVAN.DataEngine.Core.DataSourceTypes), _ConnectionString)
+    _ServerName = source.Location
+    _Database = source.Name
+    If source.IsDataBase Then
+      Dim builder As New System.Data.Common.DbConnectionStringBuilder()
+      Dim value As Object = Nothing
+      Try
+        builder.ConnectionString = _ConnectionString
+        For Each key As String In New String() {"User ID", "Uid", "Username", "User Name", "User"}
+          If builder.TryGetValue(key, value) Then _UserID = Convert.ToString(value) : Exit For
+        Next
+      Catch ex As ArgumentException
+        ' A string that is no list of keys names no user.
+      End Try
+    End If
+
   End Sub
 
   Public Sub TestConnection()
@@ -251,9 +273,10 @@ Namespace MIROVAN.DataConnect
     Dim dataConnectionForm As DataConnectionForm
 
     If DataConnection Is Nothing Then
-      ' On this path only DisableExtendedProviders reaches the form; DataSourceType and
-      ' ConnectionString are not passed.
+      ' The form starts on the type and connection string the caller set on this dialog.
       dataConnectionForm = New DataConnectionForm(DisableExtendedProviders)
+      dataConnectionForm.SelectedDataSourceType = _DataSourceType
+      dataConnectionForm.ConnectionString = _ConnectionString
     Else
       dataConnectionForm = New DataConnectionForm(DataConnection)
     End If
