@@ -254,6 +254,64 @@ Public Class Issue47DesignerEditorsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The designer's item editors: New Report Item > Calendar adds a calendar whose date is picked
+    ''' in the date editor; Tools > Text Editor edits a paragraph's content (a section is refused);
+    ''' Edit Report Item on a data table picks its table from the open data; the build uses them.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemEditors_EditTheChosenItemsValues()
+        Dim data As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".xml")
+        File.WriteAllText(data, "<Sales><Orders><Id>1</Id><Amount>10</Amount></Orders><Regions><Name>North-77</Name></Regions></Sales>")
+        Dim designer = OpenDesigner()
+        Try
+            designer.NewFile("<Reporting><Report><Name>R</Name></Report><ReportSections><ReportSection><Name>S</Name><ReportItems><ReportParagraph><Name>P</Name><Content>Old</Content></ReportParagraph><ReportDataTable><Name>T</Name></ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>")
+            designer.trvReport.SelectedNode = designer.trvReport.Nodes(0).Nodes(1)
+            designer.ToolsItemTextEditor.PerformClick()
+            Assert.Equal("Select a paragraph to edit its text.", designer.ToolStripStatus.Text)
+
+            Using OnWindow("InsertDateForm", Sub(f)
+                                                 DirectCast(f, MIROVAN.ContentEditor.InsertDateForm).SelectedDate = New Date(2024, 3, 15).ToString()
+                                                 DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                             End Sub)
+                designer.NewReportCalendarToolStripMenuItem.PerformClick()
+            End Using
+            Dim saved As New Xml.XmlDocument()
+            saved.LoadXml(designer.XmlReport.Text)
+            Assert.Equal("2024-03-15", saved.SelectSingleNode("//ReportCalendar/SelectedDate/Value").InnerText)
+
+            Dim section As TreeNode = designer.trvReport.Nodes(0).Nodes(1)
+            designer.trvReport.SelectedNode = section.Nodes(0)
+            Using OnWindow("InsertContentForm", Sub(f)
+                                                    DirectCast(f, MIROVAN.ContentEditor.InsertContentForm).Content.Text = "Edited text"
+                                                    DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                                End Sub)
+                designer.ToolsItemTextEditor.PerformClick()
+            End Using
+            Assert.Contains("<Content>Edited text</Content>", designer.XmlReport.Text)
+
+            designer.trvReport.SelectedNode = designer.trvReport.Nodes(0).Nodes(1).Nodes(1)
+            designer.mnuEditReportItem.PerformClick()
+            Assert.Equal("Open a data source to pick the data table's table from.", designer.ToolStripStatus.Text)
+            designer.OpenDataSource(data)
+            Using OnWindow("InsertFieldForm", Sub(f)
+                                                  Dim list = f.Controls.Find("lsvItems", True).OfType(Of ListView)().First()
+                                                  list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Regions").Selected = True
+                                                  DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                              End Sub)
+                designer.mnuEditReportItem.PerformClick()
+            End Using
+            Assert.Contains("<TableName>Regions</TableName>", designer.XmlReport.Text)
+
+            designer.mnuBuildRun.PerformClick()
+            Assert.Contains("Edited text", designer.DRSReportViewer.ReportText)
+            Assert.Contains("North-77", designer.DRSReportViewer.ReportText)
+        Finally
+            CloseDesigner()
+            File.Delete(data)
+        End Try
+    End Sub
+
     Private Shared Sub AnswerSaveDialog(ByVal fileName As String)
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,

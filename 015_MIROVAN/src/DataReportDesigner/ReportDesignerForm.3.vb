@@ -260,7 +260,21 @@ Partial Public Class ReportDesignerForm
     Private Sub OnTextSelectMenuClick(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub OnCalendaringButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    ''' <summary>
+    ''' New Report Item > Calendar (and Edit Report Item on a calendar): the chosen calendar, or a
+    ''' new one under the chosen section, gets the date picked in the date editor as its selected
+    ''' and visible date.
+    ''' </summary>
+    Private Sub OnCalendaringButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles NewReportCalendarButton.Click, NewReportCalendarToolStripMenuItem.Click
+        Dim item As Xml.XmlElement = EditedItem(sender, "ReportCalendar")
+        If item Is Nothing Then Exit Sub
+        Using editor As New MIROVAN.ContentEditor.InsertDateForm()
+            If editor.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Dim picked As String = Date.Parse(editor.SelectedDate).ToString("yyyy-MM-dd")
+            SetItemValue(item, "SelectedDate/Value", picked)
+            SetItemValue(item, "VisibleDate/Value", picked)
+        End Using
+        ReportDocumentChanged(item)
     End Sub
 
     Private Sub OnCalendaringSelectMenuClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -269,10 +283,47 @@ Partial Public Class ReportDesignerForm
     Private Sub OnBarCodeButtonClick(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub OnImageButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    ''' <summary>
+    ''' New Report Item > Image (and Edit Report Item on an image): the image file picked is shown
+    ''' in the image properties editor; on OK it is embedded in the chosen or new image as its Base64.
+    ''' </summary>
+    Private Sub OnImageButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles NewReportImageButton.Click, NewImageToolStripMenuItem.Click
+        Dim item As Xml.XmlElement = EditedItem(sender, "ReportImage")
+        If item Is Nothing Then Exit Sub
+        Dim fileName As String
+        Using dialog As New OpenFileDialog()
+            dialog.Filter = "Images (*.png;*.jpg;*.gif;*.bmp)|*.png;*.jpg;*.jpeg;*.gif;*.bmp|All files (*.*)|*.*"
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            fileName = dialog.FileName
+        End Using
+        Dim bytes As Byte() = IO.File.ReadAllBytes(fileName)
+        Using image As Image = Image.FromStream(New IO.MemoryStream(bytes)), editor As New MIROVAN.ContentEditor.ImagePropertiesForm()
+            editor.Image = image
+            If editor.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        End Using
+        SetItemValue(item, "ImageType", "Base64")
+        SetItemValue(item, "Base64", Convert.ToBase64String(bytes))
+        ReportDocumentChanged(item)
     End Sub
 
+    ''' <summary>
+    ''' Edit Report Item on a data table: its table is picked in the field editor from the tables
+    ''' of the open data source.
+    ''' </summary>
     Private Sub OnTableButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+        Dim item As Xml.XmlElement = SelectedElement
+        If m_dataSet Is Nothing Then
+            ToolStripStatus.Text = "Open a data source to pick the data table's table from."
+            Exit Sub
+        End If
+        Using editor As New MIROVAN.ContentEditor.InsertFieldForm()
+            editor.FieldType = MIROVAN.ContentEditor.InsertFieldForm.FieldTypes.Data
+            editor.Fields = m_dataSet.Tables.Cast(Of DataTable)().Select(Function(t) CObj(t.TableName)).ToList()
+            editor.LoadData()
+            If editor.ShowDialog(Me) <> DialogResult.OK OrElse String.IsNullOrEmpty(editor.SelectedField) Then Exit Sub
+            SetItemValue(item, "TableName", editor.SelectedField)
+        End Using
+        ReportDocumentChanged(item)
     End Sub
 
     Private Sub EditCalendaring(ByVal editorService As IWindowsFormsEditorService, ByRef calendaring As ReportCalendaring, ByRef result As DialogResult)
@@ -299,7 +350,58 @@ Partial Public Class ReportDesignerForm
     Private Sub EditCustomShape(ByVal editorService As IWindowsFormsEditorService, ByRef text As String, ByRef result As DialogResult)
     End Sub
 
-    Private Sub OnTextEditorButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    ''' <summary>
+    ''' Tools > Text Editor (and Edit Report Item on a paragraph): the chosen item's content in the
+    ''' content editor; on OK the edited text is its content.
+    ''' </summary>
+    Private Sub OnTextEditorButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemTextEditor.Click
+        Dim item As Xml.XmlElement = SelectedElement
+        If item Is Nothing OrElse TypeDescriptor.GetProperties(New ReportItemProperties(item)).Find("Content", False) Is Nothing Then
+            ToolStripStatus.Text = "Select a paragraph to edit its text."
+            Exit Sub
+        End If
+        Using editor As New MIROVAN.ContentEditor.InsertContentForm(If(item("Content")?.InnerText, ""))
+            If editor.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            SetItemValue(item, "Content", editor.Content.Text)
+        End Using
+        ReportDocumentChanged(item)
+    End Sub
+
+    ''' <summary>
+    ''' Edit > Edit Report Item (tree: Edit): opens the editor for the chosen item's kind.
+    ''' </summary>
+    Private Sub OnEditReportItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditReportItem.Click, EditTreeContextMenuItem.Click
+        Select Case If(SelectedElement Is Nothing, "", SelectedElement.Name)
+            Case "ReportParagraph" : OnTextEditorButtonClick(sender, e)
+            Case "ReportCalendar" : OnCalendaringButtonClick(sender, e)
+            Case "ReportDataTable" : OnTableButtonClick(sender, e)
+            Case "ReportImage" : OnImageButtonClick(sender, e)
+            Case Else : ToolStripStatus.Text = "The chosen item has no editor: set its values in the item properties."
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The item an editor works on: the chosen item when it is of the kind (or when the editor was
+    ''' opened by Edit Report Item), else a new one of the kind added as its New menu item does.
+    ''' </summary>
+    Private Function EditedItem(ByVal sender As Object, ByVal kind As String) As Xml.XmlElement
+        If m_reportDocument Is Nothing Then Return Nothing
+        If sender Is mnuEditReportItem OrElse sender Is EditTreeContextMenuItem Then Return SelectedElement
+        OnNewReportItemClick(sender, EventArgs.Empty)
+        Return If(SelectedElement IsNot Nothing AndAlso SelectedElement.Name = kind, SelectedElement, Nothing)
+    End Function
+
+    ''' <summary>
+    ''' Writes a value of an item at its path of child elements, creating those that are missing.
+    ''' </summary>
+    Private Sub SetItemValue(ByVal item As Xml.XmlElement, ByVal path As String, ByVal value As String)
+        Dim element As Xml.XmlElement = item
+        For Each name As String In path.Split("/"c)
+            Dim child As Xml.XmlElement = element(name)
+            If child Is Nothing Then child = CType(element.AppendChild(m_reportDocument.CreateElement(name)), Xml.XmlElement)
+            element = child
+        Next
+        element.InnerText = value
     End Sub
 
     Private Sub EditText(ByVal editorService As IWindowsFormsEditorService, ByRef text As String, ByRef result As DialogResult)
@@ -702,7 +804,7 @@ Partial Public Class ReportDesignerForm
     ''' <summary>
     ''' Adds a new report item of the kind the menu item names under the selected item.
     ''' </summary>
-    Private Sub OnNewReportItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles NewReportSectionToolStripMenuItem.Click, NewReportSectionButton.Click, NewReportGroupToolStripMenuItem.Click, NewReportGroupButton.Click, NewReportParagraphToolStripMenuItem.Click, NewReportParagraphButton.Click, NewReportDataTableToolStripMenuItem.Click, NewReportDataTableButton.Click, NewReportChartToolStripMenuItem.Click, NewReportChartButton.Click, NewQueryToolStripMenuItem.Click, NewReportQueryButton.Click, NewConstantToolStripMenuItem.Click, NewReportConstantButton.Click, NewImageToolStripMenuItem.Click, NewReportImageButton.Click, NewRuleToolStripMenuItem.Click, NewReportRuleButton.Click, NewSubReportToolStripMenuItem.Click, NewSubReportButton.Click
+    Private Sub OnNewReportItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles NewReportSectionToolStripMenuItem.Click, NewReportSectionButton.Click, NewReportGroupToolStripMenuItem.Click, NewReportGroupButton.Click, NewReportParagraphToolStripMenuItem.Click, NewReportParagraphButton.Click, NewReportDataTableToolStripMenuItem.Click, NewReportDataTableButton.Click, NewReportChartToolStripMenuItem.Click, NewReportChartButton.Click, NewQueryToolStripMenuItem.Click, NewReportQueryButton.Click, NewConstantToolStripMenuItem.Click, NewReportConstantButton.Click, NewRuleToolStripMenuItem.Click, NewReportRuleButton.Click, NewSubReportToolStripMenuItem.Click, NewSubReportButton.Click
         If m_reportDocument Is Nothing Then Exit Sub
         ' The element is named after the engine's class of the item (a rule is a ReportCondition).
         Dim kind As String = "Report" & CType(sender, ToolStripItem).Text.Replace(" ", "").Replace("Rule", "Condition")

@@ -108,6 +108,11 @@ Partial Class ReportDesignerForm
         Me.MoveUpTreeContextMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.MoveDownTreeContextMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.MoveTreeContextMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditReportItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EditTreeContextMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NewReportCalendarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NewReportCalendarButton = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsItemTextEditor = New System.Windows.Forms.ToolStripMenuItem()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
         Me.SplitContainer2 = New System.Windows.Forms.SplitContainer()
         Me.SplitContainer3 = New System.Windows.Forms.SplitContainer()
@@ -277,14 +282,14 @@ Partial Class ReportDesignerForm
         '
         'mnuEdit
         '
-        Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNewReportItem, Me.ToolStripSeparator14, Me.mnuCutToolStripMenuItem, Me.mnuCopyToolStripMenuItem, Me.mnuPasteToolStripMenuItem, Me.mnuDeleteReportItem, Me.ToolStripSeparator10, Me.mnuMoveUpToolStripMenuItem, Me.mnuMoveDownToolStripMenuItem, Me.mnuEditMoveToolStripMenuItem})
+        Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNewReportItem, Me.mnuEditReportItem, Me.ToolStripSeparator14, Me.mnuCutToolStripMenuItem, Me.mnuCopyToolStripMenuItem, Me.mnuPasteToolStripMenuItem, Me.mnuDeleteReportItem, Me.ToolStripSeparator10, Me.mnuMoveUpToolStripMenuItem, Me.mnuMoveDownToolStripMenuItem, Me.mnuEditMoveToolStripMenuItem})
         Me.mnuEdit.Name = "mnuEdit"
         Me.mnuEdit.Size = New System.Drawing.Size(46, 20)
         Me.mnuEdit.Text = "&Edit"
         '
         'mnuNewReportItem
         '
-        Me.mnuNewReportItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewReportSectionToolStripMenuItem, Me.NewReportGroupToolStripMenuItem, Me.NewReportParagraphToolStripMenuItem, Me.NewReportDataTableToolStripMenuItem, Me.NewReportChartToolStripMenuItem, Me.NewQueryToolStripMenuItem, Me.NewConstantToolStripMenuItem, Me.NewImageToolStripMenuItem, Me.NewRuleToolStripMenuItem, Me.NewSubReportToolStripMenuItem})
+        Me.mnuNewReportItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewReportSectionToolStripMenuItem, Me.NewReportGroupToolStripMenuItem, Me.NewReportParagraphToolStripMenuItem, Me.NewReportDataTableToolStripMenuItem, Me.NewReportChartToolStripMenuItem, Me.NewQueryToolStripMenuItem, Me.NewConstantToolStripMenuItem, Me.NewImageToolStripMenuItem, Me.NewReportCalendarToolStripMenuItem, Me.NewRuleToolStripMenuItem, Me.NewSubReportToolStripMenuItem})
         Me.mnuNewReportItem.Name = "mnuNewReportItem"
         Me.mnuNewReportItem.Size = New System.Drawing.Size(200, 22)
         Me.mnuNewReportItem.Text = "&New Report Item"
@@ -380,7 +385,7 @@ Partial Class ReportDesignerForm
         '
         'mnuToolsMain
         '
-        Me.mnuToolsMain.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsItemChartDesigner, Me.ToolsItemFragmentLibrary, Me.ToolsItemReportTemplates})
+        Me.mnuToolsMain.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsItemChartDesigner, Me.ToolsItemFragmentLibrary, Me.ToolsItemReportTemplates, Me.ToolsItemTextEditor})
         Me.mnuToolsMain.Name = "mnuToolsMain"
         Me.mnuToolsMain.Size = New System.Drawing.Size(46, 20)
         Me.mnuToolsMain.Text = "&Tools"
@@ -583,7 +588,7 @@ Partial Class ReportDesignerForm
         '
         'NewReportItemContextMenu
         '
-        Me.NewReportItemContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewReportSectionButton, Me.NewReportGroupButton, Me.NewReportParagraphButton, Me.NewReportDataTableButton, Me.NewReportChartButton, Me.NewReportQueryButton, Me.NewReportConstantButton, Me.NewReportImageButton, Me.NewReportRuleButton, Me.NewSubReportButton})
+        Me.NewReportItemContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewReportSectionButton, Me.NewReportGroupButton, Me.NewReportParagraphButton, Me.NewReportDataTableButton, Me.NewReportChartButton, Me.NewReportQueryButton, Me.NewReportConstantButton, Me.NewReportImageButton, Me.NewReportCalendarButton, Me.NewReportRuleButton, Me.NewSubReportButton})
         Me.NewReportItemContextMenu.Name = "NewReportItemContextMenu"
         Me.NewReportItemContextMenu.OwnerItem = Me.NewReportItemButton
         Me.NewReportItemContextMenu.Size = New System.Drawing.Size(161, 224)
@@ -650,7 +655,7 @@ Partial Class ReportDesignerForm
         '
         'TreeViewContextMenu
         '
-        Me.TreeViewContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CutTreeContextMenu, Me.CopyTreeContextMenu, Me.PasteTreeContextMenu, Me.DeleteTreeContextMenu, Me.TreeCopyPasteToolStripSeparator, Me.MoveUpTreeContextMenu, Me.MoveDownTreeContextMenu, Me.MoveTreeContextMenu})
+        Me.TreeViewContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditTreeContextMenuItem, Me.CutTreeContextMenu, Me.CopyTreeContextMenu, Me.PasteTreeContextMenu, Me.DeleteTreeContextMenu, Me.TreeCopyPasteToolStripSeparator, Me.MoveUpTreeContextMenu, Me.MoveDownTreeContextMenu, Me.MoveTreeContextMenu})
         Me.TreeViewContextMenu.Name = "TreeViewContextMenu"
         Me.TreeViewContextMenu.Size = New System.Drawing.Size(141, 142)
         '
@@ -700,6 +705,36 @@ Partial Class ReportDesignerForm
         Me.MoveTreeContextMenu.Name = "MoveTreeContextMenu"
         Me.MoveTreeContextMenu.Size = New System.Drawing.Size(140, 22)
         Me.MoveTreeContextMenu.Text = "Move to &Folder..."
+        '
+        'mnuEditReportItem
+        '
+        Me.mnuEditReportItem.Name = "mnuEditReportItem"
+        Me.mnuEditReportItem.Size = New System.Drawing.Size(200, 22)
+        Me.mnuEditReportItem.Text = "&Edit Report Item..."
+        '
+        'EditTreeContextMenuItem
+        '
+        Me.EditTreeContextMenuItem.Name = "EditTreeContextMenuItem"
+        Me.EditTreeContextMenuItem.Size = New System.Drawing.Size(140, 22)
+        Me.EditTreeContextMenuItem.Text = "&Edit..."
+        '
+        'NewReportCalendarToolStripMenuItem
+        '
+        Me.NewReportCalendarToolStripMenuItem.Name = "NewReportCalendarToolStripMenuItem"
+        Me.NewReportCalendarToolStripMenuItem.Size = New System.Drawing.Size(160, 22)
+        Me.NewReportCalendarToolStripMenuItem.Text = "Calendar"
+        '
+        'NewReportCalendarButton
+        '
+        Me.NewReportCalendarButton.Name = "NewReportCalendarButton"
+        Me.NewReportCalendarButton.Size = New System.Drawing.Size(160, 22)
+        Me.NewReportCalendarButton.Text = "Calendar"
+        '
+        'ToolsItemTextEditor
+        '
+        Me.ToolsItemTextEditor.Name = "ToolsItemTextEditor"
+        Me.ToolsItemTextEditor.Size = New System.Drawing.Size(200, 22)
+        Me.ToolsItemTextEditor.Text = "Te&xt Editor"
         '
         'SplitContainer1
         '
