@@ -312,6 +312,46 @@ Public Class Issue47DesignerEditorsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The fragment library's folder window picks the new folder's location in the folder select
+    ''' window: the folder is made in the folder picked there, not in the one chosen in the tree.
+    ''' </summary>
+    <Fact>
+    Public Sub FolderForm_LocationIsPickedInTheFolderSelectWindow()
+        Dim defaultStore As String = ReportFragmentLibraryForm.DefaultStoreFile
+        ReportFragmentLibraryForm.DefaultStoreFile = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N"), "Fragments.ENF")
+        AppUI.ShowReportFragmentLibrary()
+        Dim library As ReportFragmentLibraryForm = Application.OpenForms.OfType(Of ReportFragmentLibraryForm)().Last()
+        Try
+            library.NewFolder(New ReportFragmentFolder() With {.FolderName = "Sales"}, True)
+            library.NewFolder(New ReportFragmentFolder() With {.FolderName = "Staff"}, True)
+            library.trvFolders.SelectedNode = library.trvFolders.Nodes(0)
+            Dim listed As String = Nothing
+            Using OnWindow("ReportFolderSelect", Sub(f)
+                                                     Dim tree = CType(f, ReportFolderSelect).FolderSelect1.FolderTree
+                                                     listed = String.Join(",", tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                                                     tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Staff")
+                                                     CType(f, ReportFolderSelect).cmdOK.PerformClick()
+                                                 End Sub)
+                Using OnWindow("ReportFolderForm", Sub(f)
+                                                       Dim form = CType(f, ReportFolderForm)
+                                                       form.txtName.Text = "Rota"
+                                                       GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form.lblLocation, {EventArgs.Empty})
+                                                       Assert.Equal("Location: Staff", form.lblLocation.Text)
+                                                       form.cmdOK.PerformClick()
+                                                   End Sub)
+                    library.mnuFileNewFolder.PerformClick()
+                End Using
+            End Using
+            Assert.Equal("Sales,Staff", listed)
+            Dim staff As TreeNode = library.trvFolders.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Staff")
+            Assert.Equal({"Rota"}, staff.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+        Finally
+            library.Close()
+            ReportFragmentLibraryForm.DefaultStoreFile = defaultStore
+        End Try
+    End Sub
+
     Private Shared Sub AnswerSaveDialog(ByVal fileName As String)
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,

@@ -28,6 +28,7 @@ Partial Class ReportFolderForm
         Me.tabDetails = New System.Windows.Forms.TabPage()
         Me.lblName = New System.Windows.Forms.Label()
         Me.txtName = New System.Windows.Forms.TextBox()
+        Me.lblLocation = New System.Windows.Forms.Label()
         Me.lblDescription = New System.Windows.Forms.Label()
         Me.txtDescription = New System.Windows.Forms.TextBox()
         Me.lblReference = New System.Windows.Forms.Label()
@@ -62,6 +63,7 @@ Partial Class ReportFolderForm
         Me.tabDetails.Controls.Add(Me.txtDescription)
         Me.tabDetails.Controls.Add(Me.lblReference)
         Me.tabDetails.Controls.Add(Me.txtReference)
+        Me.tabDetails.Controls.Add(Me.lblLocation)
         Me.tabDetails.Name = "tabDetails"
         Me.tabDetails.Text = "Details"
         '
@@ -107,6 +109,15 @@ Partial Class ReportFolderForm
         Me.txtReference.Name = "txtReference"
         Me.txtReference.Size = New System.Drawing.Size(268, 20)
         Me.txtReference.TabIndex = 3
+        '
+        'lblLocation
+        '
+        Me.lblLocation.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.lblLocation.ForeColor = System.Drawing.Color.Blue
+        Me.lblLocation.Location = New System.Drawing.Point(8, 174)
+        Me.lblLocation.Name = "lblLocation"
+        Me.lblLocation.Size = New System.Drawing.Size(356, 16)
+        Me.lblLocation.Text = "Location..."
         '
         'tabNotes
         '

@@ -110,7 +110,21 @@ Public Class ReportFolderForm
     Private Sub ChangeNotes(ByVal e As System.Object, ByVal p As System.EventArgs)
     End Sub
 
-    Private Sub FolderSelect_Click(ByVal e As System.Object, ByVal p As System.EventArgs)
+    ''' <summary>
+    ''' Picks the folder this folder sits in (its parent) in the folder select window; a folder is
+    ''' not put in itself.
+    ''' </summary>
+    Private Sub FolderSelect_Click(ByVal e As System.Object, ByVal p As System.EventArgs) Handles lblLocation.Click
+        Using folderSelect As New ReportFolderSelect()
+            folderSelect.FolderType = Me.FolderType
+            folderSelect.DataSource = Me.DataSource
+            If folderSelect.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            If Me.ReportFolder IsNot Nothing AndAlso folderSelect.FolderGUID = Me.ReportFolder.GUID Then Exit Sub
+            Me.ParentGUID = folderSelect.FolderGUID
+            Me.ParentIndex = folderSelect.FolderIndex
+            Me.ParentLevel = folderSelect.FolderLevel
+            lblLocation.Text = "Location: " & folderSelect.FolderSelected
+        End Using
     End Sub
 
     Private Sub SelectTemplate(tn As System.Windows.Forms.TreeNode)

@@ -34,6 +34,7 @@ Partial Class ReportFolderSelect
         Me.tlpMove = New System.Windows.Forms.TableLayoutPanel()
         Me.lblCurrentFolder = New System.Windows.Forms.Button()
         Me.lblSource = New System.Windows.Forms.Label()
+        Me.tlpButtons = New System.Windows.Forms.TableLayoutPanel()
         CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SplitContainer1.Panel1.SuspendLayout()
         Me.SplitContainer1.Panel2.SuspendLayout()
@@ -169,6 +170,20 @@ Partial Class ReportFolderSelect
         Me.lblSource.Text = "Move report:"
         Me.lblSource.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
+        'tlpButtons
+        '
+        Me.tlpButtons.ColumnCount = 2
+        Me.tlpButtons.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 92.0!))
+        Me.tlpButtons.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 92.0!))
+        Me.tlpButtons.Controls.Add(Me.cmdOK, 0, 0)
+        Me.tlpButtons.Controls.Add(Me.cmdCancel, 1, 0)
+        Me.tlpButtons.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.tlpButtons.Name = "tlpButtons"
+        Me.tlpButtons.RowCount = 1
+        Me.tlpButtons.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 26.0!))
+        Me.tlpButtons.Size = New System.Drawing.Size(362, 26)
+        Me.tlpButtons.TabIndex = 17
+        '
         'ReportFolderSelect
         '
         Me.AcceptButton = Me.cmdOK
@@ -177,6 +192,7 @@ Partial Class ReportFolderSelect
         Me.CancelButton = Me.cmdCancel
         Me.ClientSize = New System.Drawing.Size(370, 437)
         Me.Controls.Add(Me.SplitContainer1)
+        Me.Controls.Add(Me.tlpButtons)
         Me.Margin = New System.Windows.Forms.Padding(2)
         Me.Name = "ReportFolderSelect"
         Me.Padding = New System.Windows.Forms.Padding(4)
@@ -200,5 +216,6 @@ Partial Class ReportFolderSelect
     Friend WithEvents tlpMove As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents lblCurrentFolder As System.Windows.Forms.Button
     Friend WithEvents lblSource As System.Windows.Forms.Label
+    Friend WithEvents tlpButtons As System.Windows.Forms.TableLayoutPanel
 End Class
 End Namespace

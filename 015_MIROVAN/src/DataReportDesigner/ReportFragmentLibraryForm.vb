@@ -155,11 +155,17 @@ Partial Public Class ReportFragmentLibraryForm
     End Sub
 
     Private Function ShowFolderForm(ByVal folder As ReportFragmentFolder, ByVal isNew As Boolean) As Boolean
+        ' the folder window's location is picked from the folders as the store file holds them
+        WriteStore(StorePathName, m_Folders, m_Fragments)
         Using form As New ReportFolderForm()
             form.FolderType = ReportFolderForm.FolderTypes.Fragment
+            form.DataSource = Me.DataSource
             form.ReportFolder = folder
+            form.ParentGUID = folder.ParentGUID
             form.IsNew = isNew
-            Return form.ShowDialog(Me) = DialogResult.OK
+            If form.ShowDialog(Me) <> DialogResult.OK Then Return False
+            folder.ParentGUID = form.ParentGUID
+            Return True
         End Using
     End Function
 
