@@ -1,5 +1,6 @@
 Imports System.ComponentModel
 Imports System.IO
+Imports System.Xml.Linq
 Imports System.Windows.Forms
 Imports MIROVAN.DataReportDesigner
 
@@ -349,6 +350,54 @@ Public Class Issue47DesignerEditorsTests
         Finally
             library.Close()
             ReportFragmentLibraryForm.DefaultStoreFile = defaultStore
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The chart designer's Edit items: Titles and Legends put a new title and legend in the grid and
+    ''' the chart definition (kept on reopening), Fields picks the series' Y values from the data
+    ''' table's columns; Save Image reports whether the chart gave its image (Mono's has none).
+    ''' </summary>
+    <Fact>
+    Public Sub ChartDesigner_EditItemsEditTheChartsPartsAndSaveImageReportsItsOutcome()
+        Dim imageFile As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".png")
+        AppUI.ShowChartDesigner()
+        Dim chart As ReportChartDesignForm = Application.OpenForms.OfType(Of ReportChartDesignForm)().Last()
+        Try
+            chart.mnuEditChartTitles.PerformClick()
+            Dim title = chart.ChartAppearanceProperties.SelectedObject
+            TypeDescriptor.GetProperties(title)("Text").SetValue(title, "Sales by month")
+            GetType(PropertyGrid).GetMethod("OnPropertyValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(chart.ChartAppearanceProperties, New Object() {New PropertyValueChangedEventArgs(chart.ChartAppearanceProperties.SelectedGridItem, "Title1")})
+            chart.mnuEditChartLegends.PerformClick()
+            Assert.Equal("Legend1", CType(chart.ChartAppearanceProperties.SelectedObject, DataVisualization.Charting.Legend).Name)
+
+            chart.mnuEditChartFields.PerformClick()
+            Assert.StartsWith("The chart has no fields", chart.LabelMessage.Text)
+            Dim table As New DataTable("Sales")
+            table.Columns.Add("Month")
+            table.Columns.Add("Amount", GetType(Integer))
+            chart.DataTable = table
+            Using OnWindow("InsertFieldForm", Sub(f)
+                                                  Dim list = f.Controls.Find("lsvItems", True).OfType(Of ListView)().First()
+                                                  list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Amount").Selected = True
+                                                  DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                              End Sub)
+                chart.mnuEditChartFields.PerformClick()
+            End Using
+            Dim definition As XElement = XElement.Parse(chart.ChartXML)
+            Assert.Equal("Sales by month", definition.Element("Titles").Element("Title").Attribute("Text").Value)
+            Assert.Equal("Legend1", definition.Element("Legends").Element("Legend").Attribute("Name").Value)
+            Assert.Equal("Amount", definition.Element("Series").Element("Series").Attribute("YValueMembers").Value)
+            chart.NewFile(chart.ChartXML)
+            Assert.Contains("Sales by month", chart.ChartXML)
+
+            AnswerSaveDialog(imageFile)
+            chart.mnuFileSaveImage.PerformClick()
+            Dim saved As Boolean = File.Exists(imageFile)
+            Assert.StartsWith(If(saved, "The chart image is saved", "The chart image can't be saved here"), chart.LabelMessage.Text)
+        Finally
+            chart.Close()
+            File.Delete(imageFile)
         End Try
     End Sub
 

@@ -64,9 +64,13 @@ Partial Public Class ReportChartDesignForm
 
     ' chart elements
     Public Property ChartTitles As MIROVAN.DataReportEngine.Charts.Titles
-    ' the chart definition as the grid edits it and ChartXML holds it: its areas and series
+    ' the chart definition as the grid edits it and ChartXML holds it: its areas, series, titles,
+    ' legends and annotations
     Private ReadOnly m_ChartAreas As New List(Of ChartArea)
     Private ReadOnly m_ChartSeries As New List(Of DataVisualization.Charting.Series)
+    Private ReadOnly m_ChartTitles As New List(Of DataVisualization.Charting.Title)
+    Private ReadOnly m_ChartLegends As New List(Of DataVisualization.Charting.Legend)
+    Private ReadOnly m_ChartAnnotations As New List(Of DataVisualization.Charting.Annotation)
     ''' <summary>
     ''' Read-only and returns the chart control's own SeriesCollection object rather than a copy, so
     ''' adding, removing or editing series through this property changes the displayed chart
@@ -148,7 +152,10 @@ Partial Public Class ReportChartDesignForm
         Try
             DataChart.Series.Clear()
             DataChart.ChartAreas.Clear()
-            ReadChartXml(WriteChartXml(), DataChart.ChartAreas, DataChart.Series)
+            DataChart.Titles.Clear()
+            DataChart.Legends.Clear()
+            DataChart.Annotations.Clear()
+            ReadChartXml(WriteChartXml(), DataChart.ChartAreas, DataChart.Series, DataChart.Titles, DataChart.Legends, DataChart.Annotations)
             If Me.DataTable IsNot Nothing Then
                 DataChart.DataSource = Me.DataTable
                 DataChart.DataBind()
@@ -171,7 +178,7 @@ Partial Public Class ReportChartDesignForm
 	Public Sub LoadData(ByVal xml As String)
         Me.ChartXML = xml
         Try
-            ReadChartXml(xml, m_ChartAreas, m_ChartSeries)
+            ReadChartXml(xml, m_ChartAreas, m_ChartSeries, m_ChartTitles, m_ChartLegends, m_ChartAnnotations)
             LoadData()
         Catch ex As Xml.XmlException
             SetStatus("The chart definition is not valid XML: " & ex.Message, Color.Red)
@@ -181,12 +188,17 @@ Partial Public Class ReportChartDesignForm
     End Sub
 
     ''' <summary>
-    ''' Fills areas and series from a chart definition: a Chart element holding ChartAreas/ChartArea
-    ''' and Series/Series elements, each property an attribute (as the chart serializer writes them).
+    ''' Fills areas, series, titles, legends and annotations from a chart definition: a Chart element
+    ''' holding ChartAreas/ChartArea, Series/Series, Titles/Title, Legends/Legend and
+    ''' Annotations/TextAnnotation elements, each property an attribute (as the chart serializer
+    ''' writes them).
     ''' </summary>
-    Private Shared Sub ReadChartXml(ByVal xml As String, ByVal areas As IList(Of ChartArea), ByVal series As IList(Of DataVisualization.Charting.Series))
+    Private Shared Sub ReadChartXml(ByVal xml As String, ByVal areas As IList(Of ChartArea), ByVal series As IList(Of DataVisualization.Charting.Series), ByVal titles As IList(Of DataVisualization.Charting.Title), ByVal legends As IList(Of DataVisualization.Charting.Legend), ByVal annotations As IList(Of DataVisualization.Charting.Annotation))
         areas.Clear()
         series.Clear()
+        titles.Clear()
+        legends.Clear()
+        annotations.Clear()
         If String.IsNullOrWhiteSpace(xml) Then Exit Sub
         Dim chart As XElement = XDocument.Parse(xml).Root
         For Each element As XElement In chart.Elements("ChartAreas").Elements("ChartArea")
@@ -194,6 +206,15 @@ Partial Public Class ReportChartDesignForm
         Next
         For Each element As XElement In chart.Elements("Series").Elements("Series")
             series.Add(SetChartElement(New DataVisualization.Charting.Series(), element))
+        Next
+        For Each element As XElement In chart.Elements("Titles").Elements("Title")
+            titles.Add(SetChartElement(New DataVisualization.Charting.Title(), element))
+        Next
+        For Each element As XElement In chart.Elements("Legends").Elements("Legend")
+            legends.Add(SetChartElement(New DataVisualization.Charting.Legend(), element))
+        Next
+        For Each element As XElement In chart.Elements("Annotations").Elements("TextAnnotation")
+            annotations.Add(SetChartElement(New TextAnnotation(), element))
         Next
     End Sub
 
@@ -213,6 +234,9 @@ Partial Public Class ReportChartDesignForm
         Dim chart As New XElement("Chart",
                                   New XElement("ChartAreas", m_ChartAreas.Select(Function(area) GetChartElement("ChartArea", area, New ChartArea()))),
                                   New XElement("Series", m_ChartSeries.Select(Function(item) GetChartElement("Series", item, New DataVisualization.Charting.Series()))))
+        If m_ChartTitles.Count > 0 Then chart.Add(New XElement("Titles", m_ChartTitles.Select(Function(item) GetChartElement("Title", item, New DataVisualization.Charting.Title()))))
+        If m_ChartLegends.Count > 0 Then chart.Add(New XElement("Legends", m_ChartLegends.Select(Function(item) GetChartElement("Legend", item, New DataVisualization.Charting.Legend()))))
+        If m_ChartAnnotations.Count > 0 Then chart.Add(New XElement("Annotations", m_ChartAnnotations.Select(Function(item) GetChartElement("TextAnnotation", item, New TextAnnotation()))))
         Me.ChartXML = chart.ToString()
         XmlChartEditor.Text = Me.ChartXML
         Return Me.ChartXML
@@ -325,17 +349,54 @@ Partial Public Class ReportChartDesignForm
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Copies the chart's image to the clipboard (Mono's chart control gives no image: the status
+    ''' says so).
+    ''' </summary>
     Public Sub CopyToClipboard()
-
+        Try
+            Using stream As New IO.MemoryStream()
+                DataChart.SaveImage(stream, ChartImageFormat.Bmp)
+                Clipboard.SetImage(New Bitmap(stream))
+            End Using
+            SetStatus("The chart image is copied.", Color.Black)
+        Catch ex As Exception
+            SetStatus("The chart image can't be copied here: " & ex.Message, Color.Red)
+        End Try
     End Sub
 
     ''' <summary>
-    ''' Reports success unconditionally, so a True result does not by itself show that an image was
-    ''' written.
+    ''' Saves the chart's image to the file picked (its format from the file's extension); False when
+    ''' none is picked or the chart gives no image (Mono's chart control has none).
     ''' </summary>
     Public Function SaveImage() As Boolean
-        Return True
+        Using dialog As New SaveFileDialog()
+            dialog.Filter = "PNG image (*.png)|*.png|JPEG image (*.jpg)|*.jpg|Bitmap (*.bmp)|*.bmp|GIF image (*.gif)|*.gif"
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return False
+            Dim format As ChartImageFormat = ChartImageFormat.Png
+            Select Case IO.Path.GetExtension(dialog.FileName).ToLowerInvariant()
+                Case ".jpg", ".jpeg" : format = ChartImageFormat.Jpeg
+                Case ".bmp" : format = ChartImageFormat.Bmp
+                Case ".gif" : format = ChartImageFormat.Gif
+            End Select
+            Try
+                DataChart.SaveImage(dialog.FileName, format)
+                SetStatus("The chart image is saved to " & dialog.FileName, Color.Black)
+                Return True
+            Catch ex As Exception
+                SetStatus("The chart image can't be saved here: " & ex.Message, Color.Red)
+                Return False
+            End Try
+        End Using
     End Function
+
+    Private Sub mnuFileSaveImage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveImage.Click
+        SaveImage()
+    End Sub
+
+    Private Sub mnuEditCopy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditCopy.Click
+        CopyToClipboard()
+    End Sub
 
 #Region " Print Functionality "
 
@@ -364,18 +425,41 @@ Partial Public Class ReportChartDesignForm
     End Sub
 
 	Private Sub mnuEditChartTitles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditChartTitles.Click
-
+        ChartAppearanceProperties.SelectedObject = NextChartItem(m_ChartTitles, Function() New DataVisualization.Charting.Title("Title" & (m_ChartTitles.Count + 1)) With {.Name = "Title" & (m_ChartTitles.Count + 1)})
 	End Sub
 
 	Private Sub mnuEditChartAnnotations_Click(ByVal sender As Object,ByVal e As EventArgs) Handles mnuEditChartAnnotations.Click
-
+        ChartAppearanceProperties.SelectedObject = NextChartItem(Of DataVisualization.Charting.Annotation)(m_ChartAnnotations, Function() New TextAnnotation() With {.Name = "Annotation" & (m_ChartAnnotations.Count + 1), .Text = "Annotation" & (m_ChartAnnotations.Count + 1)})
 	End Sub
 
 	Private Sub mnuEditChartExpressions_Click(ByVal sender As Object,ByVal e As EventArgs) Handles mnuEditChartExpressions.Click
 
 	End Sub
+	''' <summary>
+	''' Picks, in the field window, one of the chart's fields (or of its data table's columns) as the
+	''' Y values of the series in the grid (the first series, made where there is none).
+	''' </summary>
 	Private Sub mnuEditChartFields_Click(ByVal sender As Object,ByVal e As EventArgs) Handles mnuEditChartFields.Click
-
+        Dim fieldNames As IEnumerable(Of Object) = If(Me.Fields, If(Me.DataTable Is Nothing, Nothing, Me.DataTable.Columns.Cast(Of DataColumn)().Select(Function(c) CObj(c.ColumnName)).ToList()))
+        If fieldNames Is Nothing OrElse Not fieldNames.Any() Then
+            SetStatus("The chart has no fields: give it a data table first.", Color.Red)
+            Exit Sub
+        End If
+        Dim item = TryCast(ChartAppearanceProperties.SelectedObject, DataVisualization.Charting.Series)
+        Using editor As New MIROVAN.ContentEditor.InsertFieldForm()
+            editor.FieldType = MIROVAN.ContentEditor.InsertFieldForm.FieldTypes.Field
+            editor.Fields = fieldNames
+            editor.LoadData()
+            If editor.ShowDialog(Me) <> DialogResult.OK OrElse String.IsNullOrEmpty(editor.SelectedField) Then Exit Sub
+            If item Is Nothing Then
+                mnuEditChartSeries_Click(sender, e)
+                item = CType(ChartAppearanceProperties.SelectedObject, DataVisualization.Charting.Series)
+            End If
+            item.YValueMembers = editor.SelectedField
+        End Using
+        m_IsDirty = True
+        WriteChartXml()
+        ChartAppearanceProperties.Refresh()
 	End Sub
 
 	Private Sub mnuEditChartAreas_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditChartAreas.Click, btnEditAreas.Click
@@ -386,14 +470,21 @@ Partial Public Class ReportChartDesignForm
         ChartAppearanceProperties.SelectedObject = NextChartItem(m_ChartSeries, Function() New DataVisualization.Charting.Series("Series" & (m_ChartSeries.Count + 1)) With {.ChartArea = m_ChartAreas(0).Name})
 	End Sub
 	Private Sub mnuEditChartLegends_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditChartLegends.Click
-
+        ChartAppearanceProperties.SelectedObject = NextChartItem(m_ChartLegends, Function() New DataVisualization.Charting.Legend("Legend" & (m_ChartLegends.Count + 1)))
 	End Sub
 	Private Sub mnuEditChartImages_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditChartImages.Click
 
 	End Sub
 
+    ''' <summary>
+    ''' The chart's data statistics in the grid (Mono's chart control has none: the status says so).
+    ''' </summary>
     Private Sub mnuEditDataStatistics_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditDataStatistics.Click
-
+        Try
+            ChartAppearanceProperties.SelectedObject = DataChart.DataManipulator.Statistics
+        Catch ex As Exception
+            SetStatus("The chart's data statistics can't be shown here: " & ex.Message, Color.Red)
+        End Try
 	End Sub
 
     Private Sub LoadMetricNamespace()
@@ -401,7 +492,7 @@ Partial Public Class ReportChartDesignForm
     End Sub
 
     Private Sub mnuEditDataManipulator_Click(ByVal sender As Object,ByVal e As EventArgs) Handles mnuEditDataManipulator.Click
-
+        ChartAppearanceProperties.SelectedObject = DataChart.DataManipulator
     End Sub
 
 	Private Sub EditDataManipulatorToolStripMenuItem_Click(ByVal sender As Object,ByVal e As EventArgs)

@@ -49,6 +49,14 @@ Partial Public Class ReportChartDesignForm
         Me.mnuEditChart = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuEditChartSeries = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuEditChartAreas = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditChartTitles = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditChartLegends = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditChartAnnotations = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditChartFields = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditDataManipulator = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditDataStatistics = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuEditCopy = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileSaveImage = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuViewMain = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuViewRefresh = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStrip = New System.Windows.Forms.ToolStrip()
@@ -78,7 +86,7 @@ Partial Public Class ReportChartDesignForm
         '
         Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuEdit, Me.mnuViewMain})
         Me.MainMenu1.Name = "MainMenu1"
-        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNewChart, Me.mnuFileOpenChart, Me.mnuFileSaveChart, Me.mnuFileSaveChartAs, Me.ToolStripSeparator9, Me.mnuFileExit})
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNewChart, Me.mnuFileOpenChart, Me.mnuFileSaveChart, Me.mnuFileSaveChartAs, Me.mnuFileSaveImage, Me.ToolStripSeparator9, Me.mnuFileExit})
         Me.mnuFile.Name = "mnuFile"
         Me.mnuFile.Text = "&File"
         Me.mnuFileNewChart.Name = "mnuFileNewChart"
@@ -92,7 +100,7 @@ Partial Public Class ReportChartDesignForm
         Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
         Me.mnuFileExit.Name = "mnuFileExit"
         Me.mnuFileExit.Text = "E&xit"
-        Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEditChart, Me.mnuEditChartSeries, Me.mnuEditChartAreas})
+        Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEditChart, Me.mnuEditChartSeries, Me.mnuEditChartAreas, Me.mnuEditChartTitles, Me.mnuEditChartLegends, Me.mnuEditChartAnnotations, Me.mnuEditChartFields, Me.mnuEditDataManipulator, Me.mnuEditDataStatistics, Me.mnuEditCopy})
         Me.mnuEdit.Name = "mnuEdit"
         Me.mnuEdit.Text = "&Edit"
         Me.mnuEditChart.Name = "mnuEditChart"
@@ -101,6 +109,22 @@ Partial Public Class ReportChartDesignForm
         Me.mnuEditChartSeries.Text = "Chart &Series"
         Me.mnuEditChartAreas.Name = "mnuEditChartAreas"
         Me.mnuEditChartAreas.Text = "Chart &Areas"
+        Me.mnuEditChartTitles.Name = "mnuEditChartTitles"
+        Me.mnuEditChartTitles.Text = "Chart &Titles"
+        Me.mnuEditChartLegends.Name = "mnuEditChartLegends"
+        Me.mnuEditChartLegends.Text = "Chart &Legends"
+        Me.mnuEditChartAnnotations.Name = "mnuEditChartAnnotations"
+        Me.mnuEditChartAnnotations.Text = "Chart A&nnotations"
+        Me.mnuEditChartFields.Name = "mnuEditChartFields"
+        Me.mnuEditChartFields.Text = "Chart &Fields"
+        Me.mnuEditDataManipulator.Name = "mnuEditDataManipulator"
+        Me.mnuEditDataManipulator.Text = "Data &Manipulator"
+        Me.mnuEditDataStatistics.Name = "mnuEditDataStatistics"
+        Me.mnuEditDataStatistics.Text = "Data S&tatistics"
+        Me.mnuEditCopy.Name = "mnuEditCopy"
+        Me.mnuEditCopy.Text = "&Copy Image"
+        Me.mnuFileSaveImage.Name = "mnuFileSaveImage"
+        Me.mnuFileSaveImage.Text = "Save &Image..."
         Me.mnuViewMain.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuViewRefresh})
         Me.mnuViewMain.Name = "mnuViewMain"
         Me.mnuViewMain.Text = "&View"
