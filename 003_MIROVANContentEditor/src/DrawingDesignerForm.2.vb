@@ -201,7 +201,14 @@ Partial Public Class DrawingDesignerForm
     ''' Opens a recent drawing: the file holds a serialized canvas, which the canvas control loads.
     ''' </summary>
     Public Sub OpenMRUFile(ByVal filename As String) Implements UtilityLibrary.IMRUClient.OpenMRUFile
-        CanvasCtl.Deserialize(IO.File.ReadAllBytes(filename))
+        ' a file that is no drawing is reported as the canvas reports a bad objects file; the drawing
+        ' stays as it was
+        Try
+            CanvasCtl.Deserialize(IO.File.ReadAllBytes(filename))
+        Catch ex As Exception When TypeOf ex Is Runtime.Serialization.SerializationException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is IO.IOException
+            MessageBox.Show("Exception:" & ex.Message, "Load error:")
+            Exit Sub
+        End Try
         GraphicsProperties.SelectedObject = CanvasCtl.Canvas
         m_filename = filename
         FileNameStatusLabel.Text = filename

@@ -401,6 +401,37 @@ Public Class Issue47DesignerEditorsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Opening a file that is no drawing in the drawing designer says so in a load error message and
+    ''' keeps the drawing on the canvas.
+    ''' </summary>
+    <Fact>
+    Public Sub DrawingDesigner_OpenOnAFileThatIsNoDrawingIsReported()
+        Dim textFile As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".drw")
+        File.WriteAllText(textFile, "no drawing here")
+        Using manager As New MIROVAN.DataReportDesigner.ReportManagementTools()
+            manager.Show()
+            Try
+                manager.ToolsItemDrawingDesigner.PerformClick()
+                Dim designer As Form = Application.OpenForms("DrawingDesignerForm")
+                Dim canvas = DirectCast(designer.Controls.Find("CanvasCtl", True)(0), MIROVAN.DrawingLibrary.CanvasCtl)
+                canvas.Canvas.Shapes.Add(New MIROVAN.DrawingLibrary.Clock())
+                Dim seen As String = Nothing
+                Using OnWindow("MessageBoxForm", Sub(f)
+                                                     seen = f.Text & "|" & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f))
+                                                     f.Close()
+                                                 End Sub)
+                    CType(designer, MIROVAN.UtilityLibrary.IMRUClient).OpenMRUFile(textFile)
+                End Using
+                Assert.StartsWith("Load error:|Exception:", seen)
+                Assert.Equal(1, canvas.Canvas.Shapes.Count)
+                designer.Close()
+            Finally
+                File.Delete(textFile)
+            End Try
+        End Using
+    End Sub
+
     Private Shared Sub AnswerSaveDialog(ByVal fileName As String)
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,
