@@ -1,5 +1,6 @@
 Imports System.ComponentModel
 Imports System.IO
+Imports System.Xml.Linq
 Imports System.Windows.Forms
 Imports MIROVAN.DataReportDesigner
 
@@ -250,6 +251,183 @@ Public Class Issue47DesignerEditorsTests
                 designer.Close()
             Finally
                 File.Delete(svgFile)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The designer's item editors: New Report Item > Calendar adds a calendar whose date is picked
+    ''' in the date editor; Tools > Text Editor edits a paragraph's content (a section is refused);
+    ''' Edit Report Item on a data table picks its table from the open data; the build uses them.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemEditors_EditTheChosenItemsValues()
+        Dim data As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".xml")
+        File.WriteAllText(data, "<Sales><Orders><Id>1</Id><Amount>10</Amount></Orders><Regions><Name>North-77</Name></Regions></Sales>")
+        Dim designer = OpenDesigner()
+        Try
+            designer.NewFile("<Reporting><Report><Name>R</Name></Report><ReportSections><ReportSection><Name>S</Name><ReportItems><ReportParagraph><Name>P</Name><Content>Old</Content></ReportParagraph><ReportDataTable><Name>T</Name></ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>")
+            designer.trvReport.SelectedNode = designer.trvReport.Nodes(0).Nodes(1)
+            designer.ToolsItemTextEditor.PerformClick()
+            Assert.Equal("Select a paragraph to edit its text.", designer.ToolStripStatus.Text)
+
+            Using OnWindow("InsertDateForm", Sub(f)
+                                                 DirectCast(f, MIROVAN.ContentEditor.InsertDateForm).SelectedDate = New Date(2024, 3, 15).ToString()
+                                                 DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                             End Sub)
+                designer.NewReportCalendarToolStripMenuItem.PerformClick()
+            End Using
+            Dim saved As New Xml.XmlDocument()
+            saved.LoadXml(designer.XmlReport.Text)
+            Assert.Equal("2024-03-15", saved.SelectSingleNode("//ReportCalendar/SelectedDate/Value").InnerText)
+
+            Dim section As TreeNode = designer.trvReport.Nodes(0).Nodes(1)
+            designer.trvReport.SelectedNode = section.Nodes(0)
+            Using OnWindow("InsertContentForm", Sub(f)
+                                                    DirectCast(f, MIROVAN.ContentEditor.InsertContentForm).Content.Text = "Edited text"
+                                                    DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                                End Sub)
+                designer.ToolsItemTextEditor.PerformClick()
+            End Using
+            Assert.Contains("<Content>Edited text</Content>", designer.XmlReport.Text)
+
+            designer.trvReport.SelectedNode = designer.trvReport.Nodes(0).Nodes(1).Nodes(1)
+            designer.mnuEditReportItem.PerformClick()
+            Assert.Equal("Open a data source to pick the data table's table from.", designer.ToolStripStatus.Text)
+            designer.OpenDataSource(data)
+            Using OnWindow("InsertFieldForm", Sub(f)
+                                                  Dim list = f.Controls.Find("lsvItems", True).OfType(Of ListView)().First()
+                                                  list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Regions").Selected = True
+                                                  DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                              End Sub)
+                designer.mnuEditReportItem.PerformClick()
+            End Using
+            Assert.Contains("<TableName>Regions</TableName>", designer.XmlReport.Text)
+
+            designer.mnuBuildRun.PerformClick()
+            Assert.Contains("Edited text", designer.DRSReportViewer.ReportText)
+            Assert.Contains("North-77", designer.DRSReportViewer.ReportText)
+        Finally
+            CloseDesigner()
+            File.Delete(data)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The fragment library's folder window picks the new folder's location in the folder select
+    ''' window: the folder is made in the folder picked there, not in the one chosen in the tree.
+    ''' </summary>
+    <Fact>
+    Public Sub FolderForm_LocationIsPickedInTheFolderSelectWindow()
+        Dim defaultStore As String = ReportFragmentLibraryForm.DefaultStoreFile
+        ReportFragmentLibraryForm.DefaultStoreFile = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N"), "Fragments.ENF")
+        AppUI.ShowReportFragmentLibrary()
+        Dim library As ReportFragmentLibraryForm = Application.OpenForms.OfType(Of ReportFragmentLibraryForm)().Last()
+        Try
+            library.NewFolder(New ReportFragmentFolder() With {.FolderName = "Sales"}, True)
+            library.NewFolder(New ReportFragmentFolder() With {.FolderName = "Staff"}, True)
+            library.trvFolders.SelectedNode = library.trvFolders.Nodes(0)
+            Dim listed As String = Nothing
+            Using OnWindow("ReportFolderSelect", Sub(f)
+                                                     Dim tree = CType(f, ReportFolderSelect).FolderSelect1.FolderTree
+                                                     listed = String.Join(",", tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                                                     tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Staff")
+                                                     CType(f, ReportFolderSelect).cmdOK.PerformClick()
+                                                 End Sub)
+                Using OnWindow("ReportFolderForm", Sub(f)
+                                                       Dim form = CType(f, ReportFolderForm)
+                                                       form.txtName.Text = "Rota"
+                                                       GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form.lblLocation, {EventArgs.Empty})
+                                                       Assert.Equal("Location: Staff", form.lblLocation.Text)
+                                                       form.cmdOK.PerformClick()
+                                                   End Sub)
+                    library.mnuFileNewFolder.PerformClick()
+                End Using
+            End Using
+            Assert.Equal("Sales,Staff", listed)
+            Dim staff As TreeNode = library.trvFolders.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Staff")
+            Assert.Equal({"Rota"}, staff.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+        Finally
+            library.Close()
+            ReportFragmentLibraryForm.DefaultStoreFile = defaultStore
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The chart designer's Edit items: Titles and Legends put a new title and legend in the grid and
+    ''' the chart definition (kept on reopening), Fields picks the series' Y values from the data
+    ''' table's columns; Save Image reports whether the chart gave its image (Mono's has none).
+    ''' </summary>
+    <Fact>
+    Public Sub ChartDesigner_EditItemsEditTheChartsPartsAndSaveImageReportsItsOutcome()
+        Dim imageFile As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".png")
+        AppUI.ShowChartDesigner()
+        Dim chart As ReportChartDesignForm = Application.OpenForms.OfType(Of ReportChartDesignForm)().Last()
+        Try
+            chart.mnuEditChartTitles.PerformClick()
+            Dim title = chart.ChartAppearanceProperties.SelectedObject
+            TypeDescriptor.GetProperties(title)("Text").SetValue(title, "Sales by month")
+            GetType(PropertyGrid).GetMethod("OnPropertyValueChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(chart.ChartAppearanceProperties, New Object() {New PropertyValueChangedEventArgs(chart.ChartAppearanceProperties.SelectedGridItem, "Title1")})
+            chart.mnuEditChartLegends.PerformClick()
+            Assert.Equal("Legend1", CType(chart.ChartAppearanceProperties.SelectedObject, DataVisualization.Charting.Legend).Name)
+
+            chart.mnuEditChartFields.PerformClick()
+            Assert.StartsWith("The chart has no fields", chart.LabelMessage.Text)
+            Dim table As New DataTable("Sales")
+            table.Columns.Add("Month")
+            table.Columns.Add("Amount", GetType(Integer))
+            chart.DataTable = table
+            Using OnWindow("InsertFieldForm", Sub(f)
+                                                  Dim list = f.Controls.Find("lsvItems", True).OfType(Of ListView)().First()
+                                                  list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Amount").Selected = True
+                                                  DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                              End Sub)
+                chart.mnuEditChartFields.PerformClick()
+            End Using
+            Dim definition As XElement = XElement.Parse(chart.ChartXML)
+            Assert.Equal("Sales by month", definition.Element("Titles").Element("Title").Attribute("Text").Value)
+            Assert.Equal("Legend1", definition.Element("Legends").Element("Legend").Attribute("Name").Value)
+            Assert.Equal("Amount", definition.Element("Series").Element("Series").Attribute("YValueMembers").Value)
+            chart.NewFile(chart.ChartXML)
+            Assert.Contains("Sales by month", chart.ChartXML)
+
+            AnswerSaveDialog(imageFile)
+            chart.mnuFileSaveImage.PerformClick()
+            Dim saved As Boolean = File.Exists(imageFile)
+            Assert.StartsWith(If(saved, "The chart image is saved", "The chart image can't be saved here"), chart.LabelMessage.Text)
+        Finally
+            chart.Close()
+            File.Delete(imageFile)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opening a file that is no drawing in the drawing designer says so in a load error message and
+    ''' keeps the drawing on the canvas.
+    ''' </summary>
+    <Fact>
+    Public Sub DrawingDesigner_OpenOnAFileThatIsNoDrawingIsReported()
+        Dim textFile As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".drw")
+        File.WriteAllText(textFile, "no drawing here")
+        Using manager As New MIROVAN.DataReportDesigner.ReportManagementTools()
+            manager.Show()
+            Try
+                manager.ToolsItemDrawingDesigner.PerformClick()
+                Dim designer As Form = Application.OpenForms("DrawingDesignerForm")
+                Dim canvas = DirectCast(designer.Controls.Find("CanvasCtl", True)(0), MIROVAN.DrawingLibrary.CanvasCtl)
+                canvas.Canvas.Shapes.Add(New MIROVAN.DrawingLibrary.Clock())
+                Dim seen As String = Nothing
+                Using OnWindow("MessageBoxForm", Sub(f)
+                                                     seen = f.Text & "|" & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f))
+                                                     f.Close()
+                                                 End Sub)
+                    CType(designer, MIROVAN.UtilityLibrary.IMRUClient).OpenMRUFile(textFile)
+                End Using
+                Assert.StartsWith("Load error:|Exception:", seen)
+                Assert.Equal(1, canvas.Canvas.Shapes.Count)
+                designer.Close()
+            Finally
+                File.Delete(textFile)
             End Try
         End Using
     End Sub
