@@ -298,11 +298,11 @@ Partial Public Class DrawingDesignerForm
     Friend WithEvents ToolStripSeparator39 As System.Windows.Forms.ToolStripSeparator
 
     ''' <summary>
-    ''' Lays out the window; the canvas control is put in its panel once the window is made.
+    ''' Lays out the window; the canvas control is put in its scrolling panel once the window is made, at its page size (CanvasCtl.ResizeCanvas).
     ''' </summary>
     Public Sub New()
         InitializeComponent()
-        CanvasCtl = New MIROVAN.DrawingLibrary.CanvasCtl With {.Name = "CanvasCtl", .Dock = DockStyle.Fill, .BackColor = Color.White, .ContextMenuStrip = GraphicsContextMenuStrip}
+        CanvasCtl = New MIROVAN.DrawingLibrary.CanvasCtl With {.Name = "CanvasCtl", .BackColor = Color.White, .ContextMenuStrip = GraphicsContextMenuStrip}
         pnlCanvas.Controls.Add(CanvasCtl)
         GraphicsProperties.SelectedObject = CanvasCtl.Canvas
     End Sub
@@ -385,7 +385,7 @@ Partial Public Class DrawingDesignerForm
         Me.ToolStripSeparator16 = New System.Windows.Forms.ToolStripSeparator()
         Me.SelectAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem("Select &All") With {.Name = "SelectAllToolStripMenuItem"}
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer With {.Name = "SplitContainer1", .Dock = DockStyle.Fill}
-        Me.pnlCanvas = New System.Windows.Forms.Panel With {.Name = "pnlCanvas", .Dock = DockStyle.Fill, .BackColor = Color.White}
+        Me.pnlCanvas = New System.Windows.Forms.Panel With {.Name = "pnlCanvas", .Dock = DockStyle.Fill, .AutoScroll = True, .BackColor = Color.White}
         Me.GraphicsProperties = New System.Windows.Forms.PropertyGrid With {.Name = "GraphicsProperties", .Dock = DockStyle.Fill}
         Me.pnlOKCancel = New System.Windows.Forms.Panel With {.Name = "pnlOKCancel", .Dock = DockStyle.Bottom, .Size = New Size(784, 36)}
         Me.btnOK = New System.Windows.Forms.Button With {.Name = "btnOK", .Text = "&OK", .Anchor = AnchorStyles.Top Or AnchorStyles.Right, .Location = New Point(620, 6), .Size = New Size(75, 23)}
