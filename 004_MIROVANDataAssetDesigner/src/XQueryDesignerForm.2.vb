@@ -154,6 +154,9 @@ Partial Public Class XQueryDesignerForm
         Dim doc As New System.Xml.XmlDocument()
         doc.LoadXml(DataXML)
         XmlDataTree.XmlDocument = doc
+        ' The XPath bar above the tree finds its paths in the same document.
+        XPathNavBar.XmlTreeView = XmlDataTree
+        XPathNavBar.XmlDocument = doc
     End Sub
 
     ''' <summary>
@@ -267,6 +270,26 @@ Partial Public Class XQueryDesignerForm
     Private Sub XmlDataTree_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles XmlDataTree.AfterSelect
         Dim node As TreeNode = If(e.Node.Nodes.Count = 0 AndAlso e.Node.Parent IsNot Nothing, e.Node.Parent, e.Node)
         txtXPath.Text = "/" & node.FullPath & If(node Is e.Node, "", "/text()")
+    End Sub
+
+    Private mExecutingXPath As Boolean
+
+    ''' <summary>
+    ''' The XPath bar's Go (or Enter): selects the first node of the data tree that the path finds;
+    ''' an invalid path goes to the status and the message log.
+    ''' </summary>
+    Private Sub XPathNavBar_XPathChanged(ByVal sender As Object, ByVal e As MIROVAN.EnhControls.XPathChangedEventArgs) Handles XPathNavBar.XPathChanged
+        ' ExecuteXPath raises XPathChanged again once it has moved the selection.
+        If mExecutingXPath Then Return
+        mExecutingXPath = True
+        Try
+            XPathNavBar.ExecuteXPath(e.XPath)
+        Catch ex As Exception
+            lblStatus.Text = "Error: " & ex.Message
+            txtMessageLog.Text &= lblStatus.Text & vbCrLf
+        Finally
+            mExecutingXPath = False
+        End Try
     End Sub
 
     Private Sub InsertXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertXPathXMLTreeViewContextMenu.Click, InsertXPathToolStripMenuItem.Click

@@ -76,6 +76,13 @@ Public Class Issue45EngineDesignersTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A control of a window that the window keeps to itself.
+    ''' </summary>
+    Private Shared Function Member(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Return DirectCast(owner.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(owner), T)
+    End Function
+
 #Region "Engine"
 
     <Fact>
@@ -155,6 +162,38 @@ Public Class Issue45EngineDesignersTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub BackupDataStore_BacksUpTheTablesOfAStoreInItsOwnDatabase()
+        WithStore(
+            Sub()
+                Dim store As New DataStoreScheduling
+                Assert.True(store.Load())
+                store.DataCommandQueries.Add(New DataCommandQuery(DataSourceTypes.CSV, "orders.csv") With {.QueryName = "kept", .CommandText = "SELECT * FROM orders"})
+                Assert.True(store.SaveDataCommandQueries())
+                ' As File > Backup Data Store opens it, for the program's store.
+                Dim form As New MIROVAN.DataBackup.DataSourceBackupForm With {.DataStore = store}
+                form.Show()
+                Try
+                    Dim location As String = Path.Combine(m_Folder, "backup")
+                    form.txtBackupLocation.Text = location
+                    Member(Of Windows.Forms.CheckBox)(form, "chkSelectAll").Checked = True
+                    Member(Of Windows.Forms.ToolStripItem)(form, "btnExecute").PerformClick()
+                    Dim until As Date = Date.Now.AddSeconds(60)
+                    While form.IsExecuting AndAlso Date.Now < until
+                        Windows.Forms.Application.DoEvents()
+                        Threading.Thread.Sleep(10)
+                    End While
+                    Dim log As String = Member(Of Windows.Forms.Control)(form, "txtMessageLog").Text
+                    Assert.Contains("Backed up data_command_queries (1 rows)", log)
+                    Assert.Contains("8 items backed up", log)
+                    Assert.Contains("kept", File.ReadAllText(Path.Combine(location, "data_command_queries.xml")))
+                    Assert.True(File.Exists(Path.Combine(location, "BackupPackage.xml")))
+                Finally
+                    form.Close()
+                End Try
+            End Sub)
+    End Sub
+
 #End Region
 
 #Region "Designers"
@@ -215,6 +254,27 @@ Public Class Issue45EngineDesignersTests
                     designer.Close()
                 End Try
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub XQueryDesigner_GoInTheXPathBarSelectsTheNodeThePathFinds()
+        Dim designer As New MIROVAN.DataAssetDesigner.XQueryDesignerForm With {.DataXML = "<orders><order><item>Widget</item></order><order><item>Gadget</item></order></orders>"}
+        designer.Show()
+        Try
+            Dim bar As Windows.Forms.Control = designer.XPathNavBar
+            bar.Controls("txtXPath").Text = "//order[2]/item"
+            DirectCast(bar.Controls("btnGo"), Windows.Forms.Button).PerformClick()
+            Dim selected As Windows.Forms.TreeNode = designer.XmlDataTree.SelectedNode
+            Assert.Equal("item", selected.Text)
+            Assert.Same(designer.XmlDataTree.Nodes(0).Nodes(1), selected.Parent)
+
+            bar.Controls("txtXPath").Text = "//["
+            DirectCast(bar.Controls("btnGo"), Windows.Forms.Button).PerformClick()
+            Assert.StartsWith("Error:", designer.lblStatus.Text)
+            Assert.Same(selected, designer.XmlDataTree.SelectedNode)
+        Finally
+            designer.Close()
+        End Try
     End Sub
 
     ''' <summary>
