@@ -252,6 +252,7 @@ Partial Public Class PasswordManagementForm
         m_KeyStore = fileName
         mblnIsDirty = False
         StatusDataSourceName.Text = fileName
+        lblStatus.Text = "Opened " & fileName
         ShowPasswords()
     End Sub
 

@@ -385,6 +385,7 @@ Public Class Issue45EngineDesignersTests
 
             AnswerFileDialog(vault)
             reopened.OpenFileToolStripButton.PerformClick()
+            Assert.Equal("Opened " & vault, Controls(reopened).First(Function(c) c.Name = "lblStatus").Text)
             Assert.Equal("Sales", reopened.trvExplorer.Nodes.Cast(Of Windows.Forms.TreeNode)().Single().Text)
             reopened.trvExplorer.SelectedNode = reopened.trvExplorer.Nodes(0)
             Dim kept As MIROVAN.PasswordVault.DataPassword = reopened.PasswordStore.Single()
