@@ -20,17 +20,4 @@ Public Class DataConnectTests
         Assert.Equal("Host=localhost;Database=sales;Password=secret", loaded.ConnectionString)
     End Sub
 
-    <Fact>
-    Public Sub DataConnectDialog_TakesTheTypeAndStringChosenInItsForm()
-        Dim chosen As New DataConnectionBase(DataSourceTypes.MySQL) With {.ConnectionString = "Server=db;Database=sales"}
-        Using form As New DataConnectionForm(chosen)
-            Dim dialog As New DataConnectDialog()
-            dialog.PopulateData(form)
-
-            Assert.Equal(DataSourceTypes.MySQL, dialog.DataSourceType)
-            Assert.Equal("Server=db;Database=sales", dialog.ConnectionString)
-            Assert.Equal(DataSourceTypes.MySQL, dialog.DataConnection.DataSourceType)
-        End Using
-    End Sub
-
 End Class

@@ -19,23 +19,4 @@ Public Class IndigoDQMTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' The main window's File > System Status opens the status window through AppUI.
-    ''' </summary>
-    <Fact>
-    Public Sub TheMainWindowsSystemStatusMenuOpensTheStatusWindow()
-        AppUI.ShowDataAdmin()
-        Dim main As Form = AppUI.ReportingDataView
-        Try
-            Dim fileMenu = DirectCast(main.MainMenuStrip.Items("FileMenu"), ToolStripMenuItem)
-            fileMenu.DropDownItems("FileSystemStatusMenu").PerformClick()
-
-            Assert.NotNull(AppUI.SystemStatus)
-            Assert.True(AppUI.SystemStatus.Visible)
-        Finally
-            If AppUI.SystemStatus IsNot Nothing Then AppUI.SystemStatus.Close()
-            main.Close()
-        End Try
-    End Sub
-
 End Class

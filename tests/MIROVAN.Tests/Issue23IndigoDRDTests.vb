@@ -81,10 +81,10 @@ Public Class Issue23IndigoDRDTests
     End Sub
 
     ''' <summary>
-    ''' The tray's Report Manager opens the manager with its report list set up from the data
-    ''' store (columns, count, store and computer in the status bar); View and the tool bar switch
-    ''' the list between large icons and details; Refresh loads it again; File > Close closes it,
-    ''' and the designer opens after it.
+    ''' The tray form stays hidden when shown; its Report Manager opens the manager with its report
+    ''' list set up from the data store (columns, count, store and computer in the status bar); View
+    ''' and the tool bar switch the list between large icons and details; Refresh loads it again;
+    ''' File > Close closes it, and the designer opens after it.
     ''' </summary>
     <Fact>
     Public Sub ReportManager_OpensFromTheTrayAndItsListViewsRefreshAndClose()
@@ -92,6 +92,7 @@ Public Class Issue23IndigoDRDTests
         Dim main = forms.Item1
         Try
             main.Show()
+            Assert.False(main.Visible)
             main.ReportManagerPopupMenuItem.PerformClick()
             Dim manager = AppUI.ReportManagementTools
             Assert.True(manager.Visible)

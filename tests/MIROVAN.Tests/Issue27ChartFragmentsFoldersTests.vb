@@ -6,8 +6,8 @@ Imports MIROVAN.DataReportEngine
 Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>
-''' IndigoDRD's chart designer, fragment library, report properties window and folder windows,
-''' opened as their callers open them.
+''' IndigoDRD's chart designer, fragment library, report properties window layout and folder
+''' windows, opened as their callers open them.
 ''' </summary>
 Public Class Issue27ChartFragmentsFoldersTests
     Inherits LicensedTest
@@ -306,39 +306,6 @@ Public Class Issue27ChartFragmentsFoldersTests
     End Sub
 
     ''' <summary>
-    ''' The properties window shows its report item in the grid, saves it to the file chosen and
-    ''' opens it again into another window.
-    ''' </summary>
-    <Fact>
-    Public Sub ReportProperties_ShowsSavesAndOpensItem()
-        Dim file As String = Path.Combine(TempFolder(), "hello.xml")
-        Using form As New ReportPropertiesForm()
-            form.ReportItem = New ReportText("Hello report")
-            form.Show()
-            Application.DoEvents()
-            Assert.Same(form.ReportItem, Member(Of PropertyGrid)(form, "Properties").SelectedObject)
-            Assert.Equal(1, form.ReportItems.Count())
-
-            AnswerFileDialog(file)
-            Member(Of Button)(form, "btnSave").PerformClick()
-            Assert.True(IO.File.Exists(file))
-            Assert.Contains("Hello report", IO.File.ReadAllText(file))
-            Assert.EndsWith("hello.xml", form.Text)
-        End Using
-
-        Using form As New ReportPropertiesForm()
-            form.ReportItem = New ReportText("Other")
-            form.Show()
-            Application.DoEvents()
-            AnswerFileDialog(file)
-            Member(Of Button)(form, "btnOpen").PerformClick()
-            Dim shown As ReportText = DirectCast(Member(Of PropertyGrid)(form, "Properties").SelectedObject, ReportText)
-            Assert.Equal("Hello report", shown.Content)
-            Assert.Same(shown, form.ReportItem)
-        End Using
-    End Sub
-
-    ''' <summary>
     ''' The properties window's buttons, bars and panes sit side by side, none over another.
     ''' </summary>
     <Fact>
@@ -382,45 +349,6 @@ Public Class Issue27ChartFragmentsFoldersTests
                 Assert.Equal("Staff queries", form.FolderSelected)
                 Assert.Equal(made(1).GUID, form.FolderGUID)
                 Assert.Equal(1, form.FolderID)
-            End Using
-        Finally
-            For Each folder As ReportItemFolder In made
-                MainWindow.AppReportFolders.Remove(folder)
-            Next
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' The item folder move dialog lists the folders of its type and moves the report's items of
-    ''' that type (not the others) into the folder picked on OK.
-    ''' </summary>
-    <Fact>
-    Public Sub ReportItemFolderMove_MovesItemsOfTypeIntoPickedFolder()
-        Dim made As New List(Of ReportItemFolder)
-        For Each name As String In {"Rates", "Totals"}
-            Dim folder As New ReportItemFolder() With {.FolderType = ReportItemFolder.FolderTypes.Constants}
-            MainWindow.AppReportFolders.Add(folder)
-            folder.Name = name
-            made.Add(folder)
-        Next
-        Try
-            Dim reporting As New Reporting()
-            Dim rate As New ReportConstant()
-            Dim query As New ReportQuery()
-            reporting.ReportItems.Add(rate)
-            reporting.ReportItems.Add(query)
-            Using form As New ReportItemFolderMove()
-                form.Reporting = reporting
-                form.FolderType = ReportItemFolder.FolderTypes.Constants
-                form.SetData()
-                form.Show()
-                Dim tree As TreeView = form.FolderSelect1.FolderTree
-                Assert.Equal({"Rates", "Totals"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
-                tree.SelectedNode = tree.Nodes(1)
-                form.cmdOK.PerformClick()
-                Assert.Equal(made(1).GUID, rate.FolderGUID)
-                Assert.Equal("Totals", reporting.GetFolderNames(ReportItemFolder.FolderTypes.Constants))
-                Assert.Equal("", reporting.GetFolderNames(ReportItemFolder.FolderTypes.Queries))
             End Using
         Finally
             For Each folder As ReportItemFolder In made

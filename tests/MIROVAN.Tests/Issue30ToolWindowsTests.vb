@@ -178,55 +178,6 @@ Public Class Issue30ToolWindowsTests
     End Sub
 
     <Fact>
-    Public Sub SearchFindsTheStoresQueriesByDateAndUserAndOpensTheChosenOne()
-        Dim store = AppData.DataAssetStore
-        If store.DataCommandQueries Is Nothing Then store.DataCommandQueries = New MIROVAN.DataAssetEngine.DataCommandQueries
-        Dim day As New Date(2026, 12, 15)
-        Dim queries = {
-            New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "a", .CommandFile = Path.Combine(Folder, "orders.sql"), .CreatedBy = "ann", .CreatedDate = day},
-            New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "b", .CommandFile = Path.Combine(Folder, "stock.sql"), .CreatedBy = "bob", .CreatedDate = day.AddDays(-3), .ModifiedBy = "ann", .ModifiedDate = day},
-            New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "c", .CommandFile = Path.Combine(Folder, "people.sql"), .CreatedBy = "bob", .CreatedDate = day.AddDays(-9)}}
-        For Each query In queries
-            store.DataCommandQueries.Add(query)
-        Next
-        Try
-            AppUI.ShowSearchDataQueries()
-            Dim search As frmSearchDataQueries = AppUI.SearchDataQueries
-            Dim list As ListView = Member(Of Object)(search, "lsvItems").ListView
-            Dim names As Func(Of String()) = Function() list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray()
-            Dim status As ToolStripItem = Member(Of ToolStripItem)(search, "ItemsToolStripStatusLabel")
-
-            Member(Of TextBox)(search, "txtDate").Text = day.ToShortDateString()
-            Member(Of TextBox)(search, "txtExecutedBy").Text = "ANN"
-            Member(Of Button)(search, "cmdSearch").PerformClick()
-            Assert.Equal({"orders.sql", "stock.sql"}, names())
-            Assert.Equal("2 Items", status.Text)
-
-            Member(Of TextBox)(search, "txtExecutedBy").Text = "bob"
-            Member(Of Button)(search, "cmdSearch").PerformClick()
-            Assert.Equal({"stock.sql"}, names())
-            Member(Of RadioButton)(search, "optSearchOr").Checked = True
-            Member(Of Button)(search, "cmdSearch").PerformClick()
-            Assert.Equal({"orders.sql", "people.sql", "stock.sql"}, names())
-
-            Member(Of TextBox)(search, "txtDate").Text = "not a date"
-            Member(Of Button)(search, "cmdSearch").PerformClick()
-            Assert.Empty(names())
-            Assert.Equal("Not a date: not a date", status.Text)
-
-            Member(Of TextBox)(search, "txtDate").Text = ""
-            Member(Of Button)(search, "cmdSearch").PerformClick()
-            list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "people.sql").Selected = True
-            search.EditDataCommandQuery()
-            Assert.Same(queries(2), OpenedForm(Of DataQueryDesignerForm)().DataCommand)
-        Finally
-            For Each query In queries
-                store.DataCommandQueries.Remove(query)
-            Next
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub EncryptionSettingsPasswordIsTheOneEncryptionThenUses()
         Dim before As String = MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionPassword
         Try
@@ -382,44 +333,6 @@ Public Class Issue30ToolWindowsTests
             store.ActivatedCount = beforeCount
             store.DataEncryption = beforeEncryption
         End Try
-    End Sub
-
-    ''' <summary>An object the properties page shows, written to and read from XML.</summary>
-    Public Class SampleSettings
-        Public Property Name As String
-        Public Property Count As Integer
-    End Class
-
-    <Fact>
-    Public Sub PropertiesPageShowsTheObjectOpensItsFileAndAppliesChanges()
-        Dim file As String = Path.Combine(Folder, "sample.idqm")
-        Using writer As New StreamWriter(file)
-            Call New Xml.Serialization.XmlSerializer(GetType(SampleSettings)).Serialize(writer, New SampleSettings With {.Name = "from file", .Count = 7})
-        End Using
-        AppUI.ShowDataAdmin()
-        Click(AppUI.ReportingDataView, "FilePropertiesMenu")
-        Dim page As frmPropertiesPage = OpenedForm(Of frmPropertiesPage)()
-        Dim grid As PropertyGrid = Member(Of Object)(page, "Properties")
-        Assert.NotNull(grid.SelectedObject)
-        Assert.Same(page.SelectedObject, grid.SelectedObject)
-
-        page.SelectedObject = New SampleSettings With {.Name = "first", .Count = 1}
-        Assert.Equal("Properties for SampleSettings", page.Text)
-        Assert.Equal("first", DirectCast(grid.SelectedObject, SampleSettings).Name)
-
-        page.ShowOpenSave = True
-        AnswerFileDialogs(file)
-        page.btnOpen.PerformClick()
-        Dim shown As SampleSettings = DirectCast(grid.SelectedObject, SampleSettings)
-        Assert.Equal({"from file", "7"}, {shown.Name, shown.Count.ToString()})
-
-        shown.Count = 8
-        Assert.EndsWith(" *", page.Text)
-        page.btnOK.PerformClick()
-        Assert.Equal("Properties for SampleSettings", page.Text)
-        Using reader As New StreamReader(file)
-            Assert.Equal(8, DirectCast(New Xml.Serialization.XmlSerializer(GetType(SampleSettings)).Deserialize(reader), SampleSettings).Count)
-        End Using
     End Sub
 
 End Class

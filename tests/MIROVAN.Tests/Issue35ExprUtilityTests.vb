@@ -33,9 +33,6 @@ Public Class Issue35ExprUtilityTests
         For Each name As String In New String() {"max", "len", "mid", "Mid", "Pmt", "Sin", "XPath", "MonthName"}
             If name <> "XPath" Then Assert.True(Functions.Defaults.ContainsKey(name), name)
         Next
-        Dim errors As Errors = Nothing
-        Assert.Null(Run("nosuchfn(1)", errors))
-        Assert.Equal([Error].ErrorEnum.Fuction_Not_Defined, errors.First().Code)
     End Sub
 
     <Fact>

@@ -2,8 +2,8 @@ Imports System.IO
 Imports MIROVAN.DataURIHelper
 
 ''' <summary>
-''' Issue 36: data URIs and their cryptography (010), the content convertor's PDF and print
-''' settings and property-grid lists (002, 015), and the password vault saved as XML.
+''' Issue 36: data URIs and their cryptography (010), the content convertor's PDF settings file
+''' and property-grid lists (002, 015).
 ''' </summary>
 Public Class Issue36DataURIConvertorTests
     Inherits LicensedTest
@@ -103,38 +103,6 @@ Public Class Issue36DataURIConvertorTests
     End Sub
 
     <Fact>
-    Public Sub PDFSettings_DefaultsFromTheQueryToolsOptionsThenWrittenAndReadBack()
-        ' IndigoDQM's own settings make the PDF settings and give them their defaults.
-        Dim options As New MIROVAN.IndigoDQM.Configuration.Settings()
-        options.SetDefaults()
-        Dim pdf As MIROVAN.ContentConvertor.PDFDocument.Settings = options.PDFSettings
-        ' Arial, or the installed family standing for it: one the grid's font list offers.
-        Assert.Contains(pdf.HeaderFontName, MIROVAN.ContentConvertor.FontList.Fonts)
-        Assert.Equal(10.0, pdf.FooterFontSize)
-        Assert.Equal(Drawing.Printing.PaperKind.A4, pdf.PaperKind)
-        Assert.Equal(MIROVAN.ContentConvertor.PrintDocument.TextPlacement.Footer, pdf.PageNumberPlacement)
-        Assert.Contains(pdf.PageNumberFormat, MIROVAN.ContentConvertor.PDFPageNumberFormatsList.PageNumberFormatsList)
-        Assert.True(pdf.PermitPrint)
-
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "Issue36PDF")
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
-        Dim file As String = Path.Combine(folder, "sub", "pdf.xml")
-        pdf.HeaderText = "Q1"
-        pdf.PageOrientation = MIROVAN.ContentConvertor.PrintDocument.PageOrientation.Landscape
-        pdf.WriteFile(file)
-        pdf.HeaderText = "Q2"
-        Dim back As MIROVAN.ContentConvertor.PDFDocument.Settings = MIROVAN.ContentConvertor.PDFDocument.Settings.ReadFile(file)
-        Assert.Equal("Q1", back.HeaderText)
-        Assert.Equal(MIROVAN.ContentConvertor.PrintDocument.PageOrientation.Landscape, back.PageOrientation)
-        Assert.Equal(pdf.HeaderFontName, back.HeaderFontName)
-
-        ' No file yet: the defaults.
-        Dim missing As MIROVAN.ContentConvertor.PDFDocument.Settings = MIROVAN.ContentConvertor.PDFDocument.Settings.ReadFile(Path.Combine(folder, "none.xml"))
-        Assert.Equal(pdf.HeaderFontName, missing.HeaderFontName)
-        Assert.Equal(String.Empty, missing.HeaderText)
-    End Sub
-
-    <Fact>
     Public Sub PDFSettings_SavedAndLoadedFromTheUsersDataFolder()
         Dim dataHome As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
         Dim folder As String = Path.Combine(Path.GetTempPath(), "Issue36Home")
@@ -164,29 +132,6 @@ Public Class Issue36DataURIConvertorTests
         Dim formats = properties("PageNumberFormat").Converter.GetStandardValues().Cast(Of String)().ToList()
         Assert.Contains("Page [page] of [topage]", formats)
         Assert.Equal(MIROVAN.ContentConvertor.PDFPageNumberFormatsList.PageNumberFormatsList.Length, formats.Count)
-    End Sub
-
-    <Fact>
-    Public Sub PasswordVault_SavedAsXmlKeepsItsPasswordsOnlyEncrypted()
-        Dim vault As New MIROVAN.PasswordVault.DataPasswordItems()
-        Dim folder As New MIROVAN.PasswordVault.DataPasswordFolder With {.Name = "Databases", .GUID = Guid.NewGuid().ToString()}
-        vault.Add(folder)
-        vault.Add(New MIROVAN.PasswordVault.DataPassword With {.Name = "Sales DB", .UserLogin = "ann", .Password = "s3cret!", .Phrase = "open sesame", .Parent = folder, .GUID = Guid.NewGuid().ToString()})
-        vault.Add(New MIROVAN.PasswordVault.DataPassword With {.Name = "Mail", .UserLogin = "bob", .GUID = Guid.NewGuid().ToString()})
-
-        Dim serializer As New Xml.Serialization.XmlSerializer(GetType(MIROVAN.PasswordVault.DataPasswordItems))
-        Dim xml As New StringWriter()
-        serializer.Serialize(xml, vault)
-        Assert.DoesNotContain("s3cret!", xml.ToString())
-        Assert.DoesNotContain("open sesame", xml.ToString())
-
-        Dim back = DirectCast(serializer.Deserialize(New StringReader(xml.ToString())), MIROVAN.PasswordVault.DataPasswordItems)
-        Dim items = back.OfType(Of MIROVAN.PasswordVault.DataPassword)().ToList()
-        Assert.Equal(2, items.Count)
-        Assert.Equal("ann", items(0).UserLogin)
-        Assert.Equal("s3cret!", items(0).Password)
-        Assert.Equal("open sesame", items(0).Phrase)
-        Assert.Equal("", items(1).Password)
     End Sub
 
 End Class

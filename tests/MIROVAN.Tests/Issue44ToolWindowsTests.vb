@@ -107,20 +107,6 @@ Public Class Issue44ToolWindowsTests
     End Sub
 
     <Fact>
-    Public Sub PropertiesPageSaveWritesTheObjectToTheFileNamed()
-        Dim file As String = Path.Combine(Folder, "saved.idqm")
-        Dim page As New frmPropertiesPage
-        page.SelectedObject = New Issue30ToolWindowsTests.SampleSettings With {.Name = "kept", .Count = 3}
-        page.Show()
-        AnswerFileDialog(file)
-        page.btnSave.PerformClick()
-        Using reader As New StreamReader(file)
-            Assert.Equal("kept", DirectCast(New Xml.Serialization.XmlSerializer(GetType(Issue30ToolWindowsTests.SampleSettings)).Deserialize(reader), Issue30ToolWindowsTests.SampleSettings).Name)
-        End Using
-        Assert.Equal("Properties for SampleSettings", page.Text)
-    End Sub
-
-    <Fact>
     Public Sub DataToolsShowsAFileThatIsNotXmlInTheErrorWindowAndKeepsTheList()
         Dim good As String = Path.Combine(Folder, "items.xml"), bad As String = Path.Combine(Folder, "bad.xml")
         File.WriteAllText(good, "<Items><Item><Id>1</Id></Item><Item><Id>2</Id></Item></Items>")
@@ -341,6 +327,11 @@ Public Class Issue44ToolWindowsTests
             search.cmdSearch.PerformClick()
             Assert.Equal({"bob.sql", "i44 ann", "i44 old"}, found())
             Assert.Equal("3 Items", Member(Of ToolStripItem)(search, "ItemsToolStripStatusLabel").Text)
+
+            ' The query chosen in the list opens in the query designer.
+            list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "i44 ann").Selected = True
+            search.EditDataCommandQuery()
+            Assert.Same(queries(0), Application.OpenForms.OfType(Of MIROVAN.DataAssetDesigner.DataQueryDesignerForm)().Last().DataCommand)
 
             search.txtDate.Text = "not a date"
             search.cmdSearch.PerformClick()

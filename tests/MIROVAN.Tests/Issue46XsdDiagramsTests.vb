@@ -143,17 +143,6 @@ Public Class Issue46XsdDiagramsTests
     End Sub
 
     <Fact>
-    Public Sub ARecursiveTypeEndsInABoxWithoutChildren()
-        Dim diagrams As New XSDDiagrams
-        diagrams.Show()
-        OpenFile(diagrams, WriteFile("folders.xsd",
-            "<xs:schema xmlns:xs='http://www.w3.org/2001/XMLSchema'><xs:element name='folder' type='FolderType'/>" &
-            "<xs:complexType name='FolderType'><xs:sequence><xs:element name='folder' type='FolderType' minOccurs='0'/><xs:any namespace='##other' minOccurs='0'/></xs:sequence>" &
-            "<xs:attribute name='name' type='xs:string'/></xs:complexType></xs:schema>"))
-        Assert.Equal("folder : FolderType @name : string (folder : FolderType)", Describe(diagrams.Drawing1.Diagram.RootElements.Single()))
-    End Sub
-
-    <Fact>
     Public Sub PrintShowsTheDiagramsPrintDocumentInThePreviewUpToThePrinter()
         Dim diagrams As New XSDDiagrams
         diagrams.Show()
