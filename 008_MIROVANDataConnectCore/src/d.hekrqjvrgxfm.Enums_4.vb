@@ -3,6 +3,7 @@
 ''' gives 7, which is XLS. None = 0 is the default of an unset variable, so it marks a source
 ''' type never chosen.
 ''' </summary>
+<Xml.Serialization.XmlType("DataConnectSourceTypes")>
 Public Enum DataSourceTypes
     '''<summary>No Data Source Type Specified!</summary>
     <ComponentModel.Description("No Data Source Type Specified!")> None = 0

@@ -107,17 +107,33 @@ Public Class Issue44ToolWindowsTests
     End Sub
 
     <Fact>
-    Public Sub PropertiesPageSaveWritesTheObjectToTheFileNamed()
-        Dim file As String = Path.Combine(Folder, "saved.idqm")
-        Dim page As New frmPropertiesPage
-        page.SelectedObject = New Issue30ToolWindowsTests.SampleSettings With {.Name = "kept", .Count = 3}
-        page.Show()
-        AnswerFileDialog(file)
-        page.btnSave.PerformClick()
-        Using reader As New StreamReader(file)
-            Assert.Equal("kept", DirectCast(New Xml.Serialization.XmlSerializer(GetType(Issue30ToolWindowsTests.SampleSettings)).Deserialize(reader), Issue30ToolWindowsTests.SampleSettings).Name)
-        End Using
-        Assert.Equal("Properties for SampleSettings", page.Text)
+    Public Sub PropertiesPageSavesAStoreQueryToAFileAndOpensItBack()
+        Dim store = AppData.DataAssetStore
+        Dim name As String = "props " & Guid.NewGuid().ToString("N")
+        Dim file As String = Path.Combine(Folder, "query.idqm")
+        AppUI.ShowDataAdmin()
+        Dim main As frmDataAdmin = AppUI.ReportingDataView
+        store.DataCommandQueries.Add(New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = name, .CommandText = "SELECT 1"})
+        Try
+            Click(main, "RefreshToolStripButton")
+            Dim tree As TreeView = Member(Of TreeView)(main, "DataQueriesTreeView")
+            tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = name)
+            Click(main, "FilePropertiesMenu")
+            Dim page As frmPropertiesPage = Application.OpenForms.OfType(Of frmPropertiesPage)().Last()
+            Dim grid As PropertyGrid = Member(Of PropertyGrid)(page, "Properties")
+            AnswerFileDialog(file)
+            page.btnSave.PerformClick()
+            Assert.Contains("SELECT 1", System.IO.File.ReadAllText(file))
+
+            System.ComponentModel.TypeDescriptor.GetProperties(grid.SelectedObject)("CommandText").SetValue(grid.SelectedObject, "SELECT 2")
+            AnswerFileDialog(file)
+            page.btnOpen.PerformClick()
+            Dim opened = DirectCast(grid.SelectedObject, MIROVAN.DataAssetEngine.DataCommandQuery)
+            Assert.Equal(name, opened.QueryName)
+            Assert.Equal("SELECT 1", opened.CommandText)
+        Finally
+            store.DeleteDataCommandQuery(name)
+        End Try
     End Sub
 
     <Fact>

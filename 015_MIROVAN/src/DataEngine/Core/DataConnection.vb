@@ -88,9 +88,10 @@ Namespace DataEngine.Core
             End Get
             Set(ByVal dst As DataSourceTypes)
                 sDSType = dst
-                ' Builder is dereferenced on the next line, so a Builder must be assigned before
-                ' this setter runs. The base DbSourceType is updated first either way.
+                ' A connection made without a type (as the XML reader makes it) gets its Builder
+                ' here. The base DbSourceType is updated first either way.
                 DbSourceType = sDSType
+                If Builder Is Nothing Then Builder = New DataConnectionBuilder()
                 Builder.DataSourceType = sDSType
             End Set
         End Property

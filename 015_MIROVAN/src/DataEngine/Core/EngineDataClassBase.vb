@@ -63,7 +63,7 @@ Namespace DataEngine.Core
 
 #Region "Record"
 
-        <Browsable(False)>
+        <Browsable(False), XmlAttribute()>
         Public Overridable Property ID As Integer
             Get
                 Return _id
@@ -73,7 +73,7 @@ Namespace DataEngine.Core
             End Set
         End Property
 
-        <Browsable(False)>
+        <Browsable(False), XmlAttribute()>
         Public Overridable Property GUID As String
             Get
                 Return _guid

@@ -7,7 +7,7 @@ Namespace MIROVAN.UtilityLibrary
 ''' kept only in encrypted form) with the Changed event, Clear and the stored password lookup that
 ''' DataEncryption calls.
 ''' </summary>
-<Serializable()> _
+<Serializable(), System.Xml.Serialization.XmlType("UtilityEncryptionBase")> _
 Public Class EncryptionBase
     Inherits MIROVAN.DataURIHelper.EncryptionBase
 
