@@ -96,18 +96,20 @@ Partial Class frmPropertiesPage
         'btnSave
         '
         Me.btnSave.Image = Global.MIROVAN.IndigoDQM.My.Resources.Resources.Save16
-        Me.btnSave.Location = New System.Drawing.Point(70, 0)
+        Me.btnSave.Location = New System.Drawing.Point(100, 0)
         Me.btnSave.Name = "btnSave"
-        Me.btnSave.Size = New System.Drawing.Size(35, 25)
+        Me.btnSave.Size = New System.Drawing.Size(50, 25)
+        Me.btnSave.Text = "Save"
         Me.btnSave.TabIndex = 0
         Me.btnSave.UseVisualStyleBackColor = True
         '
         'btnOpen
         '
         Me.btnOpen.Image = Global.MIROVAN.IndigoDQM.My.Resources.Resources.Open16
-        Me.btnOpen.Location = New System.Drawing.Point(35, 0)
+        Me.btnOpen.Location = New System.Drawing.Point(50, 0)
         Me.btnOpen.Name = "btnOpen"
-        Me.btnOpen.Size = New System.Drawing.Size(35, 25)
+        Me.btnOpen.Size = New System.Drawing.Size(50, 25)
+        Me.btnOpen.Text = "Open"
         Me.btnOpen.TabIndex = 0
         Me.btnOpen.UseVisualStyleBackColor = True
         '
@@ -116,7 +118,8 @@ Partial Class frmPropertiesPage
         Me.btnXML.Image = Global.MIROVAN.IndigoDQM.My.Resources.Resources.EnterXML16
         Me.btnXML.Location = New System.Drawing.Point(0, 0)
         Me.btnXML.Name = "btnXML"
-        Me.btnXML.Size = New System.Drawing.Size(35, 25)
+        Me.btnXML.Size = New System.Drawing.Size(50, 25)
+        Me.btnXML.Text = "XML"
         Me.btnXML.TabIndex = 1
         Me.btnXML.UseVisualStyleBackColor = True
         '
