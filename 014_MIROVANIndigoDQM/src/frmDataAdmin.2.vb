@@ -812,12 +812,13 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub SaveDataQueries()
-        ' The current query joins the store when it is new, named after its data (numbered when
-        ' that name is taken); then the store's queries are saved.
+        ' The current query joins the store when it is new and has a source, named after its data
+        ' (numbered when that name is taken); then the store's queries are saved.
         Dim queries As DataCommandQueries = DataAssetStore.DataCommandQueries
         Dim query As MIROVAN.DataAssetEngine.DataCommandQuery = DataCommandQuery
         If query Is Nothing Then Return
         If Not queries.Contains(query) Then
+            If String.IsNullOrEmpty(query.ConnectionString) Then Return
             If String.IsNullOrEmpty(query.QueryName) Then
                 Dim name As String = New MIROVAN.DataEngine.Core.DataSource(query.ResultDataType, query.ConnectionString).Name
                 query.QueryName = name

@@ -108,8 +108,12 @@ Public Class Issue42QueriesStoreTests
     Public Sub SaveKeepsTheQueryBoxOnTheChosenSourceAsANewQueryButNoEmptyOne()
         Dim store = AppData.DataAssetStore
         Dim file As String = CsvFile("name,qty", "Ann,2")
-        ChooseSource(file)
         Dim count As Integer = store.DataQueryCount
+        ' With no source chosen, no nameless query joins the store.
+        Member(Of Control)("CommandTextReport").Text = "SELECT name FROM people"
+        Click("SaveToolStripButton")
+        Assert.Equal(count, store.DataQueryCount)
+        ChooseSource(file)
 
         Member(Of Control)("CommandTextReport").Text = "   "
         Click("FileSaveMenu")
