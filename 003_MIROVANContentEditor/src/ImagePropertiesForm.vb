@@ -31,8 +31,9 @@ Public Class ImagePropertiesForm
     Private Sub ImagePropertiesForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Hide()
         ' A close by the user is cancelled and the form is only hidden, so the same instance can
-        ' be shown again; other close reasons, such as application exit, still close it.
-        If e.CloseReason = CloseReason.UserClosing Then
+        ' be shown again; a close that OK or Cancel started (Mono reports it as the user's) keeps
+        ' its result, and other close reasons, such as application exit, still close it.
+        If e.CloseReason = CloseReason.UserClosing AndAlso Me.DialogResult = DialogResult.None Then
             e.Cancel = True
             Me.Hide()
         End If

@@ -266,7 +266,7 @@ Public Class Issue47DesignerEditorsTests
         File.WriteAllText(data, "<Sales><Orders><Id>1</Id><Amount>10</Amount></Orders><Regions><Name>North-77</Name></Regions></Sales>")
         Dim designer = OpenDesigner()
         Try
-            designer.NewFile("<Reporting><Report><Name>R</Name></Report><ReportSections><ReportSection><Name>S</Name><ReportItems><ReportParagraph><Name>P</Name><Content>Old</Content></ReportParagraph><ReportDataTable><Name>T</Name></ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>")
+            designer.NewFile("<Reporting><Report><Name>R</Name></Report><ReportSections><ReportSection><Name>S</Name><ReportItems><ReportParagraph><Name>P</Name><Content>Old</Content></ReportParagraph><ReportDataTable><Name>T</Name></ReportDataTable><ReportImage><Name>I</Name></ReportImage></ReportItems></ReportSection></ReportSections></Reporting>")
             designer.trvReport.SelectedNode = designer.trvReport.Nodes(0).Nodes(1)
             designer.ToolsItemTextEditor.PerformClick()
             Assert.Equal("Select a paragraph to edit its text.", designer.ToolStripStatus.Text)
@@ -303,6 +303,24 @@ Public Class Issue47DesignerEditorsTests
                 designer.mnuEditReportItem.PerformClick()
             End Using
             Assert.Contains("<TableName>Regions</TableName>", designer.XmlReport.Text)
+
+            Dim picture As String = Path.ChangeExtension(data, ".png")
+            Using bitmap As New Drawing.Bitmap(3, 2)
+                bitmap.Save(picture, Drawing.Imaging.ImageFormat.Png)
+            End Using
+            designer.trvReport.SelectedNode = designer.trvReport.Nodes(0).Nodes(1).Nodes(2)
+            Using files As Timer = OnWindow("DialogForm", Sub(f)
+                                             Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
+                                             all = Function(c) c.Controls.Cast(Of Control)().SelectMany(Function(child) {child}.Concat(all(child)))
+                                             Dim controls = all(f)
+                                             controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = picture
+                                             controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                         End Sub),
+                  images As Timer = OnWindow("ImagePropertiesForm", Sub(f) DirectCast(f.Controls.Find("cmdOK", True)(0), Button).PerformClick())
+                designer.mnuEditReportItem.PerformClick()
+            End Using
+            Assert.Contains("<Base64>" & Convert.ToBase64String(File.ReadAllBytes(picture)) & "</Base64>", designer.XmlReport.Text)
+            File.Delete(picture)
 
             designer.mnuBuildRun.PerformClick()
             Assert.Contains("Edited text", designer.DRSReportViewer.ReportText)
