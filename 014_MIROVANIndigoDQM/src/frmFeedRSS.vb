@@ -27,19 +27,19 @@ Public Class frmFeedRSS
             If Me.gFeedItem IsNot Nothing Then Me.HasUnsavedChanges = True
         End If
 
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     ''' <summary>
-    ''' The first close request only hides the form and cancels; IsFormClosing then lets the next
-    ''' close request dispose it.
+    ''' The first close request of a modeless form only hides it and cancels; IsFormClosing then
+    ''' lets the next close request dispose it. A modal one closes, so that its owner is enabled again.
     ''' </summary>
     Private Sub frmFeedRSS_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.IsFormClosing = False Then
+        If Me.IsFormClosing = False AndAlso Not Me.Modal Then
             Me.IsFormClosing = True
             Me.Hide()
             e.Cancel = True

@@ -225,6 +225,8 @@ Public Class Issue44ToolWindowsTests
             AnswerWebFeed("Shop", shop)
             Click(feeds, "mnuFileNewFeedRSS")
             Assert.Equal({"Opening", "Sale"}, titles())
+            ' The web feed dialog closes, and the window it was shown over takes input again.
+            Assert.True(feeds.Enabled)
             AnswerWebFeed("Stock", stock)
             Click(feeds, "mnuFileNewFeedRSS")
             Assert.Equal({"Apples", "Pears", "Plums"}, titles())
@@ -244,8 +246,8 @@ Public Class Issue44ToolWindowsTests
             tree.SelectedNode = tree.Nodes(0).Nodes(0)
             AnswerMessageBox("Yes")
             Click(feeds, "mnuFileDelete")
-            ' A restart: the window goes (under the test runner its close is not carried out).
-            feeds.Dispose()
+            ' A restart: the window closes.
+            feeds.Close()
 
             AppUI.ShowRSSFeeds()
             tree = Member(Of TreeView)(AppUI.RSSFeeds, "trvFeeds")
