@@ -813,7 +813,8 @@ Partial Public Class frmDataAdmin
 
     Private Sub SaveDataQueries()
         ' The current query joins the store when it is new and has a source, named after its data
-        ' (numbered when that name is taken); then the store's queries are saved.
+        ' (numbered when that name is taken) and stamped with its creator and date; its modifier and
+        ' date are stamped; then the store's queries are saved.
         Dim queries As DataCommandQueries = DataAssetStore.DataCommandQueries
         Dim query As MIROVAN.DataAssetEngine.DataCommandQuery = DataCommandQuery
         If query Is Nothing Then Return
@@ -828,8 +829,12 @@ Partial Public Class frmDataAdmin
                     query.QueryName = name & " " & number
                 End While
             End If
+            query.CreatedBy = Environment.UserName
+            query.CreatedDate = Now
             queries.Add(query)
         End If
+        query.ModifiedBy = Environment.UserName
+        query.ModifiedDate = Now
         DataAssetStore.SaveDataCommandQueries()
     End Sub
 

@@ -123,6 +123,12 @@ Public Class Issue42QueriesStoreTests
         Click("SaveToolStripButton")
         Assert.Equal(count + 1, store.DataQueryCount)
         Assert.Contains(QueryNodes(), Function(n) n.Text = Path.GetFileName(file))
+        ' The store keeps who made it and when, which Search Data Queries looks for.
+        Dim reloaded As New MIROVAN.DataAssetEngine.DataStore With {.DataSourceType = store.DataSourceType, .ConnectionString = store.ConnectionString}
+        Assert.True(reloaded.Load())
+        Dim kept = reloaded.DataCommandQueries.Single(Function(q) q.QueryName = Path.GetFileName(file))
+        Assert.Equal(Environment.UserName, kept.CreatedBy)
+        Assert.Equal(Today, kept.CreatedDate.Date)
 
         ' A designer closed with Cancel keeps nothing.
         Click("NewToolStripButton")
