@@ -262,6 +262,7 @@ Partial Class frmSearchDataQueries
         Me.lsvItems.TabIndex = 17
         Me.lsvItems.UseCompatibleStateImageBehavior = False
         Me.lsvItems.View = System.Windows.Forms.View.Details
+        Me.lsvItems.ListView.Columns.Add("Data Query", 400)
         AddHandler Me.lsvItems.ListView.AfterLabelEdit, AddressOf Me.lsvItems_AfterLabelEdit
         '
         'StatusBarStrip
