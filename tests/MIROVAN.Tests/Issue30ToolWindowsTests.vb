@@ -26,11 +26,6 @@ Public Class Issue30ToolWindowsTests
         Directory.Delete(Folder, True)
     End Sub
 
-    ''' <summary>A member of a window (its controls and menu items are Friend).</summary>
-    Private Shared Function Member(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Return DirectCast(owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(owner), T)
-    End Function
-
     Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
         Member(Of ToolStripItem)(owner, name).PerformClick()
     End Sub

@@ -65,10 +65,6 @@ Public Class Issue34BackupTests
         End Try
     End Function
 
-    Private Shared Function Member(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Return DirectCast(owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(owner), T)
-    End Function
-
     Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
         Member(Of ToolStripItem)(owner, name).PerformClick()
     End Sub

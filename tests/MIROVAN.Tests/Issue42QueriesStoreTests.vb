@@ -33,11 +33,7 @@ Public Class Issue42QueriesStoreTests
         Directory.Delete(Folder, True)
     End Sub
 
-    Private Function Member(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Return DirectCast(owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(owner), T)
-    End Function
-
-    Private Function Member(Of T)(ByVal name As String) As T
+    Private Overloads Function Member(Of T)(ByVal name As String) As T
         Return Member(Of T)(Main, name)
     End Function
 

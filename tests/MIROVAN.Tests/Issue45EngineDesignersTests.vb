@@ -76,13 +76,6 @@ Public Class Issue45EngineDesignersTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' A control of a window that the window keeps to itself.
-    ''' </summary>
-    Private Shared Function Member(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Return DirectCast(owner.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(owner), T)
-    End Function
-
 #Region "Engine"
 
     <Fact>

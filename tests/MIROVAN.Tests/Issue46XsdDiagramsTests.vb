@@ -45,10 +45,6 @@ Public Class Issue46XsdDiagramsTests
         Return file
     End Function
 
-    Private Shared Function Member(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Return DirectCast(owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(owner), T)
-    End Function
-
     Private Shared Function OpenedDiagrams() As XSDDiagrams
         Return Application.OpenForms.OfType(Of XSDDiagrams)().LastOrDefault()
     End Function

@@ -30,10 +30,6 @@ Public Class Issue49ConnectDialogTests
         Main.Close()
     End Sub
 
-    Private Function Member(Of T)(ByVal window As Object, ByVal name As String) As T
-        Return DirectCast(window.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(window), T)
-    End Function
-
     Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
         Dim found As New List(Of Control)
         For Each child As Control In parent.Controls

@@ -13,4 +13,9 @@ Public MustInherit Class LicensedTest
     Protected Sub New()
     End Sub
 
+    ''' <summary>A member of a window (its controls and menu items are Friend).</summary>
+    Protected Shared Function Member(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Return DirectCast(owner.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(owner), T)
+    End Function
+
 End Class
