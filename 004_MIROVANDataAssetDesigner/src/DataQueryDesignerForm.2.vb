@@ -696,7 +696,8 @@ Partial Public Class DataQueryDesignerForm
     End Sub
 
     ''' <summary>
-    ''' OK keeps the editors in the designer's query and closes the designer; Cancel closes it.
+    ''' OK keeps the editors in the designer's query and closes the designer; Cancel and File > Exit
+    ''' close it.
     ''' </summary>
     Private Sub btnOK_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnOK.Click
         SaveEditors()
@@ -704,7 +705,7 @@ Partial Public Class DataQueryDesignerForm
         Close()
     End Sub
 
-    Private Sub btnCancel_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCancel.Click, mnuFileExit.Click
         DialogResult = DialogResult.Cancel
         Close()
     End Sub

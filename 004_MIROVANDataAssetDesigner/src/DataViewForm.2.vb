@@ -159,7 +159,7 @@ Partial Public Class DataViewForm
     ''' Shows only the rows whose column holds the value of the data tree's selected text node (a
     ''' leaf under its element's node).
     ''' </summary>
-    Private Sub FilterTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FilterTreeViewContextMenu.Click, FilterListToolStripButton.Click
+    Private Sub FilterTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FilterTreeViewContextMenu.Click, FilterListToolStripButton.Click, mnuDataFilters.Click
         Dim node As TreeNode = XmlDataTree.SelectedNode
         If node Is Nothing OrElse node.Parent Is Nothing OrElse node.Nodes.Count > 0 Then Return
         Dim table As DataTable = DirectCast(DataSource, DataSet).Tables(bindingSource.DataMember)
@@ -183,6 +183,18 @@ Partial Public Class DataViewForm
             FileNameStatusLabel.Text = dlg.FileName
         End Using
         LoadData()
+    End Sub
+
+    ''' <summary>
+    ''' Closes the data set shown: the grid and the data tree are emptied.
+    ''' </summary>
+    Private Sub mnuFileCloseDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseDataSource.Click, btnCloseDataSource.Click
+        DataSource = Nothing
+        DataXML = Nothing
+        bindingSource.DataSource = Nothing
+        XmlDataTree.XmlDocument = Nothing
+        FileNameStatusLabel.Text = ""
+        UpdateItemsCount()
     End Sub
 
     Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click

@@ -342,7 +342,7 @@ Partial Public Class FilePackageManagerForm
     ''' Shows the file properties window for the selected package item, or for the file selected in
     ''' the file list; its OK sets the item's options (the list then shows them).
     ''' </summary>
-    Private Sub FileProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PackageFilePropertiesContextMenu.Click, FilePropertiesListContextMenu.Click
+    Private Sub FileProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PackageFilePropertiesContextMenu.Click, FilePropertiesListContextMenu.Click, PropertiesToolStripButton.Click, mnuFileProperties.Click
         Dim item As FileItem = Nothing
         If sender Is PackageFilePropertiesContextMenu Then
             item = SelectedPackageItems().FirstOrDefault()
@@ -357,6 +357,14 @@ Partial Public Class FilePackageManagerForm
             properties.ShowDialog(Me)
             RefreshPackageList()
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Find: the find window over the file list.
+    ''' </summary>
+    Private Sub Find_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FindToolStripButton.Click
+        Dim search As New frmSearchText With {.lsvItems = FileListView}
+        search.Show(Me)
     End Sub
 
     Private Sub ExportList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileExportList.Click

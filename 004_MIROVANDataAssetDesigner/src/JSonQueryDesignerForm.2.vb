@@ -200,7 +200,7 @@ Partial Public Class JSonQueryDesignerForm
         txtMessageLog.Text &= StatusMessage & vbCrLf
     End Sub
 
-    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click
+    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click, OpenToolStripButton.Click
         Using dlg As New OpenFileDialog With {.Filter = "JSON files (*.json)|*.json|XML files (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             If dlg.FileName.EndsWith(".xml", StringComparison.OrdinalIgnoreCase) Then
@@ -228,8 +228,20 @@ Partial Public Class JSonQueryDesignerForm
         txtMessageLog.Text &= lblStatus.Text & vbCrLf
     End Sub
 
-    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
+    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
         Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' OK closes the designer with DialogResult OK for its caller.
+    ''' </summary>
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub SaveToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveToolStripButton.Click, mnuFileSave.Click
+        ExportJSon()
     End Sub
 
     Private Function filterFieldTreeData(ByVal filter As String) As String
@@ -314,7 +326,15 @@ Partial Public Class JSonQueryDesignerForm
     Private Sub CopyXPath()
     End Sub
 
+    ''' <summary>
+    ''' Saves the JSON of the last result to a file.
+    ''' </summary>
     Private Sub ExportJSon()
+        Using dlg As New SaveFileDialog With {.Filter = "JSON files (*.json)|*.json|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            System.IO.File.WriteAllText(dlg.FileName, JSonDataResults.Text)
+            lblStatus.Text = "Saved " & dlg.FileName
+        End Using
     End Sub
 
     Private Sub SaveDiagram()

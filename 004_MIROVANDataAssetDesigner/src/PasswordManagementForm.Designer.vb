@@ -391,6 +391,7 @@ Partial Class PasswordManagementForm
         Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.NewReportItemButton, Me.OpenFileToolStripButton, Me.SaveToolStripButton, Me.EditToolStripSeparator, Me.EditItemToolStripButton, Me.DeleteToolStripButton, Me.CopyToolStripButton, Me.FindToolStripSeparator, Me.SearchToolStripButton, Me.MoveToolStripSeparator, Me.MoveToolStripButton, Me.MoveUpToolStripButton, Me.MoveDownToolStripButton, Me.UpDownToolStripSeparator, Me.RefreshToolStripButton, Me.PropertiesToolStripSeparator, Me.PropertiesToolStripButton, Me.PDFToolStripSeparator, Me.PrintToolStripButton, Me.PrintPreviewToolStripButton, Me.EncryptionToolStripSeparator, Me.ExitToolStripButton})
         Me.ToolStrip.Name = "ToolStrip"
         Me.ToolStrip.Dock = System.Windows.Forms.DockStyle.Top
+        Me.ToolStrip.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Flow
         '
         'OpenFileToolStripButton
         '

@@ -158,12 +158,12 @@ Partial Public Class PasswordManagementForm
         ShowPasswords(item)
     End Sub
 
-    Private Sub EditPassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EditItemToolStripButton.Click, EditItemContextMenuItem.Click
+    Private Sub EditPassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EditItemToolStripButton.Click, EditItemContextMenuItem.Click, PropertiesToolStripButton.Click, mnuFileProperties.Click, PropertiesItemContextMenuItem.Click
         Dim item As DataPassword = SelectedPassword()
         If item IsNot Nothing AndAlso EditPassword(item) Then ShowPasswords(item)
     End Sub
 
-    Private Sub DeletePassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteToolStripButton.Click, DeleteItemContextMenuItem.Click
+    Private Sub DeletePassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteToolStripButton.Click, DeleteItemContextMenuItem.Click, mnuEditDelete.Click
         If lsvItems.SelectedItems.Count = 0 Then Return
         For Each row As ListViewItem In lsvItems.SelectedItems
             PasswordStore.Remove(DirectCast(row.Tag, DataPassword))
@@ -175,6 +175,33 @@ Partial Public Class PasswordManagementForm
     Private Sub SearchPassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SearchToolStripButton.Click, mnuEditSearch.Click
         Dim search As New frmSearchText With {.lsvItems = lsvItems}
         search.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Moves the selected passwords up or down one place, or to the top or bottom of the list; the
+    ''' store (and so the saved vault) keeps them in the list's order.
+    ''' </summary>
+    Private Sub MovePassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MoveUpToolStripButton.Click, mnuEditMoveUp.Click, MoveUpItemContextMenuItem.Click, MoveDownToolStripButton.Click, mnuEditMoveDown.Click, MoveDownItemContextMenuItem.Click, mnuEditMoveTop.Click, MoveTopItemContextMenuItem.Click, mnuEditMoveBottom.Click, MoveBottomItemContextMenuItem.Click
+        If sender Is mnuEditMoveTop OrElse sender Is MoveTopItemContextMenuItem Then
+            lsvItems.MoveTop()
+        ElseIf sender Is mnuEditMoveBottom OrElse sender Is MoveBottomItemContextMenuItem Then
+            lsvItems.MoveBottom()
+        Else
+            lsvItems.MoveItems(sender Is MoveUpToolStripButton OrElse sender Is mnuEditMoveUp OrElse sender Is MoveUpItemContextMenuItem)
+        End If
+        For Each row As ListViewItem In lsvItems.Items
+            PasswordStore.Remove(DirectCast(row.Tag, DataPassword))
+            PasswordStore.Add(DirectCast(row.Tag, DataPassword))
+        Next
+        mblnIsDirty = True
+    End Sub
+
+    Private Sub Print_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintToolStripButton.Click, mnuFilePrint.Click
+        lsvItems.Print()
+    End Sub
+
+    Private Sub PrintPreview_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintPreviewToolStripButton.Click, mnuFilePrintPreview.Click
+        lsvItems.PrintPreview()
     End Sub
 
     ''' <summary>

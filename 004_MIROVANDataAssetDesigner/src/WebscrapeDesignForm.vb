@@ -1841,7 +1841,7 @@ Partial Public Class WebscrapeDesignForm
 	''' Go: the page of the address is scraped by the crawler and shown as HTML, as its XML and as
 	''' the XML tree; an error goes to the status.
 	''' </summary>
-	Private Sub btnURL_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnURL.Click, btnOpenWebPage.Click, mnuFileOpenWebPage.Click, RefreshToolStripButton.Click, mnuViewRefresh.Click
+	Private Sub btnURL_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnURL.Click, btnOpenWebPage.Click, mnuFileOpenWebPage.Click, RefreshToolStripButton.Click, mnuViewRefresh.Click, btnExecute.Click
 		Dim address As String = cboURL.Text.Trim
 		If address = "" Then Return
 		Try
@@ -1888,6 +1888,37 @@ Partial Public Class WebscrapeDesignForm
 		Dim designer As New XQueryDesignerForm With {.DataXML = m_xmlDocument.OuterXml}
 		designer.txtCommandText.Text = If(sender Is btnOpenXPath, txtDiagramXPath, txtHTMLXPath).Text
 		designer.Show(Me)
+	End Sub
+
+	''' <summary>
+	''' Back and Forward go to the page before or after the current one in the address list (the
+	''' newest first).
+	''' </summary>
+	Private Sub BackForward_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BackToolStripButton.Click, ForwardToolStripButton.Click
+		Dim index As Integer = cboURL.Items.IndexOf(m_sCurrentURL) + If(sender Is BackToolStripButton, 1, -1)
+		If index < 0 OrElse index >= cboURL.Items.Count Then Return
+		cboURL.Text = CStr(cboURL.Items(index))
+		btnURL_Click(sender, e)
+	End Sub
+
+	''' <summary>
+	''' Extract Links: the addresses the page links to, in the XQuery designer over the page.
+	''' </summary>
+	Private Sub ExtractLinks_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExtractLinksToolStripButton.Click, ToolsItemExtractLinks.Click
+		txtHTMLXPath.Text = "//a/@href"
+		btnOpenXPath_Click(btnOpenHTMLXPath, e)
+	End Sub
+
+	''' <summary>
+	''' Save: the page's XML to a file.
+	''' </summary>
+	Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click
+		If m_xmlDocument Is Nothing Then Return
+		Using dlg As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
+			If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+			m_xmlDocument.Save(dlg.FileName)
+			lblDataFilter.Text = "Saved " & dlg.FileName
+		End Using
 	End Sub
 
 	''' <summary>

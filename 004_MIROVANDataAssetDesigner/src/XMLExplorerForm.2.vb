@@ -248,7 +248,17 @@ Partial Public Class XMLExplorerForm
     Private Sub UpdateTimers()
     End Sub
 
+    ''' <summary>
+    ''' Closes the document: the tree, the editor and the schema are emptied.
+    ''' </summary>
     Private Sub ClearData()
+        m_DocumentPath = Nothing
+        DataXML = Nothing
+        DataXSD = Nothing
+        XmlDataTree.XmlDocument = Nothing
+        XmlEditor.Text = ""
+        trvSchema.Nodes.Clear()
+        FileNameStatusLabel.Text = ""
     End Sub
 
     Private Sub SaveData()
@@ -330,7 +340,20 @@ Partial Public Class XMLExplorerForm
         designer.Show(Me)
     End Sub
 
-    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
+    Private Sub mnuFileClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileClose.Click
+        ClearData()
+    End Sub
+
+    ''' <summary>
+    ''' OK keeps the text of the editor as the window's DataXML and closes it with DialogResult OK.
+    ''' </summary>
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+        DataXML = XmlEditor.Text
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
         Me.Close()
     End Sub
 

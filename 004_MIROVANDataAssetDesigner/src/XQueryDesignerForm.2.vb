@@ -304,4 +304,12 @@ Partial Public Class XQueryDesignerForm
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' OK closes the designer with DialogResult OK for its caller.
+    ''' </summary>
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
+    End Sub
+
 End Class

@@ -1353,9 +1353,11 @@ Public Class ListViewClassBass
     ''' <summary>
     ''' Drops every column and leaves a single "Files" column; width -2 tells the ListView to size
     ''' the column to its header text. The column count is read once when the loop starts, so
-    ''' RemoveAt(0) runs that many times.
+    ''' RemoveAt(0) runs that many times. It shadows Control.Refresh, so a repaint the framework
+    ''' asks for (Mono refreshes a control whose Enabled changes, as when a dialog opens over its
+    ''' window) keeps the list's columns.
     ''' </summary>
-    Public Overrides Sub Refresh()
+    Public Shadows Sub Refresh()
 
         Dim i As Integer
         lsvItems.BeginUpdate()

@@ -107,12 +107,16 @@ Public Class XPathNavBar
 
     ''' <summary>
     ''' Leaves a 3 pixel margin at the top and bottom. A bar height of 26 gives 20, which matches
-    ''' the designer heights.
+    ''' the designer heights. The navigation arrows follow the root and copy buttons and the text
+    ''' box takes the rest of the bar up to Go, so it can be typed into in a narrow bar too.
     ''' </summary>
     Public Sub SizeControl()
         txtXPath.Height = Me.Height - (3 * 2)
         btnGo.Height = Me.Height - (3 * 2)
         btnCopyXPath.Height = Me.Height - (3 * 2)
+        lblNext.Left = btnCopyXPath.Right + 3
+        lblPrevious.Left = lblNext.Right + 3
+        txtXPath.SetBounds(lblPrevious.Right + 3, txtXPath.Top, Math.Max(0, btnGo.Left - lblPrevious.Right - 6), txtXPath.Height)
     End Sub
 
 #End Region
