@@ -1033,11 +1033,14 @@ Partial Public Class CanvasCtl
                     If Status = "drawrect" Then
                         Dim s As String = String.Empty
                         RaiseEvent EditText(s)
-                        m_Canvas.AddPlainTextBox(startX, startY, x, y, s,
-                                       CreationPenColor,
-                                       CreationFillColor,
-                                       CreationPenWidth,
-                                       CreationFilled)
+                        ' no text (the text window cancelled) adds no text box
+                        If s <> String.Empty Then
+                            m_Canvas.AddPlainTextBox(startX, startY, x, y, s,
+                                           CreationPenColor,
+                                           CreationFillColor,
+                                           CreationPenWidth,
+                                           CreationFilled)
+                        End If
                     End If
                     changeOption("select")
                 Case "IB"

@@ -265,12 +265,58 @@ Partial Public Class DrawingDesignerForm
     End Sub
 
     ''' <summary>
-    ''' The text of a new text box drawn with the text tool, asked for in the content window.
+    ''' The text of a new text box drawn with the text tool, or of a text box, barcode or QR code
+    ''' double-clicked, asked for in the content window.
     ''' </summary>
-    Private Sub CanvasCtl_EditText(ByRef text As String) Handles CanvasCtl.EditText
+    Private Sub CanvasCtl_EditText(ByRef text As String) Handles CanvasCtl.EditText, CanvasCtl.EditBarcode, CanvasCtl.EditQrCode
         Using form As New InsertContentForm(text)
             If form.ShowDialog(Me) = DialogResult.OK Then text = form.Content.Text
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The shapes chosen on the canvas (or the canvas, when none is) show in the property grid.
+    ''' </summary>
+    Private Sub CanvasCtl_objectSelected(ByVal sender As Object, ByVal e As PropertyEventArgs) Handles CanvasCtl.objectSelected
+        If e.Shapes Is Nothing OrElse e.Shapes.Length = 0 Then
+            GraphicsProperties.SelectedObject = CanvasCtl.Canvas
+        Else
+            GraphicsProperties.SelectedObjects = e.Shapes
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A value changed in the property grid is kept for Undo and drawn.
+    ''' </summary>
+    Private Sub GraphicsProperties_PropertyValueChanged(ByVal s As Object, ByVal e As PropertyValueChangedEventArgs) Handles GraphicsProperties.PropertyValueChanged
+        CanvasCtl.propertyChanged()
+        CanvasCtl.Redraw(True)
+    End Sub
+
+    ''' <summary>
+    ''' The property grid's text editor (a barcode's or QR code's value, a text box's text) is the
+    ''' content window.
+    ''' </summary>
+    Private Sub OnOpenTextEditor(ByVal wfes As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef content As String, ByRef result As DialogResult, ByVal readOnlyText As Boolean)
+        Using form As New InsertContentForm(content)
+            result = form.ShowDialog(Me)
+            If result = DialogResult.OK Then content = form.Content.Text
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The property grid's Base64 editor is the Base64 image window of the Base64 image tool.
+    ''' </summary>
+    Private Shared Sub OnOpenBase64Editor(ByVal wfes As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef content As String, ByRef result As DialogResult)
+        OnOpenBase64Form(content, result)
+    End Sub
+
+    ''' <summary>
+    ''' The canvas's Items (its shapes) open in the collection editor; the drawing is drawn again.
+    ''' </summary>
+    Private Sub OnOpenShapesEditor(ByVal wfes As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef result As DialogResult)
+        result = MIROVAN.DrawingLibrary.CollectionRunTimeEdit.ShowEditor(Me, CanvasCtl.Canvas, "Shapes", "Canvas Shapes", Size.Empty, GetType(MIROVAN.DrawingLibrary.ScreenCollectionEditor))
+        CanvasCtl.Redraw(True)
     End Sub
 
     ''' <summary>
@@ -286,10 +332,16 @@ Partial Public Class DrawingDesignerForm
 
     Private Sub DrawingDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         AddHandler MIROVAN.DrawingLibrary.EventSink.OpenBase64Form, AddressOf OnOpenBase64Form
+        AddHandler MIROVAN.DrawingLibrary.EventSink.OpenTextEditor, AddressOf OnOpenTextEditor
+        AddHandler MIROVAN.DrawingLibrary.EventSink.OpenBase64Editor, AddressOf OnOpenBase64Editor
+        AddHandler MIROVAN.DrawingLibrary.EventSink.OpenShapesEditor, AddressOf OnOpenShapesEditor
     End Sub
 
     Private Sub DrawingDesignerForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         RemoveHandler MIROVAN.DrawingLibrary.EventSink.OpenBase64Form, AddressOf OnOpenBase64Form
+        RemoveHandler MIROVAN.DrawingLibrary.EventSink.OpenTextEditor, AddressOf OnOpenTextEditor
+        RemoveHandler MIROVAN.DrawingLibrary.EventSink.OpenBase64Editor, AddressOf OnOpenBase64Editor
+        RemoveHandler MIROVAN.DrawingLibrary.EventSink.OpenShapesEditor, AddressOf OnOpenShapesEditor
     End Sub
 
     ''' <summary>

@@ -304,6 +304,7 @@ Partial Public Class DrawingDesignerForm
         InitializeComponent()
         CanvasCtl = New MIROVAN.DrawingLibrary.CanvasCtl With {.Name = "CanvasCtl", .BackColor = Color.White, .ContextMenuStrip = GraphicsContextMenuStrip}
         pnlCanvas.Controls.Add(CanvasCtl)
+        CanvasCtl.ResizeCanvas()
         GraphicsProperties.SelectedObject = CanvasCtl.Canvas
     End Sub
 
@@ -352,7 +353,7 @@ Partial Public Class DrawingDesignerForm
         Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton("New") With {.Name = "NewToolStripButton"}
         Me.OpenToolStripButton = New System.Windows.Forms.ToolStripButton("Open") With {.Name = "OpenToolStripButton"}
         Me.SaveToolStripButton = New System.Windows.Forms.ToolStripButton("Save") With {.Name = "SaveToolStripButton"}
-        Me.GraphicsToolStrip = New System.Windows.Forms.ToolStrip With {.Name = "GraphicsToolStrip"}
+        Me.GraphicsToolStrip = New System.Windows.Forms.ToolStrip With {.Name = "GraphicsToolStrip", .LayoutStyle = ToolStripLayoutStyle.Flow}
         Me.SelectBtn = New System.Windows.Forms.ToolStripButton("Select") With {.Name = "SelectBtn"}
         Me.RectBtn = New System.Windows.Forms.ToolStripButton("Rectangle") With {.Name = "RectBtn"}
         Me.ElipseBtn = New System.Windows.Forms.ToolStripButton("Ellipse") With {.Name = "ElipseBtn"}

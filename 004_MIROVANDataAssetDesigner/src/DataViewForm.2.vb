@@ -191,6 +191,7 @@ Partial Public Class DataViewForm
     Private Sub mnuFileCloseDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseDataSource.Click, btnCloseDataSource.Click
         DataSource = Nothing
         DataXML = Nothing
+        DataTableResultsGrid.DataSource = Nothing
         bindingSource.DataSource = Nothing
         XmlDataTree.XmlDocument = Nothing
         FileNameStatusLabel.Text = ""

@@ -178,22 +178,24 @@ Partial Public Class PasswordManagementForm
     End Sub
 
     ''' <summary>
-    ''' Moves the selected passwords up or down one place, or to the top or bottom of the list; the
-    ''' store (and so the saved vault) keeps them in the list's order.
+    ''' Moves the selected password up or down one place in its folder, or to the top or bottom: the
+    ''' order of the store, in which the vault is saved.
     ''' </summary>
     Private Sub MovePassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MoveUpToolStripButton.Click, mnuEditMoveUp.Click, MoveUpItemContextMenuItem.Click, MoveDownToolStripButton.Click, mnuEditMoveDown.Click, MoveDownItemContextMenuItem.Click, mnuEditMoveTop.Click, MoveTopItemContextMenuItem.Click, mnuEditMoveBottom.Click, MoveBottomItemContextMenuItem.Click
-        If sender Is mnuEditMoveTop OrElse sender Is MoveTopItemContextMenuItem Then
-            lsvItems.MoveTop()
-        ElseIf sender Is mnuEditMoveBottom OrElse sender Is MoveBottomItemContextMenuItem Then
-            lsvItems.MoveBottom()
-        Else
-            lsvItems.MoveItems(sender Is MoveUpToolStripButton OrElse sender Is mnuEditMoveUp OrElse sender Is MoveUpItemContextMenuItem)
-        End If
-        For Each row As ListViewItem In lsvItems.Items
-            PasswordStore.Remove(DirectCast(row.Tag, DataPassword))
-            PasswordStore.Add(DirectCast(row.Tag, DataPassword))
-        Next
+        Dim item As DataPassword = SelectedPassword()
+        If item Is Nothing Then Return
+        Dim folder As List(Of DataPassword) = PasswordStore.Where(Function(p) p.Parent Is item.Parent).ToList()
+        Dim index As Integer = folder.IndexOf(item)
+        Dim target As Integer = index
+        If sender Is MoveUpToolStripButton OrElse sender Is mnuEditMoveUp OrElse sender Is MoveUpItemContextMenuItem Then target = Math.Max(0, index - 1)
+        If sender Is MoveDownToolStripButton OrElse sender Is mnuEditMoveDown OrElse sender Is MoveDownItemContextMenuItem Then target = Math.Min(folder.Count - 1, index + 1)
+        If sender Is mnuEditMoveTop OrElse sender Is MoveTopItemContextMenuItem Then target = 0
+        If sender Is mnuEditMoveBottom OrElse sender Is MoveBottomItemContextMenuItem Then target = folder.Count - 1
+        If target = index Then Return
+        PasswordStore.Remove(item)
+        PasswordStore.Insert(PasswordStore.IndexOf(folder(target)) + If(target > index, 1, 0), item)
         mblnIsDirty = True
+        ShowPasswords(item)
     End Sub
 
     Private Sub Print_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintToolStripButton.Click, mnuFilePrint.Click
