@@ -22,6 +22,7 @@ Public Class Issue56DesignerWindowsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
             form.Close()
+            If Not form.IsDisposed Then form.Dispose()
         Next
         Directory.Delete(m_Folder, True)
     End Sub
@@ -259,11 +260,12 @@ Public Class Issue56DesignerWindowsTests
         find.Close()
 
         Dim shown As String = Nothing
-        Answer(Function(f) TypeOf f Is FilePackagePropertiesForm,
-               Sub(window)
-                   shown = DirectCast(window, FilePackagePropertiesForm).FileName
-                   window.Close()
-               End Sub)
+        packages.BeginInvoke(New MethodInvoker(
+            Sub()
+                Dim window As FilePackagePropertiesForm = Application.OpenForms.OfType(Of FilePackagePropertiesForm)().Single()
+                shown = window.FileName
+                window.cmdOK.PerformClick()
+            End Sub))
         Click(packages, "PropertiesToolStripButton")
         Assert.Equal(Path.Combine(m_Folder, "b.txt"), shown)
     End Sub
@@ -300,6 +302,8 @@ Public Class Issue56DesignerWindowsTests
         Assert.Equal({"first", "third", "second"}, manager.PasswordStore.Select(Function(p) p.Name).ToArray())
         manager.lsvItems.ListView.SelectedItems.Clear()
         manager.lsvItems.Items(0).Selected = True
+        Click(manager, "mnuEditMoveUp")
+        Assert.Equal({"first", "third", "second"}, manager.PasswordStore.Select(Function(p) p.Name).ToArray())
         Click(manager, "mnuEditDelete")
         Assert.Equal({"third", "second"}, manager.PasswordStore.Select(Function(p) p.Name).ToArray())
 
