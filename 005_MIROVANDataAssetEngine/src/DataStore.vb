@@ -371,6 +371,25 @@ Public Class DataStore
         Return count > 0 OrElse found.Count > 0
     End Function
 
+    ''' <summary>
+    ''' The items of a table SaveXML wrote, into the list (folders, where it is Nothing, into those
+    ''' of their type); the number read.
+    ''' </summary>
+    Private Function ReadItemsTable(Of T As {EngineDataClassBase, New})(ByVal data As DataSet, ByVal table As String, ByVal items As IList) As Integer
+        If Not data.Tables.Contains(table) OrElse Not data.Tables(table).Columns.Contains("item_data") Then Return 0
+        For Each row As DataRow In data.Tables(table).Rows
+            Dim itemData As New DataSet
+            itemData.ReadXml(New StringReader(CStr(row("item_data"))), XmlReadMode.ReadSchema)
+            Dim item As New T
+            item.Import(itemData)
+            If data.Tables(table).Columns.Contains("item_guid") AndAlso Not IsDBNull(row("item_guid")) Then item.GUID = CStr(row("item_guid"))
+            Dim list As IList = If(items, GetDataFolders(CType(CObj(item), DataFolder).FolderType))
+            Dim same As Object = list.Cast(Of EngineDataClassBase).FirstOrDefault(Function(i) Not String.IsNullOrEmpty(item.GUID) AndAlso i.GUID = item.GUID)
+            If same Is Nothing Then list.Add(item) Else list(list.IndexOf(same)) = item
+        Next
+        Return data.Tables(table).Rows.Count
+    End Function
+
     Private Shared Sub AddItemsTable(ByVal data As DataSet, ByVal table As String, ByVal items As IList, ByVal getName As Func(Of Object, String))
         If Not data.Tables.Contains(table) Then
             data.Tables.Add(table)
@@ -755,6 +774,20 @@ Public Class DataStore
         Next
         data.WriteXml(FilePath)
     End Sub
+
+    ''' <summary>
+    ''' Reads back a file SaveXML wrote: each item takes the place of the store's item of its GUID,
+    ''' or joins its kind (a folder the folders of its type). Returns the number of items read.
+    ''' </summary>
+    Public Function LoadXML(ByVal FilePath As String) As Integer
+        If Not m_HasInitialized Then Initialize()
+        Dim data As New DataSet
+        data.ReadXml(FilePath)
+        Return ReadItemsTable(Of DataCommandQuery)(data, "data_command_queries", DataCommandQueries) + ReadItemsTable(Of DataSourceConnection)(data, "data_sources", DataSources) +
+               ReadItemsTable(Of DataReport)(data, "data_reports", DataReports) + ReadItemsTable(Of DataExecutionPlan)(data, "data_execution_plans", DataExecutionPlans) +
+               ReadItemsTable(Of DataOutput)(data, "data_outputs", DataOutputs) + ReadItemsTable(Of DataSchedule)(data, "data_schedules", DataSchedules) +
+               ReadItemsTable(Of DataFolder)(data, "data_folders", Nothing)
+    End Function
 
     Public Sub Clean()
 

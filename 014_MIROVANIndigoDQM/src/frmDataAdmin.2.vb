@@ -234,7 +234,8 @@ Partial Public Class frmDataAdmin
         AppUI.ShowEncryptionSettings()
     End Sub
 
-    Private Sub ShowSystemStatus_Click(sender As Object, e As System.EventArgs) Handles FileSystemStatusMenu.Click, SystemStatusToolStripButton.Click
+    Private Sub ShowSystemStatus_Click(sender As Object, e As System.EventArgs) Handles FileSystemStatusMenu.Click, SystemStatusToolStripButton.Click, ToolsErrorLogMenu.Click
+        ' Error Log: the system log, with the errors of the query and plan runs, shows in System Status.
         AppUI.ShowSystemStatus()
     End Sub
 
@@ -378,8 +379,8 @@ Partial Public Class frmDataAdmin
         AppUI.ShowHTMLEditor()
     End Sub
 
-    Private Sub ShowTextEditor_Click(sender As Object, e As System.EventArgs) Handles ToolsTextEditorMenu.Click, ToolsUtilityTextEditorMenu.Click
-        ' Plain text opens and saves as such in the rich text editor.
+    Private Sub ShowTextEditor_Click(sender As Object, e As System.EventArgs) Handles ToolsTextEditorMenu.Click, ToolsUtilityTextEditorMenu.Click, ToolsCsvEditorMenu.Click, ToolsVbsEditorMenu.Click, ToolsPythonEditorMenu.Click
+        ' Plain text (CSV, VBS and Python files too) opens and saves as such in the rich text editor.
         AppUI.ShowRTFEditor()
     End Sub
 

@@ -22,10 +22,30 @@ Partial Public Class frmDataAdmin
     Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleExportClick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleExportClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportDataStoreMenu.Click
+        ' The store's items, as one XML file the save dialog names.
+        SaveFileDialog.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
+        SaveFileDialog.DefaultExt = "xml"
+        SaveFileDialog.FileName = DataAssetStore.GetDataName() & ".xml"
+        If SaveFileDialog.ShowDialog(Me) <> DialogResult.OK Then Return
+        DataAssetStore.SaveXML(SaveFileDialog.FileName)
+        ShowStatusMessage("Exported " & DataAssetStore.GetDataName() & " to " & SaveFileDialog.FileName)
     End Sub
 
-    Private Sub HandleImportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleImportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportDataStoreMenu.Click
+        ' The items of a file the store exported join the store and are saved; a file that is no
+        ' XML is named in the status bar.
+        Using dialog As New OpenFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            Try
+                Dim count As Integer = DataAssetStore.LoadXML(dialog.FileName)
+                DataAssetStore.Save()
+                ShowStatusMessage("Imported " & count & " items from " & dialog.FileName)
+            Catch ex As System.Xml.XmlException
+                ShowStatusMessage(dialog.FileName & ": " & ex.Message)
+            End Try
+        End Using
+        RefreshData()
     End Sub
 
     Private Sub HandleRefreshClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshToolStripButton.Click, ViewRefreshMenu.Click, TreeContextRefreshMenu.Click, ReloadToolStripButton.Click
@@ -232,7 +252,16 @@ Partial Public Class frmDataAdmin
         Return target
     End Function
 
-    Private Sub HandlePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandlePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilePrintMenu.Click, PrintToolStripButton.Click, ExecutePrintMenu.Click,
+            FilePrintPreviewMenu.Click, PrintPreviewToolStripButton.Click, ExecutePrintPreviewMenu.Click, FilePageSetupMenu.Click
+        ' The query box's text, through its own page setup, print preview and print.
+        If sender Is FilePageSetupMenu Then
+            CommandTextReport.PageSetup()
+        ElseIf sender Is FilePrintPreviewMenu OrElse sender Is PrintPreviewToolStripButton OrElse sender Is ExecutePrintPreviewMenu Then
+            CommandTextReport.PrintPreview()
+        Else
+            CommandTextReport.Print()
+        End If
     End Sub
 
     Private Sub HandleCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditCopy.Click, CopyToolStripButton.Click, ViewTextCopyMenu.Click, EditTextCopyMenu.Click, TextCopyMenu.Click, ExecuteCopyMenu.Click, DataGridContextCopyMenu.Click
