@@ -287,10 +287,18 @@ Public Class frmSystemStatus
     Private Sub frmSystemStatus_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub mnuEditCopy_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub mnuEditCopy_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuEditCopy.Click, CopyListContextMenuItem.Click
+        ' The text selected in the log view.
+        Me.txtSystemLog.Copy()
     End Sub
 
-    Private Sub mnuEditSelectAll_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub mnuEditSelectAll_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuEditSelectAll.Click, TextSelectToolStripMenuItem.Click
+        Me.txtSystemLog.SelectAll()
+    End Sub
+
+    Private Sub mnuViewHideStatusBar_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuViewHideStatusBar.Click
+        Me.mnuViewHideStatusBar.Checked = Not Me.mnuViewHideStatusBar.Checked
+        Me.StatusStrip1.Visible = Me.mnuViewHideStatusBar.Checked
     End Sub
 
     Private Sub mnuViewRefresh_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click
@@ -359,20 +367,29 @@ Public Class frmSystemStatus
         AppUI.ShowExecutionSchedules()
     End Sub
 
-    Private Sub ToolsItemDataStores_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    ''' <summary>
+    ''' The data store's connection (a new, empty database makes a new store) in the Settings &amp;
+    ''' Options window, as the main window's Data Stores items open it.
+    ''' </summary>
+    Private Sub ToolsItemDataStores_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles ToolsItemDataStores.Click, DataStoresToolStripButton.Click, NewDataStoreToolStripButton.Click
+        AppUI.ShowSettingsAndOptions(Me)
     End Sub
 
-    Private Sub ToolsItemDataStoreSource_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub ToolsItemDataStoreSource_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles ToolsItemDataStoreSource.Click
+        AppUI.ShowSettingsAndOptions(Me)
     End Sub
 
     Private Sub NewMDBDataStoreToolStripMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
     End Sub
 
-    Private Sub SystemReportToolStripMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub SystemReportToolStripMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles SystemReportToolStripMenuItem.Click, SystemReportToolStripButton.Click
+        ' The report of the store's details and the system log, as it prints.
+        Call PrintPreviewMenu()
     End Sub
 
-    Private Sub ExitMenu()
+    Private Sub ExitMenu() Handles mnuFileExit.Click, mnuFileClose.Click, ExitToolStripButton.Click
         Me.Cursor = Cursors.Default
+        Me.Close()
     End Sub
 
     Private Sub UpdateStatus(ByVal message As String)
@@ -397,7 +414,11 @@ Public Class frmSystemStatus
     Private Sub OpenListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
     End Sub
 
-    Private Sub ClearListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    ''' <summary>
+    ''' Clear: the log view starts empty (the system log itself stays; Clean Log empties it).
+    ''' </summary>
+    Private Sub ClearListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuFileClear.Click, ClearListContextMenuItem.Click
+        Me.txtSystemLog.Text = ""
     End Sub
 
     Private Sub CopyListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
@@ -410,10 +431,14 @@ Public Class frmSystemStatus
     Private Sub SaveListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
     End Sub
 
-    Private Sub RefreshListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub RefreshListContextMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles RefreshListContextMenuItem.Click
+        ' The system log kept so far, in the log view again.
+        Me.txtSystemLog.Text = Global.MIROVAN.IndigoDQM.AppEvents.EventLog.ToString()
     End Sub
 
-    Private Sub ListContextMenuItem12_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub ListContextMenuItem12_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuSendSystemLog.Click, ListContextMenuItem12.Click
+        ' The log view's text in a new e-mail message, as the main window's Send does.
+        MIROVAN.UtilityLibrary.Email.Send(Subject:="System Log " & Environment.MachineName, MessageBody:=Me.txtSystemLog.Text)
     End Sub
 
     Private Sub mnuHelpContents_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
@@ -434,13 +459,17 @@ Public Class frmSystemStatus
     Private Sub mnuHelpMIROVAN_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
     End Sub
 
-    Private Sub mnuHelpHardwareID_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub mnuHelpHardwareID_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuHelpHardwareID.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
     End Sub
 
-    Private Sub mnuHelpLicenseInfo_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub mnuHelpLicenseInfo_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuHelpLicenseInfo.Click
+        Dim license As New LicenseDialog.LicenseForm
+        license.Show(Me)
     End Sub
 
-    Private Sub mnuHelpAbout_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub mnuHelpAbout_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles mnuHelpAbout.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowAbout()
     End Sub
 
     Private Sub tmrStatusBar_Tick(ByVal e As System.Object, ByVal ac As System.EventArgs)
