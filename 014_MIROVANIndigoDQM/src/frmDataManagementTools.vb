@@ -182,8 +182,45 @@ Partial Public Class frmDataManagementTools
     End Sub
 
     Private Sub CloseFile(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileClose.Click
+        ' The open file's items leave the list; Close waits for the next file.
+        mFileName = Nothing
+        mData = Nothing
+        lsvItems.Items.Clear()
+        lsvItems.Columns.Clear()
+        ItemsCountToolStripStatusLabel.Text = "0 Items"
+        StoreNameToolStripStatusLabel.Text = ""
+        LoadAppFileMenuItems()
+    End Sub
 
+    ''' <summary>
+    ''' The data store's items as one XML file the user names, as the main window's Export Data
+    ''' Store writes it.
+    ''' </summary>
+    Private Sub ExportDataStore(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileExportDataStore.Click
+        Using dialog As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*", .FileName = AppData.DataAssetStore.GetDataName() & ".xml"}
+            If dialog.ShowDialog(Me) = DialogResult.OK Then AppData.DataAssetStore.SaveXML(dialog.FileName)
+        End Using
+    End Sub
 
+    ''' <summary>
+    ''' The items of a file the store exported join the store, which saves them; a file that is no
+    ''' XML is named in the error window.
+    ''' </summary>
+    Private Sub ImportDataStore(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileImportDataStore.Click
+        Using dialog As New OpenFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            Try
+                AppData.DataAssetStore.LoadXML(dialog.FileName)
+                AppData.DataAssetStore.Save()
+                If AppUI.ReportingDataView IsNot Nothing AndAlso Not AppUI.ReportingDataView.IsDisposed Then AppUI.ReportingDataView.RefreshData()
+            Catch ex As System.Xml.XmlException
+                Dim ERR As New frmError
+                ERR.txtCaption.Text = "Data Store Import Failed"
+                ERR.txtMessage.Text = "The file " & dialog.FileName & " could not be read as XML data"
+                ERR.txtDetails.Text = ex.Message
+                ERR.ShowDialog(Me)
+            End Try
+        End Using
     End Sub
 
 #End Region
@@ -259,7 +296,8 @@ Partial Public Class frmDataManagementTools
     End Sub
 
     Private Sub ShowErrorLog(ByVal sender As Object, ByVal ac As System.EventArgs) Handles _mnuToolsErrorLog.Click
-
+        ' The system log, with the errors of the query and plan runs, shows in System Status.
+        AppUI.ShowSystemStatus()
     End Sub
 
     Private Sub ShowTextEditor(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemTextEditor.Click, ToolsItemUtilityTextEditor.Click
@@ -277,8 +315,9 @@ Partial Public Class frmDataManagementTools
         AppUI.ShowHTMLEditor()
     End Sub
 
-    Private Sub ScriptEd(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemScriptEditor.Click
-
+    Private Sub ScriptEd(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemScriptEditor.Click, ToolsItemPythonEditor.Click, ToolsItemCSVEditor.Click
+        ' Scripts, Python and CSV files are plain text, opened and saved as such in the rich text editor.
+        AppUI.ShowRTFEditor()
     End Sub
 
     Private Sub ExpressEd(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemExpressionEditor.Click
