@@ -310,20 +310,20 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub mnuFileSaveAs_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileSaveAs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveAs.Click
+        Me.SaveFeedStoreAs()
     End Sub
 
     Private Sub mnuFileSaveHTML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveHTML.Click
         Me.SaveAsHTML()
     End Sub
 
-    Private Sub mnuFilePrintPreview_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFilePrintPreview_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePrintPreview.Click, PrintPreviewToolStripButton.Click
+        Me.PrintPreviewFeed()
     End Sub
 
-    Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePrint.Click, PrintToolStripButton.Click
+        Me.PrintFeed()
     End Sub
 
     Private Sub SaveFeedStore()
@@ -331,7 +331,17 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub SaveFeedStoreAs()
-
+        ' The feed store under the file the user names, which the window and the settings keep from
+        ' now on (as the Feed Store window keeps a folder).
+        Using dialog As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*", .FileName = Me.FeedStore.FileName}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            Me.FeedStore.PathName = IO.Path.GetDirectoryName(dialog.FileName)
+            Me.FeedStore.FileName = IO.Path.GetFileName(dialog.FileName)
+        End Using
+        Me.Settings.General.LastFolder = Me.FeedStore.PathName
+        Me.Settings.RSSFeedStoreFile = Me.FeedStore.FileName
+        Me.Settings.SaveAll()
+        Me.SaveFeedStore()
     End Sub
 
     Private Sub SaveAsHTML()
@@ -351,43 +361,47 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub PrintPreviewFeed()
-
+        ' The item list, under the feed's name, as the list prints it.
+        Me.lsvItems.Title = Me.TitleBar1.Text
+        Me.lsvItems.PrintPreview()
     End Sub
 
     Private Sub PrintFeed()
-
+        Me.lsvItems.Title = Me.TitleBar1.Text
+        Me.lsvItems.Print()
     End Sub
 
-    Private Sub mnuFilePageSetup_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFilePageSetup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click
+        Me.lsvItems.PageSetup()
     End Sub
 
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
         Me.Close()
     End Sub
 
-    Private Sub mnuEditCopy_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuEditCopy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditCopy.Click, CopyToolStripButton.Click
+        Me.CopySelected()
     End Sub
 
     Private Sub mnuEditSelectHTML_Click(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
 
-    Private Sub mnuEditSelectAll_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuEditSelectAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditSelectAll.Click, SelectAllToolStripMenuItem.Click
+        Me.SelectAllItems()
     End Sub
 
-    Private Sub mnuEditInvertSelection_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuEditInvertSelection_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditInvertSelection.Click, InvertSelectionToolStripMenuItem.Click
+        Me.InvertItemSelection()
     End Sub
 
-    Private Sub mnuEditFind_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuEditFind_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditFind.Click, FindListContextMenuItem.Click
+        Me.ShowFindDialog()
     End Sub
 
-    Private Sub mnuViewHideStatusBar_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuViewHideStatusBar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewHideStatusBar.Click
+        Me.mnuViewHideStatusBar.Checked = Not Me.mnuViewHideStatusBar.Checked
+        Me.StatusStrip.Visible = Me.mnuViewHideStatusBar.Checked
     End Sub
 
     Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click, TreeRefreshContextMenuItem.Click
@@ -395,19 +409,27 @@ Partial Public Class frmFeedMain
     End Sub
 
     Public Sub ShowFindDialog()
-
+        ' The find window, over the items of the feed shown.
+        Dim find As New frmSearchText("", "Find") With {.lsvItems = Me.lsvItems}
+        find.Show(Me)
     End Sub
 
     Private Sub CloseFindDialog()
 
     End Sub
 
-    Private Sub mnuSendLink_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuSendLink_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSendLink.Click
+        ' The chosen item's link, else the feed's address, in a new e-mail message.
+        Dim item As RSSItem = If(Me.lsvItems.SelectedItems.Count > 0, TryCast(Me.lsvItems.SelectedItems(0).Tag, RSSItem), Nothing)
+        If item IsNot Nothing Then
+            Me.SendLinkByEmail(item.Link, item.Subject)
+        ElseIf mCurrentFeed IsNot Nothing Then
+            Me.SendLinkByEmail(mCurrentFeed.URL, Me.TitleBar1.Text)
+        End If
     End Sub
 
     Public Sub SendLinkByEmail(Optional ByVal url As String = "", Optional ByVal subject As String = "")
-
+        MIROVAN.UtilityLibrary.Email.Send(Subject:=subject, MessageBody:=url)
     End Sub
 
     Private Sub mnuToolsFeedStore_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuToolsFeedStore.Click, FeedStoreToolStripMenuItem.Click
@@ -427,7 +449,7 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub ShowOptionsDialog()
-
+        AppUI.ShowSettingsAndOptions(Me)
     End Sub
 
     Private Sub ApplySettings()
@@ -458,16 +480,17 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub mnuHelpHardwareID_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuHelpHardwareID_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpHardwareID.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
     End Sub
 
-    Private Sub mnuHelpLicenseInfo_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuHelpLicenseInfo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpLicenseInfo.Click
+        Dim license As New LicenseDialog.LicenseForm
+        license.Show(Me)
     End Sub
 
-    Private Sub mnuHelpAbout_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuHelpAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowAbout()
     End Sub
 
     Private Sub mnuFileNewFeedRSS_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileNewFeedRSS.Click, WebFeedToolStripMenuItem.Click, NewToolStripButton.Click, TreeNewContextMenuItem.Click
@@ -584,8 +607,13 @@ Partial Public Class frmFeedMain
         Me.DeleteSelected()
     End Sub
 
-    Private Sub mnuFileProperties_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileProperties_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileProperties.Click, TreePropertiesContextMenuItem.Click, PropertiesToolStripButton.Click
+        ' The chosen item (the list's Properties) or feed, in the property viewer.
+        Dim item As Object = If(Me.trvFeeds.SelectedNode Is Nothing, Nothing, Me.trvFeeds.SelectedNode.Tag)
+        If sender Is Me.PropertiesToolStripButton Then item = If(Me.lsvItems.SelectedItems.Count > 0, Me.lsvItems.SelectedItems(0).Tag, Nothing)
+        If item Is Nothing Then Return
+        Dim viewer As New frmXMLViewer(item, False) With {.Text = "Properties"}
+        viewer.Show(Me)
     End Sub
 
     Private Sub mnuFileGetLatestReload_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileGetLatestReload.Click, ReloadToolStripMenuItem.Click
@@ -593,47 +621,77 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub DownloadFeeds(ByVal mode As Integer)
-
+        ' Each feed of the store, loaded and merged with its local copy, until Stop is pressed.
+        mDownloading = True
+        mCancelled = False
+        Dim count As Integer = 0
+        For Each feed As FeedRSS In Me.FeedStore.FeedItems.OfType(Of FeedRSS)().ToList()
+            If mCancelled Then Exit For
+            Me.ToolStripStatusLabel2.Text = "Downloading " & feed.URL
+            Application.DoEvents()
+            If feed.Load() AndAlso feed.Merge() Then count += 1
+        Next
+        mDownloading = False
+        Me.ToolStripStatusLabel2.Text = If(mCancelled, "Download stopped", "Downloaded") & ": " & count & " feeds"
+        Me.ShowFeedItems(mCurrentFeed)
     End Sub
 
-    Private Sub mnuFileGetLatestClear_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileGetLatestClear_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileGetLatestClear.Click, ClearToolStripMenuItem.Click
+        Me.ClearSelectedFeed()
     End Sub
 
-    Private Sub mnuFileGetLatestRefresh_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileGetLatestRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileGetLatestRefresh.Click, RefreshToolStripMenuItem.Click, RefreshListContextMenuItem.Click
+        Me.ReloadSelectedFeed()
     End Sub
 
     Private Sub mnuFileGetLatestMerge_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileGetLatestMerge.Click, MergeToolStripMenuItem.Click
         Me.MergeSelectedFeed()
     End Sub
 
-    Private Sub mnuFileExport_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExport.Click, ExportToolStripButton.Click, TreeExportContextMenuItem.Click
+        Me.ExportSelected()
     End Sub
 
-    Private Sub mnuFileImport_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuFileImport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImport.Click, ImportToolStripButton.Click, TreeImportContextMenuItem.Click
+        Me.ImportFeeds()
     End Sub
 
     Private Sub mnuEditMove_Click(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
 
-    Private Sub MarkReadToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub MarkReadToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MarkReadToolStripMenuItem.Click
+        Me.MarkSelectedItems(RSSItem.RSSItemStatuses.RSS_Item_Status_Read)
     End Sub
 
-    Private Sub MarkUnreadToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub MarkUnreadToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MarkUnreadToolStripMenuItem.Click
+        Me.MarkSelectedItems(RSSItem.RSSItemStatuses.RSS_Item_Status_New)
     End Sub
 
-    Private Sub MarkDeletedToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub MarkDeletedToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MarkDeletedToolStripMenuItem.Click
+        Me.MarkSelectedItems(RSSItem.RSSItemStatuses.RSS_Item_Status_Deleted)
     End Sub
 
-    Private Sub ShowDataXMLToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    ''' <summary>
+    ''' The chosen items of the list take the status (for as long as the window keeps the feed's
+    ''' items); the list shows it.
+    ''' </summary>
+    Private Sub MarkSelectedItems(ByVal status As RSSItem.RSSItemStatuses)
+        For Each listItem As ListViewItem In Me.lsvItems.SelectedItems
+            Dim item As RSSItem = TryCast(listItem.Tag, RSSItem)
+            If item Is Nothing Then Continue For
+            item.Status = status
+            listItem.SubItems(3).Text = item.GetStatusText()
+        Next
+    End Sub
 
+    Private Sub ShowDataXMLToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ShowDataXMLToolStripMenuItem.Click
+        ' The chosen items as RSS item elements, in the XML explorer.
+        Dim items = Me.lsvItems.SelectedItems.Cast(Of ListViewItem)().Select(Function(i) TryCast(i.Tag, RSSItem)).Where(Function(i) i IsNot Nothing)
+        If Not items.Any() Then Return
+        Dim explorer As New XMLExplorerForm
+        explorer.DataXML = "<items>" & String.Concat(items.Select(Function(i) i.GetXML())) & "</items>"
+        explorer.Show(Me)
     End Sub
 
     Private Sub TreeCopyToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -641,7 +699,9 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub CopySelected()
-
+        ' The chosen items' titles and links, an item a line.
+        Dim lines = Me.lsvItems.SelectedItems.Cast(Of ListViewItem)().Select(Function(i) TryCast(i.Tag, RSSItem)).Where(Function(i) i IsNot Nothing).Select(Function(i) i.Subject & vbTab & i.Link)
+        If lines.Any() Then Clipboard.SetText(String.Join(Environment.NewLine, lines))
     End Sub
 
     Private Sub SelectListContextMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectListContextMenuItem.Click
@@ -665,11 +725,15 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub SelectAllItems()
-
+        For Each item As ListViewItem In Me.lsvItems.Items
+            item.Selected = True
+        Next
     End Sub
 
     Private Sub InvertItemSelection()
-
+        For Each item As ListViewItem In Me.lsvItems.Items
+            item.Selected = Not item.Selected
+        Next
     End Sub
 
     Private Sub ExportItemList()
@@ -746,7 +810,10 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub ClearSelectedFeed()
-
+        ' The items of the feed shown leave it (its local copy stays) until it is loaded again.
+        If mCurrentFeed Is Nothing Then Return
+        mCurrentFeed.Clear()
+        Me.ShowFeedItems(mCurrentFeed)
     End Sub
 
     Private Sub ClearToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -789,11 +856,48 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub ExportSelected()
-
+        ' The feed chosen in the tree (every feed, at the store's node) as a feed store file the
+        ' user names, which Import reads.
+        If Me.trvFeeds.SelectedNode Is Nothing Then Return
+        Dim export As New FeedStore
+        Using dialog As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*", .FileName = Me.trvFeeds.SelectedNode.Text & ".xml"}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            export.PathName = IO.Path.GetDirectoryName(dialog.FileName)
+            export.FileName = IO.Path.GetFileName(dialog.FileName)
+        End Using
+        Dim feed As FeedRSS = TryCast(Me.trvFeeds.SelectedNode.Tag, FeedRSS)
+        For Each item As FeedRSS In If(feed Is Nothing, Me.FeedStore.FeedItems.OfType(Of FeedRSS)(), {feed})
+            export.FeedItems.Add(item)
+        Next
+        export.Save()
+        Me.ToolStripStatusLabel2.Text = "Exported " & export.FeedItems.Count & " feeds to " & export.GetPathName()
     End Sub
 
     Private Sub ImportFeeds()
-
+        ' The feeds of a feed store file the user picks join the store, but for those it holds; a
+        ' file that is no XML is named in a message.
+        Dim import As New FeedStore
+        Using dialog As New OpenFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            import.PathName = IO.Path.GetDirectoryName(dialog.FileName)
+            import.FileName = IO.Path.GetFileName(dialog.FileName)
+        End Using
+        Try
+            import.Load()
+        Catch ex As System.Xml.XmlException
+            MessageBox.Show(Me, "Not a feed store: " & import.GetPathName() & vbCrLf & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return
+        End Try
+        Dim count As Integer = 0
+        For Each feed As FeedRSS In import.FeedItems.OfType(Of FeedRSS)().ToList()
+            If Me.FeedExists(feed.URL) Then Continue For
+            feed.Parent = Me.FeedStore
+            Me.FeedStore.FeedItems.Add(feed)
+            count += 1
+        Next
+        Me.SaveFeedStore()
+        Me.LoadFeedTree()
+        Me.ToolStripStatusLabel2.Text = "Imported " & count & " feeds from " & import.GetPathName()
     End Sub
 
     Private Sub NewToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -817,7 +921,7 @@ Partial Public Class frmFeedMain
     End Sub
 
     Private Sub StopDownload()
-
+        mCancelled = True
     End Sub
 
     Private Sub PrintPreviewToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -927,16 +1031,16 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub mnuToolsOptions_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub mnuToolsOptions_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuToolsOptions.Click, OptionsToolStripButton.Click
+        Me.ShowOptionsDialog()
     End Sub
 
-    Private Sub DownloadToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub DownloadToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DownloadToolStripButton.Click
+        Me.DownloadFeeds(0)
     End Sub
 
-    Private Sub btnStop_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub btnStop_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnStop.Click
+        Me.StopDownload()
     End Sub
 
     Private Sub MoveToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs)
