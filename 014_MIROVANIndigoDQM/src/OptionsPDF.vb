@@ -27,13 +27,20 @@ Public Class OptionsPDF
 
     ''' <summary>
     ''' Call after assigning PDFSettings. The field has no initial value, so the constructor's grid
-    ''' shows Nothing.
+    ''' shows Nothing. The grid edits a copy of the settings' PDF settings, which SaveSettings (OK)
+    ''' keeps; Cancel leaves the settings as they were.
     ''' </summary>
     Public Sub LoadSettings()
 
-        If PDFSettings Is Nothing AndAlso Settings IsNot Nothing Then PDFSettings = Settings.PDFSettings
+        If PDFSettings Is Nothing AndAlso Settings IsNot Nothing AndAlso Settings.PDFSettings IsNot Nothing Then PDFSettings = Settings.PDFSettings.DeepCopy()
         PDFProperties.SelectedObject = PDFSettings
         PDFProperties.BestFitColumns()
+
+    End Sub
+
+    Public Sub SaveSettings()
+
+        If Settings IsNot Nothing AndAlso PDFSettings IsNot Nothing Then Settings.PDFSettings = PDFSettings
 
     End Sub
 

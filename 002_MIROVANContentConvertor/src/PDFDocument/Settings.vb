@@ -373,7 +373,14 @@ Public NotInheritable Class Settings
     End Function
 
     Public Function DeepCopy() As Settings
-        Return Nothing
+        ' A copy through the XML the settings are written as, so it holds what the file keeps.
+        Dim serializer As New XmlSerializer(GetType(Settings))
+        Using writer As New StringWriter
+            serializer.Serialize(writer, Me)
+            Using reader As New StringReader(writer.ToString())
+                Return DirectCast(serializer.Deserialize(reader), Settings)
+            End Using
+        End Using
     End Function
 
     Public Function Exists() As Boolean
