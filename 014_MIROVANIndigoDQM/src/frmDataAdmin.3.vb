@@ -264,6 +264,14 @@ Partial Public Class frmDataAdmin
         End If
     End Sub
 
+    Private Sub HandleResultsPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextPrintMenu.Click, TextPreviewMenu.Click, LogContextMenuItem7.Click, LogContextMenuItem8.Click
+        ' The JSON results' text and the execution log's list, through their own print and print preview.
+        If sender Is TextPrintMenu Then JsonDataResultsReport.Print()
+        If sender Is TextPreviewMenu Then JsonDataResultsReport.PrintPreview()
+        If sender Is LogContextMenuItem7 Then ExecutionLogListView.Print()
+        If sender Is LogContextMenuItem8 Then ExecutionLogListView.PrintPreview()
+    End Sub
+
     Private Sub HandleCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditCopy.Click, CopyToolStripButton.Click, ViewTextCopyMenu.Click, EditTextCopyMenu.Click, TextCopyMenu.Click, ExecuteCopyMenu.Click, DataGridContextCopyMenu.Click
         ' The selected text, or the selected cells of a grid.
         Dim target As Control = CommandTarget(sender)

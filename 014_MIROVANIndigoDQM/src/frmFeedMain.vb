@@ -352,7 +352,7 @@ Partial Public Class frmFeedMain
         End Using
     End Sub
 
-    Private Sub mnuFileSaveXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveXML.Click
+    Private Sub mnuFileSaveXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveXML.Click, ExportListContextMenuItem.Click
         ' The feed shown, as an RSS 2.0 file the user names.
         If mCurrentFeed Is Nothing OrElse Not mCurrentFeed.IsLoaded Then Return
         Using dialog As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*", .FileName = mCurrentFeed.GetLocalFileNameRSS()}
