@@ -164,7 +164,7 @@ Partial Public Class frmDataManagementTools
 
 #Region " Menu Handlers "
 
-    Private Sub OpenFile(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileOpen.Click
+    Private Sub OpenFile(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileOpen.Click, OpenItemToolStripButton.Click, OpenListContextMenuItem.Click
 
 
         ' The lookup key is the two menu captions joined together, so renaming either menu item's
