@@ -519,7 +519,8 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
     Browsable(False)> _
     Public ReadOnly Overloads Property ResultXML As String
         Get
-            Return Nothing
+            ' The last run's result tables.
+            Return If(HasOutputData(), _ResultDataSet.GetXml(), Nothing)
         End Get
     End Property
 
@@ -527,7 +528,7 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
     Browsable(False)>
     Public ReadOnly Overloads Property ResultXSD As String
         Get
-            Return Nothing
+            Return If(HasOutputData(), _ResultDataSet.GetXmlSchema(), Nothing)
         End Get
     End Property
 
@@ -535,7 +536,7 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
     Browsable(False)> _
     Public ReadOnly Overloads Property ResultJSon As String
         Get
-            Return Nothing
+            Return If(HasOutputData(), Newtonsoft.Json.JsonConvert.SerializeObject(_ResultDataSet, Newtonsoft.Json.Formatting.Indented), Nothing)
         End Get
     End Property
 
@@ -543,7 +544,7 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
     Browsable(False)> _
     Public ReadOnly Overloads Property ResultCSV As String
         Get
-            Return Nothing
+            Return If(HasOutputData(), GetResultCSV(), Nothing)
         End Get
     End Property
 #End Region
@@ -2355,8 +2356,10 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
     Public Function Execute(Optional ByVal ExecuteAll As Boolean = False, Optional ByVal TestOnly As Boolean = False, Optional ByVal DataCommandQueries As DataCommandQueries = Nothing) As Boolean
         If _BusyState OrElse _DisableExecution OrElse _Cancelled Then Return False
 
+        ' The plan's outputs, loaded from its data folder as its window loads them.
         If (_DataOutputItems Is Nothing) Then
             _DataOutputItems = New DataOutputItems(Me)
+            If Not String.IsNullOrEmpty(Me.GUID) Then _DataOutputItems.LoadData(Me.GUID)
         End If
         SetBusy()
         _ExecuteError = Nothing

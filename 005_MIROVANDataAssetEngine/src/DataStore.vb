@@ -313,20 +313,37 @@ Public Class DataStore
     End Function
 
     ''' <summary>
-    ''' Writes the list's items as the rows of a store table (of one folder type), each under its
-    ''' GUID (a new one where it has none) and name, with an ID of its own (the next free one where
-    ''' it has none); False when the store can't be written.
+    ''' Writes the list's items as rows of a store table (of one folder type), each under its
+    ''' GUID (a new one where it has none) and name, with an ID of its own (the next free one of
+    ''' the list and the table where it has none); the table's other rows (another program's items)
+    ''' stay. False when the store can't be written.
     ''' </summary>
     Private Function SaveItems(ByVal table As String, ByVal items As IList, ByVal getName As Func(Of Object, String), Optional ByVal folderType As Integer = -1) As Boolean
         Dim dal As DataAccessLayer = Nothing
         m_IsSaving = True
         Try
             dal = GetStoreAccess()
-            If folderType >= 0 Then dal.AddParameter("@folder_type", folderType)
-            dal.ExecuteNonQuery("DELETE FROM " & table & If(folderType >= 0, " WHERE folder_type = @folder_type", ""))
+            Dim lastID As Integer = items.Cast(Of EngineDataClassBase).Select(Function(i) i.ID).DefaultIfEmpty().Max()
+            Dim newItem As EngineDataClassBase = items.Cast(Of EngineDataClassBase).FirstOrDefault(Function(i) i.ID = 0)
+            If newItem IsNot Nothing Then
+                If folderType >= 0 Then dal.AddParameter("@folder_type", folderType)
+                For Each row As DataRow In dal.ExecuteDataSet("SELECT item_data FROM " & table & If(folderType >= 0, " WHERE folder_type = @folder_type", "")).Tables(0).Rows
+                    Dim data As New DataSet
+                    data.ReadXml(New StringReader(CStr(row(0))), XmlReadMode.ReadSchema)
+                    Dim stored As EngineDataClassBase = DirectCast(Activator.CreateInstance(newItem.GetType()), EngineDataClassBase)
+                    stored.Import(data)
+                    lastID = Math.Max(lastID, stored.ID)
+                Next
+            End If
             For Each item As EngineDataClassBase In items
                 If String.IsNullOrEmpty(item.GUID) Then item.GUID = System.Guid.NewGuid().ToString()
-                If item.ID = 0 Then item.ID = items.Cast(Of EngineDataClassBase).Max(Function(i) i.ID) + 1
+                If item.ID = 0 Then
+                    lastID += 1
+                    item.ID = lastID
+                End If
+                dal.ClearCommand()
+                dal.AddParameter("@item_guid", item.GUID)
+                dal.ExecuteNonQuery("DELETE FROM " & table & " WHERE item_guid = @item_guid")
                 dal.ClearCommand()
                 dal.AddParameter("@item_guid", item.GUID)
                 dal.AddParameter("@item_name", getName(item))
@@ -678,6 +695,12 @@ Public Class DataStore
             loaded = LoadDataFolders(folderType) And loaded
             RaiseEvent LoadProgress(Me, New LoadProgressEventArgs)
         Next
+        ' A store that opens is active: each opening is an activation.
+        IsActive = loaded
+        If loaded Then
+            ActivatedDate = Now
+            ActivatedCount += 1
+        End If
         Return loaded
     End Function
 
@@ -860,13 +883,25 @@ Public Class DataStore
 
     Public Function GetActiveSchedulesCount() As Integer
 
-        If m_DataSchedules Is Nothing Then Return 0
-        Return m_DataSchedules.Where(Function(s) s.Schedule IsNot Nothing AndAlso s.Schedule.Enabled).Count()
+        ' The enabled schedules of the store's list and of its execution plans (those the scheduler runs).
+        Dim count As Integer = If(m_DataSchedules Is Nothing, 0, m_DataSchedules.Where(Function(s) s.Schedule IsNot Nothing AndAlso s.Schedule.Enabled).Count())
+        If m_DataExecutionPlans IsNot Nothing Then count += m_DataExecutionPlans.Where(Function(p) p.DataSchedule IsNot Nothing AndAlso p.DataSchedule.Enabled).Count()
+        Return count
     End Function
 
     Public Function DeleteDataCommandQuery(ByVal DataCommandQueryName As String) As Boolean
 
-        Return DeleteItem("data_command_queries", DataCommandQueries, Function(i) DirectCast(i, DataCommandQuery).QueryName, DataCommandQueryName)
+        ' The query's snapshots go with it.
+        Dim ids As List(Of Integer) = DataCommandQueries.Where(Function(q) String.Equals(q.QueryName, DataCommandQueryName, StringComparison.OrdinalIgnoreCase)).Select(Function(q) q.ID).ToList()
+        Dim deleted As Boolean = DeleteItem("data_command_queries", DataCommandQueries, Function(i) DirectCast(i, DataCommandQuery).QueryName, DataCommandQueryName)
+        Try
+            For Each id As Integer In ids
+                Call New DataCommandSnapshot().DeleteSnapshots(id)
+            Next
+        Catch ex As Exception
+            Trace.WriteLine("Data Store: data_command_snapshots: " & ex.Message)
+        End Try
+        Return deleted
     End Function
 
     Public Function DeleteDataSource(ByVal DataSourceName As String) As Boolean

@@ -308,9 +308,9 @@ Public Class AppUI
 
   ''' <summary>
   ''' Shows the Settings &amp; Options window: a tab for each option page; OK saves each page into
-  ''' the settings and the settings to their file.
+  ''' the settings and the settings to their file. It opens on the given page (the first by default).
   ''' </summary>
-  Public Shared Sub ShowSettingsAndOptions(Optional ByVal frmOwner As Form = Nothing)
+  Public Shared Sub ShowSettingsAndOptions(Optional ByVal frmOwner As Form = Nothing, Optional ByVal StartPage As Type = Nothing)
     Using host As New Form With {.Text = "Settings & Options", .Size = New Size(640, 600), .StartPosition = FormStartPosition.CenterParent}
       Dim tabs As New TabControl With {.Dock = DockStyle.Fill}
       Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
@@ -330,6 +330,7 @@ Public Class AppUI
         DirectCast(page, Control).Dock = DockStyle.Fill
         tab.Controls.Add(DirectCast(page, Control))
         tabs.TabPages.Add(tab)
+        If pageType Is StartPage Then tabs.SelectedTab = tab
         pages.Add(page)
       Next
       If host.ShowDialog(frmOwner) <> DialogResult.OK Then Return

@@ -192,7 +192,8 @@ Public Class MIROVANServiceCipher
 End Class
 
 ''' <summary>
-''' The data profile wizard. BuildTree takes the active profile as its starting point.
+''' The data profile wizard. BuildTree takes the active profile as its starting point and lays
+''' out its fields.
 ''' </summary>
 Public Class DataProfileWizardDialog
     Inherits Form
@@ -204,12 +205,36 @@ Public Class DataProfileWizardDialog
     Public Property DataStoreType As Global.MIROVAN.DataConnect.Core.DataSourceTypes
     Public Property DataEncryption As CipherMode
 
+    Private ReadOnly NameBox As New TextBox With {.Dock = DockStyle.Top}
+    Private ReadOnly TypeBox As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
+    Private ReadOnly ConnectionBox As New TextBox With {.Dock = DockStyle.Top}
+
     Public Sub BuildTree()
         DataProfileName = gDefaultDatasourceName
         xmlDataCommandFile = gDefaultDatasourceFilePath
         ConnectionString = gDefaultDatasourceConnStr
         DataStoreType = gDefaultDataStoreType
         DataEncryption = gDefaultDataEncryptionType
+        ' The profile's name, store type and connection string, to choose from there; OK keeps them.
+        Controls.Clear()
+        Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
+        Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK}
+        buttons.Controls.AddRange(New Control() {New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Enabled = CanCancel}, ok})
+        AcceptButton = ok
+        PopulateDataStores(TypeBox)
+        TypeBox.SelectedIndex = Array.IndexOf([Enum].GetValues(GetType(Global.MIROVAN.DataConnect.Core.DataSourceTypes)), DataStoreType)
+        NameBox.Text = DataProfileName
+        ConnectionBox.Text = ConnectionString
+        Controls.AddRange(New Control() {ConnectionBox, New Label With {.Text = "Connection String", .Dock = DockStyle.Top}, TypeBox, New Label With {.Text = "Data Store Type", .Dock = DockStyle.Top},
+                                         NameBox, New Label With {.Text = "Data Profile Name", .Dock = DockStyle.Top}, buttons})
+        Size = New Size(520, 220)
+    End Sub
+
+    Private Sub DataProfileWizardDialog_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If DialogResult <> DialogResult.OK Then Return
+        DataProfileName = NameBox.Text
+        DataStoreType = CType([Enum].GetValues(GetType(Global.MIROVAN.DataConnect.Core.DataSourceTypes)).GetValue(TypeBox.SelectedIndex), Global.MIROVAN.DataConnect.Core.DataSourceTypes)
+        ConnectionString = ConnectionBox.Text
     End Sub
 
 End Class

@@ -166,6 +166,7 @@ Public Class OptionsDataStore
         DS.Text = "Add a New Data Profile"
 
         DS.BuildTree()
+        If DS.ShowDialog(Me) <> DialogResult.OK Then Return
         ' Only Yes activates the profile; No and Cancel leave the globals, the stored datasource
         ' items and the label untouched.
         If MessageBox.Show("A new Data Profile has been created.  Would you like to set it as active now?", "DQM Default Data Profile", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then

@@ -481,8 +481,12 @@ Partial Public Class frmDataAdmin
         Next
     End Sub
 
-    Private Sub ShowSettingsAndOptions_Click(sender As Object, e As System.EventArgs) Handles ToolsSettingsMenu.Click, OptionsToolStripButton.Click, ToolsDataStoresMenu.Click, ToolsDataStoreSourceMenu.Click, DataStoresToolStripButton.Click
+    Private Sub ShowSettingsAndOptions_Click(sender As Object, e As System.EventArgs) Handles ToolsSettingsMenu.Click, OptionsToolStripButton.Click
         AppUI.ShowSettingsAndOptions(Me)
+    End Sub
+
+    Private Sub ShowDataStoreOptions_Click(sender As Object, e As System.EventArgs) Handles ToolsDataStoresMenu.Click, ToolsDataStoreSourceMenu.Click, DataStoresToolStripButton.Click
+        AppUI.ShowSettingsAndOptions(Me, GetType(OptionsDataStore))
     End Sub
 
     ''' <summary>
@@ -507,7 +511,9 @@ Partial Public Class frmDataAdmin
         AddHandler plan.ExecuteProgress, progress
         AddHandler ExecutionProgressForm.CancelExecute, Sub(sender, e) plan.CancelExecute()
         Try
+            DataExecutionPlan = plan
             If plan.Execute() Then
+                UpdateDataViews(True, plan)
                 ShowStatusMessage(plan.PlanName & ": " & plan.StatusMessage)
             Else
                 ShowStatusMessage(plan.ExecuteError)
@@ -850,10 +856,15 @@ Partial Public Class frmDataAdmin
 
     End Sub
 
-    Private Sub UpdateDataViews(Optional refresh As Boolean = False)
-        ' Each results page shows the current query's results in its own form.
-        Dim query As MIROVAN.DataAssetEngine.DataCommandQuery = DataCommandQuery
-        Dim data As Object = If(query Is Nothing, Nothing, query.ResultData)
+    Private Sub UpdateDataViews(Optional refresh As Boolean = False, Optional plan As MIROVAN.DataAssetEngine.DataExecutionPlan = Nothing)
+        ' Each results page shows the current query's results (a plan's, after its run) in its own form.
+        Dim query As Object = If(plan, DataCommandQuery)
+        Dim data As Object = If(plan Is Nothing AndAlso DataCommandQuery IsNot Nothing, DataCommandQuery.ResultData, Nothing)
+        If plan IsNot Nothing AndAlso plan.HasOutputData() Then
+            data = New DataSet
+            DirectCast(data, DataSet).ReadXmlSchema(New System.IO.StringReader(plan.ResultXSD))
+            DirectCast(data, DataSet).ReadXml(New System.IO.StringReader(plan.ResultXML))
+        End If
         Dim table As DataTable = TryCast(data, DataTable)
         If table Is Nothing AndAlso TypeOf data Is DataSet AndAlso DirectCast(data, DataSet).Tables.Count > 0 Then table = DirectCast(data, DataSet).Tables(0)
         DataBindingSource.DataSource = table

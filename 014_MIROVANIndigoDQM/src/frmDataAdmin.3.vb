@@ -189,6 +189,12 @@ Partial Public Class frmDataAdmin
         If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataReport AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataReport(DataSourcePropertyGrid.SelectedObject) : Return
         If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataOutput AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataOutput(DataSourcePropertyGrid.SelectedObject) : Return
         If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataExecutionPlan AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then ShowDataExecutionPlan(DataSourcePropertyGrid.SelectedObject) : Return
+        ' A chosen data source opens in the data source window, as a new one does.
+        If TypeOf DataSourcePropertyGrid.SelectedObject Is MIROVAN.DataAssetEngine.DataSourceConnection AndAlso sender IsNot ToolsQueryDesignerMenu AndAlso sender IsNot QueryDesignerToolStripButton Then
+            Dim source As New frmDataSource With {.DataSource = DataSourcePropertyGrid.SelectedObject}
+            If source.ShowDialog(Me) = DialogResult.OK Then RefreshData()
+            Return
+        End If
         ' The chosen query (a new one when none is chosen), in the query designer.
         ShowDataQueryDesigner(If(DataCommandQuery, New MIROVAN.DataAssetEngine.DataCommandQuery))
     End Sub

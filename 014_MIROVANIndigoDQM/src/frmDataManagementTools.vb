@@ -527,8 +527,12 @@ Partial Public Class frmDataManagementTools
         designer.Show(Me)
     End Sub
 
-    Private Sub ShowSettingsAndOptions(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemSettingsAndOptions.Click, OptionsToolStripButton.Click, ToolsItemDataStores.Click, ToolsItemDataStoreSource.Click
+    Private Sub ShowSettingsAndOptions(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemSettingsAndOptions.Click, OptionsToolStripButton.Click
         AppUI.ShowSettingsAndOptions(Me)
+    End Sub
+
+    Private Sub ShowDataStoreOptions(ByVal sender As Object, ByVal ac As System.EventArgs) Handles ToolsItemDataStores.Click, ToolsItemDataStoreSource.Click
+        AppUI.ShowSettingsAndOptions(Me, GetType(OptionsDataStore))
     End Sub
 
     Private Sub CloseWindow(ByVal sender As Object, ByVal ac As System.EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click

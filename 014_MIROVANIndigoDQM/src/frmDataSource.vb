@@ -131,6 +131,7 @@ Public Class frmDataSource
         Me.DataSource.DataEnabled = Me.chkEnabled.Checked
         Me.DataSource.EncryptConnectionString = Me.chkEncryptConnectionString.Checked
         Me.DataSource.DatabaseName = Me.txtDatabase.Text
+        Me.DataSource.DataServerName = Me.txtServerName.Text
         If Me.FolderSelect1.FolderSelected Then Me.DataSource.DataFolderGUID = Me.FolderSelect1.SelectedGUID
         Dim store As DataStore = AppData.DataAssetStore
         If Not store.DataSources.Contains(Me.DataSource) Then store.DataSources.Add(Me.DataSource)

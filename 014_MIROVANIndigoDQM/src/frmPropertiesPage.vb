@@ -233,16 +233,15 @@ Public Class frmPropertiesPage
 
 
 			If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
-				' Remembered before DoConfigOpen runs, so it is kept even if opening the file
-				' fails.
-				m_sOpenLocation = dlg.FileName
-
 				DoConfigOpen(dlg.FileName)
+				' Remembered once the file has opened, so a file that held no object is not written to.
+				m_sOpenLocation = dlg.FileName
 			Else
 				Exit Sub
 			End If
 		Catch ex As Exception
 			DoErrorLog(ex.Message, "btnOpen_Click")
+			MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 	End Sub
 

@@ -359,10 +359,12 @@ Public Class frmSystemStatus
         AppUI.ShowExecutionSchedules()
     End Sub
 
-    Private Sub ToolsItemDataStores_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub ToolsItemDataStores_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles ToolsItemDataStores.Click, DataStoresToolStripButton.Click
+        AppUI.ShowSettingsAndOptions(Me, GetType(OptionsDataStore))
     End Sub
 
-    Private Sub ToolsItemDataStoreSource_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
+    Private Sub ToolsItemDataStoreSource_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles ToolsItemDataStoreSource.Click
+        AppUI.ShowSettingsAndOptions(Me, GetType(OptionsDataStore))
     End Sub
 
     Private Sub NewMDBDataStoreToolStripMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)

@@ -13,7 +13,7 @@ Public NotInheritable Class JSon
 #Region "Indent Json string"
 
     Public Shared Function Indent(ByVal str As String) As String
-        Return Nothing
+        Return Newtonsoft.Json.Linq.JToken.Parse(str).ToString(Newtonsoft.Json.Formatting.Indented)
     End Function
 
 #End Region
@@ -21,11 +21,12 @@ Public NotInheritable Class JSon
 #Region "Xml to JSON/Json to Xml Method"
 
     Public Shared Function XmlToJSON(ByVal xmlString As String) As String
-        Return Nothing
+        ' The expression engine's conversion (its XMLToJSon function).
+        Return CStr([Function].XML.XMLToJSon(New Object() {xmlString}))
     End Function
 
     Public Shared Function XmlToJSON(ByVal xmlDoc As XmlDocument) As String
-        Return Nothing
+        Return XmlToJSON(xmlDoc.OuterXml)
     End Function
 
     Private Shared Sub ToJson(ByVal node As Object, ByVal objType As Object, ByVal showNodeName As Boolean)
@@ -51,15 +52,16 @@ Public NotInheritable Class JSon
 #Region "Json to Xml String"
 
     Public Shared Function JsonToXmlString(ByVal jsonString As String) As String
-        Return Nothing
+        Return JSonToXML(jsonString).OuterXml
     End Function
 
     Public Shared Function JSonToXML(ByVal jsonString As String) As XmlDocument
-        Return Nothing
+        ' The data under one root element.
+        Return Newtonsoft.Json.JsonConvert.DeserializeXmlNode(jsonString, "root")
     End Function
 
     Public Shared Function JSonToXML(ByVal json As String, ByVal objType As Boolean) As String
-        Return Nothing
+        Return JSonToXML(json).OuterXml
     End Function
 
 #End Region

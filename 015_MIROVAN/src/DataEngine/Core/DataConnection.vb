@@ -10,6 +10,7 @@ Namespace DataEngine.Core
     Public Class DataConnection : Inherits EngineDataClassBase
 
         Private sDSN As String
+        Private sServerName As String
         Private sDSType As DataSourceTypes
         Private sCryptConnection As Boolean
         Private sDBName As String
@@ -104,13 +105,10 @@ Namespace DataEngine.Core
         DisplayName("Data Server Name"), [ReadOnly](True)>
         Public Property DataServerName As String
             Get
-                Return sDSN
+                Return sServerName
             End Get
             Set(ByVal dsn As String)
-                ' DataServerName shares sDSN with DataSourceName. Writing either one replaces
-                ' both, and DataSetting as well.
-                sDSN = dsn
-                DataSetting = sDSN
+                sServerName = dsn
             End Set
         End Property
 
@@ -220,7 +218,7 @@ Namespace DataEngine.Core
         ''' Gets the Data Connection Settings 
         ''' </summary>
         Public Overridable Function GetDataName() As String
-            ' This returns DataSetting, which follows DataSourceName and DataServerName unless a
+            ' This returns DataSetting, which follows DataSourceName unless a
             ' row load has set it directly.
             GetDataName = DataSetting
         End Function
@@ -234,9 +232,7 @@ Namespace DataEngine.Core
             ' reads the same keys and must be kept in step.
             Items.Add(NameOf(DataSourceName), sDSN)
             Items.Add(NameOf(DataSourceType), GetDBTypeName())
-            ' DataServerName is taken from DataSetting rather than sDSN, so the two differ once
-            ' DataSetting has been set directly.
-            Items.Add(NameOf(DataServerName), DataSetting)
+            Items.Add(NameOf(DataServerName), sServerName)
             Items.Add(NameOf(DatabaseName), sDBName)
             Items.Add(NameOf(UserID), UserID)
             Items.Add(NameOf(UserPassword), UserPassword)
@@ -261,6 +257,7 @@ Namespace DataEngine.Core
             ' ClearConnectionString restores.
             ConnectionString = GetRowDataValue(NameOf(ConnectionString), ConnectionString)
 
+            DataServerName = GetRowDataValue(NameOf(DataServerName), DataServerName)
             DataName = GetRowDataValue(NameOf(DataName), DataName)
             ' Only DataSetting is updated here. sDSN, and so DataSourceName, keeps its old value.
             DataSetting = GetRowDataValue(NameOf(DataSetting), DataSetting)
