@@ -323,6 +323,7 @@ Public Class DataStore
         m_IsSaving = True
         Try
             dal = GetStoreAccess()
+            dal.Open()
             Dim lastID As Integer = items.Cast(Of EngineDataClassBase).Select(Function(i) i.ID).DefaultIfEmpty().Max()
             Dim newItem As EngineDataClassBase = items.Cast(Of EngineDataClassBase).FirstOrDefault(Function(i) i.ID = 0)
             If newItem IsNot Nothing Then
