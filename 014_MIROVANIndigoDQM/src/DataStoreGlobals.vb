@@ -205,9 +205,9 @@ Public Class DataProfileWizardDialog
     Public Property DataStoreType As Global.MIROVAN.DataConnect.Core.DataSourceTypes
     Public Property DataEncryption As CipherMode
 
-    Private ReadOnly NameBox As New TextBox With {.Dock = DockStyle.Top}
-    Private ReadOnly TypeBox As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
-    Private ReadOnly ConnectionBox As New TextBox With {.Dock = DockStyle.Top}
+    Private ReadOnly NameBox As New TextBox With {.Name = "NameBox", .Dock = DockStyle.Top}
+    Private ReadOnly TypeBox As New ComboBox With {.Name = "TypeBox", .Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
+    Private ReadOnly ConnectionBox As New TextBox With {.Name = "ConnectionBox", .Dock = DockStyle.Top}
 
     Public Sub BuildTree()
         DataProfileName = gDefaultDatasourceName
@@ -228,6 +228,7 @@ Public Class DataProfileWizardDialog
         Controls.AddRange(New Control() {ConnectionBox, New Label With {.Text = "Connection String", .Dock = DockStyle.Top}, TypeBox, New Label With {.Text = "Data Store Type", .Dock = DockStyle.Top},
                                          NameBox, New Label With {.Text = "Data Profile Name", .Dock = DockStyle.Top}, buttons})
         Size = New Size(520, 220)
+        StartPosition = FormStartPosition.CenterParent
     End Sub
 
     Private Sub DataProfileWizardDialog_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
