@@ -99,7 +99,11 @@ Public Class Issue29FoldersOptionsTests
         Finally
             store.DeleteDataReport(reportName)
             store.DataReportFolders.Remove(folder)
-            store.SaveDataFolders(MIROVAN.DataAssetEngine.DataFolder.FolderTypes.Data_Report_Folder)
+            ' A save leaves the rows of items not in its list, so the folder's row goes by its GUID.
+            Dim dal As New MIROVAN.DataEngine.Core.DataAccessLayer(MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, store.ConnectionString)
+            dal.AddParameter("@item_guid", folder.GUID)
+            dal.ExecuteNonQuery("DELETE FROM data_folders WHERE item_guid = @item_guid")
+            dal.Close()
         End Try
     End Sub
 
