@@ -372,11 +372,11 @@ Public Class frmSystemStatus
     ''' Options window, as the main window's Data Stores items open it.
     ''' </summary>
     Private Sub ToolsItemDataStores_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles ToolsItemDataStores.Click, DataStoresToolStripButton.Click, NewDataStoreToolStripButton.Click
-        AppUI.ShowSettingsAndOptions(Me)
+        AppUI.ShowSettingsAndOptions(Me, GetType(OptionsDataStore))
     End Sub
 
     Private Sub ToolsItemDataStoreSource_Click(ByVal e As System.Object, ByVal ac As System.EventArgs) Handles ToolsItemDataStoreSource.Click
-        AppUI.ShowSettingsAndOptions(Me)
+        AppUI.ShowSettingsAndOptions(Me, GetType(OptionsDataStore))
     End Sub
 
     Private Sub NewMDBDataStoreToolStripMenuItem_Click(ByVal e As System.Object, ByVal ac As System.EventArgs)
