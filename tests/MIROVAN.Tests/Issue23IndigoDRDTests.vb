@@ -76,7 +76,7 @@ Public Class Issue23IndigoDRDTests
             open.Add(f)
         Next
         For Each f As Form In open
-            If Array.IndexOf(keep, f) < 0 Then f.Dispose()
+            If Array.IndexOf(keep, f) < 0 Then f.Close() : f.Dispose()
         Next
     End Sub
 
