@@ -62,7 +62,7 @@ Partial Class InsertFieldForm
         '
         Me.btnCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.btnCancel.Location = New System.Drawing.Point(247, 257)
+        Me.btnCancel.Location = New System.Drawing.Point(247, 206)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.TabIndex = 3
@@ -72,7 +72,7 @@ Partial Class InsertFieldForm
         '
         Me.btnOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.btnOK.Location = New System.Drawing.Point(166, 257)
+        Me.btnOK.Location = New System.Drawing.Point(166, 206)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.TabIndex = 2
@@ -90,7 +90,7 @@ Partial Class InsertFieldForm
         Me.lsvItems.MultiSelect = False
         Me.lsvItems.Name = "lsvItems"
         Me.lsvItems.ShowItemToolTips = True
-        Me.lsvItems.Size = New System.Drawing.Size(328, 205)
+        Me.lsvItems.Size = New System.Drawing.Size(328, 175)
         Me.lsvItems.SmallImageList = Me.SmallIcons
         Me.lsvItems.Sorting = System.Windows.Forms.SortOrder.Ascending
         Me.lsvItems.TabIndex = 9
@@ -293,6 +293,8 @@ Partial Class InsertFieldForm
         '
         'InsertFieldForm
         '
+        Me.AcceptButton = Me.btnOK
+        Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(328, 255)
         Me.Controls.Add(Me.StatusStrip)
         Me.Controls.Add(Me._toolStrip)

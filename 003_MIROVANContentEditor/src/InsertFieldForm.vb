@@ -269,9 +269,12 @@ Public Class InsertFieldForm
 
     End Sub
 
-    Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvItems.DoubleClick
 
         Try
+
+            ' A double-clicked item is picked as OK picks it.
+            If lsvItems.SelectedItems.Count > 0 Then btnOK.PerformClick()
 
         Catch
 

@@ -105,9 +105,14 @@ Partial Public Class AppUI
         UtilityLibrary.UI.ShowEncryptionProperties(New UtilityLibrary.DataEncryption)
     End Sub
 
-    Public Shared Sub ShowChartDesigner(Optional designXml As String = "")
+    Public Shared Sub ShowChartDesigner(Optional designXml As String = "", Optional data As DataSet = Nothing)
         Dim viewer As New ReportChartDesignForm
         viewer.StartPosition = FormStartPosition.CenterScreen
+        ' The chart is drawn from the data's first table, whose columns are the chart's fields.
+        If data IsNot Nothing AndAlso data.Tables.Count > 0 Then
+            viewer.DataSet = data
+            viewer.DataTable = data.Tables(0)
+        End If
 
         viewer.Show()
         viewer.BringToFront()
@@ -214,6 +219,8 @@ Partial Public Class AppUI
             Dim recent As New UtilityLibrary.MRUFileManager()
             recent.Initialize("Software\MIROVAN\IndigoDRD\ReportDesigner\MRU")
             recent.LoadFromRegistry()
+            ' The window that opened the list opens the file picked there.
+            recent.OwnerForm = parentForm
             ReportRecentFiles.MRUFile = recent
             ReportRecentFiles.Show(parentForm)
         Else

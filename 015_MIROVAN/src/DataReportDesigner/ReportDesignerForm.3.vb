@@ -560,6 +560,7 @@ Partial Public Class ReportDesignerForm
         ShowBuildLogToolStripMenuItem.Enabled = Reporting IsNot Nothing
         mnuFileSavePDF.Enabled = Reporting IsNot Nothing
         mnuFilePublishReport.Enabled = Reporting IsNot Nothing
+        mnuFilePublishPDF.Enabled = Reporting IsNot Nothing
         mnuBuildSectionPDF.Enabled = Reporting IsNot Nothing AndAlso Reporting.ReportSections.Count > 0
         RefreshToolbars()
     End Sub
@@ -971,7 +972,9 @@ Partial Public Class ReportDesignerForm
     End Sub
 
     Private Sub OnChartDesignerClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemChartDesigner.Click
-        AppUI.ShowChartDesigner()
+        ' The chart gets the report's data as the designer has it: the open data source, else the
+        ' data the last Build read.
+        AppUI.ShowChartDesigner(, If(m_dataSet, If(Reporting Is Nothing, Nothing, TryCast(Reporting.Report.DataSource, DataSet))))
     End Sub
 
     Private Sub OnFragmentLibraryClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemFragmentLibrary.Click

@@ -19,6 +19,7 @@ Namespace DataReportDesigner
 ''' on phones and tablets.
 ''' </summary>
 Public Class ReportManagementTools
+    Implements UtilityLibrary.IMRUClient
 
     Public Property FormTitle As String
 
@@ -322,12 +323,16 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemContentEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemContentEditor.Click
+        ContentEditor.EditorWindows.ShowHTMLEditor()
     End Sub
 
     Private Sub ToolsItemHTMLEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemHTMLEditor.Click
+        ContentEditor.EditorWindows.ShowHTMLEditor()
     End Sub
 
     Private Sub ToolsItemTextEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemTextEditor.Click
+        ' Plain text opens and saves as such in the rich text editor.
+        ContentEditor.EditorWindows.ShowRTFEditor()
     End Sub
 
     Private Sub ToolsItemXMLEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemXMLEditor.Click, ToolsItemXSLEditor.Click
@@ -387,6 +392,7 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemRTFEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemRTFEditor.Click
+        ContentEditor.EditorWindows.ShowRTFEditor()
     End Sub
 
     Private Sub ToolsItemCSSEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemCSSEditor.Click
@@ -452,6 +458,14 @@ Public Class ReportManagementTools
         AppUI.ShowRecentReportFiles(Me)
     End Sub
 
+    ''' <summary>
+    ''' Opens a report file picked in the recent files list in the report designer.
+    ''' </summary>
+    Public Sub OpenMRUFile(ByVal fileName As String) Implements UtilityLibrary.IMRUClient.OpenMRUFile
+        AppUI.ShowReportDesigner()
+        AppUI.ReportDesigner.OpenMRUFile(fileName)
+    End Sub
+
     Private Sub ToolsItemDataTableDesigner_Click(sender As Object, e As EventArgs) Handles ToolsItemDataTableDesigner.Click
     End Sub
 
@@ -493,6 +507,8 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemUtilityTextEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemUtilityTextEditor.Click
+        ' A log is plain text, opened and saved as such in the rich text editor.
+        ContentEditor.EditorWindows.ShowRTFEditor()
     End Sub
 
     Private Sub RSSFeedsToolStripMenuItem_Click(sender As Object, e As EventArgs)

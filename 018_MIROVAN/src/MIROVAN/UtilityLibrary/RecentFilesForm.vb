@@ -132,7 +132,12 @@ Partial Public Class RecentFilesForm
         If MRUFile IsNot Nothing AndAlso lsvItems.SelectedItems.Count > 0 Then
             ' MultiSelect is False, so SelectedItems(0) is the one selected entry. Tag is an
             ' Object, and String.Concat turns it into a String.
-            MRUFile.Add(String.Concat(lsvItems.SelectedItems(0).Tag))
+            Dim fileName As String = String.Concat(lsvItems.SelectedItems(0).Tag)
+            MRUFile.Add(fileName)
+
+            '- The file opens in the form that owns the list.
+            Dim client As IMRUClient = TryCast(MRUFile.OwnerForm, IMRUClient)
+            If client IsNot Nothing Then client.OpenMRUFile(fileName)
 
             Close()
         End If
