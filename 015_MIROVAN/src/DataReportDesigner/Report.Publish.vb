@@ -481,6 +481,11 @@ Public Class ReportPublish
          LastPublishedDate = log.TimeStamp
          log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Success
          log.Details = "Published to " & PublishFile.Uri.LocalPath
+         ' An error the report's build logged (such as a data file that is missing) is the run's.
+         If reporting.Report.Log.HasErrors Then
+            log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error
+            log.Details = reporting.Report.Log.Values.First(Function(item) item.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error).Details
+         End If
       Catch ex As Exception
          log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error
          log.Details = ex.Message

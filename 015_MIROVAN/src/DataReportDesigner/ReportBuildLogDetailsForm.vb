@@ -88,6 +88,7 @@ Public Class ReportBuildLogDetailsForm
         LogForm.ReportDataSet.Tables(0).Rows.Add(New Object() {Guid.NewGuid.ToString(), Me.txtName.Text, Me.txtNumber.Text, Me.txtDetails.Text})
         ' The row count has changed, so the enabled state of the buttons must be recomputed.
         Call UpdateNavButtons()
+        LogForm.ShowLogEntries()
     End Sub
 
     Private Sub cmdDown_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDown.Click
@@ -107,6 +108,7 @@ Public Class ReportBuildLogDetailsForm
             LogForm.ReportDataSet.Tables(0).Rows.InsertAt(Row2, Index)
             Row2.ItemArray = Values
             LogForm.BindingSourceReportInfo.Position = Index + 1
+            LogForm.ShowLogEntries()
         End If
 
         Call UpdateNavButtons()
@@ -144,6 +146,7 @@ Public Class ReportBuildLogDetailsForm
             LogForm.ReportDataSet.Tables(0).Rows.InsertAt(Row2, Index)
             Row2.ItemArray = Values
             LogForm.BindingSourceReportInfo.Position = Index - 1
+            LogForm.ShowLogEntries()
         End If
         Call UpdateNavButtons()
     End Sub
@@ -220,13 +223,14 @@ Public Class ReportBuildLogDetailsForm
         End With
 
         ' _rows is the row count minus one, so the fields are enabled only when the grid has at
-        ' least one row. With zero rows it is -1 and every field is disabled.
+        ' least one row, and OK with them. With zero rows it is -1 and every field is disabled.
         Me.txtName.Enabled = _rows >= 0
         Me.txtNumber.Enabled = _rows >= 0
         Me.txtDateStamp.Enabled = _rows >= 0
         Me.txtGUID.Enabled = _rows >= 0
         Me.txtStatus.Enabled = _rows >= 0
         Me.txtDetails.Enabled = _rows >= 0
+        Me.cmdOK.Enabled = _rows >= 0
 
     End Sub
 

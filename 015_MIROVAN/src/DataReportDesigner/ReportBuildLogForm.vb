@@ -146,6 +146,14 @@ Public Class ReportBuildLogForm
                 ReportDataSet.Tables(0).Rows.Add(New Object() {item.GUID, item.Name, "", item.Details, item.TimeStamp.ToString(), item.Status.ToString()})
             Next
         End If
+        ShowLogEntries()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the entries of Tables(0) in their order (those the log filter shows) and counts them
+    ''' by status; the details window calls it after it moves or copies an entry.
+    ''' </summary>
+    Friend Sub ShowLogEntries()
         If lsvBuildLog.Columns.Count = 0 Then
             For Each col As DataColumn In ReportDataSet.Tables(0).Columns
                 If col.ColumnName <> "GUID" Then lsvBuildLog.Columns.Add(col.ColumnName, If(col.ColumnName = "Details", 400, 120))

@@ -1367,7 +1367,14 @@ Public Class ReportGaugeBase
 
     Public Function GetBase64() As String
 
-        Return Nothing
+        ' The PNG of the gauge as GetImage draws it; a gauge without a size has none.
+        Using image As System.Drawing.Image = GetImage()
+            If image Is Nothing Then Return Nothing
+            Using stream As New IO.MemoryStream()
+                image.Save(stream, System.Drawing.Imaging.ImageFormat.Png)
+                Return Convert.ToBase64String(stream.ToArray())
+            End Using
+        End Using
 
     End Function
 

@@ -465,6 +465,10 @@ Public Class ReportImaging
                 source = Me.QRCode.GetBase64()
             Case ImageTypes.Barcode
                 source = Me.Barcode.GetBase64()
+            Case ImageTypes.Gauge
+                source = If(Me.Gauge Is Nothing, Nothing, Me.Gauge.GetBase64())
+            Case ImageTypes.Shape
+                source = If(Me.Shape Is Nothing, Nothing, Me.Shape.GetBase64())
             Case ImageTypes.Picture
                 If Me.ContentFile Is Nothing OrElse Not IO.File.Exists(Me.ContentFile.URI) Then Return "<p class=""ReportError"">No image file " & System.Web.HttpUtility.HtmlEncode(If(Me.ContentFile Is Nothing, "", Me.ContentFile.URI)) & "</p>"
                 source = Convert.ToBase64String(IO.File.ReadAllBytes(Me.ContentFile.URI))
