@@ -269,11 +269,12 @@ Public Class InsertFieldForm
 
     End Sub
 
-    Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvItems.DoubleClick
+    Private Sub ListView1_DoubleClick(ByVal ID As Integer) Handles lsvItems.ItemActivate
 
         Try
 
-            ' A double-clicked item is picked as OK picks it.
+            ' The list raises ItemActivate for a double-click on an item, which is picked as OK
+            ' picks it.
             If lsvItems.SelectedItems.Count > 0 Then btnOK.PerformClick()
 
         Catch
