@@ -202,8 +202,8 @@ Public Class Issue55DesignerManagerTests
     End Sub
 
     ''' <summary>
-    ''' A publish whose report's data file is missing is logged as that error; one whose data file
-    ''' is there is logged as published.
+    ''' A publish whose report's data file is missing is logged as that error and writes nothing; one
+    ''' whose data file is there is logged as published.
     ''' </summary>
     <Fact>
     Public Sub Publish_MissingDataFileIsLoggedAsTheError()
@@ -213,10 +213,12 @@ Public Class Issue55DesignerManagerTests
         Try
             Dim publish As New ReportPublish() With {.ReportName = "P", .ReportText = definition(data), .PublishEnabled = True, .PublishFile = New PublishFile(New Uri(output))}
             Assert.Equal(ReportBuildItem.BuildStatuses.Success, publish.Publish().Status)
+            File.Delete(output)
             publish.ReportText = definition(data & ".missing")
             Dim log = publish.Publish()
             Assert.Equal(ReportBuildItem.BuildStatuses.Error, log.Status)
             Assert.Equal("No data file " & data & ".missing", log.Details)
+            Assert.False(File.Exists(output))
         Finally
             File.Delete(data)
             File.Delete(output)

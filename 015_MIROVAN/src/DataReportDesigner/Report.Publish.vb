@@ -474,6 +474,9 @@ Public Class ReportPublish
          Dim reporting As New DataReportEngine.Reporting()
          If Not reporting.LoadReport(definition) Then Throw New InvalidOperationException("The report definition could not be read.")
          reporting.LoadData()
+         ' A data file the report can't read is logged by the report as an error, as the designer's
+         ' Build logs it; the run ends with that error.
+         If reporting.Report.Log.HasErrors Then Throw New InvalidOperationException(reporting.Report.Log.Values.First(Function(item) item.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error).Details)
          reporting.Build()
          PublishFile.Text = reporting.GetHTML()
          PublishFile.LastDate = log.TimeStamp
@@ -481,11 +484,6 @@ Public Class ReportPublish
          LastPublishedDate = log.TimeStamp
          log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Success
          log.Details = "Published to " & PublishFile.Uri.LocalPath
-         ' An error the report's build logged (such as a data file that is missing) is the run's.
-         If reporting.Report.Log.HasErrors Then
-            log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error
-            log.Details = reporting.Report.Log.Values.First(Function(item) item.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error).Details
-         End If
       Catch ex As Exception
          log.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error
          log.Details = ex.Message
