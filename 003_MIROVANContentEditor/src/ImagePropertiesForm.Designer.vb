@@ -67,7 +67,7 @@
         Me.cmdCancel.Name = "cmdCancel"
         Me.cmdCancel.Size = New System.Drawing.Size(75, 23)
         Me.cmdCancel.TabIndex = 1
-        Me.cmdCancel.Text = "&Không"
+        Me.cmdCancel.Text = "&Cancel"
         '
         'Panel1
         '
