@@ -474,6 +474,9 @@ Public Class ReportPublish
          Dim reporting As New DataReportEngine.Reporting()
          If Not reporting.LoadReport(definition) Then Throw New InvalidOperationException("The report definition could not be read.")
          reporting.LoadData()
+         ' A data file the report can't read is logged by the report as an error, as the designer's
+         ' Build logs it; the run ends with that error.
+         If reporting.Report.Log.HasErrors Then Throw New InvalidOperationException(reporting.Report.Log.Values.First(Function(item) item.Status = DataReportEngine.ReportBuildItem.BuildStatuses.Error).Details)
          reporting.Build()
          PublishFile.Text = reporting.GetHTML()
          PublishFile.LastDate = log.TimeStamp
