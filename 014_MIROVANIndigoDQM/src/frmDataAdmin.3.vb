@@ -63,7 +63,7 @@ Partial Public Class frmDataAdmin
     Private Sub HandleCloseClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click, FileSaveMenu.Click
+    Private Sub HandleSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click, FileSaveMenu.Click, ExecuteSaveMenu.Click
         ' The query box's text goes into the current query (a new one on the chosen source), which
         ' joins the store when it is new; then the store saves its items.
         If CommandTextReport.Text.Trim <> "" Then
@@ -103,26 +103,27 @@ Partial Public Class frmDataAdmin
     Private Sub RefreshTree()
     End Sub
 
-    Private Sub HandleBrowseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenQueryButton.Click, OpenCsvButton.Click, OpenXmlButton.Click, OpenJsonButton.Click, OpenHtmlReportButton.Click, OpenXsdButton.Click, OpenRssReportButton.Click
-        ' Each Open... button reads a file of its kind into its own pane.
+    Private Sub HandleBrowseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenQueryButton.Click, OpenCsvButton.Click, OpenXmlButton.Click, OpenJsonButton.Click, OpenHtmlReportButton.Click, OpenXsdButton.Click, OpenRssReportButton.Click, ExecuteToolStripMenuOpen.Click, TextOpenMenu.Click
+        ' Each Open... button (and the query box's and JSON text's Open...) reads a file of its kind
+        ' into its own pane.
         Using dialog As New OpenFileDialog
             Select Case True
-                Case sender Is OpenQueryButton : dialog.Filter = "Query files (*.sql;*.txt)|*.sql;*.txt|All files (*.*)|*.*"
+                Case sender Is OpenQueryButton, sender Is ExecuteToolStripMenuOpen : dialog.Filter = "Query files (*.sql;*.txt)|*.sql;*.txt|All files (*.*)|*.*"
                 Case sender Is OpenCsvButton : dialog.Filter = "CSV files (*.csv)|*.csv|All files (*.*)|*.*"
                 Case sender Is OpenXmlButton : dialog.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
-                Case sender Is OpenJsonButton : dialog.Filter = "JSON files (*.json)|*.json|All files (*.*)|*.*"
+                Case sender Is OpenJsonButton, sender Is TextOpenMenu : dialog.Filter = "JSON files (*.json)|*.json|All files (*.*)|*.*"
                 Case sender Is OpenXsdButton : dialog.Filter = "XSD files (*.xsd)|*.xsd|All files (*.*)|*.*"
                 Case Else : dialog.Filter = "HTML files (*.htm;*.html)|*.htm;*.html|All files (*.*)|*.*"
             End Select
             If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
             Dim fileName As String = dialog.FileName
             Select Case True
-                Case sender Is OpenQueryButton
+                Case sender Is OpenQueryButton, sender Is ExecuteToolStripMenuOpen
                     CommandTextReport.Text = System.IO.File.ReadAllText(fileName)
                     QueryFileName = fileName
                 Case sender Is OpenCsvButton : CsvDataResultsWrapper.Text = System.IO.File.ReadAllText(fileName)
                 Case sender Is OpenXmlButton : XmlDataResultsControl.Text = System.IO.File.ReadAllText(fileName)
-                Case sender Is OpenJsonButton : JsonDataResultsReport.Text = System.IO.File.ReadAllText(fileName)
+                Case sender Is OpenJsonButton, sender Is TextOpenMenu : JsonDataResultsReport.Text = System.IO.File.ReadAllText(fileName)
                 Case sender Is OpenXsdButton : XmlDataSchemaControl.Text = System.IO.File.ReadAllText(fileName)
                 Case sender Is OpenHtmlReportButton : HtmlReportViewerControl.LoadFile(fileName)
                 Case sender Is OpenRssReportButton : RssDataReportViewer.LoadFile(fileName)
@@ -276,6 +277,22 @@ Partial Public Class frmDataAdmin
         If sender Is TextPreviewMenu Then JsonDataResultsReport.PrintPreview()
         If sender Is LogContextMenuItem7 Then ExecutionLogListView.Print()
         If sender Is LogContextMenuItem8 Then ExecutionLogListView.PrintPreview()
+    End Sub
+
+    Private Sub HandleLogSelectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogContextMenuItem2.Click, LogContextMenuItem4.Click, LogContextMenuItem5.Click
+        ' The execution log's list: Copy takes the chosen steps, a line each; Select All and Invert Selection choose them.
+        If sender Is LogContextMenuItem2 Then ExecutionLogListView.CopyText(vbCrLf, True)
+        If sender Is LogContextMenuItem4 Then ExecutionLogListView.SelectAll()
+        If sender Is LogContextMenuItem5 Then ExecutionLogListView.InvertSelection()
+    End Sub
+
+    Private Sub HandleXmlTreeExpandClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExpandXmlTreeViewMenu.Click, ExpandAllXmlTreeViewMenu.Click, CollapseXmlTreeViewMenu.Click, CollapseAllXmlTreeViewMenu.Click
+        ' The XML tree: Expand and Collapse open or close the chosen node, Expand All and Collapse All the whole tree.
+        If sender Is ExpandAllXmlTreeViewMenu Then XmlDataTreeView.ExpandAll()
+        If sender Is CollapseAllXmlTreeViewMenu Then XmlDataTreeView.CollapseAll()
+        If XmlDataTreeView.SelectedNode Is Nothing Then Return
+        If sender Is ExpandXmlTreeViewMenu Then XmlDataTreeView.SelectedNode.Expand()
+        If sender Is CollapseXmlTreeViewMenu Then XmlDataTreeView.SelectedNode.Collapse()
     End Sub
 
     Private Sub HandleCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditCopy.Click, CopyToolStripButton.Click, ViewTextCopyMenu.Click, EditTextCopyMenu.Click, TextCopyMenu.Click, ExecuteCopyMenu.Click, DataGridContextCopyMenu.Click
@@ -629,7 +646,7 @@ Partial Public Class frmDataAdmin
         End If
     End Sub
 
-    Private Sub HandleExportDropDownItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileExportXmlMenu.Click, FileExportCsvMenu.Click, FileExportJsonMenu.Click, FileExportXlsxMenu.Click, ExportResultsXmlToolStripButton.Click, ExportResultsCsvToolStripButton.Click, ExportResultsJsonToolStripButton.Click, ExportResultsXlsxToolStripButton.Click, FileExportGridXmlMenu.Click, FileExportGridCsvMenu.Click, FileExportGridJsonMenu.Click, FileExportGridXlsxMenu.Click, ExportGridXmlToolStripButton.Click, ExportGridCsvToolStripButton.Click, ExportGridJsonToolStripButton.Click, ExportGridXlsxToolStripButton.Click, DataGridContextExportXmlMenu.Click, DataGridContextExportCsvMenu.Click, DataGridContextExportJsonMenu.Click, DataGridContextExportXlsxMenu.Click
+    Private Sub HandleExportDropDownItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileExportXmlMenu.Click, FileExportCsvMenu.Click, FileExportJsonMenu.Click, FileExportXlsxMenu.Click, ExportResultsXmlToolStripButton.Click, ExportResultsCsvToolStripButton.Click, ExportResultsJsonToolStripButton.Click, ExportResultsXlsxToolStripButton.Click, FileExportGridXmlMenu.Click, FileExportGridCsvMenu.Click, FileExportGridJsonMenu.Click, FileExportGridXlsxMenu.Click, ExportGridXmlToolStripButton.Click, ExportGridCsvToolStripButton.Click, ExportGridJsonToolStripButton.Click, ExportGridXlsxToolStripButton.Click, DataGridContextExportXmlMenu.Click, DataGridContextExportCsvMenu.Click, DataGridContextExportJsonMenu.Click, DataGridContextExportXlsxMenu.Click, DataExportXmlTreeViewMenu.Click, DataExportJsonTreeViewMenu.Click
         ' The item's text names the format; the Grid items and the grid's own menu export the grid.
         Dim item As ToolStripItem = DirectCast(sender, ToolStripItem)
         Dim exportType As DataExportTypes = {DataExportTypes.XML, DataExportTypes.CSV, DataExportTypes.JSon, DataExportTypes.XLSX}(Array.IndexOf({"XML", "CSV", "JSON", "XLSX"}, item.Text))

@@ -107,8 +107,10 @@ Public Class Issue54MenuJoinsTests
     End Function
 
     ''' <summary>
-    ''' Main window: Print Preview shows the query box's text in the print preview; Error Log opens
-    ''' the system log in System Status; the Python editor opens the text editor window.
+    ''' Main window: Print Preview shows the query box's text in the print preview; the query box's
+    ''' Open... reads a file into it; the log's Select All and Copy take its steps; the XML tree's
+    ''' Expand All opens its nodes; Error Log opens the system log in System Status; the Python
+    ''' editor opens the text editor window.
     ''' </summary>
     <Fact>
     Public Sub MainWindowPreviewsTheQueryTextAndOpensTheErrorLogAndEditors()
@@ -118,6 +120,26 @@ Public Class Issue54MenuJoinsTests
         Dim preview = AnswerPreview()
         Click(main, "FilePrintPreviewMenu")
         Assert.Same(main.CommandTextReport.PrintDocument, preview())
+        Dim sql As String = Path.Combine(Folder, "towns.sql")
+        File.WriteAllText(sql, "SELECT town FROM towns")
+        AnswerFileDialog(sql)
+        Click(main, "ExecuteToolStripMenuOpen")
+        Assert.Equal("SELECT town FROM towns", main.CommandTextReport.Text)
+        Dim log = Member(Of Object)(main, "ExecutionLogListView")
+        log.Columns.Add("Status", 180)
+        log.Columns.Add("Message", 420)
+        log.Items.Add(New ListViewItem({"Executing Data Plan", "towns"}))
+        log.Items.Add(New ListViewItem({"Finished", "2 Rows"}))
+        Dim logPage As Control = log
+        While Not TypeOf logPage Is TabPage : logPage = logPage.Parent : End While
+        DirectCast(logPage.Parent, TabControl).SelectedTab = DirectCast(logPage, TabPage)
+        Click(main, "LogContextMenuItem4")
+        Click(main, "LogContextMenuItem2")
+        Assert.Equal("Executing Data Plan" & vbCrLf & "Finished", Clipboard.GetText())
+        Dim xmlTree As TreeView = Member(Of TreeView)(main, "XmlDataTreeView")
+        xmlTree.Nodes.Add("NewDataSet").Nodes.Add("Table").Nodes.Add("town")
+        Click(main, "ExpandAllXmlTreeViewMenu")
+        Assert.True(xmlTree.Nodes(0).Nodes(0).IsExpanded)
 
         AppEvents.OnLogUpdated("i54 query failed")
         Click(main, "ToolsErrorLogMenu")
