@@ -84,6 +84,7 @@ Partial Public Class frmDataAdmin
         Dim store As MIROVAN.DataAssetEngine.DataStore = DataAssetStore
         If TypeOf item Is MIROVAN.DataAssetEngine.DataCommandQuery Then
             store.DeleteDataCommandQuery(item.QueryName)
+            If item Is DataCommandQuery Then DataCommandQuery = Nothing
         ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataSourceConnection Then
             store.DeleteDataSource(item.DataSourceName)
         ElseIf TypeOf item Is MIROVAN.DataAssetEngine.DataReport Then

@@ -158,6 +158,8 @@ Public Class Issue28DataAdminTests
         tree.SelectedNode = saved
         AnswerMessageBox("Yes")
         Click("TreeContextDeleteMenu")
+        ' A save after the delete doesn't bring the deleted query back.
+        Click("FileSaveMenu")
         Click("ReloadToolStripButton")
 
         Assert.DoesNotContain(tree.Nodes(0).Nodes.Cast(Of TreeNode)(), Function(n) n.Text = name)
