@@ -43,9 +43,9 @@ Public Class Issue55DesignerManagerTests
     End Function
 
     ''' <summary>
-    ''' The report manager's RTF, Text and Log editors open the rich text editor window, its HTML and
-    ''' Content editors the HTML editor window: the one copy in the content editor library that
-    ''' IndigoDQM's AppUI opens too.
+    ''' The report manager's RTF, Text, Log, CSV, CSS, IronPython and JavaScript editors open the rich
+    ''' text editor window, its HTML and Content editors the HTML editor window: the one copy in the
+    ''' content editor library that IndigoDQM's AppUI opens too.
     ''' </summary>
     <Fact>
     Public Sub ReportManager_EditorItemsOpenTheSharedEditorWindows()
@@ -53,7 +53,9 @@ Public Class Issue55DesignerManagerTests
             manager.Show()
             For Each c In {Tuple.Create(manager.ToolsItemRTFEditor, "RTFEditorForm"), Tuple.Create(manager.ToolsItemTextEditor, "RTFEditorForm"),
                            Tuple.Create(manager.ToolsItemUtilityTextEditor, "RTFEditorForm"), Tuple.Create(manager.ToolsItemHTMLEditor, "HTMLEditorForm"),
-                           Tuple.Create(manager.ToolsItemContentEditor, "HTMLEditorForm")}
+                           Tuple.Create(manager.ToolsItemContentEditor, "HTMLEditorForm"), Tuple.Create(manager.ToolsItemCSVEditor, "RTFEditorForm"),
+                           Tuple.Create(manager.ToolsItemCSSEditor, "RTFEditorForm"), Tuple.Create(manager.ToolsItemPythonEditor, "RTFEditorForm"),
+                           Tuple.Create(manager.ToolsItemScriptEditor, "RTFEditorForm")}
                 c.Item1.PerformClick()
                 Dim editor As Form = Application.OpenForms(c.Item2)
                 Assert.True(editor IsNot Nothing, c.Item1.Name & " opens " & c.Item2)

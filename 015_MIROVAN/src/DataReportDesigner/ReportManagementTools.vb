@@ -341,9 +341,13 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemScriptEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemScriptEditor.Click
+        ' A JavaScript file is plain text, opened and saved as such in the rich text editor.
+        ContentEditor.EditorWindows.ShowRTFEditor()
     End Sub
 
     Private Sub ToolsItemPythonEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemPythonEditor.Click
+        ' An IronPython script is plain text, opened and saved as such in the rich text editor.
+        ContentEditor.EditorWindows.ShowRTFEditor()
     End Sub
 
     Private Sub ToolsItemExpressionEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemExpressionEditor.Click
@@ -372,6 +376,8 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemCSVEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemCSVEditor.Click
+        ' A CSV file is plain text, opened and saved as such in the rich text editor.
+        ContentEditor.EditorWindows.ShowRTFEditor()
     End Sub
 
     Private Sub ToolsItemDataTreeView_Click(sender As Object, e As EventArgs) Handles ToolsItemDataTreeView.Click
@@ -396,6 +402,8 @@ Public Class ReportManagementTools
     End Sub
 
     Private Sub ToolsItemCSSEditor_Click(sender As Object, e As EventArgs) Handles ToolsItemCSSEditor.Click
+        ' A style sheet is plain text, opened and saved as such in the rich text editor.
+        ContentEditor.EditorWindows.ShowRTFEditor()
     End Sub
 
     Private Sub ToolsItemXSDDiagrams_Click(sender As Object, e As EventArgs) Handles ToolsItemXSDDiagrams.Click
