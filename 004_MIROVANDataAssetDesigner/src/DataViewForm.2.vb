@@ -186,9 +186,10 @@ Partial Public Class DataViewForm
     End Sub
 
     ''' <summary>
-    ''' Closes the data set shown: the grid and the data tree are emptied.
+    ''' Closes the data set shown: the grid and the data tree are emptied and its filter dropped.
     ''' </summary>
     Private Sub mnuFileCloseDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseDataSource.Click, btnCloseDataSource.Click
+        bindingSource.RemoveFilter()
         DataSource = Nothing
         DataXML = Nothing
         DataTableResultsGrid.DataSource = Nothing

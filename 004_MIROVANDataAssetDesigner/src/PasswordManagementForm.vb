@@ -158,7 +158,7 @@ Partial Public Class PasswordManagementForm
         ShowPasswords(item)
     End Sub
 
-    Private Sub EditPassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EditItemToolStripButton.Click, EditItemContextMenuItem.Click, PropertiesToolStripButton.Click, mnuFileProperties.Click, PropertiesItemContextMenuItem.Click
+    Private Sub EditPassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EditItemToolStripButton.Click, EditItemContextMenuItem.Click, mnuEditItem.Click, PropertiesToolStripButton.Click, mnuFileProperties.Click, PropertiesItemContextMenuItem.Click
         Dim item As DataPassword = SelectedPassword()
         If item IsNot Nothing AndAlso EditPassword(item) Then ShowPasswords(item)
     End Sub

@@ -1888,6 +1888,7 @@ Partial Public Class WebscrapeDesignForm
 		Dim designer As New XQueryDesignerForm With {.DataXML = m_xmlDocument.OuterXml}
 		designer.txtCommandText.Text = If(sender Is btnOpenXPath, txtDiagramXPath, txtHTMLXPath).Text
 		designer.Show(Me)
+		designer.btnExecute.PerformClick()
 	End Sub
 
 	''' <summary>

@@ -195,7 +195,6 @@ Public Class Issue56DesignerWindowsTests
 
                 designer.ExtractLinksToolStripButton.PerformClick()
                 Dim xquery = Application.OpenForms.OfType(Of XQueryDesignerForm)().Last()
-                xquery.btnExecute.PerformClick()
                 Assert.Equal("2 item(s) returned.", xquery.lblStatus.Text)
                 Assert.Contains("b.html", xquery.ResultXML)
                 Assert.Contains("c.html", xquery.ResultXML)
@@ -242,6 +241,7 @@ Public Class Issue56DesignerWindowsTests
         Assert.Equal(0, view.DataTableResultsGrid.Rows.Count)
         Assert.Equal(0, view.XmlDataTree.Nodes.Count)
         Assert.Equal("0 item(s)", view.ItemsCountToolStripStatusLabel.Text)
+        Assert.Equal("", view.lblDataFilter.Text)
     End Sub
 
     <Fact>
@@ -313,7 +313,7 @@ Public Class Issue56DesignerWindowsTests
                    DirectCast(AllControls(window).OfType(Of PropertyGrid)().Single().SelectedObject, MIROVAN.PasswordVault.DataPassword).UserLogin = "ann"
                    AllControls(window).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
                End Sub)
-        Click(manager, "PropertiesToolStripButton")
+        Click(manager, "mnuEditItem")
         Assert.Equal("ann", manager.lsvItems.Items(0).SubItems(1).Text)
     End Sub
 
