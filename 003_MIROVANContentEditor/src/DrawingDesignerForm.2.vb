@@ -295,9 +295,11 @@ Partial Public Class DrawingDesignerForm
 
     ''' <summary>
     ''' The property grid's text editor (a barcode's or QR code's value, a text box's text) is the
-    ''' content window.
+    ''' content window; the grid of another open designer is left to that designer.
     ''' </summary>
     Private Sub OnOpenTextEditor(ByVal wfes As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef content As String, ByRef result As DialogResult, ByVal readOnlyText As Boolean)
+        Dim gridForm As Form = If(TypeOf wfes Is Control, DirectCast(wfes, Control).FindForm(), Nothing)
+        If TypeOf gridForm Is DrawingDesignerForm AndAlso gridForm IsNot Me Then Return
         Using form As New InsertContentForm(content)
             result = form.ShowDialog(Me)
             If result = DialogResult.OK Then content = form.Content.Text
@@ -313,8 +315,11 @@ Partial Public Class DrawingDesignerForm
 
     ''' <summary>
     ''' The canvas's Items (its shapes) open in the collection editor; the drawing is drawn again.
+    ''' The grid of another open designer is left to that designer.
     ''' </summary>
     Private Sub OnOpenShapesEditor(ByVal wfes As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef result As DialogResult)
+        Dim gridForm As Form = If(TypeOf wfes Is Control, DirectCast(wfes, Control).FindForm(), Nothing)
+        If TypeOf gridForm Is DrawingDesignerForm AndAlso gridForm IsNot Me Then Return
         result = MIROVAN.DrawingLibrary.CollectionRunTimeEdit.ShowEditor(Me, CanvasCtl.Canvas, "Shapes", "Canvas Shapes", Size.Empty, GetType(MIROVAN.DrawingLibrary.ScreenCollectionEditor))
         CanvasCtl.Redraw(True)
     End Sub

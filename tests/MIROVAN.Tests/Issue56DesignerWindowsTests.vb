@@ -329,7 +329,8 @@ Public Class Issue56DesignerWindowsTests
     ''' As the main window's Tools > Drawing Designer opens it: the new drawing's canvas is the page,
     ''' a gauge drawn beyond 150 px is chosen into the property grid where its value is set, a
     ''' barcode double-clicked takes the text of the content window, the text tool cancelled adds
-    ''' nothing, and the grid's Items open the shapes in the collection editor.
+    ''' nothing, and the grid's Items open the shapes in the collection editor (once, with a second
+    ''' designer open).
     ''' </summary>
     <Fact>
     Public Sub DrawingDesigner_ShapesReachThePropertyGridAndTheirEditors()
@@ -361,15 +362,23 @@ Public Class Issue56DesignerWindowsTests
         Mouse(canvas, "OnMouseUp", 120, 60)
         Assert.Equal(2, canvas.Canvas.Shapes.Count)
 
-        Dim listed As Integer = -1
-        Answer(Function(f) f.GetType().Name.Contains("CollectionForm"),
-               Sub(window)
-                   listed = AllControls(window).OfType(Of ListBox)().First().Items.Count
-                   window.Close()
-               End Sub)
+        ' With a second designer open, the grid's Items open one editor, of this designer's shapes.
+        Dim other As New MIROVAN.ContentEditor.DrawingDesignerForm
+        other.Show()
+        Dim listed As New List(Of Integer)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                For Each window As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.GetType().Name.Contains("CollectionForm")).ToList()
+                    listed.Add(AllControls(window).OfType(Of ListBox)().First().Items.Count)
+                    window.Close()
+                Next
+            End Sub
+        timer.Start()
         Dim result As DialogResult
-        MIROVAN.DrawingLibrary.EventSink.OnOpenShapesEditor(Nothing, result)
-        Assert.Equal(2, listed)
+        MIROVAN.DrawingLibrary.EventSink.OnOpenShapesEditor(AllControls(grid).OfType(Of System.Windows.Forms.Design.IWindowsFormsEditorService)().First(), result)
+        timer.Stop()
+        Assert.Equal({2}, listed.ToArray())
     End Sub
 
 #End Region
