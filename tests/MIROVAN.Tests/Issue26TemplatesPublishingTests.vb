@@ -33,7 +33,7 @@ Public Class Issue26TemplatesPublishingTests
     ''' Runs action, which shows a message box, and returns the box's text after closing it with
     ''' the given answer.
     ''' </summary>
-    Private Shared Function Answer(ByVal action As Action, ByVal result As DialogResult) As String
+    Private Overloads Shared Function Answer(ByVal action As Action, ByVal result As DialogResult) As String
         Dim seen As String = Nothing
         Using poll = OnWindow("MessageBoxForm", Sub(f)
                                                     Dim textField = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)

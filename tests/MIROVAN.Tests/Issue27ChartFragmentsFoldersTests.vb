@@ -27,33 +27,6 @@ Public Class Issue27ChartFragmentsFoldersTests
     End Function
 
     ''' <summary>
-    ''' Answers the next file dialog with the given file name, as a user types it and presses
-    ''' Open or Save.
-    ''' </summary>
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick,
-            Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
-                If dialog Is Nothing Then Return
-                timer.Stop()
-                Dim controls As List(Of Control) = AllControls(dialog)
-                controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
-            End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(AllControls(child))
-        Next
-        Return found
-    End Function
-
-    ''' <summary>
     ''' Answers the next folder window with the given name, as a user types it and presses OK.
     ''' </summary>
     Private Shared Sub AnswerFolderForm(ByVal name As String)

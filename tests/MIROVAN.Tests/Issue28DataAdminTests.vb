@@ -41,53 +41,6 @@ Public Class Issue28DataAdminTests
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function
 
-    ''' <summary>
-    ''' Answers the next file dialog with the given file name, as a user types it and presses
-    ''' Open or Save.
-    ''' </summary>
-    Private Sub AnswerFileDialog(ByVal fileName As String)
-        ' Mono's file dialog may first say that its start folder (the desktop) does not exist: that
-        ' box is closed, then the name typed and Open or Save pressed.
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick,
-            Sub()
-                Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
-                Dim box As Form = forms.LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
-                Dim dialog As Form = forms.LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
-                If box IsNot Nothing Then
-                    AllControls(box).OfType(Of Button)().First().PerformClick()
-                ElseIf dialog IsNot Nothing Then
-                    Dim controls As List(Of Control) = AllControls(dialog)
-                    controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                    controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
-                    timer.Stop()
-                End If
-            End Sub
-        timer.Start()
-    End Sub
-
-    ''' <summary>Answers the next message box with the given button, as a user presses it.</summary>
-    Private Sub AnswerMessageBox(ByVal button As String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick,
-            Sub()
-                Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
-                If box Is Nothing Then Return
-                timer.Stop()
-                AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
-            End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(AllControls(child))
-        Next
-        Return found
-    End Function
-
     <Fact>
     Public Sub TheStartOpensTheStoreIntoTheExplorerTreesAndTheDataStoreGrid()
         Dim store = AppData.DataAssetStore

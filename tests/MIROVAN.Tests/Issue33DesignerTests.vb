@@ -448,41 +448,9 @@ Public Class Issue33DesignerTests
         IO.Directory.Delete(folder, True)
     End Sub
 
-    ''' <summary>
-    ''' Answers the next file dialog with the file name, as a user types it and presses Open or Save
-    ''' (closing first the box Mono's dialog may show about its start folder).
-    ''' </summary>
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick,
-            Sub()
-                Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
-                Dim box As Form = forms.LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
-                Dim dialog As Form = forms.LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
-                If box IsNot Nothing Then
-                    AllControls(box).OfType(Of Button)().First().PerformClick()
-                ElseIf dialog IsNot Nothing Then
-                    Dim controls As List(Of Control) = AllControls(dialog)
-                    controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                    controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
-                    timer.Stop()
-                End If
-            End Sub
-        timer.Start()
-    End Sub
-
     ''' <summary>The tool bar button of that name.</summary>
     Private Shared Function ToolButton(ByVal owner As Form, ByVal name As String) As ToolStripItem
         Return AllControls(owner).OfType(Of ToolStrip)().Select(Function(t) FindItem(t.Items, name)).First(Function(i) i IsNot Nothing)
-    End Function
-
-    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(AllControls(child))
-        Next
-        Return found
     End Function
 
 End Class

@@ -79,45 +79,6 @@ Public Class Issue34BackupTests
         Assert.False(form.IsExecuting)
     End Sub
 
-    ''' <summary>
-    ''' Answers the next file dialog with the given file name, as a user types it and presses Open.
-    ''' </summary>
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick,
-            Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
-                If dialog Is Nothing Then Return
-                timer.Stop()
-                Dim controls As List(Of Control) = AllControls(dialog)
-                controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
-            End Sub
-        timer.Start()
-    End Sub
-
-    ''' <summary>Answers the next message box with the given button, as a user presses it.</summary>
-    Private Shared Sub AnswerMessageBox(ByVal button As String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick,
-            Sub()
-                Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
-                If box Is Nothing Then Return
-                timer.Stop()
-                AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
-            End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(AllControls(child))
-        Next
-        Return found
-    End Function
-
     Private Shared Function ItemTexts(ByVal form As DataSourceBackupForm) As String()
         Return Member(Of MIROVAN.EnhControls.EnhListView)(form, "lsvItems").Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
     End Function

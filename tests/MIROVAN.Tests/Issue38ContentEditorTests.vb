@@ -278,28 +278,6 @@ Public Class Issue38ContentEditorTests
         End Try
     End Sub
 
-    ' Answers the next file dialog with the file name, as a user types it and presses Save or Open.
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick,
-            Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
-                If dialog Is Nothing Then Return
-                timer.Stop()
-                Dim controls As New List(Of Control)
-                Dim pending As New Queue(Of Control)({dialog})
-                While pending.Count > 0
-                    For Each c As Control In pending.Dequeue().Controls
-                        controls.Add(c)
-                        pending.Enqueue(c)
-                    Next
-                End While
-                controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
-            End Sub
-        timer.Start()
-    End Sub
-
     ''' <summary>
     ''' The report manager's Tools > Shape Designer opens the drawing designer over 001's canvas: a
     ''' rectangle dragged with its tool is drawn on the canvas, File > Save writes the drawing, and a

@@ -33,20 +33,11 @@ Public Class Issue43MenuJoinsTests
         Return Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name = typeName AndAlso f.Visible)
     End Function
 
-    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(AllControls(child))
-        Next
-        Return found
-    End Function
-
     ''' <summary>
     ''' Acts on the next modal window whose type name holds the text given, as a user would, and
     ''' keeps that window's title.
     ''' </summary>
-    Private Shared Function Answer(ByVal typeName As String, ByVal act As Action(Of Form), Optional ByVal title As String = Nothing) As Func(Of String)
+    Private Overloads Shared Function Answer(ByVal typeName As String, ByVal act As Action(Of Form), Optional ByVal title As String = Nothing) As Func(Of String)
         Dim seen As String = Nothing
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,

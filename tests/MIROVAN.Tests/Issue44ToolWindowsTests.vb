@@ -30,47 +30,6 @@ Public Class Issue44ToolWindowsTests
         Member(Of ToolStripItem)(owner, name).PerformClick()
     End Sub
 
-    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(AllControls(child))
-        Next
-        Return found
-    End Function
-
-    ''' <summary>
-    ''' Answers the next window that fits (a dialog the click opens) as a user would: the action is
-    ''' done on it once it shows.
-    ''' </summary>
-    Private Shared Sub Answer(ByVal fits As Func(Of Form, Boolean), ByVal action As Action(Of Form))
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick,
-            Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso fits(f))
-                If dialog Is Nothing Then Return
-                timer.Stop()
-                action(dialog)
-            End Sub
-        timer.Start()
-    End Sub
-
-    ''' <summary>Types the file name into the next file dialog and presses Open or Save.</summary>
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        Answer(Function(f) f.GetType().FullName.Contains("CommonDialog"),
-               Sub(dialog)
-                   Dim controls As List(Of Control) = AllControls(dialog)
-                   controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                   controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
-               End Sub)
-    End Sub
-
-    ''' <summary>Presses the button of the next message box.</summary>
-    Private Shared Sub AnswerMessageBox(ByVal button As String)
-        Answer(Function(f) f.GetType().Name.Contains("MessageBox"),
-               Sub(box) AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick())
-    End Sub
-
     <Fact>
     Public Sub PropertiesPageKeepsAGridEditInTheStoreAndClosesOnApply()
         Dim store = AppData.DataAssetStore

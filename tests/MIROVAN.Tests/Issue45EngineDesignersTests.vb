@@ -271,58 +271,17 @@ Public Class Issue45EngineDesignersTests
     End Sub
 
     ''' <summary>
-    ''' Acts on the next window that the test opens modally (as a user fills it in and presses OK).
-    ''' </summary>
-    Private Shared Sub WhenOpen(ByVal find As Func(Of Windows.Forms.Form, Boolean), ByVal act As Action(Of Windows.Forms.Form))
-        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub()
-                Dim window As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().LastOrDefault(find)
-                If window Is Nothing Then Return
-                timer.Stop()
-                act(window)
-            End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Function Controls(ByVal parent As Windows.Forms.Control) As List(Of Windows.Forms.Control)
-        Dim found As New List(Of Windows.Forms.Control)
-        For Each child As Windows.Forms.Control In parent.Controls
-            found.Add(child)
-            found.AddRange(Controls(child))
-        Next
-        Return found
-    End Function
-
-    ''' <summary>
-    ''' Types the file name into the next file dialog and presses Open or Save (after closing Mono's
-    ''' note that the start folder is missing, where it shows one).
-    ''' </summary>
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        WhenOpen(Function(f) f.GetType().FullName.Contains("CommonDialog") OrElse f.GetType().Name.Contains("MessageBox"),
-            Sub(dialog)
-                If dialog.GetType().Name.Contains("MessageBox") Then
-                    Controls(dialog).OfType(Of Windows.Forms.Button)().First().PerformClick()
-                    AnswerFileDialog(fileName)
-                    Return
-                End If
-                Controls(dialog).OfType(Of Windows.Forms.ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = Windows.Forms.ComboBoxStyle.DropDown).Text = fileName
-                Controls(dialog).OfType(Of Windows.Forms.Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
-            End Sub)
-    End Sub
-
-    ''' <summary>
     ''' Adds a password through New > Password, filling its settings in the password window.
     ''' </summary>
     Private Shared Sub NewPassword(ByVal manager As MIROVAN.DataAssetDesigner.PasswordManagementForm, ByVal name As String, ByVal user As String, ByVal password As String)
-        WhenOpen(Function(f) f.Text = "Password - New Password",
+        Answer(Function(f) f.Text = "Password - New Password",
             Sub(window)
-                Dim item = DirectCast(Controls(window).OfType(Of Windows.Forms.PropertyGrid)().Single().SelectedObject, MIROVAN.PasswordVault.DataPassword)
+                Dim item = DirectCast(AllControls(window).OfType(Of Windows.Forms.PropertyGrid)().Single().SelectedObject, MIROVAN.PasswordVault.DataPassword)
                 item.Name = name
                 item.UserLogin = user
                 item.Password = password
                 item.WebsiteURL = "http://" & name & ".local"
-                Controls(window).OfType(Of Windows.Forms.Button)().First(Function(b) b.Text = "OK").PerformClick()
+                AllControls(window).OfType(Of Windows.Forms.Button)().First(Function(b) b.Text = "OK").PerformClick()
             End Sub)
         manager.NewFileToolStripButton.PerformClick()
     End Sub
@@ -333,7 +292,7 @@ Public Class Issue45EngineDesignersTests
         Dim manager As New MIROVAN.DataAssetDesigner.PasswordManagementForm
         manager.Show()
         Try
-            WhenOpen(Function(f) TypeOf f Is MIROVAN.DataAssetDesigner.PasswordFolderForm,
+            Answer(Function(f) TypeOf f Is MIROVAN.DataAssetDesigner.PasswordFolderForm,
                 Sub(window)
                     Dim folderWindow = DirectCast(window, MIROVAN.DataAssetDesigner.PasswordFolderForm)
                     folderWindow.txtName.Text = "Sales"
@@ -353,7 +312,7 @@ Public Class Issue45EngineDesignersTests
             manager.chkShowPassword.Checked = True
             Assert.Contains("Password: Pg$ecret1", manager.txtPasswordDetails.Text)
             manager.btnCopyUser.PerformClick()
-            Assert.Equal("User copied.", Controls(manager).First(Function(c) c.Name = "lblStatus").Text)
+            Assert.Equal("User copied.", AllControls(manager).First(Function(c) c.Name = "lblStatus").Text)
             Assert.Equal("ann", Windows.Forms.Clipboard.GetText())
 
             manager.lsvItems.Items(0).Selected = False
@@ -363,7 +322,7 @@ Public Class Issue45EngineDesignersTests
 
             AnswerFileDialog(vault)
             manager.SaveToolStripButton.PerformClick()
-            Assert.Equal("Saved " & vault, Controls(manager).First(Function(c) c.Name = "lblStatus").Text)
+            Assert.Equal("Saved " & vault, AllControls(manager).First(Function(c) c.Name = "lblStatus").Text)
             Assert.DoesNotContain("Pg$ecret1", File.ReadAllText(vault))
         Finally
             manager.Close()
@@ -374,11 +333,11 @@ Public Class Issue45EngineDesignersTests
         Try
             AnswerFileDialog(WriteFile("broken.xml", "<DataPasswordItems><unclosed>"))
             reopened.OpenFileToolStripButton.PerformClick()
-            Assert.StartsWith("Error:", Controls(reopened).First(Function(c) c.Name = "lblStatus").Text)
+            Assert.StartsWith("Error:", AllControls(reopened).First(Function(c) c.Name = "lblStatus").Text)
 
             AnswerFileDialog(vault)
             reopened.OpenFileToolStripButton.PerformClick()
-            Assert.Equal("Opened " & vault, Controls(reopened).First(Function(c) c.Name = "lblStatus").Text)
+            Assert.Equal("Opened " & vault, AllControls(reopened).First(Function(c) c.Name = "lblStatus").Text)
             Assert.Equal("Sales", reopened.trvExplorer.Nodes.Cast(Of Windows.Forms.TreeNode)().Single().Text)
             reopened.trvExplorer.SelectedNode = reopened.trvExplorer.Nodes(0)
             Dim kept As MIROVAN.PasswordVault.DataPassword = reopened.PasswordStore.Single()

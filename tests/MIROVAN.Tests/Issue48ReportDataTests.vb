@@ -132,32 +132,6 @@ Public Class Issue48ReportDataTests
     End Sub
 
     ''' <summary>
-    ''' Answers the next file dialog with the given file name, as a user types it and presses
-    ''' Open or Save.
-    ''' </summary>
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
-        AddHandler timer.Tick,
-            Sub()
-                Dim dialog As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().LastOrDefault(Function(f) f.GetType().FullName.Contains("CommonDialog"))
-                If dialog Is Nothing Then Return
-                timer.Stop()
-                Dim controls As New List(Of Windows.Forms.Control)
-                Dim collect As Action(Of Windows.Forms.Control) = Nothing
-                collect = Sub(c)
-                              For Each child As Windows.Forms.Control In c.Controls
-                                  controls.Add(child)
-                                  collect(child)
-                              Next
-                          End Sub
-                collect(dialog)
-                controls.OfType(Of Windows.Forms.ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = Windows.Forms.ComboBoxStyle.DropDown).Text = fileName
-                controls.OfType(Of Windows.Forms.Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
-            End Sub
-        timer.Start()
-    End Sub
-
-    ''' <summary>
     ''' Report properties: Support > Create Support File opens the window with no item; Open reads
     ''' the report item a file holds into the grid, Publish writes its HTML, Save writes it back.
     ''' </summary>

@@ -49,32 +49,8 @@ Public Class Issue53StorePlansTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Acts on the next window that the test's click opens (a modal dialog), as a user does.
-    ''' </summary>
-    Private Shared Sub WhenOpen(ByVal find As Func(Of Form, Boolean), ByVal act As Action(Of Form))
-        Dim timer As New Timer With {.Interval = 150}
-        AddHandler timer.Tick,
-            Sub()
-                Dim window As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso find(f))
-                If window Is Nothing Then Return
-                timer.Stop()
-                act(window)
-            End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Function Controls(ByVal parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(Controls(child))
-        Next
-        Return found
-    End Function
-
     Private Shared Sub PressButton(ByVal window As Form, ByVal text As String)
-        Controls(window).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
+        AllControls(window).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
     End Sub
 
     <Fact>
@@ -146,15 +122,15 @@ Public Class Issue53StorePlansTests
         Dim before = New With {.Type = gDefaultDataStoreType, .Connection = gDefaultDatasourceConnStr, .Name = AppData.DataAssetStore.Name}
         Dim maria As String = "Server=127.0.0.1;Database=mirovan;Uid=mirovan;Pwd=mirovan"
         Dim page As String = Nothing
-        WhenOpen(Function(f) f.Text = "Settings & Options",
+        Answer(Function(f) f.Text = "Settings & Options",
             Sub(host)
-                Dim tabs As TabControl = Controls(host).OfType(Of TabControl)().Single()
+                Dim tabs As TabControl = AllControls(host).OfType(Of TabControl)().Single()
                 page = tabs.SelectedTab.Text
-                WhenOpen(Function(f) TypeOf f Is DataProfileWizardDialog,
+                Answer(Function(f) TypeOf f Is DataProfileWizardDialog,
                     Sub(wizard)
-                        Controls(wizard).OfType(Of ComboBox)().Single().SelectedIndex = CInt(MIROVAN.DataConnect.Core.DataSourceTypes.MySQL)
-                        Controls(wizard).OfType(Of TextBox)().First().Text = maria
-                        WhenOpen(Function(f) f.GetType().Name.Contains("MessageBox"), Sub(box) PressButton(box, "Yes"))
+                        AllControls(wizard).OfType(Of ComboBox)().Single().SelectedIndex = CInt(MIROVAN.DataConnect.Core.DataSourceTypes.MySQL)
+                        AllControls(wizard).OfType(Of TextBox)().First().Text = maria
+                        AnswerMessageBox("Yes")
                         PressButton(wizard, "OK")
                     End Sub)
                 Member(Of Button)(tabs.SelectedTab.Controls(0), "BrowseButton").PerformClick()
@@ -180,7 +156,7 @@ Public Class Issue53StorePlansTests
         Dim source As New MIROVAN.DataAssetEngine.DataSourceConnection(DataSourceTypes.MySQL, "Server=127.0.0.1;Database=mirovan;Uid=mirovan;Pwd=mirovan") With {.DataSourceName = "i53 maria"}
         Member(Of PropertyGrid)(Main, "DataSourcePropertyGrid").SelectedObject = source
         Dim server As String = Nothing
-        WhenOpen(Function(f) TypeOf f Is frmDataSource,
+        Answer(Function(f) TypeOf f Is frmDataSource,
             Sub(window)
                 server = Member(Of TextBox)(window, "txtServerName").Text
                 Member(Of Button)(window, "cmdOK").PerformClick()
@@ -208,14 +184,14 @@ Public Class Issue53StorePlansTests
         Dim page As New frmPropertiesPage With {.SelectedObject = New DataOutput With {.OutputName = "i53 output"}}
         page.Show(Main)
         Dim message As String = Nothing
-        WhenOpen(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+        Answer(Function(f) f.GetType().FullName.Contains("CommonDialog"),
             Sub(dialog)
-                WhenOpen(Function(f) f.GetType().Name.Contains("MessageBox"),
+                Answer(Function(f) f.GetType().Name.Contains("MessageBox"),
                     Sub(box)
                         message = box.Text
                         PressButton(box, "OK")
                     End Sub)
-                Controls(dialog).OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = bad
+                AllControls(dialog).OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = bad
                 PressButton(dialog, "Open")
             End Sub)
         Member(Of Button)(page, "btnOpen").PerformClick()

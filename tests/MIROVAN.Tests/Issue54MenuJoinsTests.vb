@@ -34,37 +34,6 @@ Public Class Issue54MenuJoinsTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(AllControls(child))
-        Next
-        Return found
-    End Function
-
-    ''' <summary>Acts on the next window that fits, once it shows, as a user would.</summary>
-    Private Shared Sub Answer(ByVal fits As Func(Of Form, Boolean), ByVal action As Action(Of Form))
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick,
-            Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso fits(f))
-                If dialog Is Nothing Then Return
-                timer.Stop()
-                action(dialog)
-            End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        Answer(Function(f) f.GetType().FullName.Contains("CommonDialog"),
-               Sub(dialog)
-                   Dim controls As List(Of Control) = AllControls(dialog)
-                   controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                   controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
-               End Sub)
-    End Sub
-
     ''' <summary>The next window of the type closes; the returned function tells whether it showed.</summary>
     Private Shared Function AnswerClose(ByVal typeName As String) As Func(Of Form)
         Dim seen As Form = Nothing

@@ -37,40 +37,6 @@ Public Class Issue56DesignerWindowsTests
         Member(Of ToolStripItem)(owner, name).PerformClick()
     End Sub
 
-    Private Shared Function AllControls(ByVal parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(AllControls(child))
-        Next
-        Return found
-    End Function
-
-    ''' <summary>
-    ''' Acts on the next window that fits once it shows (a dialog the click opens).
-    ''' </summary>
-    Private Shared Sub Answer(ByVal fits As Func(Of Form, Boolean), ByVal action As Action(Of Form))
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub()
-                Dim window As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso fits(f))
-                If window Is Nothing Then Return
-                timer.Stop()
-                action(window)
-            End Sub
-        timer.Start()
-    End Sub
-
-    ''' <summary>Types the file name into the next file dialog and presses Open or Save.</summary>
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        Answer(Function(f) f.GetType().FullName.Contains("CommonDialog"),
-               Sub(dialog)
-                   Dim controls As List(Of Control) = AllControls(dialog)
-                   controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                   controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
-               End Sub)
-    End Sub
-
     ''' <summary>Gives the content window the text and presses OK, or Cancel for Nothing.</summary>
     Private Shared Sub AnswerContent(ByVal text As String)
         Answer(Function(f) TypeOf f Is MIROVAN.ContentEditor.InsertContentForm,

@@ -1,3 +1,5 @@
+Imports System.Windows.Forms
+
 ''' <summary>
 ''' Every test class derives from this one: its setup begins behind the licence checks, as the
 ''' programs do once they are licensed. It sets the licensing stand-in to grant and marks the
@@ -17,5 +19,46 @@ Public MustInherit Class LicensedTest
     Protected Shared Function Member(Of T)(ByVal owner As Object, ByVal name As String) As T
         Return DirectCast(owner.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(owner), T)
     End Function
+
+    ''' <summary>A window's controls, at any depth.</summary>
+    Protected Shared Function AllControls(ByVal parent As Control) As List(Of Control)
+        Dim found As New List(Of Control)
+        For Each child As Control In parent.Controls
+            found.Add(child)
+            found.AddRange(AllControls(child))
+        Next
+        Return found
+    End Function
+
+    ''' <summary>
+    ''' Acts on the next window that fits (a dialog the click opens) once it shows, as a user would.
+    ''' </summary>
+    Protected Shared Sub Answer(ByVal fits As Func(Of Form, Boolean), ByVal action As Action(Of Form))
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso fits(f))
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                action(dialog)
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Types the file name into the next file dialog and presses Open or Save.</summary>
+    Protected Shared Sub AnswerFileDialog(ByVal fileName As String)
+        Answer(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+               Sub(dialog)
+                   Dim controls As List(Of Control) = AllControls(dialog)
+                   controls.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                   controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+               End Sub)
+    End Sub
+
+    ''' <summary>Presses the given button of the next message box.</summary>
+    Protected Shared Sub AnswerMessageBox(ByVal button As String)
+        Answer(Function(f) f.GetType().Name.Contains("MessageBox"),
+               Sub(box) AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick())
+    End Sub
 
 End Class
