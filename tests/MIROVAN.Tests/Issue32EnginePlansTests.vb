@@ -46,7 +46,7 @@ Public Class Issue32EnginePlansTests
     ''' <summary>
     ''' Runs the test body on a store database of its own, made and dropped here.
     ''' </summary>
-    Private Shared Sub WithStore(ByVal body As Action)
+    Friend Shared Sub WithStore(ByVal body As Action)
         Dim name As String = "plans_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim dal As New DataAccessLayer(DataSourceTypes.Postgre, PostgreConnection)
         dal.ExecuteNonQuery("CREATE DATABASE " & name)

@@ -11,8 +11,6 @@ Imports MIROVAN.DataEngine.Core
 Public Class Issue45EngineDesignersTests
     Inherits LicensedTest
 
-    Private Const PostgreConnection As String = "Host=127.0.0.1;Port=5432;Username=mirovan;Password=mirovan;Database=mirovan"
-
     Private ReadOnly m_Folder As String
 
     Public Sub New()
@@ -27,29 +25,10 @@ Public Class Issue45EngineDesignersTests
     End Function
 
     ''' <summary>
-    ''' Runs the test body on a store database of its own, made and dropped here.
-    ''' </summary>
-    Private Shared Sub WithStore(ByVal body As Action)
-        Dim name As String = "i45_" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim dal As New DataAccessLayer(DataSourceTypes.Postgre, PostgreConnection)
-        dal.ExecuteNonQuery("CREATE DATABASE " & name)
-        dal.Close()
-        Try
-            DataStore.Open(DataSourceTypes.Postgre, PostgreConnection.Replace("Database=mirovan", "Database=" & name) & ";Pooling=false")
-            body()
-        Finally
-            DataStore.Open(DataSourceTypes.None, Nothing)
-            dal = New DataAccessLayer(DataSourceTypes.Postgre, PostgreConnection)
-            dal.ExecuteNonQuery("DROP DATABASE " & name)
-            dal.Close()
-        End Try
-    End Sub
-
-    ''' <summary>
     ''' Serves the given pages (path to text) on loopback while the body runs; the body gets the
     ''' server's address.
     ''' </summary>
-    Private Shared Sub WithWebServer(ByVal pages As Dictionary(Of String, String), ByVal body As Action(Of String))
+    Friend Shared Sub WithWebServer(ByVal pages As Dictionary(Of String, String), ByVal body As Action(Of String))
         Dim address As String = "http://127.0.0.1:" & New Random().Next(20000, 40000) & "/"
         Dim listener As New Net.HttpListener
         listener.Prefixes.Add(address)
@@ -81,7 +60,7 @@ Public Class Issue45EngineDesignersTests
     <Fact>
     Public Sub StoredPlan_KeepsItsScheduleAndSnapshotsEachQueryUnderItsOwnID()
         Dim csv As String = WriteFile("orders.csv", "item,qty" & vbLf & "Widget,4" & vbLf & "Gadget,7" & vbLf & "Gizmo,1" & vbLf)
-        WithStore(
+        Issue32EnginePlansTests.WithStore(
             Sub()
                 Dim store As New DataStoreScheduling
                 Assert.True(store.Load())
@@ -157,7 +136,7 @@ Public Class Issue45EngineDesignersTests
 
     <Fact>
     Public Sub BackupDataStore_BacksUpTheTablesOfAStoreInItsOwnDatabase()
-        WithStore(
+        Issue32EnginePlansTests.WithStore(
             Sub()
                 Dim store As New DataStoreScheduling
                 Assert.True(store.Load())

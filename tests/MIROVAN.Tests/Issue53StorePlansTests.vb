@@ -13,7 +13,6 @@ Public Class Issue53StorePlansTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private Const PostgreConnection As String = "Host=127.0.0.1;Port=5432;Username=mirovan;Password=mirovan;Database=mirovan"
 
     Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i53-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Main As frmDataAdmin
@@ -30,32 +29,13 @@ Public Class Issue53StorePlansTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' Runs the test body on a store database of its own, made and dropped here.
-    ''' </summary>
-    Private Shared Sub WithStore(ByVal body As Action)
-        Dim name As String = "i53_" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim dal As New DataAccessLayer(DataSourceTypes.Postgre, PostgreConnection)
-        dal.ExecuteNonQuery("CREATE DATABASE " & name)
-        dal.Close()
-        Try
-            DataStore.Open(DataSourceTypes.Postgre, PostgreConnection.Replace("Database=mirovan", "Database=" & name) & ";Pooling=false")
-            body()
-        Finally
-            DataStore.Open(DataSourceTypes.None, Nothing)
-            dal = New DataAccessLayer(DataSourceTypes.Postgre, PostgreConnection)
-            dal.ExecuteNonQuery("DROP DATABASE " & name)
-            dal.Close()
-        End Try
-    End Sub
-
     Private Shared Sub PressButton(ByVal window As Form, ByVal text As String)
         AllControls(window).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
     End Sub
 
     <Fact>
     Public Sub TwoProgramsSaves_KeepEachOthersItemsUnderUniqueIDs()
-        WithStore(
+        Issue32EnginePlansTests.WithStore(
             Sub()
                 Dim a As New DataStoreScheduling, b As New DataStoreScheduling
                 Assert.True(a.Load() AndAlso b.Load())
@@ -87,7 +67,7 @@ Public Class Issue53StorePlansTests
         Dim csv As String = Path.Combine(m_Folder, "orders.csv")
         File.WriteAllText(csv, "item,qty" & vbLf & "Widget,4" & vbLf & "Gadget,7" & vbLf & "Gizmo,1" & vbLf)
         Dim outFile As String = Path.Combine(m_Folder, "plan_out.csv")
-        WithStore(
+        Issue32EnginePlansTests.WithStore(
             Sub()
                 Dim store As New DataStoreScheduling
                 Assert.True(store.Load())

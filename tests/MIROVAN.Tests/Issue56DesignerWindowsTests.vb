@@ -107,42 +107,12 @@ Public Class Issue56DesignerWindowsTests
 
 #Region "Web scraping designer"
 
-    ''' <summary>
-    ''' Serves the pages (path to text) on loopback while the body runs; the body gets the address.
-    ''' </summary>
-    Private Shared Sub WithWebServer(ByVal pages As Dictionary(Of String, String), ByVal body As Action(Of String))
-        Dim address As String = "http://127.0.0.1:" & New Random().Next(20000, 40000) & "/"
-        Dim listener As New Net.HttpListener
-        listener.Prefixes.Add(address)
-        listener.Start()
-        Dim serve As New Threading.Thread(
-            Sub()
-                While listener.IsListening
-                    Try
-                        Dim context As Net.HttpListenerContext = listener.GetContext()
-                        Dim page As String = Nothing
-                        context.Response.StatusCode = If(pages.TryGetValue(context.Request.Url.AbsolutePath, page), 200, 404)
-                        Dim bytes As Byte() = Text.Encoding.UTF8.GetBytes(If(page, "not found"))
-                        context.Response.OutputStream.Write(bytes, 0, bytes.Length)
-                        context.Response.Close()
-                    Catch ex As Exception
-                    End Try
-                End While
-            End Sub) With {.IsBackground = True}
-        serve.Start()
-        Try
-            body(address)
-        Finally
-            listener.Stop()
-        End Try
-    End Sub
-
     <Fact>
     Public Sub WebScrapingDesigner_ExecuteBackForwardExtractLinksAndSave()
         Dim pages As New Dictionary(Of String, String) From {
             {"/a.html", "<html><body><h1>Shop A</h1><a href=""b.html"">B</a><a href=""c.html"">C</a></body></html>"},
             {"/b.html", "<html><body><h1>Shop B</h1></body></html>"}}
-        WithWebServer(pages,
+        Issue45EngineDesignersTests.WithWebServer(pages,
             Sub(address)
                 Dim designer As New WebscrapeDesignForm
                 designer.Show()
