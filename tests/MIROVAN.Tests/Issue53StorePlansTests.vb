@@ -13,7 +13,6 @@ Public Class Issue53StorePlansTests
     Inherits LicensedTest
     Implements IDisposable
 
-
     Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i53-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Main As frmDataAdmin
 
