@@ -282,6 +282,14 @@ Public Class DataStore
         End Try
     End Function
 
+    ''' <summary>The item, filled from its row's item data (the XML that SaveItems writes).</summary>
+    Private Shared Function ImportItem(Of T As EngineDataClassBase)(ByVal item As T, ByVal itemData As String) As T
+        Dim data As New DataSet
+        data.ReadXml(New StringReader(itemData), XmlReadMode.ReadSchema)
+        item.Import(data)
+        Return item
+    End Function
+
     ''' <summary>
     ''' Reads the items of a store table (of one folder type) into the list; False when the store
     ''' can't be read.
@@ -295,11 +303,7 @@ Public Class DataStore
             Dim rows As DataRowCollection = dal.ExecuteDataSet("SELECT item_data FROM " & table & If(folderType >= 0, " WHERE folder_type = @folder_type", "") & " ORDER BY item_name").Tables(0).Rows
             items.Clear()
             For Each row As DataRow In rows
-                Dim data As New DataSet
-                data.ReadXml(New StringReader(CStr(row(0))), XmlReadMode.ReadSchema)
-                Dim item As New T
-                item.Import(data)
-                items.Add(item)
+                items.Add(ImportItem(New T, CStr(row(0))))
             Next
             m_Snapshots(table & folderType) = GetItemsData(items)
             Return True
@@ -329,11 +333,7 @@ Public Class DataStore
             If newItem IsNot Nothing Then
                 If folderType >= 0 Then dal.AddParameter("@folder_type", folderType)
                 For Each row As DataRow In dal.ExecuteDataSet("SELECT item_data FROM " & table & If(folderType >= 0, " WHERE folder_type = @folder_type", "")).Tables(0).Rows
-                    Dim data As New DataSet
-                    data.ReadXml(New StringReader(CStr(row(0))), XmlReadMode.ReadSchema)
-                    Dim stored As EngineDataClassBase = DirectCast(Activator.CreateInstance(newItem.GetType()), EngineDataClassBase)
-                    stored.Import(data)
-                    lastID = Math.Max(lastID, stored.ID)
+                    lastID = Math.Max(lastID, ImportItem(DirectCast(Activator.CreateInstance(newItem.GetType()), EngineDataClassBase), CStr(row(0))).ID)
                 Next
             End If
             For Each item As EngineDataClassBase In items
@@ -396,10 +396,7 @@ Public Class DataStore
     Private Function ReadItemsTable(Of T As {EngineDataClassBase, New})(ByVal data As DataSet, ByVal table As String, ByVal items As IList) As Integer
         If Not data.Tables.Contains(table) OrElse Not data.Tables(table).Columns.Contains("item_data") Then Return 0
         For Each row As DataRow In data.Tables(table).Rows
-            Dim itemData As New DataSet
-            itemData.ReadXml(New StringReader(CStr(row("item_data"))), XmlReadMode.ReadSchema)
-            Dim item As New T
-            item.Import(itemData)
+            Dim item As T = ImportItem(New T, CStr(row("item_data")))
             If data.Tables(table).Columns.Contains("item_guid") AndAlso Not IsDBNull(row("item_guid")) Then item.GUID = CStr(row("item_guid"))
             Dim list As IList = If(items, GetDataFolders(CType(CObj(item), DataFolder).FolderType))
             Dim same As Object = list.Cast(Of EngineDataClassBase).FirstOrDefault(Function(i) Not String.IsNullOrEmpty(item.GUID) AndAlso i.GUID = item.GUID)
