@@ -34,50 +34,82 @@ Partial Class frmFindText
         '
         'Label1
         '
+        Me.Label1.Location = New System.Drawing.Point(12, 15)
+        Me.Label1.Size = New System.Drawing.Size(80, 16)
+        Me.Label1.Text = "Find what:"
         Me.Label1.Name = "Label1"
         '
         'btn_FindNext
         '
+        Me.btn_FindNext.Location = New System.Drawing.Point(290, 10)
+        Me.btn_FindNext.Size = New System.Drawing.Size(90, 24)
+        Me.btn_FindNext.Text = "Find Next"
         Me.btn_FindNext.Name = "btn_FindNext"
         '
         'btn_Cancel
         '
+        Me.btn_Cancel.Location = New System.Drawing.Point(290, 100)
+        Me.btn_Cancel.Size = New System.Drawing.Size(90, 24)
+        Me.btn_Cancel.Text = "Cancel"
         Me.btn_Cancel.Name = "btn_Cancel"
         '
         'Label2
         '
+        Me.Label2.Location = New System.Drawing.Point(12, 43)
+        Me.Label2.Size = New System.Drawing.Size(80, 16)
+        Me.Label2.Text = "Replace with:"
         Me.Label2.Name = "Label2"
         '
         'btnReplaceAll
         '
+        Me.btnReplaceAll.Location = New System.Drawing.Point(290, 70)
+        Me.btnReplaceAll.Size = New System.Drawing.Size(90, 24)
+        Me.btnReplaceAll.Text = "Replace All"
         Me.btnReplaceAll.Name = "btnReplaceAll"
         '
         'btnReplace
         '
+        Me.btnReplace.Location = New System.Drawing.Point(290, 40)
+        Me.btnReplace.Size = New System.Drawing.Size(90, 24)
+        Me.btnReplace.Text = "Replace"
         Me.btnReplace.Name = "btnReplace"
         '
         'Panel1
         '
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Size = New System.Drawing.Size(0, 0)
+        Me.Panel1.Visible = False
         Me.Panel1.Name = "Panel1"
         '
         'chbMatchCase
         '
+        Me.chbMatchCase.Location = New System.Drawing.Point(12, 72)
+        Me.chbMatchCase.Size = New System.Drawing.Size(120, 20)
+        Me.chbMatchCase.Text = "Match case"
         Me.chbMatchCase.Name = "chbMatchCase"
         '
         'chbMatchWholeWord
         '
+        Me.chbMatchWholeWord.Location = New System.Drawing.Point(12, 94)
+        Me.chbMatchWholeWord.Size = New System.Drawing.Size(160, 20)
+        Me.chbMatchWholeWord.Text = "Match whole word only"
         Me.chbMatchWholeWord.Name = "chbMatchWholeWord"
         '
         'txtReplacewith
         '
+        Me.txtReplacewith.Location = New System.Drawing.Point(96, 40)
+        Me.txtReplacewith.Size = New System.Drawing.Size(180, 21)
         Me.txtReplacewith.Name = "txtReplacewith"
         '
         'cboWord
         '
+        Me.cboWord.Location = New System.Drawing.Point(96, 12)
+        Me.cboWord.Size = New System.Drawing.Size(180, 21)
         Me.cboWord.Name = "cboWord"
         '
         'frmFindText
         '
+        Me.ClientSize = New System.Drawing.Size(392, 134)
         Me.Controls.Add(Me.cboWord)
         Me.Controls.Add(Me.txtReplacewith)
         Me.Controls.Add(Me.chbMatchWholeWord)

@@ -159,7 +159,10 @@ Public Class frmFindText
         If mvap_RegEx Is Nothing Then
             MessageBox.Show("You need to press [Search] First.")
         Else
-            Find(mvap_RegEx, mvap_SearchMark)
+            ' The next search starts after this match; Replace works at the match found.
+            Dim found As Integer = Find(mvap_RegEx, mvap_SearchIndex)
+            mvap_SearchMark = Math.Max(found, 0)
+            mvap_SearchIndex = found + 1
         End If
     End Sub
 

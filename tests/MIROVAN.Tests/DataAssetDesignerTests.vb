@@ -66,4 +66,22 @@ Public Class DataAssetDesignerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub frmFindText_FindNextMovesToTheNextMatch()
+        Using host As New Form(), editor As New ICSharpCode.TextEditor.TextEditorControl(), find As New frmFindText()
+            host.Controls.Add(editor)
+            host.Show()
+            editor.Text = "one two one"
+            find.TextEditor = editor
+            find.Show()
+            find.cboWord.Text = "one"
+            Dim box = DirectCast(editor.Controls(0), TextBoxBase)
+
+            find.btn_FindNext.PerformClick()
+            Assert.Equal(0, box.SelectionStart)
+            find.btn_FindNext.PerformClick()
+            Assert.Equal(8, box.SelectionStart)
+        End Using
+    End Sub
+
 End Class
