@@ -515,7 +515,7 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
         CalculateSizes()
     End Sub
 
-    Private Sub BackupLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackupLocation.Click, BackupLocationToolStripButton.Click, mnuToolsItemBackupLocation.Click
+    Private Sub BackupLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackupLocation.Click, BackupLocationToolStripButton.Click, mnuToolsItemBackupLocation.Click, btnSetLocation.Click
         Using dialog As New FolderBrowserDialog With {.SelectedPath = Me.txtBackupLocation.Text}
             If dialog.ShowDialog(Me) = DialogResult.OK Then Me.txtBackupLocation.Text = dialog.SelectedPath
         End Using
@@ -523,6 +523,53 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 
     Private Sub Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click
         Me.Close()
+    End Sub
+
+    Private Sub ViewResults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnViewResults.Click
+        Me.tabBackup.SelectedTab = Me.tabLog
+    End Sub
+
+    ''' <summary>
+    ''' Page setup, preview and print of the item list.
+    ''' </summary>
+    Private Sub PrintList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePageSetup.Click, mnuFilePreviewReport.Click, mnuFilePrint.Click, PrintToolStripButton.Click
+        If sender Is mnuFilePageSetup Then Me.lsvItems.PageSetup()
+        If sender Is mnuFilePreviewReport Then Me.lsvItems.PrintPreview()
+        If sender Is mnuFilePrint OrElse sender Is PrintToolStripButton Then Me.lsvItems.Print()
+    End Sub
+
+    ''' <summary>
+    ''' The log's Copy puts its text on the clipboard; Save (and File > Save Backup Log), Print and
+    ''' Preview save or print it as a text report.
+    ''' </summary>
+    Private Sub LogText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextCopyToolStripMenuItem.Click, TextSaveToolStripMenuItem.Click, SaveBackupLogToolStripMenuItem.Click, TextPrintToolStripMenuItem.Click, TextPreviewToolStripMenuItem.Click
+        If Me.txtMessageLog.Text = "" Then Return
+        If sender Is TextCopyToolStripMenuItem Then Clipboard.SetText(Me.txtMessageLog.Text) : Return
+        Using report As New TextReport With {.Text = Me.txtMessageLog.Text}
+            If sender Is TextPrintToolStripMenuItem Then
+                report.Print()
+            ElseIf sender Is TextPreviewToolStripMenuItem Then
+                report.PrintPreview()
+            Else
+                report.SaveText()
+            End If
+        End Using
+    End Sub
+
+    Private Sub DataEncrypter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemDataEncrypter.Click
+        MIROVAN.UtilityLibrary.UI.ShowFileEncrypt(Me)
+    End Sub
+
+    Private Sub DataDecrypter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemDataDecrypter.Click
+        MIROVAN.UtilityLibrary.UI.ShowFileDecrypt(Me)
+    End Sub
+
+    Private Sub HelpAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpAbout.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowAbout()
+    End Sub
+
+    Private Sub HelpHardwareID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpHardwareID.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
     End Sub
 #End Region
 
@@ -610,12 +657,32 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
             AppendLog("Error: " & ex.Message)
             Return False
         End Try
+        RecentFiles().Add(FileName)
         Me.txtBackupLocation.Text = Me.BackupPackage.Directory
         PopulateList()
         Return True
     End Function
 
-    Private Sub OpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click
+    ''' <summary>
+    ''' The recent backup packages (kept under the user's registry); Recent lists them, and the one
+    ''' chosen opens through OpenMRUFile.
+    ''' </summary>
+    Private Function RecentFiles() As MIROVAN.UtilityLibrary.MRUFileManager
+        If Me.mruFileManager Is Nothing Then
+            Me.mruFileManager = New MIROVAN.UtilityLibrary.MRUFileManager()
+            Me.mruFileManager.Initialize(Me, Nothing, "Software\MIROVAN\DataBackup\Recent")
+            Me.mruFileManager.LoadMRU()
+        End If
+        Return Me.mruFileManager
+    End Function
+
+    Private Sub mnuFileRecent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileRecent.Click
+        Using form As New MIROVAN.UtilityLibrary.RecentFilesForm With {.MRUFile = RecentFiles()}
+            form.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub OpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click, TextOpenToolStripMenuItem.Click
         Using dialog As New OpenFileDialog With {.Filter = "Backup Package (" & MIROVAN.DataBackup.BackupPackage.PackageFileName & ")|" & MIROVAN.DataBackup.BackupPackage.PackageFileName & "|XML files (*.xml)|*.xml"}
             If dialog.ShowDialog(Me) = DialogResult.OK Then OpenFile(dialog.FileName)
         End Using

@@ -203,6 +203,18 @@ Public Class ReportBuildLogForm
     Private Sub RefreshLog_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshLogContextMenuItem.Click
         LoadData()
     End Sub
+
+    ''' <summary>
+    ''' Copy puts the selected entries' names on the clipboard, a line each; Export writes the list
+    ''' to a CSV file.
+    ''' </summary>
+    Private Sub CopyLog_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CopyLogContextMenuItem.Click
+        lsvBuildLog.CopyText(vbCrLf, True)
+    End Sub
+
+    Private Sub ExportLog_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenuExportList.Click
+        lsvBuildLog.ExportCSV()
+    End Sub
 #End Region
 
 #Region "Log Filters"

@@ -273,7 +273,7 @@ Partial Public Class ReportFragmentLibraryForm
     ''' Deletes the items selected in the list (or, with none, the selected folder), a folder with
     ''' what it holds.
     ''' </summary>
-    Private Sub mnuFileDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileDelete.Click, DeleteToolStripButton.Click
+    Private Sub mnuFileDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileDelete.Click, DeleteToolStripButton.Click, DeleteItemContextMenuItem.Click
         Dim items As New List(Of Object)
         For Each item As ListViewItem In lsvItems.SelectedItems
             items.Add(item.Tag)
@@ -289,6 +289,14 @@ Partial Public Class ReportFragmentLibraryForm
             IsDirty = True
             RefreshScreen()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The tree's Delete Folder deletes the selected folder, whatever the list has selected.
+    ''' </summary>
+    Private Sub TreeDeleteContextMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeDeleteContextMenuItem.Click
+        lsvItems.ClearSelection()
+        mnuFileDelete_Click(sender, e)
     End Sub
 
     Private Sub DeleteItem(ByVal item As Object)
@@ -399,6 +407,52 @@ Partial Public Class ReportFragmentLibraryForm
         IsDirty = False
     End Sub
 
+    ''' <summary>
+    ''' Save As writes the store to the file picked, which becomes the store's file.
+    ''' </summary>
+    Private Sub mnuFileSaveAs_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileSaveAs.Click
+        CommonDialogSave.FileName = StorePathName
+        If CommonDialogSave.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        StorePathName = CommonDialogSave.FileName
+        mnuFileSave_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Open reads the store file picked (an empty store where it is a new name).
+    ''' </summary>
+    Private Sub OpenToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles OpenToolStripButton.Click
+        Using dialog As New OpenFileDialog() With {.Filter = CommonDialogSave.Filter, .CheckFileExists = False}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            StorePathName = dialog.FileName
+        End Using
+        LoadData()
+    End Sub
+
+    Private Sub mnuFileExit_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileExit.Click, mnuFileClose.Click, ExitToolStripButton.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Page setup, preview and print of the list; Copy puts the selected items' names on the
+    ''' clipboard, a line each; Export writes the list to a CSV file.
+    ''' </summary>
+    Private Sub ListCommand_Click(sender As System.Object, e As System.EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrintPreview.Click, PrintPreviewToolStripButton.Click, mnuFilePrint.Click, PrintToolStripButton.Click, mnuEditCopy.Click, ExportToolStripButton.Click, mnuFileExport.Click, TreeExportContextMenuItem.Click
+        If sender Is mnuFilePageSetup Then lsvItems.PageSetup()
+        If sender Is mnuFilePrintPreview OrElse sender Is PrintPreviewToolStripButton Then lsvItems.PrintPreview()
+        If sender Is mnuFilePrint OrElse sender Is PrintToolStripButton Then lsvItems.Print()
+        If sender Is mnuEditCopy Then lsvItems.CopyText(vbCrLf, True)
+        If sender Is ExportToolStripButton OrElse sender Is mnuFileExport OrElse sender Is TreeExportContextMenuItem Then lsvItems.ExportCSV()
+    End Sub
+
+    Private Sub mnuViewHideStatusBar_Click(sender As System.Object, e As System.EventArgs) Handles mnuViewHideStatusBar.Click
+        StatusStrip.Visible = Not StatusStrip.Visible
+        mnuViewHideStatusBar.Checked = Not StatusStrip.Visible
+    End Sub
+
+    Private Sub mnuHelpAbout_Click(sender As System.Object, e As System.EventArgs) Handles mnuHelpAbout.Click
+        ISetup.ShowAbout()
+    End Sub
+
     Private Sub ReportFragmentLibraryForm_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         ' the list shows its items in details view, under one column of names
         lsvItems.Columns.Add("Name", 240)
@@ -488,7 +542,7 @@ Partial Public Class ReportFragmentLibraryForm
         NewFolder()
     End Sub
 
-    Private Sub mnuFileNewItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNewItem.Click, NewItemToolStripMenuItem.Click, NewItemContextMenuItem.Click
+    Private Sub mnuFileNewItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNewItem.Click, NewItemToolStripMenuItem.Click, NewItemContextMenuItem.Click, ToolStripMenuItem1.Click
         NewItem()
     End Sub
 
@@ -518,7 +572,7 @@ Partial Public Class ReportFragmentLibraryForm
         RefreshScreen()
     End Sub
 
-    Private Sub TreeEditContextMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeEditContextMenuItem.Click
+    Private Sub TreeEditContextMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeEditContextMenuItem.Click, TreePropertiesContextMenuItem.Click, PropertiesToolStripButton.Click
         EditFolder()
     End Sub
 
@@ -536,7 +590,7 @@ Partial Public Class ReportFragmentLibraryForm
 
 #End Region
 
-    Private Sub btnRefreshList_Click(sender As System.Object, e As System.EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click
+    Private Sub btnRefreshList_Click(sender As System.Object, e As System.EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click, TreeRefreshContextMenuItem.Click
         RefreshScreen()
     End Sub
 

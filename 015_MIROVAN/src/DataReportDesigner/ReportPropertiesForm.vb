@@ -485,6 +485,16 @@ Public Class ReportPropertiesForm
         If ImagePreview.Image IsNot Nothing Then Clipboard.SetImage(ImagePreview.Image)
     End Sub
 
+    ''' <summary>
+    ''' Save Image writes the preview's image to a PNG file.
+    ''' </summary>
+    Private Sub SaveImageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveImageToolStripMenuItem.Click
+        If ImagePreview.Image Is Nothing Then Exit Sub
+        Using dialog As New SaveFileDialog() With {.Filter = "PNG Image|*.png"}
+            If dialog.ShowDialog(Me) = DialogResult.OK Then ImagePreview.Image.Save(dialog.FileName, System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+    End Sub
+
     Private Sub RDLImagesManagerToolStripMenuItem_Click(sender As Object, e As EventArgs)
         Me.btnRDL_Click(sender, e)
     End Sub
