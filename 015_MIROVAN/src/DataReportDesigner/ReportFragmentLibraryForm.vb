@@ -415,6 +415,7 @@ Partial Public Class ReportFragmentLibraryForm
         If CommonDialogSave.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         StorePathName = CommonDialogSave.FileName
         mnuFileSave_Click(sender, e)
+        RefreshScreen()
     End Sub
 
     ''' <summary>
