@@ -26,8 +26,9 @@ Public Class Issue60ReportWindowsTests
 
     ''' <summary>
     ''' The fragment library, opened as the Tools menu opens it: Edit > Copy copies the chosen
-    ''' name, the tree's Delete Folder deletes the folder (with all it holds), not the chosen item, Save As
-    ''' writes the store to the new file, which the tool bar's Open reads back; Exit closes it.
+    ''' name, the tree's Delete Folder deletes the folder (with all it holds), not the chosen item,
+    ''' Save As writes the store to the new file, which the tool bar's Open reads back; Exit closes
+    ''' it.
     ''' </summary>
     <Fact>
     Public Sub FragmentLibrary_CopyDeleteFolderSaveAsOpenAndExit()
