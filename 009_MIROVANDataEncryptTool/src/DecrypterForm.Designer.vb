@@ -853,6 +853,7 @@ Partial Class DecrypterForm
         Me.txtDataEncrypted.EmbedFiles = False
         Me.txtDataEncrypted.IsDirty = False
         Me.txtDataEncrypted.Name = "txtDataEncrypted"
+        Me.txtDataEncrypted.ContextMenuStrip = Me.DataTextContextMenuStrip
         '
         'txtDataContent
         '
@@ -867,6 +868,7 @@ Partial Class DecrypterForm
         Me.txtDataContent.EmbedFiles = False
         Me.txtDataContent.IsDirty = False
         Me.txtDataContent.Name = "txtDataContent"
+        Me.txtDataContent.ContextMenuStrip = Me.ViewTextContextMenuStrip
         '
         'SmallIcons
         '

@@ -263,7 +263,6 @@ Partial Class EncrypterForm
         Me.MainMenu1.Name = "MainMenu1"
         Me.MainMenu1.Size = New System.Drawing.Size(756, 24)
         Me.MainMenu1.TabIndex = 15
-        Me.MainMenu1.Visible = False
         '
         'mnuFile
         '
@@ -899,6 +898,7 @@ Partial Class EncrypterForm
         Me.txtDataEncrypted.EmbedFiles = False
         Me.txtDataEncrypted.IsDirty = False
         Me.txtDataEncrypted.Name = "txtDataEncrypted"
+        Me.txtDataEncrypted.ContextMenuStrip = Me.ViewTextContextMenuStrip
         '
         'txtDataContent
         '
@@ -913,6 +913,7 @@ Partial Class EncrypterForm
         Me.txtDataContent.EmbedFiles = False
         Me.txtDataContent.IsDirty = False
         Me.txtDataContent.Name = "txtDataContent"
+        Me.txtDataContent.ContextMenuStrip = Me.DataTextContextMenuStrip
         '
         'SmallIcons
         '

@@ -155,15 +155,105 @@ Partial Public Class EncrypterForm
 #Region "File Open + Save - MRU File"
 
     ''' <summary>
-    ''' The MIROVAN.UtilityLibrary.IMRUClient interface requires this method. fileName is whatever
-    ''' the caller of that interface passes in.
+    ''' The MIROVAN.UtilityLibrary.IMRUClient interface requires this method: the file's text is
+    ''' the Data Content to encrypt.
     ''' </summary>
     Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        txtDataContent.Text = IO.File.ReadAllText(fileName)
+        tabDataView.SelectedTab = tabDataPlain
+    End Sub
+
+    ''' <summary>
+    ''' The recent files, kept under the user's registry key (Encrypter) for the next start.
+    ''' </summary>
+    Private Function RecentFilesManager() As MIROVAN.UtilityLibrary.MRUFileManager
+        If _mruman Is Nothing Then
+            _mruman = New MIROVAN.UtilityLibrary.MRUFileManager()
+            _mruman.Initialize("Software\MIROVAN\DataEncryptTool\Encrypter\MRU")
+            _mruman.OwnerForm = Me
+            _mruman.LoadFromRegistry()
+        End If
+        Return _mruman
+    End Function
+
+    Private Sub FileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OpenToolStripButton.Click, mnuFileOpen.Click
+        Using dialog As New OpenFileDialog()
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            RecentFilesManager().Add(dialog.FileName)
+            OpenMRUFile(dialog.FileName)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The recent files list; the file picked there opens through OpenMRUFile.
+    ''' </summary>
+    Private Sub FileRecent_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileRecent.Click
+        Dim recent As New MIROVAN.UtilityLibrary.RecentFilesForm
+        recent.MRUFile = RecentFilesManager()
+        recent.Show(Me)
     End Sub
 
 #End Region
 
 #Region "File New Open Save Close Exit"
+
+    ''' <summary>
+    ''' The text box of the tab shown, which the Edit, Save, Print and Send items act on.
+    ''' </summary>
+    Private ReadOnly Property ShownText As EnhControls.RichTextEditor
+        Get
+            Return If(tabDataView.SelectedTab Is tabDataEncrypted, txtDataEncrypted, txtDataContent)
+        End Get
+    End Property
+
+    Private Sub FileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, mnuFileSaveAs.Click, SaveToolStripButton.Click, TextSaveToolStripMenuItem.Click, SaveTextViewToolStripMenuItem.Click
+        ShownTextReport().SaveText()
+    End Sub
+
+    ''' <summary>
+    ''' Encrypts the Data Content text and saves the cipher text, which the Data Encrypted tab then shows.
+    ''' </summary>
+    Private Sub EncryptAndSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileEncryptAndSave.Click, btnEncryptAndSave.Click
+        btnEncrypt_Click(sender, e)
+        If Not EncryptionError Then FileSave_Click(sender, e)
+    End Sub
+
+    Private Sub FileClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileClose.Click, mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
+        Close()
+    End Sub
+
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+        DialogResult = DialogResult.OK
+        Close()
+    End Sub
+
+#End Region
+
+#Region "Edit"
+
+    Private Sub EditCut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditCut.Click, CutToolStripButton.Click, TextCutContextMenuItem.Click
+        ShownText.Cut()
+    End Sub
+
+    Private Sub EditCopy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditCopy.Click, CopyToolStripButton.Click, TextCopyContextMenuItem.Click, CopyTextViewToolStripMenuItem.Click
+        ShownText.Copy()
+    End Sub
+
+    Private Sub EditPaste_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditPaste.Click, PasteToolStripButton.Click, TextPasteContextMenuItem.Click
+        ShownText.Paste()
+    End Sub
+
+    Private Sub EditUndo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditUndo.Click, UndoToolStripButton.Click, TextUndoContextMenuItem.Click
+        ShownText.Undo()
+    End Sub
+
+    Private Sub EditRedo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditRedo.Click, RedoToolStripButton.Click, TextRedoContextMenuItem.Click
+        ShownText.Redo()
+    End Sub
+
+    Private Sub EditSelectAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditSelectAll.Click, TextSelectContextMenuItem.Click, SelectAllTextViewToolStripMenuItem.Click
+        ShownText.SelectAll()
+    End Sub
 
 #End Region
 
@@ -193,17 +283,37 @@ Partial Public Class EncrypterForm
 
 #Region "Encrypt and Decrypt files"
 
-    Private Sub EncryptFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEncryptFile.Click, EncryptFileToolStripButton.Click
+    Private Sub EncryptFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEncryptFile.Click, EncryptFileToolStripButton.Click, mnuSecurityFileEncryptionTool.Click
         MIROVAN.UtilityLibrary.UI.ShowFileEncrypt(Me)
     End Sub
 
-    Private Sub DecryptFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenEncrypted.Click
+    Private Sub DecryptFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenEncrypted.Click, btnDecrypt.Click
         MIROVAN.UtilityLibrary.UI.ShowFileDecrypt(Me)
+    End Sub
+
+    ''' <summary>
+    ''' The decryption tool, given this window's cipher text.
+    ''' </summary>
+    Private Sub DecryptData_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DecryptDataToolStripMenuItem.Click
+        Dim decrypter As New DecrypterForm
+        decrypter.DataRaw = txtDataEncrypted.Text
+        decrypter.Show(Me)
+    End Sub
+
+    Private Sub HelpHardwareID_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpHardwareID.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
     End Sub
 
 #End Region
 
 #Region "Send data as email"
+
+    ''' <summary>
+    ''' The shown tab's text in a new e-mail message named after the tab.
+    ''' </summary>
+    Private Sub DataSend_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataSend.Click, btnEMail.Click
+        MIROVAN.UtilityLibrary.Email.Send(Subject:=tabDataView.SelectedTab.Text, MessageBody:=ShownText.Text)
+    End Sub
 
 #End Region
 
@@ -227,10 +337,39 @@ Partial Public Class EncrypterForm
 
 #Region "Print and print preview"
 
+    ''' <summary>
+    ''' One report keeps the page setup for the prints that follow.
+    ''' </summary>
+    Private ReadOnly textPrinter As New MIROVAN.EnhControls.TextReport
+
+    ''' <summary>
+    ''' The report (015 TextReport) that saves, sets up, prints and previews the shown tab's text.
+    ''' </summary>
+    Private Function ShownTextReport() As MIROVAN.EnhControls.TextReport
+        textPrinter.Text = ShownText.Text
+        Return textPrinter
+    End Function
+
+    Private Sub FilePageSetup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click
+        ShownTextReport().PageSetup()
+    End Sub
+
+    Private Sub FilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePrint.Click, PrintToolStripButton.Click, TextPrintToolStripMenuItem.Click, PrintTextViewToolStripMenuItem.Click
+        ShownTextReport().Print()
+    End Sub
+
+    Private Sub FilePrintPreview_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePrintPreview.Click, btnPrintPreview.Click, TextPreviewToolStripMenuItem.Click, PrintPreviewToolStripMenuItem.Click
+        ShownTextReport().PrintPreview()
+    End Sub
+
 #End Region
 
 
 #Region "Delete Selected Item"
+
+    Private Sub EditDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditDelete.Click, DeleteToolStripButton.Click, TextDeleteContextMenuItem.Click
+        ShownText.SelectedText = ""
+    End Sub
 
 #End Region
 
