@@ -275,6 +275,8 @@ Partial Public Class DecrypterForm
     End Sub
 
     Private Sub EditDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditDelete.Click, DeleteToolStripButton.Click, TextDeleteContextMenuItem.Click
+        ' Delete, this item's key, deletes the next character where nothing is selected.
+        If ShownText.SelectionLength = 0 Then ShownText.SelectionLength = 1
         ShownText.SelectedText = ""
     End Sub
 
