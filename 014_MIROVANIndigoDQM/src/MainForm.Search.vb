@@ -33,7 +33,7 @@ Partial Public Class frmSearchDataQueries
         Call EditDataCommandQuery()
     End Sub
 
-    Private Sub cmdSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
+    Private Sub cmdSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSearch.Click, RefreshToolStripButton.Click, ListRefreshContextMenuItem.Click
         Call Search()
     End Sub
 
@@ -42,6 +42,20 @@ Partial Public Class frmSearchDataQueries
         Me.txtExecutedBy.Text = ""
         Me.lsvItems.Items.Clear()
         Me.ItemsToolStripStatusLabel.Text = "0 Items"
+    End Sub
+
+    Private Sub ListMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditCopy.Click, mnuFileExportCSV.Click, ListExportCSVContextMenuItem.Click
+        ' The found queries: Copy takes the chosen one; Export writes the list as a CSV file.
+        If sender Is mnuEditCopy Then Me.lsvItems.CopyText(vbCrLf, True) Else Me.lsvItems.ExportCSV()
+    End Sub
+
+    Private Sub WindowMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, _mnuView_1.Click, _mnuView_15.Click, mnuHelpAbout.Click, mnuHelpLicenseInfo.Click
+        ' Exit closes the window; View hides or shows the tool bar and status bar; Help as in the other windows.
+        If sender Is mnuFileExit OrElse sender Is ExitToolStripButton Then Me.Close()
+        If sender Is _mnuView_1 Then Me.ToolStrip.Visible = Not Me.ToolStrip.Visible
+        If sender Is _mnuView_15 Then Me.StatusBarStrip.Visible = Not Me.StatusBarStrip.Visible
+        If sender Is mnuHelpAbout Then MIROVAN.DataAssetDesigner.ISetup.ShowAbout()
+        If sender Is mnuHelpLicenseInfo Then Call New LicenseDialog.LicenseForm().Show(Me)
     End Sub
 
     Private Sub frmSearchDataQueries_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

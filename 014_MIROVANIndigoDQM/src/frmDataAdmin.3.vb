@@ -104,6 +104,11 @@ Partial Public Class frmDataAdmin
     Private Sub RefreshTree()
     End Sub
 
+    Private Sub RefreshHtmlReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshHtmlReportButton.Click
+        ' The current query's results on their pages again (the HTML page's report in place of an opened file).
+        UpdateDataViews()
+    End Sub
+
     Private Sub HandleBrowseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenQueryButton.Click, OpenCsvButton.Click, OpenXmlButton.Click, OpenJsonButton.Click, OpenHtmlReportButton.Click, OpenXsdButton.Click, OpenRssReportButton.Click, ExecuteToolStripMenuOpen.Click, TextOpenMenu.Click
         ' Each Open... button (and the query box's and JSON text's Open...) reads a file of its kind
         ' into its own pane.
@@ -280,8 +285,9 @@ Partial Public Class frmDataAdmin
         If sender Is LogContextMenuItem8 Then ExecutionLogListView.PrintPreview()
     End Sub
 
-    Private Sub HandleLogSelectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogContextMenuItem2.Click, LogContextMenuItem4.Click, LogContextMenuItem5.Click
-        ' The execution log's list: Copy takes the chosen steps, a line each; Select All and Invert Selection choose them.
+    Private Sub HandleLogSelectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogContextMenuItem2.Click, LogContextMenuItem4.Click, LogContextMenuItem5.Click, LogExportMenuItem2.Click
+        ' The execution log's list: Copy takes the chosen steps, a line each; Select All and Invert Selection choose them; Export to CSV writes it.
+        If sender Is LogExportMenuItem2 Then ExecutionLogListView.ExportCSV()
         If sender Is LogContextMenuItem2 Then ExecutionLogListView.CopyText(vbCrLf, True)
         If sender Is LogContextMenuItem4 Then ExecutionLogListView.SelectAll()
         If sender Is LogContextMenuItem5 Then ExecutionLogListView.InvertSelection()

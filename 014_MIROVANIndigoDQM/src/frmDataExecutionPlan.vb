@@ -311,10 +311,13 @@ Partial Public Class frmDataExecutionPlan
     Private Sub OnFormClosing(e As Object, ac As System.Windows.Forms.FormClosingEventArgs)
     End Sub
 
-    Private Sub OnMenuItemClick(e As Object, ac As EventArgs)
+    Private Sub OnMenuItemClick(e As Object, ac As EventArgs) Handles DataCommandsSelectAllContextMenu.Click, DataCommandsInvertSelectionContextMenu.Click
+        If e Is DataCommandsSelectAllContextMenu Then Me.SelectAllItems() Else Me.InvertItemSelection()
     End Sub
 
-    Private Sub OnRefreshClick(e As Object, ac As EventArgs)
+    Private Sub OnRefreshClick(e As Object, ac As EventArgs) Handles DataCommandsRefreshContextMenu.Click, DataOutputsRefreshContextMenu.Click
+        ' The plan's queries, or outputs, as the plan keeps them.
+        If e Is DataCommandsRefreshContextMenu Then Me.BindDataCommands() Else Me.BindDataOutputs()
     End Sub
 
     Private Sub ApplyMenuState()
@@ -490,9 +493,15 @@ Partial Public Class frmDataExecutionPlan
     End Sub
 
     Private Sub SelectAllItems()
+        For Each item As ListViewItem In Me.ListView1.Items
+            item.Selected = True
+        Next
     End Sub
 
     Private Sub InvertItemSelection()
+        For Each item As ListViewItem In Me.ListView1.Items
+            item.Selected = Not item.Selected
+        Next
     End Sub
 
     Private Sub UpdateDataFilters()

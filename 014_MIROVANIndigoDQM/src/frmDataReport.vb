@@ -304,8 +304,9 @@ Public Class frmDataReport
 
     End Sub
 
-    Private Sub btnProperties_Click(sender As Object, e As EventArgs)
-
+    Private Sub btnProperties_Click(sender As Object, e As EventArgs) Handles btnProperties.Click
+        ' The report's properties in the properties page, as the main window shows an item's.
+        If hDataReport IsNot Nothing Then Call New frmPropertiesPage With {.SelectedObject = hDataReport}.Show(Me)
     End Sub
 
     Private Sub btnReportURI_Click(sender As Object, e As EventArgs)
@@ -332,8 +333,8 @@ Public Class frmDataReport
 
     End Sub
 
-    Private Sub btnNotes_Click(sender As Object, e As EventArgs)
-
+    Private Sub btnNotes_Click(sender As Object, e As EventArgs) Handles btnNotes.Click
+        txtNotes.Print()
     End Sub
 
     Private Sub PopulateDRSDataSources()

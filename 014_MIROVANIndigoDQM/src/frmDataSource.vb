@@ -153,6 +153,22 @@ Public Class frmDataSource
         Me.Close()
     End Sub
 
+    Private Sub TextMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextCopyToolStripMenuItem.Click, TextSelectToolStripMenuItem.Click
+        ' The raw data text: Copy takes its selection, Select All chooses all of it.
+        If sender Is TextCopyToolStripMenuItem Then Me.txtDataRawText.Copy() Else Me.txtDataRawText.SelectAll()
+    End Sub
+
+    Private Sub btnAddFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFolder.Click
+        ' A new data source folder from the folder window, kept in the store and offered in the folder list.
+        Using dialog As New frmDataFolder With {.FolderType = DataFolder.FolderTypes.Data_Source_Folder}
+            dialog.LoadData()
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            AppData.DataAssetStore.DataSourceFolders.Add(dialog.DataFolder)
+            AppData.DataAssetStore.SaveDataFolders(dialog.FolderType)
+        End Using
+        Me.FolderSelect1.LoadData()
+    End Sub
+
     Private Sub btnEditConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditConnection.Click
         ' The connection dialog, on the data source's type and connection string; what it gives
         ' back becomes the data source's type, database and connection string.
