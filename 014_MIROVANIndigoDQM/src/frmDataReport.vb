@@ -306,7 +306,7 @@ Public Class frmDataReport
 
     Private Sub btnProperties_Click(sender As Object, e As EventArgs) Handles btnProperties.Click
         ' The report's properties in the properties page, as the main window shows an item's.
-        If hDataReport IsNot Nothing Then Call New frmPropertiesPage With {.SelectedObject = hDataReport}.Show(Me)
+        Call New frmPropertiesPage With {.SelectedObject = hDataReport}.Show(Me)
     End Sub
 
     Private Sub btnReportURI_Click(sender As Object, e As EventArgs)
