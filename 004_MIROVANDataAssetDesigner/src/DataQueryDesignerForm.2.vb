@@ -15,6 +15,11 @@ Partial Public Class DataQueryDesignerForm
 
     Private WithEvents SelectionManager As ICSharpCode.TextEditor.Document.SelectionManager
 
+    ''' <summary>
+    ''' Prints the text of the designer's editors, with its own page setup.
+    ''' </summary>
+    Private ReadOnly TextPrinter As New MIROVAN.EnhControls.TextReport
+
 #End Region
 
 
@@ -314,7 +319,7 @@ Partial Public Class DataQueryDesignerForm
     ''' Saves the project (its source, connection and command) as XML to the file named by the
     ''' sender when it is a String (SaveFile), else to the project's file, asking for one if none.
     ''' </summary>
-    Private Sub SaveProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileSaveProject.Click, mnuFileSave.Click, SaveToolStripButton.Click
+    Private Sub SaveProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileSaveProject.Click, mnuFileSave.Click, SaveToolStripButton.Click, QuerySaveToolStripMenuItem.Click
         Dim path As String = If(TryCast(e, String), FileName)
         If String.IsNullOrEmpty(path) Then
             Using dlg As New SaveFileDialog With {.Filter = "Query projects (*.xml)|*.xml|All files (*.*)|*.*"}
@@ -328,6 +333,7 @@ Partial Public Class DataQueryDesignerForm
             serializer.Serialize(writer, DataQueryProject)
         End Using
         FileNameTextBox.Text = path
+        DataQueryFileMRU.Add(path)
         ProjectStatus = 0
     End Sub
 
@@ -397,7 +403,17 @@ Partial Public Class DataQueryDesignerForm
     ''' Loads MRUs.
     ''' </summary>
     Private Sub LoadMRU()
+        DataQueryFileMRU.Initialize("Software\MIROVAN\DataAssetDesigner\DataQueryDesigner\MRU")
+        DataQueryFileMRU.OwnerForm = Me
+        DataQueryFileMRU.LoadFromRegistry()
+    End Sub
 
+    ''' <summary>
+    ''' The recent projects; the one picked there opens here (OpenMRUFile).
+    ''' </summary>
+    Private Sub mnuFileRecent_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileRecent.Click
+        Dim recent As New RecentFilesForm With {.MRUFile = DataQueryFileMRU}
+        recent.Show(Me)
     End Sub
 
     Private Sub SaveMRU()
@@ -497,6 +513,7 @@ Partial Public Class DataQueryDesignerForm
 
     Private Sub DataQueryDesignerForm_Load(ByVal e As Object, ByVal as1 As EventArgs) Handles Me.Load
         If DataQueryProject Is Nothing Then NewProject()
+        LoadMRU()
         LoadDataCommand()
         txtCommandText.Text = CommandText
         If Not String.IsNullOrEmpty(ConnectionString) Then ConnectDataSource()
@@ -613,7 +630,7 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' Exports the result through the export dialog, in the format of the item clicked.
     ''' </summary>
-    Private Sub mnuFileExport_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileExportXML.Click, mnuFileExportGridXML.Click, mnuFileExportCSV.Click, mnuFileExportGridCSV.Click, mnuFileExportJSon.Click, mnuFileExportGridJson.Click, mnuFileExportXLSX.Click, mnuFileExportGridXLSX.Click
+    Private Sub mnuFileExport_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuDataExport.Click, DataGridContextMenuSave.Click, mnuFileExportXML.Click, mnuFileExportGridXML.Click, mnuFileExportCSV.Click, mnuFileExportGridCSV.Click, mnuFileExportJSon.Click, mnuFileExportGridJson.Click, mnuFileExportXLSX.Click, mnuFileExportGridXLSX.Click
         If TypeOf bindingSource.DataSource IsNot DataSet Then Return
         _exportForm = New DataExportForm With {.DataSet = DirectCast(bindingSource.DataSource, DataSet), .TableName = bindingSource.DataMember}
         If e Is mnuFileExportCSV OrElse e Is mnuFileExportGridCSV Then
@@ -626,6 +643,191 @@ Partial Public Class DataQueryDesignerForm
             _exportForm.ExportFormat = "XML"
         End If
         _exportForm.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Prints, previews or sets up the page for the text of the editor the item belongs to: the
+    ''' message log, the XML results, the schema, else the command.
+    ''' </summary>
+    Private Sub PrintText_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, mnuFilePreviewReport.Click, PrintToolStripButton.Click, QueryPrintToolStripMenuItem.Click, QueryPreviewToolStripMenuItem.Click, TextPrintToolStripMenuItem.Click, TextPreviewToolStripMenuItem.Click, XMLContextMenuPrint.Click, XMLContextMenuPrintPreview.Click, PrintSchemaToolStripMenuItem.Click, PreviewSchemaToolStripMenuItem.Click
+        If e Is TextPrintToolStripMenuItem OrElse e Is TextPreviewToolStripMenuItem Then
+            TextPrinter.Text = txtMessageLog.Text
+        ElseIf e Is XMLContextMenuPrint OrElse e Is XMLContextMenuPrintPreview Then
+            TextPrinter.Text = XmlDataResults.Text
+        ElseIf e Is PrintSchemaToolStripMenuItem OrElse e Is PreviewSchemaToolStripMenuItem Then
+            TextPrinter.Text = XmlDataSchema.Text
+        Else
+            TextPrinter.Text = txtCommandText.Text
+        End If
+        If e Is mnuFilePageSetup Then
+            TextPrinter.PageSetup()
+        ElseIf e Is mnuFilePreviewReport OrElse e Is QueryPreviewToolStripMenuItem OrElse e Is TextPreviewToolStripMenuItem OrElse e Is XMLContextMenuPrintPreview OrElse e Is PreviewSchemaToolStripMenuItem Then
+            TextPrinter.PrintPreview()
+        Else
+            TextPrinter.Print()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Undo, Redo, Cut, Copy, Paste, Delete and Select All on the text box an Edit command acts on,
+    ''' or on the results grid (Copy and Select All).
+    ''' </summary>
+    Private Sub EditText_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuEditUndo.Click, mnuEditRedo.Click, mnuEditCut.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditDelete.Click, mnuEditSelectAll.Click, UndoToolStripButton.Click, RedoToolStripButton.Click, CutToolStripButton.Click, CopyToolStripButton.Click, PasteToolStripButton.Click, DeleteToolStripButton.Click, QueryUndoToolStripMenuItem.Click, QueryRedoToolStripMenuItem.Click, QueryCutToolStripMenuItem.Click, QueryCopyToolStripMenuItem.Click, QueryPasteToolStripMenuItem.Click, QueryDeleteToolStripMenuItem.Click, QuerySelectToolStripMenuItem.Click, TextCopyToolStripMenuItem.Click, TextSelectToolStripMenuItem.Click, XMLContextMenuCopy.Click, XMLContextMenuSelectAll.Click, CopySchemaToolStripMenuItem.Click, SelectAllSchemaToolStripMenuItem.Click, DataGridContextMenuCopy.Click, DataGridContextMenuSelectAll.Click
+        Dim target As Control = CommandTarget(e)
+        Dim verb As String = DirectCast(e, ToolStripItem).Text.Replace("Context Menu ", "").Split(" "c)(0)
+        Dim grid As DataGridView = TryCast(target, DataGridView)
+        If grid IsNot Nothing Then
+            If verb = "Select" Then grid.SelectAll()
+            If verb = "Copy" AndAlso grid.GetCellCount(DataGridViewElementStates.Selected) > 0 Then Clipboard.SetDataObject(grid.GetClipboardContent())
+        End If
+        Dim box As TextBoxBase = TryCast(target, TextBoxBase)
+        If box Is Nothing Then Return
+        Select Case verb
+            Case "Undo" : box.Undo()
+            Case "Redo" : If TypeOf box Is RichTextBox Then DirectCast(box, RichTextBox).Redo()
+            Case "Cut" : If Not box.ReadOnly Then box.Cut()
+            Case "Copy" : If box.SelectionLength > 0 Then box.Copy()
+            Case "Paste" : If Not box.ReadOnly Then box.Paste()
+            Case "Delete" : If Not box.ReadOnly Then box.SelectedText = ""
+            Case "Select" : box.SelectAll()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The find, or find and replace, window on the text editor an Edit command acts on.
+    ''' </summary>
+    Private Sub mnuEditFind_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuEditFind.Click, mnuEditReplace.Click, FindToolStripButton.Click, QueryFindToolStripMenuItem.Click, QueryReplaceToolStripMenuItem.Click
+        Dim editor As Control = CommandTarget(e)
+        Do While editor IsNot Nothing AndAlso Not TypeOf editor Is ICSharpCode.TextEditor.TextEditorControl
+            editor = editor.Parent
+        Loop
+        If editor Is Nothing Then Return
+        Dim find As New frmFindText(e Is mnuEditReplace OrElse e Is QueryReplaceToolStripMenuItem) With {.TextEditor = DirectCast(editor, ICSharpCode.TextEditor.TextEditorControl)}
+        find.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' The control an Edit command acts on: the one a context menu was opened on, else the focused
+    ''' one; within a text editor control, its text box.
+    ''' </summary>
+    Private Function CommandTarget(ByVal sender As Object) As Control
+        Dim menu As ContextMenuStrip = TryCast(DirectCast(sender, ToolStripItem).Owner, ContextMenuStrip)
+        Dim target As Control = If(menu Is Nothing, Nothing, menu.SourceControl)
+        If target Is Nothing Then target = Me.ActiveControl
+        Do While TypeOf target Is ContainerControl AndAlso DirectCast(target, ContainerControl).ActiveControl IsNot Nothing
+            target = DirectCast(target, ContainerControl).ActiveControl
+        Loop
+        If target IsNot Nothing AndAlso Not TypeOf target Is TextBoxBase AndAlso Not TypeOf target Is DataGridView Then
+            Dim boxes As New List(Of Control) From {target}
+            For index As Integer = 0 To Integer.MaxValue
+                If index >= boxes.Count Then Exit For
+                If TypeOf boxes(index) Is TextBoxBase Then Return boxes(index)
+                boxes.AddRange(boxes(index).Controls.OfType(Of Control)())
+            Next
+        End If
+        Return target
+    End Function
+
+    Private Sub btnCopyXPath_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCopyXPath.Click
+        txtXPath.SelectAll()
+        txtXPath.Copy()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the schema, or the XML, of the result to the file the save dialog names.
+    ''' </summary>
+    Private Sub SaveSchema_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles SaveXSDToolStripMenuItem.Click, SaveSchemaToolStripMenuItem.Click, XMLContextMenuSave.Click
+        Dim xml As Boolean = e Is XMLContextMenuSave
+        Using dlg As New SaveFileDialog With {.Filter = If(xml, "XML files (*.xml)|*.xml", "XSD files (*.xsd)|*.xsd") & "|All files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) = DialogResult.OK Then IO.File.WriteAllText(dlg.FileName, If(xml, DataXML, DataXSD))
+        End Using
+    End Sub
+
+    Private Sub SizeGridColumns_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles AutoSizeColumnHeaderToolStripMenuItem.Click, AutoSizeCellWidthToolStripMenuItem.Click
+        DataTableResultsGrid.AutoResizeColumns(If(e Is AutoSizeColumnHeaderToolStripMenuItem, DataGridViewAutoSizeColumnsMode.ColumnHeader, DataGridViewAutoSizeColumnsMode.AllCells))
+    End Sub
+
+    ''' <summary>
+    ''' Lists the tables again: the result's, else the database's; Hide This Table takes the chosen
+    ''' table off the list.
+    ''' </summary>
+    Private Sub RefreshSchema_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles RefreshToolStripButton.Click, mnuViewRefresh.Click, RefreshSchemaToolStripMenuItem.Click, RefreshTreeContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, _mnuShowAllTables.Click, _mnuHideThisTable.Click
+        If e Is _mnuHideThisTable Then
+            If trvSchema.SelectedNode IsNot Nothing AndAlso trvSchema.SelectedNode.Parent Is Nothing Then trvSchema.SelectedNode.Remove()
+        ElseIf TypeOf bindingSource.DataSource Is DataSet Then
+            LoadSchema()
+        ElseIf Not String.IsNullOrEmpty(ConnectionString) Then
+            ConnectDataSource()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The result and the messages go; the command stays.
+    ''' </summary>
+    Private Sub ClearResult_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles ClearResultToolStripMenuItem.Click, ClearToolStripButton.Click
+        If DataCommand IsNot Nothing Then DataCommand.ClearResult()
+        DataTableResultsGrid.DataSource = Nothing
+        bindingSource.DataSource = Nothing
+        DataXML = Nothing
+        DataXSD = ""
+        XmlDataResults.Text = ""
+        JSonDataResults.Text = ""
+        ResultsStripRowCount.Text = ""
+        txtMessageLog.Text = ""
+        lblStatus.Text = ""
+    End Sub
+
+    Private Sub ReloadProject_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles ReloadToolStripButton.Click, mnuViewReload.Click
+        If Not String.IsNullOrEmpty(FileName) Then OpenFile(FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the page of the item: the tables, the result's grid or XML, the schema, the results.
+    ''' </summary>
+    Private Sub ShowPage_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles _mnuView_1.Click, ShowDataToolStripMenuItem.Click, ShowDataXMLToolStripMenuItem.Click, mnuViewDataXSD.Click, _btnViewResults.Click
+        If e Is _mnuView_1 Then tabSchemaView.SelectedTab = tabTables
+        If e Is mnuViewDataXSD Then tabQueryView.SelectedTab = tabSchema
+        If e Is ShowDataToolStripMenuItem OrElse e Is _btnViewResults Then tabOutput.SelectedTab = tabDataView : tabResults.SelectedTab = tabDataResults
+        If e Is ShowDataXMLToolStripMenuItem Then tabOutput.SelectedTab = tabDataView : tabResults.SelectedTab = tabXMLResults
+    End Sub
+
+    ''' <summary>
+    ''' The result in the data view, where it is filtered.
+    ''' </summary>
+    Private Sub mnuDataFilters_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuDataFilters.Click, DataFilterToolStripButton.Click, DataGridContextMenuDataFilter.Click
+        If TypeOf bindingSource.DataSource IsNot DataSet Then Return
+        Dim view As New DataViewForm With {.DataSource = bindingSource.DataSource}
+        view.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' The result's XML in the XML explorer, its JSON in the JSON query designer.
+    ''' </summary>
+    Private Sub btnOpenXML_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnOpenXML.Click, XMLOpenToolStripMenuItem.Click, btnOpenJson.Click
+        If e Is btnOpenJson Then
+            Dim designer As New JSonQueryDesignerForm With {.DataJSon = JSonDataResults.Text}
+            designer.Show(Me)
+        Else
+            Dim explorer As New XMLExplorerForm With {.DataXML = DataXML}
+            explorer.Show(Me)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The command, or the result as CSV, in a new e-mail message.
+    ''' </summary>
+    Private Sub mnuDataSend_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuDataSendQuery.Click, mnuDataSendResults.Click
+        Dim query As Boolean = e Is mnuDataSendQuery
+        If Not query AndAlso (DataCommand Is Nothing OrElse DataCommand.ResultData Is Nothing) Then Return
+        MIROVAN.UtilityLibrary.Email.Send(Subject:=If(query, "Query", "Query results"), MessageBody:=If(query, txtCommandText.Text, DataCommand.ResultCSV))
+    End Sub
+
+    Private Sub mnuHelpAbout_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuHelpAbout.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowAbout()
+    End Sub
+
+    Private Sub mnuHelpHardwareID_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuHelpHardwareID.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
     End Sub
 
     Private Sub ExecuteProcessing()
@@ -669,10 +871,21 @@ Partial Public Class DataQueryDesignerForm
     Private Sub SaveProject()
     End Sub
 
+    ''' <summary>
+    ''' Saves the project to the file the save dialog names.
+    ''' </summary>
     Private Sub SaveProjectAs()
+        Using dlg As New SaveFileDialog With {.Filter = "Query projects (*.xml)|*.xml|All files (*.*)|*.*", .FileName = FileName}
+            If dlg.ShowDialog(Me) = DialogResult.OK Then SaveFile(dlg.FileName)
+        End Using
     End Sub
 
-    Private Sub CloseProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub mnuFileSaveAs_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileSaveAs.Click, mnuFileSaveProjectAs.Click
+        SaveProjectAs()
+    End Sub
+
+    Private Sub CloseProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileCloseProject.Click
+        NewToolStripButton_Click(e, as1)
     End Sub
 
     Private Sub WordWrapToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
@@ -705,7 +918,7 @@ Partial Public Class DataQueryDesignerForm
         Close()
     End Sub
 
-    Private Sub btnCancel_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCancel.Click, mnuFileExit.Click
+    Private Sub btnCancel_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCancel.Click, mnuFileExit.Click, ExitToolStripButton.Click, mnuFileClose.Click
         DialogResult = DialogResult.Cancel
         Close()
     End Sub
@@ -739,6 +952,7 @@ Partial Public Class DataQueryDesignerForm
         ConnectionString = DataQueryProject.ConnectionString
         txtCommandText.Text = CommandText
         FileNameTextBox.Text = e
+        DataQueryFileMRU.Add(e)
         ConnectDataSource()
         ProjectStatus = 0
     End Sub

@@ -36,6 +36,11 @@ Partial Public Class DataViewForm
     ''' </summary>
     Private WithEvents DataExportForm As DataExportForm
 
+    ''' <summary>
+    ''' Prints the data set's XML, with its own page setup.
+    ''' </summary>
+    Private ReadOnly TextPrinter As New MIROVAN.EnhControls.TextReport
+
     Public Property DataName As String
 
     ''' <summary>
@@ -117,14 +122,59 @@ Partial Public Class DataViewForm
 #End Region
 
     ''' <summary>
-    ''' Takes a file picked from the recent files list as the form's file.
+    ''' Opens an XML file (one picked from the recent files list too) as the data set shown.
     ''' </summary>
     Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        DataXML = IO.File.ReadAllText(fileName)
+        DataSource = Nothing
         mFileName = fileName
+        FileNameStatusLabel.Text = fileName
+        mMRUFileManager.Add(fileName)
+        LoadData()
     End Sub
 
     Private Sub DataViewForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        mMRUFileManager = New MRUFileManager()
+        mMRUFileManager.Initialize("Software\MIROVAN\DataAssetDesigner\DataView\MRU")
+        mMRUFileManager.OwnerForm = Me
+        mMRUFileManager.LoadFromRegistry()
         LoadData()
+    End Sub
+
+    ''' <summary>
+    ''' The recent files; the one picked there opens here (OpenMRUFile).
+    ''' </summary>
+    Private Sub mnuFileRecent_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileRecent.Click
+        Dim recent As New RecentFilesForm With {.MRUFile = mMRUFileManager}
+        recent.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the data set shown, with its edits, as XML to its file (Save As, or a data set from no
+    ''' file: to the file the save dialog names).
+    ''' </summary>
+    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, mnuFileSaveAs.Click, SaveToolStripButton.Click
+        Dim ds As DataSet = TryCast(DataSource, DataSet)
+        If ds Is Nothing Then Return
+        Dim path As String = mFileName
+        If sender Is mnuFileSaveAs OrElse String.IsNullOrEmpty(path) Then
+            Using dlg As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*", .FileName = path}
+                If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+                path = dlg.FileName
+            End Using
+        End If
+        bindingSource.EndEdit()
+        ds.WriteXml(path)
+        mFileName = path
+        FileNameStatusLabel.Text = path
+        mMRUFileManager.Add(path)
+    End Sub
+
+    ''' <summary>
+    ''' Reads the open file again (the data given, when it came from no file).
+    ''' </summary>
+    Private Sub mnuDataExecute_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExecute.Click, ExecuteToolStripButton.Click, ExecuteContextMenuItem.Click
+        If String.IsNullOrEmpty(mFileName) Then LoadData() Else OpenMRUFile(mFileName)
     End Sub
 
     ''' <summary>
@@ -175,21 +225,18 @@ Partial Public Class DataViewForm
     ''' <summary>
     ''' Opens an XML file as the data set shown.
     ''' </summary>
-    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click
+    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click, mnuFileOpen.Click, OpenToolStripButton.Click
         Using dlg As New OpenFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
-            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-            DataXML = IO.File.ReadAllText(dlg.FileName)
-            DataSource = Nothing
-            FileNameStatusLabel.Text = dlg.FileName
+            If dlg.ShowDialog(Me) = DialogResult.OK Then OpenMRUFile(dlg.FileName)
         End Using
-        LoadData()
     End Sub
 
     ''' <summary>
     ''' Closes the data set shown: the grid and the data tree are emptied and its filter dropped.
     ''' </summary>
-    Private Sub mnuFileCloseDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseDataSource.Click, btnCloseDataSource.Click
+    Private Sub mnuFileCloseDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseDataSource.Click, btnCloseDataSource.Click, mnuFileNew.Click, NewToolStripButton.Click
         bindingSource.RemoveFilter()
+        mFileName = Nothing
         DataSource = Nothing
         DataXML = Nothing
         DataTableResultsGrid.DataSource = Nothing
@@ -199,13 +246,73 @@ Partial Public Class DataViewForm
         UpdateItemsCount()
     End Sub
 
-    Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click
+    Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click, RefreshDataToolStripMenuItem.Click, RefreshXMLTreeViewContextMenu.Click, RefreshTreeContextMenu.Click
         LoadData()
     End Sub
 
     Private Sub ClearFilters_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearFilterTreeViewContextMenu.Click, ClearFiltersToolStripButton.Click, mnuDataClearFilters.Click
         bindingSource.RemoveFilter()
         UpdateItemsCount()
+    End Sub
+
+    Private Sub DataGridContextMenuCopy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DataGridContextMenuCopy.Click, DataGridContextMenuSelectAll.Click, DataGridContextMenuEditRow.Click, btnCopyXPath.Click
+        If sender Is DataGridContextMenuSelectAll Then DataTableResultsGrid.SelectAll()
+        If sender Is DataGridContextMenuCopy AndAlso DataTableResultsGrid.GetCellCount(DataGridViewElementStates.Selected) > 0 Then Clipboard.SetDataObject(DataTableResultsGrid.GetClipboardContent())
+        If sender Is DataGridContextMenuEditRow AndAlso DataTableResultsGrid.CurrentCell IsNot Nothing Then DataTableResultsGrid.BeginEdit(True)
+        If sender Is btnCopyXPath Then txtXPath.SelectAll() : txtXPath.Copy()
+    End Sub
+
+    Private Sub ExpandXMLTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click
+        If sender Is ExpandAllXMLTreeViewContextMenu Then XmlDataTree.ExpandAll()
+        If sender Is CollapseAllXMLTreeViewContextMenu Then XmlDataTree.CollapseAll()
+        If XmlDataTree.SelectedNode Is Nothing Then Return
+        If sender Is ExpandXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Expand()
+        If sender Is CollapseXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Collapse()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the page of the item: the data tree, or the schema diagram.
+    ''' </summary>
+    Private Sub mnuViewDataTree_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewDataTree.Click, mnuViewDataXSDDiagrams.Click
+        tabView.SelectedTab = If(sender Is mnuViewDataTree, tabTree, tabDiagram)
+    End Sub
+
+    Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, mnuFilePrintPreview.Click, PrintToolStripButton.Click, PrintPreviewToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click
+        Dim ds As DataSet = TryCast(DataSource, DataSet)
+        TextPrinter.Text = If(ds Is Nothing, "", ds.GetXml())
+        If sender Is mnuFilePageSetup Then
+            TextPrinter.PageSetup()
+        ElseIf sender Is mnuFilePrintPreview OrElse sender Is PrintPreviewToolStripButton OrElse sender Is PrintPreviewXMLTreeViewContextMenu Then
+            TextPrinter.PrintPreview()
+        Else
+            TextPrinter.Print()
+        End If
+    End Sub
+
+    Private Sub mnuViewAutoSize_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewAutoSizeColumnHeader.Click, mnuViewAutoSizeCellWidth.Click
+        DataTableResultsGrid.AutoResizeColumns(If(sender Is mnuViewAutoSizeColumnHeader, DataGridViewAutoSizeColumnsMode.ColumnHeader, DataGridViewAutoSizeColumnsMode.AllCells))
+    End Sub
+
+    Private Sub mnuViewHideStatusBar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewHideStatusBar.Click
+        StatusBarStrip.Visible = Not StatusBarStrip.Visible
+        mnuViewHideStatusBar.Checked = Not StatusBarStrip.Visible
+    End Sub
+
+    Private Sub mnuHelpAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowAbout()
+    End Sub
+
+    Private Sub mnuHelpHardwareID_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpHardwareID.Click
+        MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
+    End Sub
+
+    ''' <summary>
+    ''' The data set's XML in the XML explorer.
+    ''' </summary>
+    Private Sub ToolsItemXMLEditor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemXMLEditor.Click, OpenXMLTreeViewContextMenu.Click
+        Dim ds As DataSet = TryCast(DataSource, DataSet)
+        Dim explorer As New XMLExplorerForm With {.DataXML = If(ds Is Nothing, DataXML, ds.GetXml())}
+        explorer.Show(Me)
     End Sub
 
     Private Sub DataGridContextMenuAddRow_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DataGridContextMenuAddRow.Click
@@ -241,14 +348,14 @@ Partial Public Class DataViewForm
         designer.Show(Me)
     End Sub
 
-    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
+    Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click, mnuFileClose.Click
         Me.Close()
     End Sub
 
     ''' <summary>
     ''' Exports the table shown through the export dialog, in the format of the item clicked.
     ''' </summary>
-    Private Sub mnuDataExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExportXML.Click, DataGridContextMenuExportXML.Click, SaveXMLToolStripMenuItem.Click, mnuDataExportCSV.Click, DataGridContextMenuExportCSV.Click, SaveCSVToolStripMenuItem.Click, mnuDataExportJSon.Click, DataGridContextMenuExportJSon.Click, SaveJSonToolStripMenuItem.Click, mnuDataExportXLSX.Click, DataGridContextMenuExportXLSX.Click, SaveXLSToolStripMenuItem.Click
+    Private Sub mnuDataExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExportXML.Click, DataGridContextMenuExportXML.Click, SaveXMLToolStripMenuItem.Click, SaveXMLTreeViewContextMenu.Click, mnuDataExportCSV.Click, DataGridContextMenuExportCSV.Click, SaveCSVToolStripMenuItem.Click, mnuDataExportJSon.Click, DataGridContextMenuExportJSon.Click, SaveJSonToolStripMenuItem.Click, mnuDataExportXLSX.Click, DataGridContextMenuExportXLSX.Click, SaveXLSToolStripMenuItem.Click
         If TypeOf DataSource IsNot DataSet Then Return
         DataExportForm = New DataExportForm With {.DataSet = DirectCast(DataSource, DataSet), .TableName = bindingSource.DataMember}
         If sender Is mnuDataExportCSV OrElse sender Is DataGridContextMenuExportCSV OrElse sender Is SaveCSVToolStripMenuItem Then
