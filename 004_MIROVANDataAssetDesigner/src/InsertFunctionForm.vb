@@ -68,8 +68,19 @@ Partial Public Class InsertFunctionForm
     ''' Handle the print preview button click event
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub btnPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintPreview.Click
-         
+    Private Sub btnPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintPreview.Click, PrintToolStripButton.Click, CopyToolStripButton.Click
+        ' The list's own print preview, printing and copy.
+        If sender Is btnPrintPreview Then lsvItems.PrintPreview()
+        If sender Is PrintToolStripButton Then lsvItems.Print()
+        If sender Is CopyToolStripButton Then lsvItems.CopyText()
+    End Sub
+
+    ''' <summary>
+    ''' The find window on the list.
+    ''' </summary>
+    Private Sub FindToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FindToolStripMenuItem.Click
+        Dim search As New frmSearchText With {.lsvItems = lsvItems}
+        search.Show(Me)
     End Sub
 
     ''' <summary>
@@ -77,7 +88,7 @@ Partial Public Class InsertFunctionForm
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub RefreshToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshToolStripButton.Click, RefreshListContextMenu.Click
-        
+        LoadData()
     End Sub
 
     ''' <summary>

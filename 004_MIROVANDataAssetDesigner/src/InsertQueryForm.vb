@@ -62,7 +62,7 @@ Public Class InsertQueryForm
     ''' <summary>
     ''' Cleared so the caller sees "" after a cancel.
     ''' </summary>
-    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click, ExitToolStripButton.Click, CancelToolStripMenuItem1.Click
         'Reset the values
         Me.SelectedItem = ""
 
@@ -91,7 +91,7 @@ Public Class InsertQueryForm
         Call UpdateItems()
     End Sub
 
-    Private Sub InsertItemToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InsertItemToolStripMenuItem.Click
+    Private Sub InsertItemToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InsertItemToolStripMenuItem.Click, btnInsert.Click
         'Add the selected user command
         If Me.lsvItems.SelectedItems.Count > 0 Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -162,6 +162,17 @@ Public Class InsertQueryForm
             frm.WindowState = FormWindowState.Normal
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' The list's own printing, print preview, copy and CSV export; Refresh fills it again.
+    ''' </summary>
+    Private Sub PrintToolStripButton_Click(sender As Object, e As EventArgs) Handles PrintToolStripButton.Click, btnPrintPreview.Click, CopyToolStripButton.Click, ExportListToolStripMenuItem.Click, RefreshToolStripButton.Click, RefreshListContextMenu.Click
+        If sender Is PrintToolStripButton Then Me.lsvItems.Print()
+        If sender Is btnPrintPreview Then Me.lsvItems.PrintPreview()
+        If sender Is CopyToolStripButton Then Me.lsvItems.CopyText()
+        If sender Is ExportListToolStripMenuItem Then Me.lsvItems.ExportCSV()
+        If sender Is RefreshToolStripButton OrElse sender Is RefreshListContextMenu Then Me.LoadData()
     End Sub
 
     Private Sub UpdateItems()
