@@ -1,0 +1,152 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports MIROVAN.DataAssetDesigner
+
+''' <summary>
+''' The items of the data query designer, the data view and the insert query and insert function
+''' windows that now reach what their window does (issue 59), clicked as a user clicks them. Test
+''' files are written into a temporary folder of the test.
+''' </summary>
+Public Class Issue59QueryDesignerViewTests
+    Inherits LicensedTest
+    Implements IDisposable
+
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i59-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            form.Close()
+            If Not form.IsDisposed Then form.Dispose()
+        Next
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    Private Function InFolder(ByVal name As String, Optional ByVal text As String = Nothing) As String
+        Dim file As String = Path.Combine(m_Folder, name)
+        If text IsNot Nothing Then IO.File.WriteAllText(file, text)
+        Return file
+    End Function
+
+    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
+        Member(Of ToolStripItem)(owner, name).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' A CSV source's query runs; File > Save As writes the project to the file named, File >
+    ''' Recent opens it again in a new designer, and the tool bar's Exit closes the designer.
+    ''' </summary>
+    <Fact>
+    Public Sub QueryDesigner_SaveAsRecentAndExit()
+        Dim orders As String = InFolder("orders.csv", "item,qty" & vbLf & "Sprocket,6" & vbLf & "Bolt,2" & vbLf & "Nut,9" & vbLf)
+        Dim project As String = InFolder("orders-query.xml")
+        Dim designer As New DataQueryDesignerForm
+        designer.Show()
+        AnswerFileDialog(orders)
+        Click(designer, "btnOpenDataSource")
+        designer.txtCommandText.Text = "SELECT item FROM orders WHERE qty > 3"
+        Click(designer, "DataToolStripMenuExecute")
+        Assert.Equal("2 row(s)", Member(Of ToolStripItem)(designer, "ResultsStripRowCount").Text)
+        AnswerFileDialog(project)
+        Click(designer, "mnuFileSaveAs")
+        Assert.Equal(project, designer.FileName)
+        Assert.Contains("qty &gt; 3", File.ReadAllText(project))
+        Click(designer, "ExitToolStripButton")
+        Assert.True(designer.IsDisposed)
+
+        Dim again As New DataQueryDesignerForm
+        again.Show()
+        Click(again, "mnuFileRecent")
+        Dim recent As Form = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.GetType().Name = "RecentFilesForm")
+        Dim list As ListView = Member(Of ListView)(recent, "lsvItems")
+        list.Items(0).Selected = True
+        Member(Of Button)(recent, "btnOK").PerformClick()
+        Assert.Equal(project, again.FileName)
+        Assert.Equal("SELECT item FROM orders WHERE qty > 3", again.txtCommandText.Text)
+        Click(again, "mnuFileClose")
+        Assert.True(again.IsDisposed)
+    End Sub
+
+    ''' <summary>
+    ''' Save As answered with Cancel writes nothing; Clear takes the result and keeps the command;
+    ''' Edit > Copy and Select All act on the focused command editor.
+    ''' </summary>
+    <Fact>
+    Public Sub QueryDesigner_CancelledSaveAsClearAndEditItems()
+        Dim designer As New DataQueryDesignerForm
+        designer.Show()
+        designer.txtCommandText.Text = "SELECT 1"
+        Answer(Function(f) f.GetType().FullName.Contains("CommonDialog"), Sub(dialog) AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick())
+        Click(designer, "mnuFileSaveAs")
+        Assert.Equal("", designer.FileName)
+        Assert.Empty(Directory.GetFiles(m_Folder))
+
+        Click(designer, "ClearToolStripButton")
+        Assert.Equal("SELECT 1", designer.txtCommandText.Text)
+        designer.Activate()
+        designer.ActiveControl = designer.txtCommandText
+        Click(designer, "mnuEditSelectAll")
+        Click(designer, "CopyToolStripButton")
+        Assert.Equal("SELECT 1", Clipboard.GetText())
+    End Sub
+
+    ''' <summary>
+    ''' The tool bar's Open shows an XML file, Save As writes the data set with an edit to another
+    ''' file, File > Open shows that file, Execute reads it again from the disk, File > Close closes
+    ''' the view; Save with nothing open asks for no file.
+    ''' </summary>
+    <Fact>
+    Public Sub DataView_OpenSaveAsExecuteAndClose()
+        Dim orders As String = InFolder("orders.xml", "<orders><order><item>Sprocket</item><qty>6</qty></order><order><item>Bolt</item><qty>2</qty></order><order><item>Nut</item><qty>9</qty></order></orders>")
+        Dim copy As String = InFolder("orders-copy.xml")
+        Dim view As New DataViewForm
+        view.Show()
+        Click(view, "SaveToolStripButton")
+        Assert.False(File.Exists(copy))
+        AnswerFileDialog(orders)
+        Click(view, "OpenToolStripButton")
+        Dim table As DataTable = DirectCast(view.DataSource, DataSet).Tables(0)
+        Assert.Equal(3, table.Rows.Count)
+        table.Rows(1)("qty") = "5"
+        AnswerFileDialog(copy)
+        Click(view, "mnuFileSaveAs")
+        Assert.Contains("<qty>5</qty>", File.ReadAllText(copy))
+
+        Click(view, "mnuFileCloseDataSource")
+        AnswerFileDialog(copy)
+        Click(view, "mnuFileOpen")
+        File.WriteAllText(copy, File.ReadAllText(copy).Replace("Nut", "Washer"))
+        Click(view, "ExecuteToolStripButton")
+        Assert.Equal("Washer", DirectCast(view.DataSource, DataSet).Tables(0).Rows(2)("item"))
+        Click(view, "mnuFileClose")
+        Assert.True(view.IsDisposed)
+    End Sub
+
+    ''' <summary>
+    ''' The insert query window's Insert button takes the chosen query and Exit cancels; the insert
+    ''' function window's Copy copies its list.
+    ''' </summary>
+    <Fact>
+    Public Sub InsertWindows_InsertExitAndCopy()
+        Dim queries As New List(Of MIROVAN.DataAssetEngine.QueryList) From {New MIROVAN.DataAssetEngine.QueryList("Orders", 7), New MIROVAN.DataAssetEngine.QueryList("Items", 8)}
+        Dim insert As New InsertQueryForm With {.Queries = queries}
+        insert.Show()
+        Member(Of MIROVAN.EnhControls.EnhListView)(insert, "lsvItems").Items(1).Selected = True
+        Click(insert, "btnInsert")
+        Assert.Equal(DialogResult.OK, insert.DialogResult)
+        Assert.Equal("8", insert.SelectedItem)
+        Click(insert, "ExitToolStripButton")
+        Assert.Equal(DialogResult.Cancel, insert.DialogResult)
+        Assert.Equal("", insert.SelectedItem)
+
+        Dim functions As New InsertFunctionForm
+        functions.Show()
+        Click(functions, "CopyToolStripButton")
+        Assert.Contains(Member(Of MIROVAN.EnhControls.EnhListView)(functions, "lsvItems").Items(0).Text, Clipboard.GetText())
+    End Sub
+
+End Class
