@@ -96,8 +96,8 @@ Public Class Issue59QueryDesignerViewTests
 
     ''' <summary>
     ''' The tool bar's Open shows an XML file, Save As writes the data set with an edit to another
-    ''' file, File > Open shows that file, Execute reads it again from the disk, File > Close closes
-    ''' the view; Save with nothing open asks for no file.
+    ''' file, File > Open shows that file, Execute reads it again from the disk, Find XML finds a node
+    ''' of the data tree, File > Close closes the view; Save with nothing open asks for no file.
     ''' </summary>
     <Fact>
     Public Sub DataView_OpenSaveAsExecuteAndClose()
@@ -122,6 +122,11 @@ Public Class Issue59QueryDesignerViewTests
         File.WriteAllText(copy, File.ReadAllText(copy).Replace("Nut", "Washer"))
         Click(view, "ExecuteToolStripButton")
         Assert.Equal("Washer", DirectCast(view.DataSource, DataSet).Tables(0).Rows(2)("item"))
+        Click(view, "FindXMLTreeViewContextMenu")
+        Dim find As frmSearchText = Application.OpenForms.OfType(Of frmSearchText)().Last()
+        find.FindText = "Washer"
+        find.Search()
+        Assert.Equal("orders/order/item/Washer", view.XmlDataTree.SelectedNode.FullPath)
         Click(view, "mnuFileClose")
         Assert.True(view.IsDisposed)
     End Sub
