@@ -153,7 +153,7 @@ Partial Public Class DataViewForm
     ''' Writes the data set shown, with its edits, as XML to its file (Save As, or a data set from no
     ''' file: to the file the save dialog names).
     ''' </summary>
-    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, mnuFileSaveAs.Click, SaveToolStripButton.Click
+    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, mnuFileSaveAs.Click, SaveToolStripButton.Click, SaveDataTreeViewContextMenu.Click
         Dim ds As DataSet = TryCast(DataSource, DataSet)
         If ds Is Nothing Then Return
         Dim path As String = mFileName
