@@ -647,21 +647,23 @@ Partial Public Class DataQueryDesignerForm
 
     ''' <summary>
     ''' Prints, previews or sets up the page for the text of the editor the item belongs to: the
-    ''' message log, the XML results, the schema, else the command.
+    ''' message log, the XML results, the schema, the grid's result (as XML), else the command.
     ''' </summary>
-    Private Sub PrintText_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, mnuFilePreviewReport.Click, PrintToolStripButton.Click, QueryPrintToolStripMenuItem.Click, QueryPreviewToolStripMenuItem.Click, TextPrintToolStripMenuItem.Click, TextPreviewToolStripMenuItem.Click, XMLContextMenuPrint.Click, XMLContextMenuPrintPreview.Click, PrintSchemaToolStripMenuItem.Click, PreviewSchemaToolStripMenuItem.Click
+    Private Sub PrintText_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, mnuFilePreviewReport.Click, PrintToolStripButton.Click, QueryPrintToolStripMenuItem.Click, QueryPreviewToolStripMenuItem.Click, TextPrintToolStripMenuItem.Click, TextPreviewToolStripMenuItem.Click, XMLContextMenuPrint.Click, XMLContextMenuPrintPreview.Click, PrintSchemaToolStripMenuItem.Click, PreviewSchemaToolStripMenuItem.Click, DataGridContextMenuPrint.Click, DataGridContextMenuPrintPreview.Click
         If e Is TextPrintToolStripMenuItem OrElse e Is TextPreviewToolStripMenuItem Then
             TextPrinter.Text = txtMessageLog.Text
         ElseIf e Is XMLContextMenuPrint OrElse e Is XMLContextMenuPrintPreview Then
             TextPrinter.Text = XmlDataResults.Text
         ElseIf e Is PrintSchemaToolStripMenuItem OrElse e Is PreviewSchemaToolStripMenuItem Then
             TextPrinter.Text = XmlDataSchema.Text
+        ElseIf e Is DataGridContextMenuPrint OrElse e Is DataGridContextMenuPrintPreview Then
+            TextPrinter.Text = DataXML
         Else
             TextPrinter.Text = txtCommandText.Text
         End If
         If e Is mnuFilePageSetup Then
             TextPrinter.PageSetup()
-        ElseIf e Is mnuFilePreviewReport OrElse e Is QueryPreviewToolStripMenuItem OrElse e Is TextPreviewToolStripMenuItem OrElse e Is XMLContextMenuPrintPreview OrElse e Is PreviewSchemaToolStripMenuItem Then
+        ElseIf e Is mnuFilePreviewReport OrElse e Is QueryPreviewToolStripMenuItem OrElse e Is TextPreviewToolStripMenuItem OrElse e Is XMLContextMenuPrintPreview OrElse e Is PreviewSchemaToolStripMenuItem OrElse e Is DataGridContextMenuPrintPreview Then
             TextPrinter.PrintPreview()
         Else
             TextPrinter.Print()

@@ -312,12 +312,12 @@ Partial Public Class DataViewForm
         tabView.SelectedTab = If(sender Is mnuViewDataTree, tabTree, tabDiagram)
     End Sub
 
-    Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, mnuFilePrintPreview.Click, PrintToolStripButton.Click, PrintPreviewToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click
+    Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, mnuFilePrintPreview.Click, PrintToolStripButton.Click, PrintPreviewToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click, DataGridContextMenuPrint.Click, DataGridContextMenuPrintPreview.Click
         Dim ds As DataSet = TryCast(DataSource, DataSet)
         TextPrinter.Text = If(ds Is Nothing, "", ds.GetXml())
         If sender Is mnuFilePageSetup Then
             TextPrinter.PageSetup()
-        ElseIf sender Is mnuFilePrintPreview OrElse sender Is PrintPreviewToolStripButton OrElse sender Is PrintPreviewXMLTreeViewContextMenu Then
+        ElseIf sender Is mnuFilePrintPreview OrElse sender Is PrintPreviewToolStripButton OrElse sender Is PrintPreviewXMLTreeViewContextMenu OrElse sender Is DataGridContextMenuPrintPreview Then
             TextPrinter.PrintPreview()
         Else
             TextPrinter.Print()
