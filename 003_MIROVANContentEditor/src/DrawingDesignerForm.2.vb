@@ -328,6 +328,8 @@ Partial Public Class DrawingDesignerForm
     ''' The Base64 text of a new Base64 image, asked for in the content window.
     ''' </summary>
     Private Shared Sub OnOpenBase64Form(ByRef content As String, ByRef result As DialogResult)
+        ' Each open designer joins this event: the first asks, the others find the answer given.
+        If result <> DialogResult.None Then Return
         Using form As New InsertContentForm(content)
             form.Text = "Base64 Image"
             result = form.ShowDialog()

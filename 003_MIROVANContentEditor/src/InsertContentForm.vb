@@ -101,10 +101,7 @@ Public Class InsertContentForm
         UpdateTextStatus()
     End Sub
 
-    ''' <summary>
-    ''' There is no Handles clause, so this runs only if it is attached to an event elsewhere.
-    ''' </summary>
-    Private Sub UndoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UndoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoToolStripMenuItem.Click
         Me.Content.Focus()
         Me.Content.Undo()
         ' After undo the caret goes to the end of the text and is scrolled into view.
@@ -112,7 +109,7 @@ Public Class InsertContentForm
         Me.Content.ScrollToCaret()
     End Sub
 
-    Private Sub RedoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RedoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RedoToolStripMenuItem.Click
         Me.Content.Focus()
         Me.Content.Redo()
         Me.Content.Select(Me.Content.Text.Length, 0)

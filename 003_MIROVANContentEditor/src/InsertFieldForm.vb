@@ -287,6 +287,17 @@ Public Class InsertFieldForm
 
     End Sub
 
+    ''' <summary>
+    ''' Insert Item picks the chosen item as OK does; Refresh lists the fields again; Print and
+    ''' Print Preview print the list.
+    ''' </summary>
+    Private Sub ListItems_Click(sender As Object, e As EventArgs) Handles InsertItemToolStripMenuItem.Click, RefreshToolStripButton.Click, RefreshListContextMenu.Click, PrintToolStripButton.Click, btnPrintPreview.Click
+        If sender Is InsertItemToolStripMenuItem AndAlso lsvItems.SelectedItems.Count > 0 Then btnOK.PerformClick()
+        If sender Is RefreshToolStripButton OrElse sender Is RefreshListContextMenu Then LoadData()
+        If sender Is PrintToolStripButton Then lsvItems.Print()
+        If sender Is btnPrintPreview Then lsvItems.PrintPreview()
+    End Sub
+
     Private Sub mnuListView_Opened(sender As Object, e As EventArgs)
 
     End Sub
@@ -296,7 +307,7 @@ Public Class InsertFieldForm
 
     End Sub
 
-    Private Sub CancelToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub CancelToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CancelToolStripMenuItem1.Click, ExitToolStripButton.Click
 
         Try
 

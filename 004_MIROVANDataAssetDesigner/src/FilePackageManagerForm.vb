@@ -92,6 +92,11 @@ Partial Public Class FilePackageManagerForm
         Next
         ListFiles(home)
         RefreshPackage()
+        ' The package files opened or saved here, for File > Recent.
+        MRUFileManager = New MIROVAN.UtilityLibrary.MRUFileManager
+        MRUFileManager.Initialize("Software\MIROVAN\DataAssetDesigner\FilePackageManager\MRU")
+        MRUFileManager.LoadFromRegistry()
+        MRUFileManager.OwnerForm = Me
     End Sub
 
     Private Sub AddFolderNode(ByVal nodes As TreeNodeCollection, ByVal path As String, ByVal text As String)
@@ -308,6 +313,7 @@ Partial Public Class FilePackageManagerForm
             mFileName = fileName
             mIsDirty = False
             RefreshPackage()
+            If MRUFileManager IsNot Nothing Then MRUFileManager.Add(fileName)
         Catch ex As Exception
             ToolStripStatusLabel1.Text = "Error: " & ex.Message
         End Try
@@ -336,13 +342,14 @@ Partial Public Class FilePackageManagerForm
         mFileName = path
         mIsDirty = False
         FileNameStatusLabel.Text = path
+        If MRUFileManager IsNot Nothing Then MRUFileManager.Add(path)
     End Sub
 
     ''' <summary>
     ''' Shows the file properties window for the selected package item, or for the file selected in
     ''' the file list; its OK sets the item's options (the list then shows them).
     ''' </summary>
-    Private Sub FileProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PackageFilePropertiesContextMenu.Click, FilePropertiesListContextMenu.Click, PropertiesToolStripButton.Click, mnuFileProperties.Click
+    Private Sub FileProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PackageFilePropertiesContextMenu.Click, FilePropertiesListContextMenu.Click, PropertiesToolStripButton.Click, mnuFileProperties.Click, btnProperties.Click
         Dim item As FileItem = Nothing
         If sender Is PackageFilePropertiesContextMenu Then
             item = SelectedPackageItems().FirstOrDefault()
@@ -362,7 +369,7 @@ Partial Public Class FilePackageManagerForm
     ''' <summary>
     ''' Find: the find window over the file list.
     ''' </summary>
-    Private Sub Find_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FindToolStripButton.Click
+    Private Sub Find_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FindToolStripButton.Click, mnuEditSearch.Click
         Dim search As New frmSearchText With {.lsvItems = FileListView}
         search.Show(Me)
     End Sub
@@ -404,6 +411,33 @@ Partial Public Class FilePackageManagerForm
 
     Private Sub Exit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripButton.Click, mnuFileExit.Click
         Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The message log's Copy (all its text), Print and Preview (a TextReport over its text).
+    ''' </summary>
+    Private Sub LogText_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextCopyToolStripMenuItem.Click, TextPrintToolStripMenuItem.Click, TextPreviewToolStripMenuItem.Click
+        If txtMessageLog.Text = "" Then Return
+        If sender Is TextCopyToolStripMenuItem Then
+            Clipboard.SetText(txtMessageLog.Text)
+            Return
+        End If
+        Using report As New MIROVAN.EnhControls.TextReport With {.Text = txtMessageLog.Text}
+            If sender Is TextPrintToolStripMenuItem Then report.Print() Else report.PrintPreview()
+        End Using
+    End Sub
+
+    Private Sub Help_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click
+        If sender Is mnuHelpAbout Then MIROVAN.DataAssetDesigner.ISetup.ShowAbout() Else MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
+    End Sub
+
+    ''' <summary>
+    ''' The recent package files: the one picked opens (OpenMRUFile).
+    ''' </summary>
+    Private Sub mnuFileRecent_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileRecent.Click
+        Using recent As New RecentFilesForm With {.MRUFile = MRUFileManager}
+            recent.ShowDialog(Me)
+        End Using
     End Sub
 #End Region
 

@@ -71,6 +71,11 @@ Partial Public Class PasswordManagementForm
         ' The list control holds a list view: its selection shows the details, a double click edits.
         AddHandler lsvItems.ListView.ItemSelectionChanged, AddressOf lsvItems_ItemSelectionChanged
         AddHandler lsvItems.ListView.DoubleClick, AddressOf EditPassword_Click
+        ' The vault files opened or saved here, for File > Recent.
+        MRUFileManager = New MRUFileManager
+        MRUFileManager.Initialize("Software\MIROVAN\DataAssetDesigner\PasswordManagement\MRU")
+        MRUFileManager.LoadFromRegistry()
+        MRUFileManager.OwnerForm = Me
     End Sub
 
     ''' <summary>
@@ -172,7 +177,7 @@ Partial Public Class PasswordManagementForm
         ShowPasswords()
     End Sub
 
-    Private Sub SearchPassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SearchToolStripButton.Click, mnuEditSearch.Click
+    Private Sub SearchPassword_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SearchToolStripButton.Click, mnuEditSearch.Click, FindListContextMenuItem.Click
         Dim search As New frmSearchText With {.lsvItems = lsvItems}
         search.Show(Me)
     End Sub
@@ -204,6 +209,45 @@ Partial Public Class PasswordManagementForm
 
     Private Sub PrintPreview_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintPreviewToolStripButton.Click, mnuFilePrintPreview.Click
         lsvItems.PrintPreview()
+    End Sub
+
+    ''' <summary>
+    ''' The list's own Copy (the chosen passwords' names, a line each), Select All, Invert Selection,
+    ''' Export List (as CSV) and Page Setup; the details' Print and Preview print their text.
+    ''' </summary>
+    Private Sub List_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditCopy.Click, CopyToolStripButton.Click, CopyItemContextMenuItem.Click, mnuEditSelectAll.Click, TreeContextMenuItem12.Click, mnuEditInvertSelection.Click, ListContextMenuItem12.Click, mnuFileExportList.Click, ContextMenuExportList.Click, mnuFilePageSetup.Click, TextPrintToolStripMenuItem.Click, TextPreviewToolStripMenuItem.Click
+        If sender Is mnuEditCopy OrElse sender Is CopyToolStripButton OrElse sender Is CopyItemContextMenuItem Then lsvItems.CopyText(vbCrLf, True)
+        If sender Is mnuEditSelectAll OrElse sender Is TreeContextMenuItem12 Then lsvItems.SelectAll()
+        If sender Is mnuEditInvertSelection OrElse sender Is ListContextMenuItem12 Then lsvItems.InvertSelection()
+        If sender Is mnuFileExportList OrElse sender Is ContextMenuExportList Then lsvItems.ExportCSV()
+        If sender Is mnuFilePageSetup Then lsvItems.PageSetup()
+        If sender Is TextPrintToolStripMenuItem Then txtPasswordDetails.Print()
+        If sender Is TextPreviewToolStripMenuItem Then txtPasswordDetails.PrintPreview()
+    End Sub
+
+    Private Sub Refresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshToolStripButton.Click, RefreshListContextMenuItem.Click, TreeRefreshContextMenuItem.Click, mnuViewRefresh.Click
+        ShowPasswords(SelectedPassword())
+    End Sub
+
+    Private Sub mnuViewHideStatusBar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewHideStatusBar.Click
+        StatusStrip.Visible = Not StatusStrip.Visible
+    End Sub
+
+    Private Sub Help_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click
+        If sender Is mnuHelpAbout Then MIROVAN.DataAssetDesigner.ISetup.ShowAbout() Else MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
+    End Sub
+
+    Private Sub Exit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripButton.Click, mnuFileExit.Click, mnuFileClose.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The recent vault files: the one picked opens (OpenMRUFile).
+    ''' </summary>
+    Private Sub mnuFileRecent_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileRecent.Click
+        Using recent As New RecentFilesForm With {.MRUFile = MRUFileManager}
+            recent.ShowDialog(Me)
+        End Using
     End Sub
 
     ''' <summary>
@@ -282,6 +326,7 @@ Partial Public Class PasswordManagementForm
         mblnIsDirty = False
         StatusDataSourceName.Text = fileName
         lblStatus.Text = "Opened " & fileName
+        If MRUFileManager IsNot Nothing Then MRUFileManager.Add(fileName)
         ShowPasswords()
     End Sub
 
@@ -294,6 +339,7 @@ Partial Public Class PasswordManagementForm
         mblnIsDirty = False
         StatusDataSourceName.Text = fileName
         lblStatus.Text = "Saved " & fileName
+        If MRUFileManager IsNot Nothing Then MRUFileManager.Add(fileName)
     End Sub
 
     Private Sub OpenFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OpenFileToolStripButton.Click, mnuFileOpenProject.Click
@@ -328,6 +374,23 @@ Partial Public Class PasswordManagementForm
         node.Tag = folder
         folder.Parent = SelectedFolder()
         trvExplorer.SelectedNode = node
+        mblnIsDirty = True
+    End Sub
+
+    ''' <summary>
+    ''' The tree's Edit and Properties: the selected folder's name and description in the folder window.
+    ''' </summary>
+    Private Sub EditFolder_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TreeEditContextMenuItem.Click, TreePropertiesContextMenuItem.Click
+        Dim folder As DataPasswordFolder = SelectedFolder()
+        If folder Is Nothing Then Return
+        Dim saved As DataPasswordFolder = DirectCast(folder.ShallowCopy(), DataPasswordFolder)
+        Using dlg As New PasswordFolderForm With {.Folder = folder, .IsNew = False}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then
+                saved.CopyProperties(folder)
+                Return
+            End If
+        End Using
+        trvExplorer.SelectedNode.Text = folder.Name
         mblnIsDirty = True
     End Sub
 

@@ -26,6 +26,7 @@ Public Class EnhListView
         m_column_widths = ClassListviewPrinter.StringsToSingles(ClassListviewPrinter.GetValueFromPrinterState("column_widths", ""))
         ' The defaults passed in are used only when the printer state has no value for that name.
         m_fit_to_page = ClassListviewPrinter.GetValueFromPrinterState("fit_to_page", "true")
+        m_total_pages = PageCount()
         ' Start on the first page.
         m_page_no = 0
     End Sub
