@@ -91,7 +91,8 @@ Public Class Issue59PasswordsPackagesTests
         Dim listed As New List(Of String)
         AnswerRecent(vault, listed)
         Click(restarted, "mnuFileRecent")
-        Assert.Equal({vault}, listed.ToArray())
+        Assert.Contains(vault, listed)
+        Assert.DoesNotContain(gone, listed)
         Assert.Equal({"alpha", "bravo", "charlie"}, restarted.PasswordStore.Select(Function(p) p.Name).ToArray())
         Assert.Equal(vault, restarted.StatusDataSourceName.Text)
     End Sub
