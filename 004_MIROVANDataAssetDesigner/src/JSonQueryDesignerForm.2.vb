@@ -182,7 +182,7 @@ Partial Public Class JSonQueryDesignerForm
     ''' <summary>
     ''' Runs the query over the XML form of the data and shows the result as JSON.
     ''' </summary>
-    Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click
+    Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click, QueryExecuteContextMenuItem.Click
         ClearResults()
         If ValidateQuery() Then
             Try
@@ -200,7 +200,7 @@ Partial Public Class JSonQueryDesignerForm
         txtMessageLog.Text &= StatusMessage & vbCrLf
     End Sub
 
-    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click, OpenToolStripButton.Click
+    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click, OpenToolStripButton.Click, mnuFileOpen.Click, OpenJSonTreeViewContextMenu.Click
         Using dlg As New OpenFileDialog With {.Filter = "JSON files (*.json)|*.json|XML files (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             If dlg.FileName.EndsWith(".xml", StringComparison.OrdinalIgnoreCase) Then
@@ -213,6 +213,141 @@ Partial Public Class JSonQueryDesignerForm
             LoadTreeView()
             ToolStripStatusConnected.Text = dlg.FileName
         End Using
+    End Sub
+
+    Private Sub mnuFileCloseDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseDataSource.Click, btnCloseDataSource.Click
+        DataXML = Nothing
+        DataJSon = Nothing
+        LoadTreeView()
+        ToolStripStatusConnected.Text = "Not connected"
+    End Sub
+
+    ''' <summary>
+    ''' File > New starts an empty query with no file; File > Close also closes the data source.
+    ''' </summary>
+    Private Sub mnuFileNew_Click(ByVal sender As Object, ByVal e As EventArgs) Handles newToolStripMenuItem.Click, NewToolStripButton.Click, mnuFileClose.Click
+        CommandText = ""
+        m_FileName = Nothing
+        If sender Is mnuFileClose Then mnuFileCloseDataSource_Click(sender, e)
+    End Sub
+
+    Private Sub ClearResult_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearResultToolStripMenuItem.Click, ClearToolStripButton.Click
+        ClearResults()
+    End Sub
+
+    ''' <summary>
+    ''' The text box an Edit command acts on: within the editor its context menu was opened on, or
+    ''' the focused one; the query editor's when no text box has the focus.
+    ''' </summary>
+    Private Function EditTarget(ByVal sender As Object) As TextBoxBase
+        Dim menu As ContextMenuStrip = TryCast(DirectCast(sender, ToolStripItem).Owner, ContextMenuStrip)
+        Dim target As Control = If(menu IsNot Nothing AndAlso menu.SourceControl IsNot Nothing, menu.SourceControl, Me.ActiveControl)
+        Do While target IsNot Nothing AndAlso Not TypeOf target Is TextBoxBase
+            Dim container As ContainerControl = TryCast(target, ContainerControl)
+            target = If(container IsNot Nothing AndAlso container.ActiveControl IsNot Nothing, container.ActiveControl, target.Controls.OfType(Of Control)().FirstOrDefault())
+        Loop
+        Return If(DirectCast(target, TextBoxBase), txtCommandText.Controls(0).Controls.OfType(Of TextBoxBase)().First())
+    End Function
+
+    ''' <summary>
+    ''' Undo, Redo, Cut, Copy, Paste, Delete and Select All of the Edit menu, the tool bar and the
+    ''' context menus, on that text box.
+    ''' </summary>
+    Private Sub EditText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditUndo.Click, UndoToolStripButton.Click, QueryUndoContextMenuItem.Click, mnuEditRedo.Click, RedoToolStripButton.Click, QueryRedoContextMenuItem.Click, mnuEditCut.Click, CutToolStripButton.Click, QueryCutContextMenuItem.Click, mnuEditCopy.Click, CopyToolStripButton.Click, QueryCopyContextMenuItem.Click, XMLContextMenuCopy.Click, XMLViewCopyToolStripMenuItem.Click, TextCopyToolStripMenuItem.Click, mnuEditPaste.Click, PasteToolStripButton.Click, QueryPasteContextMenuItem.Click, mnuEditDelete.Click, DeleteToolStripButton.Click, QueryDeleteContextMenuItem.Click, mnuEditSelectAll.Click, QuerySelectContextMenuItem.Click, XMLContextMenuSelectAll.Click, XMLViewSelectAllToolStripMenuItem.Click, TextSelectToolStripMenuItem.Click
+        Dim box As TextBoxBase = EditTarget(sender)
+        Dim command As String = DirectCast(sender, ToolStripItem).Text
+        If command = "Undo" Then box.Undo()
+        If command = "Redo" AndAlso TypeOf box Is RichTextBox Then DirectCast(box, RichTextBox).Redo()
+        If command = "Cut" Then box.Cut()
+        If command.EndsWith("Copy") Then box.Copy()
+        If command = "Paste" Then box.Paste()
+        If command = "Delete" AndAlso Not box.ReadOnly Then box.SelectedText = ""
+        If command.EndsWith("Select All") OrElse command = "Select" Then box.SelectAll()
+    End Sub
+
+    ''' <summary>
+    ''' Find and Replace: 004's find window on the editor that Edit commands act on.
+    ''' </summary>
+    Private Sub Find_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditFind.Click, FindToolStripButton.Click, QueryFindContextMenuItem.Click, FindToolStripMenuItem.Click, XMLViewFindToolStripMenuItem.Click, mnuEditReplace.Click, QueryReplaceContextMenuItem.Click
+        Dim finder As New frmFindText(sender Is mnuEditReplace OrElse sender Is QueryReplaceContextMenuItem)
+        finder.TextEditor = DirectCast(EditTarget(sender).Parent, ICSharpCode.TextEditor.TextEditorControl)
+        finder.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Insert > Symbol and Date add 003's character map's characters or 003's date picker's date
+    ''' to the end of the query.
+    ''' </summary>
+    Private Sub InsertSymbol_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SymbolToolStripMenuItem.Click
+        Using map As New MIROVAN.ContentEditor.CharacterMapForm()
+            If map.ShowDialog(Me) = DialogResult.OK Then CommandText &= map.SelectedChars
+        End Using
+    End Sub
+
+    Private Sub InsertDate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DateToolStripMenuItem.Click
+        Using picker As New MIROVAN.ContentEditor.InsertDateForm()
+            If picker.ShowDialog(Me) = DialogResult.OK Then CommandText &= picker.SelectedDate
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The data tree's Expand, Collapse, Expand All and Collapse All, Refresh (also the tool bar's:
+    ''' the tree again from the data) and its printing.
+    ''' </summary>
+    Private Sub JSonDataTreeMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, RefreshToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click
+        If sender Is ExpandAllXMLTreeViewContextMenu Then JSonDataTree.ExpandAll()
+        If sender Is CollapseAllXMLTreeViewContextMenu Then JSonDataTree.CollapseAll()
+        If sender Is RefreshXMLTreeViewContextMenu OrElse sender Is RefreshToolStripButton Then LoadTreeView()
+        If sender Is PrintXMLTreeViewContextMenu Then PrintTreeView()
+        If sender Is PrintPreviewXMLTreeViewContextMenu Then PrintPreviewTreeView()
+        If JSonDataTree.SelectedNode Is Nothing Then Return
+        If sender Is ExpandXMLTreeViewContextMenu Then JSonDataTree.SelectedNode.Expand()
+        If sender Is CollapseXMLTreeViewContextMenu Then JSonDataTree.SelectedNode.Collapse()
+    End Sub
+
+    ''' <summary>
+    ''' Page Setup, Print and Print Preview of the text that Edit commands act on, through 015's
+    ''' TextReport printing.
+    ''' </summary>
+    Private m_TextPrinting As MIROVAN.EnhControls.TextReport
+
+    Private Sub PrintText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, PrintToolStripButton.Click, QueryPrintContextMenuItem.Click, XMLContextMenuPrint.Click, TextPrintToolStripMenuItem.Click, XMLViewPrintToolStripMenuItem.Click, mnuFilePreviewReport.Click, PrintPreviewToolStripButton.Click, QueryPreviewContextMenuItem.Click, XMLContextMenuPrintPreview.Click, TextPreviewToolStripMenuItem.Click, XMLViewPreviewToolStripMenuItem.Click
+        If m_TextPrinting Is Nothing Then m_TextPrinting = New MIROVAN.EnhControls.TextReport()
+        m_TextPrinting.Text = EditTarget(sender).Text
+        Dim command As String = DirectCast(sender, ToolStripItem).Text
+        If sender Is mnuFilePageSetup Then
+            m_TextPrinting.PageSetup()
+        ElseIf command.EndsWith("Preview") OrElse command = "Preview Report" Then
+            m_TextPrinting.PrintPreview()
+        Else
+            m_TextPrinting.Print()
+        End If
+    End Sub
+
+    Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click
+        If sender Is mnuHelpAbout Then MIROVAN.DataAssetDesigner.ISetup.ShowAbout() Else MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
+    End Sub
+
+    ''' <summary>
+    ''' Data > Send > Query and Results: the query's text, or the last result's JSON, in a new
+    ''' e-mail message (018's Email.Send).
+    ''' </summary>
+    Private Sub mnuDataSend_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataSendQuery.Click, mnuDataSendResults.Click
+        Dim query As Boolean = sender Is mnuDataSendQuery
+        MIROVAN.UtilityLibrary.Email.Send(Subject:=If(query, "JSON query", "JSON query results"), MessageBody:=If(query, CommandText, JSonDataResults.Text))
+        lblStatus.Text = "E-mail message made: " & If(query, "JSON query", "JSON query results")
+    End Sub
+
+    ''' <summary>
+    ''' View > Data Tree and Tables show their page; Tools > XML Editor opens the XML explorer.
+    ''' </summary>
+    Private Sub mnuView_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _mnuView_1.Click, _mnuView_15.Click
+        tabDataView.SelectedTab = If(sender Is _mnuView_1, tabXML, tabTables)
+    End Sub
+
+    Private Sub ToolsItemXMLEditor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemXMLEditor.Click
+        Dim explorer As New XMLExplorerForm
+        explorer.Show(Me)
     End Sub
 
     ''' <summary>
@@ -240,7 +375,7 @@ Partial Public Class JSonQueryDesignerForm
         Me.Close()
     End Sub
 
-    Private Sub SaveToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveToolStripButton.Click, mnuFileSave.Click
+    Private Sub SaveToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveToolStripButton.Click, mnuFileSave.Click, mnuFileSaveAs.Click, mnuFileExportJSon.Click, QuerySaveContextMenuItem.Click, XMLContextMenuSave.Click
         ExportJSon()
     End Sub
 
@@ -346,10 +481,15 @@ Partial Public Class JSonQueryDesignerForm
     Private Sub PrintPreviewDiagram()
     End Sub
 
+    ''' <summary>
+    ''' The data tree through 015's ControlPrinting.
+    ''' </summary>
     Private Sub PrintTreeView()
+        Call New MIROVAN.EnhControls.ControlPrinting().Print(JSonDataTree)
     End Sub
 
     Private Sub PrintPreviewTreeView()
+        Call New MIROVAN.EnhControls.ControlPrinting().PrintPreview(JSonDataTree)
     End Sub
 
     Private Sub OpenDataTreeView()
@@ -414,7 +554,8 @@ Partial Public Class JSonQueryDesignerForm
     Private Sub ShowDataJSonToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub GUIDToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub GUIDToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GUIDToolStripMenuItem.Click
+        CommandText &= Guid.NewGuid().ToString()
     End Sub
 
     Private Sub TitleBar1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)

@@ -183,7 +183,7 @@ Partial Public Class XQueryDesignerForm
     ''' <summary>
     ''' Opens an XML file as the source data.
     ''' </summary>
-    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click
+    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click, OpenXMLTreeViewContextMenu.Click
         Using dlg As New OpenFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             DataXML = System.IO.File.ReadAllText(dlg.FileName)
@@ -201,7 +201,7 @@ Partial Public Class XQueryDesignerForm
     ''' <summary>
     ''' Opens a query file into the command editor.
     ''' </summary>
-    Private Sub mnuFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click
+    Private Sub mnuFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click, OpenXQueryToolStripMenuItem.Click
         Using dlg As New OpenFileDialog With {.Filter = "XQuery files (*.xq;*.xquery)|*.xq;*.xquery|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             txtCommandText.Text = System.IO.File.ReadAllText(dlg.FileName)
@@ -209,7 +209,7 @@ Partial Public Class XQueryDesignerForm
         End Using
     End Sub
 
-    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click, mnuFileSaveAs.Click
+    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click, mnuFileSaveAs.Click, QuerySaveContextMenuItem.Click
         If String.IsNullOrEmpty(_FileName) OrElse sender Is mnuFileSaveAs Then
             Using dlg As New SaveFileDialog With {.Filter = "XQuery files (*.xq)|*.xq|All files (*.*)|*.*"}
                 If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
@@ -222,7 +222,7 @@ Partial Public Class XQueryDesignerForm
     ''' <summary>
     ''' Saves the result of the last run as XML.
     ''' </summary>
-    Private Sub mnuFileExportXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExportXML.Click, mnuFileExportResults.Click
+    Private Sub mnuFileExportXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExportXML.Click, mnuFileExportResults.Click, XMLContextMenuSave.Click
         Using dlg As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             System.IO.File.WriteAllText(dlg.FileName, ResultXML)
@@ -292,12 +292,145 @@ Partial Public Class XQueryDesignerForm
         End Try
     End Sub
 
-    Private Sub InsertXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertXPathXMLTreeViewContextMenu.Click, InsertXPathToolStripMenuItem.Click
+    Private Sub InsertXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertXPathXMLTreeViewContextMenu.Click, InsertXPathToolStripMenuItem.Click, XPathInsertContextMenuItem.Click, InsertXPathToolStripButton.Click
         txtCommandText.Text &= txtXPath.Text
     End Sub
 
     Private Sub btnCopyXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyXPath.Click, CopyXPathXMLTreeViewContextMenu.Click
         If txtXPath.Text <> "" Then Clipboard.SetText(txtXPath.Text)
+    End Sub
+
+    ''' <summary>
+    ''' File > New starts an empty query with no file; File > Close also closes the data source.
+    ''' </summary>
+    Private Sub mnuFileNew_Click(ByVal sender As Object, ByVal e As EventArgs) Handles newToolStripMenuItem.Click, NewToolStripButton.Click, mnuFileClose.Click
+        txtCommandText.Text = ""
+        _FileName = Nothing
+        If sender Is mnuFileClose Then mnuFileCloseDataSource_Click(sender, e)
+    End Sub
+
+    Private Sub ClearResult_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearResultToolStripMenuItem.Click, ClearToolStripButton.Click
+        ResultXML = Nothing
+        XmlDataResults.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' The text box an Edit command acts on: within the editor its context menu was opened on, or
+    ''' the focused one; the query editor's when no text box has the focus.
+    ''' </summary>
+    Private Function EditTarget(ByVal sender As Object) As TextBoxBase
+        Dim menu As ContextMenuStrip = TryCast(DirectCast(sender, ToolStripItem).Owner, ContextMenuStrip)
+        Dim target As Control = If(menu IsNot Nothing AndAlso menu.SourceControl IsNot Nothing, menu.SourceControl, Me.ActiveControl)
+        Do While target IsNot Nothing AndAlso Not TypeOf target Is TextBoxBase
+            Dim container As ContainerControl = TryCast(target, ContainerControl)
+            target = If(container IsNot Nothing AndAlso container.ActiveControl IsNot Nothing, container.ActiveControl, target.Controls.OfType(Of Control)().FirstOrDefault())
+        Loop
+        Return If(DirectCast(target, TextBoxBase), txtCommandText.Controls(0).Controls.OfType(Of TextBoxBase)().First())
+    End Function
+
+    ''' <summary>
+    ''' Undo, Redo, Cut, Copy, Paste, Delete and Select All of the Edit menu, the tool bar and the
+    ''' context menus, on that text box.
+    ''' </summary>
+    Private Sub EditText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditUndo.Click, UndoToolStripButton.Click, QueryUndoContextMenuItem.Click, mnuEditRedo.Click, RedoToolStripButton.Click, QueryRedoContextMenuItem.Click, mnuEditCut.Click, CutToolStripButton.Click, QueryCutContextMenuItem.Click, mnuEditCopy.Click, CopyToolStripButton.Click, QueryCopyContextMenuItem.Click, XMLContextMenuCopy.Click, XMLViewCopyToolStripMenuItem.Click, TextCopyToolStripMenuItem.Click, mnuEditPaste.Click, PasteToolStripButton.Click, QueryPasteContextMenuItem.Click, mnuEditDelete.Click, DeleteToolStripButton.Click, QueryDeleteContextMenuItem.Click, mnuEditSelectAll.Click, QuerySelectContextMenuItem.Click, XMLContextMenuSelectAll.Click, XMLViewSelectAllToolStripMenuItem.Click, TextSelectToolStripMenuItem.Click
+        Dim box As TextBoxBase = EditTarget(sender)
+        Dim command As String = DirectCast(sender, ToolStripItem).Text
+        If command = "Undo" Then box.Undo()
+        If command = "Redo" AndAlso TypeOf box Is RichTextBox Then DirectCast(box, RichTextBox).Redo()
+        If command = "Cut" Then box.Cut()
+        If command.EndsWith("Copy") Then box.Copy()
+        If command = "Paste" Then box.Paste()
+        If command = "Delete" AndAlso Not box.ReadOnly Then box.SelectedText = ""
+        If command.EndsWith("Select All") OrElse command = "Select" Then box.SelectAll()
+    End Sub
+
+    ''' <summary>
+    ''' Find and Replace: 004's find window on the editor that Edit commands act on.
+    ''' </summary>
+    Private Sub Find_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditFind.Click, FindToolStripButton.Click, QueryFindContextMenuItem.Click, FindToolStripMenuItem.Click, XMLViewFindToolStripMenuItem.Click, mnuEditReplace.Click, QueryReplaceContextMenuItem.Click
+        Dim finder As New frmFindText(sender Is mnuEditReplace OrElse sender Is QueryReplaceContextMenuItem)
+        finder.TextEditor = DirectCast(EditTarget(sender).Parent, ICSharpCode.TextEditor.TextEditorControl)
+        finder.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Insert > Symbol, Date and GUID add 003's character map's characters, 003's date picker's
+    ''' date or a new GUID to the end of the query.
+    ''' </summary>
+    Private Sub InsertSymbol_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SymbolToolStripMenuItem.Click
+        Using map As New CharacterMapForm()
+            If map.ShowDialog(Me) = DialogResult.OK Then txtCommandText.Text &= map.SelectedChars
+        End Using
+    End Sub
+
+    Private Sub InsertDate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DateToolStripMenuItem.Click
+        Using picker As New InsertDateForm()
+            If picker.ShowDialog(Me) = DialogResult.OK Then txtCommandText.Text &= picker.SelectedDate
+        End Using
+    End Sub
+
+    Private Sub InsertGUID_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GUIDToolStripMenuItem.Click
+        txtCommandText.Text &= Guid.NewGuid().ToString()
+    End Sub
+
+    ''' <summary>
+    ''' The data tree's Expand, Collapse, Expand All and Collapse All, Refresh (also the tool bar's:
+    ''' the tree again from the data) and its printing through 015's ControlPrinting.
+    ''' </summary>
+    Private Sub XmlDataTreeMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, RefreshToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click
+        If sender Is ExpandAllXMLTreeViewContextMenu Then XmlDataTree.ExpandAll()
+        If sender Is CollapseAllXMLTreeViewContextMenu Then XmlDataTree.CollapseAll()
+        If sender Is RefreshXMLTreeViewContextMenu OrElse sender Is RefreshToolStripButton Then LoadDataTree()
+        If sender Is PrintXMLTreeViewContextMenu Then Call New MIROVAN.EnhControls.ControlPrinting().Print(XmlDataTree)
+        If sender Is PrintPreviewXMLTreeViewContextMenu Then Call New MIROVAN.EnhControls.ControlPrinting().PrintPreview(XmlDataTree)
+        If XmlDataTree.SelectedNode Is Nothing Then Return
+        If sender Is ExpandXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Expand()
+        If sender Is CollapseXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Collapse()
+    End Sub
+
+    ''' <summary>
+    ''' Page Setup, Print and Print Preview of the text that Edit commands act on, through 015's
+    ''' TextReport printing.
+    ''' </summary>
+    Private m_TextPrinting As MIROVAN.EnhControls.TextReport
+
+    Private Sub PrintText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, PrintToolStripButton.Click, QueryPrintContextMenuItem.Click, XMLContextMenuPrint.Click, TextPrintToolStripMenuItem.Click, XMLViewPrintToolStripMenuItem.Click, mnuFilePreviewReport.Click, PrintPreviewToolStripButton.Click, QueryPreviewContextMenuItem.Click, XMLContextMenuPrintPreview.Click, TextPreviewToolStripMenuItem.Click, XMLViewPreviewToolStripMenuItem.Click
+        If m_TextPrinting Is Nothing Then m_TextPrinting = New MIROVAN.EnhControls.TextReport()
+        m_TextPrinting.Text = EditTarget(sender).Text
+        Dim command As String = DirectCast(sender, ToolStripItem).Text
+        If sender Is mnuFilePageSetup Then
+            m_TextPrinting.PageSetup()
+        ElseIf command.EndsWith("Preview") OrElse command = "Preview Report" Then
+            m_TextPrinting.PrintPreview()
+        Else
+            m_TextPrinting.Print()
+        End If
+    End Sub
+
+    Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click
+        If sender Is mnuHelpAbout Then MIROVAN.DataAssetDesigner.ISetup.ShowAbout() Else MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
+    End Sub
+
+    ''' <summary>
+    ''' Data > Send > Query and Results: the query's text, or the last result's XML, in a new e-mail
+    ''' message (018's Email.Send).
+    ''' </summary>
+    Private Sub mnuDataSend_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataSendQuery.Click, mnuDataSendResults.Click
+        Dim query As Boolean = sender Is mnuDataSendQuery
+        MIROVAN.UtilityLibrary.Email.Send(Subject:=If(query, "XQuery", "XQuery results"), MessageBody:=If(query, txtCommandText.Text, ResultXML))
+        lblStatus.Text = "E-mail message made: " & If(query, "XQuery", "XQuery results")
+    End Sub
+
+    ''' <summary>
+    ''' View > Data Tree and Tables show their page; Tools > XML Editor opens the XML explorer.
+    ''' </summary>
+    Private Sub mnuView_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _mnuView_1.Click, _mnuView_15.Click
+        tabDataView.SelectedTab = If(sender Is _mnuView_1, tabXML, tabTables)
+    End Sub
+
+    Private Sub ToolsItemXMLEditor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemXMLEditor.Click
+        Dim explorer As New XMLExplorerForm
+        explorer.Show(Me)
     End Sub
 
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
