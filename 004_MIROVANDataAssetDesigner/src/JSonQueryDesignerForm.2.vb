@@ -203,16 +203,30 @@ Partial Public Class JSonQueryDesignerForm
     Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click, OpenToolStripButton.Click, mnuFileOpen.Click, OpenJSonTreeViewContextMenu.Click
         Using dlg As New OpenFileDialog With {.Filter = "JSON files (*.json)|*.json|XML files (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-            If dlg.FileName.EndsWith(".xml", StringComparison.OrdinalIgnoreCase) Then
-                DataXML = System.IO.File.ReadAllText(dlg.FileName)
-                DataJSon = Nothing
-            Else
-                DataJSon = System.IO.File.ReadAllText(dlg.FileName)
-                DataXML = Nothing
-            End If
-            LoadTreeView()
-            ToolStripStatusConnected.Text = dlg.FileName
+            OpenMRUFile(dlg.FileName)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' File > Recent lists the recent data files, kept in the registry; a file no longer there
+    ''' leaves the list, named in the status.
+    ''' </summary>
+    Private Sub mnuFile_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFile.DropDownOpening
+        mnuFileRecent.DropDownItems.Clear()
+        If MRUFileManager Is Nothing Then Return
+        For Each item As MRUFileItem In MRUFileManager.Items
+            mnuFileRecent.DropDownItems.Add(New ToolStripMenuItem(item.FileName) With {.Tag = item.FileName})
+        Next
+    End Sub
+
+    Private Sub mnuFileRecent_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles mnuFileRecent.DropDownItemClicked
+        Dim fileName As String = CStr(e.ClickedItem.Tag)
+        If System.IO.File.Exists(fileName) Then
+            OpenMRUFile(fileName)
+        Else
+            MRUFileManager.Remove(fileName)
+            lblStatus.Text = "The file is not found: " & fileName
+        End If
     End Sub
 
     Private Sub mnuFileCloseDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseDataSource.Click, btnCloseDataSource.Click
@@ -531,6 +545,9 @@ Partial Public Class JSonQueryDesignerForm
 
     Private Sub JSonQueryDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         LoadTreeView()
+        MRUFileManager = New MIROVAN.UtilityLibrary.MRUFileManager()
+        MRUFileManager.Initialize("Software\MIROVAN\DataAssetDesigner\JSonQueryDesigner\MRU")
+        MRUFileManager.LoadFromRegistry()
     End Sub
 
     Private Sub JSonQueryDesignerForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
@@ -730,10 +747,21 @@ Partial Public Class JSonQueryDesignerForm
 
 
     ''' <summary>
-    ''' Takes a file picked from the recent files list as the form's file, which FileName then reports.
+    ''' Opens a data file (JSON, or XML by its extension; from File > Open or File > Recent) as the
+    ''' form's file, which FileName then reports; it joins the recent files.
     ''' </summary>
     Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        If fileName.EndsWith(".xml", StringComparison.OrdinalIgnoreCase) Then
+            DataXML = System.IO.File.ReadAllText(fileName)
+            DataJSon = Nothing
+        Else
+            DataJSon = System.IO.File.ReadAllText(fileName)
+            DataXML = Nothing
+        End If
+        LoadTreeView()
+        ToolStripStatusConnected.Text = fileName
         m_FileName = fileName
+        If MRUFileManager IsNot Nothing Then MRUFileManager.Add(fileName)
     End Sub
 
 End Class

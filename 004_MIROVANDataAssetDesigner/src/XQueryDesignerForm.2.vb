@@ -133,17 +133,45 @@ Partial Public Class XQueryDesignerForm
     Public Property DataProcessing As DataProcessing
 
     ''' <summary>
-    ''' Takes a file picked from the recent files list as the form's file.
+    ''' Opens a query file (from File > Open or File > Recent) into the command editor as the
+    ''' form's file; it joins the recent files.
     ''' </summary>
     Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        txtCommandText.Text = System.IO.File.ReadAllText(fileName)
         _FileName = fileName
+        If _mruManager IsNot Nothing Then _mruManager.Add(fileName)
     End Sub
 
     ''' <summary>
-    ''' Shows the source XML in the data tree when the window opens.
+    ''' File > Recent lists the recent query files, kept in the registry; a file no longer there
+    ''' leaves the list, named in the status.
+    ''' </summary>
+    Private Sub mnuFile_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFile.DropDownOpening
+        mnuFileRecent.DropDownItems.Clear()
+        If _mruManager Is Nothing Then Return
+        For Each item As MRUFileItem In _mruManager.Items
+            mnuFileRecent.DropDownItems.Add(New ToolStripMenuItem(item.FileName) With {.Tag = item.FileName})
+        Next
+    End Sub
+
+    Private Sub mnuFileRecent_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles mnuFileRecent.DropDownItemClicked
+        Dim fileName As String = CStr(e.ClickedItem.Tag)
+        If System.IO.File.Exists(fileName) Then
+            OpenMRUFile(fileName)
+        Else
+            _mruManager.Remove(fileName)
+            lblStatus.Text = "The file is not found: " & fileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the source XML in the data tree when the window opens, and reads the recent files.
     ''' </summary>
     Private Sub XQueryDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         LoadDataTree()
+        _mruManager = New MRUFileManager()
+        _mruManager.Initialize("Software\MIROVAN\DataAssetDesigner\XQueryDesigner\MRU")
+        _mruManager.LoadFromRegistry()
     End Sub
 
     Private Sub LoadDataTree()
@@ -204,8 +232,7 @@ Partial Public Class XQueryDesignerForm
     Private Sub mnuFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click, OpenXQueryToolStripMenuItem.Click
         Using dlg As New OpenFileDialog With {.Filter = "XQuery files (*.xq;*.xquery)|*.xq;*.xquery|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-            txtCommandText.Text = System.IO.File.ReadAllText(dlg.FileName)
-            _FileName = dlg.FileName
+            OpenMRUFile(dlg.FileName)
         End Using
     End Sub
 
@@ -217,6 +244,7 @@ Partial Public Class XQueryDesignerForm
             End Using
         End If
         System.IO.File.WriteAllText(_FileName, txtCommandText.Text)
+        If _mruManager IsNot Nothing Then _mruManager.Add(_FileName)
     End Sub
 
     ''' <summary>

@@ -72,6 +72,37 @@ Public Class Issue59XQueryJSonDesignerTests
     End Sub
 
     ''' <summary>
+    ''' File > Recent of a window opened later lists the file opened in an earlier one and opens
+    ''' it again; a file gone while the list shows is named in the status and leaves the list.
+    ''' </summary>
+    <Fact>
+    Public Sub QueryDesigners_FileRecentOpensAFileOfAnEarlierWindow()
+        Dim query As String = Path.Combine(m_Folder, "items.xq")
+        File.WriteAllText(query, "//order/item")
+        Dim first As New XQueryDesignerForm
+        first.Show()
+        AnswerFileDialog(query)
+        Click(first, "mnuFileOpen")
+        first.Close()
+        Dim designer As New XQueryDesignerForm
+        designer.Show()
+        Dim fileMenu As ToolStripMenuItem = Member(Of ToolStripMenuItem)(designer, "mnuFile")
+        Dim recent As ToolStripMenuItem = Member(Of ToolStripMenuItem)(designer, "mnuFileRecent")
+        fileMenu.ShowDropDown()
+        recent.DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) CStr(i.Tag) = query).PerformClick()
+        Assert.Equal("//order/item", designer.txtCommandText.Text)
+        fileMenu.HideDropDown()
+        fileMenu.ShowDropDown()
+        File.Delete(query)
+        recent.DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) CStr(i.Tag) = query).PerformClick()
+        Assert.Equal("The file is not found: " & query, designer.lblStatus.Text)
+        fileMenu.HideDropDown()
+        fileMenu.ShowDropDown()
+        Assert.DoesNotContain(query, recent.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) CStr(i.Tag)))
+        fileMenu.HideDropDown()
+    End Sub
+
+    ''' <summary>
     ''' The Edit commands act on the focused text box, the query's when none has the focus; Find
     ''' opens 004's find window on that editor.
     ''' </summary>
