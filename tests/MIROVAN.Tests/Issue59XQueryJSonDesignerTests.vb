@@ -167,7 +167,7 @@ Public Class Issue59XQueryJSonDesignerTests
     End Sub
 
     <Fact>
-    Public Sub XQueryDesigner_DataTreeMenuExpandsCollapsesAndRefreshes()
+    Public Sub XQueryDesigner_DataTreeMenuExpandsCollapsesFindsAndRefreshes()
         Dim designer As New XQueryDesignerForm With {.DataXML = OrdersXml}
         designer.Show()
         Dim root As TreeNode = designer.XmlDataTree.Nodes(0)
@@ -175,6 +175,15 @@ Public Class Issue59XQueryJSonDesignerTests
         Assert.False(root.IsExpanded)
         Click(designer, "ExpandAllXMLTreeViewContextMenu")
         Assert.True(root.Nodes(1).IsExpanded)
+        Click(designer, "FindXMLTreeViewContextMenu")
+        Dim search As frmSearchText = Application.OpenForms.OfType(Of frmSearchText)().Single()
+        search.FindText = "qty"
+        search.Search()
+        search.Search()
+        Assert.Same(root.Nodes(1).Nodes(1), designer.XmlDataTree.SelectedNode)
+        search.FindText = "nowhere"
+        search.Search()
+        Assert.Same(root.Nodes(1).Nodes(1), designer.XmlDataTree.SelectedNode)
         designer.DataXML = "<orders/>"
         Click(designer, "RefreshToolStripButton")
         Assert.Equal(0, designer.XmlDataTree.Nodes(0).Nodes.Count)
