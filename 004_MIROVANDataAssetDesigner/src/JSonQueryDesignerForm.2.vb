@@ -280,11 +280,12 @@ Partial Public Class JSonQueryDesignerForm
     End Sub
 
     ''' <summary>
-    ''' Find and Replace: 004's find window on the editor that Edit commands act on.
+    ''' Find and Replace: 004's find window on the editor that Edit commands act on (the query's
+    ''' for a plain text box).
     ''' </summary>
     Private Sub Find_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditFind.Click, FindToolStripButton.Click, QueryFindContextMenuItem.Click, FindToolStripMenuItem.Click, XMLViewFindToolStripMenuItem.Click, mnuEditReplace.Click, QueryReplaceContextMenuItem.Click
         Dim finder As New frmFindText(sender Is mnuEditReplace OrElse sender Is QueryReplaceContextMenuItem)
-        finder.TextEditor = DirectCast(EditTarget(sender).Parent, ICSharpCode.TextEditor.TextEditorControl)
+        finder.TextEditor = If(TryCast(EditTarget(sender).Parent, ICSharpCode.TextEditor.TextEditorControl), DirectCast(txtCommandText.Controls(0), ICSharpCode.TextEditor.TextEditorControl))
         finder.Show(Me)
     End Sub
 

@@ -123,9 +123,13 @@ Public Class Issue59XQueryJSonDesignerTests
             Click(designer, "mnuEditPaste")
             Assert.Equal("//order/item//order/item", box.Text.TrimEnd())
             Click(designer, "mnuEditFind")
-            Dim finder As frmFindText = Application.OpenForms.OfType(Of frmFindText)().Single()
+            Dim finder As frmFindText = Application.OpenForms.OfType(Of frmFindText)().Last()
             Assert.Same(box.Parent, finder.TextEditor)
             finder.Close()
+            ' From the XPath box (a plain text box) Find goes to the query.
+            designer.ActiveControl = Member(Of TextBox)(designer, "txtXPath")
+            Click(designer, "FindToolStripButton")
+            Assert.Same(box.Parent, Application.OpenForms.OfType(Of frmFindText)().Last().TextEditor)
         Next
     End Sub
 
