@@ -255,12 +255,14 @@ Partial Public Class JSonQueryDesignerForm
     ''' </summary>
     Private Function EditTarget(ByVal sender As Object) As TextBoxBase
         Dim menu As ContextMenuStrip = TryCast(DirectCast(sender, ToolStripItem).Owner, ContextMenuStrip)
-        Dim target As Control = If(menu IsNot Nothing AndAlso menu.SourceControl IsNot Nothing, menu.SourceControl, Me.ActiveControl)
-        Do While target IsNot Nothing AndAlso Not TypeOf target Is TextBoxBase
-            Dim container As ContainerControl = TryCast(target, ContainerControl)
-            target = If(container IsNot Nothing AndAlso container.ActiveControl IsNot Nothing, container.ActiveControl, target.Controls.OfType(Of Control)().FirstOrDefault())
-        Loop
-        Return If(DirectCast(target, TextBoxBase), txtCommandText.Controls(0).Controls.OfType(Of TextBoxBase)().First())
+        Dim source As Control = If(menu IsNot Nothing AndAlso menu.SourceControl IsNot Nothing, menu.SourceControl, Me)
+        Dim controls As New List(Of Control) From {source}
+        For index As Integer = 0 To Integer.MaxValue
+            If index >= controls.Count Then Exit For
+            controls.AddRange(controls(index).Controls.OfType(Of Control)())
+        Next
+        Dim box As TextBoxBase = controls.OfType(Of TextBoxBase)().FirstOrDefault(Function(b) b.Focused OrElse source IsNot Me)
+        Return If(box, txtCommandText.Controls(0).Controls.OfType(Of TextBoxBase)().First())
     End Function
 
     ''' <summary>
