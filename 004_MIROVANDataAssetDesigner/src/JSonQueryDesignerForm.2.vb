@@ -182,7 +182,7 @@ Partial Public Class JSonQueryDesignerForm
     ''' <summary>
     ''' Runs the query over the XML form of the data and shows the result as JSON.
     ''' </summary>
-    Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click
+    Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click, QueryExecuteContextMenuItem.Click
         ClearResults()
         If ValidateQuery() Then
             Try
@@ -200,19 +200,203 @@ Partial Public Class JSonQueryDesignerForm
         txtMessageLog.Text &= StatusMessage & vbCrLf
     End Sub
 
-    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click, OpenToolStripButton.Click
+    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click, OpenToolStripButton.Click, mnuFileOpen.Click, OpenJSonTreeViewContextMenu.Click
         Using dlg As New OpenFileDialog With {.Filter = "JSON files (*.json)|*.json|XML files (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-            If dlg.FileName.EndsWith(".xml", StringComparison.OrdinalIgnoreCase) Then
-                DataXML = System.IO.File.ReadAllText(dlg.FileName)
-                DataJSon = Nothing
-            Else
-                DataJSon = System.IO.File.ReadAllText(dlg.FileName)
-                DataXML = Nothing
-            End If
-            LoadTreeView()
-            ToolStripStatusConnected.Text = dlg.FileName
+            OpenMRUFile(dlg.FileName)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' File > Recent lists the recent data files, kept in the registry; a file no longer there
+    ''' leaves the list, named in the status.
+    ''' </summary>
+    Private Sub mnuFile_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFile.DropDownOpening
+        mnuFileRecent.DropDownItems.Clear()
+        If MRUFileManager Is Nothing Then Return
+        For Each item As MRUFileItem In MRUFileManager.Items
+            mnuFileRecent.DropDownItems.Add(New ToolStripMenuItem(item.FileName) With {.Tag = item.FileName})
+        Next
+    End Sub
+
+    Private Sub mnuFileRecent_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles mnuFileRecent.DropDownItemClicked
+        Dim fileName As String = CStr(e.ClickedItem.Tag)
+        If System.IO.File.Exists(fileName) Then
+            OpenMRUFile(fileName)
+        Else
+            MRUFileManager.Remove(fileName)
+            lblStatus.Text = "The file is not found: " & fileName
+        End If
+    End Sub
+
+    Private Sub mnuFileCloseDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseDataSource.Click, btnCloseDataSource.Click
+        DataXML = Nothing
+        DataJSon = Nothing
+        LoadTreeView()
+        ToolStripStatusConnected.Text = "Not connected"
+    End Sub
+
+    ''' <summary>
+    ''' File > New starts an empty query with no file; File > Close also closes the data source.
+    ''' </summary>
+    Private Sub mnuFileNew_Click(ByVal sender As Object, ByVal e As EventArgs) Handles newToolStripMenuItem.Click, NewToolStripButton.Click, mnuFileClose.Click
+        CommandText = ""
+        m_FileName = Nothing
+        If sender Is mnuFileClose Then mnuFileCloseDataSource_Click(sender, e)
+    End Sub
+
+    Private Sub ClearResult_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearResultToolStripMenuItem.Click, ClearToolStripButton.Click
+        ClearResults()
+    End Sub
+
+    ''' <summary>
+    ''' The text box an Edit command acts on: within the editor its context menu was opened on, or
+    ''' the focused one; the query editor's when no text box has the focus.
+    ''' </summary>
+    Private Function EditTarget(ByVal sender As Object) As TextBoxBase
+        Dim menu As ContextMenuStrip = TryCast(DirectCast(sender, ToolStripItem).Owner, ContextMenuStrip)
+        Dim source As Control = If(menu IsNot Nothing AndAlso menu.SourceControl IsNot Nothing, menu.SourceControl, Me)
+        Dim controls As New List(Of Control) From {source}
+        For index As Integer = 0 To Integer.MaxValue
+            If index >= controls.Count Then Exit For
+            controls.AddRange(controls(index).Controls.OfType(Of Control)())
+        Next
+        Dim box As TextBoxBase = controls.OfType(Of TextBoxBase)().FirstOrDefault(Function(b) b.Focused OrElse source IsNot Me)
+        Return If(box, txtCommandText.Controls(0).Controls.OfType(Of TextBoxBase)().First())
+    End Function
+
+    ''' <summary>
+    ''' Undo, Redo, Cut, Copy, Paste, Delete and Select All of the Edit menu, the tool bar and the
+    ''' context menus, on that text box.
+    ''' </summary>
+    Private Sub EditText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditUndo.Click, UndoToolStripButton.Click, QueryUndoContextMenuItem.Click, mnuEditRedo.Click, RedoToolStripButton.Click, QueryRedoContextMenuItem.Click, mnuEditCut.Click, CutToolStripButton.Click, QueryCutContextMenuItem.Click, mnuEditCopy.Click, CopyToolStripButton.Click, QueryCopyContextMenuItem.Click, XMLContextMenuCopy.Click, XMLViewCopyToolStripMenuItem.Click, TextCopyToolStripMenuItem.Click, mnuEditPaste.Click, PasteToolStripButton.Click, QueryPasteContextMenuItem.Click, mnuEditDelete.Click, DeleteToolStripButton.Click, QueryDeleteContextMenuItem.Click, mnuEditSelectAll.Click, QuerySelectContextMenuItem.Click, XMLContextMenuSelectAll.Click, XMLViewSelectAllToolStripMenuItem.Click, TextSelectToolStripMenuItem.Click
+        Dim box As TextBoxBase = EditTarget(sender)
+        Dim command As String = DirectCast(sender, ToolStripItem).Text
+        If command = "Undo" Then box.Undo()
+        If command = "Redo" AndAlso TypeOf box Is RichTextBox Then DirectCast(box, RichTextBox).Redo()
+        If command = "Cut" Then box.Cut()
+        If command.EndsWith("Copy") Then box.Copy()
+        If command = "Paste" Then box.Paste()
+        If command = "Delete" AndAlso Not box.ReadOnly Then box.SelectedText = ""
+        If command.EndsWith("Select All") OrElse command = "Select" Then box.SelectAll()
+    End Sub
+
+    ''' <summary>
+    ''' Find and Replace: 004's find window on the editor that Edit commands act on (the query's
+    ''' for a plain text box).
+    ''' </summary>
+    Private Sub Find_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditFind.Click, FindToolStripButton.Click, QueryFindContextMenuItem.Click, FindToolStripMenuItem.Click, XMLViewFindToolStripMenuItem.Click, mnuEditReplace.Click, QueryReplaceContextMenuItem.Click
+        Dim finder As New frmFindText(sender Is mnuEditReplace OrElse sender Is QueryReplaceContextMenuItem)
+        finder.TextEditor = If(TryCast(EditTarget(sender).Parent, ICSharpCode.TextEditor.TextEditorControl), DirectCast(txtCommandText.Controls(0), ICSharpCode.TextEditor.TextEditorControl))
+        finder.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Insert > Symbol and Date add 003's character map's characters or 003's date picker's date
+    ''' to the end of the query.
+    ''' </summary>
+    Private Sub InsertSymbol_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SymbolToolStripMenuItem.Click
+        Using map As New MIROVAN.ContentEditor.CharacterMapForm()
+            If map.ShowDialog(Me) = DialogResult.OK Then CommandText &= map.SelectedChars
+        End Using
+    End Sub
+
+    Private Sub InsertDate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DateToolStripMenuItem.Click
+        Using picker As New MIROVAN.ContentEditor.InsertDateForm()
+            If picker.ShowDialog(Me) = DialogResult.OK Then CommandText &= picker.SelectedDate
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The data tree's Expand, Collapse, Expand All and Collapse All, Refresh (also the tool bar's:
+    ''' the tree again from the data) and its printing.
+    ''' </summary>
+    Private Sub JSonDataTreeMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, RefreshToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click
+        If sender Is ExpandAllXMLTreeViewContextMenu Then JSonDataTree.ExpandAll()
+        If sender Is CollapseAllXMLTreeViewContextMenu Then JSonDataTree.CollapseAll()
+        If sender Is RefreshXMLTreeViewContextMenu OrElse sender Is RefreshToolStripButton Then LoadTreeView()
+        If sender Is PrintXMLTreeViewContextMenu Then PrintTreeView()
+        If sender Is PrintPreviewXMLTreeViewContextMenu Then PrintPreviewTreeView()
+        If JSonDataTree.SelectedNode Is Nothing Then Return
+        If sender Is ExpandXMLTreeViewContextMenu Then JSonDataTree.SelectedNode.Expand()
+        If sender Is CollapseXMLTreeViewContextMenu Then JSonDataTree.SelectedNode.Collapse()
+    End Sub
+
+    ''' <summary>
+    ''' The data tree's Find: 004's find window; each Find Next selects the next node, after the
+    ''' one found last, whose text holds the words looked for.
+    ''' </summary>
+    Private Sub FindXMLTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FindXMLTreeViewContextMenu.Click
+        Dim search As New frmSearchText("", "Find")
+        search.SearchControl = JSonDataTree
+        AddHandler search.SearchNode, AddressOf SearchText_SearchNode
+        search.Show(Me)
+    End Sub
+
+    Private Sub SearchText_SearchNode(ByVal sender As Object, ByVal e As EventArgs)
+        Dim search As frmSearchText = DirectCast(sender, frmSearchText)
+        Dim nodes As New List(Of TreeNode)
+        Dim pending As New Stack(Of TreeNode)(JSonDataTree.Nodes.Cast(Of TreeNode)().Reverse())
+        Do While pending.Count > 0
+            nodes.Add(pending.Pop())
+            For Each child As TreeNode In nodes.Last().Nodes.Cast(Of TreeNode)().Reverse()
+                pending.Push(child)
+            Next
+        Loop
+        Dim comparison As StringComparison = If(search.IgnoreCase, StringComparison.OrdinalIgnoreCase, StringComparison.Ordinal)
+        For offset As Integer = 0 To nodes.Count - 1
+            Dim index As Integer = (search.StartIndex + offset) Mod nodes.Count
+            If If(search.FullMatch, String.Equals(nodes(index).Text, search.FindText, comparison), nodes(index).Text.IndexOf(search.FindText, comparison) >= 0) Then
+                JSonDataTree.SelectedNode = nodes(index)
+                search.StartIndex = index + 1
+                Return
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Page Setup, Print and Print Preview of the text that Edit commands act on, through 015's
+    ''' TextReport printing.
+    ''' </summary>
+    Private m_TextPrinting As MIROVAN.EnhControls.TextReport
+
+    Private Sub PrintText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, PrintToolStripButton.Click, QueryPrintContextMenuItem.Click, XMLContextMenuPrint.Click, TextPrintToolStripMenuItem.Click, XMLViewPrintToolStripMenuItem.Click, mnuFilePreviewReport.Click, PrintPreviewToolStripButton.Click, QueryPreviewContextMenuItem.Click, XMLContextMenuPrintPreview.Click, TextPreviewToolStripMenuItem.Click, XMLViewPreviewToolStripMenuItem.Click
+        If m_TextPrinting Is Nothing Then m_TextPrinting = New MIROVAN.EnhControls.TextReport()
+        m_TextPrinting.Text = EditTarget(sender).Text
+        Dim command As String = DirectCast(sender, ToolStripItem).Text
+        If sender Is mnuFilePageSetup Then
+            m_TextPrinting.PageSetup()
+        ElseIf command.EndsWith("Preview") OrElse command = "Preview Report" Then
+            m_TextPrinting.PrintPreview()
+        Else
+            m_TextPrinting.Print()
+        End If
+    End Sub
+
+    Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click
+        If sender Is mnuHelpAbout Then MIROVAN.DataAssetDesigner.ISetup.ShowAbout() Else MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
+    End Sub
+
+    ''' <summary>
+    ''' Data > Send > Query and Results: the query's text, or the last result's JSON, in a new
+    ''' e-mail message (018's Email.Send).
+    ''' </summary>
+    Private Sub mnuDataSend_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataSendQuery.Click, mnuDataSendResults.Click
+        Dim query As Boolean = sender Is mnuDataSendQuery
+        MIROVAN.UtilityLibrary.Email.Send(Subject:=If(query, "JSON query", "JSON query results"), MessageBody:=If(query, CommandText, JSonDataResults.Text))
+        lblStatus.Text = "E-mail message made: " & If(query, "JSON query", "JSON query results")
+    End Sub
+
+    ''' <summary>
+    ''' View > Data Tree and Tables show their page; Tools > XML Editor opens the XML explorer.
+    ''' </summary>
+    Private Sub mnuView_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _mnuView_1.Click, _mnuView_15.Click
+        tabDataView.SelectedTab = If(sender Is _mnuView_1, tabXML, tabTables)
+    End Sub
+
+    Private Sub ToolsItemXMLEditor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemXMLEditor.Click
+        Dim explorer As New XMLExplorerForm
+        explorer.Show(Me)
     End Sub
 
     ''' <summary>
@@ -240,7 +424,7 @@ Partial Public Class JSonQueryDesignerForm
         Me.Close()
     End Sub
 
-    Private Sub SaveToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveToolStripButton.Click, mnuFileSave.Click
+    Private Sub SaveToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveToolStripButton.Click, mnuFileSave.Click, mnuFileSaveAs.Click, mnuFileExportJSon.Click, QuerySaveContextMenuItem.Click, XMLContextMenuSave.Click
         ExportJSon()
     End Sub
 
@@ -346,10 +530,15 @@ Partial Public Class JSonQueryDesignerForm
     Private Sub PrintPreviewDiagram()
     End Sub
 
+    ''' <summary>
+    ''' The data tree through 015's ControlPrinting.
+    ''' </summary>
     Private Sub PrintTreeView()
+        Call New MIROVAN.EnhControls.ControlPrinting().Print(JSonDataTree)
     End Sub
 
     Private Sub PrintPreviewTreeView()
+        Call New MIROVAN.EnhControls.ControlPrinting().PrintPreview(JSonDataTree)
     End Sub
 
     Private Sub OpenDataTreeView()
@@ -391,6 +580,9 @@ Partial Public Class JSonQueryDesignerForm
 
     Private Sub JSonQueryDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         LoadTreeView()
+        MRUFileManager = New MIROVAN.UtilityLibrary.MRUFileManager()
+        MRUFileManager.Initialize("Software\MIROVAN\DataAssetDesigner\JSonQueryDesigner\MRU")
+        MRUFileManager.LoadFromRegistry()
     End Sub
 
     Private Sub JSonQueryDesignerForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
@@ -414,7 +606,8 @@ Partial Public Class JSonQueryDesignerForm
     Private Sub ShowDataJSonToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub GUIDToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub GUIDToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GUIDToolStripMenuItem.Click
+        CommandText &= Guid.NewGuid().ToString()
     End Sub
 
     Private Sub TitleBar1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -589,10 +782,21 @@ Partial Public Class JSonQueryDesignerForm
 
 
     ''' <summary>
-    ''' Takes a file picked from the recent files list as the form's file, which FileName then reports.
+    ''' Opens a data file (JSON, or XML by its extension; from File > Open or File > Recent) as the
+    ''' form's file, which FileName then reports; it joins the recent files.
     ''' </summary>
     Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        If fileName.EndsWith(".xml", StringComparison.OrdinalIgnoreCase) Then
+            DataXML = System.IO.File.ReadAllText(fileName)
+            DataJSon = Nothing
+        Else
+            DataJSon = System.IO.File.ReadAllText(fileName)
+            DataXML = Nothing
+        End If
+        LoadTreeView()
+        ToolStripStatusConnected.Text = fileName
         m_FileName = fileName
+        If MRUFileManager IsNot Nothing Then MRUFileManager.Add(fileName)
     End Sub
 
 End Class

@@ -133,17 +133,45 @@ Partial Public Class XQueryDesignerForm
     Public Property DataProcessing As DataProcessing
 
     ''' <summary>
-    ''' Takes a file picked from the recent files list as the form's file.
+    ''' Opens a query file (from File > Open or File > Recent) into the command editor as the
+    ''' form's file; it joins the recent files.
     ''' </summary>
     Public Sub OpenMRUFile(ByVal fileName As String) Implements MIROVAN.UtilityLibrary.IMRUClient.OpenMRUFile
+        txtCommandText.Text = System.IO.File.ReadAllText(fileName)
         _FileName = fileName
+        If _mruManager IsNot Nothing Then _mruManager.Add(fileName)
     End Sub
 
     ''' <summary>
-    ''' Shows the source XML in the data tree when the window opens.
+    ''' File > Recent lists the recent query files, kept in the registry; a file no longer there
+    ''' leaves the list, named in the status.
+    ''' </summary>
+    Private Sub mnuFile_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFile.DropDownOpening
+        mnuFileRecent.DropDownItems.Clear()
+        If _mruManager Is Nothing Then Return
+        For Each item As MRUFileItem In _mruManager.Items
+            mnuFileRecent.DropDownItems.Add(New ToolStripMenuItem(item.FileName) With {.Tag = item.FileName})
+        Next
+    End Sub
+
+    Private Sub mnuFileRecent_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles mnuFileRecent.DropDownItemClicked
+        Dim fileName As String = CStr(e.ClickedItem.Tag)
+        If System.IO.File.Exists(fileName) Then
+            OpenMRUFile(fileName)
+        Else
+            _mruManager.Remove(fileName)
+            lblStatus.Text = "The file is not found: " & fileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the source XML in the data tree when the window opens, and reads the recent files.
     ''' </summary>
     Private Sub XQueryDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         LoadDataTree()
+        _mruManager = New MRUFileManager()
+        _mruManager.Initialize("Software\MIROVAN\DataAssetDesigner\XQueryDesigner\MRU")
+        _mruManager.LoadFromRegistry()
     End Sub
 
     Private Sub LoadDataTree()
@@ -183,7 +211,7 @@ Partial Public Class XQueryDesignerForm
     ''' <summary>
     ''' Opens an XML file as the source data.
     ''' </summary>
-    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click
+    Private Sub mnuFileOpenDataSource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenDataSource.Click, btnOpenDataSource.Click, OpenXMLTreeViewContextMenu.Click
         Using dlg As New OpenFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             DataXML = System.IO.File.ReadAllText(dlg.FileName)
@@ -201,15 +229,14 @@ Partial Public Class XQueryDesignerForm
     ''' <summary>
     ''' Opens a query file into the command editor.
     ''' </summary>
-    Private Sub mnuFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click
+    Private Sub mnuFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click, OpenXQueryToolStripMenuItem.Click
         Using dlg As New OpenFileDialog With {.Filter = "XQuery files (*.xq;*.xquery)|*.xq;*.xquery|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-            txtCommandText.Text = System.IO.File.ReadAllText(dlg.FileName)
-            _FileName = dlg.FileName
+            OpenMRUFile(dlg.FileName)
         End Using
     End Sub
 
-    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click, mnuFileSaveAs.Click
+    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click, mnuFileSaveAs.Click, QuerySaveContextMenuItem.Click
         If String.IsNullOrEmpty(_FileName) OrElse sender Is mnuFileSaveAs Then
             Using dlg As New SaveFileDialog With {.Filter = "XQuery files (*.xq)|*.xq|All files (*.*)|*.*"}
                 If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
@@ -217,12 +244,13 @@ Partial Public Class XQueryDesignerForm
             End Using
         End If
         System.IO.File.WriteAllText(_FileName, txtCommandText.Text)
+        If _mruManager IsNot Nothing Then _mruManager.Add(_FileName)
     End Sub
 
     ''' <summary>
     ''' Saves the result of the last run as XML.
     ''' </summary>
-    Private Sub mnuFileExportXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExportXML.Click, mnuFileExportResults.Click
+    Private Sub mnuFileExportXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExportXML.Click, mnuFileExportResults.Click, XMLContextMenuSave.Click
         Using dlg As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             System.IO.File.WriteAllText(dlg.FileName, ResultXML)
@@ -292,12 +320,180 @@ Partial Public Class XQueryDesignerForm
         End Try
     End Sub
 
-    Private Sub InsertXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertXPathXMLTreeViewContextMenu.Click, InsertXPathToolStripMenuItem.Click
+    Private Sub InsertXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InsertXPathXMLTreeViewContextMenu.Click, InsertXPathToolStripMenuItem.Click, XPathInsertContextMenuItem.Click, InsertXPathToolStripButton.Click
         txtCommandText.Text &= txtXPath.Text
     End Sub
 
     Private Sub btnCopyXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyXPath.Click, CopyXPathXMLTreeViewContextMenu.Click
         If txtXPath.Text <> "" Then Clipboard.SetText(txtXPath.Text)
+    End Sub
+
+    ''' <summary>
+    ''' File > New starts an empty query with no file; File > Close also closes the data source.
+    ''' </summary>
+    Private Sub mnuFileNew_Click(ByVal sender As Object, ByVal e As EventArgs) Handles newToolStripMenuItem.Click, NewToolStripButton.Click, mnuFileClose.Click
+        txtCommandText.Text = ""
+        _FileName = Nothing
+        If sender Is mnuFileClose Then mnuFileCloseDataSource_Click(sender, e)
+    End Sub
+
+    Private Sub ClearResult_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearResultToolStripMenuItem.Click, ClearToolStripButton.Click
+        ResultXML = Nothing
+        XmlDataResults.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' The text box an Edit command acts on: within the editor its context menu was opened on, or
+    ''' the focused one; the query editor's when no text box has the focus.
+    ''' </summary>
+    Private Function EditTarget(ByVal sender As Object) As TextBoxBase
+        Dim menu As ContextMenuStrip = TryCast(DirectCast(sender, ToolStripItem).Owner, ContextMenuStrip)
+        Dim source As Control = If(menu IsNot Nothing AndAlso menu.SourceControl IsNot Nothing, menu.SourceControl, Me)
+        Dim controls As New List(Of Control) From {source}
+        For index As Integer = 0 To Integer.MaxValue
+            If index >= controls.Count Then Exit For
+            controls.AddRange(controls(index).Controls.OfType(Of Control)())
+        Next
+        Dim box As TextBoxBase = controls.OfType(Of TextBoxBase)().FirstOrDefault(Function(b) b.Focused OrElse source IsNot Me)
+        Return If(box, txtCommandText.Controls(0).Controls.OfType(Of TextBoxBase)().First())
+    End Function
+
+    ''' <summary>
+    ''' Undo, Redo, Cut, Copy, Paste, Delete and Select All of the Edit menu, the tool bar and the
+    ''' context menus, on that text box.
+    ''' </summary>
+    Private Sub EditText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditUndo.Click, UndoToolStripButton.Click, QueryUndoContextMenuItem.Click, mnuEditRedo.Click, RedoToolStripButton.Click, QueryRedoContextMenuItem.Click, mnuEditCut.Click, CutToolStripButton.Click, QueryCutContextMenuItem.Click, mnuEditCopy.Click, CopyToolStripButton.Click, QueryCopyContextMenuItem.Click, XMLContextMenuCopy.Click, XMLViewCopyToolStripMenuItem.Click, TextCopyToolStripMenuItem.Click, mnuEditPaste.Click, PasteToolStripButton.Click, QueryPasteContextMenuItem.Click, mnuEditDelete.Click, DeleteToolStripButton.Click, QueryDeleteContextMenuItem.Click, mnuEditSelectAll.Click, QuerySelectContextMenuItem.Click, XMLContextMenuSelectAll.Click, XMLViewSelectAllToolStripMenuItem.Click, TextSelectToolStripMenuItem.Click
+        Dim box As TextBoxBase = EditTarget(sender)
+        Dim command As String = DirectCast(sender, ToolStripItem).Text
+        If command = "Undo" Then box.Undo()
+        If command = "Redo" AndAlso TypeOf box Is RichTextBox Then DirectCast(box, RichTextBox).Redo()
+        If command = "Cut" Then box.Cut()
+        If command.EndsWith("Copy") Then box.Copy()
+        If command = "Paste" Then box.Paste()
+        If command = "Delete" AndAlso Not box.ReadOnly Then box.SelectedText = ""
+        If command.EndsWith("Select All") OrElse command = "Select" Then box.SelectAll()
+    End Sub
+
+    ''' <summary>
+    ''' Find and Replace: 004's find window on the editor that Edit commands act on (the query's
+    ''' for a plain text box).
+    ''' </summary>
+    Private Sub Find_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditFind.Click, FindToolStripButton.Click, QueryFindContextMenuItem.Click, FindToolStripMenuItem.Click, XMLViewFindToolStripMenuItem.Click, mnuEditReplace.Click, QueryReplaceContextMenuItem.Click
+        Dim finder As New frmFindText(sender Is mnuEditReplace OrElse sender Is QueryReplaceContextMenuItem)
+        finder.TextEditor = If(TryCast(EditTarget(sender).Parent, ICSharpCode.TextEditor.TextEditorControl), DirectCast(txtCommandText.Controls(0), ICSharpCode.TextEditor.TextEditorControl))
+        finder.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Insert > Symbol, Date and GUID add 003's character map's characters, 003's date picker's
+    ''' date or a new GUID to the end of the query.
+    ''' </summary>
+    Private Sub InsertSymbol_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SymbolToolStripMenuItem.Click
+        Using map As New CharacterMapForm()
+            If map.ShowDialog(Me) = DialogResult.OK Then txtCommandText.Text &= map.SelectedChars
+        End Using
+    End Sub
+
+    Private Sub InsertDate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DateToolStripMenuItem.Click
+        Using picker As New InsertDateForm()
+            If picker.ShowDialog(Me) = DialogResult.OK Then txtCommandText.Text &= picker.SelectedDate
+        End Using
+    End Sub
+
+    Private Sub InsertGUID_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GUIDToolStripMenuItem.Click
+        txtCommandText.Text &= Guid.NewGuid().ToString()
+    End Sub
+
+    ''' <summary>
+    ''' The data tree's Expand, Collapse, Expand All and Collapse All, Refresh (also the tool bar's:
+    ''' the tree again from the data) and its printing through 015's ControlPrinting.
+    ''' </summary>
+    Private Sub XmlDataTreeMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, RefreshToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click
+        If sender Is ExpandAllXMLTreeViewContextMenu Then XmlDataTree.ExpandAll()
+        If sender Is CollapseAllXMLTreeViewContextMenu Then XmlDataTree.CollapseAll()
+        If sender Is RefreshXMLTreeViewContextMenu OrElse sender Is RefreshToolStripButton Then LoadDataTree()
+        If sender Is PrintXMLTreeViewContextMenu Then Call New MIROVAN.EnhControls.ControlPrinting().Print(XmlDataTree)
+        If sender Is PrintPreviewXMLTreeViewContextMenu Then Call New MIROVAN.EnhControls.ControlPrinting().PrintPreview(XmlDataTree)
+        If XmlDataTree.SelectedNode Is Nothing Then Return
+        If sender Is ExpandXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Expand()
+        If sender Is CollapseXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Collapse()
+    End Sub
+
+    ''' <summary>
+    ''' The data tree's Find: 004's find window; each Find Next selects the next node, after the
+    ''' one found last, whose text holds the words looked for.
+    ''' </summary>
+    Private Sub FindXMLTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FindXMLTreeViewContextMenu.Click
+        Dim search As New frmSearchText("", "Find")
+        search.SearchControl = XmlDataTree
+        AddHandler search.SearchNode, AddressOf SearchText_SearchNode
+        search.Show(Me)
+    End Sub
+
+    Private Sub SearchText_SearchNode(ByVal sender As Object, ByVal e As EventArgs)
+        Dim search As frmSearchText = DirectCast(sender, frmSearchText)
+        Dim nodes As New List(Of TreeNode)
+        Dim pending As New Stack(Of TreeNode)(XmlDataTree.Nodes.Cast(Of TreeNode)().Reverse())
+        Do While pending.Count > 0
+            nodes.Add(pending.Pop())
+            For Each child As TreeNode In nodes.Last().Nodes.Cast(Of TreeNode)().Reverse()
+                pending.Push(child)
+            Next
+        Loop
+        Dim comparison As StringComparison = If(search.IgnoreCase, StringComparison.OrdinalIgnoreCase, StringComparison.Ordinal)
+        For offset As Integer = 0 To nodes.Count - 1
+            Dim index As Integer = (search.StartIndex + offset) Mod nodes.Count
+            If If(search.FullMatch, String.Equals(nodes(index).Text, search.FindText, comparison), nodes(index).Text.IndexOf(search.FindText, comparison) >= 0) Then
+                XmlDataTree.SelectedNode = nodes(index)
+                search.StartIndex = index + 1
+                Return
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Page Setup, Print and Print Preview of the text that Edit commands act on, through 015's
+    ''' TextReport printing.
+    ''' </summary>
+    Private m_TextPrinting As MIROVAN.EnhControls.TextReport
+
+    Private Sub PrintText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, PrintToolStripButton.Click, QueryPrintContextMenuItem.Click, XMLContextMenuPrint.Click, TextPrintToolStripMenuItem.Click, XMLViewPrintToolStripMenuItem.Click, mnuFilePreviewReport.Click, PrintPreviewToolStripButton.Click, QueryPreviewContextMenuItem.Click, XMLContextMenuPrintPreview.Click, TextPreviewToolStripMenuItem.Click, XMLViewPreviewToolStripMenuItem.Click
+        If m_TextPrinting Is Nothing Then m_TextPrinting = New MIROVAN.EnhControls.TextReport()
+        m_TextPrinting.Text = EditTarget(sender).Text
+        Dim command As String = DirectCast(sender, ToolStripItem).Text
+        If sender Is mnuFilePageSetup Then
+            m_TextPrinting.PageSetup()
+        ElseIf command.EndsWith("Preview") OrElse command = "Preview Report" Then
+            m_TextPrinting.PrintPreview()
+        Else
+            m_TextPrinting.Print()
+        End If
+    End Sub
+
+    Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click
+        If sender Is mnuHelpAbout Then MIROVAN.DataAssetDesigner.ISetup.ShowAbout() Else MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
+    End Sub
+
+    ''' <summary>
+    ''' Data > Send > Query and Results: the query's text, or the last result's XML, in a new e-mail
+    ''' message (018's Email.Send).
+    ''' </summary>
+    Private Sub mnuDataSend_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataSendQuery.Click, mnuDataSendResults.Click
+        Dim query As Boolean = sender Is mnuDataSendQuery
+        MIROVAN.UtilityLibrary.Email.Send(Subject:=If(query, "XQuery", "XQuery results"), MessageBody:=If(query, txtCommandText.Text, ResultXML))
+        lblStatus.Text = "E-mail message made: " & If(query, "XQuery", "XQuery results")
+    End Sub
+
+    ''' <summary>
+    ''' View > Data Tree and Tables show their page; Tools > XML Editor opens the XML explorer.
+    ''' </summary>
+    Private Sub mnuView_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _mnuView_1.Click, _mnuView_15.Click
+        tabDataView.SelectedTab = If(sender Is _mnuView_1, tabXML, tabTables)
+    End Sub
+
+    Private Sub ToolsItemXMLEditor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemXMLEditor.Click
+        Dim explorer As New XMLExplorerForm
+        explorer.Show(Me)
     End Sub
 
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click
