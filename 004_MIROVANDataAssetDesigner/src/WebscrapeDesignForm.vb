@@ -1751,6 +1751,7 @@ Partial Public Class WebscrapeDesignForm
 	''' </summary>
 	Private m_PrintDocument As Printing.PrintDocument
 	Private m_PrinterSettings As Printing.PrinterSettings
+	Private m_PrintReport As New MIROVAN.EnhControls.TextReport()
 	''' <summary>
 	''' Field and type share one name, so inside this class the bare name DataExportForm in an
 	''' expression denotes this field. Being WithEvents, any new instance assigned here takes
@@ -1841,7 +1842,7 @@ Partial Public Class WebscrapeDesignForm
 	''' Go: the page of the address is scraped by the crawler and shown as HTML, as its XML and as
 	''' the XML tree; an error goes to the status.
 	''' </summary>
-	Private Sub btnURL_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnURL.Click, btnOpenWebPage.Click, mnuFileOpenWebPage.Click, RefreshToolStripButton.Click, mnuViewRefresh.Click, btnExecute.Click
+	Private Sub btnURL_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnURL.Click, btnOpenWebPage.Click, mnuFileOpenWebPage.Click, RefreshToolStripButton.Click, mnuViewRefresh.Click, btnExecute.Click, RefreshXMLTreeViewContextMenu.Click
 		Dim address As String = cboURL.Text.Trim
 		If address = "" Then Return
 		Try
@@ -1875,7 +1876,7 @@ Partial Public Class WebscrapeDesignForm
 		txtHTMLXPath.Text = "/" & node.FullPath & If(node Is e.Node, "", "/text()")
 	End Sub
 
-	Private Sub btnCopyXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyHTMLXPath.Click, btnCopyXPath.Click
+	Private Sub btnCopyXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyHTMLXPath.Click, btnCopyXPath.Click, CopyXPathToolStripMenuItem.Click, HTMLCopyXPathToolStripMenuItem.Click
 		Dim box As TextBox = If(sender Is btnCopyXPath, txtDiagramXPath, txtHTMLXPath)
 		If box.Text <> "" Then Clipboard.SetText(box.Text)
 	End Sub
@@ -1883,7 +1884,7 @@ Partial Public Class WebscrapeDesignForm
 	''' <summary>
 	''' Open: the XPath runs in the XQuery designer over the page's XML.
 	''' </summary>
-	Private Sub btnOpenXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOpenHTMLXPath.Click, btnOpenXPath.Click
+	Private Sub btnOpenXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOpenHTMLXPath.Click, btnOpenXPath.Click, XQueryDesignerToolStripButton.Click, mnuDataOpenXQuery.Click, ToolsItemXQueryDesigner.Click, OpenXQueryTreeViewContextMenu.Click
 		If m_xmlDocument Is Nothing Then Return
 		Dim designer As New XQueryDesignerForm With {.DataXML = m_xmlDocument.OuterXml}
 		designer.txtCommandText.Text = If(sender Is btnOpenXPath, txtDiagramXPath, txtHTMLXPath).Text
@@ -1895,8 +1896,8 @@ Partial Public Class WebscrapeDesignForm
 	''' Back and Forward go to the page before or after the current one in the address list (the
 	''' newest first).
 	''' </summary>
-	Private Sub BackForward_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BackToolStripButton.Click, ForwardToolStripButton.Click
-		Dim index As Integer = cboURL.Items.IndexOf(m_sCurrentURL) + If(sender Is BackToolStripButton, 1, -1)
+	Private Sub BackForward_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BackToolStripButton.Click, ForwardToolStripButton.Click, HTMLBackToolStripMenuItem.Click, HTMLForwardToolStripMenuItem.Click
+		Dim index As Integer = cboURL.Items.IndexOf(m_sCurrentURL) + If(sender Is BackToolStripButton OrElse sender Is HTMLBackToolStripMenuItem, 1, -1)
 		If index < 0 OrElse index >= cboURL.Items.Count Then Return
 		cboURL.Text = CStr(cboURL.Items(index))
 		btnURL_Click(sender, e)
@@ -1913,13 +1914,97 @@ Partial Public Class WebscrapeDesignForm
 	''' <summary>
 	''' Save: the page's XML to a file.
 	''' </summary>
-	Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click
+	Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click, TextSaveToolStripMenuItem.Click, HTMLSaveToolStripMenuItem.Click, SaveXMLTreeViewContextMenu.Click, mnuDataExportXML.Click
 		If m_xmlDocument Is Nothing Then Return
 		Using dlg As New SaveFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
 			If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
 			m_xmlDocument.Save(dlg.FileName)
 			lblDataFilter.Text = "Saved " & dlg.FileName
 		End Using
+	End Sub
+
+	''' <summary>
+	''' Close Web Page (and New) empties the page's XML, its tree and the XPath; the address list
+	''' stays for Back and Forward.
+	''' </summary>
+	Private Sub btnCloseWebPage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCloseWebPage.Click, mnuFileCloseWebpage.Click, mnuFileNew.Click, NewToolStripButton.Click
+		m_xmlDocument = Nothing
+		m_sCurrentURL = Nothing
+		cboURL.Text = ""
+		XmlDataTree.XmlDocument = Nothing
+		XmlDataResults.Text = ""
+		txtHTMLXPath.Text = ""
+		FileNameStatusLabel.Text = ""
+		lblDataFilter.Text = ""
+	End Sub
+
+	''' <summary>
+	''' Copy, Select All and Find act on the page's XML text; on the HTML page, on the browser's.
+	''' </summary>
+	Private Sub mnuEdit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditCopy.Click, TextCopyToolStripMenuItem.Click, mnuEditSelectAll.Click, TextSelectToolStripMenuItem.Click, findToolStripMenuItem.Click, TextFindToolStripMenuItem.Click, FindXMLTreeViewContextMenu.Click, HTMLCopyToolStripMenuItem.Click, CopyToolStripButton.Click, HTMLSelectAllToolStripMenuItem.Click, HTMLFindToolStripMenuItem.Click
+		Select Case True
+			Case sender Is mnuEditCopy, sender Is TextCopyToolStripMenuItem : XmlDataResults.Copy()
+			Case sender Is mnuEditSelectAll, sender Is TextSelectToolStripMenuItem : XmlDataResults.SelectAll()
+			Case sender Is HTMLCopyToolStripMenuItem, sender Is CopyToolStripButton : WebBrowser1.Copy()
+			Case sender Is HTMLSelectAllToolStripMenuItem : WebBrowser1.SelectAll()
+			Case sender Is HTMLFindToolStripMenuItem : WebBrowser1.ShowFind()
+			Case Else : Dim find As New frmFindText() With {.TextEditor = XmlDataResults} : find.Show(Me)
+		End Select
+	End Sub
+
+	''' <summary>
+	''' The page's XML text through the text report's page setup, print preview and print.
+	''' </summary>
+	Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, PrintToolStripButton.Click, TextPrintToolStripMenuItem.Click, mnuFilePrintPreview.Click, PrintPreviewToolStripButton.Click, TextPreviewToolStripMenuItem.Click
+		m_PrintReport.Text = XmlDataResults.Text
+		If sender Is mnuFilePageSetup Then
+			m_PrintReport.PageSetup()
+		ElseIf sender Is mnuFilePrint OrElse sender Is PrintToolStripButton OrElse sender Is TextPrintToolStripMenuItem Then
+			m_PrintReport.Print()
+		Else
+			m_PrintReport.PrintPreview()
+		End If
+	End Sub
+
+	''' <summary>
+	''' The page's tree: Expand and Collapse open or close the chosen node, Expand All and Collapse
+	''' All the whole tree; Copy Selected Text and Copy Node XML take the chosen node's text or XML.
+	''' </summary>
+	Private Sub XmlDataTree_MenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, CopySelectedTextToolStripMenuItem.Click, CopyNodeXMLToolStripMenuItem.Click
+		If sender Is ExpandAllXMLTreeViewContextMenu Then XmlDataTree.ExpandAll()
+		If sender Is CollapseAllXMLTreeViewContextMenu Then XmlDataTree.CollapseAll()
+		Dim node As TreeNode = XmlDataTree.SelectedNode
+		If node Is Nothing Then Return
+		If sender Is ExpandXMLTreeViewContextMenu Then node.Expand()
+		If sender Is CollapseXMLTreeViewContextMenu Then node.Collapse()
+		If sender Is CopySelectedTextToolStripMenuItem Then Clipboard.SetText(node.Text)
+		Dim xmlNode As Object = node
+		If sender Is CopyNodeXMLToolStripMenuItem Then Clipboard.SetText(If(xmlNode.XmlElement, xmlNode.XmlText).OuterXml)
+	End Sub
+
+	Private Sub PrintXMLTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click
+		' The XML tree through the control printing's print and print preview.
+		Dim printing As New MIROVAN.EnhControls.ControlPrinting()
+		If sender Is PrintXMLTreeViewContextMenu Then printing.Print(XmlDataTree) Else printing.PrintPreview(XmlDataTree)
+	End Sub
+
+	''' <summary>
+	''' XML Editor (and the tree's Open XML) opens the page's XML in the XML explorer.
+	''' </summary>
+	Private Sub ToolsItemXMLEditor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemXMLEditor.Click, OpenXMLTreeViewContextMenu.Click
+		If m_xmlDocument Is Nothing Then Return
+		Dim explorer As New XMLExplorerForm With {.DataXML = m_xmlDocument.OuterXml}
+		explorer.Show(Me)
+	End Sub
+
+	Private Sub mnuView_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewDataTree.Click, mnuViewDataXML.Click, mnuViewHideStatusBar.Click
+		If sender Is mnuViewDataTree Then tabView.SelectedTab = tabTree
+		If sender Is mnuViewDataXML Then tabView.SelectedTab = tabXML
+		If sender Is mnuViewHideStatusBar Then mnuViewHideStatusBar.Checked = Not mnuViewHideStatusBar.Checked : StatusBarStrip.Visible = Not mnuViewHideStatusBar.Checked
+	End Sub
+
+	Private Sub mnuHelpAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click
+		If sender Is mnuHelpAbout Then ISetup.ShowAbout() Else ISetup.ShowHardwareID()
 	End Sub
 
 	''' <summary>

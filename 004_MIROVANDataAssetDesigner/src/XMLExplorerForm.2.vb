@@ -183,7 +183,7 @@ Partial Public Class XMLExplorerForm
         m_LastError = Nothing
         Try
             Dim settings As New XmlReaderSettings With {.ValidationType = ValidationType.Schema}
-            settings.Schemas.Add(XmlSchema.Read(New IO.StringReader(DataXSD), Nothing))
+            If Not String.IsNullOrEmpty(DataXSD) Then settings.Schemas.Add(XmlSchema.Read(New IO.StringReader(DataXSD), Nothing))
             AddHandler settings.ValidationEventHandler, AddressOf XMLValidationEventHandler
             Using reader As XmlReader = XmlReader.Create(New IO.StringReader(XmlEditor.Text), settings)
                 While reader.Read()
@@ -270,21 +270,26 @@ Partial Public Class XMLExplorerForm
         End If
         IO.File.WriteAllText(m_DocumentPath, XmlEditor.Text)
         FileNameStatusLabel.Text = m_DocumentPath
+        m_MRUManager.Add(m_DocumentPath)
     End Sub
 
     Private Sub XMLExplorerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        m_MRUManager = New MIROVAN.UtilityLibrary.MRUFileManager()
+        m_MRUManager.Initialize("Software\MIROVAN\DataAssetDesigner\XMLExplorer\MRU")
+        m_MRUManager.LoadFromRegistry()
         LoadData()
     End Sub
 
-    Private Sub mnuFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click, mnuFileOpenDataSource.Click, btnOpenDataSource.Click
+    Private Sub mnuFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpen.Click, OpenToolStripButton.Click, mnuFileOpenDataSource.Click, btnOpenDataSource.Click, OpenXMLTreeViewContextMenu.Click
         Using dlg As New OpenFileDialog With {.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             m_DocumentPath = dlg.FileName
         End Using
         LoadData()
+        m_MRUManager.Add(m_DocumentPath)
     End Sub
 
-    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click
+    Private Sub mnuFileSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSave.Click, SaveToolStripButton.Click, TextSaveToolStripMenuItem.Click
         SaveData()
     End Sub
 
@@ -293,7 +298,7 @@ Partial Public Class XMLExplorerForm
         SaveData()
     End Sub
 
-    Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click
+    Private Sub mnuViewRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewRefresh.Click, RefreshToolStripButton.Click, RefreshXMLTreeViewContextMenu.Click
         RefreshData()
     End Sub
 
@@ -304,11 +309,11 @@ Partial Public Class XMLExplorerForm
     ''' <summary>
     ''' Exports the data of the editor through the export dialog, in the format of the item clicked.
     ''' </summary>
-    Private Sub mnuDataExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExportXML.Click, SaveXMLToolStripMenuItem.Click, mnuDataExportJSon.Click, SaveJSonToolStripMenuItem.Click, mnuDataExportCSV.Click, SaveCSVToolStripMenuItem.Click, mnuDataExportXLSX.Click, SaveXLSToolStripMenuItem.Click
+    Private Sub mnuDataExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExportXML.Click, SaveXMLToolStripMenuItem.Click, mnuDataExportJSon.Click, SaveJSonToolStripMenuItem.Click, mnuDataExportCSV.Click, SaveCSVToolStripMenuItem.Click, mnuDataExportXLSX.Click, SaveXLSToolStripMenuItem.Click, SaveXMLTreeViewContextMenu.Click, JSonToolStripButton.Click
         Dim ds As New DataSet()
         ds.ReadXml(New IO.StringReader(XmlEditor.Text))
         DataExportForm = New DataExportForm With {.DataSet = ds}
-        If sender Is mnuDataExportJSon OrElse sender Is SaveJSonToolStripMenuItem Then
+        If sender Is mnuDataExportJSon OrElse sender Is SaveJSonToolStripMenuItem OrElse sender Is JSonToolStripButton Then
             DataExportForm.ExportFormat = "JSON"
         ElseIf sender Is mnuDataExportCSV OrElse sender Is SaveCSVToolStripMenuItem Then
             DataExportForm.ExportFormat = "CSV"
@@ -340,7 +345,7 @@ Partial Public Class XMLExplorerForm
         designer.Show(Me)
     End Sub
 
-    Private Sub mnuFileClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileClose.Click
+    Private Sub mnuFileClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileClose.Click, mnuFileCloseDataSource.Click, btnCloseDataSource.Click, mnuFileNew.Click, NewToolStripButton.Click
         ClearData()
     End Sub
 
@@ -351,6 +356,125 @@ Partial Public Class XMLExplorerForm
         DataXML = XmlEditor.Text
         Me.DialogResult = DialogResult.OK
         Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The Edit commands act on the editor's text box.
+    ''' </summary>
+    Private Sub mnuEdit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditUndo.Click, UndoToolStripButton.Click, UndoToolStripMenuItem.Click, mnuEditRedo.Click, RedoToolStripButton.Click, RedoToolStripMenuItem.Click, mnuEditCut.Click, CutToolStripButton.Click, TextCutToolStripMenuItem.Click, mnuEditCopy.Click, CopyToolStripButton.Click, TextCopyToolStripMenuItem.Click, mnuEditPaste.Click, PasteToolStripButton.Click, PasteToolStripMenuItem.Click, mnuEditDelete.Click, DeleteToolStripButton.Click, DeleteToolStripMenuItem.Click, mnuEditSelectAll.Click, TextSelectToolStripMenuItem.Click
+        Dim box As RichTextBox = XmlEditor.Controls.OfType(Of RichTextBox)().First()
+        Select Case DirectCast(sender, ToolStripItem).Text
+            Case "Undo" : box.Undo()
+            Case "Redo" : box.Redo()
+            Case "Cut" : box.Cut()
+            Case "Copy" : box.Copy()
+            Case "Paste" : box.Paste(DataFormats.GetFormat(DataFormats.Text))
+            Case "Delete" : box.SelectedText = ""
+            Case Else : box.SelectAll()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Insert puts the date picked (with the time for Date and Time), the characters picked in the
+    ''' character map, or a new GUID where the editor's caret is.
+    ''' </summary>
+    Private Sub mnuInsert_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DateToolStripMenuItem.Click, DateTimeToolStripButton.Click, SymbolToolStripMenuItem.Click, InsertSymbolToolStripButton.Click, GUIDToolStripMenuItem.Click
+        Dim text As String = Guid.NewGuid().ToString()
+        If sender Is SymbolToolStripMenuItem OrElse sender Is InsertSymbolToolStripButton Then
+            Using map As New MIROVAN.ContentEditor.CharacterMapForm()
+                If map.ShowDialog(Me) <> DialogResult.OK Then Return
+                text = map.SelectedChars
+            End Using
+        ElseIf sender IsNot GUIDToolStripMenuItem Then
+            Using editor As New MIROVAN.ContentEditor.InsertDateForm()
+                If editor.ShowDialog(Me) <> DialogResult.OK Then Return
+                text = editor.SelectedDate & If(sender Is DateToolStripMenuItem, " " & Date.Now.ToLongTimeString(), "")
+            End Using
+        End If
+        XmlEditor.Controls.OfType(Of RichTextBox)().First().SelectedText = text
+    End Sub
+
+    ''' <summary>
+    ''' Find, and Replace, in the editor's text.
+    ''' </summary>
+    Private Sub mnuEditFind_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditFind.Click, FindToolStripButton.Click, FindToolStripMenuItem.Click, FindXMLTreeViewContextMenu.Click, mnuEditReplace.Click, ReplaceToolStripMenuItem.Click
+        Dim find As New frmFindText(sender Is mnuEditReplace OrElse sender Is ReplaceToolStripMenuItem) With {.TextEditor = XmlEditor}
+        find.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' The editor's text through the text report's page setup, print preview and print.
+    ''' </summary>
+    Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, PrintToolStripButton.Click, TextPrintToolStripMenuItem.Click, mnuFilePrintPreview.Click, PrintPreviewToolStripButton.Click, TextPreviewToolStripMenuItem.Click
+        m_PrintReport.Text = XmlEditor.Text
+        If sender Is mnuFilePageSetup Then
+            m_PrintReport.PageSetup()
+        ElseIf sender Is mnuFilePrint OrElse sender Is PrintToolStripButton OrElse sender Is TextPrintToolStripMenuItem Then
+            m_PrintReport.Print()
+        Else
+            m_PrintReport.PrintPreview()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The XML tree: Expand and Collapse open or close the chosen node, Expand All and Collapse All
+    ''' the whole tree; Copy Selected Text and Copy Node XML take the chosen node's text or XML.
+    ''' </summary>
+    Private Sub XmlDataTree_MenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, CopySelectedTextToolStripMenuItem.Click, CopyNodeXMLToolStripMenuItem.Click
+        If sender Is ExpandAllXMLTreeViewContextMenu Then XmlDataTree.ExpandAll()
+        If sender Is CollapseAllXMLTreeViewContextMenu Then XmlDataTree.CollapseAll()
+        Dim node As TreeNode = XmlDataTree.SelectedNode
+        If node Is Nothing Then Return
+        If sender Is ExpandXMLTreeViewContextMenu Then node.Expand()
+        If sender Is CollapseXMLTreeViewContextMenu Then node.Collapse()
+        If sender Is CopySelectedTextToolStripMenuItem Then Clipboard.SetText(node.Text)
+        Dim xmlNode As Object = node
+        If sender Is CopyNodeXMLToolStripMenuItem Then Clipboard.SetText(If(xmlNode.XmlElement, xmlNode.XmlText).OuterXml)
+    End Sub
+
+    ''' <summary>
+    ''' The schema tree: Refresh Tree lists the schema's elements again, Copy Tree Selected takes the
+    ''' chosen element's name.
+    ''' </summary>
+    Private Sub trvSchema_MenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshTreeContextMenu.Click, CopyTreeSelectedToolStripMenuItem.Click
+        If sender Is RefreshTreeContextMenu Then LoadSchema()
+        If sender Is CopyTreeSelectedToolStripMenuItem AndAlso trvSchema.SelectedNode IsNot Nothing Then Clipboard.SetText(trvSchema.SelectedNode.Text)
+    End Sub
+
+    Private Sub PrintXMLTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click
+        ' The XML tree through the control printing's print and print preview.
+        Dim printing As New MIROVAN.EnhControls.ControlPrinting()
+        If sender Is PrintXMLTreeViewContextMenu Then printing.Print(XmlDataTree) Else printing.PrintPreview(XmlDataTree)
+    End Sub
+
+    Private Sub mnuViewHideStatusBar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewHideStatusBar.Click
+        mnuViewHideStatusBar.Checked = Not mnuViewHideStatusBar.Checked
+        StatusBarStrip.Visible = Not mnuViewHideStatusBar.Checked
+    End Sub
+
+    Private Sub mnuHelpAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click
+        If sender Is mnuHelpAbout Then ISetup.ShowAbout() Else ISetup.ShowHardwareID()
+    End Sub
+
+    ''' <summary>
+    ''' File > Recent lists the files opened and saved last; a file picked opens, one no longer
+    ''' there leaves the list.
+    ''' </summary>
+    Private Sub mnuFile_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFile.DropDownOpening
+        mnuFileRecent.DropDownItems.Clear()
+        For Each item As MIROVAN.UtilityLibrary.MRUFileItem In m_MRUManager.Items
+            mnuFileRecent.DropDownItems.Add(New ToolStripMenuItem(item.FileName) With {.Tag = item.FileName})
+        Next
+    End Sub
+
+    Private Sub mnuFileRecent_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles mnuFileRecent.DropDownItemClicked
+        Dim fileName As String = CStr(e.ClickedItem.Tag)
+        If Not IO.File.Exists(fileName) Then
+            m_MRUManager.Remove(fileName)
+            FileNameStatusLabel.Text = "The file is not found: " & fileName
+            Return
+        End If
+        OpenMRUFile(fileName)
     End Sub
 
     Private Sub mnuFileExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileExit.Click, ExitToolStripButton.Click, btnCancel.Click

@@ -1767,6 +1767,7 @@ Partial Public Class XMLExplorerForm
 
     Private m_PrintDocument As Drawing.Printing.PrintDocument
     Private m_PrinterSettings As Drawing.Printing.PrinterSettings
+    Private m_PrintReport As New MIROVAN.EnhControls.TextReport()
 
 #End Region
 
