@@ -27,8 +27,8 @@ Public Class Issue59ExplorerScrapeTests
 
     ''' <summary>
     ''' XML explorer: Close Data Source empties the window; Insert > Symbol puts the character map's
-    ''' characters, Insert > Date the date picked, at the caret; Select All, Copy and Delete act on
-    ''' the editor's text; Validate with no document shows the reader's message.
+    ''' characters, Insert > Date the date picked, at the caret; Find finds in, Select All, Copy and
+    ''' Delete act on the editor's text; Validate with no document shows the reader's message.
     ''' </summary>
     <Fact>
     Public Sub XmlExplorer_CloseDataSourceInsertSymbolAndDateAndEditItems()
@@ -60,6 +60,11 @@ Public Class Issue59ExplorerScrapeTests
         explorer.DateTimeToolStripButton.PerformClick()
         Assert.StartsWith("<a>" & New Date(2024, 3, 15).ToLongDateString() & "<span", explorer.XmlEditor.Text)
 
+        explorer.mnuEditFind.PerformClick()
+        Dim find As frmFindText = Application.OpenForms.OfType(Of frmFindText)().Single()
+        find.cboWord.Text = "span"
+        find.btn_FindNext.PerformClick()
+        Assert.Equal("span", box.SelectedText)
         explorer.mnuEditSelectAll.PerformClick()
         explorer.mnuEditCopy.PerformClick()
         Assert.Equal(explorer.XmlEditor.Text, Clipboard.GetText())
