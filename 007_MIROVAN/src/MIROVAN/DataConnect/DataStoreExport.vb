@@ -276,8 +276,8 @@ Namespace MIROVAN.DataConnect
 
         End Sub
 
-        Private Sub ContextMenuClearSelection_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListContextMenuClear.Click
-            Me.lsvItems.ClearSelection()
+        Private Sub ContextMenuClearSelection_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
         End Sub
 
         Private Sub CT4(ByVal s As MIROVAN.DataConnect.Core.DataStoreConnection, ByVal itm As System.Windows.Forms.ListViewItem)
@@ -328,8 +328,8 @@ Namespace MIROVAN.DataConnect
 
         End Sub
 
-        Private Sub ContextMenu_SelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListContextMenuSelectAll.Click
-            Me.lsvItems.SelectAll()
+        Private Sub ContextMenu_SelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
         End Sub
 
 #End Region
