@@ -31,9 +31,10 @@ Public Class Issue60EncryptToolsTests
     End Sub
 
     ''' <summary>
-    ''' Encryption tool: Open reads a file into Data Content, Save And Encrypt As writes its cipher,
-    ''' Send as Email mails the shown text, the recent files list opens the file again, Tools > Open +
-    ''' Decrypt Data hands the cipher to the decrypter, and Exit closes.
+    ''' Encryption tool: its menu shows, as the decrypter's; Open reads a file into Data Content, Save
+    ''' And Encrypt As writes its cipher, Send as Email mails the shown text, the recent files list
+    ''' opens the file again, Tools > Open + Decrypt Data hands the cipher to the decrypter, and Exit
+    ''' closes.
     ''' </summary>
     <Fact>
     Public Sub EncryptionTool_OpensEncryptsSavesAndHandsTheCipherOn()
@@ -42,6 +43,7 @@ Public Class Issue60EncryptToolsTests
         File.WriteAllText(plain, "Orders 2026 Ünïcode ✓")
         MIROVAN.IndigoDQM.AppUI.ShowEncryptionTool()
         Dim encrypter = Application.OpenForms.OfType(Of EncrypterForm)().Single()
+        Assert.True(Member(Of MenuStrip)(encrypter, "MainMenu1").Visible)
 
         AnswerFileDialog(plain)
         Click(encrypter, "OpenToolStripButton")
