@@ -735,34 +735,7 @@ Partial Public Class DataQueryDesignerForm
     ''' </summary>
     Private Sub FindTree_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles FindTreeViewContextMenu.Click, FindXMLTreeViewContextMenu.Click
         Dim search As New frmSearchText("", "Find") With {.SearchControl = If(e Is FindTreeViewContextMenu, trvSchema, XmlDataTree)}
-        AddHandler search.SearchNode, AddressOf SearchTree
         search.Show(Me)
-    End Sub
-
-    ''' <summary>
-    ''' The next node, after the one found last, whose text holds the words looked for.
-    ''' </summary>
-    Private Sub SearchTree(ByVal e As Object, ByVal as1 As EventArgs)
-        Dim search As frmSearchText = DirectCast(e, frmSearchText)
-        Dim tree As TreeView = DirectCast(search.SearchControl, TreeView)
-        Dim nodes As New List(Of TreeNode)
-        Dim addNodes As Action(Of TreeNodeCollection) = Nothing
-        addNodes = Sub(collection)
-                       For Each node As TreeNode In collection
-                           nodes.Add(node)
-                           addNodes(node.Nodes)
-                       Next
-                   End Sub
-        addNodes(tree.Nodes)
-        Dim comparison As StringComparison = If(search.IgnoreCase, StringComparison.OrdinalIgnoreCase, StringComparison.Ordinal)
-        For offset As Integer = 0 To nodes.Count - 1
-            Dim index As Integer = (search.StartIndex + offset) Mod nodes.Count
-            If If(search.FullMatch, String.Equals(nodes(index).Text, search.FindText, comparison), nodes(index).Text.IndexOf(search.FindText, comparison) >= 0) Then
-                tree.SelectedNode = nodes(index)
-                search.StartIndex = index + 1
-                Return
-            End If
-        Next
     End Sub
 
     Private Sub btnCopyXPath_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCopyXPath.Click

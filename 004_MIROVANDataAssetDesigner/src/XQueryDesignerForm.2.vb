@@ -426,29 +426,7 @@ Partial Public Class XQueryDesignerForm
     Private Sub FindXMLTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FindXMLTreeViewContextMenu.Click
         Dim search As New frmSearchText("", "Find")
         search.SearchControl = XmlDataTree
-        AddHandler search.SearchNode, AddressOf SearchText_SearchNode
         search.Show(Me)
-    End Sub
-
-    Private Sub SearchText_SearchNode(ByVal sender As Object, ByVal e As EventArgs)
-        Dim search As frmSearchText = DirectCast(sender, frmSearchText)
-        Dim nodes As New List(Of TreeNode)
-        Dim pending As New Stack(Of TreeNode)(XmlDataTree.Nodes.Cast(Of TreeNode)().Reverse())
-        Do While pending.Count > 0
-            nodes.Add(pending.Pop())
-            For Each child As TreeNode In nodes.Last().Nodes.Cast(Of TreeNode)().Reverse()
-                pending.Push(child)
-            Next
-        Loop
-        Dim comparison As StringComparison = If(search.IgnoreCase, StringComparison.OrdinalIgnoreCase, StringComparison.Ordinal)
-        For offset As Integer = 0 To nodes.Count - 1
-            Dim index As Integer = (search.StartIndex + offset) Mod nodes.Count
-            If If(search.FullMatch, String.Equals(nodes(index).Text, search.FindText, comparison), nodes(index).Text.IndexOf(search.FindText, comparison) >= 0) Then
-                XmlDataTree.SelectedNode = nodes(index)
-                search.StartIndex = index + 1
-                Return
-            End If
-        Next
     End Sub
 
     ''' <summary>

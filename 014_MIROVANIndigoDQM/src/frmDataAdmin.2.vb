@@ -446,7 +446,6 @@ Partial Public Class frmDataAdmin
         ' The find window, on the explorer's open tree, the XML results tree or the execution log.
         If SearchTextForm Is Nothing OrElse SearchTextForm.IsDisposed Then
             SearchTextForm = New frmSearchText("", "Find")
-            AddHandler SearchTextForm.SearchNode, AddressOf SearchTextForm_SearchNode
         End If
         If sender Is LogContextListFindMenu Then
             SearchTextForm.lsvItems = ExecutionLogListView
@@ -455,31 +454,6 @@ Partial Public Class frmDataAdmin
             SearchTextForm.SearchControl = If(sender Is FindXmlTreeViewMenu, XmlDataTreeView, ExplorerTabControl.SelectedTab.Controls.OfType(Of TreeView)().FirstOrDefault())
         End If
         SearchTextForm.Show(Me)
-    End Sub
-
-    Private Sub SearchTextForm_SearchNode(sender As Object, e As System.EventArgs)
-        ' The next node, after the one found last, whose text holds the words looked for.
-        Dim search As frmSearchText = DirectCast(sender, frmSearchText)
-        Dim tree As TreeView = TryCast(search.SearchControl, TreeView)
-        If tree Is Nothing Then Return
-        Dim nodes As New List(Of TreeNode)
-        Dim addNodes As Action(Of TreeNodeCollection) = Nothing
-        addNodes = Sub(collection)
-                       For Each node As TreeNode In collection
-                           nodes.Add(node)
-                           addNodes(node.Nodes)
-                       Next
-                   End Sub
-        addNodes(tree.Nodes)
-        Dim comparison As StringComparison = If(search.IgnoreCase, StringComparison.OrdinalIgnoreCase, StringComparison.Ordinal)
-        For offset As Integer = 0 To nodes.Count - 1
-            Dim index As Integer = (search.StartIndex + offset) Mod nodes.Count
-            If If(search.FullMatch, String.Equals(nodes(index).Text, search.FindText, comparison), nodes(index).Text.IndexOf(search.FindText, comparison) >= 0) Then
-                tree.SelectedNode = nodes(index)
-                search.StartIndex = index + 1
-                Return
-            End If
-        Next
     End Sub
 
     Private Sub ShowSettingsAndOptions_Click(sender As Object, e As System.EventArgs) Handles ToolsSettingsMenu.Click, OptionsToolStripButton.Click
