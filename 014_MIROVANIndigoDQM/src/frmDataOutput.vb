@@ -235,6 +235,21 @@ Public Class frmDataOutput
         txtLocation.Text = location
     End Sub
 
+    ''' <summary>
+    ''' The "..." button of a result: a folder (Directory) or a file to save to, into its location box.
+    ''' </summary>
+    Private Sub BrowseLocation(ByVal optDirectory As System.Windows.Forms.RadioButton, ByVal txtLocation As System.Windows.Forms.TextBox)
+        If optDirectory.Checked Then
+            Using dialog As New FolderBrowserDialog With {.SelectedPath = txtLocation.Text}
+                If dialog.ShowDialog(Me) = DialogResult.OK Then txtLocation.Text = dialog.SelectedPath
+            End Using
+        Else
+            Using dialog As New System.Windows.Forms.SaveFileDialog With {.FileName = txtLocation.Text}
+                If dialog.ShowDialog(Me) = DialogResult.OK Then txtLocation.Text = dialog.FileName
+            End Using
+        End If
+    End Sub
+
     Private Function SaveOption(ByVal optDirectory As System.Windows.Forms.RadioButton) As DataQuery.SaveResultOptions
         Return If(optDirectory.Checked, DataQuery.SaveResultOptions.Data_Output_Directory, DataQuery.SaveResultOptions.Data_Output_File)
     End Function
@@ -351,6 +366,7 @@ Public Class frmDataOutput
         ' The trace tag uses the btnSaveData... form rather than this method's name; the same
         ' holds for the other result buttons, so search logs by the tag text.
         WriteDebug("frmDataOutput.btnSaveDataResultXMLFile_Click")
+        BrowseLocation(optSaveResultXMLDirectory, txtSaveResultXMLLocation)
 
     End Sub
     Private Sub btnSaveDataResultXSDFile_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -363,6 +379,7 @@ Public Class frmDataOutput
     End Sub
     Private Sub btnSaveResultJSonFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveResultJSonFile.Click
         WriteDebug("frmDataOutput.btnSaveDataResultJSonFile_Click")
+        BrowseLocation(optSaveResultJSonDirectory, txtSaveResultJSonLocation)
 
     End Sub
     Private Sub btnSaveResultJSonURI_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveResultJSonURI.Click
@@ -371,6 +388,7 @@ Public Class frmDataOutput
     End Sub
     Private Sub btnSaveDataResultXLSXFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveResultXLSXFile.Click
         WriteDebug("frmDataOutput.btnSaveDataResultXLSXFile_Click")
+        BrowseLocation(optSaveResultXLSXDirectory, txtSaveResultXLSXLocation)
 
     End Sub
     Private Sub btnSaveDataResultXLSXURI_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveResultXLSXURI.Click
@@ -380,6 +398,7 @@ Public Class frmDataOutput
     End Sub
     Private Sub btnSaveHTMLReportLocation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHTMLReportLocation.Click
         WriteDebug("frmDataOutput.btnSaveHTMLReportLocation_Click")
+        BrowseLocation(optSaveHTMLReportDirectory, txtSaveHTMLReportLocation)
 
     End Sub
 
@@ -390,6 +409,7 @@ Public Class frmDataOutput
 
     Private Sub btnSaveRSSFeedLocation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRSSFeedLocation.Click
         WriteDebug("frmDataOutput.btnSaveRSSFeedLocation_Click")
+        BrowseLocation(optSaveRSSFeedDirectory, txtSaveRSSFeedLocation)
 
     End Sub
 
@@ -400,6 +420,7 @@ Public Class frmDataOutput
 
     Private Sub btnSaveResultCSVFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveResultCSVFile.Click
         WriteDebug("frmDataOutput.btnSaveResultCSVFile_Click")
+        BrowseLocation(optSaveResultCSVDirectory, txtSaveResultCSVLocation)
 
     End Sub
 

@@ -169,13 +169,11 @@ Partial Class frmDataReport
         Me.txtName.AcceptsReturn = True
         Me.txtName.Location = New System.Drawing.Point(78, 356)
         Me.txtName.Name = "txtName"
-        Me.txtName.ReadOnly = True
         Me.txtName.Size = New System.Drawing.Size(542, 26)
         Me.txtName.TabIndex = 6
         '
         'cmdOK
         '
-        Me.cmdOK.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.cmdOK.Image = Global.MIROVAN.IndigoDQM.My.Resources.Resources.img_16x16_button_tick
         Me.cmdOK.Location = New System.Drawing.Point(355, 520)
         Me.cmdOK.Name = "cmdOK"

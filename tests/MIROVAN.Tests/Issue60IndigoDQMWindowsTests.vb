@@ -4,7 +4,8 @@ Imports MIROVAN.IndigoDQM
 
 ''' <summary>
 ''' The items of IndigoDQM's other windows joined in issue 60 (Search Data Queries, the plan, data
-''' source and data report windows, the main window's execution log), clicked as a user clicks them.
+''' source, data report and data output windows, the main window's execution log), clicked as a
+''' user clicks them.
 ''' </summary>
 Public Class Issue60IndigoDQMWindowsTests
     Inherits LicensedTest
@@ -160,6 +161,40 @@ Public Class Issue60IndigoDQMWindowsTests
         AnswerFileDialog(csv)
         Click(Main, "LogExportMenuItem2")
         Assert.Equal("step one," & vbCrLf & "step two," & vbCrLf, File.ReadAllText(csv))
+    End Sub
+
+    <Fact>
+    Public Sub DataReportWithoutANameStaysOpenAndOutputFileButtonPicksTheLocation()
+        ' SAVE without a name says so and keeps the dialog (and what was typed) open; the name box takes typing.
+        Dim result As DialogResult = DialogResult.OK, described As String = Nothing, editable As Boolean = False
+        Answer(Function(f) TypeOf f Is frmDataReport,
+               Sub(dialog)
+                   Dim name As TextBox = Member(Of TextBox)(dialog, "txtName")
+                   editable = Not name.ReadOnly
+                   Member(Of TextBox)(dialog, "txtDescription").Text = "typed first"
+                   AnswerMessageBox("OK")
+                   Member(Of Button)(dialog, "cmdOK").PerformClick()
+                   result = dialog.DialogResult
+                   described = Member(Of TextBox)(dialog, "txtDescription").Text
+                   Member(Of Button)(dialog, "cmdCancel").PerformClick()
+               End Sub)
+        Click(Main, "FileNewDataReportMenu")
+        Assert.True(editable)
+        Assert.Equal(DialogResult.None, result)
+        Assert.Equal("typed first", described)
+
+        ' The output window's "..." of the CSV results puts the file chosen in its location box.
+        Dim csv As String = Path.Combine(Folder, "picked.csv"), location As String = Nothing
+        Answer(Function(f) TypeOf f Is frmDataOutput,
+               Sub(dialog)
+                   Member(Of TabControl)(dialog, "tabDetails").SelectedIndex = 1
+                   AnswerFileDialog(csv)
+                   Member(Of Button)(dialog, "btnSaveResultCSVFile").PerformClick()
+                   location = Member(Of TextBox)(dialog, "txtSaveResultCSVLocation").Text
+                   Member(Of Button)(dialog, "cmdCancel").PerformClick()
+               End Sub)
+        Click(Main, "FileNewDataOutputMenu")
+        Assert.Equal(csv, location)
     End Sub
 
 End Class
