@@ -451,6 +451,7 @@ Partial Public Class WebscrapeDesignForm
 		Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripButton, Me.SaveToolStripButton, Me.SaveToolStripSeparator, Me.btnOpenWebPage, Me.btnCloseWebPage, Me.ConnectionToolStripSeparator, Me.BackToolStripButton, Me.ForwardToolStripButton, Me.ToolStripSeparator13, Me.btnExecute, Me.btnStopExecute, Me.ToolStripSeparator27, Me.ExtractEmailsToolStripButton, Me.ExtractLinksToolStripButton, Me.XQueryToolStripSeparator, Me.XQueryDesignerToolStripButton, Me.PropertiesToolStripSeparator, Me.RefreshToolStripButton, Me._btnProperties, Me.PrintToolStripSeparator, Me.PrintToolStripButton, Me.PrintPreviewToolStripButton, Me.ToolStripSeparator24, Me.ExitToolStripButton})
 		Me.ToolStrip.Name = "ToolStrip"
 		Me.ToolStrip.Dock = System.Windows.Forms.DockStyle.Top
+		Me.ToolStrip.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Flow
 		Me.ToolStrip.ImageList = Me.imlSmall
 		'
 		'PropertiesToolStripSeparator
@@ -2000,7 +2001,7 @@ Partial Public Class WebscrapeDesignForm
 	Private Sub mnuView_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewDataTree.Click, mnuViewDataXML.Click, mnuViewHideStatusBar.Click
 		If sender Is mnuViewDataTree Then tabView.SelectedTab = tabTree
 		If sender Is mnuViewDataXML Then tabView.SelectedTab = tabXML
-		If sender Is mnuViewHideStatusBar Then mnuViewHideStatusBar.Checked = Not mnuViewHideStatusBar.Checked : StatusBarStrip.Visible = Not mnuViewHideStatusBar.Checked
+		If sender Is mnuViewHideStatusBar Then StatusBarStrip.Visible = Not mnuViewHideStatusBar.Checked
 	End Sub
 
 	Private Sub mnuHelpAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click

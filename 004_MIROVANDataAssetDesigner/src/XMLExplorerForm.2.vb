@@ -448,7 +448,6 @@ Partial Public Class XMLExplorerForm
     End Sub
 
     Private Sub mnuViewHideStatusBar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewHideStatusBar.Click
-        mnuViewHideStatusBar.Checked = Not mnuViewHideStatusBar.Checked
         StatusBarStrip.Visible = Not mnuViewHideStatusBar.Checked
     End Sub
 

@@ -28,7 +28,8 @@ Public Class Issue59ExplorerScrapeTests
     ''' <summary>
     ''' XML explorer: Close Data Source empties the window; Insert > Symbol puts the character map's
     ''' characters, Insert > Date the date picked, at the caret; Find finds in, Select All, Copy and
-    ''' Delete act on the editor's text; Validate with no document shows the reader's message.
+    ''' Delete act on the editor's text; Validate with no document shows the reader's message; Hide
+    ''' Status Bar hides it.
     ''' </summary>
     <Fact>
     Public Sub XmlExplorer_CloseDataSourceInsertSymbolAndDateAndEditItems()
@@ -72,6 +73,8 @@ Public Class Issue59ExplorerScrapeTests
         Assert.Equal("", explorer.XmlEditor.Text)
         explorer.ValidateToolStripButton.PerformClick()
         Assert.Equal("Root element is missing.", Member(Of Label)(explorer, "_lblStatus").Text)
+        explorer.mnuViewHideStatusBar.PerformClick()
+        Assert.False(explorer.StatusBarStrip.Visible)
     End Sub
 
     ''' <summary>
@@ -105,7 +108,7 @@ Public Class Issue59ExplorerScrapeTests
     ''' <summary>
     ''' Web scraping designer: the tool bar's XQuery Designer and Data > Open XQuery run the tree's
     ''' XPath in the XQuery designer; Close Web Page empties the page, after which XQuery Designer
-    ''' opens nothing.
+    ''' opens nothing; Hide Status Bar hides the status bar.
     ''' </summary>
     <Fact>
     Public Sub WebScraping_XQueryDesignerRunsTheXPathAndCloseWebPageEmptiesThePage()
@@ -132,6 +135,8 @@ Public Class Issue59ExplorerScrapeTests
                 Assert.Equal(0, designer.XmlDataTree.Nodes.Count)
                 designer.XQueryDesignerToolStripButton.PerformClick()
                 Assert.Empty(Application.OpenForms.OfType(Of XQueryDesignerForm)())
+                designer.mnuViewHideStatusBar.PerformClick()
+                Assert.False(designer.StatusBarStrip.Visible)
             End Sub)
     End Sub
 
