@@ -814,6 +814,13 @@ Partial Public Class DataQueryDesignerForm
         lblStatus.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' Edit > GUID adds a new GUID to the end of the command.
+    ''' </summary>
+    Private Sub GUIDToolStripMenuItem_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles GUIDToolStripMenuItem.Click
+        txtCommandText.Text &= Guid.NewGuid().ToString()
+    End Sub
+
     Private Sub ReloadProject_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles ReloadToolStripButton.Click, mnuViewReload.Click
         If Not String.IsNullOrEmpty(FileName) Then OpenFile(FileName)
     End Sub

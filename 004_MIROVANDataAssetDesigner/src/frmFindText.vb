@@ -100,6 +100,8 @@ Public Class frmFindText
         End If
         btnReplace.Visible = ReplaceText
         btnReplaceAll.Visible = ReplaceText
+        Label2.Visible = ReplaceText
+        txtReplacewith.Visible = ReplaceText
     End Sub
 
     Private Sub btn_FindNext_Click(sender As Object, e As EventArgs) Handles btn_FindNext.Click

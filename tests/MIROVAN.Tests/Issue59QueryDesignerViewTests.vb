@@ -73,7 +73,7 @@ Public Class Issue59QueryDesignerViewTests
 
     ''' <summary>
     ''' Save As answered with Cancel writes nothing; Clear takes the result and keeps the command;
-    ''' Edit > Copy and Select All act on the focused command editor.
+    ''' Edit > Copy, Select All and Replace act on the focused command editor; GUID adds a GUID.
     ''' </summary>
     <Fact>
     Public Sub QueryDesigner_CancelledSaveAsClearAndEditItems()
@@ -92,6 +92,10 @@ Public Class Issue59QueryDesignerViewTests
         Click(designer, "mnuEditSelectAll")
         Click(designer, "CopyToolStripButton")
         Assert.Equal("SELECT 1", Clipboard.GetText())
+        Click(designer, "mnuEditReplace")
+        Assert.True(Member(Of TextBox)(Application.OpenForms.OfType(Of frmFindText)().Last(), "txtReplacewith").Visible)
+        Click(designer, "GUIDToolStripMenuItem")
+        Assert.True(Guid.TryParse(designer.txtCommandText.Text.Substring(8), Nothing))
     End Sub
 
     ''' <summary>

@@ -125,6 +125,7 @@ Public Class Issue59XQueryJSonDesignerTests
             Click(designer, "mnuEditFind")
             Dim finder As frmFindText = Application.OpenForms.OfType(Of frmFindText)().Last()
             Assert.Same(box.Parent, finder.TextEditor)
+            Assert.False(Member(Of TextBox)(finder, "txtReplacewith").Visible)
             finder.Close()
             ' From the XPath box (a plain text box) Find goes to the query.
             designer.ActiveControl = Member(Of TextBox)(designer, "txtXPath")
