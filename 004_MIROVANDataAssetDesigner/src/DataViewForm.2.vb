@@ -262,12 +262,15 @@ Partial Public Class DataViewForm
         If sender Is btnCopyXPath Then txtXPath.SelectAll() : txtXPath.Copy()
     End Sub
 
-    Private Sub ExpandXMLTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click
+    Private Sub ExpandXMLTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, CopySelectedTextToolStripMenuItem.Click, CopyNodeXMLToolStripMenuItem.Click
         If sender Is ExpandAllXMLTreeViewContextMenu Then XmlDataTree.ExpandAll()
         If sender Is CollapseAllXMLTreeViewContextMenu Then XmlDataTree.CollapseAll()
         If XmlDataTree.SelectedNode Is Nothing Then Return
         If sender Is ExpandXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Expand()
         If sender Is CollapseXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Collapse()
+        If sender Is CopySelectedTextToolStripMenuItem Then Clipboard.SetText(XmlDataTree.SelectedNode.Text)
+        Dim xmlNode As Object = XmlDataTree.SelectedNode
+        If sender Is CopyNodeXMLToolStripMenuItem Then Clipboard.SetText(If(xmlNode.XmlElement, xmlNode.XmlText).OuterXml)
     End Sub
 
     ''' <summary>

@@ -101,7 +101,8 @@ Public Class Issue59QueryDesignerViewTests
     ''' <summary>
     ''' The tool bar's Open shows an XML file, Save As writes the data set with an edit to another
     ''' file, File > Open shows that file, Execute reads it again from the disk, Find XML finds a node
-    ''' of the data tree, File > Close closes the view; Save with nothing open asks for no file.
+    ''' of the data tree, whose text and XML the tree's Copy items copy, File > Close closes the view;
+    ''' Save with nothing open asks for no file.
     ''' </summary>
     <Fact>
     Public Sub DataView_OpenSaveAsExecuteAndClose()
@@ -131,6 +132,11 @@ Public Class Issue59QueryDesignerViewTests
         find.FindText = "Washer"
         find.Search()
         Assert.Equal("orders/order/item/Washer", view.XmlDataTree.SelectedNode.FullPath)
+        Click(view, "CopySelectedTextToolStripMenuItem")
+        Assert.Equal("Washer", Clipboard.GetText())
+        view.XmlDataTree.SelectedNode = view.XmlDataTree.SelectedNode.Parent
+        Click(view, "CopyNodeXMLToolStripMenuItem")
+        Assert.Equal("<item>Washer</item>", Clipboard.GetText())
         Click(view, "mnuFileClose")
         Assert.True(view.IsDisposed)
     End Sub
