@@ -696,14 +696,15 @@ Partial Public Class DataQueryDesignerForm
     End Sub
 
     ''' <summary>
-    ''' The find, or find and replace, window on the text editor an Edit command acts on.
+    ''' The find, or find and replace, window on the text editor an Edit command acts on (the
+    ''' command's when none has the focus).
     ''' </summary>
     Private Sub mnuEditFind_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuEditFind.Click, mnuEditReplace.Click, FindToolStripButton.Click, QueryFindToolStripMenuItem.Click, QueryReplaceToolStripMenuItem.Click
         Dim editor As Control = CommandTarget(e)
         Do While editor IsNot Nothing AndAlso Not TypeOf editor Is ICSharpCode.TextEditor.TextEditorControl
             editor = editor.Parent
         Loop
-        If editor Is Nothing Then Return
+        If editor Is Nothing Then editor = txtCommandText.Controls(0)
         Dim find As New frmFindText(e Is mnuEditReplace OrElse e Is QueryReplaceToolStripMenuItem) With {.TextEditor = DirectCast(editor, ICSharpCode.TextEditor.TextEditorControl)}
         find.Show(Me)
     End Sub

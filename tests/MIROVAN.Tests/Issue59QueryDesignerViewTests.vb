@@ -38,7 +38,8 @@ Public Class Issue59QueryDesignerViewTests
 
     ''' <summary>
     ''' A CSV source's query runs; File > Save As writes the project to the file named, File >
-    ''' Recent opens it again in a new designer, and the tool bar's Exit closes the designer.
+    ''' Recent opens it again in a new designer, where Find opens on the command, and the tool bar's
+    ''' Exit closes the designer.
     ''' </summary>
     <Fact>
     Public Sub QueryDesigner_SaveAsRecentAndExit()
@@ -67,6 +68,8 @@ Public Class Issue59QueryDesignerViewTests
         Member(Of Button)(recent, "btnOK").PerformClick()
         Assert.Equal(project, again.FileName)
         Assert.Equal("SELECT item FROM orders WHERE qty > 3", again.txtCommandText.Text)
+        Click(again, "FindToolStripButton")
+        Assert.Same(again.txtCommandText.Controls(0), Application.OpenForms.OfType(Of frmFindText)().Last().TextEditor)
         Click(again, "mnuFileClose")
         Assert.True(again.IsDisposed)
     End Sub
