@@ -38,7 +38,8 @@ Public Class Issue59QueryDesignerViewTests
 
     ''' <summary>
     ''' A CSV source's query runs; File > Save As writes the project to the file named, File >
-    ''' Recent opens it again in a new designer, and the tool bar's Exit closes the designer.
+    ''' Recent opens it again in a new designer, where Find opens on the command, and the tool bar's
+    ''' Exit closes the designer.
     ''' </summary>
     <Fact>
     Public Sub QueryDesigner_SaveAsRecentAndExit()
@@ -67,13 +68,15 @@ Public Class Issue59QueryDesignerViewTests
         Member(Of Button)(recent, "btnOK").PerformClick()
         Assert.Equal(project, again.FileName)
         Assert.Equal("SELECT item FROM orders WHERE qty > 3", again.txtCommandText.Text)
+        Click(again, "FindToolStripButton")
+        Assert.Same(again.txtCommandText.Controls(0), Application.OpenForms.OfType(Of frmFindText)().Last().TextEditor)
         Click(again, "mnuFileClose")
         Assert.True(again.IsDisposed)
     End Sub
 
     ''' <summary>
     ''' Save As answered with Cancel writes nothing; Clear takes the result and keeps the command;
-    ''' Edit > Copy and Select All act on the focused command editor.
+    ''' Edit > Copy, Select All and Replace act on the focused command editor; GUID adds a GUID.
     ''' </summary>
     <Fact>
     Public Sub QueryDesigner_CancelledSaveAsClearAndEditItems()
@@ -92,12 +95,17 @@ Public Class Issue59QueryDesignerViewTests
         Click(designer, "mnuEditSelectAll")
         Click(designer, "CopyToolStripButton")
         Assert.Equal("SELECT 1", Clipboard.GetText())
+        Click(designer, "mnuEditReplace")
+        Assert.True(Member(Of TextBox)(Application.OpenForms.OfType(Of frmFindText)().Last(), "txtReplacewith").Visible)
+        Click(designer, "GUIDToolStripMenuItem")
+        Assert.True(Guid.TryParse(designer.txtCommandText.Text.Substring(8), Nothing))
     End Sub
 
     ''' <summary>
     ''' The tool bar's Open shows an XML file, Save As writes the data set with an edit to another
     ''' file, File > Open shows that file, Execute reads it again from the disk, Find XML finds a node
-    ''' of the data tree, File > Close closes the view; Save with nothing open asks for no file.
+    ''' of the data tree, whose text and XML the tree's Copy items copy, File > Close closes the view;
+    ''' Save with nothing open asks for no file.
     ''' </summary>
     <Fact>
     Public Sub DataView_OpenSaveAsExecuteAndClose()
@@ -127,6 +135,11 @@ Public Class Issue59QueryDesignerViewTests
         find.FindText = "Washer"
         find.Search()
         Assert.Equal("orders/order/item/Washer", view.XmlDataTree.SelectedNode.FullPath)
+        Click(view, "CopySelectedTextToolStripMenuItem")
+        Assert.Equal("Washer", Clipboard.GetText())
+        view.XmlDataTree.SelectedNode = view.XmlDataTree.SelectedNode.Parent
+        Click(view, "CopyNodeXMLToolStripMenuItem")
+        Assert.Equal("<item>Washer</item>", Clipboard.GetText())
         Click(view, "mnuFileClose")
         Assert.True(view.IsDisposed)
     End Sub
