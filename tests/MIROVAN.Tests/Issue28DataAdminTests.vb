@@ -33,7 +33,7 @@ Public Class Issue28DataAdminTests
         Return DirectCast(GetType(frmDataAdmin).GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Main), T)
     End Function
 
-    Private Sub Click(ByVal name As String)
+    Private Overloads Sub Click(ByVal name As String)
         Member(Of ToolStripItem)(name).PerformClick()
     End Sub
 

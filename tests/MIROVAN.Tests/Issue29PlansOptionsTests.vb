@@ -31,7 +31,7 @@ Public Class Issue29PlansOptionsTests
         Return DirectCast(owner.GetType().GetField(name, flags).GetValue(owner), T)
     End Function
 
-    Private Sub Click(ByVal name As String)
+    Private Overloads Sub Click(ByVal name As String)
         Member(Of ToolStripItem)(Main, name).PerformClick()
     End Sub
 

@@ -26,10 +26,6 @@ Public Class Issue30ToolWindowsTests
         Directory.Delete(Folder, True)
     End Sub
 
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-    End Sub
-
     Private Shared Function OpenedForm(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function

@@ -65,10 +65,6 @@ Public Class Issue34BackupTests
         End Try
     End Function
 
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-    End Sub
-
     ''' <summary>Runs the window's messages until its backup or restore has ended.</summary>
     Private Shared Sub WaitForExecuted(ByVal form As DataSourceBackupForm)
         Dim until As DateTime = DateTime.Now.AddSeconds(60)

@@ -37,7 +37,7 @@ Public Class Issue42QueriesStoreTests
         Return Member(Of T)(Main, name)
     End Function
 
-    Private Sub Click(ByVal name As String)
+    Private Overloads Sub Click(ByVal name As String)
         Member(Of ToolStripItem)(name).PerformClick()
     End Sub
 

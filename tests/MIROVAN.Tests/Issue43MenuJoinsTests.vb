@@ -24,7 +24,7 @@ Public Class Issue43MenuJoinsTests
         Directory.Delete(Folder, True)
     End Sub
 
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
+    Private Overloads Shared Sub Click(ByVal owner As Object, ByVal name As String)
         Member(Of ToolStripItem)(owner, name).PerformClick()
         Application.DoEvents()
     End Sub

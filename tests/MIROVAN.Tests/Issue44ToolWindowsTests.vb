@@ -26,10 +26,6 @@ Public Class Issue44ToolWindowsTests
         Directory.Delete(Folder, True)
     End Sub
 
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-    End Sub
-
     <Fact>
     Public Sub PropertiesPageKeepsAGridEditInTheStoreAndClosesOnApply()
         Dim store = AppData.DataAssetStore

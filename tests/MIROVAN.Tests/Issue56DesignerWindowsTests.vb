@@ -33,10 +33,6 @@ Public Class Issue56DesignerWindowsTests
         Return file
     End Function
 
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-    End Sub
-
     ''' <summary>Gives the content window the text and presses OK, or Cancel for Nothing.</summary>
     Private Shared Sub AnswerContent(ByVal text As String)
         Answer(Function(f) TypeOf f Is MIROVAN.ContentEditor.InsertContentForm,

@@ -26,10 +26,6 @@ Public Class Issue59PasswordsPackagesTests
         Directory.Delete(m_Folder, True)
     End Sub
 
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-    End Sub
-
     ''' <summary>Picks the file in the next Recent Files window and presses OK.</summary>
     Private Shared Sub AnswerRecent(ByVal fileName As String, ByVal listed As List(Of String))
         Answer(Function(f) TypeOf f Is MIROVAN.UtilityLibrary.RecentFilesForm,

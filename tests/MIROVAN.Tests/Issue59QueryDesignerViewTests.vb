@@ -31,7 +31,7 @@ Public Class Issue59QueryDesignerViewTests
         Return file
     End Function
 
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
+    Private Overloads Shared Sub Click(ByVal owner As Object, ByVal name As String)
         Member(Of ToolStripItem)(owner, name).PerformClick()
         Application.DoEvents()
     End Sub

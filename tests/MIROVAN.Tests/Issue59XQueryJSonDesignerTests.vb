@@ -27,10 +27,6 @@ Public Class Issue59XQueryJSonDesignerTests
         Directory.Delete(m_Folder, True)
     End Sub
 
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-    End Sub
-
     Private Shared Function QueryBox(ByVal designer As Form) As RichTextBox
         Return AllControls(Member(Of Control)(designer, "txtCommandText")).OfType(Of RichTextBox)().First()
     End Function

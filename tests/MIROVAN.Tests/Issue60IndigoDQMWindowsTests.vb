@@ -27,10 +27,6 @@ Public Class Issue60IndigoDQMWindowsTests
         Directory.Delete(Folder, True)
     End Sub
 
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-    End Sub
-
     <Fact>
     Public Sub SearchDataQueriesListMenusActOnTheFoundQueriesAndRefreshSearchesAgain()
         Dim store = AppData.DataAssetStore

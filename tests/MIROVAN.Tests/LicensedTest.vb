@@ -20,6 +20,11 @@ Public MustInherit Class LicensedTest
         Return DirectCast(owner.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(owner), T)
     End Function
 
+    ''' <summary>Clicks a window's menu item or tool bar button, as a user does.</summary>
+    Protected Shared Sub Click(ByVal owner As Object, ByVal name As String)
+        Member(Of ToolStripItem)(owner, name).PerformClick()
+    End Sub
+
     ''' <summary>A window's controls, at any depth.</summary>
     Protected Shared Function AllControls(ByVal parent As Control) As List(Of Control)
         Dim found As New List(Of Control)
