@@ -739,6 +739,17 @@ Partial Public Class DataQueryDesignerForm
         search.Show(Me)
     End Sub
 
+    ''' <summary>
+    ''' The XML tree's Copy Selected, Copy Node XML and Copy Node Text take the chosen node's text,
+    ''' XML or inner text, as the XML explorer's tree does.
+    ''' </summary>
+    Private Sub XmlDataTreeCopy_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles CopySelectedToolStripMenuItem.Click, ToolStripMenuItem2.Click, ToolStripMenuItem3.Click
+        Dim node As Object = XmlDataTree.SelectedNode
+        If node Is Nothing Then Return
+        Dim xml As System.Xml.XmlNode = If(node.XmlElement, node.XmlText)
+        Clipboard.SetText(If(e Is CopySelectedToolStripMenuItem, node.Text, If(e Is ToolStripMenuItem2, xml.OuterXml, xml.InnerText)))
+    End Sub
+
     Private Sub btnCopyXPath_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCopyXPath.Click
         txtXPath.SelectAll()
         txtXPath.Copy()

@@ -311,7 +311,7 @@ Partial Public Class JSonQueryDesignerForm
     ''' The data tree's Expand, Collapse, Expand All and Collapse All, Refresh (also the tool bar's:
     ''' the tree again from the data) and its printing.
     ''' </summary>
-    Private Sub JSonDataTreeMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, RefreshToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click
+    Private Sub JSonDataTreeMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, RefreshToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click, CopySelectedToolStripMenuItem.Click, CopyNodeJSonToolStripMenuItem.Click
         If sender Is ExpandAllXMLTreeViewContextMenu Then JSonDataTree.ExpandAll()
         If sender Is CollapseAllXMLTreeViewContextMenu Then JSonDataTree.CollapseAll()
         If sender Is RefreshXMLTreeViewContextMenu OrElse sender Is RefreshToolStripButton Then LoadTreeView()
@@ -320,6 +320,9 @@ Partial Public Class JSonQueryDesignerForm
         If JSonDataTree.SelectedNode Is Nothing Then Return
         If sender Is ExpandXMLTreeViewContextMenu Then JSonDataTree.SelectedNode.Expand()
         If sender Is CollapseXMLTreeViewContextMenu Then JSonDataTree.SelectedNode.Collapse()
+        If sender Is CopySelectedToolStripMenuItem Then Clipboard.SetText(JSonDataTree.SelectedNode.Text)
+        ' A node's Tag is its item's JSON token.
+        If sender Is CopyNodeJSonToolStripMenuItem Then Clipboard.SetText(DirectCast(JSonDataTree.SelectedNode.Tag, Newtonsoft.Json.Linq.JToken).ToString(Newtonsoft.Json.Formatting.None))
     End Sub
 
     ''' <summary>

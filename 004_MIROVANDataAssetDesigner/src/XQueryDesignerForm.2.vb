@@ -408,7 +408,7 @@ Partial Public Class XQueryDesignerForm
     ''' The data tree's Expand, Collapse, Expand All and Collapse All, Refresh (also the tool bar's:
     ''' the tree again from the data) and its printing through 015's ControlPrinting.
     ''' </summary>
-    Private Sub XmlDataTreeMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, RefreshToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click
+    Private Sub XmlDataTreeMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, RefreshToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click, CopySelectedToolStripMenuItem.Click, CopyNodeXMLToolStripMenuItem.Click
         If sender Is ExpandAllXMLTreeViewContextMenu Then XmlDataTree.ExpandAll()
         If sender Is CollapseAllXMLTreeViewContextMenu Then XmlDataTree.CollapseAll()
         If sender Is RefreshXMLTreeViewContextMenu OrElse sender Is RefreshToolStripButton Then LoadDataTree()
@@ -417,6 +417,10 @@ Partial Public Class XQueryDesignerForm
         If XmlDataTree.SelectedNode Is Nothing Then Return
         If sender Is ExpandXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Expand()
         If sender Is CollapseXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Collapse()
+        ' Copy Selected and Copy Node XML take the chosen node's text or XML, as the XML explorer's do.
+        If sender Is CopySelectedToolStripMenuItem Then Clipboard.SetText(XmlDataTree.SelectedNode.Text)
+        Dim xmlNode As Object = XmlDataTree.SelectedNode
+        If sender Is CopyNodeXMLToolStripMenuItem Then Clipboard.SetText(If(xmlNode.XmlElement, xmlNode.XmlText).OuterXml)
     End Sub
 
     ''' <summary>

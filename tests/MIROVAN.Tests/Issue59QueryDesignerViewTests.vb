@@ -52,6 +52,12 @@ Public Class Issue59QueryDesignerViewTests
         designer.txtCommandText.Text = "SELECT item FROM orders WHERE qty > 3"
         Click(designer, "DataToolStripMenuExecute")
         Assert.Equal("2 row(s)", Member(Of ToolStripItem)(designer, "ResultsStripRowCount").Text)
+        Dim tree As TreeView = Member(Of TreeView)(designer, "XmlDataTree")
+        tree.SelectedNode = tree.Nodes(0)
+        Click(designer, "ToolStripMenuItem2")
+        Assert.Contains("<item>Nut</item>", Clipboard.GetText())
+        Click(designer, "ToolStripMenuItem3")
+        Assert.Equal("SprocketNut", Clipboard.GetText().Replace(vbCr, "").Replace(vbLf, "").Replace(" ", ""))
         AnswerFileDialog(project)
         Click(designer, "mnuFileSaveAs")
         Assert.Equal(project, designer.FileName)

@@ -57,6 +57,9 @@ Public Class Issue59XQueryJSonDesignerTests
             Click(designer, "mnuFileOpen")
             Assert.Equal(4, designer.JSonDataTree.Nodes.Count)
             Assert.Contains("Sprocket", designer.DataXML)
+            designer.JSonDataTree.SelectedNode = designer.JSonDataTree.Nodes(0)
+            Click(designer, "CopyNodeJSonToolStripMenuItem")
+            Assert.Equal("""Sprocket""", Clipboard.GetText())
             Click(designer, item)
             Assert.Equal(0, designer.JSonDataTree.Nodes.Count)
             Assert.Null(designer.DataXML)
@@ -185,6 +188,10 @@ Public Class Issue59XQueryJSonDesignerTests
         search.FindText = "nowhere"
         search.Search()
         Assert.Same(root.Nodes(1).Nodes(1), designer.XmlDataTree.SelectedNode)
+        Click(designer, "CopySelectedToolStripMenuItem")
+        Assert.Equal("qty", Clipboard.GetText())
+        Click(designer, "CopyNodeXMLToolStripMenuItem")
+        Assert.Equal("<qty>2</qty>", Clipboard.GetText())
         designer.DataXML = "<orders/>"
         Click(designer, "RefreshToolStripButton")
         Assert.Equal(0, designer.XmlDataTree.Nodes(0).Nodes.Count)
