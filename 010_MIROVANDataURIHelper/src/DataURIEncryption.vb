@@ -459,7 +459,8 @@ Public NotInheritable Class DataURIEncryption
 
     ''' <summary>
     ''' Returns the decrypted plain text byte[] data from the encrypted byte[] data. A wrong
-    ''' password throws a CryptographicException.
+    ''' password throws a CryptographicException (or, when its padding happens to check, gives
+    ''' other bytes).
     ''' </summary>
     Public Shared Function DecryptData(ByVal Data() As Byte, Optional ByVal Password As String = "") As Byte()
         Using Cipher As Aes = CreateCipher(Password)

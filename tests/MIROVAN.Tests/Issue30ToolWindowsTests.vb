@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports MIROVAN.IndigoDQM
@@ -154,7 +154,13 @@ Public Class Issue30ToolWindowsTests
             Member(Of Object)(encrypter, "btnEncrypt").PerformClick()
             Dim cipher As String = encrypter.DataEncrypted
             Assert.Equal("Hello DQM 1", MIROVAN.UtilityLibrary.DataEncryption.DecryptData(cipher, "Abc123!xyz"))
-            Assert.ThrowsAny(Of Exception)(Function() MIROVAN.UtilityLibrary.DataEncryption.DecryptData(cipher))
+            ' Without that password the text does not come back (AES mostly throws on the padding).
+            Dim other As String = Nothing
+            Try
+                other = MIROVAN.UtilityLibrary.DataEncryption.DecryptData(cipher)
+            Catch ex As Exception
+            End Try
+            Assert.NotEqual("Hello DQM 1", other)
         Finally
             MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionPassword = before
         End Try
