@@ -675,24 +675,7 @@ Partial Public Class DataQueryDesignerForm
     ''' or on the results grid (Copy and Select All).
     ''' </summary>
     Private Sub EditText_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuEditUndo.Click, mnuEditRedo.Click, mnuEditCut.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditDelete.Click, mnuEditSelectAll.Click, UndoToolStripButton.Click, RedoToolStripButton.Click, CutToolStripButton.Click, CopyToolStripButton.Click, PasteToolStripButton.Click, DeleteToolStripButton.Click, QueryUndoToolStripMenuItem.Click, QueryRedoToolStripMenuItem.Click, QueryCutToolStripMenuItem.Click, QueryCopyToolStripMenuItem.Click, QueryPasteToolStripMenuItem.Click, QueryDeleteToolStripMenuItem.Click, QuerySelectToolStripMenuItem.Click, TextCopyToolStripMenuItem.Click, TextSelectToolStripMenuItem.Click, XMLContextMenuCopy.Click, XMLContextMenuSelectAll.Click, CopySchemaToolStripMenuItem.Click, SelectAllSchemaToolStripMenuItem.Click, DataGridContextMenuCopy.Click, DataGridContextMenuSelectAll.Click
-        Dim target As Control = CommandTarget(e)
-        Dim verb As String = DirectCast(e, ToolStripItem).Text.Replace("Context Menu ", "").Split(" "c)(0)
-        Dim grid As DataGridView = TryCast(target, DataGridView)
-        If grid IsNot Nothing Then
-            If verb = "Select" Then grid.SelectAll()
-            If verb = "Copy" AndAlso grid.GetCellCount(DataGridViewElementStates.Selected) > 0 Then Clipboard.SetDataObject(grid.GetClipboardContent())
-        End If
-        Dim box As TextBoxBase = TryCast(target, TextBoxBase)
-        If box Is Nothing Then Return
-        Select Case verb
-            Case "Undo" : box.Undo()
-            Case "Redo" : If TypeOf box Is RichTextBox Then DirectCast(box, RichTextBox).Redo()
-            Case "Cut" : If Not box.ReadOnly Then box.Cut()
-            Case "Copy" : If box.SelectionLength > 0 Then box.Copy()
-            Case "Paste" : If Not box.ReadOnly Then box.Paste()
-            Case "Delete" : If Not box.ReadOnly Then box.SelectedText = ""
-            Case "Select" : box.SelectAll()
-        End Select
+        EditCommands.Run(EditCommands.Target(e, Me), e)
     End Sub
 
     ''' <summary>
@@ -700,7 +683,7 @@ Partial Public Class DataQueryDesignerForm
     ''' command's when none has the focus).
     ''' </summary>
     Private Sub mnuEditFind_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuEditFind.Click, mnuEditReplace.Click, FindToolStripButton.Click, QueryFindToolStripMenuItem.Click, QueryReplaceToolStripMenuItem.Click
-        Dim editor As Control = CommandTarget(e)
+        Dim editor As Control = EditCommands.Target(e, Me)
         Do While editor IsNot Nothing AndAlso Not TypeOf editor Is ICSharpCode.TextEditor.TextEditorControl
             editor = editor.Parent
         Loop
@@ -708,28 +691,6 @@ Partial Public Class DataQueryDesignerForm
         Dim find As New frmFindText(e Is mnuEditReplace OrElse e Is QueryReplaceToolStripMenuItem) With {.TextEditor = DirectCast(editor, ICSharpCode.TextEditor.TextEditorControl)}
         find.Show(Me)
     End Sub
-
-    ''' <summary>
-    ''' The control an Edit command acts on: the one a context menu was opened on, else the focused
-    ''' one; within a text editor control, its text box.
-    ''' </summary>
-    Private Function CommandTarget(ByVal sender As Object) As Control
-        Dim menu As ContextMenuStrip = TryCast(DirectCast(sender, ToolStripItem).Owner, ContextMenuStrip)
-        Dim target As Control = If(menu Is Nothing, Nothing, menu.SourceControl)
-        If target Is Nothing Then target = Me.ActiveControl
-        Do While TypeOf target Is ContainerControl AndAlso DirectCast(target, ContainerControl).ActiveControl IsNot Nothing
-            target = DirectCast(target, ContainerControl).ActiveControl
-        Loop
-        If target IsNot Nothing AndAlso Not TypeOf target Is TextBoxBase AndAlso Not TypeOf target Is DataGridView Then
-            Dim boxes As New List(Of Control) From {target}
-            For index As Integer = 0 To Integer.MaxValue
-                If index >= boxes.Count Then Exit For
-                If TypeOf boxes(index) Is TextBoxBase Then Return boxes(index)
-                boxes.AddRange(boxes(index).Controls.OfType(Of Control)())
-            Next
-        End If
-        Return target
-    End Function
 
     ''' <summary>
     ''' The find window on the table tree or the XML tree.

@@ -254,15 +254,9 @@ Partial Public Class JSonQueryDesignerForm
     ''' the focused one; the query editor's when no text box has the focus.
     ''' </summary>
     Private Function EditTarget(ByVal sender As Object) As TextBoxBase
-        Dim menu As ContextMenuStrip = TryCast(DirectCast(sender, ToolStripItem).Owner, ContextMenuStrip)
-        Dim source As Control = If(menu IsNot Nothing AndAlso menu.SourceControl IsNot Nothing, menu.SourceControl, Me)
-        Dim controls As New List(Of Control) From {source}
-        For index As Integer = 0 To Integer.MaxValue
-            If index >= controls.Count Then Exit For
-            controls.AddRange(controls(index).Controls.OfType(Of Control)())
-        Next
-        Dim box As TextBoxBase = controls.OfType(Of TextBoxBase)().FirstOrDefault(Function(b) b.Focused OrElse source IsNot Me)
-        Return If(box, txtCommandText.Controls(0).Controls.OfType(Of TextBoxBase)().First())
+        Dim box As TextBoxBase = TryCast(EditCommands.Target(sender, Me), TextBoxBase)
+        If box IsNot Nothing AndAlso (box.Focused OrElse TypeOf DirectCast(sender, ToolStripItem).Owner Is ContextMenuStrip) Then Return box
+        Return txtCommandText.Controls(0).Controls.OfType(Of TextBoxBase)().First()
     End Function
 
     ''' <summary>
@@ -270,15 +264,7 @@ Partial Public Class JSonQueryDesignerForm
     ''' context menus, on that text box.
     ''' </summary>
     Private Sub EditText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditUndo.Click, UndoToolStripButton.Click, QueryUndoContextMenuItem.Click, mnuEditRedo.Click, RedoToolStripButton.Click, QueryRedoContextMenuItem.Click, mnuEditCut.Click, CutToolStripButton.Click, QueryCutContextMenuItem.Click, mnuEditCopy.Click, CopyToolStripButton.Click, QueryCopyContextMenuItem.Click, XMLContextMenuCopy.Click, XMLViewCopyToolStripMenuItem.Click, TextCopyToolStripMenuItem.Click, mnuEditPaste.Click, PasteToolStripButton.Click, QueryPasteContextMenuItem.Click, mnuEditDelete.Click, DeleteToolStripButton.Click, QueryDeleteContextMenuItem.Click, mnuEditSelectAll.Click, QuerySelectContextMenuItem.Click, XMLContextMenuSelectAll.Click, XMLViewSelectAllToolStripMenuItem.Click, TextSelectToolStripMenuItem.Click
-        Dim box As TextBoxBase = EditTarget(sender)
-        Dim command As String = DirectCast(sender, ToolStripItem).Text
-        If command = "Undo" Then box.Undo()
-        If command = "Redo" AndAlso TypeOf box Is RichTextBox Then DirectCast(box, RichTextBox).Redo()
-        If command = "Cut" Then box.Cut()
-        If command.EndsWith("Copy") Then box.Copy()
-        If command = "Paste" Then box.Paste()
-        If command = "Delete" AndAlso Not box.ReadOnly Then box.SelectedText = ""
-        If command.EndsWith("Select All") OrElse command = "Select" Then box.SelectAll()
+        EditCommands.Run(EditTarget(sender), sender)
     End Sub
 
     ''' <summary>

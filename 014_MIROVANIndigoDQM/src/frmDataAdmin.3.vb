@@ -238,32 +238,10 @@ Partial Public Class frmDataAdmin
     End Sub
 
     Private Sub HandleSelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditSelectAllMenu.Click, ViewTextSelectAllMenu.Click, EditTextSelectAllMenu.Click, TextSelectMenu.Click, ExecuteSelectAllMenu.Click, DataGridContextSelectAllMenu.Click
-        Dim target As Control = CommandTarget(sender)
+        Dim target As Control = MIROVAN.DataAssetDesigner.EditCommands.Target(sender, Me)
         If TypeOf target Is TextBoxBase Then DirectCast(target, TextBoxBase).SelectAll()
         If TypeOf target Is DataGridView Then DirectCast(target, DataGridView).SelectAll()
     End Sub
-
-    ''' <summary>
-    ''' The control an Edit command acts on: the one a context menu was opened on, else the focused
-    ''' one; within a text editor control, its text box.
-    ''' </summary>
-    Private Function CommandTarget(ByVal sender As Object) As Control
-        Dim menu As ContextMenuStrip = TryCast(DirectCast(sender, ToolStripItem).Owner, ContextMenuStrip)
-        Dim target As Control = If(menu Is Nothing, Nothing, menu.SourceControl)
-        If target Is Nothing Then target = Me.ActiveControl
-        Do While TypeOf target Is ContainerControl AndAlso DirectCast(target, ContainerControl).ActiveControl IsNot Nothing
-            target = DirectCast(target, ContainerControl).ActiveControl
-        Loop
-        If target IsNot Nothing AndAlso Not TypeOf target Is TextBoxBase AndAlso Not TypeOf target Is DataGridView Then
-            Dim boxes As New List(Of Control) From {target}
-            For index As Integer = 0 To Integer.MaxValue
-                If index >= boxes.Count Then Exit For
-                If TypeOf boxes(index) Is TextBoxBase Then Return boxes(index)
-                boxes.AddRange(boxes(index).Controls.OfType(Of Control)())
-            Next
-        End If
-        Return target
-    End Function
 
     Private Sub HandlePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilePrintMenu.Click, PrintToolStripButton.Click, ExecutePrintMenu.Click,
             FilePrintPreviewMenu.Click, PrintPreviewToolStripButton.Click, ExecutePrintPreviewMenu.Click, FilePageSetupMenu.Click
@@ -304,13 +282,13 @@ Partial Public Class frmDataAdmin
 
     Private Sub HandleCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditCopy.Click, CopyToolStripButton.Click, ViewTextCopyMenu.Click, EditTextCopyMenu.Click, TextCopyMenu.Click, ExecuteCopyMenu.Click, DataGridContextCopyMenu.Click
         ' The selected text, or the selected cells of a grid.
-        Dim target As Control = CommandTarget(sender)
+        Dim target As Control = MIROVAN.DataAssetDesigner.EditCommands.Target(sender, Me)
         If TypeOf target Is TextBoxBase AndAlso DirectCast(target, TextBoxBase).SelectionLength > 0 Then Clipboard.SetText(DirectCast(target, TextBoxBase).SelectedText)
         If TypeOf target Is DataGridView AndAlso DirectCast(target, DataGridView).GetCellCount(DataGridViewElementStates.Selected) > 0 Then Clipboard.SetDataObject(DirectCast(target, DataGridView).GetClipboardContent())
     End Sub
 
     Private Sub HandlePasteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditTextPasteMenu.Click
-        Dim target As Control = CommandTarget(sender)
+        Dim target As Control = MIROVAN.DataAssetDesigner.EditCommands.Target(sender, Me)
         If TypeOf target Is TextBoxBase AndAlso Not DirectCast(target, TextBoxBase).ReadOnly Then DirectCast(target, TextBoxBase).Paste()
     End Sub
 
