@@ -705,10 +705,7 @@ Partial Public Class DataQueryDesignerForm
     ''' XML or inner text, as the XML explorer's tree does.
     ''' </summary>
     Private Sub XmlDataTreeCopy_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles CopySelectedToolStripMenuItem.Click, ToolStripMenuItem2.Click, ToolStripMenuItem3.Click
-        Dim node As Object = XmlDataTree.SelectedNode
-        If node Is Nothing Then Return
-        Dim xml As System.Xml.XmlNode = If(node.XmlElement, node.XmlText)
-        Clipboard.SetText(If(e Is CopySelectedToolStripMenuItem, node.Text, If(e Is ToolStripMenuItem2, xml.OuterXml, xml.InnerText)))
+        EditCommands.TreeCommand(XmlDataTree, e)
     End Sub
 
     Private Sub btnCopyXPath_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCopyXPath.Click

@@ -263,14 +263,7 @@ Partial Public Class DataViewForm
     End Sub
 
     Private Sub ExpandXMLTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, CopySelectedTextToolStripMenuItem.Click, CopyNodeXMLToolStripMenuItem.Click
-        If sender Is ExpandAllXMLTreeViewContextMenu Then XmlDataTree.ExpandAll()
-        If sender Is CollapseAllXMLTreeViewContextMenu Then XmlDataTree.CollapseAll()
-        If XmlDataTree.SelectedNode Is Nothing Then Return
-        If sender Is ExpandXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Expand()
-        If sender Is CollapseXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Collapse()
-        If sender Is CopySelectedTextToolStripMenuItem Then Clipboard.SetText(XmlDataTree.SelectedNode.Text)
-        Dim xmlNode As Object = XmlDataTree.SelectedNode
-        If sender Is CopyNodeXMLToolStripMenuItem Then Clipboard.SetText(If(xmlNode.XmlElement, xmlNode.XmlText).OuterXml)
+        EditCommands.TreeCommand(XmlDataTree, sender)
     End Sub
 
     ''' <summary>

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' The Edit commands (Undo, Redo, Cut, Copy, Paste, Delete, Select All) of the designer windows'
-''' menus, tool bars and context menus, on the control they act on.
+''' menus, tool bars and context menus, on the control they act on, and their XML data trees' items.
 ''' </summary>
 Public NotInheritable Class EditCommands
 
@@ -53,6 +53,25 @@ Public NotInheritable Class EditCommands
             Case "Delete" : If Not box.ReadOnly Then box.SelectedText = ""
             Case "Select" : box.SelectAll()
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' An XML data tree's item, by its text: Expand XML and Collapse XML open or close the chosen
+    ''' node, Expand All XML and Collapse All XML the whole tree; Copy Selected takes the chosen
+    ''' node's text, Copy Node XML and Copy Node Text its XML or inner text.
+    ''' </summary>
+    Public Shared Sub TreeCommand(ByVal tree As TreeView, ByVal item As Object)
+        Dim command As String = DirectCast(item, ToolStripItem).Text
+        If command = "Expand All XML" Then tree.ExpandAll()
+        If command = "Collapse All XML" Then tree.CollapseAll()
+        Dim node As TreeNode = tree.SelectedNode
+        If node Is Nothing Then Return
+        If command = "Expand XML" Then node.Expand()
+        If command = "Collapse XML" Then node.Collapse()
+        If command.StartsWith("Copy Selected") Then Clipboard.SetText(node.Text)
+        Dim xmlNode As Object = node
+        If command = "Copy Node XML" Then Clipboard.SetText(If(xmlNode.XmlElement, xmlNode.XmlText).OuterXml)
+        If command = "Copy Node Text" Then Clipboard.SetText(If(xmlNode.XmlElement, xmlNode.XmlText).InnerText)
     End Sub
 
 End Class

@@ -298,17 +298,12 @@ Partial Public Class JSonQueryDesignerForm
     ''' the tree again from the data) and its printing.
     ''' </summary>
     Private Sub JSonDataTreeMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, RefreshToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click, CopySelectedToolStripMenuItem.Click, CopyNodeJSonToolStripMenuItem.Click
-        If sender Is ExpandAllXMLTreeViewContextMenu Then JSonDataTree.ExpandAll()
-        If sender Is CollapseAllXMLTreeViewContextMenu Then JSonDataTree.CollapseAll()
         If sender Is RefreshXMLTreeViewContextMenu OrElse sender Is RefreshToolStripButton Then LoadTreeView()
         If sender Is PrintXMLTreeViewContextMenu Then PrintTreeView()
         If sender Is PrintPreviewXMLTreeViewContextMenu Then PrintPreviewTreeView()
-        If JSonDataTree.SelectedNode Is Nothing Then Return
-        If sender Is ExpandXMLTreeViewContextMenu Then JSonDataTree.SelectedNode.Expand()
-        If sender Is CollapseXMLTreeViewContextMenu Then JSonDataTree.SelectedNode.Collapse()
-        If sender Is CopySelectedToolStripMenuItem Then Clipboard.SetText(JSonDataTree.SelectedNode.Text)
+        EditCommands.TreeCommand(JSonDataTree, sender)
         ' A node's Tag is its item's JSON token.
-        If sender Is CopyNodeJSonToolStripMenuItem Then Clipboard.SetText(DirectCast(JSonDataTree.SelectedNode.Tag, Newtonsoft.Json.Linq.JToken).ToString(Newtonsoft.Json.Formatting.None))
+        If sender Is CopyNodeJSonToolStripMenuItem AndAlso JSonDataTree.SelectedNode IsNot Nothing Then Clipboard.SetText(DirectCast(JSonDataTree.SelectedNode.Tag, Newtonsoft.Json.Linq.JToken).ToString(Newtonsoft.Json.Formatting.None))
     End Sub
 
     ''' <summary>

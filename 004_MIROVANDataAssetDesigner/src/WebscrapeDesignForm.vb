@@ -1972,15 +1972,7 @@ Partial Public Class WebscrapeDesignForm
 	''' All the whole tree; Copy Selected Text and Copy Node XML take the chosen node's text or XML.
 	''' </summary>
 	Private Sub XmlDataTree_MenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, CopySelectedTextToolStripMenuItem.Click, CopyNodeXMLToolStripMenuItem.Click
-		If sender Is ExpandAllXMLTreeViewContextMenu Then XmlDataTree.ExpandAll()
-		If sender Is CollapseAllXMLTreeViewContextMenu Then XmlDataTree.CollapseAll()
-		Dim node As TreeNode = XmlDataTree.SelectedNode
-		If node Is Nothing Then Return
-		If sender Is ExpandXMLTreeViewContextMenu Then node.Expand()
-		If sender Is CollapseXMLTreeViewContextMenu Then node.Collapse()
-		If sender Is CopySelectedTextToolStripMenuItem Then Clipboard.SetText(node.Text)
-		Dim xmlNode As Object = node
-		If sender Is CopyNodeXMLToolStripMenuItem Then Clipboard.SetText(If(xmlNode.XmlElement, xmlNode.XmlText).OuterXml)
+		EditCommands.TreeCommand(XmlDataTree, sender)
 	End Sub
 
 	Private Sub PrintXMLTreeViewContextMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click

@@ -395,18 +395,10 @@ Partial Public Class XQueryDesignerForm
     ''' the tree again from the data) and its printing through 015's ControlPrinting.
     ''' </summary>
     Private Sub XmlDataTreeMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExpandXMLTreeViewContextMenu.Click, ExpandAllXMLTreeViewContextMenu.Click, CollapseXMLTreeViewContextMenu.Click, CollapseAllXMLTreeViewContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, RefreshToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click, CopySelectedToolStripMenuItem.Click, CopyNodeXMLToolStripMenuItem.Click
-        If sender Is ExpandAllXMLTreeViewContextMenu Then XmlDataTree.ExpandAll()
-        If sender Is CollapseAllXMLTreeViewContextMenu Then XmlDataTree.CollapseAll()
         If sender Is RefreshXMLTreeViewContextMenu OrElse sender Is RefreshToolStripButton Then LoadDataTree()
         If sender Is PrintXMLTreeViewContextMenu Then Call New MIROVAN.EnhControls.ControlPrinting().Print(XmlDataTree)
         If sender Is PrintPreviewXMLTreeViewContextMenu Then Call New MIROVAN.EnhControls.ControlPrinting().PrintPreview(XmlDataTree)
-        If XmlDataTree.SelectedNode Is Nothing Then Return
-        If sender Is ExpandXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Expand()
-        If sender Is CollapseXMLTreeViewContextMenu Then XmlDataTree.SelectedNode.Collapse()
-        ' Copy Selected and Copy Node XML take the chosen node's text or XML, as the XML explorer's do.
-        If sender Is CopySelectedToolStripMenuItem Then Clipboard.SetText(XmlDataTree.SelectedNode.Text)
-        Dim xmlNode As Object = XmlDataTree.SelectedNode
-        If sender Is CopyNodeXMLToolStripMenuItem Then Clipboard.SetText(If(xmlNode.XmlElement, xmlNode.XmlText).OuterXml)
+        EditCommands.TreeCommand(XmlDataTree, sender)
     End Sub
 
     ''' <summary>
