@@ -24,11 +24,6 @@ Public Class Issue43MenuJoinsTests
         Directory.Delete(Folder, True)
     End Sub
 
-    Private Overloads Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-        Application.DoEvents()
-    End Sub
-
     Private Shared Function Opened(ByVal typeName As String) As Form
         Return Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name = typeName AndAlso f.Visible)
     End Function

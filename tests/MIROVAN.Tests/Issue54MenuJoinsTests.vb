@@ -22,16 +22,8 @@ Public Class Issue54MenuJoinsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            form.Close()
-            If Not form.IsDisposed Then form.Dispose()
-        Next
+        CloseOpenForms()
         Directory.Delete(Folder, True)
-    End Sub
-
-    Private Overloads Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-        Application.DoEvents()
     End Sub
 
     ''' <summary>The next window of the type closes; the returned function tells whether it showed.</summary>

@@ -20,10 +20,7 @@ Public Class Issue56DesignerWindowsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            form.Close()
-            If Not form.IsDisposed Then form.Dispose()
-        Next
+        CloseOpenForms()
         Directory.Delete(m_Folder, True)
     End Sub
 
@@ -252,10 +249,6 @@ Public Class Issue56DesignerWindowsTests
 #End Region
 
 #Region "Drawing designer"
-
-    Private Shared Sub Mouse(ByVal canvas As Control, ByVal name As String, ByVal x As Integer, ByVal y As Integer)
-        GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(canvas, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
-    End Sub
 
     ''' <summary>
     ''' As the main window's Tools > Drawing Designer opens it: the new drawing's canvas is the page,

@@ -18,10 +18,7 @@ Public Class Issue59ExplorerScrapeTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            form.Close()
-            If Not form.IsDisposed Then form.Dispose()
-        Next
+        CloseOpenForms()
         Directory.Delete(m_Folder, True)
     End Sub
 

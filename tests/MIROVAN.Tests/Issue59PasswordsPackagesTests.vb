@@ -19,10 +19,7 @@ Public Class Issue59PasswordsPackagesTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            form.Close()
-            If Not form.IsDisposed Then form.Dispose()
-        Next
+        CloseOpenForms()
         Directory.Delete(m_Folder, True)
     End Sub
 
@@ -172,10 +169,6 @@ Public Class Issue59PasswordsPackagesTests
         Click(restarted, "mnuFileRecent")
         Assert.Equal("eng59", restarted.txtPackageName.Text)
         Assert.Equal(package, restarted.FileNameStatusLabel.Text)
-    End Sub
-
-    Private Shared Sub Mouse(ByVal canvas As Control, ByVal name As String, ByVal x As Integer, ByVal y As Integer)
-        GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(canvas, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
     ''' <summary>

@@ -18,10 +18,7 @@ Public Class Issue59QueryDesignerViewTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            form.Close()
-            If Not form.IsDisposed Then form.Dispose()
-        Next
+        CloseOpenForms()
         Directory.Delete(m_Folder, True)
     End Sub
 
@@ -30,11 +27,6 @@ Public Class Issue59QueryDesignerViewTests
         If text IsNot Nothing Then IO.File.WriteAllText(file, text)
         Return file
     End Function
-
-    Private Overloads Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-        Application.DoEvents()
-    End Sub
 
     ''' <summary>
     ''' A CSV source's query runs; File > Save As writes the project to the file named, File >

@@ -19,15 +19,8 @@ Public Class Issue60EncryptToolsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            form.Close()
-        Next
+        CloseOpenForms()
         Directory.Delete(Folder, True)
-    End Sub
-
-    Private Overloads Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Member(Of ToolStripItem)(owner, name).PerformClick()
-        Application.DoEvents()
     End Sub
 
     ''' <summary>

@@ -21,9 +21,7 @@ Public Class Issue60IndigoDQMWindowsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            form.Close()
-        Next
+        CloseOpenForms()
         Directory.Delete(Folder, True)
     End Sub
 

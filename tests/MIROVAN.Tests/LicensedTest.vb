@@ -23,6 +23,20 @@ Public MustInherit Class LicensedTest
     ''' <summary>Clicks a window's menu item or tool bar button, as a user does.</summary>
     Protected Shared Sub Click(ByVal owner As Object, ByVal name As String)
         Member(Of ToolStripItem)(owner, name).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>A left mouse button event (OnMouseDown, OnMouseMove, OnMouseUp...) on a control.</summary>
+    Protected Shared Sub Mouse(ByVal canvas As Control, ByVal name As String, ByVal x As Integer, ByVal y As Integer)
+        GetType(Control).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(canvas, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+    ''' <summary>Closes every open window, and disposes one that its close leaves.</summary>
+    Protected Shared Sub CloseOpenForms()
+        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            form.Close()
+            If Not form.IsDisposed Then form.Dispose()
+        Next
     End Sub
 
     ''' <summary>A window's controls, at any depth.</summary>
