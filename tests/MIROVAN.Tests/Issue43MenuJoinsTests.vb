@@ -124,16 +124,6 @@ Public Class Issue43MenuJoinsTests
     End Sub
 
     ''' <summary>
-    ''' The newest e-mail message kept by Outlook (its stand-in here): its subject and its body.
-    ''' </summary>
-    Private Shared Function NewestMessage() As String()
-        Dim latest = New DirectoryInfo(Outlook.MailItem.DraftsFolder).GetFiles("*.eml").OrderBy(Function(f) f.Name).Last()
-        Dim parts = File.ReadAllText(latest.FullName).Split({vbCrLf & vbCrLf}, 2, StringSplitOptions.None)
-        Dim subject = parts(0).Split({vbCrLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("Subject: ")).Substring(9)
-        Return {subject, Text.Encoding.UTF8.GetString(Convert.FromBase64String(parts(1)))}
-    End Function
-
-    ''' <summary>
     ''' Main window: Send > Results without results says so; Send > Query and Send > Results put the
     ''' query's text and its results (CSV) in a new e-mail message named after the query.
     ''' </summary>

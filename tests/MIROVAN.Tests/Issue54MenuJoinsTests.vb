@@ -59,14 +59,6 @@ Public Class Issue54MenuJoinsTests
         Return Function() document
     End Function
 
-    ''' <summary>The newest e-mail message kept by Outlook's stand-in: its subject and body.</summary>
-    Private Shared Function NewestMessage() As String()
-        Dim latest = New DirectoryInfo(Outlook.MailItem.DraftsFolder).GetFiles("*.eml").OrderBy(Function(f) f.Name).Last()
-        Dim parts = File.ReadAllText(latest.FullName).Split({vbCrLf & vbCrLf}, 2, StringSplitOptions.None)
-        Dim subject = parts(0).Split({vbCrLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("Subject: ")).Substring(9)
-        Return {subject, Text.Encoding.UTF8.GetString(Convert.FromBase64String(parts(1)))}
-    End Function
-
     ''' <summary>
     ''' Main window: Print Preview shows the query box's text in the print preview; the query box's
     ''' Open... reads a file into it; the log's Select All and Copy take its steps; the XML tree's

@@ -45,8 +45,7 @@ Public Class Issue60EncryptToolsTests
         Assert.Equal("Orders 2026 Ünïcode ✓", DataEncryption.DecryptData(File.ReadAllText(cipher), DataEncryption.DataEncryptionPassword))
 
         Click(encrypter, "mnuDataSend")
-        Dim draft = New DirectoryInfo(Outlook.MailItem.DraftsFolder).GetFiles("*.eml").OrderBy(Function(f) f.Name).Last()
-        Assert.Contains("Subject: Data Encrypted", File.ReadAllText(draft.FullName))
+        Assert.Equal("Data Encrypted", NewestMessage()(0))
 
         Member(Of TextBoxBase)(encrypter, "txtDataContent").Text = ""
         Click(encrypter, "mnuFileRecent")

@@ -80,4 +80,14 @@ Public MustInherit Class LicensedTest
                Sub(box) AllControls(box).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick())
     End Sub
 
+    ''' <summary>
+    ''' The newest e-mail message kept by Outlook (its stand-in here): its subject and its body.
+    ''' </summary>
+    Protected Shared Function NewestMessage() As String()
+        Dim latest = New IO.DirectoryInfo(Outlook.MailItem.DraftsFolder).GetFiles("*.eml").OrderBy(Function(f) f.Name).Last()
+        Dim parts = IO.File.ReadAllText(latest.FullName).Split({vbCrLf & vbCrLf}, 2, StringSplitOptions.None)
+        Dim subject = parts(0).Split({vbCrLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("Subject: ")).Substring(9)
+        Return {subject, Text.Encoding.UTF8.GetString(Convert.FromBase64String(parts(1)))}
+    End Function
+
 End Class
