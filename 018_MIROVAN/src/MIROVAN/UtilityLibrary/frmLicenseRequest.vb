@@ -13,5 +13,14 @@ Public Class frmLicenseRequest
         If txtRequest.Text = "" Then txtRequest.Text = String.Join(Environment.NewLine, {"Product: " & Application.ProductName & " " & Application.ProductVersion, "Machine: " & Environment.MachineName, "Device ID: " & New Global.MIROVAN.DataConnect.DeviceID(True, True, True, True, True).ToString()})
     End Sub
 
+    Private Sub btnCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopy.Click
+        System.Windows.Forms.Clipboard.SetDataObject(Me.txtRequest.Text)
+    End Sub
+
+    Private Sub btnEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmail.Click
+        ' The request in a new e-mail message, as System Status's Send does.
+        Email.Send(Subject:="License request for " & Application.ProductName, MessageBody:=Me.txtRequest.Text)
+    End Sub
+
 End Class
 End Namespace
