@@ -50,7 +50,8 @@ Public Class frmFindText
     End Sub
 
     Private Sub CreateRegex()
-        ' The search text is escaped so it matches literally.
+        ' The search text (the find box's) is escaped so it matches literally.
+        mvap_SearchText = Me.cboWord.Text
         Dim pattern As String = Regex.Escape(mvap_SearchText)
         If chbMatchWholeWord.Checked Then
             pattern = "\b" & pattern & "\b"
@@ -111,7 +112,6 @@ Public Class frmFindText
             ' Later presses reuse it.
             If Not mvap_ReplaceMethod Then
                 mvap_ReplaceMethod = True
-                mvap_SearchText = Me.cboWord.Text
 
                 Me.CreateRegex()
                 ' A zero-length selection at offset 0 puts the caret at the start of the document.
@@ -123,7 +123,6 @@ Public Class frmFindText
 
         Else
             mvap_ReplaceMethod = True
-            mvap_SearchText = Me.cboWord.Text
 
             Me.CreateRegex()
             Me.SelectText(0, 0)
@@ -157,7 +156,7 @@ Public Class frmFindText
             mvap_RegEx = Regex
         End If
 
-        ' mvap_RegEx stays Nothing until Find Next builds it.
+        ' mvap_RegEx stays Nothing until Find Next, Replace or Replace All builds it.
         If mvap_RegEx Is Nothing Then
             MessageBox.Show("You need to press [Search] First.")
         Else
@@ -208,12 +207,15 @@ Public Class frmFindText
     End Sub
 
     Private Sub btnReplace_Click(sender As Object, e As EventArgs) Handles btnReplace.Click
-        ' This uses the regex built by the last Find Next.
+        ' The pattern is the find box's, built as Find Next builds it; the match replaced is the one the
+        ' last Find Next found (the first, before any).
+        Me.CreateRegex()
         Replace(mvap_RegEx, mvap_SearchMark, Me.txtReplacewith.Text)
     End Sub
 
 
     Private Sub btnReplaceAll_Click(sender As Object, e As EventArgs) Handles btnReplaceAll.Click
+        Me.CreateRegex()
         ReplaceAll(mvap_RegEx, Me.txtReplacewith.Text)
     End Sub
 
