@@ -188,9 +188,10 @@ Partial Public Class DataViewForm
             DataSource = ds
         End If
         If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return
+        ' The grid lets go of the old rows first: its current cell may lie beyond the new ones.
+        DataTableResultsGrid.DataSource = Nothing
         bindingSource.DataSource = ds
         bindingSource.DataMember = ds.Tables(0).TableName
-        DataTableResultsGrid.DataSource = Nothing
         DataTableResultsGrid.DataSource = bindingSource
         DataTableResultsGrid.ReadOnly = Not EnableEditing
         DataNameToolStripStatusLabel.Text = If(DataName, ds.DataSetName)
