@@ -24,7 +24,7 @@ Public Class EditorWindows
                                               editor.IsDirty = False
                                             End Sub
         Dim writeFile As Action(Of String) = Sub(path As String)
-                                               If IO.Path.GetExtension(path).ToLower() = ".rtf" Then editor.SaveFile(path) Else editor.SaveFile(path, RichTextBoxStreamType.PlainText)
+                                               MIROVAN.EnhControls.TextReport.SaveTextFile(editor, path)
                                                editor.IsDirty = False
                                              End Sub
         AddFileMenu(editorForm, editor, "Rich Text Files (*.rtf)|*.rtf|Text Files (*.txt)|*.txt|All Files (*.*)|*.*", readFile, writeFile, OpenFile)

@@ -214,9 +214,17 @@ Public ReadOnly Property ColumnNumber() As Integer
         Using dlg As New SaveFileDialog()
             dlg.Filter = "Text Files (*.txt)|*.txt|Rich Text Files (*.rtf)|*.rtf|All Files (*.*)|*.*"
             If dlg.ShowDialog() = DialogResult.OK Then
-                Me.SaveFile(dlg.FileName, If(dlg.FileName.EndsWith(".rtf", StringComparison.OrdinalIgnoreCase), RichTextBoxStreamType.RichText, RichTextBoxStreamType.PlainText))
+                SaveTextFile(Me, dlg.FileName)
             End If
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Writes a rich text box's text to the file: rich text for .rtf, otherwise the plain text whole
+    ''' in UTF-8, as Open reads it back (Mono's SaveFile writes plain text as ASCII).
+    ''' </summary>
+    Public Shared Sub SaveTextFile(ByVal box As RichTextBox, ByVal fileName As String)
+        If fileName.EndsWith(".rtf", StringComparison.OrdinalIgnoreCase) Then box.SaveFile(fileName) Else IO.File.WriteAllText(fileName, box.Text)
     End Sub
     Private Sub TextSaveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextSaveToolStripMenuItem.Click
         SaveText()
