@@ -30,12 +30,13 @@ Public Class PasswordFolderForm
         Set(value As DataPasswordFolder)
             mFolder = value
 
-            ' Filling the boxes raises their TextChanged handlers, so a non-empty name or
-            ' description is written back and marks the form dirty. A null folder leaves the boxes
-            ' as they are.
+            ' Filling the boxes raises their TextChanged handlers, which write the texts back; the
+            ' form stays clean until the user edits. A null folder leaves the boxes as they are.
             If mFolder IsNot Nothing Then
                 Me.txtName.Text = mFolder.Name
                 Me.txtDesription.Text = mFolder.Description
+                Me.txtNotes.Text = mFolder.Notes
+                mIsDirty = False
 
             End If
 
@@ -175,15 +176,10 @@ Public Class PasswordFolderForm
 
     Private Sub txtName_TextChanged_1(sender As Object, e As EventArgs) Handles txtName.TextChanged
 
-        ' Folder must be set before the user types here. Clearing the box keeps the old name in
-        ' the folder and does not mark the form dirty.
-        If String.IsNullOrEmpty(txtName.Text) = False Then
-
-            mFolder.Name = txtName.Text
-            mIsDirty = True
-            cmdOK.Enabled = True
-
-        End If
+        ' Folder must be set before the user types here. A cleared name is kept, and OK refuses it.
+        mFolder.Name = txtName.Text
+        mIsDirty = True
+        cmdOK.Enabled = True
 
     End Sub
 
@@ -194,6 +190,14 @@ Public Class PasswordFolderForm
             mIsDirty = True
             cmdOK.Enabled = True
         End If
+
+    End Sub
+
+    Private Sub txtNotes_TextChanged(sender As Object, e As EventArgs) Handles txtNotes.TextChanged
+
+        mFolder.Notes = txtNotes.Text
+        mIsDirty = True
+        cmdOK.Enabled = True
 
     End Sub
 
