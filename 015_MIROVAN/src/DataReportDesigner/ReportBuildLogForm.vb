@@ -139,11 +139,13 @@ Public Class ReportBuildLogForm
 
 #Region "Load Build Log"
     Sub LoadData()
-        ' The report's own build log, where it has one, replaces the entries listed.
+        ' The report's own build log, where it has one, replaces the entries listed; an entry's
+        ' number is the one its key starts with ("00004 ReportDataTable").
         If Report IsNot Nothing AndAlso Report.Log IsNot Nothing Then
             ReportDataSet.Tables(0).Rows.Clear()
-            For Each item As ReportBuildItem In Report.Log.Values
-                ReportDataSet.Tables(0).Rows.Add(New Object() {item.GUID, item.Name, "", item.Details, item.TimeStamp.ToString(), item.Status.ToString()})
+            For Each entry As KeyValuePair(Of String, ReportBuildItem) In Report.Log
+                Dim item As ReportBuildItem = entry.Value
+                ReportDataSet.Tables(0).Rows.Add(New Object() {item.GUID, item.Name, entry.Key.Split(" "c)(0), item.Details, item.TimeStamp.ToString(), item.Status.ToString()})
             Next
         End If
         ShowLogEntries()
