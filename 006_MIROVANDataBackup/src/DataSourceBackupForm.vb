@@ -376,7 +376,7 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
         Me.lsvItems.ClearEvents()
         For Each op As BackupItem In Me.BackupPackage.Items
             Dim item As New EnhListViewCheckBoxItem With {.Text = op.DataName, .Tag = op}
-            For Each text As String In {op.DataType.ToString(), "", op.DataSize.ToString("N0"), op.DataFile}
+            For Each text As String In {op.DataType.ToString(), If(op.RowCount > 0, op.RowCount.ToString(), ""), op.DataSize.ToString("N0"), op.DataFile}
                 item.SubItems.Add(New EnhListViewSubItem With {.Text = text})
             Next
             Me.lsvItems.Items.Add(item)
