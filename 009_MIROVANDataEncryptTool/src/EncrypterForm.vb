@@ -269,14 +269,14 @@ Partial Public Class EncrypterForm
             DataEncrypted = MIROVAN.UtilityLibrary.DataEncryption.EncryptData(DataRaw, MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionPassword)
             EncryptionError = False
             StatusMessage = "Data encrypted"
+            txtDataEncrypted.Text = DataEncrypted
+            tabDataView.SelectedTab = tabDataEncrypted
         Catch ex As Exception
             EncryptionError = True
             StatusMessage = "Data not encrypted"
             StatusDetails = ex.Message
-            Return
         End Try
-        txtDataEncrypted.Text = DataEncrypted
-        tabDataView.SelectedTab = tabDataEncrypted
+        StateStatusLabel.Text = StatusMessage
     End Sub
 
 #End Region
