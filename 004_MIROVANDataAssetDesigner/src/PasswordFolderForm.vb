@@ -185,11 +185,9 @@ Public Class PasswordFolderForm
 
     Private Sub txtDesription_TextChanged(sender As Object, e As EventArgs) Handles txtDesription.TextChanged
 
-        If String.IsNullOrEmpty(txtDesription.Text) = False Then
-            mFolder.Description = txtDesription.Text
-            mIsDirty = True
-            cmdOK.Enabled = True
-        End If
+        mFolder.Description = txtDesription.Text
+        mIsDirty = True
+        cmdOK.Enabled = True
 
     End Sub
 
