@@ -374,6 +374,14 @@ Partial Public Class FilePackageManagerForm
         search.Show(Me)
     End Sub
 
+    ''' <summary>
+    ''' The tree's Find Node: the find window on the folder tree.
+    ''' </summary>
+    Private Sub FindNode_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FindNodeTreeViewContextMenu.Click
+        Dim search As New frmSearchText("", "Find") With {.SearchControl = ExpTree1}
+        search.Show(Me)
+    End Sub
+
     Private Sub ExportList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileExportList.Click
         PackageListView.ExportCSV()
     End Sub

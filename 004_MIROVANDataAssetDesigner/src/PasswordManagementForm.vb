@@ -183,6 +183,14 @@ Partial Public Class PasswordManagementForm
     End Sub
 
     ''' <summary>
+    ''' The tree's Find: the find window on the folder tree.
+    ''' </summary>
+    Private Sub TreeFind_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TreeFindToolStripMenuItem.Click
+        Dim search As New frmSearchText("", "Find") With {.SearchControl = trvExplorer}
+        search.Show(Me)
+    End Sub
+
+    ''' <summary>
     ''' Moves the selected password up or down one place in its folder, or to the top or bottom: the
     ''' order of the store, in which the vault is saved.
     ''' </summary>

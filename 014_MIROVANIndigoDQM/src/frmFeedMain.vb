@@ -744,8 +744,10 @@ Partial Public Class frmFeedMain
 
     End Sub
 
-    Private Sub TreeFindToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-
+    Private Sub TreeFindToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TreeFindToolStripMenuItem.Click
+        ' The find window, over the feed tree.
+        Dim find As New frmSearchText("", "Find") With {.SearchControl = Me.trvFeeds}
+        find.Show(Me)
     End Sub
 
     Private Sub TreeRefreshContextMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
