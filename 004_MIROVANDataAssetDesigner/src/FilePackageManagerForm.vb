@@ -435,6 +435,13 @@ Partial Public Class FilePackageManagerForm
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The message log's Select chooses all its text.
+    ''' </summary>
+    Private Sub LogSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextSelectToolStripMenuItem.Click
+        EditCommands.Run(EditCommands.Target(sender, Me), sender)
+    End Sub
+
     Private Sub Help_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click
         If sender Is mnuHelpAbout Then MIROVAN.DataAssetDesigner.ISetup.ShowAbout() Else MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
     End Sub

@@ -556,6 +556,13 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The log's Select chooses all its text.
+    ''' </summary>
+    Private Sub LogSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextSelectToolStripMenuItem.Click
+        MIROVAN.DataAssetDesigner.EditCommands.Run(MIROVAN.DataAssetDesigner.EditCommands.Target(sender, Me), sender)
+    End Sub
+
     Private Sub DataEncrypter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsItemDataEncrypter.Click
         MIROVAN.UtilityLibrary.UI.ShowFileEncrypt(Me)
     End Sub
