@@ -280,6 +280,17 @@ Partial Public Class frmDataAdmin
         If sender Is CollapseXmlTreeViewMenu Then XmlDataTreeView.SelectedNode.Collapse()
     End Sub
 
+    Private Sub HandleXmlTreeCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopySelectedMenu.Click
+        ' The XML tree's Copy Selected takes the chosen node's text, as the designers' trees do.
+        MIROVAN.DataAssetDesigner.EditCommands.TreeCommand(XmlDataTreeView, sender)
+    End Sub
+
+    Private Sub HandleXmlTreeRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshXmlTreeViewMenu.Click
+        ' The current query's results on their pages again (as the HTML page's Refresh), and in the tree.
+        UpdateDataViews()
+        HandleViewChanged(ViewResultsTreeMenu, e)
+    End Sub
+
     Private Sub HandleCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditCopy.Click, CopyToolStripButton.Click, ViewTextCopyMenu.Click, EditTextCopyMenu.Click, TextCopyMenu.Click, ExecuteCopyMenu.Click, DataGridContextCopyMenu.Click
         ' The selected text, or the selected cells of a grid.
         Dim target As Control = MIROVAN.DataAssetDesigner.EditCommands.Target(sender, Me)
