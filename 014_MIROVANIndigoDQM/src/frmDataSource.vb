@@ -158,6 +158,11 @@ Public Class frmDataSource
         If sender Is TextCopyToolStripMenuItem Then Me.txtDataRawText.Copy() Else Me.txtDataRawText.SelectAll()
     End Sub
 
+    Private Sub TextEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoToolStripMenuItem.Click, RedoToolStripMenuItem.Click, TextCutToolStripMenuItem.Click, PasteToolStripMenuItem.Click
+        ' The raw data text: Undo, Redo, Cut and Paste act on its editor's text box.
+        MIROVAN.DataAssetDesigner.EditCommands.Run(MIROVAN.DataAssetDesigner.EditCommands.Target(sender, Me), sender)
+    End Sub
+
     Private Sub btnAddFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFolder.Click
         ' A new data source folder from the folder window, kept in the store and offered in the folder list.
         Using dialog As New frmDataFolder With {.FolderType = DataFolder.FolderTypes.Data_Source_Folder}
