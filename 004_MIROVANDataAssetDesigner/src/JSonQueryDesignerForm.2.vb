@@ -470,6 +470,12 @@ Partial Public Class JSonQueryDesignerForm
     End Sub
 
     Private Sub CopyXPath()
+        txtXPath.SelectAll()
+        txtXPath.Copy()
+    End Sub
+
+    Private Sub btnCopyXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyXPath.Click
+        CopyXPath()
     End Sub
 
     ''' <summary>
