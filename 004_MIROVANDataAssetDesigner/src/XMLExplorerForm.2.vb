@@ -309,11 +309,11 @@ Partial Public Class XMLExplorerForm
     ''' <summary>
     ''' Exports the data of the editor through the export dialog, in the format of the item clicked.
     ''' </summary>
-    Private Sub mnuDataExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExportXML.Click, SaveXMLToolStripMenuItem.Click, mnuDataExportJSon.Click, SaveJSonToolStripMenuItem.Click, mnuDataExportCSV.Click, SaveCSVToolStripMenuItem.Click, mnuDataExportXLSX.Click, SaveXLSToolStripMenuItem.Click, SaveXMLTreeViewContextMenu.Click, JSonToolStripButton.Click
+    Private Sub mnuDataExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExportXML.Click, SaveXMLToolStripMenuItem.Click, mnuDataExportJSon.Click, SaveJSonToolStripMenuItem.Click, mnuDataExportCSV.Click, SaveCSVToolStripMenuItem.Click, mnuDataExportXLSX.Click, SaveXLSToolStripMenuItem.Click, SaveXMLTreeViewContextMenu.Click, JSonToolStripButton.Click, ToolsItemJSonConvert.Click
         Dim ds As New DataSet()
         ds.ReadXml(New IO.StringReader(XmlEditor.Text))
         DataExportForm = New DataExportForm With {.DataSet = ds}
-        If sender Is mnuDataExportJSon OrElse sender Is SaveJSonToolStripMenuItem OrElse sender Is JSonToolStripButton Then
+        If sender Is mnuDataExportJSon OrElse sender Is SaveJSonToolStripMenuItem OrElse sender Is JSonToolStripButton OrElse sender Is ToolsItemJSonConvert Then
             DataExportForm.ExportFormat = "JSON"
         ElseIf sender Is mnuDataExportCSV OrElse sender Is SaveCSVToolStripMenuItem Then
             DataExportForm.ExportFormat = "CSV"
