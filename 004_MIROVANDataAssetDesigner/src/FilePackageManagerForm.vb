@@ -374,6 +374,14 @@ Partial Public Class FilePackageManagerForm
         search.Show(Me)
     End Sub
 
+    ''' <summary>
+    ''' The tree's Find Node: the find window on the folder tree.
+    ''' </summary>
+    Private Sub FindNode_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FindNodeTreeViewContextMenu.Click
+        Dim search As New frmSearchText("", "Find") With {.SearchControl = ExpTree1}
+        search.Show(Me)
+    End Sub
+
     Private Sub ExportList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileExportList.Click
         PackageListView.ExportCSV()
     End Sub
@@ -425,6 +433,13 @@ Partial Public Class FilePackageManagerForm
         Using report As New MIROVAN.EnhControls.TextReport With {.Text = txtMessageLog.Text}
             If sender Is TextPrintToolStripMenuItem Then report.Print() Else report.PrintPreview()
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The message log's Select chooses all its text.
+    ''' </summary>
+    Private Sub LogSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextSelectToolStripMenuItem.Click
+        EditCommands.Run(EditCommands.Target(sender, Me), sender)
     End Sub
 
     Private Sub Help_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click
