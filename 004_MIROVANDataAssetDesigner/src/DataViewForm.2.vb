@@ -188,7 +188,9 @@ Partial Public Class DataViewForm
             DataSource = ds
         End If
         If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return
-        ' The grid lets go of the old rows first: its current cell may lie beyond the new ones.
+        ' The grid lets go of the old rows first, dropping a new row begun in them: its current cell
+        ' may lie beyond the new ones.
+        bindingSource.CancelEdit()
         DataTableResultsGrid.DataSource = Nothing
         bindingSource.DataSource = ds
         bindingSource.DataMember = ds.Tables(0).TableName

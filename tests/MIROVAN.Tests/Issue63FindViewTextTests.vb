@@ -43,7 +43,7 @@ Public Class Issue63FindViewTextTests
 
     ''' <summary>
     ''' Data View: with a cell of the third row chosen, File > Open of a file of two rows shows that
-    ''' file in the grid and the tree.
+    ''' file in the grid and the tree; with its new row chosen, Open of the first shows its three rows.
     ''' </summary>
     <Fact>
     Public Sub DataView_OpenOfAShorterFileShowsIt()
@@ -62,6 +62,11 @@ Public Class Issue63FindViewTextTests
         grid.Refresh()
         Assert.Equal("Spring", grid.Rows(1).Cells("item").Value)
         Assert.Contains("<item>Gear</item>", view.XmlDataTree.XmlDocument.OuterXml)
+        ' The third row is now the new row: choosing it begins one, which the next Open drops.
+        grid.CurrentCell = grid.Rows(2).Cells(1)
+        AnswerFileDialog(orders)
+        Click(view, "mnuFileOpen")
+        Assert.Equal({"Sprocket", "Bolt", "Nut"}, grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("item").Value).ToArray())
     End Sub
 
     ''' <summary>
