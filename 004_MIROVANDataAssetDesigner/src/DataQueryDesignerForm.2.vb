@@ -650,24 +650,17 @@ Partial Public Class DataQueryDesignerForm
     ''' message log, the XML results, the schema, the grid's result (as XML), else the command.
     ''' </summary>
     Private Sub PrintText_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, mnuFilePreviewReport.Click, PrintToolStripButton.Click, QueryPrintToolStripMenuItem.Click, QueryPreviewToolStripMenuItem.Click, TextPrintToolStripMenuItem.Click, TextPreviewToolStripMenuItem.Click, XMLContextMenuPrint.Click, XMLContextMenuPrintPreview.Click, PrintSchemaToolStripMenuItem.Click, PreviewSchemaToolStripMenuItem.Click, DataGridContextMenuPrint.Click, DataGridContextMenuPrintPreview.Click
+        Dim text As String = txtCommandText.Text
         If e Is TextPrintToolStripMenuItem OrElse e Is TextPreviewToolStripMenuItem Then
-            TextPrinter.Text = txtMessageLog.Text
+            text = txtMessageLog.Text
         ElseIf e Is XMLContextMenuPrint OrElse e Is XMLContextMenuPrintPreview Then
-            TextPrinter.Text = XmlDataResults.Text
+            text = XmlDataResults.Text
         ElseIf e Is PrintSchemaToolStripMenuItem OrElse e Is PreviewSchemaToolStripMenuItem Then
-            TextPrinter.Text = XmlDataSchema.Text
+            text = XmlDataSchema.Text
         ElseIf e Is DataGridContextMenuPrint OrElse e Is DataGridContextMenuPrintPreview Then
-            TextPrinter.Text = DataXML
-        Else
-            TextPrinter.Text = txtCommandText.Text
+            text = DataXML
         End If
-        If e Is mnuFilePageSetup Then
-            TextPrinter.PageSetup()
-        ElseIf e Is mnuFilePreviewReport OrElse e Is QueryPreviewToolStripMenuItem OrElse e Is TextPreviewToolStripMenuItem OrElse e Is XMLContextMenuPrintPreview OrElse e Is PreviewSchemaToolStripMenuItem OrElse e Is DataGridContextMenuPrintPreview Then
-            TextPrinter.PrintPreview()
-        Else
-            TextPrinter.Print()
-        End If
+        TextPrinter.PrintText(text, e)
     End Sub
 
     ''' <summary>

@@ -286,14 +286,7 @@ Partial Public Class DataViewForm
 
     Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, mnuFilePrintPreview.Click, PrintToolStripButton.Click, PrintPreviewToolStripButton.Click, PrintXMLTreeViewContextMenu.Click, PrintPreviewXMLTreeViewContextMenu.Click, DataGridContextMenuPrint.Click, DataGridContextMenuPrintPreview.Click
         Dim ds As DataSet = TryCast(DataSource, DataSet)
-        TextPrinter.Text = If(ds Is Nothing, "", ds.GetXml())
-        If sender Is mnuFilePageSetup Then
-            TextPrinter.PageSetup()
-        ElseIf sender Is mnuFilePrintPreview OrElse sender Is PrintPreviewToolStripButton OrElse sender Is PrintPreviewXMLTreeViewContextMenu OrElse sender Is DataGridContextMenuPrintPreview Then
-            TextPrinter.PrintPreview()
-        Else
-            TextPrinter.Print()
-        End If
+        TextPrinter.PrintText(If(ds Is Nothing, "", ds.GetXml()), sender)
     End Sub
 
     Private Sub mnuViewAutoSize_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewAutoSizeColumnHeader.Click, mnuViewAutoSizeCellWidth.Click

@@ -324,15 +324,7 @@ Partial Public Class JSonQueryDesignerForm
 
     Private Sub PrintText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, PrintToolStripButton.Click, QueryPrintContextMenuItem.Click, XMLContextMenuPrint.Click, TextPrintToolStripMenuItem.Click, XMLViewPrintToolStripMenuItem.Click, mnuFilePreviewReport.Click, PrintPreviewToolStripButton.Click, QueryPreviewContextMenuItem.Click, XMLContextMenuPrintPreview.Click, TextPreviewToolStripMenuItem.Click, XMLViewPreviewToolStripMenuItem.Click
         If m_TextPrinting Is Nothing Then m_TextPrinting = New MIROVAN.EnhControls.TextReport()
-        m_TextPrinting.Text = EditTarget(sender).Text
-        Dim command As String = DirectCast(sender, ToolStripItem).Text
-        If sender Is mnuFilePageSetup Then
-            m_TextPrinting.PageSetup()
-        ElseIf command.EndsWith("Preview") OrElse command = "Preview Report" Then
-            m_TextPrinting.PrintPreview()
-        Else
-            m_TextPrinting.Print()
-        End If
+        m_TextPrinting.PrintText(EditTarget(sender).Text, sender)
     End Sub
 
     Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click, mnuHelpHardwareID.Click

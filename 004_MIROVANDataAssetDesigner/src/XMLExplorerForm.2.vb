@@ -406,14 +406,7 @@ Partial Public Class XMLExplorerForm
     ''' The editor's text through the text report's page setup, print preview and print.
     ''' </summary>
     Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, PrintToolStripButton.Click, TextPrintToolStripMenuItem.Click, mnuFilePrintPreview.Click, PrintPreviewToolStripButton.Click, TextPreviewToolStripMenuItem.Click
-        m_PrintReport.Text = XmlEditor.Text
-        If sender Is mnuFilePageSetup Then
-            m_PrintReport.PageSetup()
-        ElseIf sender Is mnuFilePrint OrElse sender Is PrintToolStripButton OrElse sender Is TextPrintToolStripMenuItem Then
-            m_PrintReport.Print()
-        Else
-            m_PrintReport.PrintPreview()
-        End If
+        m_PrintReport.PrintText(XmlEditor.Text, sender)
     End Sub
 
     ''' <summary>

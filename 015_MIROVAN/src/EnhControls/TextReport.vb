@@ -154,6 +154,21 @@ Public ReadOnly Property ColumnNumber() As Integer
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The text given, through Page Setup, Print Preview or Print, as the item clicked names it.
+    ''' </summary>
+    Public Sub PrintText(ByVal text As String, ByVal item As Object)
+        Me.Text = text
+        Dim command As String = DirectCast(item, ToolStripItem).Text.Replace("&", "")
+        If command.StartsWith("Page Setup") Then
+            PageSetup()
+        ElseIf command.Contains("Preview") Then
+            PrintPreview()
+        Else
+            Print()
+        End If
+    End Sub
+
     Public Sub Delete()
         Me.SelectedText = ""
     End Sub
