@@ -775,6 +775,7 @@ Partial Public Class frmDataAdmin
         Next
         ' The results views take the settings' options of the same meaning.
         JsonDataResultsReport.WordWrap = Settings.WordWrapJsonResults
+        ToolsMenuItem6.Checked = JsonDataResultsReport.WordWrap
         XmlDataResultsControl.Indent = Settings.ShowXMLIndented
         XmlDataResultsControl.ShowLineNumbers = Settings.ShowXMLLineNumbers
         XmlDataResultsControl.ShowSpaces = Settings.ShowXMLSpaces

@@ -263,6 +263,13 @@ Partial Public Class frmDataAdmin
         If sender Is LogContextMenuItem8 Then ExecutionLogListView.PrintPreview()
     End Sub
 
+    Private Sub HandleResultsTextClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextSaveMenu.Click, ToolsMenuItem6.Click
+        ' The JSON results' text: Save writes it as its own Save does; Word Wrap turns its wrapping on and off, checked as it stands.
+        If sender Is TextSaveMenu Then JsonDataResultsReport.SaveText()
+        If sender Is ToolsMenuItem6 Then JsonDataResultsReport.WordWrap = Not JsonDataResultsReport.WordWrap
+        ToolsMenuItem6.Checked = JsonDataResultsReport.WordWrap
+    End Sub
+
     Private Sub HandleLogSelectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogContextMenuItem2.Click, LogContextMenuItem4.Click, LogContextMenuItem5.Click, LogExportMenuItem2.Click
         ' The execution log's list: Copy takes the chosen steps, a line each; Select All and Invert Selection choose them; Export to CSV writes it.
         If sender Is LogExportMenuItem2 Then ExecutionLogListView.ExportCSV()
