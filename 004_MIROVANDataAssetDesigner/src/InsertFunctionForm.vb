@@ -78,7 +78,7 @@ Partial Public Class InsertFunctionForm
     ''' <summary>
     ''' The find window on the list.
     ''' </summary>
-    Private Sub FindToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FindToolStripMenuItem.Click
+    Private Sub FindToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FindToolStripMenuItem.Click, FindToolStripButton.Click
         Dim search As New frmSearchText With {.lsvItems = lsvItems}
         search.Show(Me)
     End Sub
