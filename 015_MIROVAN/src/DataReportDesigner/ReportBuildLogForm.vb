@@ -134,6 +134,12 @@ Public Class ReportBuildLogForm
         LoadData()
     End Sub
 
+    ''' <summary>
+    ''' Cancel (and Escape, the CancelButton) closes the log, which the designer shows modeless.
+    ''' </summary>
+    Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Close()
+    End Sub
 
 #End Region
 
