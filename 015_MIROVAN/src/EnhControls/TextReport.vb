@@ -239,7 +239,7 @@ Public ReadOnly Property ColumnNumber() As Integer
     ''' in UTF-8, as Open reads it back (Mono's SaveFile writes plain text as ASCII).
     ''' </summary>
     Public Shared Sub SaveTextFile(ByVal box As RichTextBox, ByVal fileName As String)
-        If fileName.EndsWith(".rtf", StringComparison.OrdinalIgnoreCase) Then box.SaveFile(fileName) Else IO.File.WriteAllText(fileName, box.Text)
+        If fileName.EndsWith(".rtf", StringComparison.OrdinalIgnoreCase) Then box.SaveFile(fileName, RichTextBoxStreamType.RichText) Else IO.File.WriteAllText(fileName, box.Text)
     End Sub
     Private Sub TextSaveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextSaveToolStripMenuItem.Click
         SaveText()
