@@ -72,7 +72,7 @@ Partial Public Class InsertFunctionForm
         ' The list's own print preview, printing and copy.
         If sender Is btnPrintPreview Then lsvItems.PrintPreview()
         If sender Is PrintToolStripButton Then lsvItems.Print()
-        If sender Is CopyToolStripButton Then lsvItems.CopyText()
+        If sender Is CopyToolStripButton Then lsvItems.CopyText(vbCrLf, True)
     End Sub
 
     ''' <summary>

@@ -170,7 +170,7 @@ Public Class InsertQueryForm
     Private Sub PrintToolStripButton_Click(sender As Object, e As EventArgs) Handles PrintToolStripButton.Click, btnPrintPreview.Click, CopyToolStripButton.Click, ExportListToolStripMenuItem.Click, RefreshToolStripButton.Click, RefreshListContextMenu.Click
         If sender Is PrintToolStripButton Then Me.lsvItems.Print()
         If sender Is btnPrintPreview Then Me.lsvItems.PrintPreview()
-        If sender Is CopyToolStripButton Then Me.lsvItems.CopyText()
+        If sender Is CopyToolStripButton Then Me.lsvItems.CopyText(vbCrLf, True)
         If sender Is ExportListToolStripMenuItem Then Me.lsvItems.ExportCSV()
         If sender Is RefreshToolStripButton OrElse sender Is RefreshListContextMenu Then Me.LoadData()
     End Sub

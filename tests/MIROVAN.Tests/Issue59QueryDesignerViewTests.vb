@@ -144,7 +144,7 @@ Public Class Issue59QueryDesignerViewTests
 
     ''' <summary>
     ''' The insert query window's Insert button takes the chosen query and Exit cancels; the insert
-    ''' function window's Copy copies its list.
+    ''' function window's Copy copies the chosen name.
     ''' </summary>
     <Fact>
     Public Sub InsertWindows_InsertExitAndCopy()
@@ -161,6 +161,7 @@ Public Class Issue59QueryDesignerViewTests
 
         Dim functions As New InsertFunctionForm
         functions.Show()
+        Member(Of MIROVAN.EnhControls.EnhListView)(functions, "lsvItems").Items(0).Selected = True
         Click(functions, "CopyToolStripButton")
         Assert.Contains(Member(Of MIROVAN.EnhControls.EnhListView)(functions, "lsvItems").Items(0).Text, Clipboard.GetText())
     End Sub
