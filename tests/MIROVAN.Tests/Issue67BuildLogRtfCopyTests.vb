@@ -17,8 +17,8 @@ Public Class Issue67BuildLogRtfCopyTests
     End Sub
 
     ''' <summary>
-    ''' Build > Show Build Log, then Cancel: the log closes; shown again it lists the build, and
-    ''' Escape closes it too.
+    ''' Build > Show Build Log, then an entry's Details and Cancel, then the log's Cancel: both close;
+    ''' shown again the log lists the build, and Escape closes it too.
     ''' </summary>
     <Fact>
     Public Sub BuildLog_CancelAndEscapeCloseIt()
@@ -28,6 +28,11 @@ Public Class Issue67BuildLogRtfCopyTests
         designer.mnuBuildRun.PerformClick()
         designer.ShowBuildLogToolStripMenuItem.PerformClick()
         Dim log As ReportBuildLogForm = Application.OpenForms.OfType(Of ReportBuildLogForm)().Single()
+        log.lsvBuildLog.Items(0).Selected = True
+        log.DetailsToolStripMenuItem.PerformClick()
+        Dim details = Application.OpenForms.OfType(Of ReportBuildLogDetailsForm)().Single()
+        details.cmdCancel.PerformClick()
+        Assert.False(details.Visible) ' the details window's Cancel closes it too
         log.btnClose.PerformClick()
         Assert.True(log.IsDisposed)
         Assert.Empty(Application.OpenForms.OfType(Of ReportBuildLogForm)())

@@ -78,7 +78,7 @@ Public Class Issue68JsonTextFindTests
     Public Sub InsertFunctionSecondFind_ChoosesTheFunctionHoldingTheWord()
         Click(AppUI.ReportingDataView, "ToolsXQueryDesignerMenu")
         Dim designer As Designers.XQueryDesignerForm = Application.OpenForms.OfType(Of Designers.XQueryDesignerForm)().Last()
-        Dim chosen As String = Nothing, status As String = Nothing
+        Dim chosen As String = Nothing, status As String = Nothing, findShown As Boolean = True
         Answer(Function(f) TypeOf f Is Designers.InsertFunctionForm,
                Sub(dialog)
                    Click(dialog, "FindToolStripButton")
@@ -90,10 +90,12 @@ Public Class Issue68JsonTextFindTests
                    find.btnFindNext.PerformClick()
                    status = Member(Of ToolStripItem)(find, "ToolStripStatusLabel1").Text
                    find.Close()
+                   findShown = find.Visible
                    dialog.Close()
                End Sub)
         Click(designer, "InsertFunctionToolStripMenuItem")
         Assert.Equal({"squeeze", "'zzz68' was not found."}, {chosen, status})
+        Assert.False(findShown) ' its close box closes it
     End Sub
 
 End Class

@@ -5,6 +5,13 @@ Partial Class ReportBuildLogDetailsForm
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal e As Boolean)
+        Try
+            If e AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(e)
+        End Try
     End Sub
 
     'Required by the Windows Form Designer
