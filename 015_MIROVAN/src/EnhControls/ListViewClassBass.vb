@@ -25,8 +25,8 @@ Public Class ListViewClassBass
     Private cmnuList As MIROVAN.FlatStyle.ContextMenuClass
     Private mnuCut As MIROVAN.FlatStyle.MyMenuItem
     Private mnuPaste As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuCopySpace As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuCopyCommas As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuCopySpace As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuCopyCommas As MIROVAN.FlatStyle.MyMenuItem
     Private mnuClear As MIROVAN.FlatStyle.MyMenuItem
     Private mnuDelete As MIROVAN.FlatStyle.MyMenuItem
     Private mnuSort As MIROVAN.FlatStyle.MyMenuItem
@@ -34,19 +34,19 @@ Public Class ListViewClassBass
     Private mnuSortZA As MIROVAN.FlatStyle.MyMenuItem
     Private mnuSortCustom As MIROVAN.FlatStyle.MyMenuItem
     Private mnuExport As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuExportTXT As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuExportCSV As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuExportTXT As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuExportCSV As MIROVAN.FlatStyle.MyMenuItem
     Private mnuSelect As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuSelectFirst As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuSelectAll As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuSelectFirst As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuSelectAll As MIROVAN.FlatStyle.MyMenuItem
     Private mnuOpenFolder As MIROVAN.FlatStyle.MyMenuItem
     Private mnuOpenFile As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuInvertSelection As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuInvertSelection As MIROVAN.FlatStyle.MyMenuItem
     Private mnuMove As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuMoveUp As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuMoveDown As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuMoveTop As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuMoveBottom As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuMoveUp As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuMoveDown As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuMoveTop As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuMoveBottom As MIROVAN.FlatStyle.MyMenuItem
     Private mnuAddSubItem As MIROVAN.FlatStyle.MyMenuItem
     Private mnuOpenLink As MIROVAN.FlatStyle.MyMenuItem
     Private mnuPlayMedia As MIROVAN.FlatStyle.MyMenuItem
@@ -1083,6 +1083,33 @@ Public Class ListViewClassBass
 
     End Sub
 
+    ''' <summary>
+    ''' The menu a window sets on the control (ContextMenu or ContextMenuStrip) is handed on to the
+    ''' list, which fills the control, so a right-click opens it; a list with none keeps cmnuList.
+    ''' </summary>
+    Private Sub ListViewClassBass_ContextMenuChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ContextMenuChanged, Me.ContextMenuStripChanged
+        lsvItems.ContextMenuStrip = Me.ContextMenuStrip
+        lsvItems.ContextMenu = If(Me.ContextMenu, If(Me.ContextMenuStrip Is Nothing, cmnuList, Nothing))
+    End Sub
+
+    ''' <summary>
+    ''' The list menu's items that the control's own methods carry.
+    ''' </summary>
+    Private Sub mnuList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCopySpace.Click, mnuCopyCommas.Click, _
+            mnuSelectFirst.Click, mnuSelectAll.Click, mnuInvertSelection.Click, mnuExportTXT.Click, mnuExportCSV.Click, _
+            mnuMoveUp.Click, mnuMoveDown.Click, mnuMoveTop.Click, mnuMoveBottom.Click
+        If sender Is mnuCopySpace Then CopyText(" ")
+        If sender Is mnuCopyCommas Then CopyText(",")
+        If sender Is mnuSelectFirst Then SelectFirst()
+        If sender Is mnuSelectAll Then SelectAll()
+        If sender Is mnuInvertSelection Then InvertSelection()
+        If sender Is mnuExportTXT Then ExportTXT()
+        If sender Is mnuExportCSV Then ExportCSV()
+        If sender Is mnuMoveUp OrElse sender Is mnuMoveDown Then MoveItems(sender Is mnuMoveUp)
+        If sender Is mnuMoveTop Then MoveTop()
+        If sender Is mnuMoveBottom Then MoveBottom()
+    End Sub
+
 #End Region
 
 #Region "Window Procedure"
@@ -1272,79 +1299,52 @@ Public Class ListViewClassBass
 
     End Sub
     ''' <summary>
-    ''' _SelectedItems reads lsvItems.SelectedIndices live, so inserts inside these loops change the
-    ''' indices it returns on later passes.
+    ''' Moves each chosen item one place up (down); a run of chosen items pressed against the top
+    ''' (bottom) stays where it is.
     ''' </summary>
     Public Sub MoveItems(ByVal MoveUp As Boolean)
-        Dim j As Integer
-
-        Dim _SelectedItems As System.Windows.Forms.ListView.SelectedIndexCollection
-        Dim i As Integer
-        _SelectedItems = lsvItems.SelectedIndices
-        If MoveUp Then
-
-            ' Finds where the run of selected items pressed against the top ends; only items after
-            ' it are moved.
-            For i = _SelectedItems.Count - 1 To 0 Step -1
-                If _SelectedItems.Item(i) <> 0 AndAlso Not lsvItems.Items.Item(_SelectedItems.Item(i) - 1).Selected Then Exit For
-            Next i
-            For j = i + 1 To _SelectedItems.Count - 1
-                If _SelectedItems.Item(j) <> 0 Then
-                    lsvItems.Items.Insert(_SelectedItems(j) - 1, lsvItems.Items(_SelectedItems(j)))
-                End If
-            Next j
-        Else
-
-            For i = 0 To _SelectedItems.Count - 1
-                If _SelectedItems.Item(i) <> lsvItems.Items.Count - 1 AndAlso lsvItems.Items.Item(_SelectedItems.Item(i) + 1).Selected = False Then Exit For
-            Next i
-
-            For j = _SelectedItems.Count - 1 To i Step -1
-                If _SelectedItems.Item(j) <> lsvItems.Items.Count - 1 Then
-                    lsvItems.Items.Insert(_SelectedItems(j) + 2, lsvItems.Items(_SelectedItems(j)))
-                End If
-            Next j
-
-        End If
-
+        Dim _edge As Integer = If(MoveUp, 0, lsvItems.Items.Count - 1)
+        Dim _SelectedItems As List(Of ListViewItem) = SelectedInOrder()
+        If Not MoveUp Then _SelectedItems.Reverse()
+        For Each _item As ListViewItem In _SelectedItems
+            If _item.Index = _edge Then
+                _edge += If(MoveUp, 1, -1)
+            Else
+                MoveItem(_item, _item.Index + If(MoveUp, -1, 1))
+            End If
+        Next
     End Sub
 
+    ''' <summary>
+    ''' The chosen items go to the top, in their order.
+    ''' </summary>
     Public Sub MoveTop()
-        Dim j As Integer
-        Dim _SelectedItems As System.Windows.Forms.ListView.SelectedIndexCollection
         Dim i As Integer
-        _SelectedItems = lsvItems.SelectedIndices
-        For i = 0 To _SelectedItems.Count - 1
-            If _SelectedItems.Item(i) <> 0 AndAlso lsvItems.Items.Item(_SelectedItems.Item(i) - 1).Selected = False Then Exit For
-        Next i
-        For j = i To _SelectedItems.Count - 1
-            If _SelectedItems.Item(j) <> 0 Then
-                lsvItems.Items.Insert(0, lsvItems.Items(_SelectedItems(j)))
-            End If
-        Next j
+        For Each _item As ListViewItem In SelectedInOrder()
+            MoveItem(_item, i)
+            i += 1
+        Next
     End Sub
 
     Public Sub MoveBottom()
-        Dim j As Integer
+        For Each _item As ListViewItem In SelectedInOrder()
+            ' Taken out first, the item's place at Count - 1 is the end.
+            MoveItem(_item, lsvItems.Items.Count - 1)
+        Next
+    End Sub
 
+    Private Function SelectedInOrder() As List(Of ListViewItem)
+        Return lsvItems.SelectedItems.Cast(Of ListViewItem)().OrderBy(Function(_item) _item.Index).ToList()
+    End Function
 
-        Dim _SelectedItems As System.Windows.Forms.ListView.SelectedIndexCollection
-        Dim i As Integer
-
-        _SelectedItems = lsvItems.SelectedIndices
-
-        For i = 0 To _SelectedItems.Count - 1
-            If _SelectedItems.Item(i) <> lsvItems.Items.Count - 1 AndAlso lsvItems.Items.Item(_SelectedItems.Item(i) + 1).Selected = False Then Exit For
-        Next i
-
-        For j = _SelectedItems.Count - 1 To i Step -1
-            If _SelectedItems.Item(j) <> lsvItems.Items.Count - 1 Then
-                ' Inserting at Count appends to the end.
-                lsvItems.Items.Insert(lsvItems.Items.Count, lsvItems.Items(_SelectedItems(j)))
-            End If
-
-        Next j
-
+    ''' <summary>
+    ''' A list holds an item once, so it is taken out before it is put in its new place; it stays
+    ''' chosen.
+    ''' </summary>
+    Private Sub MoveItem(ByVal _item As ListViewItem, ByVal index As Integer)
+        lsvItems.Items.Remove(_item)
+        lsvItems.Items.Insert(index, _item)
+        _item.Selected = True
     End Sub
 #End Region
 
