@@ -7,7 +7,7 @@ Imports MIROVAN.IndigoDQM
 ''' <summary>
 ''' The lists (015 EnhListView) of issue 68, opened as a user opens them: a right-click opens the
 ''' menu the window set on the list; a list without one opens the list's own menu, whose Copy,
-''' Select, Invert Selection, Export as... and Move items act on it.
+''' Select, Invert Selection, Export as..., Move, Sort and Clear List items act on it.
 ''' </summary>
 Public Class Issue68ListMenusTests
     Inherits LicensedTest
@@ -144,6 +144,18 @@ Public Class Issue68ListMenusTests
         Assert.Equal("a c* b*", Rows(list))
         ClickOwn(list, "Move>Move To Top")
         Assert.Equal("c* b* a", Rows(list))
+    End Sub
+
+    ''' <summary>The list's own Sort > A to Z and Z to A order its rows; Clear List empties it.</summary>
+    <Fact>
+    Public Sub OwnMenuSortClear_OrdersAndEmptiesTheList()
+        Dim list As EnhListView = TemplateList()
+        ClickOwn(list, "Sort>Z to A")
+        Assert.Equal("c b a", Rows(list))
+        ClickOwn(list, "Sort>A to Z")
+        Assert.Equal("a b c", Rows(list))
+        ClickOwn(list, "Clear List")
+        Assert.Empty(list.Items)
     End Sub
 
 End Class

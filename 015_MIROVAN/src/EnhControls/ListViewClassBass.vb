@@ -27,11 +27,11 @@ Public Class ListViewClassBass
     Private mnuPaste As MIROVAN.FlatStyle.MyMenuItem
     Private WithEvents mnuCopySpace As MIROVAN.FlatStyle.MyMenuItem
     Private WithEvents mnuCopyCommas As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuClear As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuClear As MIROVAN.FlatStyle.MyMenuItem
     Private mnuDelete As MIROVAN.FlatStyle.MyMenuItem
     Private mnuSort As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuSortAZ As MIROVAN.FlatStyle.MyMenuItem
-    Private mnuSortZA As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuSortAZ As MIROVAN.FlatStyle.MyMenuItem
+    Private WithEvents mnuSortZA As MIROVAN.FlatStyle.MyMenuItem
     Private mnuSortCustom As MIROVAN.FlatStyle.MyMenuItem
     Private mnuExport As MIROVAN.FlatStyle.MyMenuItem
     Private WithEvents mnuExportTXT As MIROVAN.FlatStyle.MyMenuItem
@@ -1097,7 +1097,7 @@ Public Class ListViewClassBass
     ''' </summary>
     Private Sub mnuList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCopySpace.Click, mnuCopyCommas.Click, _
             mnuSelectFirst.Click, mnuSelectAll.Click, mnuInvertSelection.Click, mnuExportTXT.Click, mnuExportCSV.Click, _
-            mnuMoveUp.Click, mnuMoveDown.Click, mnuMoveTop.Click, mnuMoveBottom.Click
+            mnuMoveUp.Click, mnuMoveDown.Click, mnuMoveTop.Click, mnuMoveBottom.Click, mnuClear.Click, mnuSortAZ.Click, mnuSortZA.Click
         If sender Is mnuCopySpace Then CopyText(" ")
         If sender Is mnuCopyCommas Then CopyText(",")
         If sender Is mnuSelectFirst Then SelectFirst()
@@ -1108,6 +1108,11 @@ Public Class ListViewClassBass
         If sender Is mnuMoveUp OrElse sender Is mnuMoveDown Then MoveItems(sender Is mnuMoveUp)
         If sender Is mnuMoveTop Then MoveTop()
         If sender Is mnuMoveBottom Then MoveBottom()
+        If sender Is mnuClear Then ClearEvents()
+        If sender Is mnuSortAZ OrElse sender Is mnuSortZA Then
+            lsvItems.ListViewItemSorter = New ListViewSorter(If(sender Is mnuSortAZ, SortOrder.Ascending, SortOrder.Descending))
+            lsvItems.Sort()
+        End If
     End Sub
 
 #End Region
