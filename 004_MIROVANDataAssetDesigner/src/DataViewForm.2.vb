@@ -188,8 +188,9 @@ Partial Public Class DataViewForm
             DataSource = ds
         End If
         If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return
-        ' The grid lets go of the old rows first, dropping a new row begun in them: its current cell
-        ' may lie beyond the new ones.
+        ' The grid lets go of the old rows first, cancelling its own edit (a value typed) and dropping
+        ' a new row begun in them: its current cell may lie beyond the new ones.
+        DataTableResultsGrid.CancelEdit()
         bindingSource.CancelEdit()
         DataTableResultsGrid.DataSource = Nothing
         bindingSource.DataSource = ds
