@@ -327,6 +327,7 @@ Partial Public Class PasswordManagementForm
         End Try
         If PasswordStore Is Nothing Then PasswordStore = New DataPasswordStore
         PasswordStore.Clear()
+        trvExplorer.SelectedNode = Nothing
         trvExplorer.Nodes.Clear()
         LoadVaultItems(items, trvExplorer.Nodes, Nothing)
         trvExplorer.ExpandAll()

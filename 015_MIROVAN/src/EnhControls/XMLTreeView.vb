@@ -42,6 +42,7 @@ Namespace EnhControls
         Private Sub LoadTree()
             Me.BeginUpdate()
             Try
+                Me.SelectedNode = Nothing
                 Me.Nodes.Clear()
                 If m_XmlDocument IsNot Nothing AndAlso m_XmlDocument.DocumentElement IsNot Nothing Then
                     Dim root As XMLTreeNode = AddElement(Me.Nodes, m_XmlDocument.DocumentElement)
