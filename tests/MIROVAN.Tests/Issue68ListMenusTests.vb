@@ -158,4 +158,23 @@ Public Class Issue68ListMenusTests
         Assert.Empty(list.Items)
     End Sub
 
+    ''' <summary>After Sort > Z to A, Move To Top still moves the chosen row.</summary>
+    <Fact>
+    Public Sub OwnMenuMoveAfterSort_MovesTheChosenRow()
+        Dim list As EnhListView = TemplateList()
+        ClickOwn(list, "Sort>Z to A")
+        list.Items(2).Selected = True
+        ClickOwn(list, "Move>Move To Top")
+        Assert.Equal("a* c b", Rows(list))
+    End Sub
+
+    ''' <summary>Select First on an emptied list chooses nothing and throws nothing.</summary>
+    <Fact>
+    Public Sub OwnMenuSelectFirst_OnAnEmptyListDoesNothing()
+        Dim list As EnhListView = TemplateList()
+        ClickOwn(list, "Clear List")
+        ClickOwn(list, "Select>Select First")
+        Assert.Empty(list.Items)
+    End Sub
+
 End Class

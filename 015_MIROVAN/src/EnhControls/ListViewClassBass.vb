@@ -1100,7 +1100,7 @@ Public Class ListViewClassBass
             mnuMoveUp.Click, mnuMoveDown.Click, mnuMoveTop.Click, mnuMoveBottom.Click, mnuClear.Click, mnuSortAZ.Click, mnuSortZA.Click
         If sender Is mnuCopySpace Then CopyText(" ")
         If sender Is mnuCopyCommas Then CopyText(",")
-        If sender Is mnuSelectFirst Then SelectFirst()
+        If sender Is mnuSelectFirst AndAlso ListCount() > 0 Then SelectFirst()
         If sender Is mnuSelectAll Then SelectAll()
         If sender Is mnuInvertSelection Then InvertSelection()
         If sender Is mnuExportTXT Then ExportTXT()
@@ -1112,6 +1112,8 @@ Public Class ListViewClassBass
         If sender Is mnuSortAZ OrElse sender Is mnuSortZA Then
             lsvItems.ListViewItemSorter = New ListViewSorter(If(sender Is mnuSortAZ, SortOrder.Ascending, SortOrder.Descending))
             lsvItems.Sort()
+            ' Sorted once: a sorter left on the list would put moved rows back in its order.
+            lsvItems.ListViewItemSorter = Nothing
         End If
     End Sub
 
