@@ -17,8 +17,8 @@ Public Class Issue67BuildLogRtfCopyTests
     End Sub
 
     ''' <summary>
-    ''' Build > Show Build Log, then an entry's Details and Cancel, then the log's Cancel: both close;
-    ''' shown again the log lists the build, and Escape closes it too.
+    ''' Build > Show Build Log, then an entry double-clicked (Details) and Cancel, then the log's
+    ''' Cancel: both close; shown again the log lists the build, and Escape closes it too.
     ''' </summary>
     <Fact>
     Public Sub BuildLog_CancelAndEscapeCloseIt()
@@ -29,7 +29,9 @@ Public Class Issue67BuildLogRtfCopyTests
         designer.ShowBuildLogToolStripMenuItem.PerformClick()
         Dim log As ReportBuildLogForm = Application.OpenForms.OfType(Of ReportBuildLogForm)().Single()
         log.lsvBuildLog.Items(0).Selected = True
-        log.DetailsToolStripMenuItem.PerformClick()
+        log.lsvBuildLog.Items(0).Focused = True
+        ' A double-click on the list (its message on the list that fills the control) opens Details.
+        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(log.lsvBuildLog.ListView, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
         Dim details = Application.OpenForms.OfType(Of ReportBuildLogDetailsForm)().Single()
         details.cmdCancel.PerformClick()
         Assert.False(details.Visible) ' the details window's Cancel closes it too

@@ -275,12 +275,13 @@ Public Class ReportManagementTools
         Me.Close()
     End Sub
 
-    Private Sub lsvItems_DoubleClick(sender As Object, e As EventArgs) Handles lsvItems.DoubleClick, OpenListContextMenuItem.Click
+    Private Sub lsvItems_DoubleClick(sender As Object, e As EventArgs) Handles OpenListContextMenuItem.Click
         ShowItemProperties()
     End Sub
 
     ''' <summary>
-    ''' The list raises ItemActivate for a double-click or Enter on a report (not DoubleClick).
+    ''' A double-click or Enter on a report raises the list's ItemActivate (its DoubleClick, raised
+    ''' too, is left unhandled so the report opens once).
     ''' </summary>
     Private Sub lsvItems_ItemActivate(ByVal ID As Integer) Handles lsvItems.ItemActivate
         ShowItemProperties()

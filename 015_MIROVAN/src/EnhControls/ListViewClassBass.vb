@@ -1250,6 +1250,8 @@ Public Class ListViewClassBass
     Private Sub lsvItems_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lsvItems.MouseDoubleClick
         ' Uses the focused item, which a double-click normally sets to the clicked row.
         RaiseEvent ItemActivate(lsvItems.Items.IndexOf(lsvItems.FocusedItem))
+        ' The list fills the control, so the control's own DoubleClick is raised for it.
+        OnDoubleClick(e)
     End Sub
 
     Private Sub lsvItems_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lsvItems.MouseDown
