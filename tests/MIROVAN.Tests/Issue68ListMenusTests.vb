@@ -146,32 +146,20 @@ Public Class Issue68ListMenusTests
         Assert.Equal("c* b* a", Rows(list))
     End Sub
 
-    ''' <summary>The list's own Sort > A to Z and Z to A order its rows; Clear List empties it.</summary>
+    ''' <summary>
+    ''' The list's own Sort > A to Z and Z to A order its rows, and Move still moves a chosen row after
+    ''' a sort; Clear List empties the list, and Select First on it then chooses nothing.
+    ''' </summary>
     <Fact>
     Public Sub OwnMenuSortClear_OrdersAndEmptiesTheList()
         Dim list As EnhListView = TemplateList()
         ClickOwn(list, "Sort>Z to A")
         Assert.Equal("c b a", Rows(list))
-        ClickOwn(list, "Sort>A to Z")
-        Assert.Equal("a b c", Rows(list))
-        ClickOwn(list, "Clear List")
-        Assert.Empty(list.Items)
-    End Sub
-
-    ''' <summary>After Sort > Z to A, Move To Top still moves the chosen row.</summary>
-    <Fact>
-    Public Sub OwnMenuMoveAfterSort_MovesTheChosenRow()
-        Dim list As EnhListView = TemplateList()
-        ClickOwn(list, "Sort>Z to A")
         list.Items(2).Selected = True
         ClickOwn(list, "Move>Move To Top")
         Assert.Equal("a* c b", Rows(list))
-    End Sub
-
-    ''' <summary>Select First on an emptied list chooses nothing and throws nothing.</summary>
-    <Fact>
-    Public Sub OwnMenuSelectFirst_OnAnEmptyListDoesNothing()
-        Dim list As EnhListView = TemplateList()
+        ClickOwn(list, "Sort>A to Z")
+        Assert.Equal("a* b c", Rows(list))
         ClickOwn(list, "Clear List")
         ClickOwn(list, "Select>Select First")
         Assert.Empty(list.Items)
