@@ -24,26 +24,6 @@ Public Class Issue64JoinsTests
         Directory.Delete(Folder, True)
     End Sub
 
-    ''' <summary>The window the main window's item opens.</summary>
-    Private Shared Function Opened(Of T As Form)(ByVal item As String) As T
-        Click(AppUI.ReportingDataView, item)
-        Return Application.OpenForms.OfType(Of T)().Last()
-    End Function
-
-    ''' <summary>
-    ''' A context menu's item, clicked on the control the menu was opened on by a right click (its
-    ''' message, on the control's page in front).
-    ''' </summary>
-    Private Shared Sub ClickOn(ByVal owner As Object, ByVal control As Control, ByVal item As String)
-        Dim page As Control = control
-        While Not TypeOf page Is TabPage : page = page.Parent : End While
-        DirectCast(page.Parent, TabControl).SelectedTab = DirectCast(page, TabPage)
-        Dim rightClick As Message = Message.Create(control.Handle, &H7B, control.Handle, New IntPtr(-1))
-        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {rightClick})
-        Click(owner, item)
-        control.ContextMenuStrip.Close()
-    End Sub
-
     ''' <summary>
     ''' The password manager's, file package manager's and RSS window's tree Find opens the find
     ''' window on the tree: Find Next chooses each node holding the word in turn; a word no node
@@ -52,7 +32,7 @@ Public Class Issue64JoinsTests
     <Fact>
     Public Sub TreeFind_ChoosesTheNextNodeHoldingTheWord()
         For Each join As String() In {New String() {"ManagementPasswordMenu", "trvExplorer", "TreeFindToolStripMenuItem"}, New String() {"ManagementFilePackageMenu", "ExpTree1", "FindNodeTreeViewContextMenu"}, New String() {"RssFeedsMenu", "trvFeeds", "TreeFindToolStripMenuItem"}}
-            Dim window As Form = Opened(Of Form)(join(0))
+            Dim window As Form = OpenedFromMain(Of Form)(join(0))
             Dim tree As TreeView = Member(Of TreeView)(window, join(1))
             Dim work As TreeNode = tree.Nodes.Add("i64 Work")
             Dim home As TreeNode = work.Nodes.Add("i64 Home")
@@ -77,7 +57,7 @@ Public Class Issue64JoinsTests
     Public Sub LogSelect_ChoosesTheLogsText()
         Dim backup As New MIROVAN.DataBackup.DataSourceBackupForm With {.DataSourceConnection = New MIROVAN.DataAssetEngine.DataSourceConnection(MIROVAN.DataEngine.Core.DataSourceTypes.Dir_To_XML, Folder)}
         backup.Show()
-        For Each window As Form In {Opened(Of Designers.FilePackageManagerForm)("ManagementFilePackageMenu"), backup}
+        For Each window As Form In {OpenedFromMain(Of Designers.FilePackageManagerForm)("ManagementFilePackageMenu"), backup}
             Dim log As Control = Member(Of Control)(window, "txtMessageLog")
             log.Text = "1/2 a.csv" & vbCrLf & "2/2 b.txt" & vbCrLf
             ClickOn(window, log, "TextSelectToolStripMenuItem")
@@ -144,7 +124,7 @@ Public Class Issue64JoinsTests
     ''' </summary>
     <Fact>
     Public Sub CopyXPathAndJSonConvert()
-        Dim designer As Designers.JSonQueryDesignerForm = Opened(Of Designers.JSonQueryDesignerForm)("ToolsJsonQueryDesignerMenu")
+        Dim designer As Designers.JSonQueryDesignerForm = OpenedFromMain(Of Designers.JSonQueryDesignerForm)("ToolsJsonQueryDesignerMenu")
         designer.txtXPath.Text = "//orders[qty>5]/item"
         designer.btnCopyXPath.PerformClick()
         Assert.Equal("//orders[qty>5]/item", Clipboard.GetText())
@@ -152,7 +132,7 @@ Public Class Issue64JoinsTests
         Dim xml As String = Path.Combine(Folder, "orders.xml")
         Dim json As String = Path.Combine(Folder, "orders.json")
         File.WriteAllText(xml, "<orders><order><item>Sprocket</item></order><order><item>Nut</item></order></orders>")
-        Dim explorer As Designers.XMLExplorerForm = Opened(Of Designers.XMLExplorerForm)("ToolsXmlExplorerMenu")
+        Dim explorer As Designers.XMLExplorerForm = OpenedFromMain(Of Designers.XMLExplorerForm)("ToolsXmlExplorerMenu")
         AnswerFileDialog(xml)
         Click(explorer, "OpenToolStripButton")
         Dim format As String = Nothing

@@ -31,7 +31,7 @@ Public Class Issue67BuildLogRtfCopyTests
         log.lsvBuildLog.Items(0).Selected = True
         log.lsvBuildLog.Items(0).Focused = True
         ' A double-click on the list (its message on the list that fills the control) opens Details.
-        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(log.lsvBuildLog.ListView, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+        Mouse(log.lsvBuildLog.ListView, "OnMouseDoubleClick", 5, 5)
         Dim details = Application.OpenForms.OfType(Of ReportBuildLogDetailsForm)().Single()
         details.cmdCancel.PerformClick()
         Assert.False(details.Visible) ' the details window's Cancel closes it too

@@ -24,12 +24,6 @@ Public Class Issue67DataViewTreesTests
         Directory.Delete(Folder, True)
     End Sub
 
-    ''' <summary>The window the main window's item opens.</summary>
-    Private Shared Function Opened(Of T As Form)(ByVal item As String) As T
-        Click(AppUI.ReportingDataView, item)
-        Return Application.OpenForms.OfType(Of T)().Last()
-    End Function
-
     ''' <summary>
     ''' Tools > Data View Editor: with a value typed in the grid's new row (its edit still open),
     ''' File > Open of another file shows that file whole, in the grid and the tree; so does
@@ -41,7 +35,7 @@ Public Class Issue67DataViewTreesTests
         Dim stock As String = Path.Combine(Folder, "stock.xml")
         File.WriteAllText(orders, "<orders><order><item>Sprocket</item><qty>6</qty></order><order><item>Bolt</item><qty>2</qty></order><order><item>Nut</item><qty>9</qty></order></orders>")
         File.WriteAllText(stock, "<stock><part><item>Gear</item><qty>12</qty></part><part><item>Spring</item><qty>5</qty></part></stock>")
-        Dim view As Designers.DataViewForm = Opened(Of Designers.DataViewForm)("ToolsDataViewEditorMenu")
+        Dim view As Designers.DataViewForm = OpenedFromMain(Of Designers.DataViewForm)("ToolsDataViewEditorMenu")
         Dim grid As DataGridView = Member(Of DataGridView)(view, "DataTableResultsGrid")
         Dim items = Function() grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("item").Value).ToArray()
         Dim typeInNewRow = Sub()
@@ -71,7 +65,7 @@ Public Class Issue67DataViewTreesTests
     Public Sub PasswordManager_AdditionsToAVaultOpenedWithANestedFolderChosenAreSaved()
         Dim first As String = Path.Combine(Folder, "first.xml")
         Dim second As String = Path.Combine(Folder, "second.xml")
-        Dim manager As Designers.PasswordManagementForm = Opened(Of Designers.PasswordManagementForm)("ManagementPasswordMenu")
+        Dim manager As Designers.PasswordManagementForm = OpenedFromMain(Of Designers.PasswordManagementForm)("ManagementPasswordMenu")
         Dim home As New MIROVAN.PasswordVault.DataPasswordFolder With {.GUID = "h", .Name = "i67 Home"}
         Dim west As New MIROVAN.PasswordVault.DataPasswordFolder With {.GUID = "w", .Name = "i67 West", .Parent = home}
         manager.trvExplorer.Nodes.Add("h", home.Name).Tag = home

@@ -24,20 +24,6 @@ Public Class Issue68JsonTextFindTests
     End Sub
 
     ''' <summary>
-    ''' A context menu's item, clicked on the control the menu was opened on by a right click (its
-    ''' message, on the control's page in front).
-    ''' </summary>
-    Private Shared Sub ClickOn(ByVal owner As Object, ByVal control As Control, ByVal item As String)
-        Dim page As Control = control
-        While Not TypeOf page Is TabPage : page = page.Parent : End While
-        DirectCast(page.Parent, TabControl).SelectedTab = DirectCast(page, TabPage)
-        Dim rightClick As Message = Message.Create(control.Handle, &H7B, control.Handle, New IntPtr(-1))
-        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {rightClick})
-        Click(owner, item)
-        control.ContextMenuStrip.Close()
-    End Sub
-
-    ''' <summary>
     ''' Main window, a query's JSON results: Save writes the text to the file its dialog names, in
     ''' UTF-8; Word Wrap turns the text's wrapping on and off, the item checked as it stands.
     ''' </summary>

@@ -27,12 +27,6 @@ Public Class Issue68ListMenusTests
         Directory.Delete(Folder, True)
     End Sub
 
-    ''' <summary>The window IndigoDQM's main window's item opens.</summary>
-    Private Shared Function Opened(ByVal item As String) As Form
-        Click(AppUI.ReportingDataView, item)
-        Return Application.OpenForms.Cast(Of Form)().Last()
-    End Function
-
     ''' <summary>
     ''' The template manager's list (its window sets no menu on it), opened from IndigoDRD's report
     ''' manager on a store of the templates a, b and c.
@@ -73,17 +67,16 @@ Public Class Issue68ListMenusTests
         For Each join As String() In {New String() {"", "ExecutionLogListView", "LogContextMenu"}, New String() {"ManagementPasswordMenu", "lsvItems", "ListContextMenu"},
                 New String() {"ManagementFilePackageMenu", "FileListView", "FileListContextMenu"}, New String() {"ManagementFilePackageMenu", "PackageListView", "PackageFileListContextMenu"},
                 New String() {"ToolsDataConsoleMenu", "lsvItems", "ListContextMenu"}, New String() {"RssFeedsMenu", "lsvItems", "ListContextMenu"}}
-            Dim window As Form = If(join(0) = "", AppUI.ReportingDataView, Opened(join(0)))
+            Dim window As Form = If(join(0) = "", AppUI.ReportingDataView, OpenedFromMain(Of Form)(join(0)))
             Dim list As EnhListView = Member(Of EnhListView)(window, join(1))
             Dim menu As ContextMenuStrip = Member(Of ContextMenuStrip)(window, join(2))
             Assert.Null(list.ListView.ContextMenu)
-            Dim rightClick As Message = Message.Create(list.ListView.Handle, &H7B, list.ListView.Handle, New IntPtr(-1))
-            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list.ListView, {rightClick})
+            RightClick(list.ListView)
             Assert.True(menu.Visible, join(2))
             Assert.Same(list.ListView, menu.SourceControl)
             menu.Close()
         Next
-        Assert.Contains("Copy-Space Delimited", Member(Of EnhListView)(Opened("SearchDataQueriesMenu"), "lsvItems").ListView.ContextMenu.MenuItems.Cast(Of MenuItem)().Select(Function(i) i.Text))
+        Assert.Contains("Copy-Space Delimited", Member(Of EnhListView)(OpenedFromMain(Of Form)("SearchDataQueriesMenu"), "lsvItems").ListView.ContextMenu.MenuItems.Cast(Of MenuItem)().Select(Function(i) i.Text))
     End Sub
 
     ''' <summary>The list's own Copy-Space and Copy-Comma Delimited copy its rows' texts.</summary>

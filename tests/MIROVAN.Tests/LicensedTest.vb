@@ -31,6 +31,31 @@ Public MustInherit Class LicensedTest
         GetType(Control).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(canvas, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>The window that IndigoDQM's main window's item opens.</summary>
+    Protected Shared Function OpenedFromMain(Of T As Form)(ByVal item As String) As T
+        Click(Global.MIROVAN.IndigoDQM.AppUI.ReportingDataView, item)
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
+    ''' <summary>A right click on a control (its context menu message), as a user's opens its menu.</summary>
+    Protected Shared Sub RightClick(ByVal control As Control)
+        Dim message As Message = Message.Create(control.Handle, &H7B, control.Handle, New IntPtr(-1))
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {message})
+    End Sub
+
+    ''' <summary>
+    ''' A context menu's item, clicked on the control the menu was opened on by a right click (on the
+    ''' control's page in front).
+    ''' </summary>
+    Protected Shared Sub ClickOn(ByVal owner As Object, ByVal control As Control, ByVal item As String)
+        Dim page As Control = control
+        While Not TypeOf page Is TabPage : page = page.Parent : End While
+        DirectCast(page.Parent, TabControl).SelectedTab = DirectCast(page, TabPage)
+        RightClick(control)
+        Click(owner, item)
+        control.ContextMenuStrip.Close()
+    End Sub
+
     ''' <summary>Closes every open window, and disposes one that its close leaves.</summary>
     Protected Shared Sub CloseOpenForms()
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
