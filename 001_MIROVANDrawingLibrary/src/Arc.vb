@@ -291,6 +291,7 @@ Public Class Arc
             p.EndCap = Me.EndCap
             p.StartCap = Me.StartCap
             If Me.Selected Then
+                Dim saved As Matrix = g.Transform
                 Using t As New Pen(Me.PenColor, Me.scaledPenWidth(zoom))
                     t.Width = 0.5!
                     t.DashStyle = DashStyle.Dot
@@ -305,6 +306,7 @@ Public Class Arc
                 p.Color = System.Drawing.Color.Red
                 p.Color = Me.FromArgb(p.Color, 120)
                 p.Width += 1
+                g.Transform = saved
             End If
             Using gp As New Drawing2D.GraphicsPath
                 Me.AddGp(gp, dx, dy, zoom)
