@@ -233,6 +233,7 @@ Description("The Type of Shape.")> _
                 g.DrawImage(iBit, dRect)
             End Using
             g.Restore(gst)
+            img.Dispose()
         End If
 
         If Not m_Outline Is Nothing AndAlso Not m_Outline.Behind Then DrawOutline(g, dx, dy, zoom)
@@ -276,14 +277,15 @@ Description("The Type of Shape.")> _
                 g.DrawImage(iBit, dRect)
             End Using
             g.Restore(gst)
+            img.Dispose()
         End If
 
         If Not m_Outline Is Nothing AndAlso Not m_Outline.Behind Then DrawOutline(g, dx, dy, zoom)
     End Sub
 
     ''' <summary>
-    ''' This overload has no Save or Restore. The transform set below stays on g for whatever is
-    ''' drawn after it.
+    ''' This overload has no Save or Restore. The transform in use before the image is drawn is
+    ''' kept and put back on g afterwards.
     ''' </summary>
     Public Overrides Sub Draw(ByVal g As SvgNet.SvgGdi.SvgGraphics, ByVal dx As Integer, ByVal dy As Integer, ByVal zoom As Single)
         Dim dRect As New RectangleF((X + dx) * zoom, (Y + dy) * zoom, _
@@ -299,6 +301,7 @@ Description("The Type of Shape.")> _
         img = GetImage()
 
         If Not img Is Nothing Then
+            Dim oldTr As Matrix = g.Transform
             Using iBit As New Bitmap(img, iWidth, iHeight)
                 g.PixelOffsetMode = PixelOffsetMode.HighQuality
                 If RotateFlip <> RotateFlipType.RotateNoneFlipNone Then
@@ -316,6 +319,8 @@ Description("The Type of Shape.")> _
                 End If
                 g.DrawImage(iBit, dRect)
             End Using
+            g.Transform = oldTr
+            img.Dispose()
         End If
 
         If Not m_Outline Is Nothing AndAlso Not m_Outline.Behind Then DrawOutline(g, dx, dy, zoom)
@@ -363,7 +368,9 @@ Description("The Type of Shape.")> _
 
                         Using ms As New IO.MemoryStream
                             NewBit.Save(ms, Imaging.ImageFormat.Png)
-                            Return Image.FromStream(ms)
+                            Using fromMs As Image = Image.FromStream(ms)
+                                Return New Bitmap(fromMs)
+                            End Using
                         End Using
                     End Using
                 End If
@@ -397,6 +404,13 @@ Description("The Type of Shape.")> _
     ''' </summary>
     Public Shadows Sub CopyFrom(ByVal Shape As Barcode)
         Copy(Shape, Me)
+        m_Symbology = Shape.m_Symbology
+        m_MaxBarHeight = Shape.m_MaxBarHeight
+        m_BarScale = Shape.m_BarScale
+        m_ShowText = Shape.m_ShowText
+        m_TextColor = Shape.m_TextColor
+        m_Value = Shape.m_Value
+        _TextFont = Shape._TextFont
     End Sub
 
 #End Region
