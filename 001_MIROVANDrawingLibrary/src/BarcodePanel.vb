@@ -145,6 +145,7 @@ Public Class BarcodePanel
         Me.BackColor = Color.White
         BarCode.BackgroundImageLayout = ImageLayout.Center
         BarCode.BackColor = Me.BackColor
+        Dim oldImage As Image = BarCode.BackgroundImage
         ' A symbology value of 0 or empty Text clears the image instead of drawing.
         If m_Symbology <> 0 AndAlso Not String.IsNullOrEmpty(Me.Text) Then
             Try
@@ -160,6 +161,9 @@ Public Class BarcodePanel
             End Try
         Else
             BarCode.BackgroundImage = Nothing
+        End If
+        If oldImage IsNot Nothing AndAlso oldImage IsNot BarCode.BackgroundImage Then
+            oldImage.Dispose()
         End If
         BarText.Visible = m_ShowText
         SizeControls()
