@@ -180,10 +180,12 @@ Public Class Base64Image
                     End Using
                 End Using
 
-                g.FillPath( _
-                           New SolidBrush(Color.Red), _
-                           gp _
-                           )
+                Using redBrush As New SolidBrush(Color.Red)
+                    g.FillPath( _
+                               redBrush, _
+                               gp _
+                               )
+                End Using
             End Using
 
             'ignore error 
@@ -289,7 +291,7 @@ Public Class Base64Image
     End Sub
 
     ''' <summary>
-    ''' This overload has no Save or Restore. The transform set below stays on g after the call.
+    ''' This overload has no Save or Restore. The transform in use before the image is drawn is put back afterwards.
     ''' </summary>
     Public Overrides Sub Draw(ByVal g As SvgNet.SvgGdi.SvgGraphics, ByVal dx As Integer, ByVal dy As Integer, ByVal zoom As Single)
         Dim dRect As New RectangleF( _
@@ -304,6 +306,7 @@ Public Class Base64Image
 
 
             If Not img Is Nothing AndAlso HasSize Then
+                Dim oldTr As Matrix = g.Transform
                 Using NewBit As New Bitmap(Width, Height)
                     Using pic As New PictureBox
                         With pic
@@ -330,6 +333,7 @@ Public Class Base64Image
                             NewBit.MakeTransparent(NewBit.GetPixel(0, 0))
                         End If
                         g.DrawImage(NewBit, dRect)
+                        g.Transform = oldTr
                     End Using
                 End Using
             End If
