@@ -23,25 +23,38 @@ Partial Public NotInheritable Class BinarySerializer
         Private Function Binder(ByVal currentAssembly As String, ByVal assemblyName As String, ByVal typeName As String) As Type
             ' Only the simple name before the first comma is replaced, case-insensitively,
             ' wherever it appears in typeName.
+            Dim originalName As String = typeName
+            Dim oldName As String = assemblyName
             If assemblyName.Contains(",") Then
                 Dim strA() As String = assemblyName.Split(","c)
                 If strA IsNot Nothing AndAlso strA.Length > 0 Then
-                    typeName = Replace(typeName, strA(0).Trim, currentAssembly, Compare:=CompareMethod.Text)
+                    oldName = strA(0).Trim
+                    typeName = Replace(typeName, oldName, currentAssembly, Compare:=CompareMethod.Text)
                 End If
             Else
                 typeName = Replace(typeName, assemblyName, currentAssembly, Compare:=CompareMethod.Text)
             End If
             ' Without an assembly qualifier, Type.GetType searches only this library and
             ' mscorlib; it returns Nothing when no type matches.
-            Return Type.[GetType](typeName)
+            Dim result As Type = Type.[GetType](typeName)
+            If result Is Nothing Then
+                ' Keep the namespace and replace only the assembly qualifiers.
+                result = Type.[GetType](Replace(originalName, ", " & oldName, ", " & currentAssembly, Compare:=CompareMethod.Text))
+            End If
+            Return result
         End Function
         ''' <summary>
-        ''' Writes only this library's simple name, with no version or key, for every type,
-        ''' whatever assembly it comes from.
+        ''' Writes only this library's simple name, with no version or key, for types of this
+        ''' library and mscorlib; types of other assemblies keep their default names.
         ''' </summary>
         Public Overrides Sub BindToName(ByVal serializedType As Type, ByRef assemblyName As String, ByRef typeName As String)
-            assemblyName = Assembly.GetExecutingAssembly().GetName().Name
-            typeName = serializedType.FullName
+            If serializedType.Assembly Is Assembly.GetExecutingAssembly() OrElse serializedType.Assembly Is GetType(Object).Assembly Then
+                assemblyName = Assembly.GetExecutingAssembly().GetName().Name
+                typeName = serializedType.FullName
+            Else
+                assemblyName = Nothing
+                typeName = Nothing
+            End If
         End Sub
         Private Shared locker As New Object()
         Private Shared _default As TypeOnlyBinder = Nothing
