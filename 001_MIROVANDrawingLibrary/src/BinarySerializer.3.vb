@@ -50,7 +50,14 @@ Public NotInheritable Class BinarySerializer
                 typeName = Replace(typeName, assemblyName, currentAssembly, , , CompareMethod.Text)
             End If
 
-            Return Type.GetType(typeName)
+            Dim result As Type = Type.GetType(typeName)
+            If result Is Nothing Then
+                For Each asm As Reflection.Assembly In AppDomain.CurrentDomain.GetAssemblies()
+                    result = asm.GetType(typeName)
+                    If result IsNot Nothing Then Exit For
+                Next
+            End If
+            Return result
         End Function
 
         Public Overrides Sub BindToName(ByVal serializedType As Type, ByRef assemblyName As String, ByRef typeName As String)
