@@ -671,7 +671,9 @@ Public Class BlockBar
 
                         lRectX.AddGp(tPath, dx, dy, zoom) : Me.AddTr(tPath, dx, dy, zoom)
 
-                        g.DrawPath(New Pen(Me.m_TickColor, Me.m_TickWidth), tPath)
+                        Using tickPen As New Pen(Me.m_TickColor, Me.m_TickWidth)
+                            g.DrawPath(tickPen, tPath)
+                        End Using
 
                     End Using
 
@@ -895,7 +897,9 @@ Public Class BlockBar
 
                         lRectX.AddGp(tPath, dx, dy, zoom) : Me.AddTr(tPath, dx, dy, zoom)
 
-                        g.DrawPath(New Pen(Me.m_TickColor, Me.m_TickWidth), tPath)
+                        Using tickPen As New Pen(Me.m_TickColor, Me.m_TickWidth)
+                            g.DrawPath(tickPen, tPath)
+                        End Using
 
                     End Using
 
@@ -1116,7 +1120,9 @@ Public Class BlockBar
 
                         lRectX.AddGp(tPath, dx, dy, zoom) : Me.AddTr(tPath, dx, dy, zoom)
 
-                        g.DrawPath(New Pen(Me.m_TickColor, Me.m_TickWidth), tPath)
+                        Using tickPen As New Pen(Me.m_TickColor, Me.m_TickWidth)
+                            g.DrawPath(tickPen, tPath)
+                        End Using
 
                     End Using
 
