@@ -455,7 +455,7 @@ Imports System.Xml.Serialization
             settings.OmitXmlDeclaration = True
             Using writer As XmlWriter = XmlWriter.Create(sw, settings)
                 Dim serializer As New XmlSerializer(m_PublishFile.GetType)
-                serializer.Serialize(sw, m_PublishFile)
+                serializer.Serialize(writer, m_PublishFile)
             End Using
             Return sw.ToString()
         End Using
