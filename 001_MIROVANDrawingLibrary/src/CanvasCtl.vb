@@ -265,7 +265,7 @@ Partial Public Class CanvasCtl
         SetIsDirty()
     End Sub
     Public Sub zoomOut()
-        If Zoom > 0 Then
+        If Math.Round(Zoom - 0.1, 1) > 0 Then
             Zoom = Math.Round(Zoom - 0.1, 1)
         End If
         SetIsDirty()
@@ -319,6 +319,7 @@ Partial Public Class CanvasCtl
             pageSize = g2.MeasureString("YourStringHere", Font)
             pw = pageSize.Width
             pageHeight = pageSize.Height
+            If Not g2 Is g Then g2.Dispose()
 
             Dim screenHeight As Single = 0
             screenSize = g.MeasureString("YourStringHere", Font)
@@ -370,9 +371,8 @@ Partial Public Class CanvasCtl
             Exit Sub
         End If
 
-        Using g As Graphics = e.Graphics
-            Redraw(g, True, True)
-        End Using
+        Dim g As Graphics = e.Graphics
+        Redraw(g, True, True)
     End Sub
 
 #Region "Events from Canvas"
@@ -609,10 +609,12 @@ Partial Public Class CanvasCtl
                 save.Title = "Save as sobj"
                 save.Filter = "sobj files (*.sobj)|*.sobj|All files (*.*)|*.*"
                 If save.ShowDialog() = DialogResult.OK AndAlso InlineAssignHelper(fileout, save.OpenFile()) IsNot Nothing Then
-                    Dim formatter As New BinaryFormatter()
-                    formatter.Serialize(fileout, l)
-                    fileout.Close()
-                    Return True
+                    Using fileout
+                        Dim formatter As New BinaryFormatter()
+                        formatter.Serialize(fileout, l)
+                        fileout.Close()
+                        Return True
+                    End Using
                 End If
             End Using
         Catch ex As Exception
@@ -631,10 +633,12 @@ Partial Public Class CanvasCtl
                 save.Title = "Load Objects"
                 save.Filter = "frame files (*.sobj)|*.sobj|All files (*.*)|*.*"
                 If save.ShowDialog() = DialogResult.OK AndAlso InlineAssignHelper(fileout, save.OpenFile()) IsNot Nothing Then
-                    Dim formatter As New BinaryFormatter()
-                    l = CType(formatter.Deserialize(fileout), ArrayList)
-                    m_Canvas.Add(l)
-                    fileout.Close()
+                    Using fileout
+                        Dim formatter As New BinaryFormatter()
+                        l = CType(formatter.Deserialize(fileout), ArrayList)
+                        m_Canvas.Add(l)
+                        fileout.Close()
+                    End Using
                     m_Canvas.afterLoad()
                     Redraw(True)
                     Return True
@@ -754,6 +758,7 @@ Partial Public Class CanvasCtl
     Public Function PrintToImage() As Bitmap
         Dim b As New Bitmap(Me.Width, Me.Height)
         Dim r As New Rectangle(0, 0, b.Width, b.Height)
+        Dim gridWasEnabled As Boolean = Me.Canvas.Grid.Enabled
         If Me.Canvas.Grid.Enabled = True Then
             If Me.Canvas.Grid.Print = False Then
                 Me.Canvas.Grid.Enabled = False
@@ -761,6 +766,10 @@ Partial Public Class CanvasCtl
         End If
         Redraw(True)
         Me.DrawToBitmap(b, r)
+        If Me.Canvas.Grid.Enabled <> gridWasEnabled Then
+            Me.Canvas.Grid.Enabled = gridWasEnabled
+            Redraw(True)
+        End If
         Return b
     End Function
 
@@ -887,8 +896,8 @@ Partial Public Class CanvasCtl
                     End If
 
                     If Status = "selrect" Then
-                        If ((e.X / Zoom - dx) - startX + (e.Y / Zoom - dy) - startY) > 12 Then
-                            m_Canvas.MultiSelect(startX, startY, (e.X / Zoom - dx), (e.Y / Zoom - dy), r)
+                        If (Abs((e.X / Zoom - dx) - startX) + Abs((e.Y / Zoom - dy) - startY)) > 12 Then
+                            m_Canvas.MultiSelect(Min(startX, e.X / Zoom - dx), Min(startY, e.Y / Zoom - dy), Max(startX, e.X / Zoom - dx), Max(startY, e.Y / Zoom - dy), r)
                         End If
                     End If
 
@@ -1159,6 +1168,8 @@ Partial Public Class CanvasCtl
 
     Private Sub Me_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.Width > 0 And Me.Height > 0 Then
+            If offScreenBackBmp IsNot Nothing Then offScreenBackBmp.Dispose()
+            If offScreenBmp IsNot Nothing Then offScreenBmp.Dispose()
             offScreenBackBmp = New Bitmap(Me.Width, Me.Height)
             offScreenBmp = New Bitmap(Me.Width, Me.Height)
             Redraw(True)
