@@ -51,7 +51,7 @@ Imports System.Windows.Forms
             End If
             If _smoothMode <> Value Then
                 _smoothMode = Value
-                OnPropertyChanged(New PropertyChangedEventArgs("SmoothingMode"))
+                OnPropertyChanged(New PropertyChangedEventArgs("SmoothMode"))
             End If
         End Set
     End Property
