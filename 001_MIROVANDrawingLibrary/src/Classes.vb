@@ -200,10 +200,14 @@ Public Class ImageFunctions
     End Function
 
     Public Shared Function ImageToBase64(ByVal FileName As String, ByVal Width As Integer, ByVal Height As Integer) As String
-        Return ImageToBase64(Image.FromFile(FileName), Width, Height)
+        Using SourceImage As Image = Image.FromFile(FileName)
+            Return ImageToBase64(SourceImage, Width, Height)
+        End Using
     End Function
     Public Shared Function ImageToBase64(ByVal FileName As String, ByVal Width As Integer, ByVal Height As Integer, ByVal Format As Imaging.ImageFormat) As String
-        Return ImageToBase64(Image.FromFile(FileName), Width, Height, Format)
+        Using SourceImage As Image = Image.FromFile(FileName)
+            Return ImageToBase64(SourceImage, Width, Height, Format)
+        End Using
     End Function
     Public Shared Function ImageToBase64(ByVal Image As Image, ByVal Width As Integer, ByVal Height As Integer) As String
         Using ms As New System.IO.MemoryStream()
@@ -234,11 +238,11 @@ Public Class ImageFunctions
         ' built.
         Dim bytes As Byte() = System.Convert.FromBase64String(Base64String)
         Dim img As Image
-        Using ms As New System.IO.MemoryStream(bytes, 0, bytes.Length)
-            ms.Write(bytes, 0, bytes.Length)
-            ' True applies any colour-management data embedded in the image.
-            img = Image.FromStream(ms, True)
-        End Using
+        ' The stream stays open for the image's lifetime, as GDI+ reads from it later.
+        Dim ms As New System.IO.MemoryStream(bytes, 0, bytes.Length)
+        ms.Write(bytes, 0, bytes.Length)
+        ' True applies any colour-management data embedded in the image.
+        img = Image.FromStream(ms, True)
         Return img
     End Function
 
@@ -310,8 +314,9 @@ Public Class ImageFunctions
     Public Shared Function ResizeImage(ByVal SourceImage As Image, ByVal TargetWidth As Integer, ByVal TargetHeight As Integer) As Bitmap
         Try
             ' Copying into a Bitmap lets any Image type use the Bitmap overload below.
-            Dim bmSource As New Bitmap(SourceImage)
-            Return ResizeImage(bmSource, TargetWidth, TargetHeight)
+            Using bmSource As New Bitmap(SourceImage)
+                Return ResizeImage(bmSource, TargetWidth, TargetHeight)
+            End Using
 
         Catch ex As Exception
             Throw
