@@ -15,6 +15,7 @@ Imports System.Drawing
 	<Description("Occurs when an element property changed."), Category("Elements")> Public Event ElementPropertyChanged As PropertyChangedEventHandler
 
 	<Description("Occurs when the clock's frame color changed."), Category("Property Changed")> Public Event FrameColorChanged As EventHandler
+	<Description("Occurs when the clock's frame width changed."), Category("Property Changed")> Public Event FrameWidthChanged As EventHandler
 	<Description("Occurs when the clock's border style changed."), Category("Property Changed")> Public Event BorderStyleChanged As EventHandler
 	<Description("Occurs when the clock's update frequency changed."), Category("Property Changed")> Public Event UpdateFrequencyChanged As EventHandler
 
@@ -172,13 +173,12 @@ Imports System.Drawing
 		Set(ByVal value As Marker())
 			If value Is Nothing Then Throw New ArgumentNullException("bigMarkers")
 			If value.Length <> 12 Then Throw New ArgumentOutOfRangeException("bigMarkers", value, "The clock must have 12 big-markers!")
-			' Handlers are attached on the first assignment, or when element 0 is a different
-			' object. An array whose first element is the current one is treated as already wired,
-			' whatever its other elements are.
-			If _bigMarkersInitalized = False OrElse _bigMarkers(0) IsNot value(0) Then
-				InitalizeBigMarkers(value)
-				_bigMarkersInitalized = True
-			End If
+			' Handlers are attached to every element on the first assignment, and later to each
+			' element that differs from the current one at the same index.
+			For i As Integer = 0 To UBound(value)
+				If _bigMarkersInitalized = False OrElse _bigMarkers(i) IsNot value(i) Then InitalizeBigMarkers(New Marker() {value(i)})
+			Next
+			_bigMarkersInitalized = True
 
 			_bigMarkers = value
 			Invalidate(False)
@@ -192,11 +192,11 @@ Imports System.Drawing
 		Set(ByVal value As Marker())
 			If value Is Nothing Then Throw New ArgumentNullException("smallMarkers")
 			If value.Length <> 60 Then Throw New ArgumentOutOfRangeException("smallMarkers", value, "The clock must have 60 small-markers!")
-			' Same wiring rule as for BigMarkers: only element 0 is compared.
-			If _smallMarkersInitalized = False OrElse _smallMarkers(0) IsNot value(0) Then
-				InitalizeSmallMarkers(value)
-				_smallMarkersInitalized = True
-			End If
+			' Same wiring rule as for BigMarkers: each element is compared at its index.
+			For i As Integer = 0 To UBound(value)
+				If _smallMarkersInitalized = False OrElse _smallMarkers(i) IsNot value(i) Then InitalizeSmallMarkers(New Marker() {value(i)})
+			Next
+			_smallMarkersInitalized = True
 
 			_smallMarkers = value
 			Invalidate(False)
@@ -210,11 +210,11 @@ Imports System.Drawing
 		Set(ByVal value As Symbol())
 			If value Is Nothing Then Throw New ArgumentNullException("symbols")
 			If value.Length <> 12 Then Throw New ArgumentOutOfRangeException("symbols", value, "The clock must have 12 symbols!")
-			' Same wiring rule as for BigMarkers: only element 0 is compared.
-			If _symbolsInitalized = False OrElse _symbols(0) IsNot value(0) Then
-				InitalizeSymbols(value)
-				_symbolsInitalized = True
-			End If
+			' Same wiring rule as for BigMarkers: each element is compared at its index.
+			For i As Integer = 0 To UBound(value)
+				If _symbolsInitalized = False OrElse _symbols(i) IsNot value(i) Then InitalizeSymbols(New Symbol() {value(i)})
+			Next
+			_symbolsInitalized = True
 
 			_symbols = value
 			Invalidate(False)
@@ -230,6 +230,7 @@ Imports System.Drawing
 			' UtcChanged.
 			If value < TimeSpan.Parse("-23:59:00") OrElse value > TimeSpan.Parse("23:59:00") Then Throw New ArgumentOutOfRangeException("utcOffset", value, "The value must be in the range -23:59:00 to 23:59:00.")
 			If _utcOffset <> value Then
+				_dateTime = _dateTime.AddTicks((value - _utcOffset).Ticks)
 				_utcOffset = value
 				UpdateTime()
 				OnUtcChanged(New EventArgs)
@@ -258,7 +259,7 @@ Imports System.Drawing
 			If _frameWidth <> value Then
 				_frameWidth = value
 				Invalidate(False)
-				OnFrameColorChanged(New EventArgs)
+				RaiseEvent FrameWidthChanged(Me, New EventArgs)
 			End If
 		End Set
 	End Property
@@ -303,7 +304,7 @@ Imports System.Drawing
 			Return UpdateTimer.Interval
 		End Get
 		Set(ByVal value As Integer)
-			If value > 100 OrElse value < 1 Then
+			If value > 100 OrElse value < 1 OrElse Math.IEEERemainder(100, value) <> 0 Then
 				If Math.IEEERemainder(100, value) <> 0 Then
 					Dim message As Text.StringBuilder = New Text.StringBuilder
 					message.AppendLine("The value should be in the range 1 to 100 and must divide 100 without a remainder.")
@@ -561,6 +562,7 @@ Imports System.Drawing
 	End Sub
 
 	Private Sub UpdateTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateTimer.Tick
+		_dateTime = DateTime.UtcNow.AddTicks(_utcOffset.Ticks)
 		UpdateTime()
 	End Sub
 
@@ -703,7 +705,7 @@ Imports System.Drawing
 			' keep the stroke inside _rect. With a 4-pixel frame on a 0,0,100,100 rectangle, the
 			' ellipse is 2,2,96,96 and the stroke covers 0 to 100.
 			If (_borderStyle And ClockBorderStyles.RoundFrame) <> 0 Then e.Graphics.DrawEllipse(clockFramePen, _rect.X + _frameWidth / 2, _rect.Y + _frameWidth / 2, _rect.Width - _frameWidth, _rect.Height - _frameWidth)
-			If (_borderStyle And ClockBorderStyles.FixedSingle) <> 0 Then e.Graphics.DrawRectangle(clockFramePen, _rect.X, _rect.Y, _rect.Width - _frameWidth, _rect.Height - _frameWidth)
+			If (_borderStyle And ClockBorderStyles.FixedSingle) <> 0 Then e.Graphics.DrawRectangle(clockFramePen, _rect.X + _frameWidth / 2, _rect.Y + _frameWidth / 2, _rect.Width - _frameWidth, _rect.Height - _frameWidth)
 		End Using
 		OnFramePainted(e)
 	End Sub
@@ -714,6 +716,7 @@ Imports System.Drawing
 
 	Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
 		ResizeClock()
+		MyBase.OnResize(e)
 	End Sub
 
 	Public Sub ResizeClock()
