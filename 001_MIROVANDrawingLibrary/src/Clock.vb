@@ -409,6 +409,7 @@ Imports System.IO
             ' Saving the state here and restoring it afterwards keeps the transform and clip from
             ' carrying over to later shapes.
             Dim state As GraphicsState = g.Save()
+            Try
             If HasSize Then
                 Using ctl As New ClockCtl
 
@@ -461,12 +462,14 @@ Imports System.IO
                     End Using
                 End Using
             End If
-            g.Restore(state)
+            Finally
+                g.Restore(state)
+            End Try
             If m_Outline IsNot Nothing AndAlso m_Outline.Behind = False Then
                 DrawOutline(g, dx, dy, zoom)
             End If
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
     End Sub
 
@@ -484,6 +487,7 @@ Imports System.IO
 
             If m_Outline IsNot Nothing AndAlso m_Outline.Behind Then DrawOutline(g, dx, dy, zoom)
             Dim state As GraphicsState = g.Save()
+            Try
             If HasSize Then
 
                 Using ctl As New ClockCtl
@@ -524,12 +528,14 @@ Imports System.IO
                     End Using
                 End Using
             End If
-            g.Restore(state)
+            Finally
+                g.Restore(state)
+            End Try
             If m_Outline IsNot Nothing AndAlso m_Outline.Behind = False Then
                 DrawOutline(g, dx, dy, zoom)
             End If
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
     End Sub
 
