@@ -77,7 +77,7 @@ Public MustInherit Class ClockElement
         Set(ByVal value As Single)
             ' Assigning the current value again does nothing and raises no event.
             If _clockRadius <> value Then
-                If Radius < 0 Then 'Radius = _clockRadius * _relativeRadius
+                If value < 0 Then
                     Throw New ArgumentOutOfRangeException("clockRadius", value, "The clock's radius must be a positive number.")
                 End If
 
@@ -274,7 +274,7 @@ Public MustInherit Class ClockElement
         If Not Me.disposedValue Then
             If disposing AndAlso _tag IsNot Nothing Then
                 If _tag.GetType().GetInterface("IDisposable") IsNot Nothing Then
-                    Dim mi As MethodInfo = _tag.GetType().GetMethod("Dispose")
+                    Dim mi As MethodInfo = GetType(IDisposable).GetMethod("Dispose")
                     mi.Invoke(_tag, Nothing)
                 End If
             End If
