@@ -176,9 +176,9 @@ Public NotInheritable Class CollectionRunTimeEdit
             End If
             ' A property with no declared UITypeEditor reaches the Else below and throws.
             If Not editor Is Nothing Then
-                ' IsSubclassOf is strict, so an editor whose type is exactly CollectionEditor
-                ' fails this test and throws.
-                If editor.GetType.IsSubclassOf(GetType(ScreenCollectionEditor)) OrElse editor.GetType.IsSubclassOf(GetType(System.ComponentModel.Design.CollectionEditor)) Then
+                ' An editor whose type is exactly CollectionEditor, or any type derived from it,
+                ' passes this test.
+                If editor.GetType.IsSubclassOf(GetType(ScreenCollectionEditor)) OrElse GetType(System.ComponentModel.Design.CollectionEditor).IsAssignableFrom(editor.GetType) Then
 
                     Dim backupValue As Object
                     ' One instance serves as both the context and the service provider passed to
