@@ -39,6 +39,7 @@ Public Class EncryptionBase
     <XmlIgnore(), DescriptionAttribute("View the Encryption Password used for AES Key Generation."), DisplayNameAttribute("View Password"), CategoryAttribute("Data Encryption"), RefreshProperties(RefreshProperties.All)> _
     Public ReadOnly Property ViewPassword() As ViewPasswordBase
         Get
+            If m_ViewPassword Is Nothing Then m_ViewPassword = New ViewPasswordBase
             Return m_ViewPassword
         End Get
     End Property
@@ -76,6 +77,8 @@ Public Class EncryptionBase
     Public Function CopyObject() As EncryptionBase
         Dim retval As EncryptionBase = Nothing
         retval = DirectCast(Me.MemberwiseClone(), EncryptionBase)
+        retval.m_ViewPassword = New ViewPasswordBase
+        retval.m_ViewPassword.Password = ViewPassword.Password
         Return retval
     End Function
 
