@@ -16,7 +16,7 @@ Public Class EncryptionBasePropertiesConverter
         If destinationType Is GetType(EncryptionBase) Then
             Return True
         End If
-        Return MyBase.CanConvertFrom(context, destinationType)
+        Return MyBase.CanConvertTo(context, destinationType)
     End Function
 
     Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
