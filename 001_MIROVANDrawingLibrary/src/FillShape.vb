@@ -41,8 +41,8 @@ Public Class FillShape
         ' When Disposing is False the call comes from a finalizer, where managed objects such
         ' as the Bitmap may already have been finalized, so they are left alone.
         If Disposing Then 'if is Disposing is True then release all Manual resuorces
-            ' Only the fill image is released here. Because Copy shares the Bitmap between
-            ' shapes, this also disposes the image of every shape it was copied to or from.
+            ' Only the fill image is released here. Because the two-shape Copy shares the Bitmap
+            ' between shapes, this also disposes the image of every shape it was copied to or from.
             If (Not (m_Image) Is Nothing) Then
                 m_Image.Dispose()
                 m_Image = Nothing
@@ -294,9 +294,8 @@ Public Class FillShape
         With Me
             .Filled = Shape.Filled
             .FillColor = Shape.FillColor
-            ' The Bitmap is shared by reference, not duplicated, so both shapes hold the same
-            ' object. Disposing either shape disposes the bitmap the other one still draws.
-            .Image = Shape.Image
+            ' The Bitmap is duplicated, so each shape holds and disposes its own copy.
+            .Image = If(Shape.Image Is Nothing, Nothing, CType(Shape.Image.Clone(), Bitmap))
             .ImageLayout = Shape.ImageLayout
             .ImageFlip = Shape.ImageFlip
             If Not Shape.FillGradient Is Nothing Then .FillGradient = Shape.FillGradient.Copy()
@@ -311,7 +310,7 @@ Public Class FillShape
     ''' </summary>
     Protected Overloads Sub Copy(ByVal from As FillShape, ByVal [to] As FillShape)
         ' Same copy between two shapes, also assigning Rotation. Image is shared by reference
-        ' here as well.
+        ' here.
         MyBase.Copy(from, [to])
         [to].Filled = from.Filled
         [to].FillColor = from.FillColor
@@ -878,8 +877,8 @@ Public Class FillShape
     End Sub
 
     ''' <summary>
-    ''' Unlike the other two overloads, this one sets no clip and does not save or restore the
-    ''' state, so the image fills its whole destination rectangle.
+    ''' Unlike the other two overloads, this one sets no clip and restores only the
+    ''' transform, so the image fills its whole destination rectangle.
     ''' </summary>
     Protected Sub DrawImage(ByVal g As SvgGraphics, _
                             ByVal dx As Integer, _
@@ -915,6 +914,9 @@ Public Class FillShape
                     'Make the outer edges transparent before drawing.
                     newImage.MakeTransparent(newImage.GetPixel(0, 0))
 
+                    'Keep the Previous Transform
+                    Dim OldTransform As Matrix = g.Transform
+
                     'Add the ImageShape Transform
                     Using MyTranslateTransform As Matrix = Me.AddTr(dx, dy, zoom)
                         If Not MyTranslateTransform Is Nothing Then
@@ -924,6 +926,9 @@ Public Class FillShape
 
                     'Draw the Image
                     g.DrawImage(newImage, ((X + dx) * zoom), ((Y + dy) * zoom), ((X1 - X) * zoom), ((Y1 - Y) * zoom))
+
+                    'Restore the Previous Transform
+                    g.Transform = OldTransform
                 End Using
             End Using
         End Using
