@@ -148,9 +148,11 @@ Public Class Graph
 	Public Overrides Sub endMoveRedim()
 		MyBase.endMoveRedim()
 		Dim p As PointWrapper
-		For Each p In Me.m_Points
-			p.EndZoom()
-		Next p
+		If Not (Me.m_Points Is Nothing) Then
+			For Each p In Me.m_Points
+				p.EndZoom()
+			Next p
+		End If
 	End Sub
 
 	Public Overrides Sub [redim](ByVal x As Integer, ByVal y As Integer, ByVal redimSt As String)
@@ -384,6 +386,7 @@ Public Class Graph
 							g.FillPath(fb, pth)
 						End Using
 					End If
+					g.DrawPath(P, pth)
 				End Using
 			Next arc
 		End Using
@@ -430,6 +433,7 @@ Public Class Graph
 							g.FillPath(fb, pth)
 						End Using
 					End If
+					g.DrawPath(P, pth)
 				End Using
 			Next arc
 		End Using
@@ -477,6 +481,7 @@ Public Class Graph
 							g.FillPath(fb, pth)
 						End Using
 					End If
+					g.DrawPath(P, pth)
 				End Using
 			Next arc
 		End Using

@@ -65,4 +65,20 @@ Public Class DrawingLibraryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Graph_OnACanvasDrawsTheLinesBetweenItsPoints()
+        Dim canvas As New MIROVAN.DrawingLibrary.Canvas
+        Dim points As New List(Of PointWrapper) From {New PointWrapper(0, 0), New PointWrapper(80, 80)}
+        canvas.AddGraph(10, 10, 90, 90, Color.Black, Color.White, 3, False, points)
+        canvas.ClearSelection()
+        Using bmp As New Bitmap(100, 100)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                canvas.Draw(g, 0, 0, 1.0F)
+            End Using
+            Assert.True(bmp.GetPixel(50, 50).GetBrightness() < 0.3F)
+            Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(80, 20).ToArgb())
+        End Using
+    End Sub
+
 End Class
