@@ -105,9 +105,9 @@ Partial Public Class Hand
 
             If _smoothMode <> value Then
                 _smoothMode = value
-                ' Listeners receive the name "SmoothingMode", not "SmoothMode". The mode only
+                ' Listeners receive the name "SmoothMode". The mode only
                 ' affects painting, so the path is not rebuilt.
-                OnPropertyChanged(New PropertyChangedEventArgs("SmoothingMode"))
+                OnPropertyChanged(New PropertyChangedEventArgs("SmoothMode"))
             End If
         End Set
     End Property
@@ -427,6 +427,10 @@ Partial Public Class Hand
     ''' </summary>
     ''' <remarks>Rotates the hand's base path according to its current angle.</remarks>
     Private Sub RotateHand()
+        If _basePath Is Nothing Then
+            _basePath = New GraphicsPath()
+        End If
+
         If _tMatrix Is Nothing Then
             _tMatrix = New Matrix()
         End If
@@ -467,9 +471,9 @@ Partial Public Class Hand
         If Not Me._disposedValue Then
             If disposing Then
                 'Finalize path objects held by this object
-                _basePath.Dispose()
-                _tMatrix.Dispose()
-                _shiftPath.Dispose()
+                If _basePath IsNot Nothing Then _basePath.Dispose()
+                If _tMatrix IsNot Nothing Then _tMatrix.Dispose()
+                If _shiftPath IsNot Nothing Then _shiftPath.Dispose()
             End If
         End If
         Me._disposedValue = True
