@@ -246,6 +246,7 @@ Public Class ImageBox
     Public Overrides Sub Draw(ByVal g As SvgGraphics, ByVal dx As Integer, ByVal dy As Integer, ByVal zoom As Single)
         If Not Image Is Nothing Then
             If HasSize() = True Then
+                Dim tr As Matrix = g.Transform
                 Using b As Bitmap = New Bitmap(Width, Height)
                     Using pb As PictureBox = New PictureBox
                         With pb
@@ -270,6 +271,7 @@ Public Class ImageBox
                         g.DrawImage(b, (Me.X + dx) * zoom, (Me.Y + dy) * zoom, (Me.X1 - Me.X) * zoom, (Me.Y1 - Me.Y) * zoom)
                     End Using
                 End Using
+                g.Transform = tr
             End If
         End If
         DrawOutline(g, dx, dy, zoom)
