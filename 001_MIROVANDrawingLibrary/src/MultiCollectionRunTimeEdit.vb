@@ -132,8 +132,8 @@ Public NotInheritable Class MultiCollectionRunTimeEdit
             End If
             ' A property with no declared UITypeEditor ends in the exception below.
             If Not editor Is Nothing Then
-                ' IsSubclassOf is strict: an editor of exactly type CollectionEditor is rejected.
-                If editor.GetType.IsSubclassOf(GetType(ScreenCollectionEditor)) OrElse editor.GetType.IsSubclassOf(GetType(System.ComponentModel.Design.CollectionEditor)) Then
+                ' An editor of exactly type CollectionEditor is accepted along with its subclasses.
+                If editor.GetType.IsSubclassOf(GetType(ScreenCollectionEditor)) OrElse editor.GetType Is GetType(System.ComponentModel.Design.CollectionEditor) OrElse editor.GetType.IsSubclassOf(GetType(System.ComponentModel.Design.CollectionEditor)) Then
 
                     Dim backupValue As Object
                     ' Serves as both context and provider for EditValue.
