@@ -17,9 +17,9 @@ Public Class OpaqueRichTextBox
 
   Sub New(Opaque As Boolean)
     MyBase.New()
+    Me.Opaque = Opaque
     mWindowExtender = New WindowExtender(Me)
     mWindowExtender.AssignHandle(Me.Handle)
-    Me.Opaque = Opaque
     SetOpaque()
   End Sub
   'Alas a method called automatically by the class constructors
@@ -114,9 +114,9 @@ Public Class OpaqueRichTextBox
 
   ''' <summary>
   ''' Converts pixels to the twips that EM_FORMATRANGE expects. For example, a 500-pixel-wide bitmap
-  ''' gives Right = 7200.
+  ''' gives Right = 7500.
   ''' </summary>
-  Private Const anInch As Double = 14.4
+  Private Const anInch As Double = 15
   Private Const WM_USER As Integer = &H400
   Private Const EM_FORMATRANGE As Integer = WM_USER + 57
   <System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential)>
@@ -303,6 +303,7 @@ Public Class OpaqueRichTextBox
     ' SendMessage is synchronous, so the control has finished reading the block before it is
     ' freed.
     System.Runtime.InteropServices.Marshal.FreeCoTaskMem(lParam)
+    SendMessage(Handle, EM_FORMATRANGE, IntPtr.Zero, IntPtr.Zero)
 
     ' The HDC must be released before g is used again, because GDI+ calls on g fail while its HDC
     ' is held.
@@ -341,7 +342,9 @@ Public Class OpaqueRichTextBox
     SendMessage(Me.Handle, EM_FORMATRANGE, New IntPtr(1), lParamMem)
 
     Runtime.InteropServices.Marshal.FreeCoTaskMem(lParamMem)
+    SendMessage(Me.Handle, EM_FORMATRANGE, IntPtr.Zero, IntPtr.Zero)
     bitmapGraphics.ReleaseHdc(hdc)
+    bitmapGraphics.Dispose()
   End Sub
 #End Region
 
