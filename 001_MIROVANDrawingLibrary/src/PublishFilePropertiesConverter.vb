@@ -18,7 +18,7 @@ Public Class PublishFilePropertiesConverter
         If destinationType Is GetType(PublishFile) Then
             Return True
         Else
-            Return MyBase.CanConvertFrom(context, destinationType)
+            Return MyBase.CanConvertTo(context, destinationType)
         End If
     End Function
 
