@@ -166,6 +166,7 @@ Public Class QRCode
 
                 g.Restore(state1)
             End If
+            qrImage.Dispose()
         End If
         If m_Outline IsNot Nothing AndAlso Not m_Outline.Behind Then
             DrawOutline(g, dx, dy, zoom)
@@ -204,6 +205,7 @@ Public Class QRCode
 
                 g.Restore(state1)
             End If
+            qrImage.Dispose()
         End If
         If m_Outline IsNot Nothing AndAlso Not m_Outline.Behind Then
             DrawOutline(g, dx, dy, zoom)
@@ -220,6 +222,8 @@ Public Class QRCode
         Dim qrImage As Image = GetImage()
         If qrImage IsNot Nothing Then
             If HasSize Then
+                Dim oldTransform As Matrix = g.Transform
+                Dim oldPixelOffsetMode As PixelOffsetMode = g.PixelOffsetMode
                 Using tempImage As New Bitmap(qrImage, w, h)
                     g.PixelOffsetMode = PixelOffsetMode.HighQuality
                     If RotateFlip <> RotateFlipType.RotateNoneFlipNone Then
@@ -235,7 +239,10 @@ Public Class QRCode
                     End If
                     g.DrawImage(tempImage, r)
                 End Using
+                g.Transform = oldTransform
+                g.PixelOffsetMode = oldPixelOffsetMode
             End If
+            qrImage.Dispose()
         End If
         If m_Outline IsNot Nothing AndAlso Not m_Outline.Behind Then
             DrawOutline(g, dx, dy, zoom)
@@ -259,7 +266,10 @@ Public Class QRCode
                     b = .Encode(enString)
                     Using ms As New MemoryStream
                         b.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
-                        b = System.Drawing.Image.FromStream(ms)
+                        b.Dispose()
+                        Using loaded As Image = System.Drawing.Image.FromStream(ms)
+                            b = New Bitmap(loaded)
+                        End Using
                     End Using
                 End If
 
