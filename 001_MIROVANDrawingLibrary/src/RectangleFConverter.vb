@@ -16,8 +16,8 @@ Public Class RectangleFConverter
     Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext,
                                           ByVal culture As System.Globalization.CultureInfo,
                                           ByVal value As Object) As Object
-        ' Text must be "x,y,width,height". Each part goes through CSng, which reads numbers in the
-        ' current culture.
+        ' Text must be "x,y,width,height". Each part goes through Single.Parse, which reads numbers in the
+        ' invariant culture.
         If TypeOf value Is String Then
             Try
                 Dim str As String = value.ToString
@@ -26,10 +26,10 @@ Public Class RectangleFConverter
                 ' With fewer than four parts, indexing past the end throws, and the catch below
                 ' turns that into an ArgumentException.
                 If Not IsNothing(strarr) AndAlso strarr.Length > 0 Then
-                    rect.X = CSng(strarr(0))
-                    rect.Y = CSng(strarr(1))
-                    rect.Width = CSng(strarr(2))
-                    rect.Height = CSng(strarr(3))
+                    rect.X = Single.Parse(strarr(0), System.Globalization.CultureInfo.InvariantCulture)
+                    rect.Y = Single.Parse(strarr(1), System.Globalization.CultureInfo.InvariantCulture)
+                    rect.Width = Single.Parse(strarr(2), System.Globalization.CultureInfo.InvariantCulture)
+                    rect.Height = Single.Parse(strarr(3), System.Globalization.CultureInfo.InvariantCulture)
                 End If
                 Return rect
             Catch ex As Exception
@@ -48,7 +48,10 @@ Public Class RectangleFConverter
         ' "1,2,3,4".
         If destinationType Is GetType(System.String) AndAlso TypeOf value Is RectangleF Then
             Dim rect As RectangleF = DirectCast(value, RectangleF)
-            Return rect.X & "," & rect.Y & "," & rect.Width & "," & rect.Height
+            Return rect.X.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
+                   rect.Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
+                   rect.Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
+                   rect.Height.ToString(System.Globalization.CultureInfo.InvariantCulture)
         End If
         Return MyBase.ConvertTo(context, culture, value, destinationType)
     End Function
