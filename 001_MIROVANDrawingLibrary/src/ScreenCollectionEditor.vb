@@ -424,7 +424,7 @@ Public Class ScreenCollectionEditor
             If mBaseName IsNot Nothing Then
                 Me.m_BaseName = mBaseName.Text
             Else
-                Me.m_ItemName = Nothing
+                Me.m_BaseName = Nothing
             End If
             Me.NewCancel = New Button
             With mCollectionForm
@@ -465,6 +465,7 @@ Public Class ScreenCollectionEditor
                             End With
                             Dim mTips As New ToolTip
                             mTips.SetToolTip(Me.CopyButton, "Copy")
+                            AddHandler mCollectionForm.Disposed, Sub(sender, args) mTips.Dispose()
                             Me.CopyButton.Visible = True
                             Me.CopyButton.BringToFront()
                         End If
