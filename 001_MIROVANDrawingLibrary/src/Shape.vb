@@ -518,20 +518,20 @@ Public MustInherit Class Shape
             End If
 
             If m_Flatten Then
-                gp.Flatten(m, m_Flatness)
+                gp.Flatten(Nothing, m_Flatness)
             End If
 
             If Me.m_xMirror OrElse Me.m_yMirror Then
                 m.Translate(-(X + Me.Width \ 2 + dx) * zoom, -(Y + Me.Height \ 2 + dy) * zoom, MatrixOrder.Append)
-                If Me.m_xMirror Then m.Multiply(New Matrix(-1, 0, 0, 1, 0, 0), MatrixOrder.Append)
-                If Me.m_yMirror Then m.Multiply(New Matrix(1, 0, 0, -1, 0, 0), MatrixOrder.Append)
+                If Me.m_xMirror Then m.Scale(-1, 1, MatrixOrder.Append)
+                If Me.m_yMirror Then m.Scale(1, -1, MatrixOrder.Append)
                 m.Translate((X + Me.Width \ 2 + dx) * zoom, (Y + Me.Height \ 2 + dy) * zoom, MatrixOrder.Append)
             End If
 
             If CanShear() Then
-                m.Translate(X, Y)
+                m.Translate((X + dx) * zoom, (Y + dy) * zoom)
                 m.Shear(Me.Shear.X, Me.Shear.Y, Me.Shear.Order)
-                m.Translate(-X, -Y)
+                m.Translate(-(X + dx) * zoom, -(Y + dy) * zoom)
             End If
 
             gp.Transform(m)
@@ -595,15 +595,15 @@ Public MustInherit Class Shape
 
         If Me.m_xMirror OrElse Me.m_yMirror Then
             Matrix.Translate(-(X + Me.Width \ 2 + dx) * zoom, -(Y + Me.Height \ 2 + dy) * zoom, MatrixOrder.Append)
-            If Me.m_xMirror Then Matrix.Multiply(New Matrix(-1, 0, 0, 1, 0, 0), MatrixOrder.Append)
-            If Me.m_yMirror Then Matrix.Multiply(New Matrix(1, 0, 0, -1, 0, 0), MatrixOrder.Append)
+            If Me.m_xMirror Then Matrix.Scale(-1, 1, MatrixOrder.Append)
+            If Me.m_yMirror Then Matrix.Scale(1, -1, MatrixOrder.Append)
             Matrix.Translate((X + Me.Width \ 2 + dx) * zoom, (Y + Me.Height \ 2 + dy) * zoom, MatrixOrder.Append)
         End If
 
         If CanShear() Then
-            Matrix.Translate(X, Y)
+            Matrix.Translate((X + dx) * zoom, (Y + dy) * zoom)
             Matrix.Shear(Me.Shear.X, Me.Shear.Y, Me.Shear.Order)
-            Matrix.Translate(-X, -Y)
+            Matrix.Translate(-(X + dx) * zoom, -(Y + dy) * zoom)
         End If
 
         If CanWarp() Then
