@@ -40,8 +40,10 @@ Public Class PointColor
 
 
     Function Copy() As PointColor
-        ' The copy takes only X and Y, so its Color starts as Color.Empty.
-        Return New PointColor(X, Y)
+        ' The copy takes X and Y, then the Color of this point.
+        Dim p As New PointColor(X, Y)
+        p.Color = m_Color
+        Return p
     End Function
 
 
