@@ -67,10 +67,10 @@ Public Class StarPoint
     End Function
     Public Overrides Sub Draw(ByVal g As Graphics, ByVal dx As Integer, ByVal dy As Integer, ByVal zoom As Single)
         Try
-            ' Rebuild only when Number or Skip differs from the last build. The draw offset dx, dy
-            ' becomes the rectangle origin.
+            ' Rebuild only when Number or Skip differs from the last build. The points are relative
+            ' to the shape position X, Y, so the rectangle origin is 0, 0.
             If CurrentPoints <> Number OrElse CurrentSkip <> Skip Then
-                Dim StarPoints() As PointF = Me.Create(-Math.PI / 2, Number, Skip, New RectangleF(dx, dy, Width, Height))
+                Dim StarPoints() As PointF = Me.Create(-Math.PI / 2, Number, Skip, New RectangleF(0, 0, Width, Height))
                 Points.Clear()
                 For Each p As PointF In StarPoints
                     Points.Add(New PointWrapper(Point.Round(p)))
@@ -89,7 +89,7 @@ Public Class StarPoint
     Public Overrides Sub Draw(ByVal g As SvgNet.SvgGdi.GdiGraphics, ByVal dx As Integer, ByVal dy As Integer, ByVal zoom As Single)
         Try
             If CurrentPoints <> Number OrElse CurrentSkip <> Skip Then
-                Dim StarPoints() As PointF = Me.Create(-Math.PI / 2, Number, Skip, New RectangleF(dx, dy, Width, Height))
+                Dim StarPoints() As PointF = Me.Create(-Math.PI / 2, Number, Skip, New RectangleF(0, 0, Width, Height))
                 Points.Clear()
                 For Each p As PointF In StarPoints
                     Points.Add(New PointWrapper(Point.Round(p)))
@@ -104,7 +104,7 @@ Public Class StarPoint
     Public Overrides Sub Draw(ByVal g As SvgNet.SvgGdi.SvgGraphics, ByVal dx As Integer, ByVal dy As Integer, ByVal zoom As Single)
         Try
             If CurrentPoints <> Number OrElse CurrentSkip <> Skip Then
-                Dim StarPoints() As PointF = Me.Create(-Math.PI / 2, Number, Skip, New RectangleF(dx, dy, Width, Height))
+                Dim StarPoints() As PointF = Me.Create(-Math.PI / 2, Number, Skip, New RectangleF(0, 0, Width, Height))
                 Points.Clear()
                 For Each p As PointF In StarPoints
                     Points.Add(New PointWrapper(Point.Round(p)))

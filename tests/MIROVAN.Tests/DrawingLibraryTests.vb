@@ -81,4 +81,21 @@ Public Class DrawingLibraryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Star_AddedWhileTheCanvasIsPannedDrawsAtItsPlace()
+        Dim canvas As New MIROVAN.DrawingLibrary.Canvas
+        canvas.AddStar(100, 100, 200, 200, Color.Black, Color.Red, 1, True)
+        canvas.ClearSelection()
+        Using bmp As New Bitmap(250, 250)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                ' Panned by -50: the star's box shows at 50..150.
+                canvas.Draw(g, -50, -50, 1.0F)
+            End Using
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(100, 100).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(25, 25).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(200, 200).ToArgb())
+        End Using
+    End Sub
+
 End Class
