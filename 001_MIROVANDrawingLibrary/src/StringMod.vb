@@ -508,20 +508,24 @@ ErrHeader:
         Return InputString
     End Function
 
+    Private ReadOnly _sharedRandom As New System.Random()
+
     ''' <summary>
     ''' Generates RANDOM String array of characters this is not secure for passwords!
     ''' </summary>
     ''' <param name="iLength"></param>
     Public Function GenerateRandomString(ByVal iLength As Integer) As String
-        Dim _rdm As New System.Random()
+        Dim _rdm As System.Random = _sharedRandom
         Dim allowableChars() As Char = "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLOMNOPQRSTUVWXYZ0123456789".ToCharArray()
         Dim strRandom As String = ""
 
         ' An iLength of 0 or less returns "". Next excludes its upper bound, so the index is
         ' always valid.
-        For i As Integer = 0 To iLength - 1
-            strRandom += allowableChars(_rdm.[Next](0, allowableChars.Length))
-        Next
+        SyncLock _rdm
+            For i As Integer = 0 To iLength - 1
+                strRandom += allowableChars(_rdm.[Next](0, allowableChars.Length))
+            Next
+        End SyncLock
 
         Return strRandom
     End Function
