@@ -452,7 +452,7 @@ Public Class TextBox
 
        Private Overloads Sub DrawShadow(ByVal g As Graphics, ByVal Rect As RectangleF, ByVal dx As Integer, ByVal dy As Integer, ByVal zoom As Single)
            ' An empty offset draws no shadow at all, even when the shadow is enabled.
-           If (Not Me.Shadow.Offset.IsEmpty) Then
+           If (Not m_Style.Shadow.Offset.IsEmpty) AndAlso (Me.Font IsNot Nothing) Then
                Dim RS As RectangleF = Rect
                ' Each corner sets the signs of the offset. With Offset (4, 3), TopLeft moves the
                ' text by (-4, -3) and BottomRight by (4, 3). Any other position leaves RS where
@@ -480,7 +480,7 @@ Public Class TextBox
                        ' flags and trimming as the text, so its glyphs line up with the text's
                        ' glyphs.
                        Using fnt As New Font(Me.Font.FontFamily, Me.Font.Size * zoom, Me.Font.Style)
-                           Path.AddString(Me.Text, Me.Font.FontFamily, CInt(Me.Font.Style), Me.Font.Size * zoom, RS, sr)
+                           Path.AddString(If(Me.Text, String.Empty), Me.Font.FontFamily, CInt(Me.Font.Style), Me.Font.Size * zoom, RS, sr)
                        End Using
                    End Using
                    ' The shadow path gets the same AddTr as the text path, so both are
@@ -520,7 +520,7 @@ Public Class TextBox
        ''' This is the GDI output copy of the Graphics DrawShadow; keep all three in step.
        ''' </summary>
        Private Overloads Sub DrawShadow(ByVal g As GdiGraphics, ByVal Rect As RectangleF, ByVal dx As Integer, ByVal dy As Integer, ByVal zoom As Single)
-           If (Not Me.Shadow.Offset.IsEmpty) Then
+           If (Not m_Style.Shadow.Offset.IsEmpty) AndAlso (Me.Font IsNot Nothing) Then
                Dim RS As RectangleF = Rect
                Select Case m_Style.Shadow.Postion
                    Case Shadow.ShadowPositions.BottomLeft
@@ -540,7 +540,7 @@ Public Class TextBox
                        sr.FormatFlags = m_FormatFlags
                        sr.Trimming = m_Trimming
                        Using fnt As New Font(Me.Font.FontFamily, Me.Font.Size * zoom, Me.Font.Style)
-                           Path.AddString(Me.Text, Me.Font.FontFamily, CInt(Me.Font.Style), Me.Font.Size * zoom, RS, sr)
+                           Path.AddString(If(Me.Text, String.Empty), Me.Font.FontFamily, CInt(Me.Font.Style), Me.Font.Size * zoom, RS, sr)
                        End Using
                    End Using
                    AddTr(Path, dx, dy, zoom)
@@ -575,7 +575,7 @@ Public Class TextBox
        ''' This is the SVG output copy of the Graphics DrawShadow; keep all three in step.
        ''' </summary>
        Private Overloads Sub DrawShadow(ByVal g As SvgGraphics, ByVal Rect As RectangleF, ByVal dx As Integer, ByVal dy As Integer, ByVal zoom As Single)
-           If (Not Me.Shadow.Offset.IsEmpty) Then
+           If (Not m_Style.Shadow.Offset.IsEmpty) AndAlso (Me.Font IsNot Nothing) Then
                Dim RS As RectangleF = Rect
                Select Case m_Style.Shadow.Postion
                    Case Shadow.ShadowPositions.BottomLeft
@@ -595,7 +595,7 @@ Public Class TextBox
                        sr.FormatFlags = m_FormatFlags
                        sr.Trimming = m_Trimming
                        Using fnt As New Font(Me.Font.FontFamily, Me.Font.Size * zoom, Me.Font.Style)
-                           Path.AddString(Me.Text, Me.Font.FontFamily, CInt(Me.Font.Style), Me.Font.Size * zoom, RS, sr)
+                           Path.AddString(If(Me.Text, String.Empty), Me.Font.FontFamily, CInt(Me.Font.Style), Me.Font.Size * zoom, RS, sr)
                        End Using
                    End Using
                    AddTr(Path, dx, dy, zoom)
