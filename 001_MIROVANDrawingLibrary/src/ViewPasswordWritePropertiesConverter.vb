@@ -18,7 +18,7 @@ Public Class ViewPasswordWritePropertiesConverter
         If destinationType Is GetType(ViewPasswordWrite) Then
             Return True
         End If
-        Return MyBase.CanConvertFrom(context, destinationType)
+        Return MyBase.CanConvertTo(context, destinationType)
     End Function
 
 
@@ -27,7 +27,7 @@ Public Class ViewPasswordWritePropertiesConverter
             Try
                 Dim s As String = value.ToString()
                 Dim thC As New ViewPasswordWrite()
-                Dim spl As String() = s.Split(","c)
+                Dim spl As String() = New String() {s}
                 If Not Object.Equals(spl, Nothing) Then
                     If (spl.Length > 0) AndAlso (Not Object.Equals(spl(0), Nothing)) Then
                         thC.Password = Convert.ToString(spl(0))
