@@ -96,9 +96,13 @@ Public Class Warp
 	Public Overloads Function Copy() As Warp
 		Dim nWarp As New Warp()
 		With nWarp
-			' The copy shares the same Points collection, so edits to one warp's points show in
+			' The copy gets its own Points collection, so edits to one warp's points do not show in
 			' the other.
-			.Points = Me.Points
+			If Not Me.Points Is Nothing Then
+				For Each p As PointWrapper In Me.Points
+					.Points.Add(New PointWrapper(p.X, p.Y))
+				Next
+			End If
 			' Assigning through the setters raises OnChanged on the new warp for each value.
 			.Rect = Me.Rect
 			.Flatness = Me.Flatness
