@@ -40,7 +40,7 @@ Public Class ZoomList
     ''' Rebuilds the nine fixed factors on every call, from 10% up to 500%.
     ''' </summary>
     Public Shared Sub LoadList()
-        If Not m_Values Is Nothing AndAlso m_Values.Length > 0 Then Array.Clear(m_Values, 0, m_Values.Length)
+        If Not m_Values Is Nothing AndAlso m_Values.Length > 0 Then m_Values = Nothing
         ReDim m_Values(8)
         m_Values(0) = 0.1F
         m_Values(1) = 0.25F
