@@ -548,7 +548,7 @@ Public Class Cryptography
         Try
 
             ' Declare variables for encryption operation.
-            Dim encrypt_transform As ICryptoTransform = _
+            Using encrypt_transform As ICryptoTransform = _
                 encProvider.CreateEncryptor(Me._cipherKey, encProvider.IV)
 
             ' Encrypt the content and place the IV in front of the cipher text.
@@ -557,11 +557,15 @@ Public Class Cryptography
             Buffer.BlockCopy(encProvider.IV, 0, result, 0, encProvider.IV.Length)
             Buffer.BlockCopy(cipherText, 0, result, encProvider.IV.Length, cipherText.Length)
             Return result
+            End Using
 
         Catch ex As Exception
 
             'return nothing
+            Me._cryptoException = If(TryCast(ex, CryptographicException), New CryptographicException(ex.Message, ex))
             Return Nothing
+        Finally
+            encProvider.Clear()
         End Try
 
     End Function
@@ -577,14 +581,18 @@ Public Class Cryptography
             Buffer.BlockCopy(cipherBytes, 0, iv, 0, iv.Length)
 
             ' Declare variables for decryption.
-            Dim decrypt_transform As ICryptoTransform = _
+            Using decrypt_transform As ICryptoTransform = _
                 decProvider.CreateDecryptor(Me._cipherKey, iv)
 
             Return decrypt_transform.TransformFinalBlock(cipherBytes, iv.Length, cipherBytes.Length - iv.Length)
+            End Using
 
         Catch ex As Exception
             ' Return nothing
+            Me._cryptoException = If(TryCast(ex, CryptographicException), New CryptographicException(ex.Message, ex))
             Return Nothing
+        Finally
+            decProvider.Clear()
         End Try
 
     End Function
