@@ -198,7 +198,7 @@ Public Class ScreenCollectionEditor
         RemoveHandler closedForm.Load, AddressOf Form_Load
         RemoveHandler closedForm.Load, AddressOf Collection_Load
         RemoveHandler closedForm.FormClosing, AddressOf Form_FormClosing
-        RemoveHandler closedForm.Load, AddressOf Form_VisibleChanged
+        RemoveHandler closedForm.VisibleChanged, AddressOf Form_VisibleChanged
 
         ' Clearing these makes IsShown report False once the form is gone.
         Editor = Nothing
