@@ -42,6 +42,14 @@ Public Class CharacterMapForm
         Dim lFontImage As Image()
         Dim lIndex As Integer
 
+        ' Each build starts from an empty grid.
+        CharGrid.Columns.Clear()
+        CharGrid.Rows.Clear()
+
+        If (Me.cboFonts.SelectedItem Is Nothing) Then
+            Return
+        End If
+
         ' sBar1 keeps the default 0 to 100 range, so Convert.ToByte cannot overflow. Its start
         ' value of 25 is odd, which makes the font color white.
         SetCharColor(Convert.ToByte(sBar1.Value))
@@ -101,8 +109,10 @@ Public Class CharacterMapForm
 
         End If
 
-        CharGrid.Columns(0).Selected = True
-        CharGrid.Rows(0).Selected = True
+        If (intFontChars > 0) Then
+            CharGrid.Columns(0).Selected = True
+            CharGrid.Rows(0).Selected = True
+        End If
 
         lIndex = 0
 
@@ -201,7 +211,7 @@ Public Class CharacterMapForm
     Private Sub CboFonts_MouseDown(ByVal o As Object, ByVal e As MouseEventArgs) _
             Handles cboFonts.MouseDown
 
-        ' PopulateCharGrid only inserts columns and adds a row, so the old grid is removed here.
+        ' The old grid and the collected characters are removed here.
         ' MouseDown fires before the MouseClick handler rebuilds it.
         CharGrid.Columns.Clear()
         CharGrid.Rows.Clear()
@@ -213,6 +223,14 @@ Public Class CharacterMapForm
     'Event Handler
     Private Sub CboFonts_MouseClick(ByVal o As Object, ByVal e As MouseEventArgs) _
                 Handles cboFonts.MouseClick
+
+        PopulateCharGrid(sBar1.Value, 0)
+
+    End Sub
+
+    'Event Handler
+    Private Sub CboFonts_SelectedIndexChanged(ByVal o As Object, ByVal e As EventArgs) _
+                Handles cboFonts.SelectedIndexChanged
 
         PopulateCharGrid(sBar1.Value, 0)
 

@@ -119,6 +119,21 @@ Public Class Issue38ContentEditorTests
     End Sub
 
     <Fact>
+    Public Sub CharacterMap_MovingTheSizeBarRebuildsTheGridOnce()
+        Using dialog As New CharacterMapForm()
+            dialog.Show()
+            Dim grid = Find(Of DataGridView)(dialog, "CharGrid")
+            Dim columns As Integer = grid.ColumnCount
+            Dim bar = Find(Of ScrollBar)(dialog, "sBar1")
+            bar.Value = 30
+            GetType(ScrollBar).GetMethod("OnScroll", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(bar, {New ScrollEventArgs(ScrollEventType.ThumbPosition, 30)})
+
+            Assert.Equal({columns, 1}, {grid.ColumnCount, grid.RowCount})
+            Assert.Equal(31, grid.Columns(0).Width)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CharacterMap_ClickingGlyphsCollectsThemAndClearEmptiesTheCollection()
         Using dialog As New CharacterMapForm()
             dialog.Show()
