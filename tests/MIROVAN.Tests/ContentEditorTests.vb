@@ -15,6 +15,13 @@ Public Class ContentEditorTests
     End Sub
 
     <Fact>
+    Public Sub HTMLToXML_TurnsStrongAndEmIntoBAndI()
+        Dim xml As String = MIROVAN.ContentEditor.DataConvertor.HTML.HTMLToXML("<div><strong>Bold</strong> and <em>slanted</em></div>")
+
+        Assert.Equal("<div><b>Bold</b> and <i>slanted</i></div>", xml)
+    End Sub
+
+    <Fact>
     Public Sub TextComparerFiles_CompareKeepsTheChosenFilesAndLevelForTheNextDialog()
         Dim file1 As String = Path.GetTempFileName()
         Dim file2 As String = Path.GetTempFileName()

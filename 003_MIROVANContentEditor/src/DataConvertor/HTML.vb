@@ -85,6 +85,7 @@ Public NotInheritable Class HTML
                             Case "p", "div", "table", "tr", "td"
 
                                 If oNode.Name = "align" Then
+                                    sReplaceValue = ""
                                     If sValue = "center" Then
                                         sReplaceValue = "alignCenter;"
                                     ElseIf sValue = "right" Then
@@ -93,7 +94,7 @@ Public NotInheritable Class HTML
                                         sReplaceValue = "alignJustify;"
                                     End If
 
-                                    oNode.ParentNode.Attributes.Append("style", sReplaceValue)
+                                    If sReplaceValue <> "" Then oNode.ParentNode.Attributes.Append("style", sReplaceValue)
                                 End If
                         End Select
 
@@ -105,10 +106,11 @@ Public NotInheritable Class HTML
 
         'Change <strong> to <b>
         'Change <em> to <i>
-        If Not oNodeCollection Is Nothing Then
+        oElementNodeCollection = oBody.SelectNodes("//strong | //em")
+        If Not oElementNodeCollection Is Nothing Then
 
-            For i = oNodeCollection.Count - 1 To 0 Step -1
-                oNode = oNodeCollection(i)
+            For i = oElementNodeCollection.Count - 1 To 0 Step -1
+                oNode = oElementNodeCollection(i)
                 sTagName = oNode.Name.Trim.ToLower
 
                 If sTagName = "strong" Then
@@ -179,7 +181,7 @@ Public NotInheritable Class HTML
                     If oNodeCollection.Count >= 1 Then
 
 
-                        For j = oNodeCollection.Count - 1 To 0 Step -1
+                        For j = i - 1 To 0 Step -1
 
 
                             oSpanNodeToCompare = oNode
@@ -285,8 +287,8 @@ Public NotInheritable Class HTML
             Dim oCloseNode As HtmlNode
 
             If Not oNodeCollection Is Nothing Then
-                ' Each marker is copied once per tag in sTagCondensed, into the nearest such
-                ' element before its parent. The copy takes the marker's inner HTML and name but
+                ' Each marker is moved once, into the nearest element before its parent whose tag
+                ' comes first in sTagCondensed. The copy takes the marker's inner HTML and name but
                 ' none of its attributes.
                 For Each sTagCondensedName As String In sTagCondensed
 
@@ -309,6 +311,7 @@ Public NotInheritable Class HTML
                                 oCloseNode.AppendChild(oNewNode)
 
                                 oNode.Name = "removeNode"
+                                oNode.ParentNode.RemoveChild(oNode)
 
                             End If
 
@@ -323,10 +326,9 @@ Public NotInheritable Class HTML
 
 
             'Clean the artifacts
-            oNodeCollection = oBody.SelectNodes("/removeNode")
+            oNodeCollection = oBody.SelectNodes("//removeNode")
 
-            ' The single-slash path only matches markers directly under the document node. Nested
-            ' markers keep the removeNode name.
+            ' The double-slash path matches markers at any depth in the document.
             If Not oNodeCollection Is Nothing Then
                 For i = oNodeCollection.Count - 1 To 0 Step -1
 
