@@ -44,9 +44,9 @@ Partial Class HTMLSearchDialogForm
 		'downButton
 		'
 		Me.downButton.Checked = true
-		Me.downButton.Location = New System.Drawing.Point(187, 16)
+		Me.downButton.Location = New System.Drawing.Point(56, 16)
 		Me.downButton.Name = "downButton"
-		Me.downButton.Size = New System.Drawing.Size(60, 16)
+		Me.downButton.Size = New System.Drawing.Size(50, 16)
 		Me.downButton.TabIndex = 9
 		Me.downButton.TabStop = true
 		Me.downButton.Text = "向下"
@@ -96,7 +96,7 @@ Partial Class HTMLSearchDialogForm
 		'
 		'upButton
 		'
-		Me.upButton.Location = New System.Drawing.Point(261, 16)
+		Me.upButton.Location = New System.Drawing.Point(6, 16)
 		Me.upButton.Name = "upButton"
 		Me.upButton.Size = New System.Drawing.Size(47, 16)
 		Me.upButton.TabIndex = 7
