@@ -4,7 +4,11 @@ Partial Public Class HTMLEditorBase
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-
+        Try
+            If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
     End Sub
 
     Private components As System.ComponentModel.IContainer
