@@ -409,11 +409,11 @@ Partial Public Class HTMLEditorBase
     End Sub
 
     ''' <summary>
-    ''' Returning True tells Windows Forms the message has been handled, so it is not dispatched any
-    ''' further to the control.
+    ''' The base handling (the browser's accelerators and dialog keys) decides; a message it leaves
+    ''' is dispatched to the control, so typing and editing keys reach the document.
     ''' </summary>
     Public Overrides Function PreProcessMessage(ByRef msg As Message) As Boolean
-        Return True
+        Return MyBase.PreProcessMessage(msg)
     End Function
     ''' <summary>
     ''' This does not override Control.WndProc. The name matches, but the access and signature
