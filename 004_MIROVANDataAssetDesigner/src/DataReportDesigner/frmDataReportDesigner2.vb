@@ -167,9 +167,10 @@ Partial Friend Class frmDataReportDesigner2
         If DataEngineController.ActiveConnector Is Nothing Then
             DataEngineController.SetActiveConnector(New cnMIROVANDataV9)
         End If
-        Dim frmLoginObj = New frmLogin(DataEngineController.ActiveConnector)
-        If frmLoginObj.ShowDialog() = DialogResult.OK Then
-        End If
+        Using frmLoginObj = New frmLogin(DataEngineController.ActiveConnector)
+            If frmLoginObj.ShowDialog() = DialogResult.OK Then
+            End If
+        End Using
     End Sub
     Private Sub OpenSchemaFile()
         Dim ofd As New OpenFileDialog
