@@ -56,8 +56,10 @@ Public Class FilePackagePropertiesForm
     ''' FileItem stay usable after it is dismissed.
     ''' </summary>
     Private Sub FolderPropertiesForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Hide()
-        e.Cancel = True
+        If e.CloseReason = CloseReason.UserClosing AndAlso Me.DialogResult <> System.Windows.Forms.DialogResult.OK Then
+            Me.Hide()
+            e.Cancel = True
+        End If
     End Sub
 
     Private Sub FolderPropertiesForm_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
@@ -88,7 +90,7 @@ Public Class FilePackagePropertiesForm
 
     Private Sub LoadDetails()
 
-        If "file:///" + FileItem.LocationURI.Substring(7).ToLower.TrimEnd("/"c).TrimEnd("\"c) <> FileItem.LocationURI.ToLower.TrimEnd("/"c).TrimEnd("\"c) Then
+        If Not FileItem.LocationURI.StartsWith("file:///", StringComparison.OrdinalIgnoreCase) Then
             txtLocation.Text = FileItem.LocationURI
         Else
             txtLocation.Text = FileItem.LocationURI.Substring(7)
@@ -162,7 +164,8 @@ Public Class FilePackagePropertiesForm
                 txtAccessed.Text = ""
             End If
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
         End Try
 
