@@ -258,10 +258,10 @@ Partial Public Class HTMLDataReportViewer
     ''' <remarks></remarks>
     Public Sub ShowError(Optional ByVal oEx As Exception = Nothing)
 
-        ' An exception is required even though the parameter is optional; calling with Nothing
-        ' throws instead of showing a message.
+        ' Without an exception, only a general error message is shown.
         If IsNothing(oEx) Then
-            Throw New Exception("Invalid Argument")
+            MessageBox.Show("An error has occurred.", "Error Information")
+            Exit Sub
         End If
 
         ' Example layout: "Error : Object reference not set..." on the first line, then the stack
