@@ -12,6 +12,9 @@ Partial Class HTMLReportBase
             If disposing AndAlso IsDesignMode() = False Then
                 Me.BrowserCtl.Dispose()
             End If
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
         Finally
             MyBase.Dispose(disposing)
         End Try
