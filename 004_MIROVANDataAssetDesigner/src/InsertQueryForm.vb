@@ -146,7 +146,7 @@ Public Class InsertQueryForm
         Static frm As New frmSearchText
 
         'Make sure the form is created
-        If frm Is Nothing Then
+        If frm Is Nothing OrElse frm.IsDisposed Then
             frm = New frmSearchText
         End If
 
