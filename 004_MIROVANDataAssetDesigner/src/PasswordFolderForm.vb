@@ -79,9 +79,10 @@ Public Class PasswordFolderForm
             If result = Windows.Forms.DialogResult.Yes Then
 
                 ' commit an OK and save changes 
-                Me.DialogResult = Windows.Forms.DialogResult.OK
-                ' Yes stops this close but leaves the result set to OK.
-                e.Cancel = True
+                ' Yes lets this close go ahead with the result set to OK; a folder OK would refuse
+                ' (no name) keeps the dialog open.
+                e.Cancel = Not ValidatedFolderForSave()
+                Me.DialogResult = If(e.Cancel, Windows.Forms.DialogResult.None, Windows.Forms.DialogResult.OK)
 
             ElseIf result = Windows.Forms.DialogResult.No Then
                 ' manually generate a cancel

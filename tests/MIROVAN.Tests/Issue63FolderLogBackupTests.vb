@@ -70,6 +70,35 @@ Public Class Issue63FolderLogBackupTests
     End Sub
 
     ''' <summary>
+    ''' New Folder: Cancel after typing a name asks about the unsaved changes; Yes keeps the folder
+    ''' as OK does.
+    ''' </summary>
+    <Fact>
+    Public Sub PasswordFolder_CancelAnsweredYesKeepsTheTypedFolder()
+        Dim manager As New PasswordManagementForm
+        manager.Show()
+        Answer(Function(f) TypeOf f Is PasswordFolderForm AndAlso f.Visible,
+               Sub(window)
+                   Dim folderWindow = DirectCast(window, PasswordFolderForm)
+                   folderWindow.txtName.Text = "Travel"
+                   AnswerMessageBox("Yes")
+                   ' A window still open after the answer is closed with No, so the test ends.
+                   Dim check As New Timer With {.Interval = 2000}
+                   AddHandler check.Tick,
+                       Sub()
+                           check.Stop()
+                           If folderWindow.IsDisposed OrElse Not folderWindow.Visible Then Return
+                           AnswerMessageBox("No")
+                           folderWindow.cmdCancel.PerformClick()
+                       End Sub
+                   check.Start()
+                   folderWindow.cmdCancel.PerformClick()
+               End Sub)
+        Click(manager, "NewFolderToolStripButton")
+        Assert.Equal({"Travel"}, manager.trvExplorer.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+    End Sub
+
+    ''' <summary>
     ''' Build > Show Build Log lists each entry under the number the build log gives it, and its
     ''' details show that number.
     ''' </summary>
