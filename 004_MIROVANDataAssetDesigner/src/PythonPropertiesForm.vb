@@ -50,6 +50,7 @@ Public Class PythonPropertiesForm
 
     Public Sub LoadData()
 
+        lsvVariables.Items.Clear()
         Call LoadTypeList()
 
     End Sub
