@@ -143,6 +143,9 @@ Partial Public Class XSDDiagramCtl
 
         Me.hScrollBar.Value = p.X
         Me.vScrollBar.Value = p.Y
+
+        Me._VirtualPoint = p
+        If bInvalidate Then Me.XSDDiagram.Invalidate()
     End Sub
 
     ''' <summary>
@@ -163,6 +166,8 @@ Partial Public Class XSDDiagramCtl
 
         'draw diagram
         Me.XSDDiagram.Draw(g)
+
+        sf.Dispose()
 
 
     End Sub
