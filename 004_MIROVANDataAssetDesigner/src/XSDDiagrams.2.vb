@@ -23,6 +23,8 @@ Partial Public Class XSDDiagrams
 #Region "Properties"
 	Private WithEvents XmlSchemaSet As XmlSchemaSet
 
+	Private _saveCancelled As Boolean
+
 	Public Property XmlSchemaInferred As Boolean = True
 
 	Public Property DataNamespace As DataNamespace
@@ -142,6 +144,7 @@ Partial Public Class XSDDiagrams
 
 		' Gives the user a chance to save before the form goes away.
 		Me.SaveFileIfModified(Me.FileName)
+		e.Cancel = Me._saveCancelled
 
 	End Sub
 
@@ -193,11 +196,12 @@ Partial Public Class XSDDiagrams
 	Private Sub SaveFileIfModified(ByVal fileName As String)
 
 		Dim result As MsgBoxResult
+		Me._saveCancelled = False
 
 		If Me.pnlXsd.IsModified = True Then
 
 			Using New CenterWinDialog(Me)
-				' Only Yes saves; No and Cancel both let the caller carry on without saving.
+				' Only Yes saves; No carries on without saving and Cancel is reported to the caller.
 				result = MessageBox.Show("Save Modified File " & Me.FileName & "?", "Confirm Save",
 										 MessageBoxButtons.YesNoCancel)
 
@@ -208,6 +212,7 @@ Partial Public Class XSDDiagrams
 				Me.SaveFile(Me.FileName)
 
 			End If
+			Me._saveCancelled = (result = MsgBoxResult.Cancel)
 
 		End If
 
@@ -252,6 +257,7 @@ Partial Public Class XSDDiagrams
 			Me._FileName = Me.pnlXsd.FileName
 
 		End If
+		dlg.Dispose()
 
 		Me.OpenMRUFile(fileName)
 
