@@ -141,6 +141,10 @@ Public Class DataBackupLog
     <ComponentModel.ReadOnly(True)>
     <ComponentModel.DisplayName("Elapsed Time")>
     Public ReadOnly Property ExecutionElapsed As TimeSpan
+        Get
+            Return ExecutionFinish - ExecutionStart
+        End Get
+    End Property
 
 #Region "Overrides"
 
