@@ -97,7 +97,7 @@ End Class
             Return True
         End If
 
-        Return True
+        Return MyBase.CanConvertTo(context, destinationType)
 
     End Function
     ''' <summary>
