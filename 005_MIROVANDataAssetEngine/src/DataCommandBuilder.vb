@@ -53,9 +53,9 @@ Public Class DataCommandBuilder
         ' be checked. Both cases return "".
         If _top > 0 AndAlso _schema.Connection IsNot Nothing Then
             If _schema.Connection.ConstructInfo.SupportsTopKeyword = False AndAlso _schema.Connection.ConstructInfo.Fwd_NestedSubQueryType = NestedSubQueryType.NotAllowed Then
-                ' Bare form, e.g. _top = 10 gives "TOP 10 ". A connection that lacks TOP but
-                ' allows nested subqueries matches neither branch and gets "".
-                s = "TOP " & CStr(_top) & " "
+                ' No TOP support here, so no row limit is emitted. A connection that lacks TOP but
+                ' allows nested subqueries matches neither branch and also gets "".
+                s = ""
 
             ElseIf _schema.Connection.ConstructInfo.SupportsTopKeyword Then
                 ' Parenthesised form, e.g. _top = 10 gives "TOP (10) ".
