@@ -1917,13 +1917,14 @@ Public Class DataExecutionPlan : Inherits EngineDataClassBase
 ' Plan items are stored as the binary string written by ToBinary in GetRowDataItems, so LoadBinary
 ' here has to keep reading that format. If the current items cannot read it, a new
 ' DataExecutionPlanItems is tried on the same string as the older layout.
+            Dim blnReadRetried As Boolean = False
 ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
 
             If Not Me.PlanItems.LoadBinary(strPlanItems) Then
                 Dim ioPlanItems As New DataExecutionPlanItems(Me)
 
                 ' When the older layout loads, its report and filter settings are copied onto
-                ' the plan. The read then jumps back to the label to load the same string into
+                ' the plan. The read then jumps back to the label once to load the same string into
                 ' PlanItems again. If neither LoadBinary succeeds, loading carries on with the
                 ' row columns below.
                 If ioPlanItems.LoadBinary(strPlanItems) Then
@@ -1937,7 +1938,10 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
                     Me._ReportFile = ioPlanItems.DataReporting.ReportFile
                     Me.DataFiltersFile = ioPlanItems.DataFilters.DataFiltersFile
 
-                    GoTo ReadXML    ' Trying to Read XML again, for correct values
+                    If Not blnReadRetried Then
+                        blnReadRetried = True
+                        GoTo ReadXML    ' Trying to Read XML again, for correct values
+                    End If
                 End If
 
             End If
@@ -2257,6 +2261,7 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
     Public Function ApplyDataFilters() As Boolean
         ' ResultData is replaced by whatever ApplyFilters returns.
         Me.ResultData = GetDataFilters.ApplyFilters(Me.ResultData)
+        Return True
     End Function
 #End Region
 
@@ -2604,8 +2609,13 @@ ReadXML:        Dim strPlanItems As String = .Item("PlanItems")
                         StatusText = CurrentStatus.Status & " " & Me.PlanName
                     End If
 
-                    ' Start-type statuses mark the plan as executing and blank the finish
-                    ' time, so a run in progress never shows the previous finish.
+                    ' Start-type statuses mark the plan as executing, record the start time
+                    ' when a run begins (a Saving status within a run keeps it) and blank the
+                    ' finish time, so a run in progress never shows the previous finish.
+                    If Not _ExecutingState Then
+                        _StartTimeDate = System.DateTime.Now
+                        _StartTime = _StartTimeDate.ToString
+                    End If
                     _ExecutingState = True
                     _FinishTime = ""
                 End If
