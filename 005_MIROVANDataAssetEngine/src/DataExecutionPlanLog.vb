@@ -191,7 +191,7 @@ Public Class DataExecutionPlanLog
 
         End If
 
-        Dim sqlSQL As String = "SELECT * FROM " & Me.SQLQuote(Me.TableName) & " WHERE " & Me.SQLQuote("DataFolderGUID") & "=" & Me.SQLQuote(DataFolderGUID) & " ORDER BY " & Me.SQLQuote("ExecutionStart") & SQLSortOrder(SortOrder)
+        Dim sqlSQL As String = "SELECT * FROM " & Me.SQLQuote(Me.TableName) & " WHERE " & Me.SQLQuote("DataFolderGUID") & "='" & DataFolderGUID.Replace("'", "''") & "' ORDER BY " & Me.SQLQuote("ExecutionStart") & SQLSortOrder(SortOrder)
 
         Err = Not (Me.DBExecute(sqlSQL))
 
