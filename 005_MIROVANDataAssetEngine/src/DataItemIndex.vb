@@ -147,7 +147,7 @@ End Class
     ''' <remarks>Must return True if can convert to target type.</remarks>
     Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
 
-        Return True
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
     ''' <summary>Gets determines if you can convert to the Type.</summary>
