@@ -30,12 +30,11 @@ Public Class DataManipulatorPropertiesConverter
     ''' </summary>
     ''' <param name="context">Context</param>
     ''' <param name="sourceType">Type</param>
-    ''' <returns>True</returns>
+    ''' <returns>True if the base converter can convert from the source type.</returns>
     Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As System.Type) As Boolean
-        ' Answers True for every source type without inspecting it. ConvertFrom is inherited, so a
-        ' source type the base converter cannot handle still raises NotSupportedException when
-        ' converted.
-        Return True
+        ' Defers to the base converter. ConvertFrom is inherited, so only source types it can
+        ' handle are claimed.
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
     ''' <summary>
