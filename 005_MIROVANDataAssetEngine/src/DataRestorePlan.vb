@@ -443,14 +443,14 @@ Public Class DataRestorePlan
         Return blnResult
     End Function
     ''' <summary>
-    ''' mValidate is always called with throwing on, so a missing plan name raises an exception
-    ''' instead of returning False.
+    ''' mValidate is called with the caller's throwException, so a missing plan name raises an
+    ''' exception only when it is set, and otherwise returns False.
     ''' </summary>
     Public Shadows Function Test(Optional throwException As Boolean = False) As Boolean
         Dim blnResult As Boolean = False
 
         'validation test
-        Dim blnTest = mValidate(True)
+        Dim blnTest = mValidate(throwException)
 
         'more testing could go here..
         blnResult = blnTest
