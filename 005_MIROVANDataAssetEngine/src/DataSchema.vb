@@ -405,6 +405,33 @@ Public Class DataSchema
     ''' </param>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
+        If Not varDisposed Then
+            If disposing Then
+                ' Release the command, adapter and stream contexts held by this schema.
+                ' The connection stays with the caller that assigned it.
+                If varDataCommand IsNot Nothing Then
+                    varDataCommand.Dispose()
+                    varDataCommand = Nothing
+                End If
+                If varDataAdapter IsNot Nothing Then
+                    varDataAdapter.Dispose()
+                    varDataAdapter = Nothing
+                End If
+                Dim fileContext As IDisposable = TryCast(CObj(varDataFile), IDisposable)
+                If fileContext IsNot Nothing Then
+                    fileContext.Dispose()
+                End If
+                Dim netContext As IDisposable = TryCast(CObj(varDataNet), IDisposable)
+                If netContext IsNot Nothing Then
+                    netContext.Dispose()
+                End If
+            End If
+            varDisposed = True
+        End If
+
+        ' Let the base DataSet release its own resources.
+        MyBase.Dispose(disposing)
+
     End Sub
 
 #End Region
