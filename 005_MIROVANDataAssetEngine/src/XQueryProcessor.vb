@@ -95,11 +95,18 @@ Public Class XQueryProcessor
     Public Function Evaluate(ByVal Input As XmlNode,
                              Optional ByRef ResultSizeOf As Integer = Nothing) As String
 
-        Return XQueryProcessor.Evaluate(XPath:=Me.Eval.ToString,
-                                        Input:=Input,
-                                        BaseURI:=Nothing,
-                                        XslVersion:=Nothing,
-                                        ResultSizeOf:=ResultSizeOf)
+        If (Me.Eval Is Nothing) Then
+            Return Input.OuterXml
+        End If
+
+        Me.Eval.ContextItem = Me.Cap.NewDocumentBuilder().Build(Input)
+
+        Dim Sout As XdmValue = Me.Eval.Evaluate()
+        If (ResultSizeOf = Nothing) Then
+            ResultSizeOf = Sout.Count
+        End If
+
+        Return Sout.ToString
     End Function
 
     ''' <summary>
