@@ -17,25 +17,26 @@ Public Class frmLicenseRequest
     Private Sub EmailLicenseRequest(sender As Object, e As EventArgs) Handles btnEmail.Click
         Try
 
-            Dim saveFile As New SaveFileDialog
-            saveFile.AddExtension = True
-            saveFile.CheckPathExists = True
+            Using saveFile As New SaveFileDialog
+                saveFile.AddExtension = True
+                saveFile.CheckPathExists = True
 
-            saveFile.DefaultExt = ".key"
-            ' Spaces become dots in the suggested file name.
-            saveFile.FileName = AssemblyGuid.Replace(" ", ".")
-            saveFile.Filter = "Engine V4 Co-Pilot License Request Key File (*.key)|*.key"
-            saveFile.OverwritePrompt = True
-            saveFile.RestoreDirectory = True
-            saveFile.Title = "Save Request As ..."
+                saveFile.DefaultExt = ".key"
+                ' Spaces become dots in the suggested file name.
+                saveFile.FileName = AssemblyGuid.Replace(" ", ".")
+                saveFile.Filter = "Engine V4 Co-Pilot License Request Key File (*.key)|*.key"
+                saveFile.OverwritePrompt = True
+                saveFile.RestoreDirectory = True
+                saveFile.Title = "Save Request As ..."
 
-            If saveFile.ShowDialog(Me) = DialogResult.OK Then
+                If saveFile.ShowDialog(Me) = DialogResult.OK Then
 
-                ' The text box contents are only written to the chosen file; nothing is sent. A
-                ' cancelled dialog writes nothing.
-                IO.File.WriteAllText(saveFile.FileName, txtRequest.Text)
+                    ' The text box contents are only written to the chosen file; nothing is sent. A
+                    ' cancelled dialog writes nothing.
+                    IO.File.WriteAllText(saveFile.FileName, txtRequest.Text)
 
-            End If
+                End If
+            End Using
 
         Catch ex As Exception
             ' Any failure is logged with the full exception, and the user sees a generic warning.
