@@ -435,7 +435,7 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
         ' Returns at once and DoWork runs on a thread-pool thread. Calling it while the worker is
         ' still busy throws InvalidOperationException, so the Execute and Stop menu items are
         ' switched before this call.
-        Me.BackgroundWorker1.RunWorkerAsync()
+        Me.BackgroundWorker1.RunWorkerAsync(Me.txtBackupLocation.Text)
 
     End Sub
 
@@ -448,7 +448,7 @@ Public Class DataSourceBackupForm : Implements MIROVAN.UtilityLibrary.IMRUClient
 
             ' The folder typed on the form overrides the directory stored in the package for this
             ' run.
-            Me.BackupPackage.Directory = Me.txtBackupLocation.Text
+            Me.BackupPackage.Directory = CStr(e.Argument)
 
             ' 1. Calculate size of backup info
             ' 2. Get the backup items status and set BackupItem.BackupStatus accordingly
