@@ -14,8 +14,13 @@ Partial Class DataUriScraperBuilderControl
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal e As Boolean)
-
-        MyBase.Dispose(e)
+        Try
+            If e AndAlso components IsNot Nothing Then
+                DirectCast(components, System.IDisposable).Dispose()
+            End If
+        Finally
+            MyBase.Dispose(e)
+        End Try
 
     End Sub
 
