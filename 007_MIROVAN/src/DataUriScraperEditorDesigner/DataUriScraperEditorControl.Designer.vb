@@ -13,7 +13,9 @@ Partial Class DataUriScraperEditorControl
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal e As Boolean)
-
+        If e AndAlso Me.components IsNot Nothing Then
+            DirectCast(Me.components, System.IDisposable).Dispose()
+        End If
         MyBase.Dispose(e)
 
     End Sub
