@@ -88,7 +88,8 @@ Partial Friend Class XmlDataUriDialog
     '****************************************************************
 
     Private Sub BrowseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
-        With New OpenFileDialog()
+        Using dlg As New OpenFileDialog()
+        With dlg
             .Filter = "Microsoft XML File|*.xml"
 
             ' On Cancel the current path is left unchanged.
@@ -96,6 +97,7 @@ Partial Friend Class XmlDataUriDialog
                 ConnectionString = .FileName
             End If
         End With
+        End Using
     End Sub
 
     Private Sub DataUriTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataUriTextBox.TextChanged
