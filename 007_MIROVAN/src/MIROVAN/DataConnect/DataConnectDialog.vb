@@ -288,11 +288,15 @@ Namespace MIROVAN.DataConnect
     ShowDataConnect2(dataConnectionForm)
 
     ' Any result other than OK is reported as Cancel and leaves this component's state unchanged.
-    If dataConnectionForm.ShowDialog(owner) <> DialogResult.OK Then
-      Return DialogResult.Cancel
-    End If
+    Try
+      If dataConnectionForm.ShowDialog(owner) <> DialogResult.OK Then
+        Return DialogResult.Cancel
+      End If
 
-    PopulateData(dataConnectionForm)
+      PopulateData(dataConnectionForm)
+    Finally
+      dataConnectionForm.Dispose()
+    End Try
 
     Return DialogResult.OK
 
