@@ -230,8 +230,8 @@ Namespace MIROVAN.DataConnect
 
             If ProgressMin = True Then
                 ProgressMin = False
-            Else
-                ' Leaving step 3 is taken as acceptance of the export.
+            ElseIf e.CurrentPage Is Nothing OrElse (e.CurrentPage.Name <> Step1.Name AndAlso e.CurrentPage.Name <> Step2.Name) Then
+                ' Leaving step 3 other than back to an earlier step is taken as acceptance of the export.
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Success = True
 
