@@ -101,7 +101,7 @@ Public Class DataConnectStringHelper
 			szConnStringIn = szConnStringOut.ToString()
 		End If
 
-		ai_return = OdbcNativeMethods.SQLDisconnect(hdbc.ToInt32())
+		ai_return = OdbcNativeMethods.SQLDisconnect(hdbc)
 
 		ai_return = OdbcNativeMethods.SQLFreeConnect(hdbc)
 
@@ -135,6 +135,10 @@ Public Class DataConnectStringHelper
 		End Function
 
 		Declare Function SQLDisconnect Lib "odbc32.dll" (ByVal db As Integer) As Short
+
+		<DllImport("odbc32.dll", EntryPoint:="SQLDisconnect")> _
+		Friend Shared Function SQLDisconnect(ByVal hdbc As IntPtr) As Short
+		End Function
 		Declare Function SQLFreeEnv Lib "odbc32.dll" (ByVal henv As IntPtr) As Short
 
 		Friend Enum DriverHandle
