@@ -537,7 +537,7 @@ Partial Class EncrypterForm
         'TextCutContextMenuItem
         '
         Me.TextCutContextMenuItem.Name = "TextCutContextMenuItem"
-        Me.TextCutContextMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.Insert), System.Windows.Forms.Keys)
+        Me.TextCutContextMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
         Me.TextCutContextMenuItem.Size = New System.Drawing.Size(154, 22)
         Me.TextCutContextMenuItem.Text = "Cu&t"
         '
@@ -1073,7 +1073,7 @@ Partial Class EncrypterForm
         'mnuFileOpenEncrypted
         '
         Me.mnuFileOpenEncrypted.Name = "mnuFileOpenEncrypted"
-        Me.mnuFileOpenEncrypted.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.D) _
+        Me.mnuFileOpenEncrypted.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.D) _
                     , System.Windows.Forms.Keys)
         Me.mnuFileOpenEncrypted.Size = New System.Drawing.Size(207, 22)
         Me.mnuFileOpenEncrypted.Text = "Open + Decrypt File..."

@@ -64,6 +64,28 @@ Public Class Issue60EncryptToolsTests
     End Sub
 
     ''' <summary>
+    ''' Encryption tool keys: Ctrl+Shift+D is Data > Open + Decrypt File (the file is decrypted to
+    ''' the saved name), Ctrl+D is Tools > Open + Decrypt Data (the decrypter opens).
+    ''' </summary>
+    <Fact>
+    Public Sub EncryptionTool_EachDecryptItemAnswersItsOwnKeys()
+        Dim cipher As String = Path.Combine(Folder, "stock.ecf")
+        Dim target As String = Path.Combine(Folder, "stock.txt")
+        File.WriteAllBytes(cipher, DataEncryption.EncryptData(Text.Encoding.UTF8.GetBytes("Stock 12 pens"), DataEncryption.DataEncryptionPassword))
+        MIROVAN.IndigoDQM.AppUI.ShowEncryptionTool()
+        Dim encrypter = Application.OpenForms.OfType(Of EncrypterForm)().Single()
+        Dim press = Sub(keys As Keys) GetType(Form).GetMethod("ProcessCmdKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(encrypter, New Object() {Message.Create(encrypter.Handle, &H100, IntPtr.Zero, IntPtr.Zero), keys})
+
+        AnswerFileDialog(cipher)
+        AnswerFileDialog(target)
+        press(Keys.Control Or Keys.Shift Or Keys.D)
+        Assert.Equal("Stock 12 pens", File.ReadAllText(target))
+
+        press(Keys.Control Or Keys.D)
+        Assert.Single(Application.OpenForms.OfType(Of DecrypterForm)())
+    End Sub
+
+    ''' <summary>
     ''' Decryption tool: the Edit and context items act on the shown text; a text that is no cipher
     ''' is not decrypted and Decrypt And Save asks for no file, a cipher is saved decrypted; OK closes
     ''' with its answer.
