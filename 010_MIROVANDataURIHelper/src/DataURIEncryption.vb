@@ -323,8 +323,8 @@ Public Class ViewPasswordWrite
     End Sub
 
     Public Overrides Function ToString() As String
-        Password = Password.Replace("\"c, Chr(0))
-        Return Password
+        If Password Is Nothing Then Return String.Empty
+        Return Password.Replace("\"c, Chr(0))
     End Function
 
 End Class
