@@ -27,7 +27,7 @@ Imports System.ComponentModel
 
 	Public ReadOnly Property Exclusive() As Boolean
 		Get
-			Return True
+			Return Me.ExclusiveValue
 		End Get
 	End Property
 End Class ' ExclusiveAttribute
