@@ -106,10 +106,13 @@ Public Class UIFilenameEditor
 
         ' Cancel returns the old value, so the grid records no change.
         If result <> DialogResult.OK Then
+            Base.Dispose()
             Return value
         End If
 
-        Return Base.FileName
+        Dim SelectedFile As String = Base.FileName
+        Base.Dispose()
+        Return SelectedFile
 
     End Function
 
