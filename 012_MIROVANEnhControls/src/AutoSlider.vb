@@ -145,6 +145,8 @@ Partial Public Class AutoSlider
         End Get
         Set(ByVal Value As Integer)
             m_Value = Value
+            RaiseEvent ValueChange(Value)
+            UpdateChildControls()
         End Set
     End Property
 
@@ -255,8 +257,8 @@ Partial Public Class AutoSlider
     End Sub
 
     Private Sub Slider_ValueChanged(ByVal sender As Object, ByVal e As HorSlider.ChangedEventArgs) Handles Slider.ValueSet
-        ' Passes this control's stored Value, not one read from the slider, with the slider's
-        ' mouse position.
+        ' Stores the value read from the slider and passes it with the slider's mouse position.
+        m_Value = CInt(Slider.Value)
         RaiseEvent ValueSet(New ValueSetEventArgs(Value, e.MouseX))
     End Sub
 
