@@ -94,9 +94,9 @@ Public NotInheritable Class BinarySerializer
 		Private Function ResolveType(ByVal assemblyName As String, ByVal typeName As String, ByVal reserved As String) As Type
 			' Build full type name from current assembly and type name
 			Dim executingAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly
-			' For an assembly named Lib and a typeName of Clock, this gives "Lib.Clock, "
-			' followed by Lib's full display name.
-			Dim fullTypeName As String = [String].Format("{0}.{1}, {2}", executingAssembly.GetName.Name, typeName, executingAssembly.FullName)
+			' For a typeName of Lib.Clock, this gives "Lib.Clock, "
+			' followed by the executing assembly's full display name.
+			Dim fullTypeName As String = [String].Format("{0}, {1}", typeName, executingAssembly.FullName)
 
 			' Return the requested type
 			Return Type.[GetType](fullTypeName)
