@@ -206,11 +206,12 @@ Friend Class BorderConverter
     End Sub
 
     ''' <summary>
-    ''' Every type is reported as convertible, but both conversions below return Nothing. Values are
-    ''' edited through the expanded child properties.
+    ''' Every type except String is reported as convertible from, and every type as convertible to,
+    ''' but both conversions below return Nothing. Values are edited through the expanded child
+    ''' properties.
     ''' </summary>
     Public Overloads Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
-        Return True
+        Return sourceType IsNot GetType(String)
     End Function
     Public Overloads Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
         Return True
