@@ -63,9 +63,9 @@ Partial Public Class Button
             Enabled = m_Enabled
         End Get
         Set(ByVal Value As Boolean)
-            ' The flag starts False while every picture starts hidden, so setting False first
-            ' changes nothing and both pictures stay hidden.
-            If m_Enabled <> Value Then
+            ' The flag starts False while every picture starts hidden, so the pictures are
+            ' compared as well as the flag.
+            If m_Enabled <> Value OrElse imgEnabled.Visible <> Value OrElse imgDisabled.Visible = Value Then
                 m_Enabled = Value
                 If Value Then
                     'enable
@@ -85,8 +85,8 @@ Partial Public Class Button
             Locked = m_Locked
         End Get
         Set(ByVal Value As Boolean)
-            ' Same start state as Enabled: setting False first leaves both pictures hidden.
-            If m_Locked <> Value Then
+            ' Same start state as Enabled: the pictures are compared as well as the flag.
+            If m_Locked <> Value OrElse imgLocked.Visible <> Value OrElse img.Visible = Value Then
                 m_Locked = Value
                 If Value Then
                     'lock
