@@ -146,7 +146,7 @@ Public Class ClockCtl
     Private _borderStyle As ClockBorderStyles
     Private _rectangle As RectangleF
     Private _dateTime As DateTime
-    Private _frameColor As Color
+    Private _frameColor As Color = Color.Black
     Private _radius As Single
     Private _frameWidth As Single
     Private _utcOffset As TimeSpan
@@ -212,6 +212,7 @@ Public Class ClockCtl
     End Sub
     Public Sub CreateBigMarkers()
         Dim betweenSmall As Integer
+        If _bigMarkers Is Nothing OrElse _smallMarkers Is Nothing Then Return
         ' This is the number of small-marker steps per big-marker step, i.e. small count / big
         ' count. With 12 big and 60 small markers, 30 / 6 = 5. The conversion to Integer rounds,
         ' so 5 big and 12 small gives 72 / 30 = 2.4, which becomes 2. Both arrays must be
@@ -409,7 +410,7 @@ Public Class ClockCtl
     ''' <summary>
     ''' Indicates whether the clock is running.
     ''' </summary>
-    <Bindable(True), DefaultValue(True), Category("Behavior"), Description("Indicates whether the clock is running.")> Public Overloads Property Running() As Boolean
+    <Bindable(True), DefaultValue(False), Category("Behavior"), Description("Indicates whether the clock is running.")> Public Overloads Property Running() As Boolean
         Get
             Return _running
         End Get
@@ -419,11 +420,11 @@ Public Class ClockCtl
                 ' The timer's Enabled state always follows Running.
                 Me.UpdateTimer.Enabled = value
                 ' When switched on, the time is set immediately instead of one interval later.
-                ' Only the switch to True raises ClockRunningChanged in this setter.
+                ' Every switch raises ClockRunningChanged in this setter.
                 If value Then
                     Me.UpdateTime()
-                    Me.OnClockRunningChanged(EventArgs.Empty)
                 End If
+                Me.OnClockRunningChanged(EventArgs.Empty)
             End If
         End Set
     End Property
@@ -529,12 +530,12 @@ Public Class ClockCtl
 
     Private Sub UpdateElements()
         ' A radius of 0 means no size has been computed yet, so the elements are not updated. Once
-        ' the radius is nonzero, all four element fields must be set or these calls fail.
+        ' the radius is nonzero, element fields that are not set are skipped.
         If Me._radius <> 0 Then
-            Me._hourHand.UpdateAfterCalculation(Me._utcOffset, Me._dateTime)
-            Me._minuteHand.UpdateAfterCalculation(Me._utcOffset, Me._dateTime)
-            Me._secondHand.UpdateAfterCalculation(Me._utcOffset, Me._dateTime)
-            Me._centerPoint.UpdateAfterCalculation(Me._utcOffset, Me._dateTime)
+            If Me._hourHand IsNot Nothing Then Me._hourHand.UpdateAfterCalculation(Me._utcOffset, Me._dateTime)
+            If Me._minuteHand IsNot Nothing Then Me._minuteHand.UpdateAfterCalculation(Me._utcOffset, Me._dateTime)
+            If Me._secondHand IsNot Nothing Then Me._secondHand.UpdateAfterCalculation(Me._utcOffset, Me._dateTime)
+            If Me._centerPoint IsNot Nothing Then Me._centerPoint.UpdateAfterCalculation(Me._utcOffset, Me._dateTime)
         End If
     End Sub
 
@@ -564,10 +565,10 @@ Public Class ClockCtl
 #Region "Events"
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-        ' The page unit is set before the base call so every Paint handler draws in points (1/72
-        ' inch). Radius and Rectangle are computed from ClientRectangle in pixels, so at 96 DPI
-        ' each drawn length comes out 96/72 times larger than the computed value.
-        e.Graphics.PageUnit = GraphicsUnit.Point
+        ' The page unit is set before the base call so every Paint handler draws in pixels.
+        ' Radius and Rectangle are computed from ClientRectangle in pixels, so each drawn
+        ' length matches the computed value.
+        e.Graphics.PageUnit = GraphicsUnit.Pixel
         MyBase.OnPaint(e)
     End Sub
 
