@@ -35,6 +35,7 @@ Public Class ExtMonthCalendar
         If DoubleClickTriggered Then
             DoubleClickTriggered = False
             MyBase.OnDoubleClick(e)
+            RaiseEvent DoubleClick(Me, e)
         End If
     End Sub
 
@@ -62,6 +63,7 @@ Public Class ExtMonthCalendar
                         DblClickTimer = 0
 
                         MyBase.OnDoubleClick(e)
+                        RaiseEvent DoubleClick(Me, e)
 
                     Else
 
