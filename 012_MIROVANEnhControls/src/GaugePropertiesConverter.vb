@@ -12,11 +12,10 @@ Imports System.ComponentModel.Design
     End Sub
 
     ''' <summary>
-    ''' Reports every type as convertible; the work stays with the base converter, which throws
-    ''' NotSupportedException for types it cannot handle.
+    ''' Reports only the types the base converter can handle; the work stays with the base converter.
     ''' </summary>
     Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal x As System.Type) As Boolean
-        Return True
+        Return MyBase.CanConvertFrom(e, x)
     End Function
 
     Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal x As System.Type) As Boolean
