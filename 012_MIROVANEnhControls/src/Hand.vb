@@ -1,6 +1,7 @@
 Imports System.ComponentModel
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Design
+Imports System.Linq
 
 <Serializable()>
 <LicenseProvider(GetType(LicenseTypes.ControlLicenseProvider))>
@@ -245,16 +246,17 @@ Public Class Hand
                 Dim oRotationMatrix As Matrix = e.Graphics.Transform
                 oRotationMatrix.RotateAt(Me.Angle, hClockCenter)
                 e.Graphics.Transform = oRotationMatrix
+                oRotationMatrix.Dispose()
 
                 ' The rotation has already been applied when this returns, so an absent image
                 ' still leaves the rotated transform in place.
                 If args.CustomElementImageSource Is Nothing Then Return
 
                 If Me.Motion = HandMotion.Sweep Then
-                    ' Sweep sizes the image from the pivot coordinates times Scale. The
+                    ' Sweep sizes the image from its own pixel size times Scale. The
                     ' Integer conversion rounds to nearest.
-                    Dim width As Integer = pt.X * args.Scale
-                    Dim height As Integer = pt.Y * args.Scale
+                    Dim width As Integer = args.CustomElementImageSource.Width * args.Scale
+                    Dim height As Integer = args.CustomElementImageSource.Height * args.Scale
 
                     e.Graphics.DrawImage(args.CustomElementImageSource, pt.X + args.AspectRatio, pt.Y + args.AspectRatio, width, height)
                 Else
@@ -279,6 +281,7 @@ Public Class Hand
                 Dim oRotationMatrix As Matrix = e.Graphics.Transform
                 oRotationMatrix.RotateAt(Me.Angle, hClockCenter)
                 e.Graphics.Transform = oRotationMatrix
+                oRotationMatrix.Dispose()
                 e.Graphics.FillPolygon(Me.PaintAttributes.Brush, oaPnt)
 
             End If
@@ -303,18 +306,24 @@ Public Class Hand
 
     Private Sub CreateCross(ByVal pvtLocation As PointF)
 
-        Dim oaPnt As Point() = {New Point(0, 0)}
+        Dim oaPnt As PointF() = {New PointF(-Me.Width / 2.0F, 0.0F), New PointF(0.0F, -Me.PrimeLength), _
+                                 New PointF(Me.Width / 2.0F, 0.0F), New PointF(0.0F, Me.TailLength)}
 
 
         Dim blnIsEmpty As Boolean = ptGrPath Is Nothing
 
 
         Dim pPath As GraphicsPath = New GraphicsPath()
+        pPath.AddPolygon(oaPnt)
+        Using mtxPivot As New Matrix(1, 0, 0, 1, pvtLocation.X, pvtLocation.Y)
+            pPath.Transform(mtxPivot)
+        End Using
 
-        ' Rebuilds when no path exists yet, or when the first point differs from the template
-        ' point.
-        If blnIsEmpty OrElse Not String.Equals(pPath.PathPoints(0), oaPnt(0)) Then
+        ' Rebuilds when no path exists yet, or when the cached points differ from the
+        ' translated template points.
+        If blnIsEmpty OrElse Not pPath.PathPoints.SequenceEqual(ptGrPat.PathPoints) Then
 
+            If Not ptGrPath Is Nothing Then ptGrPath.Dispose()
             ptGrPath = New GraphicsPath()
 
             ' The old matrix and path are disposed before being replaced, so their GDI+
@@ -330,8 +339,10 @@ Public Class Hand
 
             ptGrPat = New GraphicsPath
             ptGrPat.AddPolygon(oaPnt)
+            ptGrPat.Transform(mtxTransform)
 
         End If
+        pPath.Dispose()
     End Sub
 
 #Region "Dispose"
