@@ -217,10 +217,13 @@ Public Class Marker
 
         ' The translation comes from PivotalPoint, not from the clock centre used by
         ' CreateSimplePath.
+        If Not (mtxTransform Is Nothing) Then mtxTransform.Dispose()
         mtxTransform = New Matrix(1, 0, 0, 1, Me.PivotalPoint.X, Me.PivotalPoint.Y)
 
         ' The stored path is a copy built from the points and types of the local path.
+        If Not ptGrPat Is Nothing Then ptGrPat.Dispose()
         ptGrPat = New GraphicsPath(ptGrPath.PathData.Points, ptGrPath.PathData.Types)
+        ptGrPath.Dispose()
     End Sub
 
     Private Sub CreateSimplePath(ByVal pvtLocation As PointF)
@@ -239,10 +242,17 @@ Public Class Marker
         If Not ptGrPat Is Nothing Then ptGrPat.Dispose()
 
         ptGrPat = New GraphicsPath(ptGrPath.PathData.Points, ptGrPath.PathData.Types)
+        ptGrPath.Dispose()
     End Sub
 
 #Region "Dispose"
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not ptGrPat Is Nothing Then ptGrPat.Dispose()
+            ptGrPat = Nothing
+            If Not (mtxTransform Is Nothing) Then mtxTransform.Dispose()
+            mtxTransform = Nothing
+        End If
         MyBase.Dispose(disposing)
     End Sub
 #End Region
