@@ -109,9 +109,11 @@ Public Class SystemImageListManager
         Else
             handle = SystemImageListManager.largeImageListHandle
         End If
-        ' Icon.FromHandle does not take ownership of the handle, so disposing the returned Icon
-        ' does not release the handle made by ImageList_GetIcon.
-        Dim imageList As Icon = Icon.FromHandle(ImageList_GetIcon(handle, index, 0))
+        ' Icon.FromHandle does not take ownership of the handle, so the returned Icon is a copy
+        ' that owns its own handle, and the handle made by ImageList_GetIcon is destroyed here.
+        Dim hIcon As IntPtr = ImageList_GetIcon(handle, index, 0)
+        Dim imageList As Icon = DirectCast(Icon.FromHandle(hIcon).Clone(), Icon)
+        DestroyIcon(hIcon)
         Return imageList
 
     End Function
@@ -197,6 +199,11 @@ Public Class SystemImageListManager
         <MarshalAs(UnmanagedType.ByValArray, SizeConst:=80)> _
         Public szTypeName As Char()
     End Structure
+
+    <DllImport("user32.dll")> _
+    Private Shared Function DestroyIcon(ByVal hIcon As IntPtr) As Boolean
+
+    End Function
 
     <DllImport("comctl32")> _
     Private Shared Function ImageList_GetIcon(ByVal himl As IntPtr, _
