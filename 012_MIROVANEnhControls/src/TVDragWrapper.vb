@@ -105,7 +105,7 @@ Public Class TVDragWrapper
         Else
             GC.Collect()
             GC.SuppressFinalize(Me)
-            RemoveHandler m_cTV.Disposed, AddressOf Dispose
+            If m_cTV IsNot Nothing Then RemoveHandler m_cTV.Disposed, AddressOf Dispose
             m_cTV = Nothing
         End If
 
