@@ -165,21 +165,21 @@ Public Class TextPropertiesConverter
     End Sub
 
     ''' <summary>
-    ''' Every type is reported as convertible, but both conversions below return Nothing. Values are
+    ''' Conversions are left to the base converter. Values are
     ''' edited through the expanded child properties.
     ''' </summary>
     Public Overloads Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
-        Return True
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
     Public Overloads Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
-        Return True
+        Return MyBase.CanConvertTo(context, destinationType)
     End Function
     Public Overloads Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
-        Return Nothing
+        Return MyBase.ConvertFrom(context, culture, value)
     End Function
 
     Public Overloads Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
-        Return Nothing
+        Return MyBase.ConvertTo(context, culture, value, destinationType)
     End Function
 
 End Class
