@@ -179,7 +179,7 @@ Partial Public Class XMLViewer
 
         'Calculate the area to print
         FR.rc.Top = CInt((TopMargin) * CDbl(DPI) / 3600 * CDbl(360))
-        FR.rc.Bottom = CInt((PageHeight) * CDbl(DPI) / 3600 * CDbl(360))
+        FR.rc.Bottom = CInt((TopMargin + PageHeight) * CDbl(DPI) / 3600 * CDbl(360))
         FR.rc.Left = CInt(LeftMargin * CDbl(DPI) / 3600 * CDbl(360))
         FR.rc.Right = CInt((LeftMargin + PageWidth) * CDbl(DPI) / 3600 * CDbl(360))
 
@@ -199,6 +199,12 @@ Partial Public Class XMLViewer
         'of the last character printed, plus 1.  This value can be passed to the 
         'cpMin field to print the next page.
 
+        Me.SelectAll()
+        OldFont = Me.SelectionFont
+        ' The font size is GraphicsScale times ScreenFontSize, so 1.5 and 10 give 15 points,
+        ' applied to the whole selection.
+        Me.SelectionFont = New Font("Microsoft Sans Serif", CSng(1 * GraphicsScale * ScreenFontSize), FontStyle.Regular)
+
         'Print the page by passing printdoc graphics object's HDC to the txtarea
         lParam = Marshal.AllocCoTaskMem(Marshal.SizeOf(FR))
         Marshal.StructureToPtr(FR, lParam, False)
@@ -208,18 +214,14 @@ Partial Public Class XMLViewer
         Marshal.FreeCoTaskMem(lParam)
         ' The HDC must go back before g is used again.
         g.ReleaseHdc(FR.hdc)
-        Me.SelectAll()
-        OldFont = Me.SelectionFont
-        ' The font size is GraphicsScale times ScreenFontSize, so 1.5 and 10 give 15 points,
-        ' applied to the whole selection.
-        Me.SelectionFont = New Font("Microsoft Sans Serif", CSng(1 * GraphicsScale * ScreenFontSize), FontStyle.Regular)
 
         wParam = Nothing
         ' A zero wParam with a null lParam frees the formatting data the control cached for the
         ' earlier call.
         SendMessage(Me.Handle, EM_FORMATRANGE, New IntPtr(0), wParam)
+        If OldFont IsNot Nothing Then Me.SelectionFont = OldFont
 
-        Cnt = CInt(Me.SelectionLength)
+        Return Cnt
 
 
     End Function
