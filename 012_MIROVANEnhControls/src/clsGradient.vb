@@ -38,11 +38,13 @@ Public Class Gradient
   
     ''' <summary>
     ''' EndAlpha starts at 0 and EndColorPosition at 1.0, the top of its [0..1] range. The
-    ''' parameterless constructor leaves the position at 0. Colour strings stay Nothing until set.
+    ''' parameterless constructor leaves the position at 0. Colour strings are set from the colours.
     ''' </summary>
     Public Sub New(ByVal fc As Color, ByVal tc As Color, ByVal gdts As System.Drawing.Drawing2D.LinearGradientMode)
         _clrFromColor = fc
         _clrToColor = tc
+        _strStartColor = ColorTranslator.ToHtml(fc)
+        _strEndColor = ColorTranslator.ToHtml(tc)
         _enmGradientStyle = gdts
         _intEndAlpha = 0
         _sngEndPosition = 1.0
