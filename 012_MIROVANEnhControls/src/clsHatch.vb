@@ -29,12 +29,14 @@ Public Class Hatch
     End Sub
 
     ''' <summary>
-    ''' Fields are assigned directly and no event is raised. Both colour strings stay Nothing until
-    ''' a colour property or its string form is set.
+    ''' Fields are assigned directly and no event is raised. Both colour strings are set from
+    ''' the given colours.
     ''' </summary>
     Public Sub New(ByVal pc As Color, ByVal bc As Color, ByVal ht As System.Drawing.Drawing2D.HatchStyle)
         _clrPenColor = pc
+        _strPenColor = ColorTranslator.ToHtml(pc)
         _clrBackColor = bc
+        _strBackColor = ColorTranslator.ToHtml(bc)
         _enmHatchStyle = ht
     End Sub
 
