@@ -17,7 +17,7 @@ Public Class Shadow
 
 #Region "Propiedades Privadas"
     Private _strColor As String
-    Private _intWidth As Integer
+    Private _intWidth As Integer = 5
     Private _clrColor As Color
     Private _enmPosition As ShadowPositions
 #End Region
@@ -27,12 +27,13 @@ Public Class Shadow
 
     End Sub
     ''' <summary>
-    ''' Fields are set directly. No PropertyChanged is raised, and ColorString stays Nothing until
-    ''' Color or ColorString is assigned.
+    ''' Fields are set directly. No PropertyChanged is raised, and ColorString is kept in step
+    ''' with the given colour.
     ''' </summary>
     Public Sub New(ByVal c As Color, ByVal t As ShadowPositions, ByVal w As Short)
         _intWidth = w
         _clrColor = c
+        _strColor = ColorTranslator.ToHtml(c)
         _enmPosition = t
     End Sub
 
@@ -40,6 +41,7 @@ Public Class Shadow
         Me.Enabled = e
         _intWidth = w
         _clrColor = c
+        _strColor = ColorTranslator.ToHtml(c)
         _enmPosition = t
     End Sub
 #End Region
