@@ -28,7 +28,8 @@ Imports System.ComponentModel
         Dim x1 As Type = x.GetType, y1 As Type = y.GetType,
         p1 As System.Reflection.PropertyInfo = x1.GetProperty(Property1),
         u1 As System.Reflection.PropertyInfo = y1.GetProperty(Property1)
-        Dim result As Integer = p1.GetValue(x, Nothing).ToString.CompareTo(u1.GetValue(y, Nothing).ToString)
+        Dim v1 As Object = p1.GetValue(x, Nothing), v2 As Object = u1.GetValue(y, Nothing)
+        Dim result As Integer = If(v1 Is Nothing OrElse v2 Is Nothing OrElse (TypeOf v1 Is System.IComparable AndAlso v1.GetType Is v2.GetType), System.Collections.Comparer.Default.Compare(v1, v2), v1.ToString.CompareTo(v2.ToString))
         Compare = If(result = 0, 0, If(result > 0, If(Order, -1, 1), If(Order, 1, -1)))
     End Function
 
