@@ -192,7 +192,9 @@ Public Class Context
             For loc_index As Integer = 0 To loc_count - 1
                 ' Each saved scope is cleared before the list is emptied, rather than only being
                 ' removed.
-                Me.m_scopeStack(loc_index).Clear()
+                If (Not Me.m_scopeStack(loc_index) Is Nothing) Then
+                    Me.m_scopeStack(loc_index).Clear()
+                End If
             Next loc_index
 
             Me.m_scopeStack.Clear()
@@ -253,9 +255,11 @@ Public Class Context
                 Me.Functions = m_defaultContext.Functions
             End If
         Else
-            ' This copies into this context's own set and needs the default context and its
-            ' Functions to exist, or it throws a NullReferenceException.
-            m_defaultContext.Functions.CopyTo(Me.Functions)
+            ' This copies into this context's own set when the default context and its
+            ' Functions exist.
+            If (Not m_defaultContext Is Nothing AndAlso Not m_defaultContext.Functions Is Nothing) Then
+                m_defaultContext.Functions.CopyTo(Me.Functions)
+            End If
         End If
     End Sub
 
