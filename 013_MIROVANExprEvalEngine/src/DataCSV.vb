@@ -503,9 +503,8 @@ Public Class DataCSV : Implements IDisposable
             splitPattern = String.Concat("[", Me.Separator, "]")
             If InRow Then splitPattern &= String.Format("|[\r\n]*(?=[{0}])", Me.TextQualifier)
 
-            ' The row is split only in header mode. In row mode the loop walks the array left by
-            ' the last split.
-            If InRow = False Then header = New Regex(splitPattern).Split(row)
+            ' Each line is split on its own, with the row mode pattern once InRow is set.
+            header = New Regex(splitPattern).Split(row)
             If InRow Then dr = _dataset.Tables(0).NewRow
 
             ' Assigning N2 in the body changes the next index the loop visits. The upper bound was
@@ -546,7 +545,6 @@ Public Class DataCSV : Implements IDisposable
 
                     If InRow Then
                         'Get Column Data
-                        Array.Resize(header, 0)
 
                         'Prepare Quotes
                         If .StartsWith(Me.TextQualifier) Then remove_first(s)
@@ -567,8 +565,8 @@ Public Class DataCSV : Implements IDisposable
                         s = s.Replace(Chr(10), " ")
                         s = s.Replace(Chr(13), " ")
 
-                        ' An empty cell ends the row, and the remaining columns stay unset.
-                        If s.Length = 0 OrElse Me.ValidateEntry(N2, s, dr) = False Then Exit For
+                        ' An entry that fails validation ends the row, and the remaining columns stay unset.
+                        If Me.ValidateEntry(N2, s, dr) = False Then Exit For
 
                         ' Truncate only trims surrounding whitespace; content is never shortened.
                         If Me.Truncate Then s = s.Trim
@@ -581,7 +579,7 @@ Public Class DataCSV : Implements IDisposable
                             N2 -= 1
                         End If
 
-                        For Each C As String In header
+                        For Each C As String In New String() {Me.TextQualifier}
                             'Use For Each loop over characters.
                             s = s.Replace(C.ToString, vbNullString) ' Use Replace method.
                         Next C
@@ -602,16 +600,16 @@ Public Class DataCSV : Implements IDisposable
                 End With
             Next
 
-            If n > 0 AndAlso InRow = False Then
+            If InRow = False Then
                 InRow = True
-                ' With n lowered by one, Continue For revisits the same line, now parsed as data
-                ' with InRow True. At n = 1 the loop steps back to 1.
-                n -= 1
+                ' Without a header, n is lowered by one so Continue For revisits the same line,
+                ' now parsed as data with InRow True.
+                If Not Me._UseHeader Then n -= 1
                 Continue For
             End If
 
             ' A data row is added only when its first and last columns hold text.
-            If n = 0 OrElse (InRow AndAlso dr.Item(0) <> vbNullString AndAlso dr.Item(Me._dataset.Tables(0).Columns.Count - 1) <> vbNullString) Then _dataset.Tables(0).Rows.Add(dr)
+            If InRow AndAlso dr.Item(0) <> vbNullString AndAlso dr.Item(Me._dataset.Tables(0).Columns.Count - 1) <> vbNullString Then _dataset.Tables(0).Rows.Add(dr)
             N2 = 0
         Next
 
@@ -710,9 +708,10 @@ Public Class DataCSV : Implements IDisposable
         Dim d As New DataCSV()
         ' Always uses ',' and '"', whatever the caller set elsewhere.
         d.Load(CSV, DefaultSeparator, DefaultTextQualifier, hasHeader)
-        ' DataTable.Load merges the transposed rows into the loaded table rather than replacing
-        ' it.
-        d.Dataset.Tables(0).Load(Transpose(d.Dataset.Tables(0)).CreateDataReader)
+        ' The loaded table is reset and then filled with its transpose.
+        Dim transposed As DataTable = Transpose(d.Dataset.Tables(0))
+        d.Dataset.Tables(0).Reset()
+        d.Dataset.Tables(0).Load(transposed.CreateDataReader)
         If Not CSV.Contains(vbCrLf) Then Return d.GetCSV(False, vbCrLf)
         Return d.CSV
     End Function
