@@ -31,7 +31,7 @@ Namespace DataConvertor
         ''' </summary>
         Private Shared doubleQualifierRegex As Regex = New Regex(CSV.DefaultTextQualifier & "{2}", RegexOptions.IgnoreCase Or _
             RegexOptions.RightToLeft)
-        Private Shared unescapedSeparatorRegex As Regex = New Regex(",(?=(?:[^" & CSV.DefaultTextQualifier & "]*&quot;[^&quot;]*&quot;)*(?![^" & CSV.DefaultTextQualifier & "]*&quot;))", RegexOptions.IgnoreCase)
+        Private Shared unescapedSeparatorRegex As Regex = New Regex(",(?=(?:[^" & CSV.DefaultTextQualifier & "]*" & CSV.DefaultTextQualifier & "[^" & CSV.DefaultTextQualifier & "]*" & CSV.DefaultTextQualifier & ")*(?![^" & CSV.DefaultTextQualifier & "]*" & CSV.DefaultTextQualifier & "))", RegexOptions.IgnoreCase)
         ''' <summary>
         ''' Matches an empty value or one holding an apostrophe, whitespace, separator or qualifier.
         ''' "a b" matches and "ab" does not.
