@@ -130,17 +130,24 @@ Public Class DataWebSpider
         ' A Nothing referer leaves the Referer header unset.
         myHttpWebRequest.Referer = DirectCast(referer, String)
 
-        Dim myHttpWebResponse As System.Net.HttpWebResponse = DirectCast(myHttpWebRequest.GetResponse(), System.Net.HttpWebResponse)
-        Dim myStream As Stream = myHttpWebResponse.GetResponseStream()
+        Using myHttpWebResponse As System.Net.HttpWebResponse = DirectCast(myHttpWebRequest.GetResponse(), System.Net.HttpWebResponse)
+            Using myStream As Stream = myHttpWebResponse.GetResponseStream()
 
-        ' The buffer size is Content-Length capped at 8192 bytes, or 8192 when the length is
-        ' unknown (-1) or zero. A 500-byte page uses a 500-byte buffer.
-        Dim buf() As Byte = New Byte(CInt(If(myHttpWebResponse.ContentLength > 0, Math.Min(myHttpWebResponse.ContentLength, 8192L), 8192L)) - 1) {}
-        Dim count As Integer = myStream.Read(buf, 0, buf.Length)
-        Do While (count <> 0)
-            sb.Append(Encoding.UTF8.GetString(buf, 0, count))
-            count = myStream.Read(buf, 0, buf.Length)
-        Loop
+                ' The buffer size is Content-Length capped at 8192 bytes, or 8192 when the length is
+                ' unknown (-1) or zero. A 500-byte page uses a 500-byte buffer.
+                Dim buf() As Byte = New Byte(CInt(If(myHttpWebResponse.ContentLength > 0, Math.Min(myHttpWebResponse.ContentLength, 8192L), 8192L)) - 1) {}
+                Dim utf8Decoder As Decoder = Encoding.UTF8.GetDecoder()
+                Dim chars() As Char = New Char(Encoding.UTF8.GetMaxCharCount(buf.Length) - 1) {}
+                Dim count As Integer = myStream.Read(buf, 0, buf.Length)
+                Do While (count <> 0)
+                    Dim charCount As Integer = utf8Decoder.GetChars(buf, 0, count, chars, 0)
+                    sb.Append(chars, 0, charCount)
+                    count = myStream.Read(buf, 0, buf.Length)
+                Loop
+                Dim tailCount As Integer = utf8Decoder.GetChars(buf, 0, 0, chars, 0, True)
+                sb.Append(chars, 0, tailCount)
+            End Using
+        End Using
 
         Return sb.ToString
     End Function
