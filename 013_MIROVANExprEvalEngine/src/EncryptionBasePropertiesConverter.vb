@@ -8,7 +8,7 @@ Public Class EncryptionBasePropertiesConverter : Inherits ExpandableObjectConver
     End Sub
 
     Public Overrides Function CanConvertFrom(context As ComponentModel.ITypeDescriptorContext, sourceType As Type) As Boolean
-        Return True
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
     Public Overrides Function CanConvertTo(context As ComponentModel.ITypeDescriptorContext, destinationType As Type) As Boolean
