@@ -34,14 +34,14 @@ Public Class CSV
         Dim with_headers As Boolean = If(args.Length < 3, True, CBool(args(2)))
         ' The second argument is optional and is 0 when left out.
         Dim total_rows As Integer = If(args.Length < 2, 0, CInt(args(1)))
-        Return ReadColumn(col_number, total_rows, with_headers)
+        Return ReadColumn(total_rows, col_number, with_headers)
     End Function
 
     Public Shared Function GetColumnCSVH(ByVal args() As Object) As String
         Dim col_header As String = args(0)
         Dim with_headers As Boolean = If(args.Length < 3, True, CBool(args(2)))
         Dim total_rows As Integer = If(args.Length < 2, 0, CInt(args(1)))
-        Return ReadColumnByHeader(col_header, total_rows, with_headers)
+        Return ReadColumnByHeader(total_rows, ToIndex(col_header, True), with_headers)
     End Function
 
 
