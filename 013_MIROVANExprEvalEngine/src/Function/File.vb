@@ -34,9 +34,10 @@ Public Class File
     End Function
 
     Public Overloads Shared Function IsTextFileExtension(ByVal s As String) As Boolean
-        ' s is concatenated before Trim, so the result is True unless both s and
-        ' ExcelDirExtensions are blank. A null s counts as empty.
-        Return Not (s & ExcelDirExtensions).Trim.Length = 0
+        ' True when the extension of s is one of the ExcelDirExtensions, ignoring case.
+        ' A null s or a name without an extension gives False.
+        Dim ext As String = [System].IO.Path.GetExtension(s)
+        Return Not String.IsNullOrEmpty(ext) AndAlso (";" & ExcelDirExtensions & ";").IndexOf(";" & ext & ";", StringComparison.OrdinalIgnoreCase) >= 0
     End Function
 
     Public Shared Function FileReadText(ByVal args() As Object) As String
