@@ -244,7 +244,6 @@ Public Class Matrix
         ' Exact matches pass before the tolerance test. NaN = NaN is False, so NaN falls
         ' through to Comparison.
         If e = x Then Return True
-        If e = y OrElse x = y Then Return False
 
         Return Comparison(e, "~=", x, y)
     End Function
@@ -827,7 +826,7 @@ Public Class Matrix
     End Function
 
     Public Function DivideDiagonal(ByVal e As Double) As Matrix
-        Return Me.Divide(Matrix.CreateUnit(Me.Rows).Multiply(e)) '// divide by a scaled diagonal
+        Return Me.Multiply(Matrix.CreateUnit(Me.Rows).Multiply(1 / e)) '// divide by a scaled diagonal
     End Function
 
 #End Region
@@ -938,12 +937,10 @@ Public Class Matrix
         Power = New Matrix(Math.Max(Me.m_rows, e.m_rows), Math.Max(Me.m_cols, e.m_cols))
         For x As Integer = 0 To Math.Max(Me.m_rows, e.m_rows) - 1
             For y As Integer = 0 To Math.Max(Me.m_cols, e.m_cols) - 1
-                ' CType to BigInteger truncates toward zero, and CInt rounds half to even. A
-                ' base of 2.7 with an exponent of 2.5 becomes 2 ^ 2 = 4. A negative exponent
-                ' makes BigInteger.Pow throw, and NaN or infinity as a base makes the
-                ' conversion throw. A result beyond the Double range becomes Infinity through
-                ' CDbl.
-                Power.m_values(x, y) = CDbl(BigInteger.Pow(CType(m_values(x, y), BigInteger), CInt(e.m_values(x, y))))
+                ' Math.Pow rules apply per element, so fractional and negative exponents are
+                ' used as given. A negative base with a fractional exponent gives NaN, and a
+                ' result beyond the Double range becomes Infinity.
+                Power.m_values(x, y) = Math.Pow(m_values(x, y), e.m_values(x, y))
             Next y
         Next x
     End Function
@@ -1120,7 +1117,12 @@ Public Class Matrix
     ''' <returns>A new flipped matrix.</returns>
     ''' 
     Public Function FlipV() As Matrix
-        Return Me.Multiply(Matrix.Create(Matrix.Create(CInt(Math.Round(Math.Truncate(m_cols / 2), 0)), m_cols, -1.0)).TPad(Matrix.Create(Matrix.Create(CInt(Math.Round(Math.Truncate(m_rows / 2), 0)), m_cols, 1.0)), 0, 1))
+        FlipV = New Matrix(m_rows, m_cols)
+        For r As Integer = 0 To m_rows - 1
+            For c As Integer = 0 To m_cols - 1
+                FlipV.m_values(r, c) = m_values(m_rows - 1 - r, c)
+            Next c
+        Next r
     End Function
 
     ''' <summary>
@@ -1130,7 +1132,12 @@ Public Class Matrix
     ''' <returns>A new flipped matrix.</returns>
     ''' 
     Public Function FlipH() As Matrix
-        Return Me.Multiply(Matrix.Create(Matrix.Create(m_rows, CInt(Math.Round(Math.Truncate(m_cols / 2), 0)), -1.0)).LPad(Matrix.Create(Matrix.Create(m_rows, CInt(Math.Round(Math.Truncate(m_cols / 2), 0)), 1.0)), 0, 1))
+        FlipH = New Matrix(m_rows, m_cols)
+        For r As Integer = 0 To m_rows - 1
+            For c As Integer = 0 To m_cols - 1
+                FlipH.m_values(r, c) = m_values(r, m_cols - 1 - c)
+            Next c
+        Next r
     End Function
 
 #Region " Comparison "
@@ -1222,7 +1229,7 @@ Public Class Matrix
                 If Not Me.m_values(r, c) = 90 Then
                     Cos.m_values(r, c) = Math.Cos(CDbl(Me.m_values(r, c))) '// Set Cos to the matrix
                 Else
-                    Cos.m_values(r, c) = 0
+                    Cos.m_values(r, c) = Math.Cos(CDbl(Me.m_values(r, c)))
                 End If
 
             Next c
@@ -1365,9 +1372,17 @@ Public Class Matrix
     Public Sub AddElement(ByVal e As Double)
         If m_values Is Nothing = True Then m_values = Matrix.Create(1, 1, e) : Exit Sub
 
-        ReDim Preserve m_values(Me.m_rows, Me.m_cols)
+        Dim grown(Me.m_rows, Me.m_cols) As Double
+        For r As Integer = 0 To Me.m_rows - 1
+            For c As Integer = 0 To Me.m_cols - 1
+                grown(r, c) = m_values(r, c)
+            Next c
+        Next r
+        m_values = grown
 
         m_values(Me.m_rows, Me.m_cols) = e
+        Me.m_rows += 1
+        Me.m_cols += 1
     End Sub
 
     ''' <summary>
@@ -1558,7 +1573,7 @@ Public Class Matrix
             For i As Integer = 0 To n - 1
 
                 Dim maxPos As Integer = i
-                Dim maxItem As Double = M(i, i)
+                Dim maxItem As Double = Math.Abs(M(i, i))
 
                 For j As Integer = i + 1 To n - 1
 
@@ -1631,9 +1646,17 @@ Public Class Matrix
         Cof = New Matrix(Me.m_rows, Me.m_cols)
         For n As Integer = 0 To Me.m_rows - 1
             For p As Integer = 0 To Me.m_cols - 1
-                Cof.m_values(n, p) = Math.Pow(-1, n + p) * Matrix.CreateNull(Me.m_rows - 1, Me.m_cols - 1).Det
+                Cof.m_values(n, p) = Math.Pow(-1, n + p) * Minor(n, p).Det
             Next p
         Next n
+    End Function
+    Private Function Minor(ByVal e As Integer, ByVal x As Integer) As Matrix
+        Minor = New Matrix(m_rows - 1, m_cols - 1)
+        For r As Integer = 0 To m_rows - 2
+            For c As Integer = 0 To m_cols - 2
+                Minor.m_values(r, c) = m_values(If(r < e, r, r + 1), If(c < x, c, c + 1))
+            Next c
+        Next r
     End Function
     ''' <summary>
     ''' Element-wise: each entry becomes 1/value through Math.Pow. 0 gives +Infinity and -0.0
@@ -1724,7 +1747,7 @@ Public Class Matrix
         Next i
 
         '// Devided by the total count
-        Return total / Count()
+        Return total / m_values.Length
     End Function
 
     Public Function Sum() As Double
@@ -1737,7 +1760,7 @@ Public Class Matrix
     End Function
 
     Public Function Var() As Double
-        ' Equals the sum of squared deviations divided by Count() - 1.
+        ' Equals the sum of squared deviations divided by the element count minus one.
         Return Math.Pow(StDev(), 2)
     End Function
 
@@ -1782,9 +1805,9 @@ Public Class Matrix
             squares += Math.Pow(i - avgg, 2)
         Next i
 
-        ' With one row, Count() - 1 is 0. Double division then gives Infinity, or NaN when
+        ' With one element, the divisor is 0. Double division then gives Infinity, or NaN when
         ' every deviation is 0, rather than an exception.
-        Return Math.Sqrt(squares / (Count() - 1))
+        Return Math.Sqrt(squares / (m_values.Length - 1))
 
     End Function
 
@@ -1797,8 +1820,8 @@ Public Class Matrix
     End Function
 
     ''' <summary>
-    ''' Returns the number of rows, not the number of elements. Avg divides by this, and StDev
-    ''' divides by this minus one. For a 2x3 matrix whose elements sum to 12, Avg is 12 / 2 = 6.
+    ''' Returns the number of rows, not the number of elements. Avg and StDev use the element
+    ''' count instead. For a 2x3 matrix whose elements sum to 12, Avg is 12 / 6 = 2.
     ''' </summary>
     Public Function Count() As Double
         Return m_rows
@@ -1849,7 +1872,7 @@ Public Class Matrix
     Public Function Rank() As Integer
         Rank = 0
 
-        For i As Integer = 0 To m_rows - 1
+        For i As Integer = 0 To Math.Min(m_rows, m_cols) - 1
             If m_values(i, i) <> 0 Then Rank += 1
         Next i
     End Function
@@ -1922,7 +1945,9 @@ Public Class Matrix
                     Next
                 Next
 
-                Dim3Row.CopyTo(e, 0)
+                For k As Integer = 0 To Dim3Row.Length - 1
+                    e(k Mod e.GetLength(0), k \ e.GetLength(0)) = Dim3Row(k)
+                Next
 
                 For NextRow As Integer = row + 1 To e.GetLength(0) - 1
 
@@ -2057,9 +2082,9 @@ Public Class Matrix
     Public Shared Function Covariance(ByVal e(,) As Double) As Double(,)
         Dim centered(,) As Double = Center(e)
 
-        ' centered is Rows x Cols, so the product is Rows x Rows. Divide(Double) scales that
+        ' centered is Rows x Cols, so the product is Cols x Cols. Divide(Double) scales that
         ' fresh product in place.
-        Return Matrix.Create(centered).Multiply(Matrix.Create(centered).Transpose()).Divide(e.GetLength(1) - 1).Value
+        Return Matrix.Create(centered).Transpose().Multiply(Matrix.Create(centered)).Divide(e.GetLength(0) - 1).Value
     End Function
     Public Shared Function Covariance(ByVal e(,) As Double, ByVal x() As Double) As Double(,)
         Dim centered(,) As Double = Center(e, x)
@@ -2086,7 +2111,11 @@ Public Class Matrix
         Return Sqrt(Variance(e, x))
     End Function
     Public Shared Function ZScores(ByVal e(,) As Double) As Double(,)
-        Return Standardize(e, Mean(e))
+        Dim v() As Double = Variance(e, Mean(e))
+        For j As Integer = 0 To v.Length - 1
+            v(j) /= e.GetLength(0) - 1
+        Next
+        Return Standardize(Center(e), v)
     End Function
     Public Shared Function ZScores(ByVal e(,) As Double, ByVal x() As Double, ByVal y() As Double) As Double(,)
         '// Dimension checks
