@@ -32,7 +32,7 @@ Imports System.Xml.Serialization
     <XmlIgnore> <[ReadOnly](True)>
     Public ReadOnly Property Length As Integer
         Get
-            Return Password.Length
+            Return If(Password Is Nothing, 0, Password.Length)
         End Get
     End Property
 End Class
