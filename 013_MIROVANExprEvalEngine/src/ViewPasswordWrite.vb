@@ -16,6 +16,8 @@ Imports System.ComponentModel
     End Sub
 
     Public Overrides Function ToString() As String
-        Return "Password[Length-" & Password.Length & ", Quality-" & EncryptionBase.GetPasswordQuality(Password) & "]"
+        Dim Current As String = Password
+        If Current Is Nothing Then Current = String.Empty
+        Return "Password[Length-" & Current.Length & ", Quality-" & EncryptionBase.GetPasswordQuality(Current) & "]"
     End Function
 End Class
