@@ -112,7 +112,7 @@ Namespace Configuration
             DefaultDataStoreFile = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & _
                                     "\" & GetType(Settings).Namespace & "\"
 
-            DefaultDataStore = AppDomain.CurrentDomain.BaseDirectory & DefaultDataStoreFile
+            DefaultDataStore = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, DefaultDataStoreFile)
 
         End Sub
 
