@@ -439,7 +439,7 @@ Partial Class frmSearchDataQueries
         'mnuFileExit
         '
         Me.mnuFileExit.Name = "mnuFileExit"
-        Me.mnuFileExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
+        Me.mnuFileExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.F4), System.Windows.Forms.Keys)
         Me.mnuFileExit.Size = New System.Drawing.Size(215, 22)
         Me.mnuFileExit.Text = "E&xit"
         '
