@@ -141,7 +141,7 @@ Public Class OptionsDataStore
 
         Catch ex As Exception
 
-            Trace.WriteLine("FONDLE G-Option: {0}", ex.ToString)
+            Trace.WriteLine(String.Format("FONDLE G-Option: {0}", ex.ToString))
 
         End Try
 
@@ -166,7 +166,10 @@ Public Class OptionsDataStore
         DS.Text = "Add a New Data Profile"
 
         DS.BuildTree()
-        If DS.ShowDialog(Me) <> DialogResult.OK Then Return
+        If DS.ShowDialog(Me) <> DialogResult.OK Then
+            DS.Dispose()
+            Return
+        End If
         ' Only Yes activates the profile; No and Cancel leave the globals, the stored datasource
         ' items and the label untouched.
         If MessageBox.Show("A new Data Profile has been created.  Would you like to set it as active now?", "DQM Default Data Profile", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
@@ -195,6 +198,8 @@ Public Class OptionsDataStore
 
             Me.Refresh()
         End If
+
+        DS.Dispose()
 
     End Sub
 
