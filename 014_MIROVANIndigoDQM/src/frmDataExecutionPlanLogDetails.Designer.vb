@@ -330,12 +330,12 @@ Partial Class frmDataExecutionPlanLogDetails
         Me.tabDetails.Controls.Add(Me.lblDescription)
         Me.tabDetails.Controls.Add(Me.txtDescription)
         Me.tabDetails.Controls.Add(Me.lblLogXML)
-        Me.tabDetails.Controls.Add(Me.txtLogXML)
         Me.tabDetails.Controls.Add(Me.Label6)
         Me.tabDetails.Controls.Add(Me.lblLogInformation)
         Me.tabDetails.Controls.Add(Me.PictureBox2)
         Me.tabDetails.Controls.Add(Me.TableLayoutPanel1)
         Me.tabDetails.Controls.Add(Me.lblDetails)
+        Me.tabDetails.Controls.Add(Me.txtLogXML)
         Me.tabDetails.Location = New System.Drawing.Point(4, 22)
         Me.tabDetails.Name = "tabDetails"
         Me.tabDetails.Size = New System.Drawing.Size(814, 442)
