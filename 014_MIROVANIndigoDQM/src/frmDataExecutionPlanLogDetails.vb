@@ -135,11 +135,11 @@ Public Class frmDataExecutionPlanLogDetails
                     Me.txtResultXML.Document.TextContent = e.ResultData.ToString
                 End If
                 Me.lblResultsMessage.Visible = False
-                Me.btnOpenMessage.Visible = True
+                Me.btnOpenMessage.Visible = Not String.IsNullOrEmpty(e.MessageText)
                 Me.lblDataResults.Visible = False
                 If e.ResultData Is Nothing = False AndAlso e.ResultData.Length > 0 Then
                     Me.lblResultsMessage.Visible = True
-                    Me.btnOpenMessage.Visible = True
+                    Me.btnOpenMessage.Visible = Not String.IsNullOrEmpty(e.MessageText)
                     Me.txtResultXML.Document.TextContent = e.ResultData.ToString
                     Me.lblDataResults.Visible = True
                     Me.ToolTip1.SetToolTip(Me.txtResultXML, "Results")
@@ -301,6 +301,7 @@ Public Class frmDataExecutionPlanLogDetails
                     frmpasswordvault.txtusername.label32.visible = True
                     frmpasswordvault.ShowDialog()
                     frmpasswordvault.txtusername.label32.visible = False
+                    frmpasswordvault.txtUsername.TextReadOnly = False
                     ' The delete runs only if the vault dialog set mBlnOpen, and the flag is reset
                     ' first so a later use of the shared vault form does not count as already
                     ' verified.
