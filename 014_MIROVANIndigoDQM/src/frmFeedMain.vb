@@ -24,8 +24,8 @@ Partial Public Class frmFeedMain
     ''' cmdID, so field order must stay as declared.
     ''' </summary>
     Public Structure OLECMD
-        Public cmdID As Long
-        Public cmdf As ULong
+        Public cmdID As UInteger
+        Public cmdf As UInteger
     End Structure
 
     ''' <summary>
@@ -42,12 +42,12 @@ Partial Public Class frmFeedMain
         ''' takes the element count from it. For example, cCmds = 3 means three OLECMD entries.
         ''' pCmdText is ByRef so the native side can write status text back.
         ''' </summary>
-        Sub QueryStatus(ByRef pguidCmdGroup As Guid, ByVal cCmds As UInteger, <MarshalAs(UnmanagedType.LPArray, SizeParamIndex:=1)> ByVal prgCmds As OLECMD, ByRef pCmdText As OLECMDTEXT)
+        Sub QueryStatus(ByRef pguidCmdGroup As Guid, ByVal cCmds As UInteger, <[In](), Out(), MarshalAs(UnmanagedType.LPArray, SizeParamIndex:=1)> ByVal prgCmds As OLECMD(), ByRef pCmdText As OLECMDTEXT)
         ''' <summary>
         ''' Object parameters marshal as VARIANT. Because pvaIn and pvaOut are ByRef, Exec can
         ''' hand a result back to the caller through pvaOut.
         ''' </summary>
-        Sub Exec(ByRef pguidCmdGroup As Guid, ByVal nCmdID As Long, ByVal nCmdExecOpt As Long, ByRef pvaIn As Object, ByRef pvaOut As Object)
+        Sub Exec(ByRef pguidCmdGroup As Guid, ByVal nCmdID As UInteger, ByVal nCmdExecOpt As UInteger, ByRef pvaIn As Object, ByRef pvaOut As Object)
     End Interface
 
 #End Region
