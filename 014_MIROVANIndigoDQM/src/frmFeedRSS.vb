@@ -173,7 +173,7 @@ Public Class frmFeedRSS
             ' A viewer holding neither object is not reused; a second viewer is opened beside it.
             If uFeedItem.ObjectForEditCopy Is Nothing = False Or uFeedItem.ObjectForEditOriginal Is Nothing = False Then
                 uFeedItem.pgProperty.CollapseAllGridItems()
-                uFeedItem.TabText = Me.Name
+                uFeedItem.TabText = Me.Text
 
                 uFeedItem.SetObject(Me.gFeedItem, Me.IsCopy)
                 uFeedItem.WindowState = FormWindowState.Normal
@@ -211,7 +211,7 @@ Public Class frmFeedRSS
         Else
             If uFeedItem.ObjectForEditCopy Is Nothing = False Or uFeedItem.ObjectForEditOriginal Is Nothing = False Then
                 uFeedItem.pgProperty.CollapseAllGridItems()
-                uFeedItem.TabText = Me.Name
+                uFeedItem.TabText = Me.Text
 
                 uFeedItem.SetObject(Me.gFeedItem, Me.IsCopy)
                 uFeedItem.WindowState = FormWindowState.Normal
