@@ -63,6 +63,7 @@ Public Class frmFeedStore
             Me.RSSFeedStorePropertyGrid.SelectedObject = Me.FeedStore
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Me.Cursor = Cursors.Default
@@ -79,6 +80,7 @@ Public Class frmFeedStore
             Me.RSSFeedStorePropertyGrid.SelectedObject = Me.FeedStore
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Me.Cursor = Cursors.Default
@@ -217,6 +219,7 @@ Public Class frmFeedStore
             Me.FeedStore.Save()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Me.Cursor = Cursors.Default
