@@ -53,6 +53,7 @@ Public Class HTMLToPDF
     ''' </summary>
     Public Shared ReadOnly Property Converter As TuesPechkin.IConverter
         Get
+            SyncLock GetType(HTMLToPDF)
             If _Converter Is Nothing Then
                 Dim oConverterFactory As New TuesPechkin.ThreadSafeConverter(
                 New TuesPechkin.RemotingToolset(Of TuesPechkin.PdfToolset)(
@@ -63,6 +64,7 @@ Public Class HTMLToPDF
 
                 _Converter = oConverterFactory
             End If
+            End SyncLock
 
             Return _Converter
         End Get
@@ -91,9 +93,10 @@ Public Class HTMLToPDF
             }
         }
 
+        'We already have the content in an html so we simply have to add it to the converter
         oPDF.Objects.Add(
                 New TuesPechkin.ObjectSettings() With {
-                    .PageUrl = "var",
+                    .HtmlText = sHTML,
                     .WebSettings = New TuesPechkin.WebSettings() With {
                         .DefaultEncoding = "utf-8",
                         .LoadImages = True,
@@ -101,9 +104,6 @@ Public Class HTMLToPDF
                     }
                 }
         )
-
-        'We already have the content in an html so we simply have to add it to the converter
-        oPDF.Objects.Add(New TuesPechkin.ObjectSettings() With {.HtmlText = sHTML})
 
         'Save the pdf
         SaveTempPDF(oPDF, sFilename, bLandscape)
@@ -134,7 +134,10 @@ Public Class HTMLToPDF
 
     Public Shared Sub SavePDF(ByVal URL As System.Uri, ByVal Target As String, Optional ByVal Subject As String = "")
 
-        Dim HTML As String = New Net.WebClient().DownloadString(URL)
+        Dim HTML As String
+        Using oClient As New Net.WebClient()
+            HTML = oClient.DownloadString(URL)
+        End Using
 
         SavePDF(HTML, Target, Subject)
 
@@ -146,7 +149,16 @@ Public Class HTMLToPDF
     Public Shared Sub SavePDF(ByVal HTMLFile As String, ByVal PDFFile As String, Optional ByVal Subject As String = "", Optional ByVal Landscape As Boolean = False)
 
         'Convert the pdf
-        Dim PDF As Byte() = GetPDF(HTMLFile, Subject)
+        Dim oDocument As New TuesPechkin.HtmlToPdfDocument() With {
+           .GlobalSettings = New TuesPechkin.GlobalSettings() With {
+                .Orientation = If(Landscape, TuesPechkin.GlobalSettings.PaperOrientation.Landscape, TuesPechkin.GlobalSettings.PaperOrientation.Portrait),
+                .ImageQuality = 100,
+                .ImageDpi = 300,
+                .DocumentTitle = Subject
+            }
+        }
+        oDocument.Objects.Add(New TuesPechkin.ObjectSettings() With {.HtmlText = HTMLFile})
+        Dim PDF As Byte() = GetPDF(oDocument, Subject)
 
         Dim i As Integer = 0
         ' Writes only while PDFFile is absent, so an existing file is never overwritten. It makes
@@ -174,7 +186,9 @@ Public Class HTMLToPDF
     Public Shared Sub SavePDF(ByVal HTMLFile As String, ByVal HTMLDocument As TuesPechkin.HtmlToPdfDocument, Optional ByVal PDFFile As String = "", Optional ByVal Landscape As Boolean = False)
 
         'Convert the pdf
-        Dim PDF As Byte() = GetPDF(HTMLFile)
+        If Landscape Then HTMLDocument.GlobalSettings.Orientation = TuesPechkin.GlobalSettings.PaperOrientation.Landscape
+        HTMLDocument.Objects.Add(New TuesPechkin.ObjectSettings() With {.HtmlText = HTMLFile})
+        Dim PDF As Byte() = GetPDF(HTMLDocument)
 
         Dim i As Integer = 0
         Do While IO.File.Exists(PDFFile) = False And i < 3
