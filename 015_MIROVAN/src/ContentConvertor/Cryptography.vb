@@ -84,7 +84,12 @@ Namespace ContentConvertor
     ''' </summary>
     <DisplayName("Hash Algorithm")> <Category("Cryptography")> <Description("Determines whether the currently specified algorithm is a hash.")> Public ReadOnly Property IsHashAlgorithm As Boolean
         Get
-            Return True
+            Select Case EncryptionAlgorithm
+                Case Algorithm.SHA1, Algorithm.SHA256, Algorithm.SHA384, Algorithm.SHA512, Algorithm.MD5
+                    Return True
+                Case Else
+                    Return False
+            End Select
         End Get
     End Property
 
