@@ -93,9 +93,8 @@ Namespace ContentConvertor
 		ReadOnly Property Length As Integer
 			Get
 				' Leading and trailing spaces are not counted, so "  ab " gives 2, while Quality
-				' scores the untrimmed text. Reading this before any password is set throws
-				' NullReferenceException.
-				Length = _Password.Trim.Length
+				' scores the untrimmed text. Reading this before any password is set gives 0.
+				Length = If(_Password, "").Trim.Length
 			End Get
 		End Property
 
@@ -238,7 +237,7 @@ Namespace ContentConvertor
 		''' <param name="sourceType">Type of the source.</param>
 		''' <returns>System.Boolean.</returns>
 		Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
-			Return True
+			Return MyBase.CanConvertFrom(context, sourceType)
 		End Function
 
 		''' <summary>
@@ -264,8 +263,9 @@ Namespace ContentConvertor
 							ByVal value As Object, ByVal destinationType As Type) As Object
 
 
-			' This hands back the object itself, whatever destination type is asked for. A value
-			' of any other type throws InvalidCastException.
+			' A string destination gets the base text form; any other destination gets the object
+			' itself. A value of any other type throws InvalidCastException.
+			If destinationType Is GetType(String) Then Return MyBase.ConvertTo(context, culture, value, destinationType)
 			Return DirectCast(value, EncryptionBase)
 
 
