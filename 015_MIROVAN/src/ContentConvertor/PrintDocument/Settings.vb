@@ -214,7 +214,7 @@ Namespace ContentConvertor.PrintDocument
         ''' <summary>
         ''' Gets or sets a value that specifies whether the document is printed on both sides of the paper.
         ''' </summary>
-        <DefaultValue("Simplex"), _
+        <DefaultValue("Default"), _
         TypeConverter(GetType(DuplexKindSelectionConverter)), _
         Category(Settings.CategoryDocument), _
         Description("Double-sided options: Simplex=single."), _
@@ -325,7 +325,7 @@ Namespace ContentConvertor.PrintDocument
         ''' Gets or sets a value that indicates if the origin
         ''' of the report should be at the document margins.
         ''' </summary>
-        <DefaultValue(False), Browsable(False), _
+        <DefaultValue(True), Browsable(False), _
         Category(Settings.CategoryPageMargins), _
         Description(""), _
         DisplayName("Origin at margins")> _
@@ -384,7 +384,7 @@ Namespace ContentConvertor.PrintDocument
         ''' Gets or set a value indicating whether the document
         ''' should be stretched to fit the page.
         ''' </summary>
-        <DefaultValue(False), _
+        <DefaultValue(True), _
         Category(Settings.CategoryPageMargins), _
         Description("Stretch control to fit page."), _
         DisplayName("Stretch to fit")> _
