@@ -46,12 +46,16 @@ Public Class MarginSettings
     <XmlIgnore()>
     Public Property All As Double
         Get
-            ' The setter stores only fAll. Left, Right, Top and Bottom keep their own values, and
+            ' The setter stores fAll and copies it to Left, Right, Top and Bottom, and
             ' All is not written to XML.
             Return fAll
         End Get
         Set(value As Double)
             fAll = value
+            fLeft = value
+            fRight = value
+            fTop = value
+            fBottom = value
         End Set
     End Property
 
@@ -119,11 +123,10 @@ Public Class MarginSettingsPropertiesConverter
     Inherits System.ComponentModel.ExpandableObjectConverter
 
     ''' <summary>
-    ''' Returning True only advertises conversion; the actual work is left to the base ConvertFrom
-    ''' below.
+    ''' Only the conversions that the base ConvertFrom below can perform are advertised.
     ''' </summary>
     Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
-        Return True 'If specified in the XML file
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
     Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
