@@ -186,8 +186,9 @@ Namespace ContentConvertor
 		Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As Globalization.CultureInfo,
 							ByVal value As Object, ByVal destinationType As Type) As Object
 
-			' This returns a fresh copy rather than the same object, whatever destination type is
-			' asked for. A value of any other type throws InvalidCastException.
+			' A string destination gets the display text from the base converter. Otherwise this
+			' returns a fresh copy rather than the same object. A value of any other type throws InvalidCastException.
+			If destinationType Is GetType(String) Then Return MyBase.ConvertTo(context, culture, value, destinationType)
 			Return New ViewPasswordWrite(DirectCast(value, ViewPasswordWrite).Password)
 
 		End Function
