@@ -388,10 +388,10 @@ Namespace DataAssetEngine
                 .Notes() = CStr(Value(DataRow.ItemArray(14), ""))
                 .ExecutedBy() = CStr(Value(DataRow.ItemArray(15), ""))
 
-                ' Start and finish must convert to dates. The fallback given here is an empty
-                ' string rather than a date.
-                .ExecutionStart() = CDate(Value(DataRow.ItemArray(16), ""))
-                .ExecutionFinish() = CDate(Value(DataRow.ItemArray(17), ""))
+                ' Start and finish must convert to dates. The fallback given here is Date's
+                ' default, matching what SetRowDataItems writes for an unset time.
+                .ExecutionStart() = CDate(Value(DataRow.ItemArray(16), Date.MinValue))
+                .ExecutionFinish() = CDate(Value(DataRow.ItemArray(17), Date.MinValue))
 
             End With
 
