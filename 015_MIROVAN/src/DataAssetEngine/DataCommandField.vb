@@ -117,7 +117,7 @@ Public Class DataCommandField
 
     Public Function Clone() As Object Implements System.ICloneable.Clone
 
-        Return Me
+        Return Me.MemberwiseClone()
     End Function
 
     Public Function GetFilterExpression() As String
