@@ -235,7 +235,7 @@ Public Class DataExecutionPlan
     Private pDataCommandQueries As DataCommandQueries
 
     ''' <summary>
-    ''' The result data is replaced by the XSLT and Python steps, and disposed by Clear,
+    ''' The result data is replaced by the XQuery, XSLT and Python steps, and disposed by Clear,
     ''' ClearResult, ClearExecute and SetBusy.
     ''' </summary>
     Private pResultData As DataClass
@@ -421,7 +421,8 @@ Public Class DataExecutionPlan
             ' "Error", makes the first row's Error cell win over pExecuteError. A table with
             ' "Error" as its only column does not qualify.
             If CType(Me.pResultData, DataSet).Tables.Count > 0 AndAlso CType(Me.pResultData, DataSet).Tables(0).Columns.Count > 1 AndAlso
-               CType(Me.pResultData, DataSet).Tables(0).Columns.Contains("Error") Then
+               CType(Me.pResultData, DataSet).Tables(0).Columns.Contains("Error") AndAlso CType(Me.pResultData, DataSet).Tables(0).Rows.Count > 0 AndAlso
+               Not IsDBNull(CType(Me.pResultData, DataSet).Tables(0).Rows(0)("Error")) Then
                 Return CStr(CType(Me.pResultData, DataSet).Tables(0).Rows(0)("Error"))
             End If
 
@@ -600,6 +601,8 @@ Public Class DataExecutionPlan
             If Not Me.pResultData Is Nothing Then
                 Me.pResultData.Dispose()
             End If
+
+            Me.pResultData = Nothing
 
             If Me.pDataCommandQueries Is Nothing Then
                 Me.pExecuteState = ExecuteStatus.NotExecuted
@@ -2187,7 +2190,7 @@ Public Class DataExecutionPlan
         End If
 
         ' Any conversion error ends loading at that column. Fields read before it keep their new
-        ' values, later fields keep their old ones, and SetGetChanged(False) is not reached.
+        ' values, later fields keep their old ones, and the error is recorded.
         Try
             MyBase.SetGetChanged(True)
 
@@ -2297,7 +2300,9 @@ Public Class DataExecutionPlan
             Me.pDisableExecution = CBool(MyBase.GetRowDataItem(DataParams.ColumnNames.Plan_DisableExecute))
 
             MyBase.SetGetChanged(False)
-        Catch
+        Catch ex As Exception
+            Me.AddError(ex)
+            MyBase.SetGetChanged(False)
         End Try
     End Sub
 
@@ -2587,6 +2592,10 @@ Public Class DataExecutionPlan
                 Dim bytes As Byte() = Encoding.UTF8.GetBytes(XML.XMLSerialize(Me.PlanItems, GetType(DataExecutionPlanItems)))
 
                 FileStream.Write(bytes, 0, bytes.Length)
+
+                FileStream.Close()
+
+                FileStream.Dispose()
             Else
                 Return
             End If
@@ -2744,6 +2753,10 @@ Public Class DataExecutionPlan
                 queryText = RequestParams.ClipboardText
             ElseIf Me.pXQuerySource = DataStore.ResourceSources.URL Then
                 queryText = Me.GetStringURL(Me.pXQueryFile, False)
+            ElseIf String.IsNullOrEmpty(Me.pXQueryFile) Then
+                queryText = Me.pXQueryText
+            Else
+                queryText = Me.GetStringURL(Me.pXQueryFile, False)
             End If
 
             ' Script variables are added first, and string-variable replacement then runs over the
@@ -2752,6 +2765,8 @@ Public Class DataExecutionPlan
 
             ' The Saxon engine is used on every call.
             Dim xqueryResult = XQueryProcessor.ExecuteXQuery(queryText, False, Me.pResultData, Nothing, XQueryProcessor.XQueryEngines.Saxon)
+
+            Me.pResultData = xqueryResult
 
             ' The prepared query text is returned, not the XQuery result.
             Return queryText
@@ -2778,6 +2793,10 @@ Public Class DataExecutionPlan
             If Me.pXSLTSource = DataStore.ResourceSources.Clipboard Then
                 queryText = RequestParams.ClipboardText
             ElseIf Me.pXSLTSource = DataStore.ResourceSources.URL Then
+                queryText = Me.GetStringURL(Me.pXSLTFile, False)
+            ElseIf String.IsNullOrEmpty(Me.pXSLTFile) Then
+                queryText = Me.pXSLTText
+            Else
                 queryText = Me.GetStringURL(Me.pXSLTFile, False)
             End If
 
@@ -2808,9 +2827,12 @@ Public Class DataExecutionPlan
             ''''''''''''''''''''''''''''
             Dim Text As String
 
-            ' Any source other than Clipboard is read through GetStringURL from PythonFile.
+            ' Other sources are read through GetStringURL from PythonFile, or taken from PythonText
+            ' when no file is set.
             If Me.pPythonSource = DataStore.ResourceSources.Clipboard Then
                 Text = RequestParams.ClipboardText
+            ElseIf String.IsNullOrEmpty(Me.pPythonFile) Then
+                Text = Me.pPythonText
             Else
                 Text = Me.GetStringURL(Me.pPythonFile, False)
             End If
@@ -2959,12 +2981,16 @@ Public Class DataExecutionPlan
             ''''''''''''''''
             Me.PlanItems.AddRange(Me.DataCommandQueries)
         Else
-            Me.pPlanItems.AddRange(destinations)
+            Me.PlanItems.AddRange(destinations)
         End If
 
-        ' ExecuteCommands receives PlanItems itself, and rebuilds it through UpdatePlanItems after
-        ' its empty check.
-        Return Me.ExecuteCommands(SaveFirst, Print, Me.PlanItems)
+        ' ExecuteCommands receives the destinations passed in, or PlanItems itself, and rebuilds
+        ' PlanItems through UpdatePlanItems after its empty check.
+        Dim result As Boolean = Me.ExecuteCommands(SaveFirst, Print, If(destinations, Me.PlanItems))
+
+        Me.SetBusy(False)
+
+        Return result
     End Function
 
 
@@ -3027,6 +3053,10 @@ Public Class DataExecutionPlan
         End If
 
         Me.UpdatePlanItems()
+
+        If Not destinations Is Me.PlanItems Then
+            Me.PlanItems.AddRange(destinations)
+        End If
 
         ''''''''''''''''''''''''''
         ' Clear Report Instances
@@ -3175,6 +3205,7 @@ Public Class DataExecutionPlan
 
             With tbl
                 For r = .Rows.Count - 1 To 0 Step -1
+                    RequestParams.RequestResponseParameters(DataParams.DATA_QUERY_ENABLED_STATUS).[Set]("True")
 
                     ' Every response property value is applied once per row. With T tables, R rows
                     ' and P values the inner body runs T*R*P times, e.g. 2 tables of 500 rows and
@@ -3213,7 +3244,7 @@ Public Class DataExecutionPlan
 
                     Dim Removed As Boolean = False
 
-                    With RequestParams.RequestResponseParameters(DataParams.DATA_QUERY_ENABLED_STATUS).[Set]("True")
+                    With RequestParams.RequestResponseParameters(DataParams.DATA_QUERY_ENABLED_STATUS)
                         If Not .IsNull AndAlso Not Boolean.Parse(.Value) Then
                             .[Set]("")
 
