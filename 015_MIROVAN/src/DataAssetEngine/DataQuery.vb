@@ -2285,6 +2285,7 @@ Namespace DataAssetEngine
                 Return m_disableExecution
             End Get
             Set(ByVal value As Boolean)
+                m_disableExecution = value
             End Set
         End Property
 
