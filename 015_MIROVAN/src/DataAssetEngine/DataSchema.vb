@@ -114,7 +114,7 @@ Namespace DataAssetEngine
         End Property
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-
+            MyBase.Dispose(disposing)
         End Sub
 
 
