@@ -328,11 +328,11 @@ Namespace DataAssetEngine
 
         ''' <summary>
         ''' As an ExpandableObjectConverter, this lets the property grid expand a DataSourceMapping
-        ''' into its own properties. It reports True for every source type, while the conversion
-        ''' itself is left to the inherited ConvertFrom.
+        ''' into its own properties. Both the source type check and the conversion itself are left
+        ''' to the inherited CanConvertFrom and ConvertFrom.
         ''' </summary>
         Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
-            Return True
+            Return MyBase.CanConvertFrom(e, p)
         End Function
 
         ''' <summary>
