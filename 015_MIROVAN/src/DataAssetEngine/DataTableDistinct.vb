@@ -222,7 +222,7 @@ Namespace DataAssetEngine
 
 		Public Function CopyDataTable(ByVal dataSet As DataSet, ByVal dataTable As DataTable, ByVal rows() As DataRow) As DataTable
 			If dataSet Is Nothing Then Throw New ArgumentNullException("dataSet")
-			If dataTable Is Nothing Then Throw New NullReferenceException("dataSet")
+			If dataTable Is Nothing Then Throw New ArgumentNullException("dataTable")
 		End Function
 
 #End Region
@@ -236,12 +236,12 @@ Namespace DataAssetEngine
 		''' <returns>Returns the Distinct Data Table.</returns>
 		Public Function GetDataTable(ByVal dataSet As DataSet, ByVal dataTable As DataTable, ByVal rows() As DataRow) As DataTable
 			If dataSet Is Nothing Then Throw New ArgumentNullException("dataSet")
-			If dataTable Is Nothing Then Throw New NullReferenceException("dataSet")
+			If dataTable Is Nothing Then Throw New ArgumentNullException("dataTable")
 
 			' Check for no Group By Columns
 			If Not _Enabled OrElse (_DistinctType = DistinctTypes.None OrElse
 				_DistinctType.HasFlag(DistinctTypes.Function) AndAlso _DistinctFunction = DistinctFunctions.None OrElse
-				_DistinctType.HasFlag(DistinctTypes.Columns) AndAlso _DistinctColumns.IsEmpty) Then
+				_DistinctType.HasFlag(DistinctTypes.Columns) AndAlso (_DistinctColumns Is Nothing OrElse _DistinctColumns.IsEmpty)) Then
 				Return dataTable
 			End If
 		End Function
