@@ -392,6 +392,10 @@ Namespace DataConnect.Core
 			Public Shared Function SQLFreeEnv(p0 As IntPtr) As Short
 			End Function
 
+			<DllImport("odbc32.dll", EntryPoint:="SQLDisconnect", ExactSpelling:=True, SetLastError:=True)>
+			Private Shared Function SQLDisconnectHandle(p0 As IntPtr) As Short
+			End Function
+
 #End Region
 
 			''' <summary>
@@ -403,7 +407,7 @@ Namespace DataConnect.Core
 				' This is the capacity of the output buffer, so a completed connection string
 				' longer than this is cut short.
 				Dim BUFFERSIZE As Short = 1024
-				Dim CONNECT As Short = 19
+				Dim CONNECT As Short = 2 ' SQL_DRIVER_PROMPT
 				Dim lResult As Short = ODBC_Objects.SQL_ERROR
 
 				Dim strBuilder As StringBuilder = New StringBuilder("DSN=" & CStr(dsnName))
@@ -423,14 +427,14 @@ Namespace DataConnect.Core
 				OdbcNativeMethods.SQLAllocConnect(env, hdbc)
 
 				' Connect
-				lResult = OdbcNativeMethods.SQLDriverConnect(hdbc, windowHandle, strBuilder.ToString(), BUFFERSIZE, outPtr, BUFFERSIZE, [out], CONNECT)
+				lResult = OdbcNativeMethods.SQLDriverConnect(hdbc, windowHandle, strBuilder.ToString(), -3S, outPtr, BUFFERSIZE, [out], CONNECT) ' -3 = SQL_NTS
 				' ------------------------------------------------------------------------
 
 				' ------------------------------------------------------------------------
 				' Close Connection
 				' ------------------------------------------------------------------------
 				' close the connection to the database system
-				OdbcNativeMethods.SQLDisconnect(&HFFFFFFFF)
+				OdbcNativeMethods.SQLDisconnectHandle(hdbc)
 
 				' close the connection handle
 				OdbcNativeMethods.SQLFreeConnect(hdbc)
@@ -556,9 +560,9 @@ Namespace DataConnect.Core
 
 			If TypeOf value Is String Then
 
-				If (DataSourceTypesList._Values.Contains(CType(value, DataSourceTypes))) Then
+				If (DataSourceTypesList._Values.Contains(CType([Enum].Parse(GetType(DataSourceTypes), CStr(value)), DataSourceTypes))) Then
 
-					Return CType(value, DataSourceTypes)
+					Return CType([Enum].Parse(GetType(DataSourceTypes), CStr(value)), DataSourceTypes)
 
 				End If
 
@@ -571,7 +575,7 @@ Namespace DataConnect.Core
 		Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destType As System.Type) As Object
 
 			If (destType Is GetType(System.String)) Then
-				Return CStr(value)
+				Return Convert.ToString(value)
 			End If
 
 			Return MyBase.ConvertTo(context, culture, value, destType)
