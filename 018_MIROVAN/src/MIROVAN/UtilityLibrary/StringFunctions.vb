@@ -197,10 +197,12 @@ Public Class StringFunctions
    'Parameters:   Number of Characters
    '              Generates Random Number
    '******************************************************************************
+   Private Shared ReadOnly SharedRandom As New Random()
    Public Shared Function GenerateRandomString(ByVal e As Integer) As String
       Const chars As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789"
-      Dim random As New Random()
-      Return New String(Enumerable.Range(0, e).Select(Function(i) chars(random.Next(chars.Length))).ToArray())
+      SyncLock SharedRandom
+         Return New String(Enumerable.Range(0, e).Select(Function(i) chars(SharedRandom.Next(chars.Length))).ToArray())
+      End SyncLock
    End Function
 
    ''' <summary>
