@@ -186,19 +186,19 @@ End Class
 Public Class TextPropertiesConverter: Inherits ExpandableObjectConverter
 
     Public Overrides Function CanConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Type) As Boolean
-        Return true
+        Return MyBase.CanConvertFrom(e, p)
     End Function
 
     Public Overrides Function CanConvertTo(e As ComponentModel.ITypeDescriptorContext, p As Type) As Boolean
-        Return true
+        Return MyBase.CanConvertTo(e, p)
     End Function
 
     Public Overrides Function ConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
-        Return nothing
+        Return MyBase.ConvertFrom(e, p, s)
     End Function
 
     Public Overrides Function ConvertTo(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
-        Return nothing
+        Return MyBase.ConvertTo(e, p, s, x)
     End Function
 
 End Class
