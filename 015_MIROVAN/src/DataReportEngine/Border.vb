@@ -272,7 +272,7 @@ Namespace Global.BorderConverters
 Friend Class BorderPropertiesConverter: Inherits ExpandableObjectConverter
 
     Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
-        Return true
+        Return p IsNot GetType(String)
     End Function
 
     Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
