@@ -500,7 +500,7 @@ Partial Class DecrypterForm
         'TextCutContextMenuItem
         '
         Me.TextCutContextMenuItem.Name = "TextCutContextMenuItem"
-        Me.TextCutContextMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.Insert), System.Windows.Forms.Keys)
+        Me.TextCutContextMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
         Me.TextCutContextMenuItem.Size = New System.Drawing.Size(154, 22)
         Me.TextCutContextMenuItem.Text = "Cu&t"
         '
