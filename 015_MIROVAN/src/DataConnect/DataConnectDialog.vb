@@ -270,11 +270,12 @@ Namespace DataConnect
                     connString = ""
                 End If
 
-                ' Creation errors are swallowed. mDataProvider changes only on success, but the
+                ' Creation errors are passed to the caller. mDataProvider changes only on success, but the
                 ' form receives provider even when it is Nothing.
                 Try
                     provider = DataConnectionBase.CreateDataSource(DataSourceType, connString)
                 Catch
+                    Throw
                 End Try
                 If provider IsNot Nothing Then
                     mDataProvider = provider
