@@ -20,10 +20,9 @@ Namespace DataEngine.Core
     Public Class DataConnectionBuilder : Inherits EngineClassBase
 
         ''' <summary>
-        ''' Only Clear creates dbBuilder. Until Clear is called it is Nothing, and every member that
-        ''' reads or writes keys through it throws NullReferenceException.
+        ''' dbBuilder is created with the instance, and Clear replaces it with a new, empty builder.
         ''' </summary>
-        Private dbBuilder As DbConnectionStringBuilder
+        Private dbBuilder As New DbConnectionStringBuilder()
         Private dsType As DataSourceTypes
         Private conString As String
         Private connUserID As String
