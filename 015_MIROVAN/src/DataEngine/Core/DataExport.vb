@@ -77,7 +77,18 @@ Namespace DataEngine.Core
             Dim dsContents As DataSet = New DataSet("IDRD_Export_DataSet")
             Select Case formatType
                 Case ExportFormat.CSV
-                    dsContents.Tables.Add(exportTable.Copy)
+                    Dim selTable As DataTable = New DataTable(exportTable.TableName)
+                    For i As Integer = 0 To colArr.Length - 1
+                        selTable.Columns.Add(colNames(i), exportTable.Columns(colArr(i)).DataType)
+                    Next
+                    For Each srcRow As DataRow In exportTable.Rows
+                        Dim selValues(colArr.Length - 1) As Object
+                        For i As Integer = 0 To colArr.Length - 1
+                            selValues(i) = srcRow(colArr(i))
+                        Next
+                        selTable.Rows.Add(selValues)
+                    Next
+                    dsContents.Tables.Add(selTable)
                     Call SaveCsv(dsContents, Nothing, Nothing, formatType, filePath)
                 Case ExportFormat.Excel
             End Select
@@ -154,9 +165,11 @@ Namespace DataEngine.Core
                 tline = ""
 
                 For tcol = 0 To exportTypes.Tables(0).Columns.Count - 1
-                    ' Each value is written as its ToString text followed by a comma. DBNull gives
-                    ' an empty field.
-                    tline = tline + exportTypes.Tables(0).Rows(trow).Item(tcol).ToString + ","
+                    ' Each value is written as its ToString text, quoted when it holds a comma, quote
+                    ' or line break, followed by a comma. DBNull gives an empty field.
+                    Dim tval As String = exportTypes.Tables(0).Rows(trow).Item(tcol).ToString
+                    If tval.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then tval = """" + tval.Replace("""", """""") + """"
+                    tline = tline + tval + ","
                 Next
 
                 ' This drops the trailing comma: values 1 and a build "1,a," and are written as
