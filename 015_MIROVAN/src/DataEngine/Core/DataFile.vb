@@ -33,6 +33,7 @@ Namespace DataEngine.Core
         Private filePath As String
         Private uriPath As String
         Private fileIsLocal As Boolean
+        <NonSerialized()> Private instanceOpens As Integer
 
         ''' <summary>
         ''' This count is shared by every DataFile, so it counts Open calls across all instances,
@@ -245,10 +246,12 @@ Namespace DataEngine.Core
          DisplayName("Schema File")>
         Public Property SchemaFile() As String
             Get
-                ' The extension is appended on every read. With uriPath "data" and schemaExt
-                ' ".xsd" this returns "data.xsd", and a value that already ends in ".xsd" gets it
-                ' twice.
-                Return (uriPath & schemaExt)
+                ' The extension is appended when missing. With uriPath "data" and schemaExt
+                ' ".xsd" this returns "data.xsd", and a value that already ends in ".xsd" is
+                ' returned as it is.
+                If String.IsNullOrEmpty(schemaExt) OrElse uriPath Is Nothing OrElse
+                   Not uriPath.EndsWith(schemaExt, StringComparison.OrdinalIgnoreCase) Then Return (uriPath & schemaExt)
+                Return uriPath
             End Get
             Set(ByVal xsdFile As String)
                 uriPath = xsdFile
@@ -265,9 +268,9 @@ Namespace DataEngine.Core
          [ReadOnly](True)>
         Public ReadOnly Property IsOpen As Boolean
             Get
-                ' Because openFiles is shared, this can stay True after Close while another file
-                ' is still counted. It also requires the URI text to begin with filePath.
-                IsOpen = ((0 < openFiles) AndAlso filePath IsNot Nothing AndAlso fileUri IsNot Nothing AndAlso
+                ' This uses the open count of this instance only. It also requires the URI text to
+                ' begin with filePath.
+                IsOpen = ((0 < instanceOpens) AndAlso filePath IsNot Nothing AndAlso fileUri IsNot Nothing AndAlso
                           (Not (String.IsNullOrEmpty(filePath))) AndAlso ((0 = fileUri.ToString.IndexOf(filePath))))
             End Get
         End Property
@@ -335,6 +338,7 @@ Namespace DataEngine.Core
             ' Each call adds one even when this instance is already open, so every Open needs its
             ' own Close. For example, two Opens and one Close leave a count of 1.
             openFiles = openFiles + 1
+            instanceOpens = instanceOpens + 1
         End Sub
 
 
@@ -346,6 +350,7 @@ Namespace DataEngine.Core
             ' Here filePath takes the builder's Name rather than the full URI text.
             filePath = fileUri.Name
             openFiles = openFiles + 1
+            instanceOpens = instanceOpens + 1
         End Sub
 
 
@@ -357,6 +362,7 @@ Namespace DataEngine.Core
             ' Both options are combined with Or into one flags value.
             fileUri = New DataURIBuilder(filePath, DataURIBuilder.URIOptions.File_Create Or DataURIBuilder.URIOptions.Data_Open)
             openFiles = openFiles + 1
+            instanceOpens = instanceOpens + 1
         End Sub
 
 
@@ -367,6 +373,7 @@ Namespace DataEngine.Core
             ' The current URI is kept, and the count rises even when fileUri is Nothing.
             If fileUri IsNot Nothing Then filePath = fileUri.ToString()
             openFiles = openFiles + 1
+            instanceOpens = instanceOpens + 1
         End Sub
 
 
@@ -377,6 +384,7 @@ Namespace DataEngine.Core
             ' The guard keeps the count at zero or above, so an extra Close is ignored rather than
             ' driving it negative.
             If 0 < openFiles Then openFiles = openFiles - 1
+            If 0 < instanceOpens Then instanceOpens = instanceOpens - 1
         End Sub
 
 
