@@ -100,6 +100,8 @@ Namespace DataEngine.Core
 
             End If
 
+            Me.m_Disposed = True
+
         End Sub
 #End Region
 
