@@ -69,9 +69,11 @@ Namespace DataReportDesigner.Configuration
 
             If IO.File.Exists(e) Then
 
-                Dim stream As New IO.FileStream(e, IO.FileMode.Open)
+                Dim stream As IO.FileStream = Nothing
 
                 Try
+
+                    stream = New IO.FileStream(e, IO.FileMode.Open, IO.FileAccess.Read)
 
                     Dim xmlReaderSettings As New XmlReaderSettings()
                     xmlReaderSettings.IgnoreWhitespace = True
@@ -88,7 +90,7 @@ Namespace DataReportDesigner.Configuration
                     Return New Settings()
 
                 Finally
-                    stream.Close()
+                    If stream IsNot Nothing Then stream.Close()
 
 
                 End Try
@@ -212,16 +214,17 @@ Namespace DataReportDesigner.Configuration
             Dim kn = "MIROVAN.DataReportDesigner"
 
             ' OpenSubKey returns Nothing if the Run key is absent.
-            Dim runKey = Microsoft.Win32.Registry.CurrentUser. _
+            Using runKey = Microsoft.Win32.Registry.CurrentUser. _
                 OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
 
-            If e Then
-                runKey.SetValue(kn, path)
-            Else
-                ' False means no exception if the entry was never set. kn must match the name used
-                ' by SetValue.
-                runKey.DeleteValue(kn, False)
-            End If
+                If e Then
+                    runKey.SetValue(kn, path)
+                Else
+                    ' False means no exception if the entry was never set. kn must match the name used
+                    ' by SetValue.
+                    runKey.DeleteValue(kn, False)
+                End If
+            End Using
 
         End Sub
 
