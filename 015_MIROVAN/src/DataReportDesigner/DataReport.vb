@@ -798,6 +798,7 @@ Namespace DataReportDesigner
         Public Sub New(ByVal ReportFragmentFolder As ReportFragmentFolder)
 
             MyBase.New()
+            Me.Add(ReportFragmentFolder)
 
         End Sub
 
@@ -833,6 +834,7 @@ Namespace DataReportDesigner
         Public Sub New(ByVal ReportFragment As ReportFragment)
 
             MyBase.New()
+            Me.Add(ReportFragment)
 
         End Sub
 
