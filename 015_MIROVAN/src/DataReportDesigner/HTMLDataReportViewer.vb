@@ -201,8 +201,7 @@ Public Class HTMLDataReportViewer
             If System.IO.File.Exists(Path) Then Path = GetUniqueCopy(Path)
         End If
 
-        SaveContent(Path)
-        MIROVAN.Toolkit.RunExternal(Path)
+        If SaveContent(Path) Then MIROVAN.Toolkit.RunExternal(Path)
     End Sub
 
     Public Function Search(ByVal aSearchText As String, ByVal aMatchCase As Boolean, ByVal aSearchSelection As Boolean, ByVal aDirection As Boolean) As Boolean
