@@ -142,7 +142,7 @@ Public Class ReportBuildGlobalDetailsForm
     Private Sub DisplayDetails(ByVal oCol As CReportCustomGlobal)
         'Need to load the TextView
 
-        DisplayXMLText(CType(moGlobalsForm.DataReportTree.SelectedNode.Tag, DataSet).GetXml)
+        DisplayXMLText(oCol.ReportData.GetXml)
 
 
         ''Populate the Global Form
