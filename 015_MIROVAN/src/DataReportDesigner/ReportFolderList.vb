@@ -279,13 +279,13 @@ Public Class ReportFolderList
 
     End Sub
 
-    Private Sub FolderTree_BeforeExpand(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+    Private Sub FolderTree_BeforeExpand(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles FolderTree.BeforeExpand
         ' Raised from BeforeExpand, so listeners run before the node's children are shown. The
         ' cancel flag in e is not passed on, so a listener cannot stop the expansion.
         RaiseEvent Expand(New NodeClickEventArgs(e.Node))
     End Sub
 
-    Private Sub FolderTree_BeforeCollapse(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+    Private Sub FolderTree_BeforeCollapse(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles FolderTree.BeforeCollapse
         ' Raised from BeforeCollapse. As with Expand, the cancel flag is not passed on, so the
         ' collapse always goes ahead.
         RaiseEvent Collapse(New NodeClickEventArgs(e.Node))
