@@ -167,6 +167,40 @@ Public Class Issue48ReportDataTests
     End Sub
 
     ''' <summary>
+    ''' Report properties: an item opened, edited and saved closes without asking to save again.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportProperties_ClosesWithoutAskingAfterASave()
+        Dim source As String = Path.Combine(m_Folder, "note.xml")
+        Call New ReportText() With {.Content = "Harbour closed"}.Serialize(source)
+        AppUI.ShowReportLicenseFile()
+        Dim form As ReportPropertiesForm = Windows.Forms.Application.OpenForms.OfType(Of ReportPropertiesForm)().Single()
+        Dim asked As Boolean = False
+        Dim watch As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler watch.Tick, Sub()
+                                   Dim box = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().LastOrDefault(Function(f) f.Visible AndAlso f.GetType().Name.Contains("MessageBox"))
+                                   If box Is Nothing Then Return
+                                   asked = True
+                                   AllControls(box).OfType(Of Windows.Forms.Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick()
+                               End Sub
+        Try
+            AnswerFileDialog(source)
+            form.btnOpen.PerformClick()
+            CType(form.ReportItem, ReportText).Content = "Harbour open"
+            form.SetIsDirty()
+            AnswerFileDialog(Path.Combine(m_Folder, "saved.xml"))
+            form.btnSave.PerformClick()
+            watch.Start()
+            form.Close()
+            Assert.False(asked)
+            Assert.True(form.IsDisposed)
+        Finally
+            watch.Dispose()
+            form.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Report properties on an image item: a picture item saved to a file opens in the window with
     ''' its image in the preview, and an edited picture is saved back.
     ''' </summary>

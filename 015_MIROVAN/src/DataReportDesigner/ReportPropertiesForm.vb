@@ -95,7 +95,7 @@ Public Class ReportPropertiesForm
     ''' </summary>
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         If SaveData() Then
-            RaiseEvent OK(sender, e)
+            If mobjEngineClass Is Nothing Then RaiseEvent OK(sender, e)
             Close()
         End If
     End Sub
@@ -172,9 +172,8 @@ Public Class ReportPropertiesForm
     End Sub
 
     Public Sub SetIsDirty(Optional e As Boolean = True)
-        ' Nothing changes when the value matches the engine's own IsDirty. For example, if the
-        ' engine reports False, SetIsDirty(False) leaves booIsDirty as it was.
-        If mobjEngineClass IsNot Nothing AndAlso e = mobjEngineClass.IsDirty Then Exit Sub
+        ' Nothing changes when the value matches both the engine's own IsDirty and booIsDirty.
+        If mobjEngineClass IsNot Nothing AndAlso e = mobjEngineClass.IsDirty AndAlso e = booIsDirty Then Exit Sub
 
         booIsDirty = e
     End Sub
