@@ -58,7 +58,7 @@ Public Class ReportTemplateForm
                     Case Windows.Forms.DialogResult.Yes
                         If CheckChanged() Then
                             SaveData()
-                            IsDirty = True
+                            IsDirty = False
                             Me.DialogResult = Windows.Forms.DialogResult.Yes
                         Else
                             ' Setting None together with e.Cancel keeps the dialog open, so the
