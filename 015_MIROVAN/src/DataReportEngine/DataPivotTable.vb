@@ -261,9 +261,9 @@ Namespace DataReportEngine
         End Sub
         '
         Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            ' Reports every source type as convertible. ConvertFrom is not overridden, so the base
-            ' class does any actual conversion.
-            Return True
+            ' Reports only the source types the base class can convert. ConvertFrom is not overridden,
+            ' so the base class does any actual conversion.
+            Return MyBase.CanConvertFrom(e, p)
         End Function
         Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
             ' Reports every target type as convertible, whatever type is asked for.
