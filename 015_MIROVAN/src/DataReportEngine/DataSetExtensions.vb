@@ -122,7 +122,7 @@ Public Class DataSetExtensions
             Dim expandedRow As DataRow = Nothing
 
             If [as] Then
-                expandedRow = (From r In expandedTable.AsEnumerable() Where r.Field(Of String)(RowField) = rowValue).FirstOrDefault
+                expandedRow = (From r In expandedTable.AsEnumerable() Where CStr(r.Field(Of Object)(RowField)) = rowValue).FirstOrDefault
             Else
                 expandedRow = (From r In expandedTable.AsEnumerable() Where r.Field(Of Object)(RowField) = rowValue).FirstOrDefault
             End If
@@ -146,24 +146,17 @@ Public Class DataSetExtensions
                 'Determine Column Name
                 Dim columnName As String = columnValue
 
-                If expandedTable.Columns.Contains(columnName) Then
+                If expandedTable.Columns.Contains(columnName) AndAlso ([as] OrElse Aggregate = PivotFunction.None) Then
 
                     'Begin Select Query [Cannot Group Select] - This will select a block of rows (Which we will filter later)
                     If columnFields.Length <> 0 Then
                         If [as] Then
-                            Dim selectedRows = From r In groupedRow.Items.AsEnumerable() Where r.Field(Of String)(ColumnField) = columnValue
+                            Dim selectedRows = From r In groupedRow.Items.AsEnumerable() Where CStr(r.Field(Of Object)(ColumnField)) = columnValue
 
                             'Select All Columns
                             For Each selectedRow In selectedRows
                                 For Each selectedColumn In columnFields
-                                    Dim selectedColumnName As String = selectedColumn
-
-                                    'Check to see if the column exists within the expanded DataTable
-                                    If Not expandedTable.Columns.Contains(selectedColumnName) Then
-                                        expandedTable.Columns.Add(selectedColumnName, GetType(String))
-                                    End If
-                                    'End complete
-                                    expandedRow(selectedColumnName) = selectedRow(selectedColumn)
+                                    expandedRow(columnName) = selectedRow(selectedColumn)
                                 Next
                             Next
 
@@ -173,25 +166,14 @@ Public Class DataSetExtensions
                             'Select All Columns
                             For Each selectedRow In selectedRows
                                 For Each selectedColumn In columnFields
-                                    Dim selectedColumnName As String = selectedColumn
-                                    'Check to see if the column exists within the expanded DataTable
-                                    If Not expandedTable.Columns.Contains(selectedColumnName) Then
-                                        Select Case Aggregate
-                                            Case PivotFunction.None
-                                                expandedTable.Columns.Add(selectedColumnName, t.Columns(selectedColumnName).DataType)
-                                            Case Else
-                                                expandedTable.Columns.Add(selectedColumnName, GetType(String))
-                                        End Select
-                                    End If
-                                    'End complete
-                                    expandedRow(selectedColumnName) = selectedRow(selectedColumn)
+                                    expandedRow(columnName) = selectedRow(selectedColumn)
                                 Next
                             Next
                         End If
                     End If
 
 
-                Else
+                ElseIf expandedTable.Columns.Contains(columnName) Then
                     Select Case Aggregate
                         Case PivotFunction.None
 
@@ -238,7 +220,7 @@ Public Class DataSetExtensions
                             Dim tempField = columnFields(0)
                             'if all values then use sum else subtract
                             expandedRow(columnName) = Function()
-                                                          Return (From r In groupedRow.Items.AsEnumerable() Where r.Field(Of Object)(ColumnField) = columnValue).Sum(Function(x) CDbl(x.Field(Of Object)(tempField)))
+                                                          Return (From r In groupedRow.Items.AsEnumerable() Where r.Field(Of Object)(ColumnField) = columnValue).Select(Function(x) CDbl(x.Field(Of Object)(tempField))).Aggregate(Function(a, b) a - b)
                                                       End Function()
 
                         Case PivotFunction.Average
@@ -249,12 +231,12 @@ Public Class DataSetExtensions
                         Case PivotFunction.Average_Non_Zero
                             Dim tempField = columnFields(0)
                             expandedRow(columnName) = Function()
-                                                          Return (From r In groupedRow.Items.AsEnumerable() Where r.Field(Of Object)(ColumnField) = columnValue).Average(Function(x) CDbl(x.Field(Of Object)(tempField)))
+                                                          Return (From r In groupedRow.Items.AsEnumerable() Where r.Field(Of Object)(ColumnField) = columnValue).Select(Function(x) CDbl(x.Field(Of Object)(tempField))).Where(Function(v) v <> 0).DefaultIfEmpty(0).Average()
                                                       End Function()
                         Case PivotFunction.RMS
                             Dim tempField = columnFields(0)
                             expandedRow(columnName) = Function()
-                                                          Return (From r In groupedRow.Items.AsEnumerable() Where r.Field(Of Object)(ColumnField) = columnValue).Average(Function(x) CDbl(x.Field(Of Object)(tempField)))
+                                                          Return Math.Sqrt((From r In groupedRow.Items.AsEnumerable() Where r.Field(Of Object)(ColumnField) = columnValue).Average(Function(x) CDbl(x.Field(Of Object)(tempField)) ^ 2))
                                                       End Function()
 
                     End Select
