@@ -391,10 +391,10 @@ Namespace DataReportEngine
         '/// valid instance of <see cref="DataURI" />
         '/// </summary>
         Public Shared Function BuildURI(ByVal strURI As String, ByVal strParams As String) As String
-            ' strURI is stripped of leading ParameterSeparator characters, trimmed and escaped
-            ' first, so the checks below see the escaped text. strParams is appended as given,
-            ' without escaping.
-            Dim strEncodedURI As String = EncodeURI(strURI), strNewString As String
+            ' strURI has backslashes turned into '/', is stripped of leading
+            ' ParameterSeparator characters, trimmed and escaped first, so the checks below see the
+            ' escaped text. strParams is appended as given, without escaping.
+            Dim strEncodedURI As String = EncodeURI(strURI.Replace("\"c, "/"c)), strNewString As String
             ' Check empty string
             If String.IsNullOrEmpty(strEncodedURI) Then Return String.Empty
             ' Check file
@@ -468,7 +468,7 @@ Namespace DataReportEngine
             ' Create a new UriBuilder
             If Not IsValid(strURI) Then
                 Parse1(strURI)
-            Else : serializeUri = New UriBuilder(EncodeURI(strURI))
+            Else : serializeUri = New UriBuilder(strURI)
             End If
             ' This discards what Parse1 built for a string that is not well formed; Clear also
             ' resets m_NoPath.
@@ -615,8 +615,11 @@ Namespace DataReportEngine
         Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, _
             ByVal culture As System.Globalization.CultureInfo, ByVal source As Object, _
             ByVal destType As Type) As Object
-            ' This ignores destType and always returns ToString. source must be a
-            ' DataURIBuilderBase or the cast throws.
+            ' This returns the source for the builder type and ToString otherwise; an unset source
+            ' goes to the base converter. Any other source must be a DataURIBuilderBase or the
+            ' cast throws.
+            If destType Is GetType(DataURIBuilderBase) Then Return source
+            If source Is Nothing Then Return MyBase.ConvertTo(context, culture, source, destType)
             Return CType(source, DataURIBuilderBase).ToString
         End Function
 
