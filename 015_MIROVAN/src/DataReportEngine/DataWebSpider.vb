@@ -53,7 +53,7 @@ Public Class DataWebSpider
         Dim html As String = FilePermissions.GetHTMLPage(address)
 
         _body = GetBody(html)
-        _title = GetTitle(html)
+        _title = Regex.Match(html, "<title[^>]*>(.*?)</title>", RegexOptions.IgnoreCase Or RegexOptions.Singleline).Groups(1).Value.Trim()
         _links = ExtractLinks(html, address)
 
     End Sub
@@ -77,7 +77,7 @@ Public Class DataWebSpider
         Dim links As New List(Of String)
 
 
-        Dim fileregex As New Regex("<a href=.+></a>", RegexOptions.IgnoreCase)
+        Dim fileregex As New Regex("<a href=[^>]*>.*?</a>", RegexOptions.IgnoreCase)
 
         Dim matchresult As MatchCollection = fileregex.Matches(html)
 
