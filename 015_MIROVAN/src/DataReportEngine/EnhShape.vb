@@ -297,7 +297,7 @@ Public Class EnhShape
             Hex(Color.B).PadLeft(2, "0")
     End Function
     ''' <summary>
-    ''' Draws at once on a surface from CreateGraphics instead of invalidating. That drawing is not
+    ''' Draws at once on a surface from CreateGraphics and then invalidates. That drawing is not
     ''' retained and is replaced by the next OnPaint.
     ''' </summary>
     Public Sub ReDraw()
@@ -307,6 +307,7 @@ Public Class EnhShape
         Call Me.ReDraw(RectGraphics)
 
         RectGraphics.Dispose()
+        Me.Invalidate()
     End Sub
     ''' <summary>
     ''' Geometry is rebuilt before every draw so the shape follows the current size.
@@ -354,8 +355,11 @@ Public Class EnhShape
         ' rather than polygons.
         Dim OvalPath As New GraphicsPath
         OvalPath.AddEllipse(_clientRectF)
+        If OvalRegion IsNot Nothing Then OvalRegion.Dispose()
+        If RectRegion IsNot Nothing Then RectRegion.Dispose()
         OvalRegion = New Region(OvalPath)
         RectRegion = New Region(_clientRectF)
+        OvalPath.Dispose()
 
     End Sub
     Private Sub DrawAll(ByRef e As Graphics)
@@ -406,7 +410,9 @@ Public Class EnhShape
         With e
             .SmoothingMode = Smoothing
             .CompositingQuality = Quality
-            .FillPolygon(Gradient.BrushE(Hatch, _clientRectF, Shadow, New SolidBrush(FillColor)), DownArrowPts)
+            Using FillBrush As New SolidBrush(FillColor), ShapeBrush As Brush = Gradient.BrushE(Hatch, _clientRectF, Shadow, FillBrush)
+                .FillPolygon(ShapeBrush, DownArrowPts)
+            End Using
         End With
         DrawBorder(e)
 
@@ -481,10 +487,12 @@ Public Class EnhShape
         With e
             .SmoothingMode = Smoothing
             .CompositingQuality = Quality
-            .FillPath(Gradient.BrushE(Hatch, _clientRectF, Shadow, New SolidBrush(FillColor)), CalcRoundRectPath(CircleRect))
-            ' The rounded outline is stroked here regardless of StyleDataBase. DrawBorder may then
-            ' add the bounding rectangle on top.
-            .DrawPath(New Pen(Border.ColorBase, Border.WidthBase), CalcRoundRectPath(CircleRect))
+            Using RoundPath As GraphicsPath = CalcRoundRectPath(CircleRect), OutlinePen As New Pen(Border.ColorBase, Border.WidthBase)
+                .FillPath(Gradient.BrushE(Hatch, _clientRectF, Shadow, New SolidBrush(FillColor)), RoundPath)
+                ' The rounded outline is stroked here regardless of StyleDataBase. DrawBorder may then
+                ' add the bounding rectangle on top.
+                .DrawPath(OutlinePen, RoundPath)
+            End Using
         End With
         DrawBorder(e)
 
@@ -522,7 +530,7 @@ Public Class EnhShape
         If Border.StyleDataBase Then
             Dim pen As New Pen(Border.ColorBase, Border.WidthBase)
             e.DrawRectangle(pen, _clientRectF)
-            e.Dispose()
+            pen.Dispose()
         End If
 
     End Sub
