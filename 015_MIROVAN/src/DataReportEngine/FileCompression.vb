@@ -19,6 +19,11 @@ Public Class FileCompression
 
         Using zipfile As New ZipFile
 
+            ' The level applies to the entries added after it is set.
+            If compressionlevel <> 0 Then
+                zipfile.CompressionLevel = CType(compressionlevel, Ionic.Zlib.CompressionLevel)
+            End If
+
             For Each f In Files
 
                 zipfile.AddFile(f)
@@ -50,6 +55,11 @@ Public Class FileCompression
         If Files Is Nothing Then Return
 
         Using zipfile As New ZipFile
+
+            ' The level applies to the entries added after it is set.
+            If compressionlevel <> 0 Then
+                zipfile.CompressionLevel = CType(compressionlevel, Ionic.Zlib.CompressionLevel)
+            End If
 
             For Each f In Files
 
@@ -126,9 +136,9 @@ Public Class FileCompression
 
         End If
 
-        Dim part As PackagePart = zip.CreatePart(uri, "", CompressionOption.Normal)
         Using webclient As New WebClient
             Dim data As Byte() = webclient.DownloadData(fileUri)
+            Dim part As PackagePart = zip.CreatePart(uri, "", CompressionOption.Normal)
             part.GetStream.Write(data, 0, data.Length)
         End Using
 
@@ -182,7 +192,12 @@ Public Class FileCompression
             End If
         Next
 
-        ex.ExtractAll(outputpath, action)
+        Try
+            ex.ExtractAll(outputpath, action)
+        Catch
+            ex.Dispose()
+            Throw
+        End Try
 
         Return ex
 
