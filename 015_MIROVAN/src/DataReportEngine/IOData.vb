@@ -269,9 +269,10 @@ Namespace DataReportEngine
 
             Me.mCSV = String.Empty
             If Me.mRDir IsNot Nothing Then
-                ' Array.Clear sets the entries to Nothing but keeps the length, so RowCount still
-                ' reports the old count after Clear.
+                ' Array.Clear sets the entries to Nothing, then the array itself is dropped so
+                ' RowCount reports zero after Clear.
                 Array.Clear(Me.mRDir, 0, Me.mRDir.Length)
+                Me.mRDir = Nothing
             End If
             Me.mHdr = True
             Me.mSepr = Char.MinValue
