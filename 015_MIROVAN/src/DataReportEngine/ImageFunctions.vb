@@ -76,10 +76,12 @@ Namespace DataReportEngine
                 dx = -ptOffset.X
                 dy = -ptOffset.Y
                 mat.Translate(-dx, -dy, Drawing2D.MatrixOrder.Append)
-                mat.RotateAt(angle, New PointF(dx, dy), Drawing2D.MatrixOrder.Append)
+                mat.RotateAt(angle, New PointF(2.0! * ptOffset.X, 2.0! * ptOffset.Y), Drawing2D.MatrixOrder.Append)
                 mat.Translate(dx, dy, Drawing2D.MatrixOrder.Append)
                 newGr.Transform = mat
                 newGr.DrawImage(bmp, 0, 0)
+                mat.Dispose()
+                newGr.Dispose()
             End If
             Return newbmp
         End Function
@@ -139,6 +141,7 @@ Namespace DataReportEngine
             ' Stretches to exactly width by height. The aspect ratio is kept only if the caller
             ' passes proportional sizes.
             g.DrawImage(image, 0, 0, result.Width, result.Height)
+            g.Dispose()
 
             g = Nothing
             Return result
@@ -156,6 +159,7 @@ Namespace DataReportEngine
                 result.MakeTransparent()
                 Dim g As Graphics = Graphics.FromImage(result)
                 g.DrawImage(image, 0, 0, result.Width, result.Height)
+                g.Dispose()
 
                 g = Nothing
                 Return result
@@ -227,7 +231,7 @@ Namespace DataReportEngine
             memoryStream = New System.IO.MemoryStream(byteBuffer)
             memoryStream.Position = 0
             imageTmp = System.Drawing.Bitmap.FromStream(memoryStream)
-            memoryStream.Close()
+            ' The stream stays open: the image reads from it for its lifetime.
             byteBuffer = Nothing
             memoryStream = Nothing
             Return imageTmp
@@ -235,11 +239,15 @@ Namespace DataReportEngine
         End Function
 
         Public Shared Function ImageToBase64(e As String, p As Integer, s As Integer) As String
-            Return ImageToBase64(Image.FromFile(e), p, s)
+            Using img As Image = Image.FromFile(e)
+                Return ImageToBase64(img, p, s)
+            End Using
         End Function
 
         Public Shared Function ImageToBase64(e As String, p As Integer, s As Integer, x As ImageFormat) As String
-            Return ImageToBase64(Image.FromFile(e), p, s, x)
+            Using img As Image = Image.FromFile(e)
+                Return ImageToBase64(img, p, s, x)
+            End Using
         End Function
 
         ''' <summary>
@@ -262,6 +270,7 @@ Namespace DataReportEngine
                 ' CInt rounds half to even, so a computed 166.5 becomes 166.
                 im = ResizeImage(e, CInt(width), CInt(height))
                 b64 = ImageToBase64(im, ImageFormat.Png)
+                im.Dispose()
                 im = Nothing
                 Return b64
             Else
@@ -284,6 +293,7 @@ Namespace DataReportEngine
                 height = e.Height * scalefactor
                 im = ResizeImage(e, CInt(width), CInt(height))
                 b64 = ImageToBase64(im, x)
+                im.Dispose()
                 im = Nothing
                 Return b64
             Else
