@@ -225,7 +225,7 @@ Public Class InetTransfer
                 context = ReadResponseString(Response)
             End If
 
-            m_isBusy = Not MyClass.IsCompleted
+            m_isBusy = False
 
         End If
 
@@ -242,19 +242,7 @@ Public Class InetTransfer
     ''' <returns>String.</returns>
     Public Function DownloadString(ByVal addr As String, ByVal encoding As String, Optional ByVal bAsync As Boolean = True) As String
 
-        Dim context As String = ""
-
-        If Me.BeginRequest(New Uri(addr), bAsync) Then
-
-            If Response IsNot Nothing Then
-                context = ReadResponseString(Response)
-            End If
-
-            m_isBusy = Not MyClass.IsCompleted
-
-        End If
-
-        Return context
+        Return DownloadString(New Uri(addr), encoding, bAsync)
 
     End Function
 
@@ -279,7 +267,7 @@ Public Class InetTransfer
     Public Sub DownloadFile(ByVal addr As Uri, ByVal fname As String)
         If Me.BeginRequest(addr) Then
             If Response IsNot Nothing Then SaveResponseToFile(Response, fname)
-            m_isBusy = Not MyClass.IsCompleted
+            m_isBusy = False
         End If
     End Sub
 
@@ -294,14 +282,22 @@ Public Class InetTransfer
 
         Dim context As String = ""
 
-        ' The encoding argument is not passed to BeginRequest or ReadResponseString.
+        ' The encoding argument, when given, selects how the response body is decoded.
         If Me.BeginRequest(addr, bAsync) Then
 
             If Response IsNot Nothing Then
-                context = ReadResponseString(Response)
+                If String.IsNullOrEmpty(encoding) Then
+                    context = ReadResponseString(Response)
+                Else
+                    Using Reply As New StreamReader(Response.GetResponseStream(), System.Text.Encoding.GetEncoding(encoding))
+                        context = Reply.ReadToEnd
+                    End Using
+                    m_IsCompleted = True
+                    Response.Close()
+                End If
             End If
 
-            m_isBusy = Not MyClass.IsCompleted
+            m_isBusy = False
 
         End If
 
@@ -322,7 +318,7 @@ Public Class InetTransfer
             If Response IsNot Nothing Then
                 context = ReadResponseString(Response)
             End If
-            m_isBusy = Not MyClass.IsCompleted
+            m_isBusy = False
         End If
         Return context
     End Function
@@ -352,6 +348,7 @@ Public Class InetTransfer
             m_TimedOut = False
             ' The event is created unsignalled, so WaitForResponse blocks until something calls
             ' Set on it.
+            If Me.m_ResetEvent IsNot Nothing Then Me.m_ResetEvent.Close()
             Me.m_ResetEvent = New Threading.ManualResetEvent(False)
 
             Me.m_Request = WebRequest.Create(addr)
@@ -430,13 +427,8 @@ Public Class InetTransfer
         ' The function name serves as the result variable until the function returns.
         ReadResponseString = Reply.ReadToEnd
 
-        ' IsCompleted becomes True only when the body is non-empty. An empty body yields
-        ' "StatusDescription: " followed by the ContentType text.
-        If ReadResponseString.Length > 0 Then
-            m_IsCompleted = True
-        Else
-            ReadResponseString = "StatusDescription: " + resp.ContentType.ToString
-        End If
+        ' IsCompleted becomes True once the body is read, even when the body is empty.
+        m_IsCompleted = True
 
         ''Closes connection to Stream
         resp.Close()
@@ -452,8 +444,7 @@ Public Class InetTransfer
 
         ''Read response stream and save to fs
         Dim Reply As Stream = resp.GetResponseStream()
-        ' Opens an existing file at offset 0 or creates a new one.
-        Dim fs As New FileStream(path, FileMode.OpenOrCreate)
+        Dim fs As FileStream = Nothing
 
         'Select the size of the byte data read to save.
         Dim size As Integer = 2560
@@ -464,20 +455,28 @@ Public Class InetTransfer
         Dim proglen As Integer
         Dim len As Integer
 
-        Me.m_Progress = 0
-        ' ContentLength is a Long and is -1 when the length is unknown. Narrowing it to Integer
-        ' fails above 2147483647.
-        proglen = resp.ContentLength
-        len = Reply.Read(content, 0, size)
+        Try
+            ' Creates the file, or truncates an existing one to zero length.
+            fs = New FileStream(path, FileMode.Create)
 
-        ' Read returns 0 at the end of the stream, which ends the loop.
-        While Not (len <= 0)
-            Me.m_Progress += len
-            fs.Write(content, 0, len)
-            len = Reply.Read(content, 0, content.Length)
-        End While
+            Me.m_Progress = 0
+            ' ContentLength is a Long and is -1 when the length is unknown. Narrowing it to Integer
+            ' fails above 2147483647.
+            proglen = resp.ContentLength
+            len = Reply.Read(content, 0, size)
 
-        fs.Close()
+            ' Read returns 0 at the end of the stream, which ends the loop.
+            While Not (len <= 0)
+                Me.m_Progress += len
+                fs.Write(content, 0, len)
+                len = Reply.Read(content, 0, content.Length)
+            End While
+
+            m_IsCompleted = True
+        Finally
+            If fs IsNot Nothing Then fs.Close()
+            resp.Close()
+        End Try
     End Sub
 
 
@@ -490,8 +489,10 @@ Public Class InetTransfer
         ' A request must already exist. The cast throws InvalidCastException for a non-HTTP
         ' response such as FTP.
         Me.m_Response = Me.m_Request.GetResponse()
+        Dim finalUri As Uri = CType(Me.m_Response, System.Net.HttpWebResponse).ResponseUri
+        Me.m_Response.Close()
         ' Requests the response's final URI again, after any redirects, and saves it to the file.
-        Return LoadXML(CType(Me.m_Response, System.Net.HttpWebResponse).ResponseUri, file)
+        Return LoadXML(finalUri, file)
     End Function
 
 
@@ -507,12 +508,12 @@ Public Class InetTransfer
         If Me.BeginRequest(resp, bAsync) Then
 
             If Response IsNot Nothing Then
-                ' The file is written before the string is read from the same response.
+                ' The file is written first, and the string is then read back from that file.
                 SaveResponseToFile(Response, file)
-                context = ReadResponseString(Response)
+                context = System.IO.File.ReadAllText(file)
             End If
 
-            m_isBusy = Not MyClass.IsCompleted
+            m_isBusy = False
 
         End If
         Return context
