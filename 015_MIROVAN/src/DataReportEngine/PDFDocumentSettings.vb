@@ -13,7 +13,7 @@ Namespace DataReportEngine
 
         Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
 
-            Return True
+            Return MyBase.CanConvertFrom(context, sourceType)
 
         End Function
 
