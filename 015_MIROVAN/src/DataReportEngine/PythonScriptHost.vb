@@ -127,7 +127,7 @@ Public Class PythonScriptHost
             'DISPOSE MEMORY BUFFER
             StreamRdr = Nothing
 
-            SWriter.Dispose()
+            SWriter.Flush()
 
         End SyncLock
 
@@ -140,8 +140,8 @@ Public Class PythonScriptHost
 
             Call ResetOutputWriter()
 
-            'DISPOSE MEMORY BUFFER
-            SWriter.Dispose()
+            'EMPTY MEMORY BUFFER
+            MS.SetLength(0)
 
         End SyncLock
 
@@ -149,9 +149,10 @@ Public Class PythonScriptHost
 
     Private Sub ResetOutputWriter()
 
-        pyEngine.Runtime.IO.SetOutput(MS, SWriter)
+        SWriter.Flush()
         SWriter = New StreamWriter(MS)
         SWriter.AutoFlush = True
+        pyEngine.Runtime.IO.SetOutput(MS, SWriter)
 
     End Sub
 
@@ -230,7 +231,11 @@ Public Class PythonScriptHost
                         (Code, SourceCodeKind.File)
 
         ' The code is compiled as a whole file but not run.
-        Return pyDocument.Compile IsNot Nothing
+        Try
+            Return pyDocument.Compile IsNot Nothing
+        Catch ex As SyntaxErrorException
+            Return False
+        End Try
 
     End Function
 
