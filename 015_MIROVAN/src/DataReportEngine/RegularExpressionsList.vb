@@ -155,7 +155,7 @@ Public Class RegularExpressionsList
 
         ElseIf (Item = "URI Definitions (return type $14)") Then
 
-            Return "url\(\s*(?<URL>\w+[://]\w+[.]\w+[/]?.+)\)"
+            Return "url\(\s*(?<URL>\w+(?:://|[:/])\w+[.]\w+[/]?.+)\)"
 
         ElseIf (Item = "CSS Documentation (return type $15)") Then
 
