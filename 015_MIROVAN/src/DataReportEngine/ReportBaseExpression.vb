@@ -176,11 +176,11 @@ Namespace DataReportEngine
    Public Class ReportBaseExpressionPropertiesConverter
       Inherits ExpandableObjectConverter
       ''' <summary>
-      ''' Accepts conversion from every source type; no ConvertFrom override exists, so the base
+      ''' Accepts only the source types the base class accepts; no ConvertFrom override exists, so the base
       ''' class decides what actually converts.
       ''' </summary>
       Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-         Return True
+         Return MyBase.CanConvertFrom(e, p)
       End Function
       ''' <summary>
       ''' Reports every target type as supported; ConvertTo below leaves the result to the base
