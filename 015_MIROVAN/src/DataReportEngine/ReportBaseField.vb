@@ -57,33 +57,41 @@ Namespace DataReportEngine
       Public Overrides Sub SetReport(ByVal e As Report)
          MyBase.SetReport(e)
          Dim itm As ReportBaseField
-         ' Fields must be assigned before this runs: neither constructor creates the collection,
-         ' and Nothing here throws NullReferenceException. The base call comes first, then each
+         ' Fields may be Nothing, since neither constructor creates the collection; the loop is
+         ' then skipped. The base call comes first, then each
          ' subfield, which recurses into its own subfields.
-         For Each itm In m_Fields.Values
-            itm.SetReport(e)
-         Next
+         If m_Fields IsNot Nothing Then
+            For Each itm In m_Fields.Values
+               itm.SetReport(e)
+            Next
+         End If
       End Sub
       Public Overrides Sub SetParent(ByVal e As ReportBase)
          MyBase.SetParent(e)
          ' Subfields get this field as parent, not e, and the report as it stands after the base
          ' call, so that call must stay first.
-         For Each ob In Me.Fields
-            ob.SetItem(m_Report, Me)
-         Next
+         If Me.Fields IsNot Nothing Then
+            For Each ob In Me.Fields
+               ob.SetItem(m_Report, Me)
+            Next
+         End If
       End Sub
       Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
          MyBase.SetItem(e, p)
-         For Each ob In Me.Fields
-            ob.SetItem(m_Report, Me)
-         Next
+         If Me.Fields IsNot Nothing Then
+            For Each ob In Me.Fields
+               ob.SetItem(m_Report, Me)
+            Next
+         End If
       End Sub
       Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
          MyBase.SetItem(e, p, s)
-         For Each ob In Me.Fields
-            ' The source s is not passed on; subfields always receive Nothing.
-            ob.SetItem(m_Report, Me, Nothing)
-         Next
+         If Me.Fields IsNot Nothing Then
+            For Each ob In Me.Fields
+               ' The source s is not passed on; subfields always receive Nothing.
+               ob.SetItem(m_Report, Me, Nothing)
+            Next
+         End If
       End Sub
    End Class
    ''' <summary>
