@@ -58,10 +58,10 @@ Namespace DataReportEngine
       ''' <remarks></remarks>
       <Browsable(False), XmlIgnore()> Public ReadOnly Property NameLength() As Integer
          Get
-            ' Throws NullReferenceException while Name is Nothing; an empty name gives 0.
+            ' Gives 0 while Name is Nothing or empty.
             ' Browsable(False) and XmlIgnore keep this derived value out of the grid and the saved
             ' XML.
-            Return m_Name.Length
+            Return If(m_Name Is Nothing, 0, m_Name.Length)
          End Get
       End Property
       ''' <summary>
