@@ -123,11 +123,11 @@ Namespace DataReportEngine
     Public Class ReportBorderPropertiesConverter : Inherits ExpandableObjectConverter
 
         ''' <summary>
-        ''' Reports every source type as convertible. ConvertFrom is not overridden here, so the
+        ''' Reports only the source types the base converter supports. ConvertFrom is not overridden here, so the
         ''' base converter does the actual work.
         ''' </summary>
         Public Overloads Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
-            Return True
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
 
         Public Overloads Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
