@@ -254,7 +254,7 @@ Public Class ReportChartDataPoints
         ' changes made through one show in the other.
         myItem.ContentFile = Me.ContentFile
         myItem.Visible = Me.Visible
-        Me.SetParent(TryCast(myItem.Parent, ReportBase))
+        myItem.SetParent(TryCast(Me.Parent, ReportBase))
     End Sub
 
     ''' <summary>
