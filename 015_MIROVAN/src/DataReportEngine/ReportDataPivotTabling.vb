@@ -79,6 +79,8 @@ Namespace DataReportEngine
         ''' <param name="e">Boolean to Dispose of Unmanaged Resources.</param>
         ''' <remarks></remarks>
         Protected Overrides Sub Dispose(ByVal e As Boolean)
+            If e AndAlso GridView IsNot Nothing Then GridView.Dispose()
+            MyBase.Dispose(e)
         End Sub
 
 #Region "Properties"
