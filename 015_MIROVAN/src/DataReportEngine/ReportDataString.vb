@@ -222,19 +222,19 @@ End Class
 Public Class ReportDataStringPropertiesConverter
     Inherits ExpandableObjectConverter
     ''' <summary>
-    ''' Returns True for every source type, so the property grid treats the collapsed text as
-    ''' editable. The conversion itself falls to the inherited ConvertFrom.
+    ''' Defers to the base converter, so the property grid treats the collapsed text as
+    ''' editable only when the inherited ConvertFrom can convert it.
     ''' </summary>
     Public Overloads Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
         '  We can handle conversions of our type
-        Return True
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
     ''' <summary>
-    ''' Returns True for every destination type, so the grid always asks ConvertTo for display text.
+    ''' Defers to the base converter, which supports String, so the grid asks ConvertTo for display text.
     ''' </summary>
     Public Overloads Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
         ' We can handle conversions of our type
-        Return True
+        Return MyBase.CanConvertTo(context, destinationType)
     End Function
     ''' <summary>
     ''' The property grid calls this with destinationType String to get the text for this object's
