@@ -87,12 +87,12 @@ End Class
 Public Class ReportDataTablePropertiesConverter
     Inherits ExpandableObjectConverter
     ''' <summary>
-    ''' Returns True for every source type, so the property grid offers the collapsed text for
-    ''' editing. The conversion falls to the inherited ConvertFrom.
+    ''' Returns only what the inherited converter supports, so the property grid offers the
+    ''' collapsed text for editing only when the inherited ConvertFrom can handle it.
     ''' </summary>
     Public Overloads Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
         '  We can handle conversions of our type
-        Return True
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
     ''' <summary>
     ''' Returns True for every destination type, so the grid always asks ConvertTo for display text.
