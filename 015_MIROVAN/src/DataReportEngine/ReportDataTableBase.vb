@@ -34,9 +34,8 @@ Public Class ReportDataTableBase
     <XmlIgnore(), Browsable(False)> _
     Protected Friend ReadOnly Property DataSourceOK() As Boolean
         Get
-            ' This getter returns True in every case, independent of _DataSource, so any check
-            ' made through it always passes.
-            Return True
+            ' This getter returns True only when _DataSource has been set.
+            Return Me._DataSource IsNot Nothing
         End Get
     End Property
 
