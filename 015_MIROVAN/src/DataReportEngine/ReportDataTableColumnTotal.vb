@@ -38,7 +38,7 @@ Namespace DataReportEngine
                     Dim NewValue As Boolean = False
                     Dim Object2 As ReportDataTableColumnTotal = Me
                     If Not (Object2 Is Nothing) Then
-                        If Not (Object2 Is Me) Then NewValue = True
+                        If Not (String.Equals(OldName, NewName)) Then NewValue = True
                     Else
                         NewValue = True
                     End If
