@@ -19,12 +19,12 @@ Public Class ReportDataTableDataColumnPropertiesConverter
 
 
     ''' <summary>
-    ''' Every source type is reported as convertible. The property grid asks CanConvertFrom with
+    ''' Source types are reported as convertible only where the base converter supports them. The property grid asks CanConvertFrom with
     ''' String to decide whether the value cell accepts typed text.
     ''' </summary>
     Public Overloads Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
 
-        Return True
+        Return MyBase.CanConvertFrom(e, p)
 
     End Function
 
