@@ -68,8 +68,8 @@ Namespace DataReportEngine
 		<XmlIgnore()>
 		Protected Friend ReadOnly Property DataSourceOK() As Boolean
 			Get
-				' Return the Data Source Ok Flag as True
-				Return True
+				' Return the Data Source Ok Flag as True only when a Data Source is present
+				Return DataSource IsNot Nothing
 			End Get
 		End Property
 
