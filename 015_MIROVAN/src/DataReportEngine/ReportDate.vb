@@ -114,7 +114,7 @@ Public Class ReportDate
         Select Case Format
 
             Case = DateFormat.GeneralDate
-                v = _Value.ToString("F")
+                v = _Value.ToString("G")
             Case = DateFormat.LongDate
                 v = _Value.ToString("D")
             Case = DateFormat.LongTime
