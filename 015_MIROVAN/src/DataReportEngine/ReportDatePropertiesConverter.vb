@@ -9,7 +9,7 @@ Public Class ReportDatePropertiesConverter
     Inherits ExpandableObjectConverter
 
     Public Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-        Return True
+        Return MyBase.CanConvertFrom(e, p)
     End Function
 
     'Overrides the ConvertTo method of TypeConverter.
@@ -18,6 +18,7 @@ Public Class ReportDatePropertiesConverter
         If x Is GetType(System.String) Then
             Return (s.ToString())
         End If
+        Return MyBase.ConvertTo(e, p, s, x)
     End Function
 
     Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
