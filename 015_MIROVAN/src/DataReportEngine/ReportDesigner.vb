@@ -356,12 +356,12 @@ Namespace DataReportEngine
         End Sub
 
         ''' <summary>
-        ''' Returns True for every source type, and CanConvertTo does the same for every target
-        ''' type, so the grid treats any value as convertible.
+        ''' Defers to the base for source types, while CanConvertTo returns True for every target
+        ''' type.
         ''' </summary>
         Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
 
-            Return True
+            Return MyBase.CanConvertFrom(e, p)
 
         End Function
 
