@@ -288,6 +288,21 @@ Public Class Issue48ReportDataTests
     End Sub
 
     ''' <summary>
+    ''' Text typed into an image item's Size and Center rows, converted as the properties grid
+    ''' converts it, sets the gauge's size and centre.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportPropertiesGrid_TypedSizeAndCenterSetTheGauge()
+        Dim gauge As New ReportGaugeBase()
+        Dim rows As ComponentModel.PropertyDescriptorCollection = ComponentModel.TypeDescriptor.GetProperties(gauge)
+        For Each row In {"Size", "Center"}
+            rows(row).SetValue(gauge, rows(row).Converter.ConvertFromString(Nothing, Globalization.CultureInfo.InvariantCulture, "160, 120"))
+        Next
+        Assert.Equal(New System.Drawing.Size(160, 120), gauge.Size.ToSize())
+        Assert.Equal(New System.Drawing.Point(160, 120), New System.Drawing.Point(gauge.Center.X, gauge.Center.Y))
+    End Sub
+
+    ''' <summary>
     ''' HTML to PDF from the designer: before a build the PDF commands are off; after Build, Save
     ''' PDF writes the report's PDF, Publish Report > PDF writes it with its HTML, and Build >
     ''' Section PDF writes the PDF of the chosen item's section alone.

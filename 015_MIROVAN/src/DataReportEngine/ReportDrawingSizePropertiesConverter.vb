@@ -13,9 +13,9 @@ Public Class ReportDrawingSizePropertiesConverter
 
     'Overrides the ConvertFrom method of TypeConverter.
     Public Overrides Function ConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object) As Object
-        ' Hands back the entered text as a String, not as a parsed Size.
-        Dim v As String = s.ToString()
-        Return v
+        ' Parses the entered text into a report Size.
+        Dim v As System.Drawing.Size = CType(New System.Drawing.SizeConverter().ConvertFrom(e, p, s.ToString()), System.Drawing.Size)
+        Return New ReportDrawing.Size(v.Width, v.Height)
     End Function
 
     Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
