@@ -117,18 +117,24 @@ Public Class UpDownValueEditor
     Inherits System.Drawing.Design.UITypeEditor
 
     Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
-        ' Modal style makes the grid show an ellipsis button for this editor.
-        Return System.Drawing.Design.UITypeEditorEditStyle.Modal
+        ' DropDown style makes the grid show a drop-down button for this editor.
+        Return System.Drawing.Design.UITypeEditorEditStyle.DropDown
     End Function
     ''' <summary>
     ''' CInt throws InvalidCastException on non-numeric text. NumericUpDown keeps its default 0 to
-    ''' 100 range, so values outside it throw ArgumentOutOfRangeException. The value comes back as a
-    ''' Decimal.
+    ''' 100 range, so values outside it throw ArgumentOutOfRangeException. The chosen value comes back
+    ''' as text.
     ''' </summary>
     Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
         Dim nCtrl As New System.Windows.Forms.NumericUpDown
         nCtrl.Value = CInt(value)
-        Return nCtrl.Value
+        Dim editorService As System.Windows.Forms.Design.IWindowsFormsEditorService = Nothing
+        If provider IsNot Nothing Then
+            editorService = CType(provider.GetService(GetType(System.Windows.Forms.Design.IWindowsFormsEditorService)), System.Windows.Forms.Design.IWindowsFormsEditorService)
+        End If
+        If editorService Is Nothing Then Return value
+        editorService.DropDownControl(nCtrl)
+        Return nCtrl.Value.ToString()
     End Function
 End Class
 End Namespace
