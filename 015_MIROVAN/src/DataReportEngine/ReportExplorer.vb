@@ -621,7 +621,7 @@ ERROR_HANDLER:
                     pcolItems.Add(objItem)
 
                     'Check if this is a Folder
-                    If TypeOf objItem Is ReportExplorerFolder Then
+                    If pblnIncludeNested AndAlso TypeOf objItem Is ReportExplorerFolder Then
                         ' The TypeOf check above ensures TryCast never yields Nothing here.
                         ReportExplorerItemLoop(TryCast(objItem, ReportExplorerFolder), pcolItems, pblnIncludeNested)
 
