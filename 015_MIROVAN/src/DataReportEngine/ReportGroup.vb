@@ -162,10 +162,16 @@ Namespace DataReportEngine
     End Function
 
     ''' <summary>
-    ''' Every source value gives a new ReportHeader with default fields, so text, fonts and rules
-    ''' start empty or zero. The input s is never read.
+    ''' A ReportHeader source is returned as it is; any other value keeps the header the property
+    ''' already holds. Only when there is none is a new ReportHeader with default fields returned.
     ''' </summary>
     Public Overrides Function ConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
+
+      If TypeOf s Is ReportHeader Then Return s
+      If e IsNot Nothing AndAlso e.PropertyDescriptor IsNot Nothing AndAlso e.Instance IsNot Nothing Then
+        Dim oCurrent As ReportHeader = TryCast(e.PropertyDescriptor.GetValue(e.Instance), ReportHeader)
+        If oCurrent IsNot Nothing Then Return oCurrent
+      End If
 
       Dim oHeader As New ReportHeader
       Return oHeader
@@ -591,10 +597,17 @@ Namespace DataReportEngine
     End Function
 
     ''' <summary>
-    ''' The input s is never read, so the result is a new ruler with default fields: Position Below,
+    ''' A ruler source is returned as it is; any other value keeps the ruler the property already
+    ''' holds. Only when there is none is the result a new ruler with default fields: Position Below,
     ''' NoShade False and an empty BuildOption.
     ''' </summary>
     Public Overrides Function ConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
+
+      If TypeOf s Is ReportHorizontalRuler Then Return s
+      If e IsNot Nothing AndAlso e.PropertyDescriptor IsNot Nothing AndAlso e.Instance IsNot Nothing Then
+        Dim oCurrent As ReportHorizontalRuler = TryCast(e.PropertyDescriptor.GetValue(e.Instance), ReportHorizontalRuler)
+        If oCurrent IsNot Nothing Then Return oCurrent
+      End If
 
       Dim oHRule As New ReportHorizontalRuler
       Return oHRule
