@@ -116,10 +116,9 @@ Namespace DataReportEngine
         ''' <returns>The String value of the Report Item Name</returns>
         ''' <remarks></remarks>
         Public Overrides Function ToString() As String
-            ' An empty or missing Name gives Nothing, not the type name that
-            ' ReportShapeBase.ToString would return. The property grid then has no label for the
-            ' shape.
-            If String.IsNullOrEmpty(Name) Then Return Nothing
+            ' An empty or missing Name gives the type name that ReportShapeBase.ToString returns.
+            ' The property grid then still has a label for the shape.
+            If String.IsNullOrEmpty(Name) Then Return MyBase.ToString()
 
             ' For a shape named Logo1 this returns "Logo1", which is the text the designer lists
             ' for the item.
