@@ -71,7 +71,7 @@ Namespace DataReportEngine
         <XmlIgnore()> _
         Public ReadOnly Property HasCSSClass() As Boolean
             Get
-                Return True
+                Return Not String.IsNullOrEmpty(Me.CSSClass)
             End Get
         End Property
 
