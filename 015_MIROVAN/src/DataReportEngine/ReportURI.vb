@@ -154,8 +154,8 @@ Namespace DataReportEngine
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
         Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
 
-            ' Reports every source type as convertible, whatever the context.
-            Return True
+            ' Reports the source types the base converter supports.
+            Return MyBase.CanConvertFrom(e, p)
 
         End Function
 
@@ -167,8 +167,8 @@ Namespace DataReportEngine
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
         Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
 
-            ' Reports every destination type as convertible, whatever the context.
-            Return True
+            ' Reports the destination types the base converter supports.
+            Return MyBase.CanConvertTo(e, p)
 
         End Function
 
@@ -185,7 +185,7 @@ Namespace DataReportEngine
 
             Dim sReportURI As ReportURIBaseQuery = Nothing
 
-                Return sReportURI
+                Return MyBase.ConvertFrom(e, p, s)
 
         End Function
 
@@ -204,7 +204,7 @@ Namespace DataReportEngine
 
             Dim sReportURI As ReportURIBaseQuery = Nothing
 
-            Return sReportURI
+            Return MyBase.ConvertTo(e, p, s, x)
 
         End Function
 
@@ -433,8 +433,8 @@ Namespace DataReportEngine
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
         Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
 
-            ' Answers True for every source type, ignoring the context.
-            Return True
+            ' Answers for the source types the base converter supports.
+            Return MyBase.CanConvertFrom(e, p)
 
         End Function
 
@@ -446,8 +446,8 @@ Namespace DataReportEngine
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
         Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
 
-            ' Answers True for every destination type, ignoring the context.
-            Return True
+            ' Answers for the destination types the base converter supports.
+            Return MyBase.CanConvertTo(e, p)
 
         End Function
 
@@ -464,7 +464,7 @@ Namespace DataReportEngine
 
             Dim sReportURI As ReportURIQuery = Nothing
 
-                Return sReportURI
+                Return MyBase.ConvertFrom(e, p, s)
 
         End Function
 
@@ -483,7 +483,7 @@ Namespace DataReportEngine
 
             Dim sReportURI As ReportURIQuery = Nothing
 
-            Return sReportURI
+            Return MyBase.ConvertTo(e, p, s, x)
 
         End Function
 
