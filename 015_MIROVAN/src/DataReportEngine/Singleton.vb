@@ -39,11 +39,11 @@ Namespace DataReportEngine
                     Try
 
                         ' Passing True lets a non-public parameterless constructor be used. Any
-                        ' failure is swallowed and Nothing is returned.
+                        ' failure is raised to the caller with the type name.
                         Obj = TryCast(Activator.CreateInstance(GetType(T), True), T)
 
                     Catch ex As Exception
-
+                        Throw New InvalidOperationException("Could not create an instance of " & GetType(T).FullName & ".", ex)
                     End Try
 
 
