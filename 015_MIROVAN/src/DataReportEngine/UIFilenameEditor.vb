@@ -45,7 +45,8 @@ Namespace DataReportEngine
                 ' made with False falls through to the checks below.
                 Dim Attr As SaveFileAttribute = _
                     CType(context.PropertyDescriptor.Attributes(GetType(SaveFileAttribute)), SaveFileAttribute)
-                With New SaveFileDialog()
+                Using dlg As New SaveFileDialog()
+                With dlg
                     .AddExtension = True
                     ' GetExtension keeps the dot, e.g. ".xml" for "a.xml", and the dialog drops
                     ' it. With AddExtension on, a name typed without an extension gets it.
@@ -60,11 +61,13 @@ Namespace DataReportEngine
                         Return value
                     End If
                 End With
+                End Using
             ElseIf context.PropertyDescriptor.Attributes.Matches(New OpenFileAttribute) Then
                 ' As above, only an OpenFileAttribute with CheckFileExists True matches.
                 Dim Attr As OpenFileAttribute = _
                     CType(context.PropertyDescriptor.Attributes(GetType(OpenFileAttribute)), OpenFileAttribute)
-                With New OpenFileDialog()
+                Using dlg As New OpenFileDialog()
+                With dlg
                     .Filter = Filter
                     .FileName = CStr(property_descriptor.GetValue(context.Instance))
                     .CheckFileExists = Attr.CheckFileExists
@@ -74,11 +77,13 @@ Namespace DataReportEngine
                         Return value
                     End If
                 End With
+                End Using
             ElseIf context.PropertyDescriptor.Attributes.Matches(New OpenFolderAttribute) Then
                 ' As above, only an OpenFolderAttribute with ShowNewFolderButton True matches.
                 Dim Attr As OpenFolderAttribute = _
                     CType(context.PropertyDescriptor.Attributes(GetType(OpenFolderAttribute)), OpenFolderAttribute)
-                With New FolderBrowserDialog()
+                Using dlg As New FolderBrowserDialog()
+                With dlg
                     .ShowNewFolderButton = Attr.ShowNewFolderButton
                     If .ShowDialog(Form.ActiveForm) = DialogResult.OK Then
                         Return .SelectedPath
@@ -86,6 +91,7 @@ Namespace DataReportEngine
                         Return value
                     End If
                 End With
+                End Using
             End If
             Return value
         End Function
