@@ -72,7 +72,7 @@ Public Class XMLFormatter
     Dim TagElements = aDoc.SelectNodes(xPath)
     For Each aElement In TagElements
       If aElement.ChildNodes.Count > 0 Then
-        aElement.ParentNode.RemoveChild(aElement.ChildNodes(0))
+        aElement.RemoveChild(aElement.ChildNodes(0))
       End If
       aElement.ParentNode.RemoveChild(aElement)
 
@@ -226,7 +226,16 @@ Public Class XMLFormatter
     ' From xml spec valid chars:
     ' #x9 | #xA | #xD | [#x20-#xD7FF] | [#xE000-#xFFFD] | [#x10000-#x10FFFF]    
     ' any Unicode character, excluding the surrogate blocks, FFFE, and FFFF.
-    Return New String(text.Where(Function(ch) XmlConvert.IsXmlChar(ch)).ToArray())
+    Dim sb As New StringBuilder(text.Length)
+    For i As Integer = 0 To text.Length - 1
+      If XmlConvert.IsXmlChar(text(i)) Then
+        sb.Append(text(i))
+      ElseIf i + 1 < text.Length AndAlso XmlConvert.IsXmlSurrogatePair(text(i + 1), text(i)) Then
+        sb.Append(text(i)).Append(text(i + 1))
+        i += 1
+      End If
+    Next
+    Return sb.ToString()
   End Function
   Public Shared Function IsValidXmlString(ByVal text As String) As Boolean
     Try
