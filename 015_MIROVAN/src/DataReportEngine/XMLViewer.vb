@@ -80,7 +80,7 @@ Public Class XMLViewer
         Me.Rtf = FormatElementAsRtf(Xml.Linq.XElement.Parse(Me.Text), 0)
 
         'Show the formatted RTF
-        Me.WordWrap = False
+        Me.WordWrap = WordWrap
     End Sub
 
 
@@ -135,12 +135,13 @@ Public Class XMLViewer
         CType((topMargin - (y * scaley)), Integer),
         CType((cx * scalex), Integer), CType((cy * scaley), Integer))
 
+        Dim targetGraphics As Graphics = CreateGraphics()
         Dim fmtRange As New FORMATRANGE()
         With fmtRange
             'Provide references to Graphic objects and the area on screen that's 
             ' equivalent to the paper area.
             .hdc = graphicsObj.GetHdc()
-            .hdcTarget = CreateGraphics.GetHdc()
+            .hdcTarget = targetGraphics.GetHdc()
             ' Sizes are converted to twips at 1440 per inch, treating cx and cy as points (72 per
             ' inch). For example, cx 612 gives 12240 twips, which is 8.5 inches.
             .rcPage = New RECT() With {.top = 0,
@@ -173,6 +174,8 @@ Public Class XMLViewer
         End With
         'Free GDI handle
         graphicsObj.ReleaseHdc(fmtRange.hdc)
+        targetGraphics.ReleaseHdc(fmtRange.hdcTarget)
+        targetGraphics.Dispose()
         ' Passing this value back on the next call continues on the following page.
         Return nTotalLinesPrinted
     End Function
