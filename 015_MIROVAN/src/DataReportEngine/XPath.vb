@@ -131,7 +131,8 @@ Namespace DataReportEngine
     End Function
 
     ''' <summary>
-    ''' Once names are given, node must be an XmlDocument, or the cast throws InvalidCastException.
+    ''' Once names are given, an XmlDocument is replaced by its document element; any other node is
+    ''' searched from itself.
     ''' </summary>
     Public Shared Function GetNode( _
      ByVal node As XmlNode, _
@@ -150,9 +151,9 @@ Namespace DataReportEngine
 
         Dim s As String = NodeNames(NodeNames.Length - 1)
         s = XMLFormatter.RemoveXMLNamespace(s)
-        node = CType(node, XmlDocument).DocumentElement
+        If TypeOf node Is XmlDocument Then node = CType(node, XmlDocument).DocumentElement
 
-        ' The last name is selected from the document element first. The earlier names are then
+        ' The last name is selected from the starting element first. The earlier names are then
         ' applied below it, each using prefixes from the current node's xmlns: attributes. Finally
         ' the last name is selected again below the result, so a single name "a" finds a/a.
         Dim n As XmlNode = node.SelectSingleNode(s)
@@ -173,6 +174,8 @@ Namespace DataReportEngine
           End If
 
         Next
+
+        If n Is Nothing Then Return Nothing
 
         If XMLFormatter.RemoveXMLNamespace(s).Length > 0 Then
           ' When the document element has a namespace, prefix ns2 is bound to it and added to
@@ -198,7 +201,7 @@ Namespace DataReportEngine
      ByVal ParamArray NodeNames() As String) _
      As String
 
-      Dim n As XmlNode = node
+      Dim n As XmlNode = GetNode(node, NodeNames)
       If n Is Nothing Then Return ""
       Dim s As String = n.InnerText
 
@@ -210,7 +213,7 @@ Namespace DataReportEngine
         Return s.Substring(9, s.Length - 12)
       ElseIf s.Length > 5 AndAlso s.StartsWith("<![CDATA[") AndAlso
         s.EndsWith("]]") Then
-        Return s.Substring(9, s.Length - 12)
+        Return s.Substring(9, s.Length - 11)
       Else
         Return s
       End If
@@ -316,7 +319,7 @@ Namespace DataReportEngine
     End Function
     Public Shared Function CompareText(ByVal s1 As String, ByVal s2 As String) As Boolean
 
-      Return s1 = s2
+      Return StrComp(s1, s2, CompareMethod) = 0
 
     End Function
     ''' <summary>
