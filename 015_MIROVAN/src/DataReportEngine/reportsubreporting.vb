@@ -739,7 +739,7 @@ Namespace DataReportEngine
 
             End If
 
-            If (ReportContentFile IsNot Nothing) Then
+            If (ReportContentFile IsNot Nothing) AndAlso (x IsNot GetType(String)) Then
 
                 ' Wrapping in a PropertyBag lets the grid show the file as an expandable node
                 ' titled "Report Sub Reporting File".
