@@ -377,7 +377,7 @@ Namespace DataURIHelper
             ' GetParameters writes. A missing "&s" or "&reader=" makes Substring throw.
             Dim xdata As Uri = New Uri(uri)
             Me.Path = xdata.LocalPath
-            Me.Filter = xdata.Query.Substring(2, xdata.Query.IndexOf("&s") - 2)
+            Me.Filter = xdata.Query.Substring(3, xdata.Query.IndexOf("&s") - 3)
             ' Search is stored by enum name, and Enum.Parse is case-sensitive and throws
             ' ArgumentException on an unknown name.
             Me.Search = CType([Enum].Parse(GetType(IO.SearchOption), xdata.Query.Substring(xdata.Query.IndexOf("&s=") + 3, xdata.Query.IndexOf("&reader=") - xdata.Query.IndexOf("&s=") - 3)), IO.SearchOption)
@@ -404,7 +404,7 @@ Namespace DataURIHelper
 
         Public Function GetBuilder() As String
 
-            Return Path + GetParameters()
+            Return GetParameters()
 
         End Function
 
