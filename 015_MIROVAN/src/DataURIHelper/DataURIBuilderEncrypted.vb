@@ -78,6 +78,11 @@ Namespace DataURIHelper
 
             uriString.Append(MyBase.getBuilder())
 
+            Dim params As String = GetParameters()
+            If Not String.IsNullOrEmpty(params) Then
+                uriString.Append("?").Append(params)
+            End If
+
             Return uriString.ToString()
         End Function
 
