@@ -285,6 +285,7 @@ Namespace DataURIHelper
             Dim bool As Boolean = False
             Dim temp As Uri = Nothing
             If Uri.TryCreate(strings, UriKind.Absolute, temp) Then
+                bool = True
             End If
             bool = bool AndAlso HasExtension()
             Return bool
@@ -381,6 +382,7 @@ Namespace DataURIHelper
 
 #Region "Clear"
         Public Sub Clear()
+            If m_URIBuilder Is Nothing Then m_URIBuilder = New UriBuilder()
             m_URIBuilder.Scheme = vbNullString
             m_URIBuilder.Host = vbNullString
             ' -1 resets the port to the scheme default.
@@ -390,6 +392,7 @@ Namespace DataURIHelper
             m_URIBuilder.Query = vbNullString
             m_URIBuilder.Fragment = vbNullString
             m_URIBuilder.UserName = vbNullString
+            m_URIBuilder.Password = vbNullString
             ' A fresh ViewPassword replaces any earlier one. This is the only place the field is
             ' assigned.
             m_ViewPassword = New ViewPassword("", False)
@@ -408,19 +411,20 @@ Namespace DataURIHelper
             ' The builder is replaced before the Uri below is created. If that Uri throws, the new
             ' parts are already in place and m_IsParsed keeps its old value.
             ParseFrontMatter(strings0)
-            m_IsParsed = New Uri(strings0).IsFile
+            m_IsParsed = m_URIBuilder.Uri.IsFile
         End Sub
 #End Region
 
         Private Sub ParseFrontMatter(ByVal strings As String)
             ' Set the Web server resource string.
             Dim frontmatter As String = "http://"
-            ' Build the URI, starting with "http://", to parse the file information.
+            If strings.Contains(Uri.SchemeDelimiter) Then frontmatter = String.Empty
+            ' Build the URI, starting with "http://" when the text has no scheme, to parse the file information.
             m_URIBuilder = New UriBuilder(frontmatter & strings)
         End Sub
 
         Public Function GetLocation() As String
-            Return m_URIBuilder.Host.ToString + m_URIBuilder.Port.ToString
+            Return m_URIBuilder.Host.ToString + ":" + m_URIBuilder.Port.ToString
         End Function
         ' Returns the Path computed from the Uri.Path property,
         ' minus a leading slash '/' and ending null character '/0' (if present).
@@ -492,7 +496,7 @@ Namespace DataURIHelper
         Public Function GetNoPath() As String
 
 
-            Return Left(m_URIBuilder.Uri.ToString, (Len(m_URIBuilder.Uri.ToString) - Len(m_URIBuilder.Path)) - 1)
+            Return m_URIBuilder.Uri.GetLeftPart(UriPartial.Authority)
         End Function
 
 #End Region
