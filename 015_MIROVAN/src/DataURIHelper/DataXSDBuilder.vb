@@ -43,8 +43,9 @@ Namespace DataURIHelper
                 ' Data is escaped again before reassembly, so a file name like "my schema.xsd"
                 ' becomes "my%20schema.xsd" in the rebuilt string.
                 res = New DataXSDBuilder(b.scheme & ParameterSeparator & Uri.EscapeUriString(b.Data) & parms)
+                Return True
             End If
-            Return True
+            Return False
         End Function
 
         ''' <summary>
@@ -61,8 +62,9 @@ Namespace DataURIHelper
                 End If
                 Dim parms As String = b.getParameters()
                 res = New DataXSDBuilderRead(b.scheme & ParameterSeparator & Uri.EscapeUriString(b.Data) & parms)
+                Return True
             End If
-            Return True
+            Return False
         End Function
 
         ''' <summary>
@@ -79,8 +81,9 @@ Namespace DataURIHelper
                 End If
                 Dim parms As String = b.getParameters()
                 res = New DataXSDBuilderWrite(b.scheme & ParameterSeparator & Uri.EscapeUriString(b.Data) & parms)
+                Return True
             End If
-            Return True
+            Return False
         End Function
 
 
