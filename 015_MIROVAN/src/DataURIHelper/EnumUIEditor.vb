@@ -33,7 +33,7 @@ Public Class FlagEnumUIEditor
 			With FLagEnumCheckListBox
 
 				' With no EnumTypeAttribute the lookup yields Nothing, and the exception lands in
-				' the Catch, which returns Nothing.
+				' the Catch, which returns the original value.
 				.EnumType = DirectCast(context.PropertyDescriptor.Attributes(AttributeType(Of EnumTypeAttribute)), EnumTypeAttribute).Type
 				.EnumValue = Forms.EnumData.ValueToEnum(value, DirectCast(context.PropertyDescriptor.Attributes(AttributeType(Of EnumTypeAttribute)), EnumTypeAttribute).Type)
 
@@ -71,17 +71,18 @@ Public Class FlagEnumUIEditor
 
 			' On OK the enum's text is returned rather than the Enum itself; on cancel the
 			' original value goes back unchanged.
+			Dim result As Object = value
 			If provider.GetService(GetType(System.Windows.Forms.Design.IWindowsFormsEditorService)).ShowDialog(bForm) = DialogResult.OK Then
-				Return DirectCast(FLagEnumCheckListBox.EnumValue, System.Enum).ToString()
-			Else
-				Return value
-
+				result = DirectCast(FLagEnumCheckListBox.EnumValue, System.Enum).ToString()
 			End If
+			bForm.Controls.Remove(FLagEnumCheckListBox)
+			bForm.Dispose()
+			Return result
 
 		Catch ex As Exception
-			' Errors are shown to the user and Nothing is returned instead of rethrowing.
+			' Errors are shown to the user and the original value is returned instead of rethrowing.
 			MIROVAN.ExceptionParser.Show(ex, "Enum Editor Error")
-			Return Nothing
+			Return value
 		End Try
 
 	End Function
@@ -126,7 +127,7 @@ Public Class StringEnumUIEditor
 		Catch ex As Exception
 			MIROVAN.ExceptionParser.Show(ex, "Enum Editor Error")
 
-			Return Nothing
+			Return value
 		End Try
 
 	End Function
