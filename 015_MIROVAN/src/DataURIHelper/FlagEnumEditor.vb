@@ -127,6 +127,15 @@ Partial Public Class FlagCheckedListBox
 		item = DirectCast(MyBase.Items(e.Index), FlagCheckedListBoxItem)
 
 
+		' In exclusive mode, checking an item unchecks all other items.
+		If mExclusive AndAlso e.NewValue = CheckState.Checked Then
+			For i As Integer = 0 To MyBase.Items.Count - 1
+				If i <> e.Index Then
+					UpdateCheckedItems(DirectCast(MyBase.Items(i), FlagCheckedListBoxItem), CheckState.Unchecked)
+				End If
+			Next i
+		End If
+
 		' Re-applies the new state through SetItemCheckState with the guard turned off.
 		UpdateCheckedItems(item, e.NewValue)
 
