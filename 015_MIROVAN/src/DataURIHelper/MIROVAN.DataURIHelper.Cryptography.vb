@@ -443,7 +443,12 @@ Namespace DataURIHelper
         <Category("Cryptography")>
         Public ReadOnly Property IsHashAlgorithm() As Boolean
             Get
-                Return True
+                Select Case cAlgo
+                    Case Algorithm.SHA1, Algorithm.SHA256, Algorithm.SHA384, Algorithm.SHA512, Algorithm.MD5, Algorithm.RNG
+                        Return True
+                    Case Else
+                        Return False
+                End Select
             End Get
         End Property
 
