@@ -30,18 +30,23 @@ Namespace DataURIHelper
             ' created. Its folder must still exist.
             ofdTest.CheckFileExists = False
             ofdTest.CheckPathExists = True
-            ofdTest.InitialDirectory = src
+            If Not String.IsNullOrEmpty(src) Then
+                ofdTest.InitialDirectory = Path.GetDirectoryName(src)
+            End If
 
-            ' The full incoming path goes to InitialDirectory, and only its file name part is
+            ' The folder of the incoming path goes to InitialDirectory, and only its file name part is
             ' preselected.
             Dim s = Path.GetFileName(src)
             ofdTest.FileName = s
 
             If (ofdTest.ShowDialog() = DialogResult.OK) Then
                 settings = ofdTest.FileName
+            Else
+                settings = src
             End If
+            ofdTest.Dispose()
 
-            ' Cancelling returns an empty string, not the previous value.
+            ' Cancelling returns the previous value.
             Return settings
         End Function
 
