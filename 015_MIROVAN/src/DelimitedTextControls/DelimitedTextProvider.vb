@@ -55,9 +55,18 @@ Partial Friend Class DelimitedTextProvider
                 "|All Files (*.*)|*.*"
             ' The chosen file path itself becomes the connection string.
             If dialog.ShowDialog(Me.FindForm) = Windows.Forms.DialogResult.OK Then
+                DataUriTextBox.Text = dialog.FileName
                 Me.ConnectionString = dialog.FileName
             End If
         End Using
+    End Sub
+
+    Private Sub DataUriTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataUriTextBox.TextChanged
+        ' Text that is not yet a location, as while a path is typed, keeps the previous file.
+        Try
+            Me.ConnectionString = DataUriTextBox.Text
+        Catch ex As UriFormatException
+        End Try
     End Sub
 
     Public Overrides ReadOnly Property ServerName() As String
@@ -90,7 +99,7 @@ Partial Friend Class DelimitedTextProvider
                     Return True
                 End If
             End If
-            Return True
+            Return False
         End Get
     End Property
 
