@@ -140,10 +140,13 @@ Partial Public Class AutoSlider
         MyBitmapGraphics.DrawImage(MyMemoryImage, MyRectangle.Width, 0, MyBitmap.Width, MyBitmap.Height)
         Try
             MyBitmap.Save(".\Images\sliderh2.bmp")
-            MemoryGraphics.Dispose()
-            MyMemoryImage.Dispose()
         Catch ex As Exception
 
+        Finally
+            MyBitmapGraphics.Dispose()
+            MyBitmap.Dispose()
+            MemoryGraphics.Dispose()
+            MyMemoryImage.Dispose()
         End Try
     End Sub
     Public Sub ClipImage(ByRef e As Integer, ByRef p As Integer, ByRef s As Integer, ByRef x As Integer, ByRef y As Integer, ByRef [as] As Integer)
