@@ -147,6 +147,7 @@ Namespace EnhControls
             If args.CustomRenderDone Then
               ' Cloning keeps the cached path valid even if the handler later changes or disposes
               ' its own.
+              If Not (oPath Is Nothing) Then oPath.Dispose()
               oPath = CType(args.Path.Clone, GraphicsPath)
               ' setUp ensures the Resize handler is attached once; Center_Resize clears it, so the
               ' next custom paint attaches again.
@@ -182,6 +183,7 @@ Namespace EnhControls
       Select Case oStyle
         Case CenterStyle.Regular
           If oPath Is Nothing Then oPath = New Drawing2D.GraphicsPath()
+          oPath.Reset()
           ' Needs PaintAttributes and its BasePath to be set; the ellipse fills BasePath's
           ' bounding rectangle.
           oPath.AddEllipse(PaintAttributes.BasePath.GetBounds())
@@ -207,6 +209,10 @@ Namespace EnhControls
       ' The path is released only on explicit disposal; setting it to Nothing makes Path return
       ' Nothing afterwards.
       If disposing Then
+        If Not (MyBase.clockParent Is Nothing) Then
+          RemoveHandler MyBase.clockParent.Resize, AddressOf Center_Resize
+        End If
+        setUp = False
         If Not (oPath Is Nothing) Then
           oPath.Dispose()
           oPath = Nothing
