@@ -18,14 +18,17 @@ Public Class ImageFunctions
     End Function
 
     Public Shared Function ImageToBase64(ByVal fileName As String, ByVal width As Integer, ByVal height As Integer) As String
-        Dim loaded As Drawing.Image = Drawing.Image.FromFile(fileName)
-        ' RawFormat is taken from the loaded file, because the resized bitmap is built in memory
-        ' and would not report the file's format.
-        Return ImageToBase64(loaded, width, height, loaded.RawFormat)
+        Using loaded As Drawing.Image = Drawing.Image.FromFile(fileName)
+            ' RawFormat is taken from the loaded file, because the resized bitmap is built in memory
+            ' and would not report the file's format.
+            Return ImageToBase64(loaded, width, height, loaded.RawFormat)
+        End Using
     End Function
 
     Public Shared Function ImageToBase64(ByVal fileName As String, ByVal width As Integer, ByVal height As Integer, ByVal format As Drawing.Imaging.ImageFormat) As String
-        Return ImageToBase64(Drawing.Image.FromFile(fileName), width, height, format)
+        Using loaded As Drawing.Image = Drawing.Image.FromFile(fileName)
+            Return ImageToBase64(loaded, width, height, format)
+        End Using
     End Function
 
     Public Shared Function ImageToBase64(ByVal source As Drawing.Image, ByVal width As Integer, ByVal height As Integer) As String
@@ -34,16 +37,18 @@ Public Class ImageFunctions
     End Function
 
     Public Shared Function ImageToBase64(ByVal source As Drawing.Image, ByVal width As Integer, ByVal height As Integer, ByVal format As Drawing.Imaging.ImageFormat) As String
-        Return ImageToBase64(ResizeImage(source, width, height), format)
+        Using resized As Drawing.Bitmap = ResizeImage(source, width, height)
+            Return ImageToBase64(resized, format)
+        End Using
     End Function
 
     Public Shared Function Base64ToImage(ByVal base64 As String) As Drawing.Image
         Dim bytes As Byte() = System.Convert.FromBase64String(base64)
 
-        Using stream As New IO.MemoryStream(bytes, False)
-            ' Invalid Base64 makes FromBase64String throw before any stream is made.
-            Return Drawing.Image.FromStream(stream, True, False)
-        End Using
+        ' The stream stays open, because the image reads from it for as long as the image lives.
+        Dim stream As New IO.MemoryStream(bytes, False)
+        ' Invalid Base64 makes FromBase64String throw before any stream is made.
+        Return Drawing.Image.FromStream(stream, True, False)
     End Function
 
     ''' <summary>
@@ -202,6 +207,7 @@ Public Class ImageFunctions
         graphics.RotateTransform(angle)
         graphics.TranslateTransform(-center.X, -center.Y)
         graphics.DrawImage(source, New Drawing.Point(0, 0))
+        graphics.Dispose()
         Return result
     End Function
 #End Region
