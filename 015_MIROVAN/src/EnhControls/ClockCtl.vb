@@ -387,7 +387,9 @@ Partial Public Class ClockCtl : Inherits System.Windows.Forms.UserControl
             ' Handlers of BigMarkersPainted get a Graphics made by CreateGraphics. Whatever they
             ' draw goes straight to the screen outside the paint cycle and is overwritten by the
             ' next full repaint.
-            OnBigMarkersPainted(New PaintEventArgs(Me.CreateGraphics(), Me.ClientRectangle))
+            Using _g As Graphics = Me.CreateGraphics()
+                OnBigMarkersPainted(New PaintEventArgs(_g, Me.ClientRectangle))
+            End Using
 
 
         End Set
@@ -731,7 +733,7 @@ Category("Behavior"), Bindable(True),
     ''' </summary>
     Private Sub OnHourHandPainting(sender As System.Object, e As System.Windows.Forms.PaintEventArgs)
         Dim _hour As Hand = TryCast(sender, Hand)
-        Dim _pen As New Pen(_hour.Color)
+        Using _pen As New Pen(_hour.Color)
         _pen.Width = _hour.PenWidth
         ' IsEmpty is true only for Color.Empty, not for Transparent. In the empty case the
         ' control's ForeColor is copied into the hand, but this paint keeps the pen at the hand's
@@ -765,14 +767,17 @@ Category("Behavior"), Bindable(True),
         ' The shape is filled first and then outlined with a 1-pixel pen of the same color, so the
         ' outline sits on top of the fill.
         e.Graphics.FillClosedCurve(_pen.Brush, _p)
-        e.Graphics.DrawClosedCurve(New Pen(_pen.Color), _p)
+        Using _outline As New Pen(_pen.Color)
+            e.Graphics.DrawClosedCurve(_outline, _p)
+        End Using
+        End Using
 
 
     End Sub
     Private Sub OnMinuteHandPainting(sender As System.Object, e As System.Windows.Forms.PaintEventArgs)
         Dim _minute As Hand = TryCast(sender, Hand)
 
-        Dim _pen As New Pen(_minute.Color)
+        Using _pen As New Pen(_minute.Color)
         _pen.Width = _minute.PenWidth
         If Me.MinuteHand.ForeColor.IsEmpty Then
 
@@ -786,17 +791,20 @@ Category("Behavior"), Bindable(True),
         Dim _minuteAngle As Double
         With _minute
             ' construct minuteHand
-            _minuteAngle = ((360 / 60) * (Math.PI / 180) * (Me.Value.Minute * (Math.PI / 180))) / 60
+            _minuteAngle = Me.Value.Minute * (360 / 60) * (Math.PI / 180)
         End With
         Dim _p As PointF() = Hand.GetHandPoints(_minuteAngle, Me.CenterPoint.Position, MinuteHand.HandStyle, MinuteHand.Length)
 
         e.Graphics.FillClosedCurve(_pen.Brush, _p)
-        e.Graphics.DrawClosedCurve(New Pen(_pen.Color), _p)
+        Using _outline As New Pen(_pen.Color)
+            e.Graphics.DrawClosedCurve(_outline, _p)
+        End Using
+        End Using
     End Sub
     Private Sub OnSecondHandPainting(sender As System.Object, e As System.Windows.Forms.PaintEventArgs)
         Dim _second As Hand = TryCast(sender, Hand)
 
-        Dim _pen As New Pen(_second.Color)
+        Using _pen As New Pen(_second.Color)
         _pen.Width = _second.PenWidth
         If Me.SecondHand.ForeColor.IsEmpty Then
             SecondHand.ForeColor = Me.ForeColor
@@ -808,16 +816,19 @@ Category("Behavior"), Bindable(True),
         Dim _secondAngle As Double
         With SecondHand
             ' construct SecondHand
-            _secondAngle = (60 * (Math.PI / 180)) * (Me.Value.Second * (Math.PI / 180)) / 60
+            _secondAngle = Me.Value.Second * (360 / 60) * (Math.PI / 180)
         End With
 
         ' Draw SecondHand
         Dim _p As PointF() = Hand.GetHandPoints(_secondAngle, Me.CenterPoint.Position, SecondHand.HandStyle, SecondHand.Length)
 
         e.Graphics.FillClosedCurve(_pen.Brush, _p)
-        e.Graphics.DrawClosedCurve(New Pen(_pen.Color), _p)
+        Using _outline As New Pen(_pen.Color)
+            e.Graphics.DrawClosedCurve(_outline, _p)
 
-        e.Graphics.DrawRectangle(New Pen(_pen.Color), _second.Region)
+            e.Graphics.DrawRectangle(_outline, _second.Region)
+        End Using
+        End Using
 
     End Sub
 
@@ -900,7 +911,9 @@ Category("Behavior"), Bindable(True),
 
         ' Handlers of SmallMarkersPainted run here, before the queued repaint, with a Graphics
         ' made by CreateGraphics.
-        OnSmallMarkersPainted(New PaintEventArgs(Me.CreateGraphics(), Me.ClientRectangle))
+        Using _g As Graphics = Me.CreateGraphics()
+            OnSmallMarkersPainted(New PaintEventArgs(_g, Me.ClientRectangle))
+        End Using
 
         Me.Invalidate()
         ' Hands and the center are created lazily on the first resize that passes the size check.
