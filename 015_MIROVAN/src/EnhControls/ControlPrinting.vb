@@ -21,6 +21,7 @@ Partial Public Class ControlPrinting
     Private m_str_Zeichen_String As String
     Private m_PrintDoc As PrintDocument
     Private m_BoolControlForm As Boolean
+    Private m_int_Print_Page As Integer
 
     ' Declare internal CreateCompatibleBitmap function.
     <DllImport("gdi32.dll")> Private Shared Function CreateCompatibleBitmap(inDC As IntPtr, inWidth As Integer, inHeight As Integer) As IntPtr
@@ -32,6 +33,10 @@ Partial Public Class ControlPrinting
 
     ' Declare internal ReleaseDC function.
     <DllImport("User32.dll")> Private Shared Function ReleaseDC(inWnd As IntPtr, inDC As IntPtr) As Integer
+    End Function
+
+    ' Declare internal DeleteObject function.
+    <DllImport("gdi32.dll")> Private Shared Function DeleteObject(inObj As IntPtr) As Boolean
     End Function
 
     ' Declare internal SendMessage function.
@@ -87,12 +92,15 @@ Partial Public Class ControlPrinting
             Dim h As Integer = m_int_controlPrint_Height
             handle = GetDC(IntPtr.Zero)
             ' The GDI Api is used to increase peformance.
+            Dim hBmp As IntPtr = CreateCompatibleBitmap(handle, w, h)
             Controlbitmap = _
                 Me.GetImageFromHbitmap( _
-                           CreateCompatibleBitmap(handle, w, h), w, h)
+                           hBmp, w, h)
+            DeleteObject(hBmp)
             ' The screen DC from GetDC(IntPtr.Zero) is needed only while the bitmap is created and
             ' is released straight after. Each GetDC must be paired with a ReleaseDC.
             ReleaseDC(IntPtr.Zero, handle)
+            p_treeview.DrawToBitmap(CType(Controlbitmap, Bitmap), New Rectangle(0, 0, w, h))
             ' The PrintPage handler draws m_Control_Image, so it must be set before the document
             ' previews or prints.
             m_Control_Image = Controlbitmap
@@ -129,10 +137,13 @@ Partial Public Class ControlPrinting
         Dim h As Integer = m_int_controlPrint_Height
         handle = GetDC(IntPtr.Zero)
 
+        Dim hBmp As IntPtr = CreateCompatibleBitmap(handle, w, h)
         Controlbitmap = _
            Me.GetImageFromHbitmap( _
-                        CreateCompatibleBitmap(handle, w, h), w, h)
+                        hBmp, w, h)
+        DeleteObject(hBmp)
         ReleaseDC(IntPtr.Zero, handle)
+        p_treeview.DrawToBitmap(CType(Controlbitmap, Bitmap), New Rectangle(0, 0, w, h))
         m_Control_Image = Controlbitmap
         Dim MyControlPrinting As ControlPrinting = New ControlPrinting
 
@@ -215,7 +226,13 @@ Partial Public Class ControlPrinting
         Dim MyRectF As RectangleF = New RectangleF(54, 100, CSng(p_Width - 54), CSng(Document.PrinterSettings.DefaultPageSettings.PaperSize.Height))
 
         ' Display The Image On The Paper.
-        e.Graphics.DrawImage(m_Control_Image, MyRectF, New Rectangle(0, 100, m_Control_Image.Width, Document.PrinterSettings.DefaultPageSettings.PaperSize.Height), GraphicsUnit.Point)
+        Dim p_Slice As Integer = m_Control_Image.Height \ m_int_Control_Page
+        Dim p_Top As Integer = m_int_Print_Page * p_Slice
+        If m_int_Print_Page = m_int_Control_Page - 1 Then p_Slice = m_Control_Image.Height - p_Top
+        e.Graphics.DrawImage(m_Control_Image, MyRectF, New Rectangle(0, p_Top, m_Control_Image.Width, p_Slice), GraphicsUnit.Pixel)
+        m_int_Print_Page += 1
+        e.HasMorePages = m_int_Print_Page < m_int_Control_Page
+        If Not e.HasMorePages Then m_int_Print_Page = 0
 
     End Sub
 
