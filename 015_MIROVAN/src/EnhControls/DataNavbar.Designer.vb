@@ -143,7 +143,7 @@ Partial Class DataNavBar
         'lblUp
         '
         Me.lblUp.Image = CType(resources.GetObject("lblUp.Image"), System.Drawing.Image)
-        Me.lblUp.Location = New System.Drawing.Point(713, 1)
+        Me.lblUp.Location = New System.Drawing.Point(689, 1)
         Me.lblUp.Name = "lblUp"
         Me.lblUp.Size = New System.Drawing.Size(24, 24)
         Me.lblUp.TabIndex = 0
