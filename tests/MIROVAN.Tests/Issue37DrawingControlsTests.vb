@@ -192,6 +192,19 @@ Public Class Issue37DrawingControlsTests
     End Sub
 
     <Fact>
+    Public Sub DataNavBar_ListsItsPageSizeAndKeepsUpAndDownApart()
+        Using host As New Form(), bar As New MIROVAN.EnhControls.DataNavBar()
+            host.Controls.Add(bar)
+            host.Show()
+            Application.DoEvents()
+            ' Once loaded, the page-size box offers the default size.
+            Assert.Equal(New Object() {500}, bar.cboPageSize.Items.Cast(Of Object)().ToArray())
+            ' A click on the down button reaches it, not the up button beside it.
+            Assert.Same(bar.lblDown, bar.GetChildAtPoint(New Point(bar.lblDown.Left + 5, bar.lblDown.Top + 5)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EnhListView_SortsCountsAndKeepsItsColumns()
         Using list As New MIROVAN.EnhControls.EnhListView()
             list.View = View.Details

@@ -182,7 +182,8 @@ Public Class DataNavBar
     End Sub
 
     Private Sub DataNavBar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Raises PageSizeChanged once at load, with e set to Nothing, so handlers must not rely on
+        LoadPageSizes()
+        ' Raises PageSizeChanged once more at load, with e set to Nothing, so handlers must not rely on
         ' the EventArgs.
         cboPageSize_SelectedIndexChanged(Nothing, Nothing)
     End Sub
