@@ -6,7 +6,13 @@ Partial Class EnhTextBox
 	'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
 	Protected Overrides Sub Dispose(ByVal e As Boolean)
-		MyBase.Dispose(e)
+		Try
+			If e AndAlso components IsNot Nothing Then
+				components.Dispose()
+			End If
+		Finally
+			MyBase.Dispose(e)
+		End Try
 	End Sub
 
 	'Required by the Windows Form Designer
