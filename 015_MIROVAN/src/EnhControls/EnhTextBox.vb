@@ -312,9 +312,10 @@ Public Class EnhTextBox
             Button = m_bButton
         End Get
         Set(ByVal newButtonState As Boolean)
-            ' Only the flag is stored. cmdButton, docked right and 24 pixels wide, is hidden at
-            ' start and skipped by Tab.
+            ' The flag is stored and cmdButton, docked right and 24 pixels wide, is shown or hidden
+            ' to match. It is hidden at start and skipped by Tab.
             m_bButton = newButtonState
+            cmdButton.Visible = newButtonState
         End Set
     End Property
     '------------------------------------------------------------------------------------------
