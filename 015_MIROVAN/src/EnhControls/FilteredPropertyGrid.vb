@@ -98,8 +98,8 @@ Namespace EnhControls
 
 
         ''' <summary>
-        ''' Steps run in a fixed order and later ones win: every property is loaded first, so the
-        ''' append passes only restore entries that an earlier remove pass took out. The
+        ''' Steps run in a fixed order and later ones win: every property is loaded first unless
+        ''' BrowsableProperties is set, in which case only the named properties are added. The
         ''' hidden-attribute pass runs last and overrides all others.
         ''' </summary>
         Private Sub RefreshProperties()
@@ -108,7 +108,9 @@ Namespace EnhControls
             End If
 
             m_properties = New List(Of PropertyDescriptor)()
-            LoadAllProperties()
+            If Me.BrowsableProperties Is Nothing Then
+                LoadAllProperties()
+            End If
 
             If Me.BrowsableProperties IsNot Nothing Then
                 For Each p As String In Me.BrowsableProperties
@@ -328,7 +330,7 @@ Namespace EnhControls
 
         Public ReadOnly Property IsFlag() As Boolean
             Get
-                If Value >= 0 AndAlso CInt(Math.Log(Value, 2)) >= 0 Then Return True
+                If Value > 0 AndAlso (Value And (Value - 1)) = 0 Then Return True
                 Return False
             End Get
         End Property
