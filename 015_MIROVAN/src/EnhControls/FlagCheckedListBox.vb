@@ -143,6 +143,7 @@ Namespace EnhControls
                     ' Checks every item that holds all of the clicked item's bits. For example,
                     ' checking 1 also checks 3, 5 and 7. A zero-valued item checks nothing.
                     For i = 0 To Me.Items.Count - 1 Step 1
+                        If Me.Items(i) Is comb Then Continue For
                         If comb.IsMemberFlag(CType(Me.Items(i), FlagCheckedListBoxItem)) Then
                             SetItemChecked(i, True)
                         End If
@@ -151,6 +152,7 @@ Namespace EnhControls
                     ' Clears the zero-valued items and every item whose bits all fall within the
                     ' unchecked one. For example, unchecking 3 clears 1, 2 and 3.
                     For i = 0 To Me.Items.Count - 1 Step 1
+                        If Me.Items(i) Is comb Then Continue For
                         If CType(Me.Items(i), FlagCheckedListBoxItem).Value = 0 Then
                             SetItemChecked(i, False)
                         Else
