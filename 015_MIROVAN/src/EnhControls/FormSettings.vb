@@ -67,8 +67,9 @@ Public MustInherit Class FormSettings
 
     Public Sub Save()
         ' The values are read from the form at save time, not taken from an earlier Load.
-        Me.Location = ownerForm.Location
-        Me.Size = ownerForm.Size
+        Dim bounds As System.Drawing.Rectangle = If(ownerForm.WindowState = Windows.Forms.FormWindowState.Normal, ownerForm.Bounds, ownerForm.RestoreBounds)
+        Me.Location = bounds.Location
+        Me.Size = bounds.Size
         Me.State = ownerForm.WindowState
 
         SaveSetting(AppId(), FormName, "State", CInt(Me.State).ToString())
