@@ -3,6 +3,7 @@ Imports System
 Imports System.Xml
 Imports System.ComponentModel
 Imports System.Xml.Serialization
+Imports System.Globalization
 
 Namespace EnhControls
 ''' <summary>
@@ -146,26 +147,26 @@ Namespace EnhControls
             End If
             ' For example, Arial at 8.25pt bold italic gives "Arial,8.25,Bold, Italic". The style
             ' text itself contains a comma.
-            Return r_Font.Name & "," & r_Font.Size & "," & r_Font.Style
+            Return r_Font.Name & "," & r_Font.Size.ToString(CultureInfo.InvariantCulture) & "," & r_Font.Style
         End Get
         Set(ByVal value As String)
 
             ' Limiting the split to 3 parts keeps "Bold, Italic" whole in fs(2). The value needs
             ' at least three parts, or indexing fs throws.
             Dim fs() As String = value.Split(New Char() {","c}, 3)
-            r_Font = New Font(fs(0), Single.Parse(fs(1)))
+            r_Font = New Font(fs(0), Single.Parse(fs(1), CultureInfo.InvariantCulture))
 
             ' Only Bold and Italic are read back. Any other style text, such as "Underline" or
             ' "Bold, Italic, Underline", loads as regular.
             Select Case fs(2)
                 Case "Bold, Italic"
-                    r_Font = New Font(fs(0), Single.Parse(fs(1)), FontStyle.Bold Or FontStyle.Italic)
+                    r_Font = New Font(fs(0), Single.Parse(fs(1), CultureInfo.InvariantCulture), FontStyle.Bold Or FontStyle.Italic)
                 Case "Bold"
-                    r_Font = New Font(fs(0), Single.Parse(fs(1)), FontStyle.Bold)
+                    r_Font = New Font(fs(0), Single.Parse(fs(1), CultureInfo.InvariantCulture), FontStyle.Bold)
                 Case "Italic"
-                    r_Font = New Font(fs(0), Single.Parse(fs(1)), FontStyle.Italic)
+                    r_Font = New Font(fs(0), Single.Parse(fs(1), CultureInfo.InvariantCulture), FontStyle.Italic)
                 Case Else
-                    r_Font = New Font(fs(0), Single.Parse(fs(1)))
+                    r_Font = New Font(fs(0), Single.Parse(fs(1), CultureInfo.InvariantCulture))
             End Select
 
 
