@@ -51,6 +51,8 @@ Imports System.ComponentModel.Design
             End Set
         End Property
         Public Sub New(ByVal e As PaintObject)
+            Me.m_PaintObject = e
+            Me.m_PenWidth = 1
         End Sub
         Public Sub New(ByVal e As PaintObject, ByVal p As Single)
             Me.m_PaintObject = e
@@ -95,11 +97,13 @@ Imports System.ComponentModel.Design
             End Get
         End Property
         Public Overrides Function Equals(ByVal e As Object) As Boolean
-            Return True
+            Dim other As PaintAttributes = TryCast(e, PaintAttributes)
+            If other Is Nothing Then Return False
+            Return Object.Equals(Me.m_PaintObject, other.m_PaintObject) AndAlso Me.m_PenWidth = other.m_PenWidth AndAlso Me.m_Color = other.m_Color
         End Function
 
         Public Overrides Function GetHashCode() As Integer
-            Return MyBase.GetHashCode
+            Return Me.m_PaintObject.GetHashCode() Xor Me.m_PenWidth.GetHashCode() Xor Me.m_Color.GetHashCode()
         End Function
         ''' <summary>
         ''' Derived classes can override this to act before or instead of raising the event.
@@ -157,6 +161,8 @@ Imports System.ComponentModel.Design
 
         Private m_Text As String
         Private m_Font As Font
+        <NonSerialized()> _
+        Private m_OwnsFont As Boolean
         Private m_Offset As Point
         Private m_Upright As Boolean
         ''' <summary>
@@ -190,6 +196,7 @@ Imports System.ComponentModel.Design
             End Get
             Set(ByVal value As Font)
                 Me.m_Font = value
+                Me.m_OwnsFont = False
             End Set
         End Property
         <DefaultValue(GetType(Point), "0,0")> _
@@ -265,6 +272,7 @@ Imports System.ComponentModel.Design
             Me.m_Text = String.Empty
             ' Each symbol created this way gets its own Font instance.
             Me.m_Font = New Font("Engravers MT", 9.75F, FontStyle.Bold)
+            Me.m_OwnsFont = True
             Me.m_Offset = New Point
             Me.m_Upright = True
             Me.m_Rendering = Drawing.Text.TextRenderingHint.SystemDefault
@@ -313,7 +321,11 @@ Imports System.ComponentModel.Design
         ' Free up resources when disposed.
         Protected Overrides Sub Dispose(ByVal e As Boolean)
             If e Then
+                If Me.m_OwnsFont AndAlso Me.m_Font IsNot Nothing Then
+                    Me.m_Font.Dispose()
+                End If
             End If
+            MyBase.Dispose(e)
         End Sub
     End Class
     ''' <summary>
