@@ -190,10 +190,10 @@ Public Class PrintPreviewControl
         StartPage -= PreviewCount
     End Sub
     Public Sub NextPages()
-        StartPage = PreviewCount
+        StartPage += PreviewCount
     End Sub
     Public Sub PreviousPages()
-        StartPage = PreviewCount
+        StartPage = Math.Max(0, StartPage - PreviewCount)
     End Sub
     Public Sub Portrait()
 
