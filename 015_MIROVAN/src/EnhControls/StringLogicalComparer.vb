@@ -131,7 +131,7 @@ Public NotInheritable Class StringLogicalComparer
     ''' <param name="value2">Second String to evaluate</param>
     ''' <param name="index2">Starting position in the second String</param>
     ''' <param name="length2">Length of the number in the second String</param>
-    ''' <returns>The difference between the two Int32 values</returns>
+    ''' <returns>A negative, zero or positive value comparing the two numbers</returns>
     Private Shared Function CompareNumbers(value1 As Object, index1 As Integer, ByRef length1 As Int32,
                                            value2 As Object, index2 As Integer, ByRef length2 As Int32) As Integer
         Dim result1 As String = ""
@@ -154,9 +154,24 @@ Public NotInheritable Class StringLogicalComparer
             length2 += 1
         End While
 
-        ' Compare the String values converted to
-        '  Int32
-        Return Convert.ToInt32(result1) - Convert.ToInt32(result2)
+        ' Compare the digit runs place by place,
+        '  ignoring leading zeroes
+        Dim start1 As Integer = 0
+        Dim start2 As Integer = 0
+        While start1 < result1.Length AndAlso Char.GetNumericValue(result1(start1)) = 0
+            start1 += 1
+        End While
+        While start2 < result2.Length AndAlso Char.GetNumericValue(result2(start2)) = 0
+            start2 += 1
+        End While
+        If result1.Length - start1 <> result2.Length - start2 Then
+            Return (result1.Length - start1) - (result2.Length - start2)
+        End If
+        For i As Integer = 0 To result1.Length - start1 - 1
+            Dim d As Double = Char.GetNumericValue(result1(start1 + i)) - Char.GetNumericValue(result2(start2 + i))
+            If d <> 0 Then Return Math.Sign(d)
+        Next
+        Return 0
     End Function
 
     Private Shared Sub GetNumberPosition(value As Object, index As Integer,
