@@ -53,6 +53,14 @@ Public Class TVDragWrapper
             End If
 
             ' release unmanaged resources
+            If m_DropTargetHelper IsNot Nothing Then
+                Marshal.ReleaseComObject(m_DropTargetHelper)
+                m_DropTargetHelper = Nothing
+            End If
+            If Not m_DropTargetIntPtr.Equals(IntPtr.Zero) Then
+                Marshal.Release(m_DropTargetIntPtr)
+                m_DropTargetIntPtr = IntPtr.Zero
+            End If
 
             disposedValue = True
         End If
