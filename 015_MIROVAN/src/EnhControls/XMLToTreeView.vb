@@ -40,8 +40,9 @@ Public Class XMLToTreeView
 
     Public Sub [LoadXML](ByVal [xDoc] As System.Xml.XmlDocument, ByVal [trvView] As Windows.Forms.TreeView, Optional ByVal [xreplace] As Boolean = True)
 
-        ' Nodes are appended to the existing collection. Starting at DocumentElement skips the
-        ' declaration and any comments before the root.
+        ' Existing nodes are cleared when xreplace is set, otherwise new nodes are appended. Starting
+        ' at DocumentElement skips the declaration and any comments before the root.
+        If xreplace Then trvView.Nodes.Clear()
         LoadXML(xDoc.DocumentElement, trvView.Nodes)
 
     End Sub
