@@ -108,10 +108,9 @@ Public Class DataCSV
     <System.Xml.Serialization.XmlIgnore(), Browsable(False)> _
     Public ReadOnly Property Data() As String()
         Get
-            ' CChar keeps only the first character of vbCrLf, so this splits on carriage return
-            ' alone and every element after the first begins with the line feed. Before the first
-            ' load _delimitCSV is Nothing and this throws.
-            Return Me._delimitCSV.Split(CChar(vbCrLf))
+            ' This splits on the full CRLF pair. Before the first load _delimitCSV is Nothing and
+            ' this throws.
+            Return Me._delimitCSV.Split(New String() {vbCrLf}, StringSplitOptions.None)
         End Get
     End Property
 
@@ -385,7 +384,7 @@ Public Class DataCSV
                 Return Me._ds.GetXml
             Else
                 ' This works on a copy, so the untruncated output never changes _ds.
-                Dim ds As DataSet = Me._ds.Copy
+                Dim ds As DataSet = Me._ds.Clone
                 ds.ReadXml(New IO.StringReader(Me._ds.GetXml))
 
                 ds.ReadXmlSchema(New IO.StringReader(Me._ds.GetXmlSchema))
@@ -449,13 +448,13 @@ Public Class DataCSV
         strCSV = Me.regexRemoveEmptyLines.Replace(strCSV, String.Empty)
 
         ''   setup regex code to fix the double quote issue
-        Me.regexParseString = New Regex("(?:^|" & Me._chrNewColumn & ")" & _
+        Me.regexParseString = New Regex("(?:^|" & Regex.Escape(CStr(Me._chrNewColumn)) & ")" & _
         "(\" & Me._chrNullCharacter & "[^\" & Me._chrNullCharacter & "]*(?:\" & _
          Me._chrNullCharacter & Me._chrNullCharacter & "[^\" & Me._chrNullCharacter & "]*)*\" & Me._chrNullCharacter & _
-        "|[^" & Me._chrNewColumn & "]*)", RegexOptions.IgnoreCase Or RegexOptions.Compiled Or RegexOptions.RightToLeft)
+        "|[^" & Me._chrNewColumn & "]*)", RegexOptions.IgnoreCase Or RegexOptions.Compiled)
 
-        ' The field pattern above inserts the separator unescaped, so the separator must not be a
-        ' regex metacharacter. This pattern strips one outer qualifier pair.
+        ' The field pattern above escapes the separator outside its character class. This pattern
+        ' strips one outer qualifier pair.
         Me.regexRemoveStartEndQuotes = New Regex("^" & Me._chrNullCharacter & "(.*)" & Me._chrNullCharacter & "$", _
                                                  RegexOptions.IgnoreCase)
         ' Example header cell "a""b": the pattern above strips the outer pair to give a""b, this
@@ -473,6 +472,7 @@ Public Class DataCSV
 
             ''  since there is no regex splitting function lets split here
             ''  if there is a header row
+            Dim arLines As String() = Me._arColumnHeaders
             Me._arColumnHeaders = regexParseString.Split(Me._arColumnHeaders(0))
 
             ' From here _delimitCSV is rebuilt: header names first, then one line per accepted
@@ -508,16 +508,15 @@ Public Class DataCSV
 
 
             End If
+            Me._arColumnHeaders = arLines
 
         Else
 
             ''  lets count the number of columns in the first row
             ''  we have to assume that there is no header when
             ''  there is no column header
-            Dim inColumnCount As Integer = Me.regexParseString.Matches(strCSV).Count / Me._arColumnHeaders.Length
-            ' The column count is the regex matches over the whole text divided by the line count.
-            ' The / yields a Double, which is rounded to the nearest even Integer on assignment: 7
-            ' matches over 2 lines gives 3.5, stored as 4, while 2.5 is stored as 2.
+            Dim inColumnCount As Integer = Me.regexParseString.Matches(Me._arColumnHeaders(0)).Count
+            ' The column count is the number of regex matches in the first line.
             For intColumn As Integer = 1 To inColumnCount
                 ' Generated names are "Column 1", "Column 2" and so on, with a space, starting at
                 ' 1.
@@ -536,14 +535,14 @@ Public Class DataCSV
         End If
 
         ''  lets load the rows of the table
-        For intRow As Integer = 1 To Me._arColumnHeaders.Length - 1
+        For intRow As Integer = If(Me._containsheader, 1, 0) To Me._arColumnHeaders.Length - 1
 
             Dim dr As DataRow = Me._ds.Tables(0).NewRow
             ' ParseRow fills dr from line intRow; the row is added only when it returns True.
             Dim bUseRow As Boolean = Me.ParseRow(intRow, dr)
             If bUseRow Then
                 Me._ds.Tables(0).Rows.Add(dr)
-                Me._delimitCSV &= Me.CSVRowCorrection(CStr(dr.Item("Item"))) & Me._chrNewColumn & vbCrLf
+                Me._delimitCSV &= Me.CSVRowCorrection(String.Join(CStr(Me._chrNewColumn), dr.ItemArray)) & Me._chrNewColumn & vbCrLf
             End If
 
         Next
@@ -575,7 +574,7 @@ Public Class DataCSV
         Dim colRow As MatchCollection = Me.regexParseString.Matches(Me._arColumnHeaders(intRow))
         If colRow.Count Then
 
-            For intColumn As Integer = 0 To (colRow.Count / Me._arColumnHeaders.Length) - 2
+            For intColumn As Integer = 0 To colRow.Count - 1
 
                 Dim strContent As String = colRow(intColumn).Groups(1).Value
 
