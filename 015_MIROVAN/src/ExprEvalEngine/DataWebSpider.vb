@@ -154,14 +154,19 @@ Public Class DataWebSpider
         test.Method = "HEAD"
         Dim testresponse As HttpWebResponse
         Try
-            Dim testStream As WebResponse = test.GetResponse()
-            Dim reader As StreamReader = New StreamReader(testStream.GetResponseStream())
-            Console.WriteLine(reader.ReadToEnd())
+            Using testStream As WebResponse = test.GetResponse()
+                Using reader As StreamReader = New StreamReader(testStream.GetResponseStream())
+                    Console.WriteLine(reader.ReadToEnd())
+                End Using
 
-            ' Get response from the url
-            testresponse = TryCast(test.GetResponse(), HttpWebResponse)
-            testStream.Close()
+                ' Get response from the url
+                testresponse = TryCast(test.GetResponse(), HttpWebResponse)
+                testStream.Close()
+            End Using
         Catch ex As WebException
+            If ex.Response IsNot Nothing Then
+                ex.Response.Close()
+            End If
 
             ' Only WebException, which covers DNS failures, timeouts and error status codes, maps
             ' to False; other exceptions reach the caller.
