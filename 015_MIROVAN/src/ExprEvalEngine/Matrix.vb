@@ -57,6 +57,9 @@ Namespace ExprEvalEngine
         ''' </summary>
         Public Sub New(ByVal m As Double(,), Optional augmented As Boolean = False)
 
+            Me._Row = m.GetLength(0)
+            Me._Col = m.GetLength(1)
+
             If (Not augmented) Then
 
                 ' Array.Clone copies element values for a Double(,), so the copy shares no storage
@@ -106,12 +109,25 @@ Namespace ExprEvalEngine
         Public ReadOnly Property FreeVariables() As Integer
 
             Get
-                ' This is Cols minus Rows. For example, 3 rows and 5 columns give 2. It goes
-                ' negative when Rows exceeds Cols, such as -1 for 4 rows and 3 columns.
-                Return Me.Cols - Me.Rows
+                ' This is Cols minus the rank, the number of nonzero rows in the reduced matrix.
+                ' For example, 3 rows of rank 3 and 5 columns give 2.
+                Return Me.Cols - Me.CountNonZeroRows()
             End Get
 
         End Property
+
+        Private Function CountNonZeroRows() As Integer
+            Dim count As Integer = 0
+            For i As Integer = 0 To Me.matrix_row_space.GetLength(0) - 1
+                For j As Integer = 0 To Me.matrix_row_space.GetLength(1) - 1
+                    If Me.matrix_row_space(i, j) <> 0 Then
+                        count += 1
+                        Exit For
+                    End If
+                Next
+            Next
+            Return count
+        End Function
 
         Private Function PerformRowReduction() As Integer
             Return 0
