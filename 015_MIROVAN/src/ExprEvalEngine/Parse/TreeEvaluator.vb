@@ -26,6 +26,7 @@ Namespace ExprEvalEngine.Parse
         Public Sub New(context As Context)
             ' The root has no token or text of its own; both are passed to Node as Nothing.
             MyBase.New(Nothing, Nothing)
+            Me.Context = context
         End Sub
 
         ''' <summary>
