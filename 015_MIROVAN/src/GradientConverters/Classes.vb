@@ -49,7 +49,7 @@ Namespace EnhControls
         Private fontString_ As String
         Private font_ As Font
         Private color_ As Color
-        Private contentAlignment_ As ContentAlignment
+        Private contentAlignment_ As ContentAlignment = DEFAULT__TEXT_ALIGNMENT
         Private contrast_ As Integer
         Private quality_ As TextRenderingHint
 
