@@ -68,10 +68,12 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Leaving the menu strip closes the submenu that hovering opened.
+    ''' Leaving the menu strip closes the submenu that hovering opened, unless the pointer moved into that submenu.
     ''' </summary>
     Private Sub PopUpContextMenuStrip_MouseLeave(sender As Object, e As EventArgs) Handles PopUpContextMenuStrip.MouseLeave
-        Me.OpenToolsPopupMenuItem.HideDropDown()
+        If Not Me.OpenToolsPopupMenuItem.DropDown.Bounds.Contains(Control.MousePosition) Then
+            Me.OpenToolsPopupMenuItem.HideDropDown()
+        End If
     End Sub
 
     Private Sub ReportDesignerPopupMenuItem_Click(sender As Object, e As EventArgs) Handles ReportDesignerPopupMenuItem.Click
