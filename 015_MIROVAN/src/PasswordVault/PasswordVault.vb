@@ -388,9 +388,9 @@ Namespace PasswordVault
         ' Checks if this DataPasswordFolder object contains any child items.
         '--------------------------------------------------------------------------
         Public Function HasChildren() As Boolean
-            ' This is True as soon as a collection object is assigned, even when it holds no
-            ' items.
-            Return (_items IsNot Nothing)
+            ' This is True only when a collection object is assigned and it holds at least one
+            ' item.
+            Return (_items IsNot Nothing AndAlso _items.Count > 0)
         End Function
 
     End Class
