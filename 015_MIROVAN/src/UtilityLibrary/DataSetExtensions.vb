@@ -71,9 +71,8 @@ Namespace UtilityLibrary
                 blank_Columns_Header = " "
             End If
             For Each y As String In uniqueY
-                ' Cells are filled with strings, so each string must convert to the y column's
-                ' DataType when assigned.
-                pivotResult.Columns.Add(New DataColumn(blank_Columns_Header & y, sourceTable.Columns([yColumn]).DataType))
+                ' Cells are filled with strings, so value columns are typed as String.
+                pivotResult.Columns.Add(New DataColumn(blank_Columns_Header & y, GetType(String)))
             Next
 
             ' Set up column rows
@@ -82,7 +81,13 @@ Namespace UtilityLibrary
                 newRow(columns(0)) = x
                 For Each y As String In uniqueY
                     'Select All Data Rows based on the x and y values
-                    Dim result As Object = GetValue(sourceTable, xColumn, yColumn, [Function])
+                    Dim cellTable As DataTable = sourceTable.Clone()
+                    For Each srcRow As DataRow In sourceTable.Rows
+                        If CType(srcRow(xColumn), String) = x AndAlso CType(srcRow(yColumn), String) = y Then cellTable.ImportRow(srcRow)
+                    Next
+                    ' The value column is the first column field, passed in the x column slot;
+                    ' without one in the table, the x column's own values are used.
+                    Dim result As Object = GetValue(cellTable, If(sourceTable.Columns.Contains(columns(0)), columns(0), xColumn), yColumn, [Function])
                     'Convert the result to number (decimal) for easy decimals
                     Dim preResult As String = ""
                     Try
@@ -228,10 +233,10 @@ Namespace UtilityLibrary
                     Result = Result & items.ToString
                 End If
             Next
-            If IsNumeric(Result) Then
-                ' The divisor is the row count of the whole table, not the number of matched
-                ' items. Items 4 and 6 in a five-row table give 2.
-                Return CDec(Result) / CDec(dt.Rows.Count)
+            If IsNumeric(Result) AndAlso results.Length > 0 Then
+                ' The divisor is the number of matched items, so items 4 and 6 give 5. No items
+                ' give 0.
+                Return CDec(Result) / CDec(results.Length)
             Else
                 Return Result
             End If
@@ -310,11 +315,11 @@ Namespace UtilityLibrary
                             End If
                         End If
                     Else
-                        'If the objValue is not a Integer or Float assume it is a String
-                        Dim strString As String = DirectCast(objData, String)
-                        ' String.CompareTo is culture-sensitive. Both the item and the running
-                        ' result must be String here, or DirectCast throws InvalidCastException.
-                        If DirectCast(Result, String).CompareTo(strString) < 0 Then
+                        'If the objValue is not a Integer or Float compare it as text or a date
+                        Dim strString As Object = objData
+                        ' String.CompareTo is culture-sensitive and dates compare in time order.
+                        ' The item must be of the running result's type, or CompareTo throws.
+                        If DirectCast(Result, System.IComparable).CompareTo(strString) < 0 Then
                             Result = strString
                         End If
                     End If
@@ -345,9 +350,9 @@ Namespace UtilityLibrary
                             End If
                         End If
                     Else
-                        'If the objValue is not a Integer or Float assume it is a String
-                        Dim strString As String = DirectCast(objData, String)
-                        If DirectCast(Result, String).CompareTo(strString) > 0 Then
+                        'If the objValue is not a Integer or Float compare it as text or a date
+                        Dim strString As Object = objData
+                        If DirectCast(Result, System.IComparable).CompareTo(strString) > 0 Then
                             Result = strString
                         End If
                     End If
@@ -420,8 +425,10 @@ Namespace UtilityLibrary
         'Function that returns the Range of rows
         Private Function GetRangeRows(ByVal dt As DataTable, ByVal xColumn As String, ByVal yColumn As String) As Object
             ' Items 2, 9, 5 give 7. An empty match gives 0 - 0, while text results throw in CDec.
+            ' Dates give the TimeSpan between them.
             Dim result_min As Object = GetMinRows(dt, xColumn, yColumn)
             Dim result_max As Object = GetMaxRows(dt, xColumn, yColumn)
+            If TypeOf result_max Is Date Then Return CDate(result_max) - CDate(result_min)
             Return CDec(result_max) - CDec(result_min)
         End Function
 
@@ -429,10 +436,11 @@ Namespace UtilityLibrary
         Private Function GetStdDevRows(ByVal dt As DataTable, ByVal xColumn As String, ByVal yColumn As String) As Object
             Dim results() As Object = GetArraysLcl(dt, xColumn, yColumn)
 
-            ' n is the table's row count. The result is sqrt((sum of squares - n * avg * avg) / (n
-            ' - 1)). For 2, 4, 6 with n = 3: avg 4, (56 - 48) / 2 = 4, result 2. A one-row table
-            ' divides by zero, and non-numeric items throw when converted to Decimal.
-            Dim n As Integer = dt.Rows.Count
+            ' n is the number of matched items. The result is sqrt((sum of squares - n * avg * avg) / (n
+            ' - 1)). For 2, 4, 6 with n = 3: avg 4, (56 - 48) / 2 = 4, result 2. Fewer than two
+            ' items give 0, and non-numeric items throw when converted to Decimal.
+            Dim n As Integer = results.Length
+            If n < 2 Then Return 0
             Dim sum As Decimal = Decimal.Zero
             Dim sumSq As Decimal = Decimal.Zero
             Dim avg As Decimal = Decimal.Zero
@@ -449,7 +457,8 @@ Namespace UtilityLibrary
         Private Function GetVarianceRows(ByVal dt As DataTable, ByVal xColumn As String, ByVal yColumn As String) As Object
             Dim results() As Object = GetArraysLcl(dt, xColumn, yColumn)
             ' This matches GetStdDevRows without the square root, so 2, 4, 6 with n = 3 give 4.
-            Dim n As Integer = dt.Rows.Count
+            Dim n As Integer = results.Length
+            If n < 2 Then Return 0
             Dim sum As Decimal = Decimal.Zero
             Dim sumSq As Decimal = Decimal.Zero
             Dim avg As Decimal = Decimal.Zero
@@ -465,14 +474,15 @@ Namespace UtilityLibrary
         'Function that returns the Geometric Mean of rows
         Private Function GetGMeanRows(ByVal dt As DataTable, ByVal xColumn As String, ByVal yColumn As String) As Object
             Dim results() As Object = GetArraysLcl(dt, xColumn, yColumn)
-            ' All items are multiplied and the n-th root is taken, n being the table's row count.
+            ' All items are multiplied and the n-th root is taken, n being the number of matched items.
             ' Items 2 and 8 with n = 2 give 4.
             Dim Result As Object = 1
             For Each objData As Object In results
                 objData = (objData Mod Double.MaxValue) Mod Double.MaxValue
                 Result *= objData
             Next
-            Return Math.Pow(Result, 1 / dt.Rows.Count)
+            If results.Length = 0 Then Return 0
+            Return Math.Pow(Result, 1 / results.Length)
         End Function
 
         'Function that returns the Mode of rows
@@ -492,16 +502,17 @@ Namespace UtilityLibrary
             For Each objData As Decimal In results
                 Result += objData * objData
             Next
-            Return Math.Sqrt(CDec(Result) / CDec(dt.Rows.Count))
+            If results.Length = 0 Then Return 0
+            Return Math.Sqrt(CDec(Result) / CDec(results.Length))
         End Function
         'Function that returns the Entropy of data
         Private Function GetEntropyRows(ByVal dt As DataTable, ByVal xColumn As String, ByVal yColumn As String) As Object
             Dim results() As Object = GetArraysLcl(dt, xColumn, yColumn)
             Dim Result As Object = 0
             For Each objData As Decimal In results
-                ' Each value is divided by its base-2 logarithm, so 8 contributes 8 / 3. Decimal
-                ' times Double makes the sum a Double.
-                Result += objData * (1 / Log2(objData))
+                ' Each value v adds -v times its base-2 logarithm, so 0.5 contributes 0.5 and a
+                ' zero adds nothing. Decimal times Double makes the sum a Double.
+                If objData <> 0 Then Result -= objData * Log2(objData)
             Next
             Return Result
         End Function
@@ -515,9 +526,9 @@ Namespace UtilityLibrary
         End Function
 
         Private Function GetArraysLcl(ByVal dt As DataTable, ByVal xColumn As String, ByVal yColumn As String) As Object()
-            ' The filter compares the y column with the literal text passed as xColumn. The y
-            ' column name is inserted without brackets, so it must parse as a plain identifier.
-            Dim results() As DataRow = dt.Select(yColumn & "=" & GetUnicodeFormattedColumnName(xColumn))
+            ' dt holds only the rows of one x and y pair, and values are read from the column
+            ' named by xColumn.
+            Dim results() As DataRow = dt.Select()
             Dim resultArr(results.Length - 1) As Object
             For Each itm As DataRow In results
                 ' Each value keeps its position in the order Select returned. An empty match gives
