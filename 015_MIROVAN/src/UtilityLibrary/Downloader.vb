@@ -180,6 +180,9 @@ Public Class Downloader
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Protected Overrides Sub Dispose(e As Boolean)
+        If e Then
+            Me.CloseDownload()
+        End If
     End Sub
 
     ''' <summary>
@@ -187,6 +190,9 @@ Public Class Downloader
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub CloseDownload()
+        If Me._downloadWebReqObj IsNot Nothing Then
+            Me._downloadWebReqObj.Dispose()
+        End If
     End Sub
 
 #End Region
@@ -414,7 +420,10 @@ Public Class Downloader
         With New Downloader
             ' Runs on a fresh Downloader, so AsyncTimeOut and Download set on this instance have
             ' no effect here.
-            Dim xmlString As String = .GetXML(newLink, shouldSave)
+            Dim xmlString As String = .GetXML(newLink)
+            If shouldSave AndAlso Not String.IsNullOrEmpty(writeToPath) Then
+                System.IO.File.WriteAllText(writeToPath, xmlString)
+            End If
             Return xmlString
         End With
     End Function
