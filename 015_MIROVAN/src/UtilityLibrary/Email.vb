@@ -17,21 +17,23 @@ Public Class Email
                                Optional ByVal subject As String = "", Optional ByVal body As String = "")
 
         ' Make the Mail Message
-        Dim mailMe As New MailMessage
-        mailMe.Body = body
-        mailMe.Subject = subject
-        ' MailAddress throws for an empty or malformed address, so a call using the default ""
-        ' fails here before anything is sent.
-        mailMe.From = New MailAddress(fromAddress)
-        ' Several recipients can be given separated by commas; an empty string throws.
-        mailMe.To.Add(toAddress)
+        Using mailMe As New MailMessage
+            mailMe.Body = body
+            mailMe.Subject = subject
+            ' MailAddress throws for an empty or malformed address, so a call using the default ""
+            ' fails here before anything is sent.
+            mailMe.From = New MailAddress(fromAddress)
+            ' Several recipients can be given separated by commas; an empty string throws.
+            mailMe.To.Add(toAddress)
 
-        ' Create the SMTP Client
-        Dim smtpClient As SmtpClient = New SmtpClient()
+            ' Create the SMTP Client
+            Using smtpClient As SmtpClient = New SmtpClient()
 
-        ' This will send the message over the lan to 
-        ' the SMTP mail relay
-        smtpClient.Send(mailMe)
+                ' This will send the message over the lan to 
+                ' the SMTP mail relay
+                smtpClient.Send(mailMe)
+            End Using
+        End Using
 
     End Sub
 
