@@ -192,7 +192,7 @@ Public Class EnhException
     Public Sub New(ByVal ErrorConstant As ExErrorConstants, ByVal description As String, ByVal sourceModuleName As String, ByVal ErrorMessage As String, ByVal innerEx As Exception, ByVal errOb As ErrObject)
         ' Chains through the overload that stores errOb; the error constant is assigned after it
         ' returns.
-        Me.New(description, sourceModuleName, innerEx, errOb)
+        Me.New(If(String.IsNullOrEmpty(ErrorMessage), description, description & " " & ErrorMessage), sourceModuleName, innerEx, errOb)
         Me._errorConstant = ErrorConstant
     End Sub
 
@@ -206,7 +206,7 @@ Public Class EnhException
     ''' <param name="errOb">An Error Object (Usually from a legacy VB6 Component)</param>
     ''' <remarks></remarks>
     Public Sub New(ByVal description As String, ByVal sourceModuleName As String, ByVal ErrorMessage As String, ByVal innerEx As Exception, ByVal errOb As ErrObject)
-        Me.New(description, sourceModuleName, innerEx)
+        Me.New(If(String.IsNullOrEmpty(ErrorMessage), description, description & " " & ErrorMessage), sourceModuleName, innerEx)
         Me._errObj = errOb
     End Sub
 
