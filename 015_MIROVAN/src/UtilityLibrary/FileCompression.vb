@@ -98,7 +98,12 @@ Public Class FileCompression
 		If exdir.LastIndexOf("\"c) < exdir.Length - 1 Then exdir &= "\"
 
 		With oZ
-			.ExtractAll(exdir, ExtractType)
+			Try
+				.ExtractAll(exdir, ExtractType)
+			Catch
+				oZ.Dispose()
+				Throw
+			End Try
 		End With
 
 		' The returned ZipFile is still open, and the caller must dispose it.
