@@ -54,10 +54,8 @@ Partial Public Class FlagCheckedListBox
 
                 _enumValue = Nothing
 
-            ElseIf _enumValue Is Nothing OrElse Not _enumType Is _enumValue.GetType() Then
-                ' Items are rebuilt only when no value is stored yet or the stored value has
-                ' another type. Assigning the same type again after a value is set leaves the list
-                ' empty.
+            Else
+                ' Items are rebuilt on every assignment of a type, including the same type again.
                 Dim items As ArrayList = New ArrayList()
                 Dim name As String
 
@@ -133,7 +131,6 @@ Partial Public Class FlagCheckedListBox
     ''' <summary>Sets the list.</summary>
     Private Sub SetList(ByVal f As String)
         _list = f
-        Me.SetDelimiter(f)
     End Sub
 
     ''' <summary>Sets the List.</summary>
@@ -222,9 +219,9 @@ Partial Public Class FlagCheckedListBox
                 ' zero-valued items. For 6, items 0, 2, 4 and 6 match, but 1 and 3 do not.
                 If ( changedItem.Value And item.Value ) <> item.Value Then Continue For
 
-                ' Acts only when the item was not unchecked before the click. Each SetItemChecked
-                ' that changes a state raises ItemCheck again, so this method re-enters.
-                If ( e.CurrentValue <> CheckState.Unchecked ) Then
+                ' Acts only on counterparts when the clicked item is being checked. Each
+                ' SetItemChecked that changes a state raises ItemCheck again, so this method re-enters.
+                If ( I <> e.Index AndAlso e.NewValue = CheckState.Checked ) Then
                     MyBase.SetItemChecked(I, False)
                     checkedState = CInt(GetItemChecked(e.Index))
                     uncheckedState = CInt(CheckState.Unchecked)
