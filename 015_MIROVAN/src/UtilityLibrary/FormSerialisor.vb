@@ -51,12 +51,14 @@ Namespace UtilityLibrary
             ' Create a new file stream for writing the serialized object to a file
             Dim sw As New IO.StreamWriter(file, False)
 
-            'Serialise Control to the File
-            writer.Serialize(sw, Ctrl)
-
-            ' Closing flushes the writer to disk. The writer was opened with append set to False,
-            ' so an existing file is overwritten.
-            sw.Close()
+            Try
+                'Serialise Control to the File
+                writer.Serialize(sw, Ctrl)
+            Finally
+                ' Closing flushes the writer to disk. The writer was opened with append set to False,
+                ' so an existing file is overwritten.
+                sw.Close()
+            End Try
 
         End Sub
 
@@ -80,11 +82,13 @@ Namespace UtilityLibrary
             ' been written by Serialise for that same type.
             Dim reader As New System.Xml.Serialization.XmlSerializer(Ctrl.GetType)
 
-            ' Deserialise from the FileStream
-            ObjectFromXML = CType(reader.Deserialize(fs), Control)
-
-            'close the file 
-            fs.Close()
+            Try
+                ' Deserialise from the FileStream
+                ObjectFromXML = CType(reader.Deserialize(fs), Control)
+            Finally
+                'close the file 
+                fs.Close()
+            End Try
 
             'set the form to load as the deserialised form
             Ctrl = ObjectFromXML
