@@ -107,9 +107,9 @@ Namespace UtilityLibrary
 
             'set default window parameters
             Me.Size = New Size(SystemInformation.PrimaryMonitorSize.Width, SystemInformation.PrimaryMonitorSize.Height)
-            ' This places the top-left corner at the centre of the primary monitor. On a 1920x1080
-            ' screen the size is 1920x1080 and the location is (960, 540).
-            Me.Location = New System.Drawing.Point((SystemInformation.PrimaryMonitorSize.Width / 2), (SystemInformation.PrimaryMonitorSize.Height / 2))
+            ' This centres the window on the primary monitor. On a 1920x1080
+            ' screen the size is 1920x1080 and the location is (0, 0).
+            Me.Location = New System.Drawing.Point((SystemInformation.PrimaryMonitorSize.Width - Me.Size.Width) \ 2, (SystemInformation.PrimaryMonitorSize.Height - Me.Size.Height) \ 2)
             Me.State = FormWindowState.Normal
 
         End Sub
