@@ -73,11 +73,13 @@ Namespace UtilityLibrary
 
         Public Shared Sub OpenText(ByVal html As String, Optional ByVal filename As String = "")
             ' HTML to temp file
-            If String.IsNullOrEmpty(filename) Then filename = Path.GetTempFileName()
+            Dim isTemp As Boolean = String.IsNullOrEmpty(filename)
+            If isTemp Then filename = Path.GetTempFileName()
             IO.File.WriteAllText(filename, html)
 
             ' convert
             SaveText(html, filename & ".txt")
+            If isTemp Then IO.File.Delete(filename)
 
             Dim app As Object = CreateObject("Word.Application")
             app.Visible = True
@@ -95,6 +97,7 @@ Namespace UtilityLibrary
 
             ' convert
             Save(html, filename & ".docx", text)
+            IO.File.Delete(filename)
 
             Dim app As Object = CreateObject("Word.Application")
             app.Visible = True
