@@ -28,11 +28,14 @@ Public Class ImageFunctions
             Dim _Image As Image
             ' The file at path e is read into a bitmap, then fitted into a box of p by s without
             ' enlarging.
-            Dim oBmp As Bitmap = New Bitmap(e)
-            _Image = ResizeImage(oBmp, p, s)
+            Using oBmp As Bitmap = New Bitmap(e)
+                _Image = ResizeImage(oBmp, p, s)
+            End Using
             ' This overload always saves as Bmp, which is uncompressed, so the string is much
             ' larger than a JPEG or PNG of the same picture.
-            _Image.Save(stream, ImageFormat.Bmp)
+            Using _Image
+                _Image.Save(stream, ImageFormat.Bmp)
+            End Using
             imageBytes = stream.ToArray()
             base64String = Convert.ToBase64String(imageBytes)
         End Using
@@ -48,9 +51,12 @@ Public Class ImageFunctions
         Using stream As MemoryStream = New MemoryStream()
             Dim imageBytes() As Byte
             Dim _Image As Image
-            Dim oBmp As Bitmap = New Bitmap(e)
-            _Image = ResizeImage(oBmp, p, s)
-            _Image.Save(stream, x)
+            Using oBmp As Bitmap = New Bitmap(e)
+                _Image = ResizeImage(oBmp, p, s)
+            End Using
+            Using _Image
+                _Image.Save(stream, x)
+            End Using
             imageBytes = stream.ToArray()
             base64String = Convert.ToBase64String(imageBytes)
         End Using
@@ -65,9 +71,12 @@ Public Class ImageFunctions
         Using stream As MemoryStream = New MemoryStream()
             Dim imageBytes() As Byte
             Dim _Image As Image
-            Dim oBmp As Bitmap = New Bitmap(e)
-            _Image = ResizeImage(oBmp, p, s)
-            _Image.Save(stream, ImageFormat.Bmp)
+            Using oBmp As Bitmap = New Bitmap(e)
+                _Image = ResizeImage(oBmp, p, s)
+            End Using
+            Using _Image
+                _Image.Save(stream, ImageFormat.Bmp)
+            End Using
             imageBytes = stream.ToArray()
             base64String = Convert.ToBase64String(imageBytes)
         End Using
@@ -96,9 +105,9 @@ Public Class ImageFunctions
         ByVal e As String) As Image
         ' Text that is not valid Base64 throws a FormatException here.
         Dim data As Byte() = Convert.FromBase64String(e)
-        Using stream As MemoryStream = New MemoryStream(data)
-            Return Image.FromStream(stream)
-        End Using
+        ' The stream stays open for the lifetime of the returned image, as GDI+ requires.
+        Dim stream As MemoryStream = New MemoryStream(data)
+        Return Image.FromStream(stream)
     End Function
 
     Public Shared Function ImageFormatToString(
@@ -118,9 +127,9 @@ Public Class ImageFunctions
         ByVal e As String) As ImageFormat
         ' Matching is case-insensitive, by substring, and in this order. A name that matches none
         ' of these falls back to Bmp.
-        If e.ToLower.Contains(".jpg") Then
+        If e.ToLower.Contains(".jpg") OrElse e.ToLower.Contains(".jpeg") Then
             Return ImageFormat.Jpeg
-        ElseIf e.ToLower.Contains(".tiff") Then
+        ElseIf e.ToLower.Contains(".tiff") OrElse e.ToLower.Contains(".tif") Then
             Return ImageFormat.Tiff
         ElseIf e.ToLower.Contains(".png") Then
             Return ImageFormat.Png
@@ -157,9 +166,9 @@ Public Class ImageFunctions
         ' and the result is 400x300. A 300x800 image with the same target takes the next branch,
         ' so percent = 400/800 = 0.5 and the result is 150x400.
         If oldw > neww Then    ' if the original image is wider than the proposed new image
-            ' use different ways to calculate but since the ratio of
-            ' oldw/newW > oldh/newH, then using either will produce the same answer
-            percent = (CDbl(neww / oldw))
+            ' use the smaller of the width and height ratios so that
+            ' both sides fit inside the proposed new image
+            percent = Math.Min(CDbl(neww / oldw), CDbl(newh / oldh))
             ' Otherwise, if the original image is taller than the proposed new image
             ' When the original image isn't wider than it is tall, then use newW to newH ratio
             ' when the original image is narrower than the container
@@ -182,16 +191,17 @@ Public Class ImageFunctions
 
         ' Got this far, guess we better resize the image
         Dim thumbnailBitmap As New Bitmap(neww, newh)
-        Dim thumbnailGraph As Graphics = Graphics.FromImage(thumbnailBitmap)
-        thumbnailGraph.CompositingQuality = CompositingQuality.HighQuality
-        thumbnailGraph.SmoothingMode = SmoothingMode.HighQuality
-        thumbnailGraph.InterpolationMode = InterpolationMode.HighQualityBicubic
+        Using thumbnailGraph As Graphics = Graphics.FromImage(thumbnailBitmap)
+            thumbnailGraph.CompositingQuality = CompositingQuality.HighQuality
+            thumbnailGraph.SmoothingMode = SmoothingMode.HighQuality
+            thumbnailGraph.InterpolationMode = InterpolationMode.HighQualityBicubic
 
-        ' Transparent parts of the source are drawn over this white fill, so they come out white
-        ' rather than transparent.
-        thumbnailGraph.Clear(Color.White)
-        Dim imageRectangle As New Rectangle(0, 0, neww, newh)
-        thumbnailGraph.DrawImage(e, imageRectangle)
+            ' Transparent parts of the source are drawn over this white fill, so they come out white
+            ' rather than transparent.
+            thumbnailGraph.Clear(Color.White)
+            Dim imageRectangle As New Rectangle(0, 0, neww, newh)
+            thumbnailGraph.DrawImage(e, imageRectangle)
+        End Using
 
         ' Give back the bitmap to the calling application
 
