@@ -281,7 +281,7 @@ Namespace UtilityLibrary
                 Throw New ArgumentOutOfRangeException("Length", "Out of range.")
             End If
 
-            Return Text.TrimStart(Text.Substring(0, Length).ToCharArray)
+            Return Text.Substring(Length)
 
         End Function
 
@@ -307,11 +307,11 @@ Namespace UtilityLibrary
                 Return Nothing
             End If
 
-            If Length < 0 OrElse Length > Text.Length Then
+            If Length < 0 Then
                 Throw New ArgumentOutOfRangeException("Length", "Out of range.")
             End If
 
-            Return New String(PadChar, Length) & Text
+            Return Text.PadLeft(Length, PadChar)
 
         End Function
 
@@ -338,11 +338,17 @@ Namespace UtilityLibrary
                 Return Nothing
             End If
 
-            If Length < 0 OrElse Length > Text.Length Then
+            If Length < 0 Then
                 Throw New ArgumentOutOfRangeException("Length", "Out of range.")
             End If
 
-            Return PadString & Text
+            Dim vPad As New StringBuilder()
+            Do While Not String.IsNullOrEmpty(PadString) AndAlso vPad.Length < Length - Text.Length
+                vPad.Append(PadString)
+            Loop
+            If vPad.Length > Math.Max(0, Length - Text.Length) Then vPad.Length = Length - Text.Length
+
+            Return vPad.ToString() & Text
 
         End Function
 
@@ -364,7 +370,7 @@ Namespace UtilityLibrary
                 Throw New ArgumentOutOfRangeException("Length", "Out of range.")
             End If
 
-            Return Text.TrimEnd(Text.Substring(Text.Length - Length).ToCharArray)
+            Return Text.Substring(0, Text.Length - Length)
 
         End Function
 
@@ -390,11 +396,11 @@ Namespace UtilityLibrary
                 Return Nothing
             End If
 
-            If Length < 0 OrElse Length > Text.Length Then
+            If Length < 0 Then
                 Throw New ArgumentOutOfRangeException("Length", "Out of range.")
             End If
 
-            Return Text & New String(PadChar, Length)
+            Return Text.PadRight(Length, PadChar)
 
         End Function
 
@@ -421,11 +427,17 @@ Namespace UtilityLibrary
                 Return Nothing
             End If
 
-            If Length < 0 OrElse Length > Text.Length Then
+            If Length < 0 Then
                 Throw New ArgumentOutOfRangeException("Length", "Out of range.")
             End If
 
-            Return Text & PadString
+            Dim vPad As New StringBuilder()
+            Do While Not String.IsNullOrEmpty(PadString) AndAlso vPad.Length < Length - Text.Length
+                vPad.Append(PadString)
+            Loop
+            If vPad.Length > Math.Max(0, Length - Text.Length) Then vPad.Length = Length - Text.Length
+
+            Return Text & vPad.ToString()
 
         End Function
 
