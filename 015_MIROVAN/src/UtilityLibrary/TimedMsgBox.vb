@@ -10,8 +10,7 @@ Namespace UtilityLibrary
 
 #Region "Private Member Field"
         ''' <summary>
-        ''' Must stay equal to the interval set in InitializeComponent and the step subtracted in
-        ''' timer1_Tick.
+        ''' Must stay equal to the interval set in InitializeComponent.
         ''' </summary>
         Private Const TimerInterval As Integer = 10
         Private components As IContainer = Nothing
@@ -23,6 +22,8 @@ Namespace UtilityLibrary
 
         Private buttonLists As New ButtonList()
         Private iTimeout As Integer
+        Private iTimeoutMs As Integer
+        Private swCountdown As System.Diagnostics.Stopwatch
         Private sMessage As String
         Private sCaption As String
         Private enuButtons As MessageBoxButtons
@@ -30,7 +31,7 @@ Namespace UtilityLibrary
         Private enuDefaultButton As MessageBoxDefaultButton
         Private enuOptions As MessageBoxOptions?
         Private iButtonCount As Integer
-        Private bDisplayTimeout As Boolean
+        Private bDisplayTimeout As Boolean = True
         Private sTimeoutTextFormat As String
         Private bShowCheckBox As Boolean
         Private bIsTimedOut As Boolean
@@ -287,10 +288,11 @@ Namespace UtilityLibrary
             ' never matched.
             Reset()
             ' Converts seconds to milliseconds, for example 15 becomes 15000, which the tick
-            ' handler counts down 10 at a time. This overwrites the stored Timeout value. VB
+            ' handler compares with the elapsed time. The stored Timeout value stays in seconds. VB
             ' checks integer overflow by default, so a value above 2147483 throws here.
-            iTimeout = iTimeout * 1000
-            If iTimeout > 0 Then
+            iTimeoutMs = iTimeout * 1000
+            If iTimeoutMs > 0 Then
+                swCountdown = System.Diagnostics.Stopwatch.StartNew()
                 ' The WinForms timer ticks on this thread. It keeps firing while MessageBox.Show
                 ' runs its modal message loop.
                 timer1.Enabled = True
@@ -339,9 +341,9 @@ Namespace UtilityLibrary
 #Region "Private Member Functions"
         Private Sub timer1_Tick(sender As Object, e As System.EventArgs) Handles timer1.Tick
 
-            ' Must match the timer interval of 10 ms, so that 1000 ms of countdown takes 100
-            ' ticks. Because the start value is a multiple of 1000, the count lands exactly on 0.
-            iTimeout -= 10
+            ' Uses the time actually elapsed, since ticks may arrive later than the 10 ms
+            ' interval. The count never goes below 0.
+            Dim remaining As Integer = CInt(Math.Max(0L, iTimeoutMs - swCountdown.ElapsedMilliseconds))
             ' The dialog is searched again on every tick because it may not exist yet on the first
             ' ticks after MessageBox.Show is called.
             EnumerateChildWindows()
@@ -358,7 +360,7 @@ Namespace UtilityLibrary
                 Return
             End If
 
-            Dim ct As String = TimeoutText(iTimeout, Me.TimeoutCountLimit)
+            Dim ct As String = TimeoutText(remaining, Me.TimeoutCountLimit)
             If ct IsNot Nothing Then
                 ' The formatted countdown is used a second time as a format string, with the
                 ' button's own caption as argument. For example "{{0}} ({0})" at 12 seconds left
@@ -370,7 +372,7 @@ Namespace UtilityLibrary
             ' The timer is stopped before the click so no further tick runs while the dialog
             ' closes. BM_CLICK goes through SendMessage, which waits until the button has handled
             ' it. MessageBox.Show then returns that button's result.
-            If iTimeout <= 0 Then
+            If remaining <= 0 Then
                 timer1.Enabled = False
                 ' Lets the caller tell an automatic click from a user's click. Reset clears it at
                 ' the start of every Show.
@@ -386,7 +388,11 @@ Namespace UtilityLibrary
 
         Private Sub EnumerateChildWindows()
             'Enumerates all child windows of the message box window.
-            Dim dialogHandle As IntPtr = NativeMethods.FindWindow("#32770", Me.Caption)
+            ' Only a dialog owned by this thread, which runs the modal message box, is accepted.
+            Dim dialogHandle As IntPtr = NativeMethods.FindWindowEx(IntPtr.Zero, IntPtr.Zero, "#32770", Me.Caption)
+            Do While dialogHandle <> IntPtr.Zero AndAlso NativeMethods.GetWindowThreadProcessId(dialogHandle, IntPtr.Zero) <> NativeMethods.GetCurrentThreadId()
+                dialogHandle = NativeMethods.FindWindowEx(IntPtr.Zero, dialogHandle, "#32770", Me.Caption)
+            Loop
 
             If dialogHandle <> IntPtr.Zero Then
                 ' EnumChildWindows is synchronous, so the inline delegate only has to live for
@@ -710,6 +716,10 @@ Namespace Global.NativeInterop
                         ByVal hWndChildAfter As IntPtr, _
                         ByVal className As String, _
                         ByVal windowTitle As String) As IntPtr
+
+        Declare Function GetWindowThreadProcessId Lib "User32.dll" (ByVal hWnd As IntPtr, ByVal lpdwProcessId As IntPtr) As Integer
+
+        Declare Function GetCurrentThreadId Lib "Kernel32.dll" () As Integer
 
         ''' <summary>
         ''' Retrieves information about the specified window.
