@@ -211,8 +211,21 @@ Namespace UtilityLibrary
       ''' Determines whether password is complex given specific patterns and checks.
       ''' </summary>
       Public Shared Function IsPasswordComplex(ByVal Password As String) As Boolean
-         ' Returns True for every input, including Nothing and an empty string.
-         Return True
+         ' Requires at least one upper case letter, one lower case letter and one digit.
+         If String.IsNullOrEmpty(Password) Then Return False
+         Dim hasUpper As Boolean = False
+         Dim hasLower As Boolean = False
+         Dim hasDigit As Boolean = False
+         For Each c As Char In Password
+            If Char.IsUpper(c) Then
+               hasUpper = True
+            ElseIf Char.IsLower(c) Then
+               hasLower = True
+            ElseIf Char.IsDigit(c) Then
+               hasDigit = True
+            End If
+         Next
+         Return hasUpper AndAlso hasLower AndAlso hasDigit
       End Function
 
       ''' <summary>
