@@ -15,7 +15,7 @@ Namespace UtilityLibrary
 
             ' This is the first tag. Its attributes carry the namespace URI and the xmlns:xsl
             ' prefix as fixed values.
-            Dim A As New XSLTag("styleSheet", "The root element for each resource.", True, True, True)
+            Dim A As New XSLTag("stylesheet", "The root element for each resource.", True, True, True)
             ' With five arguments, the fourth is the tooltip and the fifth is split on commas into
             ' FixedValues. This URI has no comma, so it becomes the single fixed value.
             Dim a_ns As New XSLAttribute("ns", True, True, "Namespace", "http://www.w3.org/1999/XSL/Transform")
