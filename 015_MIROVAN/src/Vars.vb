@@ -97,12 +97,12 @@ Module Vars
 						value = If(TypeOf expression Is Data.DataRow, stringify(DirectCast(expression, Data.DataRow)(key)), CallByName(expression, key, CallType.Get))
 					End If
 				Case "Int32"
-					' Int32 keys are only used for non-System types that implement IList;
-					' otherwise the result stays Nothing.
-					If Not simpleType Then
-						If TypeOf expression Is IList Then
-							value = stringify(DirectCast(expression, IList)(key))
-						End If
+					' Int32 keys index any type that implements IList, or look up the key of an
+					' IDictionary; otherwise the result stays Nothing.
+					If TypeOf expression Is IList Then
+						value = stringify(DirectCast(expression, IList)(key))
+					ElseIf TypeOf expression Is IDictionary Then
+						value = stringify(DirectCast(expression, IDictionary)(key))
 					End If
 				Case Else
 
