@@ -76,25 +76,25 @@ Friend Class MyCustomControl
             If TypeOf pr Is System.Windows.Forms.ComboBox Then
                 If CType(e, System.Windows.Forms.ComboBox).Text <> "" Then
                     If (CType(e, System.Windows.Forms.ComboBox).Text).Trim.Contains(p) = True Then
-                        CType(e, System.Windows.Forms.ComboBox).Text = (CType(e, System.Windows.Forms.ComboBox).Text).Trim.Substring(0, CType(e, System.Windows.Forms.ComboBox).Text.IndexOf(p))
-                    ElseIf CType(e, System.Windows.Forms.ComboBox).Text.ToString.Contains(s) = True Then
-                        CType(e, System.Windows.Forms.ComboBox).Text = (CType(e, System.Windows.Forms.ComboBox).Text).Trim.Substring(0, CType(e, System.Windows.Forms.ComboBox).Text.IndexOf(s))
+                        CType(e, System.Windows.Forms.ComboBox).Text = (CType(e, System.Windows.Forms.ComboBox).Text).Trim.Substring(0, (CType(e, System.Windows.Forms.ComboBox).Text).Trim.IndexOf(p))
+                    ElseIf s <> "" AndAlso (CType(e, System.Windows.Forms.ComboBox).Text).Trim.Contains(s) = True Then
+                        CType(e, System.Windows.Forms.ComboBox).Text = (CType(e, System.Windows.Forms.ComboBox).Text).Trim.Substring(0, (CType(e, System.Windows.Forms.ComboBox).Text).Trim.IndexOf(s))
                     End If
                 End If
             ElseIf TypeOf pr Is System.Windows.Forms.TextBox Then
                 If CType(e, System.Windows.Forms.TextBox).SelectedText <> "" Then
                     If CType(e, System.Windows.Forms.TextBox).SelectedText.Trim.Contains(p) = True Then
-                        CType(e, System.Windows.Forms.TextBox).SelectedText = CType(e, System.Windows.Forms.TextBox).SelectedText.Trim.Substring(0, CType(e, System.Windows.Forms.TextBox).SelectedText.IndexOf(p))
-                    ElseIf CType(e, System.Windows.Forms.TextBox).SelectedText.Trim.Contains(s) = True Then
-                        CType(e, System.Windows.Forms.TextBox).SelectedText = CType(e, System.Windows.Forms.TextBox).SelectedText.Trim.Substring(0, CType(e, System.Windows.Forms.TextBox).SelectedText.IndexOf(s))
+                        CType(e, System.Windows.Forms.TextBox).SelectedText = CType(e, System.Windows.Forms.TextBox).SelectedText.Trim.Substring(0, CType(e, System.Windows.Forms.TextBox).SelectedText.Trim.IndexOf(p))
+                    ElseIf s <> "" AndAlso CType(e, System.Windows.Forms.TextBox).SelectedText.Trim.Contains(s) = True Then
+                        CType(e, System.Windows.Forms.TextBox).SelectedText = CType(e, System.Windows.Forms.TextBox).SelectedText.Trim.Substring(0, CType(e, System.Windows.Forms.TextBox).SelectedText.Trim.IndexOf(s))
                     End If
                 End If
             ElseIf TypeOf pr Is System.Windows.Forms.RichTextBox Then
                 If CType(e, System.Windows.Forms.RichTextBox).SelectedText <> "" Then
                     If CType(e, System.Windows.Forms.RichTextBox).SelectedText.Trim.Contains(p) = True Then
-                        CType(e, System.Windows.Forms.RichTextBox).SelectedText = CType(e, System.Windows.Forms.RichTextBox).SelectedText.Trim.Substring(0, CType(e, System.Windows.Forms.RichTextBox).SelectedText.IndexOf(p))
-                    ElseIf CType(e, System.Windows.Forms.RichTextBox).SelectedText.Trim.Contains(s) = True Then
-                        CType(e, System.Windows.Forms.RichTextBox).SelectedText = CType(e, System.Windows.Forms.RichTextBox).SelectedText.Trim.Substring(0, CType(e, System.Windows.Forms.RichTextBox).SelectedText.IndexOf(s))
+                        CType(e, System.Windows.Forms.RichTextBox).SelectedText = CType(e, System.Windows.Forms.RichTextBox).SelectedText.Trim.Substring(0, CType(e, System.Windows.Forms.RichTextBox).SelectedText.Trim.IndexOf(p))
+                    ElseIf s <> "" AndAlso CType(e, System.Windows.Forms.RichTextBox).SelectedText.Trim.Contains(s) = True Then
+                        CType(e, System.Windows.Forms.RichTextBox).SelectedText = CType(e, System.Windows.Forms.RichTextBox).SelectedText.Trim.Substring(0, CType(e, System.Windows.Forms.RichTextBox).SelectedText.Trim.IndexOf(s))
                     End If
                 End If
             End If
@@ -115,7 +115,7 @@ Friend Class MyCustomControl
                 Dim id As New System.Windows.Forms.TextBox
                 If DirectCast(pr, System.Windows.Forms.ComboBox).Text <> "" Then
                     DirectCast(pr, System.Windows.Forms.ComboBox).SelectionLength = 0
-                    DirectCast(pr, System.Windows.Forms.ComboBox).SelectionStart = DirectCast(pr, System.Windows.Forms.ComboBox).Text.IndexOf(" ")
+                    DirectCast(pr, System.Windows.Forms.ComboBox).SelectionStart = Math.Max(0, DirectCast(pr, System.Windows.Forms.ComboBox).Text.IndexOf(" "))
                     id.Text = DirectCast(pr, System.Windows.Forms.ComboBox).SelectedText
                     Return (selectCurLine(id, ""))
                 End If
