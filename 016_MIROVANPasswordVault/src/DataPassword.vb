@@ -216,7 +216,7 @@ Public Property PhraseString() As String
         Const PasswordChars_LettersSmallCaps As String = "abcdefghijklmnopqrstuvwxyz"
         Const PasswordChars_LettersLargeCaps As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
         Const PasswordChars_Numbers As String = "1234567890"
-        Const PasswordChars_Special As String = "~,!,#,$,%,^,&,*,?,-,+,="
+        Const PasswordChars_Special As String = "~!#$%^&*?-+="
         Dim T As Integer
         Dim PasswordCharsRandom As String
 
@@ -256,7 +256,7 @@ Public Property PhraseString() As String
         Do While I > 0
             ' GetRandomInt is never negative, so the Mod result always lies from 0 to
             ' PasswordCharsRandomLength - 1. With all four groups on, the pool holds 26 + 10 +
-            ' 26 + 23 = 85 characters.
+            ' 26 + 12 = 74 characters.
             NewPassword += PasswordCharsRandom.Chars(GetRandomInt() Mod _
                            PasswordCharsRandomLength)
             I -= 1
