@@ -110,7 +110,7 @@ Public Class RSSImage
             ' Malformed text returns False.
             rssdoc.XmlResolver = Nothing
             rssdoc.LoadXml(strxml)
-            Return LoadXML(rssdoc)
+            Return LoadXML(rssdoc.DocumentElement)
 
         Catch ex As Exception
             Return False
