@@ -433,9 +433,9 @@ Public Class RSSItem
             If Not rssnode Is Nothing Then Me.rrsi_Author = rssnode.InnerText
 
             ' Get RSS Item PubDate
-            rssnode = xmlNode.SelectSingleNode("pubdate")
-            ' XPath names are case-sensitive whatever Option Compare says, so only an element
-            ' named exactly pubdate is read.
+            rssnode = xmlNode.SelectSingleNode("pubDate | pubdate")
+            ' XPath names are case-sensitive whatever Option Compare says, so both the pubDate
+            ' and pubdate spellings are named and the first in document order is read.
             If Not rssnode Is Nothing Then Me.rrsi_PubDate = rssnode.InnerText
 
             ' Get RSS Item Enclosure
