@@ -48,7 +48,7 @@ Partial Class ErrorReportForm
 		Me._designerTag.Active = True
 		Me.BackColor = System.Drawing.SystemColors.Control
 		Me.Text = "RemitWiz Error on %PC%"
-		Me.ClientSize = New System.Drawing.Size(420, 419)
+		Me.ClientSize = New System.Drawing.Size(420, 495)
 		Me.Location = New System.Drawing.Point(3, 22)
 		Me.MaximizeBox = False
 		Me.MinimizeBox = False
