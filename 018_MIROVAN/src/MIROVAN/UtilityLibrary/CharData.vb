@@ -23,6 +23,7 @@ Namespace MIROVAN.UtilityLibrary
       ' read as UTF-8.
       Dim StreamReader As New StreamReader(FileStream, True)
       Dim sData As String = StreamReader.ReadToEnd
+      StreamReader.Close()
 
       _Data = sData.ToCharArray
     End Sub
@@ -33,12 +34,12 @@ Namespace MIROVAN.UtilityLibrary
 
     Public Function [Count]() As Integer
 
-      Return CInt(_Data.Length / 2)
+      Return _Data.Length
     End Function
 
     Public Function [GetByIndex](ByVal Index As Integer) As IComparable
 
-      Dim Result As Char = _Data(((Index - 1) * 2) - 1)
+      Dim Result As Char = _Data(Index)
 
       Return Result
     End Function
