@@ -67,8 +67,8 @@ Namespace MIROVAN.UtilityLibrary
       Dim Value As String = ""
 
       If ItemIndex > -1 Then
-        ' GetParameterIndex counts from 0, and this adds 1 before passing the value to GetItem.
-        Value = GetItem(ItemIndex + 1)
+        ' GetParameterIndex counts from 0, and this adds 2 before passing the value to GetItem.
+        Value = GetItem(ItemIndex + 2)
       End If
 
       Return Value
@@ -81,9 +81,9 @@ Namespace MIROVAN.UtilityLibrary
 
       Dim Result As String = ""
 
-      If Index > -1 Then
-        ' An Index equal to Count or larger returns "" instead of throwing.
-        If CInt(_Cmdline.Count) > Index Then
+      If Index > 0 Then
+        ' An Index larger than Count returns "" instead of throwing.
+        If CInt(_Cmdline.Count) >= Index Then
           Result = CStr(_Cmdline.Item(Index))
         End If
       End If
