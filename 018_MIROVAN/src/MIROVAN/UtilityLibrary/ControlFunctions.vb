@@ -90,9 +90,9 @@ Namespace MIROVAN.UtilityLibrary
 
       If FileName.Trim <> "" Then
 
-        ' ".csv" is always appended, so a typed extension ends up doubled. p arrives in ExportList
-        ' as the column delimiter.
-        ExportList(e, p, FileName & ".csv", True)
+        ' ".csv" is always appended, so a typed extension ends up doubled. The column delimiter
+        ' passed to ExportList is a comma.
+        ExportList(e, ",", FileName & ".csv", True)
 
       End If
     End Sub
@@ -269,21 +269,19 @@ Namespace MIROVAN.UtilityLibrary
       Dim Item As Object
 
       ' SetSelected throws ArgumentException when SelectionMode is None.
-      For Each Item In CType(List, ListBox).Items
-        ' IndexOf finds the first equal item, so among duplicates only the first one gets
-        ' selected.
-        CType(List, ListBox).SetSelected(CType(List, ListBox).Items.IndexOf(Item), True)
+      For i As Integer = 0 To CType(List, ListBox).Items.Count - 1
+        ' Works by index, so duplicate items are each selected.
+        CType(List, ListBox).SetSelected(i, True)
       Next
     End Sub
 
     Public Shared Sub InvertSelectionInList(ByRef List As Object)
       Dim Item As Object
 
-      For Each Item In CType(List, ListBox).Items
+      For i As Integer = 0 To CType(List, ListBox).Items.Count - 1
         With CType(List, ListBox)
-          ' An item equal to an earlier one resolves to the earlier index, so that index is
-          ' toggled once for each copy.
-          .SetSelected(.Items.IndexOf(Item), Not (.GetSelected(.Items.IndexOf(Item))))
+          ' Works by index, so duplicate items are each toggled once.
+          .SetSelected(i, Not (.GetSelected(i)))
         End With
       Next
     End Sub
@@ -379,7 +377,7 @@ Namespace MIROVAN.UtilityLibrary
 
       With Combobox
         If .SelectedIndex > -1 Then
-          SelectFirstItemInComboBox(Combobox)
+          Return .SelectedItem.ItemData
         ElseIf DataItem = -1 Then
           SelectFirstItemInComboBox(Combobox)
           Return .SelectedItem.ItemData
@@ -462,6 +460,7 @@ Namespace MIROVAN.UtilityLibrary
         'if processing .4 or below, then keep processing
         'if progress/maxstep is .40 then stop processing
         CurrentStep = CSng(tvw.Nodes.IndexOf(tnlookIn(0)) / tvw.Nodes.IndexOf(MaxStep))
+        If Single.IsNaN(CurrentStep) Then CurrentStep = 0
       End If
 
       For Each tnNode In tnlookIn
