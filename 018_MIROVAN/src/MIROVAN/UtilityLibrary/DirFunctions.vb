@@ -44,8 +44,8 @@ Public Class DirFunctions
             Dim filters() As String = Split(SearchFilter, ";")
             Dim localdir As New DirectoryInfo(Path)
             Dim MyFiles As List(Of FileInfo) = New List(Of FileInfo)
-            ' The result lists the folders that hold at least one match, not file names. For
-            ' example, C:\Data\a.txt and C:\Data\b.xml give the single entry C:\Data.
+            ' The result lists the full names of the matching files. For example, C:\Data\a.txt
+            ' and C:\Data\b.xml give the entries C:\Data\a.txt and C:\Data\b.xml.
             For Each filter As String In filters
                 MyFiles.AddRange(localdir.GetFiles(filter, SearchOptions))
             Next
@@ -53,13 +53,13 @@ Public Class DirFunctions
             Dim MyFileNames As New List(Of String)
             REM Traverse the FI collection to get the full local directory file name to export.
             For Each localFI As FileInfo In MyFiles
-                REM Return only the actually wanted directory name.
-                MyFileNames.Add(localFI.DirectoryName)
+                REM Return the full file name.
+                MyFileNames.Add(localFI.FullName)
             Next
 
             REM Only keep the unique entries with an internal distinct operator.
             Dim MyLoopFileNames As New List(Of String)
-            ' Distinct collapses the folder name, which is repeated once per matching file, into
+            ' Distinct collapses a file name, which is repeated once per matching pattern, into
             ' one entry.
             For Each thing In From thing1 In MyFileNames Distinct
                 MyLoopFileNames.Add(thing)
@@ -82,8 +82,8 @@ Public Class DirFunctions
         Dim myfilenames2 As New List(Of String)
         REM Traverse the FI collection to get the full local directory file name to export.
         For Each localFI As FileInfo In myfiles2
-            REM Return only the actually wanted directory name.
-            myfilenames2.Add(localFI.DirectoryName)
+            REM Return the full file name.
+            myfilenames2.Add(localFI.FullName)
         Next
 
         REM Only keep the unique entries with an internal distinct operator.
@@ -125,9 +125,9 @@ Public Class DirFunctions
                 MyFiles.AddRange(From thing In localdir.GetFiles(filter, SearchOptions))
             Next
             Dim loopdirs As New List(Of System.IO.FileInfo)
-            ' FileInfo uses reference equality, so this Distinct keeps both objects for a file
-            ' that matched two patterns.
-            For Each thing In From thing1 In MyFiles Distinct
+            ' Files are compared by full name, so a file that matched two patterns is kept
+            ' only once.
+            For Each thing In MyFiles.GroupBy(Function(f) f.FullName).Select(Function(g) g.First())
                 loopdirs.Add(thing)
             Next
             ' A List(Of FileInfo) cannot be returned as a List(Of FileSystemInfo), so the items

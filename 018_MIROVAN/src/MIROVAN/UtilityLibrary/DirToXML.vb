@@ -192,7 +192,7 @@ Public Class DirToXML
     ''' <summary>
     ''' This method is recursive. Each subfolder's result comes from a nested call and is wrapped in
     ''' a dir element by the caller's loop. The file entries come from DirFunctions.GetFiles, so
-    ''' each one holds a containing folder path.
+    ''' each one holds a full file name.
     ''' </summary>
     Private Function SearchDirectory(ByVal Path As String, Optional ByVal SearchFilter As String = "", Optional ByVal SearchOptions As SearchOption = Nothing) As String
         REM used to identify the deepest file path of search
