@@ -135,6 +135,7 @@ Public Class DirToXML
     Public Function GetString(ByVal Path As String, Optional ByVal SearchFilter As String = "", Optional ByVal SearchOptions As SearchOption = Nothing) As String
         ' GetString, GetDataset and GetDocument all build their output through this one recursive
         ' call.
+        cancelme = False
         Return SearchDirectory(Path, SearchFilter, SearchOptions)
     End Function
 
@@ -183,7 +184,7 @@ Public Class DirToXML
         Dim myDoc As New XmlDocument
 
         REM Load the XML in from the get string function
-        myDoc.LoadXml(Me.GetString(Path, SearchFilter, SearchOptions))
+        myDoc.LoadXml("<Files>" & Me.GetString(Path, SearchFilter, SearchOptions) & "</Files>")
 
         REM Return
         Return myDoc
@@ -213,6 +214,7 @@ Public Class DirToXML
         Dim LVDeepest As Integer
         REM Traverse through each file
         For Each sfilename As String In aFiles
+            If cancelme Then Exit For
             REM remove the first part of the filename
             sfilename = Remove.FirstChar(sfilename, Path.Length, True)
             REM Add each file as it's own element
@@ -233,6 +235,7 @@ Public Class DirToXML
 
         REM Traverse each sub directory
         For Each SD As DirectoryInfo In DI.GetDirectories
+            If cancelme Then Exit For
             REM Create a string that holds the end string of all
             REM files in all directories.
             Dim EndString As String = output.ToString
@@ -255,7 +258,7 @@ Public Class DirToXML
             REM Remove the initial base path portion of the relative path
             relativepath = Remove.FirstChar(relativepath, BasePath.Length, True)
             REM Write the start information of the directory
-            output.AppendLine(CreateString("dir name=""" & relativepath & """",
+            output.AppendLine(CreateString("dir name=""" & System.Security.SecurityElement.Escape(relativepath) & """",
                                            Me.SearchDirectory(SD.FullName, SearchFilter, SearchOptions)))
         Next SD
 
