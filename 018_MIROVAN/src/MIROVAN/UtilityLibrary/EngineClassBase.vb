@@ -558,6 +558,8 @@ Public MustInherit Class EngineClassBase
                     End If
                 Next
 
+                Continue For
+
             End If
 
             ' Each name is wrapped in pAltDelim. With the defaults, properties A and B give
@@ -601,12 +603,14 @@ Public MustInherit Class EngineClassBase
                     End If
                 Next
 
+                Continue For
+
             End If
 
             ' Values are wrapped in double quotes and joined with commas in the same property
             ' order as GetPropertyNames, so a header row and its value rows line up. A Nothing
             ' value becomes "".
-            retValue &= CStr(IIf(retValue = String.Empty, "", ",")) & """" & sProperty.GetValue(Me, Nothing) & """"
+            retValue &= CStr(IIf(retValue = String.Empty, "", ",")) & """" & PropertyValueToString(sProperty.GetValue(Me, Nothing)) & """"
 
         Next
 
@@ -616,6 +620,14 @@ Public MustInherit Class EngineClassBase
 
         Return retValue
 
+    End Function
+
+    ''' <summary>
+    ''' Converts a property value to text: CStr where it applies, ToString otherwise
+    ''' </summary>
+    Private Shared Function PropertyValueToString(ByVal value As Object) As String
+        If value Is Nothing OrElse TypeOf value Is IConvertible OrElse TypeOf value Is Char() Then Return CStr(value)
+        Return value.ToString()
     End Function
 
     ''' <summary>
@@ -648,9 +660,9 @@ Public MustInherit Class EngineClassBase
 
                 Case Else
 
-                    ' Non-string values go through CStr, so each property type must convert with
-                    ' CStr; Nothing becomes an empty string.
-                    retValue &= CStr(IIf(retValue = String.Empty, String.Empty, delim)) & CStr(sProperty.GetValue(Me, Nothing))
+                    ' Non-string values go through CStr where it applies and ToString otherwise;
+                    ' Nothing becomes an empty string.
+                    retValue &= CStr(IIf(retValue = String.Empty, String.Empty, delim)) & PropertyValueToString(sProperty.GetValue(Me, Nothing))
 
             End Select
 
