@@ -29,6 +29,7 @@ Public Class ErrorControl
 
    Private Shared _sAppPath As String
    Private Shared _sAppSource As String
+   Private Shared _sHelpFile As String
    Private Shared _bTrace As Boolean
    ''' <summary>
    ''' Starts as Nothing. ErrorLog treats Nothing and "" alike and swaps in LOG_FILE_NAME_DEFAULT.
@@ -208,10 +209,10 @@ Public Class ErrorControl
       'Description:   Reads or Sets the help file property for log
       'Parameters:    None
       Get
-         Return vbNullString
+         Return _sHelpFile
       End Get
       Set(ByVal Value As String)
-         If Value IsNot Nothing Then _sAppSource = Value
+         If Value IsNot Nothing Then _sHelpFile = Value
       End Set
    End Property
 
