@@ -64,6 +64,10 @@ ErrHandler:
       If lcErrorLog.Count <= 0 Then Exit Sub
 
       ' Add log contents to the display string
+      For Each loLine As Object In lcErrorLog
+         lsLogContents = lsLogContents & CStr(loLine) & vbCrLf
+      Next
+      MsgBox(lsLogContents)
       ErrorTrace.Dump(lsLogContents)
 
    End Sub
@@ -125,6 +129,7 @@ ExitRoutine:
       Exit Function
 ErrHandler:
       liMsgBoxResult = ErrorControl.ErrorHandler(Err, , "Error Log Read Error")
+      If ltJC_TextStream IsNot Nothing Then ltJC_TextStream.Close()
 
       Exit Function
 
