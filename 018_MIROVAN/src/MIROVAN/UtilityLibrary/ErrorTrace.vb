@@ -66,13 +66,17 @@ Public Class ErrorTrace
       ' Try to open the trace file for reading
       '***********************************************
       liLoopCounter = 0
+      Dim ldDeadline As Date = DateAdd("s", 2, Now)
       Do
          ' FreeFile gives a file number not in use at the time of each attempt.
          liFileNumber = FreeFile()
 
-         On Error GoTo ExitRoutine
+         On Error Resume Next
+         Err.Clear()
          FileOpen(liFileNumber, "TRACE.DAT", OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-      Loop Until Err.Number = 0 Or Now > DateAdd("s", 2, Now)
+         ' Only a file that is there but locked is tried again; a missing file ends at once.
+      Loop Until Err.Number = 0 Or Now > ldDeadline Or Not IO.File.Exists("TRACE.DAT")
+      If Err.Number <> 0 Then GoTo ExitRoutine
       On Error GoTo ErrHandler
 
       Do While Not EOF(liFileNumber)
@@ -90,6 +94,7 @@ ExitRoutine:
 
 ErrHandler:
       Err.Clear()
+      If liFileNumber <> 0 Then FileClose(liFileNumber)
       ' Callers can get this text as the last item, after any lines read before the failure.
       lcTrace.Add("TRACE.DAT file not available.")
       Return lcTrace
@@ -115,7 +120,7 @@ ErrHandler:
       '***********************************************
       ' Push the dump onto the stack
       '***********************************************
-      e = m_asErrTrace(m_iErrTrace)
+      If m_iErrTrace > 0 Then e = m_asErrTrace(m_iErrTrace - 1)
       ' The entry is pushed before the write and popped after it, so it stays on the stack only
       ' while the file is open.
       Push(e)
@@ -151,6 +156,10 @@ ExitRoutine:
 
 ErrHandler:
       Err.Clear()
+      If liFileNumber <> 0 Then
+         FileClose(liFileNumber)
+         Pop()
+      End If
       e = vbNullString
 
       Exit Sub
@@ -204,6 +213,11 @@ ErrHandler:
       If lcErrorLog.Count <= 0 Then Exit Sub
 
       ' Add log contents to the display string
+      lsLogContents = ""
+      For Each loEntry As Object In lcErrorLog
+         lsLogContents &= CStr(loEntry) & vbCrLf
+      Next
+      MsgBox(lsLogContents)
       ErrorTrace.Dump(lsLogContents)
 
    End Sub
