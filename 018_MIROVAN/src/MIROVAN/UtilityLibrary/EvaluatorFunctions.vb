@@ -44,10 +44,13 @@ Public Class EvaluatorFunctions
     ''' <summary>Returns pseudorandom number between 0 and Integer.MaxValue</summary>
     ''' <returns>Pseudorandom number.</returns>
     Public Function Rand() As Integer
-        ' A new Random per call is seeded from the tick count, so calls within one tick can return
-        ' the same number. The range is 0 up to, but not including, Integer.MaxValue.
-        Return New Random().Next()
+        ' One shared Random, seeded once, serves every call, so calls in quick succession do not
+        ' repeat the same seed. The range is 0 up to, but not including, Integer.MaxValue.
+        SyncLock randGen
+            Return randGen.Next()
+        End SyncLock
     End Function
+    Private Shared ReadOnly randGen As New Random()
     ''' <summary>Returns a substring of a string expression beginning a given starting character position and continuing to the end of the string.</summary>
     ''' <param name="estr">The string from which the substring is taken.</param>
     ''' <param name="start">The starting character position of the substring.  (Start = 1 is the first character.)</param>
