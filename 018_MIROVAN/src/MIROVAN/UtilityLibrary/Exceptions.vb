@@ -50,7 +50,7 @@ Public Class EnhException
     Private m_ErrorConstant As ExErrorConstants
     Private m_ErrorObject As ErrObject
     Private m_SourceModule As String = ""
-    Private m_Description As String = ""
+    Private m_Description As String
 
     ''' <summary>
     ''' These flags are shared across every instance in the process, so changing either one affects
@@ -81,6 +81,8 @@ Public Class EnhException
         ' The message is the enum member's name, e.g. ExErrorConstants.SaveError gives
         ' "SaveError".
         MyBase.New(ErrorConstantIn.ToString, InnerExceptionIn)
+        m_ErrorConstant = ErrorConstantIn
+        m_SourceModule = SourceModuleIn
 
     End Sub
 
@@ -92,6 +94,8 @@ Public Class EnhException
         ' The name and the text are joined with one space, e.g. "SaveError Disk full". A Nothing
         ' AdditionalTextIn acts as an empty string and leaves the trailing space.
         MyBase.New(ErrorConstantIn.ToString & " " & AdditionalTextIn, InnerExceptionIn)
+        m_ErrorConstant = ErrorConstantIn
+        m_SourceModule = SourceModuleIn
 
     End Sub
 
@@ -110,6 +114,9 @@ Public Class EnhException
                    ByVal ErrorObjectIn As ErrObject)
 
         MyBase.New(ErrorConstantIn.ToString & " " & AdditionalTextIn, InnerExceptionIn)
+        m_ErrorConstant = ErrorConstantIn
+        m_SourceModule = SourceModuleIn
+        m_ErrorObject = ErrorObjectIn
 
     End Sub
 
@@ -119,6 +126,7 @@ Public Class EnhException
                    ByVal ErrorObjectIn As ErrObject)
 
         MyBase.New(DescriptionIn, InnerExceptionIn)
+        m_ErrorObject = ErrorObjectIn
 
     End Sub
 
@@ -130,6 +138,9 @@ Public Class EnhException
                    ByVal ErrorObjectIn As ErrObject)
 
         MyBase.New(ErrorConstantIn.ToString & " " & AdditionalTextIn, InnerExceptionIn)
+        m_ErrorConstant = ErrorConstantIn
+        m_SourceModule = SourceModuleIn
+        m_ErrorObject = ErrorObjectIn
 
     End Sub
 
@@ -140,6 +151,7 @@ Public Class EnhException
                    ByVal ErrorObjectIn As ErrObject)
 
         MyBase.New(DescriptionIn, InnerExceptionIn)
+        m_ErrorObject = ErrorObjectIn
 
     End Sub
 
@@ -148,6 +160,8 @@ Public Class EnhException
                    ByVal AdditionalTextIn As String)
 
         MyBase.New(ErrorConstantIn.ToString & " " & AdditionalTextIn)
+        m_ErrorConstant = ErrorConstantIn
+        m_SourceModule = SourceModuleIn
 
     End Sub
 
@@ -155,6 +169,7 @@ Public Class EnhException
                    ByVal SourceModuleIn As String)
 
         MyBase.New(DescriptionIn)
+        m_SourceModule = SourceModuleIn
 
     End Sub
 
@@ -177,7 +192,8 @@ Public Class EnhException
 
     Public Shadows Property Description() As String
         Get
-            ' This reads the base Message, so the value is the text the constructor built.
+            ' Unless a description was set, this reads the base Message, so the value is the text the constructor built.
+            If m_Description IsNot Nothing Then Return m_Description
             Return MyBase.Message
         End Get
         Set(ByVal value As String)
