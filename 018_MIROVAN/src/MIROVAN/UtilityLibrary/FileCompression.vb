@@ -204,14 +204,14 @@ Public Class FileCompression
                 File.Create(fi.FullName + ".gz")
                     Using compressionStream As GZipStream = _
                      New GZipStream(outFile, _
-                     System.IO.Compression.CompressionMode.Compress)
+                     System.IO.Compression.CompressionMode.Compress, True)
                         ' Copy the source file into 
                         ' the compression stream.
                         inFile.CopyTo(compressionStream)
-
-                        Console.WriteLine("Compressed {0} from {1} to {2} bytes.", _
-                                fi.Name, fi.Length.ToString(), outFile.Length.ToString())
                     End Using
+
+                    Console.WriteLine("Compressed {0} from {1} to {2} bytes.", _
+                            fi.Name, fi.Length.ToString(), outFile.Length.ToString())
                 End Using
             End If
         End Using
