@@ -8,7 +8,7 @@ Namespace MIROVAN.UtilityLibrary
         ''' <summary>
         ''' The alias picks the ANSI export, so strings are marshaled in the system code page.
         ''' </summary>
-        Public Declare Ansi Function WNetGetConnection Lib "mpr.dll" Alias "WNetGetConnectionA" (ByRef lpszLocalName As String, ByRef lpszRemoteName As String, ByRef cbRemoteName As Integer) As Integer
+        Public Declare Ansi Function WNetGetConnection Lib "mpr.dll" Alias "WNetGetConnectionA" (ByVal lpszLocalName As String, ByVal lpszRemoteName As String, ByRef cbRemoteName As Integer) As Integer
 
     End Class
 
