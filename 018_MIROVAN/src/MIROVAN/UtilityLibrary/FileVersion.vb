@@ -222,13 +222,14 @@ Public Class UpDownValueEditor
     ' Without the editor service, such as outside a designer, the incoming value is returned
     ' unchanged.
     If Not editorService Is Nothing Then
-      Dim upDownControl As New UpDownContainerControl
-      ' DropDownControl blocks until the drop-down closes, so the read that follows gets the
-      ' user's final choice.
-      editorService.DropDownControl(upDownControl)
-      ' Reassign the value to the current value of the 
-      ' UpDown control, after the control loses focus.
-      value = upDownControl.UpDown.Value
+      Using upDownControl As New UpDownContainerControl
+        ' DropDownControl blocks until the drop-down closes, so the read that follows gets the
+        ' user's final choice.
+        editorService.DropDownControl(upDownControl)
+        ' Reassign the value to the current value of the 
+        ' UpDown control, after the control loses focus.
+        value = upDownControl.UpDown.Value
+      End Using
     End If
 
     Return value
