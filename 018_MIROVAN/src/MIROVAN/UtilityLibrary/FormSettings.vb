@@ -211,7 +211,8 @@ Partial Public MustInherit Class FormSettings
   Public Shared Function Load(ByVal f As Form, ByVal company As String, Optional ByVal name As String = "") As String
     ' IIf evaluates both arguments, so f.Name is read even when name is given. An empty name falls
     ' back to f.Name.
-    Dim r As New Md5Hasher(MakePath(company, CStr(IIf(name = "", f.Name, name))))
+    Dim path As String = MakePath(company, CStr(IIf(name = "", f.Name, name)))
+    Dim r As New Md5Hasher(path)
 
     f.Width = r.Width
     f.Height = r.Height
@@ -219,6 +220,7 @@ Partial Public MustInherit Class FormSettings
     f.Left = r.Left
     ' Forcing Normal makes the restored bounds take effect even if the form was opened maximised.
     f.WindowState = FormWindowState.Normal
+    Return path
   End Function
 
 #End Region ' Public Methods
