@@ -58,10 +58,12 @@ Namespace MIROVAN.UtilityLibrary
 
             Dim formatOfImage As System.Drawing.Imaging.ImageFormat = _
             System.Drawing.Imaging.ImageFormat.MemoryBmp
-            Dim ImageToConvert As Image = Image.FromFile(ImagePath)
+            Dim ImageToConvert As Image
 
             'Resize Image
-            ImageToConvert = ImageFunctions.ResizeImage(ImageToConvert, width, height)
+            Using sourceImage As Image = Image.FromFile(ImagePath)
+                ImageToConvert = ImageFunctions.ResizeImage(sourceImage, width, height)
+            End Using
 
             'set the name of the image
             ImagePath = Utility.Files.GetFileName(ImagePath)
@@ -71,7 +73,9 @@ Namespace MIROVAN.UtilityLibrary
 
 
             ' The resized image is encoded in the format chosen from the extension.
-            Return ImageToBase64(ImageToConvert, formatOfImage)
+            Using ImageToConvert
+                Return ImageToBase64(ImageToConvert, formatOfImage)
+            End Using
         End Function
 
         Public Shared Function ImageToBase64(ByVal ImagePath As String, _
@@ -79,15 +83,19 @@ Namespace MIROVAN.UtilityLibrary
                                       ByVal height As Integer, _
                                       ByVal formatOfImage As System.Drawing.Imaging.ImageFormat) As String
 
-            Dim ImageToConvert As Image = Image.FromFile(ImagePath)
+            Dim ImageToConvert As Image
 
             'Resize Image
-            ImageToConvert = ImageFunctions.ResizeImage(ImageToConvert, width, height)
+            Using sourceImage As Image = Image.FromFile(ImagePath)
+                ImageToConvert = ImageFunctions.ResizeImage(sourceImage, width, height)
+            End Using
 
             'set the name of the image
             ImagePath = Utility.Files.GetFileName(ImagePath)
 
-            Return ImageToBase64(ImageToConvert, formatOfImage)
+            Using ImageToConvert
+                Return ImageToBase64(ImageToConvert, formatOfImage)
+            End Using
 
         End Function
 
@@ -98,13 +106,11 @@ Namespace MIROVAN.UtilityLibrary
             Dim formatOfImage As System.Drawing.Imaging.ImageFormat = _
             System.Drawing.Imaging.ImageFormat.MemoryBmp
 
+            ' RawFormat is read from the image passed in, before ResizeImage replaces it.
+            formatOfImage = ImageToConvert.RawFormat
 
             'Resize Image
             ImageToConvert = ImageFunctions.ResizeImage(ImageToConvert, width, height)
-
-            ' RawFormat is read from the bitmap that ResizeImage returns, not from the image
-            ' passed in.
-            formatOfImage = ImageToConvert.RawFormat
             Return ImageToBase64(ImageToConvert, formatOfImage)
 
         End Function
@@ -191,7 +197,9 @@ Namespace MIROVAN.UtilityLibrary
             Dim g As Graphics = Graphics.FromImage(newImage)
 
             'Clear graphics object with White
-            g.FillRectangle(New SolidBrush(Color.White), 0, 0, (CInt(newWidth)), (CInt(newHeight)))
+            Using whiteBrush As New SolidBrush(Color.White)
+                g.FillRectangle(whiteBrush, 0, 0, (CInt(newWidth)), (CInt(newHeight)))
+            End Using
 
             'Resize image
             g.DrawImage(ImageToResize, New Rectangle(0, 0, (CInt(newWidth)), (CInt(newHeight))))
@@ -229,10 +237,14 @@ Namespace MIROVAN.UtilityLibrary
             Dim g As Graphics = Graphics.FromImage(newImage)
 
             'Clear graphics object with White
-            g.FillRectangle(New SolidBrush(Color.White), 0, 0, (CInt(width)), (CInt(height)))
+            Using whiteBrush As New SolidBrush(Color.White)
+                g.FillRectangle(whiteBrush, 0, 0, (CInt(width)), (CInt(height)))
+            End Using
 
             'Resize image
             g.DrawImage(ImageToResize, New Rectangle(0, 0, (CInt(width)), (CInt(height))))
+
+            g.Dispose()
 
             Return newImage
 
@@ -251,10 +263,14 @@ Namespace MIROVAN.UtilityLibrary
             Dim g As Graphics = Graphics.FromImage(newImage)
 
             'Clear graphics object with White
-            g.FillRectangle(New SolidBrush(Color.White), 0, 0, (CInt(width)), (CInt(height)))
+            Using whiteBrush As New SolidBrush(Color.White)
+                g.FillRectangle(whiteBrush, 0, 0, (CInt(width)), (CInt(height)))
+            End Using
 
             'Resize image
             g.DrawImage(ImageToResize, New Rectangle(0, 0, (CInt(width)), (CInt(height))))
+
+            g.Dispose()
 
             Return newImage
 
