@@ -10,7 +10,7 @@ Partial Class ListViewPrint
    Private PrintDialog As System.Windows.Forms.PrintDialog
 
    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
-
+      MyBase.Dispose(disposing)
    End Sub
 
    ' Required by the Windows Form Designer
