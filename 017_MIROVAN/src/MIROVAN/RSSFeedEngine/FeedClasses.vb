@@ -527,7 +527,7 @@ Public Class FeedFolder
     End Sub
 
     Public Function HasChildren() As Boolean
-        Return True
+        Return (mFeedItems IsNot Nothing AndAlso mFeedItems.Count > 0)
     End Function
 
     Public Function GetCollection() As FeedItems
