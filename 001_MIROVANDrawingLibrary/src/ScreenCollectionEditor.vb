@@ -1023,10 +1023,10 @@ Public Class ScreenCollectionEditor
     Public Shared Function Base64ToImage(ByVal Base64String As String) As Image
         ' Text that is not valid Base64 throws FormatException here.
         Dim mData As Byte() = Convert.FromBase64String(Base64String)
-        Using mMemoryStream As New MemoryStream(mData, 0, mData.Length)
-            mMemoryStream.Write(mData, 0, mData.Length)
-            Return Image.FromStream(mMemoryStream, True)
-        End Using
+        ' The stream stays open: the image reads from it for its lifetime.
+        Dim mMemoryStream As New MemoryStream(mData, 0, mData.Length)
+        mMemoryStream.Write(mData, 0, mData.Length)
+        Return Image.FromStream(mMemoryStream, True)
     End Function
     ''' <summary>
     ''' Sets the IsDIrty flag and refreshes the screen
