@@ -91,7 +91,7 @@ Namespace DataReportEngine
     ''' </summary>
     <XmlIgnore()> <Browsable(False)> Protected Friend ReadOnly Property DataSourceOK As Boolean
         Get
-            Return True
+            Return _DataSource IsNot Nothing
         End Get
     End Property
     ''' <summary>
