@@ -13,9 +13,9 @@ Public Class ReportDrawingPointPropertiesConverter
 
     'Overrides the ConvertFrom method of TypeConverter.
     Public Overrides Function ConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object) As Object
-        ' Hands back the entered text as a String, not as a parsed Point.
-        Dim v As String = s.ToString()
-        Return v
+        ' Parses the entered text into a report Point.
+        Dim v As System.Drawing.Point = CType(New System.Drawing.PointConverter().ConvertFrom(e, p, s.ToString()), System.Drawing.Point)
+        Return New ReportDrawing.Point(v.X, v.Y)
     End Function
 
     Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
