@@ -241,7 +241,7 @@ Namespace DataReportEngine
         <XmlIgnore>
         Public ReadOnly Property HasCSSClass As Boolean
             Get
-                Return True
+                Return Not String.IsNullOrEmpty(Me.CSSClass)
             End Get
         End Property
 
