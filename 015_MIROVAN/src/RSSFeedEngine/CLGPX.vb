@@ -211,16 +211,23 @@ Namespace RSSFeedEngine
             ' references. Decimal forms such as &#1; and an uppercase &#X are not matched. A null
             ' txt throws here.
             txt = System.Text.RegularExpressions.Regex.Replace(txt, "&#x[0-1]?[0-9A-Fa-f];", String.Empty)
-            ' XmlConvert.IsXmlChar tests one UTF-16 unit at a time and rejects surrogate halves,
-            ' so characters outside the Basic Multilingual Plane, such as emoji, are dropped along
-            ' with control characters.
-            Return New [String](txt.Where(Function(ch) XmlConvert.IsXmlChar(ch)).ToArray())
+            ' XmlConvert.IsXmlChar tests one UTF-16 unit at a time, so a valid surrogate pair, such
+            ' as an emoji, is kept as a pair; control characters and lone surrogate halves are dropped.
+            Dim sb As New System.Text.StringBuilder(txt.Length)
+            For i As Integer = 0 To txt.Length - 1
+                If XmlConvert.IsXmlChar(txt(i)) Then
+                    sb.Append(txt(i))
+                ElseIf i + 1 < txt.Length AndAlso XmlConvert.IsXmlSurrogatePair(txt(i + 1), txt(i)) Then
+                    sb.Append(txt(i)).Append(txt(i + 1))
+                    i += 1
+                End If
+            Next
+            Return sb.ToString()
         End Function
         Public Shared Function IsValidXmlString(ByVal txt As String) As Boolean
             Try
                 ' Checks raw characters only, so escaped text like "&#x1;" passes. Valid surrogate
-                ' pairs are accepted, so a string reported valid here can still lose characters in
-                ' RemoveInvalidXmlChars. An empty string is valid.
+                ' pairs are accepted. An empty string is valid.
                 System.Xml.XmlConvert.VerifyXmlChars(txt)
                 Return True
             Catch
