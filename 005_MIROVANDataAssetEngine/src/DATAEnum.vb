@@ -39,10 +39,10 @@ Public Class DataTableFilterPropertiesConverter
   Inherits ExpandableObjectConverter
 
   ''' <summary>
-  ''' This accepts every source type; the conversion itself is left to the inherited ConvertFrom.
+  ''' This accepts the source types the inherited ConvertFrom converts.
   ''' </summary>
   Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
-    Return True
+    Return MyBase.CanConvertFrom(context, sourceType)
   End Function
 
   Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, destinationType As System.Type) As Boolean
@@ -79,7 +79,7 @@ Public Class DataTableDistinctPropertiesConverter
   Inherits ExpandableObjectConverter
 
   Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
-    Return True
+    Return MyBase.CanConvertFrom(context, sourceType)
   End Function
 
   Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, destinationType As System.Type) As Boolean
