@@ -741,7 +741,7 @@ Public Class DataMappingPropertiesConverter
 	Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext,
 			ByVal sourceType As Type) As Boolean
 
-		Return True
+		Return MyBase.CanConvertFrom(context, sourceType)
 	End Function
 
 	Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext,
