@@ -182,7 +182,7 @@ Public Class EncryptionBasePropertiesConverter
     Public Overloads Overrides Function CanConvertFrom( _
         ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
 
-        Return True
+        Return MyBase.CanConvertFrom(context, sourceType)
 
     End Function
 
