@@ -26,13 +26,13 @@ Namespace DataReportEngine
 
 #Region " Report Data "
 	''' <summary>
-	''' Reports every source and target type as convertible. The conversion from a value comes from
-	''' the inherited ConvertFrom, and the conversion to a value comes from ConvertTo below.
+	''' Reports every target type as convertible, and the source types the inherited ConvertFrom
+	''' converts. The conversion to a value comes from ConvertTo below.
 	''' </summary>
 	Public Class ReportCSSFilePropertiesConverter : Inherits ReportBasePropertiesConverter
 
 		Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As Type) As Boolean
-			Return True
+			Return MyBase.CanConvertFrom(e, p)
 		End Function
 
 		Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
