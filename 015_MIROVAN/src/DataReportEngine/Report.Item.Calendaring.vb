@@ -957,10 +957,9 @@ Namespace DataReportEngine
         ''' Returns whether the <see cref="ReportCalendarPropertiesConverter">Converter</see> can convert from a <see cref="String">String</see> object to the expected <see cref="Type">type</see> for the <see cref="ReportCalendarPropertiesConverter">Converter</see>.
         ''' </summary>
         Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
-            ' This answers True for every source type and for any context, including a context of
-            ' Nothing. ConvertFrom is not overridden in this class, so the conversion itself is
-            ' done by the inherited ExpandableObjectConverter logic.
-            Return True
+            ' ConvertFrom is not overridden in this class, so only the source types the inherited
+            ' ExpandableObjectConverter converts are reported.
+            Return MyBase.CanConvertFrom(e, p)
         End Function
 
         ''' <summary>
