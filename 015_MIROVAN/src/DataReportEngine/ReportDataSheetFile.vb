@@ -106,9 +106,9 @@ Namespace DataReportEngine
 
         Public Overloads Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
 
-            ' Answers True for every source type, including String, so the grid lets the value be
-            ' typed as text. The actual conversion is left to the inherited ConvertFrom.
-            Return True
+            ' Answers for the source types the inherited ConvertFrom converts, so the grid does not
+            ' offer the value for typing as text.
+            Return MyBase.CanConvertFrom(e, p)
 
         End Function
 
