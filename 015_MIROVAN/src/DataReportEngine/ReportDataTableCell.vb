@@ -260,11 +260,11 @@ Public Class ReportDataTableCellPropertiesConverter
     Inherits ExpandableObjectConverter
 
     ''' <summary>
-    ''' Returns True for every source type, so the property grid treats any incoming value type as
-    ''' convertible to this item.
+    ''' Returns True only for the source types the base converter converts, so the property grid
+    ''' does not take typed text for this item.
     ''' </summary>
     Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As System.Boolean
-        Return True
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
     ''' <summary>
