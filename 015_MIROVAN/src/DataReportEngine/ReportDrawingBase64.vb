@@ -11,7 +11,7 @@ Namespace DataReportEngine
         Inherits ReportBasePropertiesConverter
 
         Public Overloads Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            Return True
+            Return MyBase.CanConvertFrom(e, p)
         End Function
 
         Public Overloads Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
