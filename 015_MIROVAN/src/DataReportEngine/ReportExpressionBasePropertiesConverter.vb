@@ -13,12 +13,12 @@ Namespace DataReportEngine
 #Region " Methods "
 
         ''' <summary>
-        ''' This reports True for every source type, so the grid will try to convert any value it is
-        ''' given into this type.
+        ''' This reports only the source types the base converter converts, so the grid does not try
+        ''' to convert typed text into this type.
         ''' </summary>
         Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
 
-            Return True
+            Return MyBase.CanConvertFrom(context, sourceType)
 
         End Function
 
