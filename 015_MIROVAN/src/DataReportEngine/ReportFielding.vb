@@ -190,14 +190,13 @@ Namespace DataReportEngine
     Public Class ReportFieldingGlobalPropertiesConverter
         Inherits System.ComponentModel.ExpandableObjectConverter
         ''' <summary>
-        ''' Answers True for every source type, so this check never refuses a type; the conversion
-        ''' itself decides.
+        ''' Answers for the source types the base converter converts.
         ''' </summary>
         Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
-            Return True
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
         ''' <summary>
-        ''' Answers True for every destination type, for the same reason as CanConvertFrom.
+        ''' Answers True for every destination type, so no destination is refused up front.
         ''' </summary>
         Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
             Return True
@@ -438,12 +437,12 @@ Namespace DataReportEngine
     End Class
 
     ''' <summary>
-    ''' Both checks answer True for any type, so no conversion is refused up front.
+    ''' CanConvertTo answers True for any type; CanConvertFrom answers as the base converter does.
     ''' </summary>
     Public Class ContextTypePropertiesConverter
         Inherits System.ComponentModel.ExpandableObjectConverter
         Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
-            Return True
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
         Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
             Return True
