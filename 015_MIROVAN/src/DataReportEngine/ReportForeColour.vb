@@ -78,7 +78,7 @@ Public Class ReportForeColourPropertiesConverter
 	End Sub
 
 	Public Overloads Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext,p As System.Type) As Boolean
-		Return true
+		Return MyBase.CanConvertFrom(e, p)
 	End Function
 
 	Public Overloads Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext,p As System.Type) As Boolean
