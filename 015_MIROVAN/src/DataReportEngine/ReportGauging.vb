@@ -228,7 +228,7 @@ Namespace DataReportEngine
 		''' Can Convert From
 		''' </summary>
 		Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
-			Return true
+			Return MyBase.CanConvertFrom(e, p)
 		End Function
 
 		''' <summary>
