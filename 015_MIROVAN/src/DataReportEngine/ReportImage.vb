@@ -178,7 +178,7 @@ Namespace DataReportEngine
         Inherits ReportBasePropertiesConverter
 
         Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            Return True
+            Return MyBase.CanConvertFrom(e, p)
         End Function
 
         Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
