@@ -132,11 +132,10 @@ Public Class ReportRegularExpressionPropertiesConverter
     Inherits ExpandableObjectConverter
 
     ''' <summary>
-    ''' Returning True for every type means ConvertTo below receives any destination type the grid
-    ''' asks for.
+    ''' Only the source types the base converter converts are reported.
     ''' </summary>
     Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-        Return True
+        Return MyBase.CanConvertFrom(e, p)
     End Function
 
     Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
