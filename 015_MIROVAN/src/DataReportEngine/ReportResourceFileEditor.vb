@@ -70,10 +70,10 @@ Namespace DataReportEngine
         Inherits ExpandableObjectConverter
 
         ''' <summary>
-        ''' This returns True for every source type, whatever p is.
+        ''' This returns True only for the source types the base converter converts.
         ''' </summary>
         Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            Return True
+            Return MyBase.CanConvertFrom(e, p)
         End Function
 
         ''' <summary>
