@@ -5,7 +5,7 @@ Public Class ReportZipFilePropertiesConverter
 	Inherits ReportBasePropertiesConverter
 
 	Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
-		Return True
+		Return MyBase.CanConvertFrom(e, p)
 	End Function
 	Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
 		Return True
