@@ -712,12 +712,12 @@ Namespace DataReportEngine
 #Region "Public"
 #Region "Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean"
         ''' <summary>
-        ''' Accepts every source and target type; conversions it does not handle fall through to the
-        ''' base converter.
+        ''' Accepts the source types the base converter converts and every target type; conversions
+        ''' it does not handle fall through to the base converter.
         ''' </summary>
         Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
 
-            Return True
+            Return MyBase.CanConvertFrom(e, p)
 
         End Function
 #End Region
