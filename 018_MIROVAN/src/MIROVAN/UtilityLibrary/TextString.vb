@@ -198,11 +198,11 @@ End Class
 Public Class TextStringPropertiesConverter : Inherits ExpandableObjectConverter
 
     ''' <summary>
-    ''' Returning True for any type lets the grid offer conversion from every source type.
-    ''' ExpandableObjectConverter supplies the sub-property list.
+    ''' Only the source types ExpandableObjectConverter converts are reported. It also supplies the
+    ''' sub-property list.
     ''' </summary>
     Public Overloads Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
-        Return True
+        Return MyBase.CanConvertFrom(e, p)
     End Function
 
     Public Overloads Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
@@ -343,7 +343,7 @@ End Class
 Public Class RegularExpressionPropertiesConverter : Inherits ExpandableObjectConverter
 
     Public Overloads Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
-        Return True
+        Return MyBase.CanConvertFrom(e, p)
     End Function
 
     Public Overloads Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
