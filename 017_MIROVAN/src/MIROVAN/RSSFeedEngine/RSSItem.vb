@@ -389,7 +389,7 @@ Public Class RSSItem
             ' Stops LoadXml from fetching external DTDs or entities that the text refers to.
             rssdoc.XmlResolver = Nothing
             rssdoc.LoadXml(strxml)
-            Return LoadXML(rssdoc, ThumbNailOrImage)
+            Return LoadXML(rssdoc.DocumentElement, ThumbNailOrImage)
 
         Catch ex As Exception
             ' Malformed text returns False and leaves every field unchanged.
