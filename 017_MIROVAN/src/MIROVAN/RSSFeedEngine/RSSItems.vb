@@ -115,7 +115,7 @@ Public Class RSSItems
             ' With no resolver, LoadXml fetches no external DTDs or entities. Malformed text
             ' returns False with nothing added.
             tempXMLDoc.LoadXml(strXML)
-            Return AddXML(tempXMLDoc)
+            Return AddXML(tempXMLDoc.DocumentElement)
         Catch ex As Exception
             Return False
         End Try
