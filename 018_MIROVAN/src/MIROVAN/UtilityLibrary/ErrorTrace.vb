@@ -129,12 +129,18 @@ ErrHandler:
       ' Loop until error value obtained
       '***********************************************
       liLoopCounter = 0
+      Dim ldDeadline As Date = DateAdd("s", 2, Now)
       Do
          liFileNumber = FreeFile()
 
-         On Error GoTo ExitRoutine
+         On Error Resume Next
+         Err.Clear()
          FileOpen(liFileNumber, "TRACE.DAT", OpenMode.Append, OpenAccess.Write, OpenShare.Shared)
-      Loop Until Err.Number = 0 Or Now > DateAdd("s", 2, Now)
+      Loop Until Err.Number = 0 Or Now > ldDeadline
+      If Err.Number <> 0 Then
+         Pop()
+         GoTo ExitRoutine
+      End If
       On Error GoTo ErrHandler
 
       '***********************************************
