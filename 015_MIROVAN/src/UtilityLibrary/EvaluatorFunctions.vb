@@ -55,12 +55,13 @@ Public Class EvaluatorFunctions
     ''' <returns>Integer</returns>
     ''' <remarks></remarks>
     Public Function Rand() As Integer
-        ' A new Random is seeded from the system tick count on every call, so calls within the
-        ' same tick return the same number. The result is never negative and is below
-        ' Int32.MaxValue.
-        Dim r As New Random
-        Return r.Next
+        ' One shared Random, seeded once, serves every call, so calls in quick succession do not
+        ' repeat the same seed. The result is never negative and is below Int32.MaxValue.
+        SyncLock randGen
+            Return randGen.Next
+        End SyncLock
     End Function
+    Private Shared ReadOnly randGen As New Random
 
     ''' <summary>
     ''' Gets the String Value From the Given Starting Position
