@@ -6,7 +6,7 @@ Namespace Global.Utilities
         ''' the return is an error code, zero on success, and remoteNameLength carries the buffer
         ''' size in characters, sent back as the needed size when too small.
         ''' </summary>
-        Public Declare Ansi Function WNetGetConnection Lib "mpr.dll" Alias "WNetGetConnectionA" (ByRef localName As String, ByRef remoteName As String, ByRef remoteNameLength As Integer) As Integer
+        Public Declare Ansi Function WNetGetConnection Lib "mpr.dll" Alias "WNetGetConnectionA" (ByVal localName As String, ByVal remoteName As String, ByRef remoteNameLength As Integer) As Integer
 
         ''' <summary>
         ''' value is ByRef, so the callee may overwrite the caller's variable; a literal or
