@@ -13,7 +13,7 @@ Namespace Global.FileUtilities
   Module FileTools
 
     ' Functions to access WINAPI from .NET code
-    Public Declare Function WNetGetConnection Lib "mpr.dll" Alias "WNetGetConnectionA" (ByRef lpszLocalName As String, ByRef lpszRemoteName As String, ByRef cbRemoteName As Integer) As Integer
+    Public Declare Function WNetGetConnection Lib "mpr.dll" Alias "WNetGetConnectionA" (ByVal lpszLocalName As String, ByVal lpszRemoteName As String, ByRef cbRemoteName As Integer) As Integer
 
 
   End Module
