@@ -81,9 +81,12 @@ Public NotInheritable Class StringLogicalComparer
 			Dim result As Integer
 
 			If Char.IsDigit(space1(0)) AndAlso Char.IsDigit(space2(0)) Then
-				Dim thisNumericChunk As Integer = Integer.Parse(str1)
-				Dim thatNumericChunk As Integer = Integer.Parse(str2)
-				result = thisNumericChunk.CompareTo(thatNumericChunk)
+				' Compared by length without leading zeroes, then digit by digit, so a run too long
+				' for an Integer still compares.
+				Dim thisNumericChunk As String = str1.TrimEnd(ChrW(0)).TrimStart("0"c)
+				Dim thatNumericChunk As String = str2.TrimEnd(ChrW(0)).TrimStart("0"c)
+				result = thisNumericChunk.Length.CompareTo(thatNumericChunk.Length)
+				If result = 0 Then result = String.CompareOrdinal(thisNumericChunk, thatNumericChunk)
 			Else
 				result = String.Compare(str1, str2)
 			End If
