@@ -58,8 +58,9 @@ Public Class XMLToTreeView
                 End If
             End If
         Else
-            ' Existing tree nodes are kept, and the document's top-level nodes are added after
-            ' them.
+            ' Unless appending, the existing tree nodes are cleared first, so the tree shows only
+            ' this document's top-level nodes.
+            If Not bAppend Then tViewer.Nodes.Clear()
             LoadXML(CType(xmlDoc, XmlNode), tViewer.Nodes)
         End If
         blnIsUpdating = False
