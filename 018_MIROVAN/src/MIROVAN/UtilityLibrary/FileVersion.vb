@@ -228,7 +228,7 @@ Public Class UpDownValueEditor
         editorService.DropDownControl(upDownControl)
         ' Reassign the value to the current value of the 
         ' UpDown control, after the control loses focus.
-        value = upDownControl.UpDown.Value
+        value = upDownControl.UpDown.Value.ToString()
       End Using
     End If
 
