@@ -284,7 +284,7 @@ Namespace DataReportEngine
         <Browsable(False)>
         Public ReadOnly Property NameLength As Integer
             Get
-                Dim CleanName As String = Me.Name
+                Dim CleanName As String = If(Me.Name, String.Empty)
                 CleanName = CleanName.Replace("&HDDA&", "")
                 CleanName = CleanName.Replace("&HDDA&", "")
                 Return CleanName.Length
