@@ -197,6 +197,38 @@ Public Class Issue35ExprUtilityTests
     End Sub
 
     <Fact>
+    Public Sub InetTransfer_DownloadsTheBodyAsItIsFromAnAddressString()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim prefix As String = "http://127.0.0.1:" & DirectCast(probe.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        probe.Stop()
+        Dim body() As Byte = Text.Encoding.UTF8.GetBytes("a+b %20")
+        Using listener As New Net.HttpListener()
+            listener.Prefixes.Add(prefix)
+            listener.Start()
+            Threading.Tasks.Task.Run(Sub()
+                                         Do While listener.IsListening
+                                             Try
+                                                 Dim context As Net.HttpListenerContext = listener.GetContext()
+                                                 context.Response.OutputStream.Write(body, 0, body.Length)
+                                                 context.Response.Close()
+                                             Catch
+                                                 Exit Do
+                                             End Try
+                                         Loop
+                                     End Sub)
+            Dim transfer As New MIROVAN.UtilityLibrary.InetTransfer()
+            Dim file As String = IO.Path.GetTempFileName()
+            Assert.Equal("a+b %20", transfer.DownloadString(prefix & "data.txt"))
+            transfer.DownloadFile(prefix & "data.txt", file)
+            Assert.Equal(body, IO.File.ReadAllBytes(file))
+            Assert.True(transfer.IsCompleted)
+            IO.File.Delete(file)
+            listener.Stop()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DataEncryption_PasswordFromTheStoreEncryptsTheEnginesText()
         Dim kept As String = MIROVAN.UtilityLibrary.DataEncryption.DataEncryptionStorePassword
         Try

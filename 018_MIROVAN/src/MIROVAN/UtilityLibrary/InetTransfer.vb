@@ -159,9 +159,8 @@ Namespace MIROVAN.UtilityLibrary
 
     Public Function DownloadString(ByVal URL As String, Optional ByVal Disposal As Boolean = True) As String
 
-        ' The string is first checked by CheckUriString, then URL-encoded, before it becomes a
-        ' Uri.
-        Return Me.DownloadString(New Uri(UrlEncode(CheckUriString(URL, True))))
+        ' The string is checked by CheckUriString before it becomes a Uri.
+        Return Me.DownloadString(New Uri(CheckUriString(URL, True)), Disposal)
 
     End Function
 
@@ -173,63 +172,81 @@ Namespace MIROVAN.UtilityLibrary
 
         ' Marks this instance busy until the Set below.
         InetLock.Reset()
+        downloadStarted = True
+        fileTransferRunning = True
+        fileTransferCompleted = False
 
-        ' CheckURL returns True on error, so the GET only runs after a successful probe. Each call
-        ' therefore sends two requests to the same address.
-        If CheckURL(URL) = False Then
+        Try
+            ' CheckURL returns True on error, so the GET only runs after a successful probe. Each call
+            ' therefore sends two requests to the same address.
+            If CheckURL(URL) = False Then
 
-            RequestTo = WebRequest.Create(URL)
-            RequestTo.Method = "GET"
-            ResponseFrom = RequestTo.GetResponse()
-            FileReader = New StreamReader(ResponseFrom.GetResponseStream())
+                RequestTo = WebRequest.Create(URL)
+                RequestTo.Method = "GET"
+                ResponseFrom = RequestTo.GetResponse()
+                Try
+                    FileReader = New StreamReader(ResponseFrom.GetResponseStream())
 
-            ResultXML = FileReader.ReadToEnd
+                    ResultXML = FileReader.ReadToEnd
 
-            FileReader.Dispose()
-            ' The response stream is closed before the response itself.
-            ResponseFrom.GetResponseStream.Dispose()
-            ResponseFrom.Close()
+                    FileReader.Dispose()
+                    ' The response stream is closed before the response itself.
+                    ResponseFrom.GetResponseStream.Dispose()
+                Finally
+                    ResponseFrom.Close()
+                End Try
 
-        End If
+                fileTransferCompleted = True
+            End If
+        Finally
+            fileTransferRunning = False
+            InetLock.Set()
+        End Try
 
-        InetLock.Set()
-
-        ' ResultXML stays Nothing when the probe failed. A body is decoded, so "+" becomes a space
-        ' and %xx escapes become characters.
-        DownloadString = UrlDecode(ResultXML)
+        ' ResultXML stays Nothing when the probe failed.
+        DownloadString = ResultXML
 
     End Function
 
     Public Function DownloadString(ByVal URL As String, ByVal Location As String, Optional ByVal Disposal As Boolean = True) As String
 
-        Return Me.DownloadString(New Uri(UrlEncode(CheckUriString(URL, True))), Location, Disposal)
+        Return Me.DownloadString(New Uri(CheckUriString(URL, True)), Location, Disposal)
 
     End Function
 
     Public Sub DownloadFile(ByVal URL As String, ByVal Location As String)
 
-        Me.DownloadFile(New Uri(UrlEncode(CheckUriString(URL, True))), Location)
+        Me.DownloadFile(New Uri(CheckUriString(URL, True)), Location)
 
     End Sub
 
     Public Sub DownloadFile(ByVal URL As Uri, ByVal Location As String)
 
         InetLock.Reset()
+        downloadStarted = True
+        fileTransferRunning = True
+        fileTransferCompleted = False
 
-        If CheckURL(URL) = False Then
-            ' The whole body is read as text through ReadResponse, then written to Location.
-            WriteResponse(WebRequest.Create(URL).GetResponse(), Location)
-        End If
-
-        InetLock.Set()
+        Try
+            If CheckURL(URL) = False Then
+                ' The whole body is copied as bytes through WriteResponse to Location.
+                WriteResponse(WebRequest.Create(URL).GetResponse(), Location)
+                fileTransferCompleted = True
+            End If
+        Finally
+            fileTransferRunning = False
+            InetLock.Set()
+        End Try
 
     End Sub
 
 
     Public Function DownloadString(ByVal URL As Uri, ByVal Location As String, Optional ByVal Disposal As Boolean = True) As String
-        ' The text is decoded again here on top of the decode inside DownloadString, so "%2520" in
-        ' the body ends as a space.
-        Return UrlDecode(Me.DownloadString(URL, Disposal))
+        ' The body is saved to Location as DownloadFile saves it, then read back as text; Nothing
+        ' when the probe failed.
+        Me.DownloadFile(URL, Location)
+        If fileTransferCompleted Then Return File.ReadAllText(Location)
+        Return Nothing
     End Function
 
     Public Function GetXML(ByVal URL As Uri, Optional ByVal Deposal As Boolean = True) As String
@@ -305,16 +322,18 @@ Namespace MIROVAN.UtilityLibrary
 
     Private Sub WriteResponse(ByVal Response As WebResponse, ByVal Location As String)
 
-        Dim DataWriter As StreamWriter
-        ' Creates the file or overwrites an existing one.
-        DataWriter = New StreamWriter(Location)
+        Dim DataWriter As StreamWriter = Nothing
+        Try
+            ' Creates the file or overwrites an existing one.
+            DataWriter = New StreamWriter(Location)
 
-        ' WriteLine adds a line break after the body, so the file is one newline longer than the
-        ' response.
-        DataWriter.WriteLine(ReadResponse(Response))
-        DataWriter.Flush()
-
-        DataWriter.Dispose()
+            ' The body is copied byte for byte into the file.
+            Response.GetResponseStream().CopyTo(DataWriter.BaseStream)
+            DataWriter.Flush()
+        Finally
+            DataWriter?.Dispose()
+            Response.Close()
+        End Try
 
 
     End Sub
