@@ -130,6 +130,11 @@ Namespace MIROVAN.UtilityLibrary
 
         Private Sub OnBeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
 
+            ' Each job starts from the first item and page.
+            m_PageNo = 0
+            m_LineNo = 0
+            m_Width = 0
+
             ' We shall set the columnwidths here
             Dim columnsCount As Integer = Me.Columns.Count
             Dim column As ColumnHeader
@@ -191,8 +196,8 @@ Namespace MIROVAN.UtilityLibrary
             ' m_LineNo and m_PageNo keep their values between PrintPage calls of one job, so each
             ' page starts from the item where the previous call stopped.
             Dim j As Integer = m_LineNo
-            ' Integer division, so 120 items at 50 rows per page gives 2.
-            Dim pagecount As Integer = itemCount \ pageLinesCount
+            ' Rounded up, so 120 items at 50 rows per page gives 3.
+            Dim pagecount As Integer = (itemCount + pageLinesCount - 1) \ pageLinesCount
 
             Dim pageNumber As Integer = 0
             Dim yAxis As Single = 0.0F
@@ -208,18 +213,19 @@ Namespace MIROVAN.UtilityLibrary
 
             End If
 
-            For i As Integer = j To j + pageLinesCount - 1 Step 1
-                m_PageNo = m_PageNo + 1
+            m_PageNo = m_PageNo + 1
 
-                If m_PageNo > pagecount Then
-                    p.HasMorePages = False
-                    Exit Sub
-                End If
+            If m_PageNo > pagecount Then
+                p.HasMorePages = False
+                Exit Sub
+            End If
+
+            For i As Integer = j To j + pageLinesCount - 1 Step 1
 
                 If itemCount > m_LineNo Then
 
 
-                    If m_PageNo = 1 Then
+                    If m_PageNo = 1 AndAlso i = j Then
 
                         Dim s As String = ""
                         ' Print the column header s.  
@@ -227,6 +233,7 @@ Namespace MIROVAN.UtilityLibrary
 
                             Dim headerItem As ListViewItem
                             headerItem = Me.Items(i)
+                            s = Me.Columns(noOfSubItems).Text
 
                             Printfont = Columnheadderfont1
 
@@ -234,7 +241,7 @@ Namespace MIROVAN.UtilityLibrary
                             ' moves the row offset up by two lines instead.
                             If Title = "Y" Then
                                 p.Graphics.DrawString(s, Columnheadderfont1, Brushes.Black, x, y + yAxis, New StringFormat())
-                                p.Graphics.DrawLine(Pens.Black, x, y + yAxis + lineHeight, x + FontMeasurer.MeasureString(p.Graphics, headerItem.Text, Columnheadderfont1).Width, y + yAxis + lineHeight)
+                                p.Graphics.DrawLine(Pens.Black, x, y + yAxis + lineHeight, x + FontMeasurer.MeasureString(p.Graphics, s, Columnheadderfont1).Width, y + yAxis + lineHeight)
                                 yAxis = yAxis + lineHeight
                             Else
                                 yAxis = -lineHeight * 2
@@ -267,16 +274,16 @@ Namespace MIROVAN.UtilityLibrary
                     End If
 
                     nextSubItem = 0
-                    For jj As Integer = 0 To columnsCount - 1 Step 1
+                    For jj As Integer = 0 To Math.Min(columnsCount, item.SubItems.Count) - 1 Step 1
 
                         Dim subitemtj As ListViewItem.ListViewSubItem = item.SubItems(jj)
                         Dim subItem As ListViewItem.ListViewSubItem = item.SubItems(0)
 
                         If yAxis2 = lineHeight - 50 Then
-                            yMargin = p.Graphics.MeasureString(subItem.Text, itemFont).Height * 2
+                            yMargin = (i - j) * lineHeight + p.Graphics.MeasureString(subItem.Text, itemFont).Height * 2
                         Else
 
-                            yMargin = lineHeight + p.Graphics.MeasureString(subItem.Text, itemFont).Height
+                            yMargin = (i - j + 1) * lineHeight + p.Graphics.MeasureString(subItem.Text, itemFont).Height
                         End If
 
                         Dim printheight = p.Graphics.MeasureString(subItem.Text, itemFont).Height
@@ -294,6 +301,7 @@ Namespace MIROVAN.UtilityLibrary
 
                                 p.Graphics.DrawString(subitemtj.Text, Printfont, Brushes.Red, nextSubItem, y + yMargin, New StringFormat())
                             End If
+                            nextSubItem += m_ColumnList(jj)
                         Else
 
                             If subitemtj.Text.Length > 0 Then
@@ -311,10 +319,9 @@ Namespace MIROVAN.UtilityLibrary
             Next
 
             ' Another page is requested only when at least a page's worth of rows has been
-            ' consumed and m_LineNo is still short of the last item index. In every other case the
-            ' job ends.
+            ' consumed and items remain. In every other case the job ends.
             If m_LineNo >= pageLinesCount Then
-                If m_LineNo >= itemCount - 1 Then
+                If m_LineNo >= itemCount Then
                     p.HasMorePages = False
                     Exit Sub
                 End If
@@ -331,8 +338,9 @@ Namespace MIROVAN.UtilityLibrary
 
         Private Function GetSubItemsCount() As Integer
 
-            ' Requires at least one item, because Items(0) throws ArgumentOutOfRangeException on
-            ' an empty list. OnPrintPage calls this on every page.
+            ' Returns 0 on an empty list, because Items(0) throws ArgumentOutOfRangeException
+            ' there. OnPrintPage calls this on every page.
+            If Me.Items.Count = 0 Then Return 0
             Return Me.Items.Item(0).SubItems.Count
         End Function
 
