@@ -107,6 +107,24 @@ Public Class Issue55DesignerManagerTests
     End Sub
 
     ''' <summary>
+    ''' More than five recent files are all read back after a restart, so the next save keeps them.
+    ''' </summary>
+    <Fact>
+    Public Sub RecentFiles_MoreThanFiveAreReadBackAfterARestart()
+        Const key As String = "Software\MIROVAN\Tests\Issue75MRU"
+        Dim saved As New Global.MIROVAN.UtilityLibrary.MRUFileManager()
+        saved.Initialize(key)
+        For i As Integer = 1 To 7
+            saved.Add("/tmp/i75-" & i & ".xml")
+        Next
+        Dim restarted As New Global.MIROVAN.UtilityLibrary.MRUFileManager()
+        restarted.Initialize(key)
+        restarted.LoadFromRegistry()
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(key)
+        Assert.Equal(saved.List.Cast(Of String)(), restarted.List.Cast(Of String)())
+    End Sub
+
+    ''' <summary>
     ''' Publish Report > PDF is off before a Build, as Save PDF is, and on after it; the data table's
     ''' table is picked with a double-click in the field window, whose OK and Cancel lie inside it;
     ''' the chart designer opened from the report designer gets the open data source's table.

@@ -179,7 +179,7 @@ Namespace MIROVAN.UtilityLibrary
                     If (Int32.Parse(listViewY.SubItems(0).Text) = 0) Then
                         listViewY.Text = listViewX.Text
                     End If
-                    Return (numberComparer.Compare(listViewX.SubItems(m_ColumnToSort).Text, listViewY.SubItems(m_ColumnToSort).Text))
+                    Return ApplyOrder(numberComparer.Compare(listViewX.SubItems(m_ColumnToSort).Text, listViewY.SubItems(m_ColumnToSort).Text))
 
                 Case SortModifiers.SortByImage
                     If (Int32.Parse(listViewX.SubItems(0).Text) = 0) Then
@@ -189,7 +189,7 @@ Namespace MIROVAN.UtilityLibrary
                     If (Int32.Parse(listViewY.SubItems(0).Text) = 0) Then
                         listViewY.ImageIndex = listViewX.ImageIndex
                     End If
-                    Return (imageComparer.Compare(listViewX, listViewY))
+                    Return ApplyOrder(imageComparer.Compare(listViewX, listViewY))
 
                 Case SortModifiers.SortByCheckbox
                     If (Int32.Parse(listViewX.SubItems(0).Text) = 0) Then
@@ -199,9 +199,14 @@ Namespace MIROVAN.UtilityLibrary
                     If (Int32.Parse(listViewY.SubItems(0).Text) = 0) Then
                         listViewY.Checked = listViewX.Checked
                     End If
-                    Return (checkboxComparer.Compare(listViewX, listViewY))
+                    Return ApplyOrder(checkboxComparer.Compare(listViewX, listViewY))
             End Select
 
+        End Function
+
+        Private Function ApplyOrder(ByVal result As Integer) As Integer
+            If m_OrderOfSort = SortOrder.Descending Then Return -result
+            Return result
         End Function
 
 #End Region
@@ -268,8 +273,8 @@ Namespace MIROVAN.UtilityLibrary
             Dim x1 As String = CStr(x)
             Dim y1 As String = CStr(y)
 
-            ' Only x is tested for the prefix. Once it matches, y is cut at the same offset, so y
-            ' must be at least four characters long.
+            ' Only x is tested for the prefix. Once it matches, y is cut at the same offset when y
+            ' is at least four characters long.
             If ((x1.StartsWith("0x") = True) And _
                 (x1.Length >= 5)) Then
 
@@ -293,7 +298,7 @@ Namespace MIROVAN.UtilityLibrary
                     (technician = "0x09") Or _
                     (technician = "0x0a")) And _
                     ((x1.Length = 5) Or _
-                    (x1.Length = 6)))) Then
+                    (x1.Length = 6))) And (y1.Length >= 4)) Then
                     ' is technician
                     Return (MyBase.Compare(x1.Substring(4), y1.Substring(4)))
 
@@ -510,9 +515,8 @@ Namespace MIROVAN.UtilityLibrary
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Shared Function DegFToDegC(ByVal temp As Double) As Double
-            ' 0.5556 is used for 5/9, so 212 °F gives 100.008 °C, and a round trip through
-            ' DegCToDegF drifts slightly.
-            Return 0.5556 * (temp - 32)
+            ' Multiplying by 5 before dividing by 9 keeps whole results exact, so 212 °F gives 100 °C.
+            Return (temp - 32) * 5.0 / 9.0
         End Function
 
         ''' <summary>
@@ -876,18 +880,16 @@ Namespace MIROVAN.UtilityLibrary
             Try
                 RegKey = Registry.CurrentUser.OpenSubKey(RegistryPath)
                 If RegKey IsNot Nothing Then
-                    ' Only the first MaxMRUDisplayFiles slots are read, even though up to
-                    ' MaxMRULength are saved. Walking from File1 (newest) and inserting each at 0
-                    ' restores oldest-first order: File1=c, File2=b gives [b, c].
-                    For i As Integer = 1 To MaxMRUDisplayFiles
+                    ' All MaxMRULength slots that are saved are read. Walking from File1 (newest)
+                    ' and inserting each at 0 restores oldest-first order: File1=c, File2=b gives [b, c].
+                    For i As Integer = 1 To _MaxMRULength
                         KeyName = "File" & i.ToString
                         MruKey = RegKey.OpenSubKey(KeyName)
 
                         If MruKey IsNot Nothing Then
-                            ' A slot whose value was deleted returns Nothing here, and ToString
-                            ' then throws into the empty Catch. Loading therefore stops at the
-                            ' first empty slot and keeps the entries already read.
-                            RecentFilesList.Insert(0, MruKey.GetValue("File").ToString)
+                            ' A slot whose value was deleted returns Nothing here and is skipped.
+                            Dim value As Object = MruKey.GetValue("File")
+                            If value IsNot Nothing Then RecentFilesList.Insert(0, value.ToString)
                             MruKey.Close()
                         End If
                     Next
@@ -971,7 +973,8 @@ Namespace MIROVAN.UtilityLibrary
                 ' Needs a selected item when the dialog returns OK, because SelectedItems(0)
                 ' throws on an empty selection. Column 1 holds the full path added above.
                 Dim f As String = RcForm.RecentListView.SelectedItems(0).SubItems(1).Text
-                System.IO.Path.GetDirectoryName(f)
+                Me.Add(f)
+                CurrentDir = System.IO.Path.GetDirectoryName(f)
             End If
 
         End Sub
