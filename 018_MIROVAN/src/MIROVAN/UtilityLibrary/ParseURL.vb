@@ -29,8 +29,7 @@ Namespace MIROVAN.UtilityLibrary
         ''' Creates a URL UnEncoder
         ''' </summary>
         Public Sub New()
-            ' A new parser reports Initialized as False, and setting Uri leaves this flag as it
-            ' is.
+            ' A new parser reports Initialized as False until Uri is set.
             mInitialized = False
         End Sub
 
@@ -74,6 +73,7 @@ Namespace MIROVAN.UtilityLibrary
                 ' This call takes a String, so it uses the String overload of GetShortURI and not
                 ' the System.Uri one.
                 mShortUri = GetShortURI(mFullUrl)
+                mInitialized = True
             End Set
         End Property
 
@@ -180,7 +180,7 @@ Namespace MIROVAN.UtilityLibrary
         ''' </summary>
         Public ReadOnly Property Port As Short
             Get
-                Return 0
+                Return mPort
             End Get
         End Property
 
