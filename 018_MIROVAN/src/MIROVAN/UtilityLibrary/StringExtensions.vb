@@ -85,11 +85,16 @@ Public NotInheritable Class StringExtensions
 		Dim __result As New StringBuilder()
 		Using zip As New GZipStream(stream, CompressionMode.Decompress)
 			Dim _data As Byte() = New Byte(4096 - 1) {}
+			Dim _decoder As Decoder = Encoding.[Default].GetDecoder()
+			Dim _chars As Char() = New Char(Encoding.[Default].GetMaxCharCount(_data.Length) - 1) {}
 			While True
 				Dim read As Integer = zip.Read(_data, 0, _data.Length)
 				If read > 0 Then
-					__result.Append(Encoding.[Default].GetChars(_data, 0, read))
+					Dim count As Integer = _decoder.GetChars(_data, 0, read, _chars, 0, False)
+					__result.Append(_chars, 0, count)
 				Else
+					Dim rest As Integer = _decoder.GetChars(_data, 0, 0, _chars, 0, True)
+					__result.Append(_chars, 0, rest)
 					Exit While
 				End If
 			End While
