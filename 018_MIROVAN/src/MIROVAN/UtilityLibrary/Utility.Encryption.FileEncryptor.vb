@@ -65,6 +65,7 @@ Namespace MIROVAN.UtilityLibrary
         End Function
 
         Private Shared _algorithm As SymmetricAlgorithm
+        Private Shared ReadOnly _algorithmLock As New Object()
         Public Enum CryptoAction
             ActionEncrypt = 1
             ActionDecrypt = 2
@@ -84,19 +85,21 @@ Namespace MIROVAN.UtilityLibrary
         Overloads Shared Sub Encrypt(ByVal strText As String, _
                                      ByVal strPassPhrase As String, _
                                      ByVal strOutput As String)
-            ' Algorithm instanciation
-            If FileEncryption._algorithm Is Nothing Then
-                FileEncryption._algorithm = New AesManaged()
-            End If
+            SyncLock FileEncryption._algorithmLock
+                ' Algorithm instanciation
+                If FileEncryption._algorithm Is Nothing Then
+                    FileEncryption._algorithm = New AesManaged()
+                End If
 
-            ' Key and algorithm IV (Initialization Vector)
-            FileEncryption._algorithm.Key = FileEncryption.CreateKey(strPassPhrase)
-            FileEncryption._algorithm.IV = FileEncryption.CreateIV(strPassPhrase)
+                ' Key and algorithm IV (Initialization Vector)
+                FileEncryption._algorithm.Key = FileEncryption.CreateKey(strPassPhrase)
+                FileEncryption._algorithm.IV = FileEncryption.CreateIV(strPassPhrase)
 
-            ' Save encrypted file
-            FileEncryption.EncryptOrDecryptFile(strText, strOutput, _
-                          FileEncryption._algorithm.Key, _
-                          FileEncryption._algorithm.IV, CryptoAction.ActionEncrypt)
+                ' Save encrypted file
+                FileEncryption.EncryptOrDecryptFile(strText, strOutput, _
+                              FileEncryption._algorithm.Key, _
+                              FileEncryption._algorithm.IV, CryptoAction.ActionEncrypt)
+            End SyncLock
         End Sub
 
         ''' <summary>
@@ -110,19 +113,21 @@ Namespace MIROVAN.UtilityLibrary
                                           ByVal strPassPhrase As String) As String
             Dim strCipherText As String
 
-            ' Algorithm instanciation
-            If FileEncryption._algorithm Is Nothing Then
-                FileEncryption._algorithm = New AesManaged()
-            End If
+            SyncLock FileEncryption._algorithmLock
+                ' Algorithm instanciation
+                If FileEncryption._algorithm Is Nothing Then
+                    FileEncryption._algorithm = New AesManaged()
+                End If
 
-            ' Key and algorithm IV (Initialization Vector)
-            FileEncryption._algorithm.Key = FileEncryption.CreateKey(strPassPhrase)
-            FileEncryption._algorithm.IV = FileEncryption.CreateIV(strPassPhrase)
+                ' Key and algorithm IV (Initialization Vector)
+                FileEncryption._algorithm.Key = FileEncryption.CreateKey(strPassPhrase)
+                FileEncryption._algorithm.IV = FileEncryption.CreateIV(strPassPhrase)
 
-            ' Encrypted text
-            strCipherText = FileEncryption.EncryptOrDecryptFile( _
-                          strText, FileEncryption._algorithm.Key, _
-                          FileEncryption._algorithm.IV, CryptoAction.ActionEncrypt)
+                ' Encrypted text
+                strCipherText = FileEncryption.EncryptOrDecryptFile( _
+                              strText, FileEncryption._algorithm.Key, _
+                              FileEncryption._algorithm.IV, CryptoAction.ActionEncrypt)
+            End SyncLock
 
             ' Displaying encrypted text as string
             Return strCipherText
@@ -138,19 +143,21 @@ Namespace MIROVAN.UtilityLibrary
         Overloads Shared Sub Decrypt(ByVal strText As String, _
                                      ByVal strPassPhrase As String, _
                                      ByVal strOutput As String)
-            ' Algorithm instanciation
-            If FileEncryption._algorithm Is Nothing Then
-                FileEncryption._algorithm = New AesManaged()
-            End If
+            SyncLock FileEncryption._algorithmLock
+                ' Algorithm instanciation
+                If FileEncryption._algorithm Is Nothing Then
+                    FileEncryption._algorithm = New AesManaged()
+                End If
 
-            ' Key and algorithm IV (Initialization Vector)
-            FileEncryption._algorithm.Key = FileEncryption.CreateKey(strPassPhrase)
-            FileEncryption._algorithm.IV = FileEncryption.CreateIV(strPassPhrase)
+                ' Key and algorithm IV (Initialization Vector)
+                FileEncryption._algorithm.Key = FileEncryption.CreateKey(strPassPhrase)
+                FileEncryption._algorithm.IV = FileEncryption.CreateIV(strPassPhrase)
 
-            ' Save decrypted file
-            FileEncryption.EncryptOrDecryptFile(strText, strOutput, _
-                          FileEncryption._algorithm.Key, _
-                          FileEncryption._algorithm.IV, CryptoAction.ActionDecrypt)
+                ' Save decrypted file
+                FileEncryption.EncryptOrDecryptFile(strText, strOutput, _
+                              FileEncryption._algorithm.Key, _
+                              FileEncryption._algorithm.IV, CryptoAction.ActionDecrypt)
+            End SyncLock
         End Sub
 
         ''' <summary>
@@ -164,19 +171,21 @@ Namespace MIROVAN.UtilityLibrary
                                           ByVal strPassPhrase As String) As String
             Dim strPlainText As String
 
-            ' Algorithm instanciation
-            If FileEncryption._algorithm Is Nothing Then
-                FileEncryption._algorithm = New AesManaged()
-            End If
+            SyncLock FileEncryption._algorithmLock
+                ' Algorithm instanciation
+                If FileEncryption._algorithm Is Nothing Then
+                    FileEncryption._algorithm = New AesManaged()
+                End If
 
-            ' Key and algorithm IV (Initialization Vector)
-            FileEncryption._algorithm.Key = FileEncryption.CreateKey(strPassPhrase)
-            FileEncryption._algorithm.IV = FileEncryption.CreateIV(strPassPhrase)
+                ' Key and algorithm IV (Initialization Vector)
+                FileEncryption._algorithm.Key = FileEncryption.CreateKey(strPassPhrase)
+                FileEncryption._algorithm.IV = FileEncryption.CreateIV(strPassPhrase)
 
-            ' Decrypted text
-            strPlainText = FileEncryption.EncryptOrDecryptFile( _
-                          strText, FileEncryption._algorithm.Key, _
-                          FileEncryption._algorithm.IV, CryptoAction.ActionDecrypt)
+                ' Decrypted text
+                strPlainText = FileEncryption.EncryptOrDecryptFile( _
+                              strText, FileEncryption._algorithm.Key, _
+                              FileEncryption._algorithm.IV, CryptoAction.ActionDecrypt)
+            End SyncLock
 
             ' Returns decrypted text
             Return strPlainText
@@ -202,37 +211,41 @@ Namespace MIROVAN.UtilityLibrary
 
             ' Data to process
             If (CryptoAction.ActionEncrypt = strAction) Then
-                inBuffer = System.Text.Encoding.ASCII.GetBytes(strText)
+                inBuffer = System.Text.Encoding.UTF8.GetBytes(strText)
             Else
                 inBuffer = Convert.FromBase64String(strText)
             End If
 
             ' File opening which store data
             fs = New FileStream(strOutput, FileMode.Create, FileAccess.Write)
+            Try
 
-            ' Creation of the processing streams working on file stream
-            ' according to required action
+                ' Creation of the processing streams working on file stream
+                ' according to required action
 
-            If (CryptoAction.ActionEncrypt = strAction) Then
-                ' Encryption
-                cs = New CryptoStream(fs, _
-                    FileEncryption._algorithm.CreateEncryptor(strKey, strIV), _
-                    CryptoStreamMode.Write)
-            Else
+                If (CryptoAction.ActionEncrypt = strAction) Then
+                    ' Encryption
+                    cs = New CryptoStream(fs, _
+                        FileEncryption._algorithm.CreateEncryptor(strKey, strIV), _
+                        CryptoStreamMode.Write)
+                Else
 
-                ' Decryption
-                cs = New CryptoStream(fs, _
-                    FileEncryption._algorithm.CreateDecryptor(strKey, strIV), _
-                    CryptoStreamMode.Write)
+                    ' Decryption
+                    cs = New CryptoStream(fs, _
+                        FileEncryption._algorithm.CreateDecryptor(strKey, strIV), _
+                        CryptoStreamMode.Write)
 
-            End If
+                End If
 
-            ' Encrypted/decrypted data writing
-            cs.Write(inBuffer, 0, inBuffer.Length)
-            cs.FlushFinalBlock()
+                ' Encrypted/decrypted data writing
+                cs.Write(inBuffer, 0, inBuffer.Length)
+                cs.FlushFinalBlock()
 
-            ' Release
-            cs.Close()
+                ' Release
+                cs.Close()
+            Finally
+                fs.Close()
+            End Try
         End Sub
 
         ''' <summary>
@@ -255,7 +268,7 @@ Namespace MIROVAN.UtilityLibrary
 
             ' Data to process
             If (CryptoAction.ActionEncrypt = strAction) Then
-                inBuffer = System.Text.Encoding.ASCII.GetBytes(strText)
+                inBuffer = System.Text.Encoding.UTF8.GetBytes(strText)
             Else
                 inBuffer = Convert.FromBase64String(strText)
             End If
@@ -295,7 +308,7 @@ Namespace MIROVAN.UtilityLibrary
             If (CryptoAction.ActionEncrypt = strAction) Then
                 Return Convert.ToBase64String(outBuffer)
             Else
-                Return System.Text.Encoding.ASCII.GetString(outBuffer)
+                Return System.Text.Encoding.UTF8.GetString(outBuffer)
             End If
         End Function
 
