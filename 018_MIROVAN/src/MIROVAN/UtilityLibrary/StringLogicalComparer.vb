@@ -22,6 +22,8 @@ Public NotInheritable Class StringLogicalComparer
 
 	Public Function Compare(x As Object, y As Object) As Integer Implements IComparer.Compare
 
+		If x Is Nothing Then Return If(y Is Nothing, 0, -1)
+		If y Is Nothing Then Return 1
 		Return StringLogicalComparer.CompareStrings(x.ToString(), y.ToString())
 
 	End Function
