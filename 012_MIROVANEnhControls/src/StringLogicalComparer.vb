@@ -85,6 +85,8 @@ Partial Public NotInheritable Class StringLogicalComparer
     ''' by their code; when one string runs out, the one with more left is the greater.
     ''' </summary>
     Private Shared Function CompareValues(ByVal x As Object, ByVal y As Object) As Integer
+        If x Is Nothing Then Return If(y Is Nothing, 0, -1)
+        If y Is Nothing Then Return 1
         Dim xText As String = x.ToString()
         Dim yText As String = y.ToString()
         Dim x1 As Integer = 0
