@@ -53,7 +53,8 @@ Public NotInheritable Class StringLogicalComparer
     ''' <remarks>x and y must be objects or values that can be treated as strings</remarks>
     Public Function Compare(x As Object, y As Object) As Integer _
         Implements IComparer.Compare
-        ' A Nothing argument throws here, because ToString is called on it directly.
+        If x Is Nothing Then Return If(y Is Nothing, 0, -1)
+        If y Is Nothing Then Return 1
         Return CompareStrings(x.ToString(), y.ToString())
     End Function
 
