@@ -124,6 +124,8 @@ Namespace UtilityLibrary
         Private mResult As Object
 
         Public Sub New(ByVal i As WaitWindow, args As List(Of Object))
+            mInstance = i
+            mEventArguments = args
         End Sub
 
         Public ReadOnly Property Window() As WaitWindow
@@ -134,7 +136,7 @@ Namespace UtilityLibrary
 
         Public ReadOnly Property Arguments() As List(Of Object)
             Get
-                Return Nothing
+                Return mEventArguments
             End Get
         End Property
 
