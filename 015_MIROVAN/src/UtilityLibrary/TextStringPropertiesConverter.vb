@@ -6,8 +6,8 @@ Imports System.ComponentModel
 
 Namespace UtilityLibrary
 	''' <summary>
-	''' Makes text string properties expandable in a property grid. Both CanConvert methods accept
-	''' every type, and ConvertTo returns Nothing for any target.
+	''' Makes text string properties expandable in a property grid. CanConvertFrom defers to the
+	''' base converter, CanConvertTo accepts every type, and ConvertTo returns Nothing for any target.
 	''' </summary>
 	Public Class TextStringPropertiesConverter
 		Inherits ExpandableObjectConverter
@@ -17,7 +17,7 @@ Namespace UtilityLibrary
 #Region "Type Conversion Methods"
 
 		Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
-			Return True
+			Return MyBase.CanConvertFrom(e, p)
 		End Function
 
 		Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
