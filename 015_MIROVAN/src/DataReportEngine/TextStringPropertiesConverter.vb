@@ -7,15 +7,15 @@ Imports System.ComponentModel
 Namespace DataReportEngine
 
   ''' <summary>
-  ''' Property-grid converter that lets a value expand into its properties. Both capability checks
-  ''' answer True for any type.
+  ''' Property-grid converter that lets a value expand into its properties. CanConvertFrom answers
+  ''' as the base converter does; CanConvertTo answers True for any type.
   ''' </summary>
   Public Class TextStringPropertiesConverter
     Inherits ExpandableObjectConverter
     Public Overrides Function CanConvertFrom( _
      ByVal context As ITypeDescriptorContext, _
      ByVal destType As Type) As Boolean
-      Return (True)
+      Return MyBase.CanConvertFrom(context, destType)
     End Function
     Public Overrides Function CanConvertTo( _
      ByVal context As ITypeDescriptorContext, _
