@@ -93,7 +93,7 @@ Namespace DataReportEngine
     Public Overrides Function CanConvertFrom( _
      ByVal context As ITypeDescriptorContext, _
      ByVal destType As Type) As Boolean
-      Return (True)
+      Return MyBase.CanConvertFrom(context, destType)
     End Function
     Public Overrides Function CanConvertTo( _
      ByVal context As ITypeDescriptorContext, _
