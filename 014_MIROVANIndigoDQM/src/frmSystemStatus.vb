@@ -348,6 +348,7 @@ Public Class frmSystemStatus
             End While
         End Using
         ev.HasMorePages = Me.printLine < Me.printLines.Count
+        If Not ev.HasMorePages Then Me.printLine = 0
     End Sub
 
     Private Sub PrintPreviewMenu()
