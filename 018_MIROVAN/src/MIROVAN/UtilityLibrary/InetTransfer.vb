@@ -167,7 +167,6 @@ Namespace MIROVAN.UtilityLibrary
     Public Function DownloadString(ByVal URL As Uri, Optional ByVal Disposal As Boolean = True) As String
         Dim RequestTo As WebRequest
         Dim ResponseFrom As WebResponse
-        Dim FileReader As StreamReader
         Dim ResultXML As String
 
         ' Marks this instance busy until the Set below.
@@ -185,13 +184,8 @@ Namespace MIROVAN.UtilityLibrary
                 RequestTo.Method = "GET"
                 ResponseFrom = RequestTo.GetResponse()
                 Try
-                    FileReader = New StreamReader(ResponseFrom.GetResponseStream())
-
-                    ResultXML = FileReader.ReadToEnd
-
-                    FileReader.Dispose()
-                    ' The response stream is closed before the response itself.
-                    ResponseFrom.GetResponseStream.Dispose()
+                    ' ReadResponse closes the response stream before the response itself.
+                    ResultXML = ReadResponse(ResponseFrom)
                 Finally
                     ResponseFrom.Close()
                 End Try
