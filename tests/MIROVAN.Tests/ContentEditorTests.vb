@@ -31,7 +31,7 @@ Public Class ContentEditorTests
                 dialog.Controls("txtFile1").Text = file1
                 dialog.Controls("txtFile2").Text = file2
                 CType(dialog.Controls("groupBox1").Controls("rbSlow"), RadioButton).Checked = True
-                Issue38ContentEditorTests.MessagesShownBy(Sub() CType(dialog.Controls("btnCompare"), Button).PerformClick())
+                ContentEditorDialogsTests.MessagesShownBy(Sub() CType(dialog.Controls("btnCompare"), Button).PerformClick())
 
                 Assert.Equal(DialogResult.OK, dialog.DialogResult)
                 Assert.Equal(file1, dialog.File1)
