@@ -6,7 +6,7 @@ Imports MIROVAN.DataEngine.Core
 Imports MIROVAN.IndigoDQM
 
 ''' <summary>
-''' Back up and restore a data source and the data store (issue 34): the backup window opened from
+''' Back up and restore a data source and the data store: the backup window opened from
 ''' IndigoDQM's menus, and the backup package it runs, on databases made for each test on the
 ''' PostgreSQL and MariaDB servers on loopback and on files in a temp folder.
 ''' </summary>

@@ -4,7 +4,7 @@ Imports XQueryDesignerForm = MIROVAN.DataAssetDesigner.XQueryDesignerForm
 Imports MIROVAN.DataReportDesigner
 
 ''' <summary>
-''' Issue 67: the build log's Cancel and Escape close it; a text saved from the RTF editor under an
+''' The build log's Cancel and Escape close it; a text saved from the RTF editor under an
 ''' upper-case ".RTF" stays rich text; the insert function and insert query windows' Copy takes the
 ''' chosen rows.
 ''' </summary>

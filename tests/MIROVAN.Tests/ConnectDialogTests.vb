@@ -5,7 +5,7 @@ Imports MIROVAN.IndigoDQM
 Imports Xunit
 
 ''' <summary>
-''' Issue 49: the connection dialog opens on the source it is given and hands back its server,
+''' The connection dialog opens on the source it is given and hands back its server,
 ''' database and user; the Firebird control's test really connects; the licence form's Licence…
 ''' button; the XPath bar's root.
 ''' </summary>

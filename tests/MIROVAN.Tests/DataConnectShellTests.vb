@@ -6,7 +6,7 @@ Imports MIROVAN.DataConnect.Core
 Imports Xunit
 
 ''' <summary>
-''' Issue 39: the data connection controls and dialog test what they describe (PostgreSQL and
+''' The data connection controls and dialog test what they describe (PostgreSQL and
 ''' MariaDB on loopback, files and folders written here), and the application shell's dialogs.
 ''' </summary>
 Public Class DataConnectShellTests

@@ -2,7 +2,7 @@ Imports System.IO
 Imports MIROVAN.DataURIHelper
 
 ''' <summary>
-''' Issue 36: data URIs and their cryptography (010), the content convertor's PDF settings file
+''' Data URIs and their cryptography (010), the content convertor's PDF settings file
 ''' and property-grid lists (002, 015).
 ''' </summary>
 Public Class DataURIConvertorTests

@@ -4,7 +4,7 @@ Imports MIROVAN.IndigoDQM
 Imports Designers = MIROVAN.DataAssetDesigner
 
 ''' <summary>
-''' Issue 67: Data View's Open and Execute with a value typed in the grid's new row, and trees
+''' Data View's Open and Execute with a value typed in the grid's new row, and trees
 ''' emptied for new content (the password manager's on a vault opened, the main window's XML
 ''' results tree on Refresh) with no node chosen, clicked from IndigoDQM's main window.
 ''' </summary>

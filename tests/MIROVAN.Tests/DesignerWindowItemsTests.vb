@@ -4,9 +4,9 @@ Imports System.Windows.Forms
 Imports MIROVAN.DataAssetDesigner
 
 ''' <summary>
-''' The 004 designer windows' items that now reach what their window does, the password manager's
+''' The 004 designer windows' items that reach what their window does, the password manager's
 ''' list and tool bar, the XQuery designer's XPath bar and the drawing designer's canvas, property
-''' grid and editors (issue 56). Test files are written into a temporary folder of the test.
+''' grid and editors. Test files are written into a temporary folder of the test.
 ''' </summary>
 Public Class DesignerWindowItemsTests
     Inherits LicensedTest

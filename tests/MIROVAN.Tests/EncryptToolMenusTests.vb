@@ -4,7 +4,7 @@ Imports MIROVAN.DataEncryptTool
 Imports MIROVAN.UtilityLibrary
 
 ''' <summary>
-''' The encryption and decryption tools' items of issue 60 (File, Edit, Data, Tools and the text
+''' The encryption and decryption tools' items (File, Edit, Data, Tools and the text
 ''' boxes' context menus), clicked as a user clicks them in the windows IndigoDQM's Security menu
 ''' opens.
 ''' </summary>

@@ -3,7 +3,7 @@ Imports MIROVAN.DataAssetEngine
 Imports MIROVAN.DataEngine.Core
 
 ''' <summary>
-''' The data asset engine and the 004 designer windows (issue 45): a stored plan keeps its schedule,
+''' The data asset engine and the 004 designer windows: a stored plan keeps its schedule,
 ''' each query's snapshots are its own, XML with a declaration becomes one JSON value, and the
 ''' designer windows work. Test data is written by the tests into a temporary folder; the store
 ''' tests use a database of their own on the PostgreSQL server on loopback.

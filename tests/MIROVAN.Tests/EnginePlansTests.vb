@@ -6,7 +6,7 @@ Imports MIROVAN.DataEngine.Core
 Imports EngineXPath = MIROVAN.DataAssetEngine.XPath
 
 ''' <summary>
-''' The data asset engine (issue 32): execution plans run their queries and write their outputs and
+''' The data asset engine: execution plans run their queries and write their outputs and
 ''' log, schedules say when they are due and the store's scheduler runs them, file packages zip their
 ''' files, query snapshots are kept in the store, and the XPath, XQuery and Python helpers work.
 ''' Test data is written by the tests into a temporary folder; the store tests use a database of

@@ -3,7 +3,7 @@ Imports MIROVAN.DataAssetEngine
 Imports MIROVAN.DataEngine.Core
 
 ''' <summary>
-''' The data asset engine (issue 31): queries run on file sources and on the PostgreSQL and
+''' The data asset engine: queries run on file sources and on the PostgreSQL and
 ''' MariaDB servers on loopback, data files load for the designers, the store loads and saves.
 ''' Test data is written by the tests into a temporary folder.
 ''' </summary>

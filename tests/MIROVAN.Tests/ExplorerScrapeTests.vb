@@ -3,8 +3,8 @@ Imports System.Windows.Forms
 Imports MIROVAN.DataAssetDesigner
 
 ''' <summary>
-''' The XML explorer's and the web scraping designer's items that now reach what their window, its
-''' controls or the parts it references do (issue 59). Test files go into a temporary folder.
+''' The XML explorer's and the web scraping designer's items that reach what their window, its
+''' controls or the parts it references do. Test files go into a temporary folder.
 ''' </summary>
 Public Class ExplorerScrapeTests
     Inherits LicensedTest

@@ -3,8 +3,8 @@ Imports MIROVAN.ExprEvalEngine.Parse
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Issue 35: the expression engine's library functions, its web-page helpers, and the utility
-''' library's jobs, each through the call its callers make.
+''' The expression engine's library functions, its web-page helpers, and the utility
+''' library's classes, each through the call its callers make.
 ''' </summary>
 Public Class ExprUtilityTests
     Inherits LicensedTest

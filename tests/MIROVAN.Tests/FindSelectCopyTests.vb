@@ -4,7 +4,7 @@ Imports MIROVAN.IndigoDQM
 Imports Designers = MIROVAN.DataAssetDesigner
 
 ''' <summary>
-''' The items of issue 64 joined to the code that carries them, clicked from IndigoDQM's main
+''' The items joined to the code that carries them, clicked from IndigoDQM's main
 ''' window as a user clicks them: the trees' Find, the logs' Select, the XML results tree's Copy
 ''' Selected and Refresh, the data source window's Raw Data menu, Copy XPath and JSon Convert.
 ''' </summary>

@@ -4,7 +4,7 @@ Imports MIROVAN.DataAssetDesigner
 Imports MIROVAN.DataEncryptTool
 
 ''' <summary>
-''' Issue 63: Find and Replace before any Find Next, Data View's Open of a shorter file with a cell
+''' Find and Replace before any Find Next, Data View's Open of a shorter file with a cell
 ''' of a later row chosen, and plain text with non-ASCII letters saved whole, as a user does them.
 ''' </summary>
 Public Class FindViewTextTests

@@ -6,7 +6,7 @@ Imports MIROVAN.DataEngine.Core
 Imports MIROVAN.DataReportDesigner
 
 ''' <summary>
-''' Issue 63: the password folder window's name, notes and Cancel; the build log's entry numbers;
+''' The password folder window's name, notes and Cancel; the build log's entry numbers;
 ''' the backup list's rows; the encrypter's status.
 ''' </summary>
 Public Class FolderLogBackupTests

@@ -4,7 +4,7 @@ Imports MIROVAN.DataReportDesigner
 Imports MIROVAN.DataEngine.Core
 
 ''' <summary>
-''' Issue 60: the items of the fragment library and the backup window join what their windows and
+''' The items of the fragment library and the backup window join what their windows and
 ''' the parts they reference already do.
 ''' </summary>
 Public Class FragmentLibraryBackupTests

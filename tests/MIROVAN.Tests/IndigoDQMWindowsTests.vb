@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports MIROVAN.IndigoDQM
 
 ''' <summary>
-''' The items of IndigoDQM's other windows joined in issue 60 (Search Data Queries, the plan, data
+''' The items of IndigoDQM's windows (Search Data Queries, the plan, data
 ''' source, data report and data output windows, the main window's execution log), clicked as a
 ''' user clicks them.
 ''' </summary>

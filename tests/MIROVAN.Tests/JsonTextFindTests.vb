@@ -4,7 +4,7 @@ Imports MIROVAN.IndigoDQM
 Imports Designers = MIROVAN.DataAssetDesigner
 
 ''' <summary>
-''' The items of issue 68 joined to the code that carries them, from IndigoDQM's main window: the
+''' The items joined to the code that carries them, from IndigoDQM's main window: the
 ''' JSON results text's Save and Word Wrap, and the Insert Function window's second Find....
 ''' </summary>
 Public Class JsonTextFindTests

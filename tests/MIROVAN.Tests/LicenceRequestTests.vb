@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports MIROVAN.IndigoDQM
 
 ''' <summary>
-''' The licence request of issue 64, opened as IndigoDQM's Help > License Information > Request
+''' The licence request, opened as IndigoDQM's Help > License Information > Request
 ''' Licence… opens it: Copy and E-Mail hand the request on.
 ''' </summary>
 Public Class LicenceRequestTests

@@ -5,7 +5,7 @@ Imports MIROVAN.EnhControls
 Imports MIROVAN.IndigoDQM
 
 ''' <summary>
-''' The lists (015 EnhListView) of issue 68, opened as a user opens them: a right-click opens the
+''' The lists (015 EnhListView), opened as a user opens them: a right-click opens the
 ''' menu the window set on the list; a list without one opens the list's own menu, whose Copy,
 ''' Select, Invert Selection, Export as..., Move, Sort and Clear List items act on it.
 ''' </summary>

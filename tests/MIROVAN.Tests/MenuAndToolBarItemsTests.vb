@@ -5,7 +5,7 @@ Imports MIROVAN.DataAssetEngine
 Imports MIROVAN.DataEngine.Core
 
 ''' <summary>
-''' The IndigoDQM menu and tool bar items of issue 54 (main window, System Status, tools window, RSS
+''' The IndigoDQM menu and tool bar items (main window, System Status, tools window, RSS
 ''' feeds, the PDF options page), clicked as a user clicks them. The store test uses a database of
 ''' its own on the PostgreSQL server on loopback.
 ''' </summary>

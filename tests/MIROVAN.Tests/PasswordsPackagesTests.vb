@@ -6,7 +6,7 @@ Imports MIROVAN.DataAssetDesigner
 ''' <summary>
 ''' The password manager's and the file package manager's items that reach their window, its list
 ''' and the recent files; a printed list's rows; one Base64 image window with two drawing designers
-''' open; the field and content windows' items (issues 59 and 60).
+''' open; the field and content windows' items.
 ''' </summary>
 Public Class PasswordsPackagesTests
     Inherits LicensedTest

@@ -4,7 +4,7 @@ Imports MIROVAN.DataAssetDesigner
 
 ''' <summary>
 ''' The items of the data query designer, the data view and the insert query and insert function
-''' windows that now reach what their window does (issue 59), clicked as a user clicks them. Test
+''' windows that reach what their window does, clicked as a user clicks them. Test
 ''' files are written into a temporary folder of the test.
 ''' </summary>
 Public Class QueryDesignerViewTests

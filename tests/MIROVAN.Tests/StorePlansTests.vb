@@ -5,8 +5,8 @@ Imports MIROVAN.DataEngine.Core
 Imports MIROVAN.IndigoDQM
 
 ''' <summary>
-''' The data store shared by programs, stored plans and their outputs, and the store's windows
-''' (issue 53). Store tests use a database of their own on the PostgreSQL server on loopback;
+''' The data store shared by programs, stored plans and their outputs, and the store's windows.
+''' Store tests use a database of their own on the PostgreSQL server on loopback;
 ''' the window tests remove what they add to the program's store.
 ''' </summary>
 Public Class StorePlansTests

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports MIROVAN.IndigoDQM
 
 ''' <summary>
-''' The IndigoDQM tool windows of issue 44 (properties page, system status, data tools, RSS feeds),
+''' The IndigoDQM tool windows (properties page, system status, data tools, RSS feeds),
 ''' opened as the program opens them and driven through their own menus and buttons.
 ''' </summary>
 Public Class ToolWindowsAndOptionPagesTests

@@ -3,9 +3,9 @@ Imports System.Windows.Forms
 Imports MIROVAN.DataAssetDesigner
 
 ''' <summary>
-''' The XQuery and JSON query designers' items that now reach what their window and the parts it
+''' The XQuery and JSON query designers' items that reach what their window and the parts it
 ''' references do: File > New/Close, Close Data Source, File > Open, the Edit commands and Find on
-''' the focused text, Insert > Symbol/Date/GUID, the data tree's menu (issue 59). Windows open as
+''' the focused text, Insert > Symbol/Date/GUID, the data tree's menu. Windows open as
 ''' IndigoDQM's Tools menu opens them.
 ''' </summary>
 Public Class XQueryJSonDesignerTests
