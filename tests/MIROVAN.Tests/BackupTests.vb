@@ -17,7 +17,7 @@ Public Class BackupTests
     Private Const PostgreConnection As String = "Host=127.0.0.1;Port=5432;Username=mirovan;Password=mirovan;Database=mirovan"
     Private Const MariaDBConnection As String = "Server=127.0.0.1;Port=3306;Uid=mirovan;Pwd=mirovan;Database=mirovan"
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue34-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "backup-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Databases As New List(Of Tuple(Of DataSourceTypes, String, String))
 
     Public Sub New()

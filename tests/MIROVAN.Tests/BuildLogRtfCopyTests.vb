@@ -24,7 +24,7 @@ Public Class BuildLogRtfCopyTests
     Public Sub BuildLog_CancelAndEscapeCloseIt()
         AppUI.ShowReportDesigner()
         Dim designer = AppUI.ReportDesigner
-        designer.NewFile("<Reporting><Report><Name>R</Name></Report><ReportSections><ReportSection><Name>S</Name><ReportItems><ReportParagraph><Content>One</Content></ReportParagraph><ReportDataTable><Name>T</Name><TableName>i67_absent</TableName></ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>")
+        designer.NewFile("<Reporting><Report><Name>R</Name></Report><ReportSections><ReportSection><Name>S</Name><ReportItems><ReportParagraph><Content>One</Content></ReportParagraph><ReportDataTable><Name>T</Name><TableName>absent_table</TableName></ReportDataTable></ReportItems></ReportSection></ReportSections></Reporting>")
         designer.mnuBuildRun.PerformClick()
         designer.ShowBuildLogToolStripMenuItem.PerformClick()
         Dim log As ReportBuildLogForm = Application.OpenForms.OfType(Of ReportBuildLogForm)().Single()
@@ -52,8 +52,8 @@ Public Class BuildLogRtfCopyTests
     ''' </summary>
     <Fact>
     Public Sub RtfEditor_UpperCaseRtfNameIsWrittenAndReadAsRichText()
-        Dim rtfFile As String = Path.Combine(Path.GetTempPath(), "i67-" & Guid.NewGuid().ToString("N") & ".RTF")
-        Dim text As String = "Bärenhöhle Übermaß" & vbLf & "Grüße i67"
+        Dim rtfFile As String = Path.Combine(Path.GetTempPath(), "rtfeditor-" & Guid.NewGuid().ToString("N") & ".RTF")
+        Dim text As String = "Bärenhöhle Übermaß" & vbLf & "Grüße"
         Try
             Using manager As New ReportManagementTools()
                 manager.Show()

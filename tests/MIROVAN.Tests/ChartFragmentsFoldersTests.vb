@@ -21,7 +21,7 @@ Public Class ChartFragmentsFoldersTests
     End Function
 
     Private Shared Function TempFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "i27_" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "chartfragments_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Return folder
     End Function

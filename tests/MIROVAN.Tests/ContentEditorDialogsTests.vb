@@ -215,7 +215,7 @@ Public Class ContentEditorDialogsTests
 
     <Fact>
     Public Sub RTFEditor_OpensFromTheToolsMenuAndOpensAndSavesAFile()
-        Dim rtfFile As String = Path.Combine(Path.GetTempPath(), "i38-" & Guid.NewGuid().ToString("N") & ".rtf")
+        Dim rtfFile As String = Path.Combine(Path.GetTempPath(), "contenteditor-" & Guid.NewGuid().ToString("N") & ".rtf")
         AppUI.ShowDataAdmin()
         Dim main As Form = AppUI.ReportingDataView
         Try
@@ -253,7 +253,7 @@ Public Class ContentEditorDialogsTests
 
     <Fact>
     Public Sub RTFEditor_LoadFileFillsTheEditorFromAPlainTextFile()
-        Dim txtFile As String = Path.Combine(Path.GetTempPath(), "i38-" & Guid.NewGuid().ToString("N") & ".txt")
+        Dim txtFile As String = Path.Combine(Path.GetTempPath(), "contenteditor-" & Guid.NewGuid().ToString("N") & ".txt")
         Try
             File.WriteAllText(txtFile, "plain {text} \ here")
             AppUI.ShowRTFEditor(LoadFile:=txtFile)
@@ -300,7 +300,7 @@ Public Class ContentEditorDialogsTests
     ''' </summary>
     <Fact>
     Public Sub DrawingDesigner_DrawsAShapeSavesAndReopensTheDrawing()
-        Dim drawingFile As String = Path.Combine(Path.GetTempPath(), "i38-" & Guid.NewGuid().ToString("N") & ".drw")
+        Dim drawingFile As String = Path.Combine(Path.GetTempPath(), "contenteditor-" & Guid.NewGuid().ToString("N") & ".drw")
         Dim onMouse = Function(name As String) GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic)
         Using manager As New MIROVAN.DataReportDesigner.ReportManagementTools()
             manager.Show()

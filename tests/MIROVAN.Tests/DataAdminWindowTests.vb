@@ -12,7 +12,7 @@ Public Class DataAdminWindowTests
     Implements IDisposable
 
     Private ReadOnly Main As frmDataAdmin
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue28-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "dataadmin-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Folder)

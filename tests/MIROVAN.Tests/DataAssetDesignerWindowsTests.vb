@@ -68,7 +68,7 @@ Public Class DataAssetDesignerWindowsTests
 
     <Fact>
     Public Sub XMLExplorer_LoadsValidatesAndExportsAFile()
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "designers_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
         Dim path As String = IO.Path.Combine(folder, "orders.xml")
         IO.File.WriteAllText(path, OrdersXml.Replace("B2", "B,2"))
@@ -101,7 +101,7 @@ Public Class DataAssetDesignerWindowsTests
 
     <Fact>
     Public Sub DataView_ShowsFiltersEditsAndExportsTheDataSet()
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "designers_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
         Using view As New DataViewForm With {.DataXML = OrdersXml.Replace("B2", "B,2")}
             view.Show()
@@ -212,7 +212,7 @@ Public Class DataAssetDesignerWindowsTests
 
     <Fact>
     Public Sub DataQueryDesigner_SavesAndOpensItsProject()
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "designers_" & Guid.NewGuid().ToString("N") & ".xml")
         Using designer As New DataQueryDesignerForm()
             designer.Show()
             designer.DataSourceType = MIROVAN.DataEngine.Core.DataSourceTypes.CSV
@@ -233,7 +233,7 @@ Public Class DataAssetDesignerWindowsTests
 
     <Fact>
     Public Sub DataQueryDesigner_ExecutesItsCommandOnACsvFile()
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "designers_" & Guid.NewGuid().ToString("N") & ".csv")
         IO.File.WriteAllText(path, "item,qty" & vbCrLf & "A1,2" & vbCrLf & """B,2"",5" & vbCrLf & "C3,7" & vbCrLf)
         Dim query As New MIROVAN.DataAssetEngine.DataCommandQuery(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, path) With {.CommandText = "SELECT item FROM orders"}
         Using designer As New DataQueryDesignerForm With {.DataCommand = query}
@@ -291,7 +291,7 @@ Public Class DataAssetDesignerWindowsTests
     <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.Postgre, EngineQueriesTests.PostgreConnection)>
     <InlineData(MIROVAN.DataEngine.Core.DataSourceTypes.MySQL, EngineQueriesTests.MariaDBConnection)>
     Public Sub DataQueryDesigner_ListsTheTablesOfADatabaseAndRunsSqlOnIt(ByVal type As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal connection As String)
-        Dim table As String = "i33_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim table As String = "designers_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim dal As New MIROVAN.DataEngine.Core.DataAccessLayer(type, connection)
         dal.ExecuteNonQuery("CREATE TABLE " & table & " (id INTEGER, item VARCHAR(20))")
         dal.ExecuteNonQuery("INSERT INTO " & table & " (id, item) VALUES (1, 'pen'), (2, 'ink')")
@@ -321,7 +321,7 @@ Public Class DataAssetDesignerWindowsTests
 
     <Fact>
     Public Sub FilePackageProperties_ShowsTheFileSystemDetailsOfTheFile()
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "designers_" & Guid.NewGuid().ToString("N") & ".csv")
         IO.File.WriteAllText(path, New String("x"c, 2048))
         Using properties As New FilePackagePropertiesForm With {.FileName = path}
             properties.LoadData()
@@ -339,7 +339,7 @@ Public Class DataAssetDesignerWindowsTests
     <Fact>
     Public Sub DataFolderList_ShowsTheStoresFoldersUnderTheirParents()
         Dim type As MIROVAN.DataEngine.Core.DataSourceTypes = MIROVAN.DataEngine.Core.DataSourceTypes.Postgre
-        Dim name As String = "i33_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim name As String = "designers_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim dal As New MIROVAN.DataEngine.Core.DataAccessLayer(type, EngineQueriesTests.PostgreConnection)
         dal.ExecuteNonQuery("CREATE DATABASE " & name)
         dal.Close()
@@ -378,7 +378,7 @@ Public Class DataAssetDesignerWindowsTests
 
     <Fact>
     Public Sub FilePackageManager_ListsMakesRunsSavesAndOpensAPackage()
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i33_" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "designers_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(IO.Path.Combine(folder, "inner"))
         IO.Directory.CreateDirectory(IO.Path.Combine(folder, "out"))
         IO.File.WriteAllText(IO.Path.Combine(folder, "a.csv"), New String("x"c, 2048))

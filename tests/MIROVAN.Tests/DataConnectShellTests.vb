@@ -39,7 +39,7 @@ Public Class DataConnectShellTests
     End Function
 
     Private Shared Function TempPath(ByVal name As String) As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "i39-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "dataconnect-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Return Path.Combine(folder, name)
     End Function
@@ -184,7 +184,7 @@ Public Class DataConnectShellTests
             File.WriteAllText(f, f)
         Next
         Dim manager As New MIROVAN.UtilityLibrary.MRUFileManager()
-        manager.Initialize("Software\MIROVAN.Tests\Issue39-" & Guid.NewGuid().ToString("N"))
+        manager.Initialize("Software\MIROVAN.Tests\DataConnectShell-" & Guid.NewGuid().ToString("N"))
         For Each f In files
             manager.Add(f)
         Next
@@ -267,7 +267,7 @@ Public Class DataConnectShellTests
 
     <Fact>
     Public Sub ConnectionStringHelpers_ListTheRegisteredOdbcDataSources()
-        Dim name As String = "Issue39-" & Guid.NewGuid().ToString("N")
+        Dim name As String = "DataConnectShell-" & Guid.NewGuid().ToString("N")
         Using key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources")
             key.SetValue(name, "PostgreSQL Unicode")
         End Using

@@ -28,7 +28,7 @@ Public Class DataURIConvertorTests
 
     <Fact>
     Public Sub SourceURIs_BuiltAndReadBackWithTheirFileOptionsAndScheme()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "Issue36 URIs")
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "DataURIConvertor URIs")
         Dim csvFile As String = Path.Combine(folder, "sales.csv")
 
         ' The report engine's delimited-text source: a CSV reader made from a file URI.
@@ -105,7 +105,7 @@ Public Class DataURIConvertorTests
     <Fact>
     Public Sub PDFSettings_SavedAndLoadedFromTheUsersDataFolder()
         Dim dataHome As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "Issue36Home")
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "DataURIConvertorHome")
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", folder)
         Try
             Dim pdf As New MIROVAN.ContentConvertor.PDFDocument.Settings()

@@ -12,7 +12,7 @@ Public Class DataViewTreesTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i67-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "dataviewtrees-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
@@ -66,11 +66,11 @@ Public Class DataViewTreesTests
         Dim first As String = Path.Combine(Folder, "first.xml")
         Dim second As String = Path.Combine(Folder, "second.xml")
         Dim manager As Designers.PasswordManagementForm = OpenedFromMain(Of Designers.PasswordManagementForm)("ManagementPasswordMenu")
-        Dim home As New MIROVAN.PasswordVault.DataPasswordFolder With {.GUID = "h", .Name = "i67 Home"}
-        Dim west As New MIROVAN.PasswordVault.DataPasswordFolder With {.GUID = "w", .Name = "i67 West", .Parent = home}
+        Dim home As New MIROVAN.PasswordVault.DataPasswordFolder With {.GUID = "h", .Name = "vault Home"}
+        Dim west As New MIROVAN.PasswordVault.DataPasswordFolder With {.GUID = "w", .Name = "vault West", .Parent = home}
         manager.trvExplorer.Nodes.Add("h", home.Name).Tag = home
         manager.trvExplorer.Nodes(0).Nodes.Add("w", west.Name).Tag = west
-        manager.PasswordStore.Add(New MIROVAN.PasswordVault.DataPassword With {.Name = "i67 Alpha", .Parent = west})
+        manager.PasswordStore.Add(New MIROVAN.PasswordVault.DataPassword With {.Name = "vault Alpha", .Parent = west})
         AnswerFileDialog(first)
         Click(manager, "mnuFileSaveAs")
         File.Copy(first, second)
@@ -81,21 +81,21 @@ Public Class DataViewTreesTests
 
         Answer(Function(f) TypeOf f Is Designers.PasswordFolderForm AndAlso f.Visible,
                Sub(window)
-                   DirectCast(window, Designers.PasswordFolderForm).txtName.Text = "i67 Ghost Folder"
+                   DirectCast(window, Designers.PasswordFolderForm).txtName.Text = "vault Ghost Folder"
                    DirectCast(window, Designers.PasswordFolderForm).cmdOK.PerformClick()
                End Sub)
         Click(manager, "NewFolderToolStripButton")
         Answer(Function(f) f.Text.StartsWith("Password - ") AndAlso f.Visible,
                Sub(window)
-                   DirectCast(AllControls(window).OfType(Of PropertyGrid)().Single().SelectedObject, MIROVAN.PasswordVault.DataPassword).Name = "i67 Lost"
+                   DirectCast(AllControls(window).OfType(Of PropertyGrid)().Single().SelectedObject, MIROVAN.PasswordVault.DataPassword).Name = "vault Lost"
                    AllControls(window).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
                End Sub)
         Click(manager, "NewFileToolStripButton")
         Click(manager, "mnuFileSave")
         Dim saved As String = File.ReadAllText(second)
-        Assert.Contains("i67 Ghost Folder", saved)
-        Assert.Contains("i67 Lost", saved)
-        Assert.Contains("i67 West", saved)
+        Assert.Contains("vault Ghost Folder", saved)
+        Assert.Contains("vault Lost", saved)
+        Assert.Contains("vault West", saved)
     End Sub
 
     ''' <summary>
@@ -120,8 +120,8 @@ Public Class DataViewTreesTests
         Click(main, "ExecuteQueryToolStripButton")
         Click(main, "RefreshXmlTreeViewMenu")
         Assert.Null(tree.SelectedNode)
-        Clipboard.SetText("i67 clip before")
+        Clipboard.SetText("clipboard before")
         Click(main, "CopySelectedMenu")
-        Assert.Equal("i67 clip before", Clipboard.GetText())
+        Assert.Equal("clipboard before", Clipboard.GetText())
     End Sub
 End Class

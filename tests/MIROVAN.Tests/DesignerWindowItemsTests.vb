@@ -12,7 +12,7 @@ Public Class DesignerWindowItemsTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i56-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "designeritems-" & Guid.NewGuid().ToString("N"))
     Private Const OrdersXml As String = "<orders><order><item>Widget</item><qty>4</qty></order><order><item>Gadget</item><qty>7</qty></order><order><item>Gizmo</item><qty>4</qty></order></orders>"
 
     Public Sub New()

@@ -14,7 +14,7 @@ Public Class EngineDesignersTests
     Private ReadOnly m_Folder As String
 
     Public Sub New()
-        m_Folder = Path.Combine(Path.GetTempPath(), "i45-" & Guid.NewGuid().ToString("N"))
+        m_Folder = Path.Combine(Path.GetTempPath(), "enginedesigners-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(m_Folder)
     End Sub
 

@@ -20,7 +20,7 @@ Public Class EnginePlansTests
     Private ReadOnly m_Folder As String
 
     Public Sub New()
-        m_Folder = Path.Combine(Path.GetTempPath(), "i32-" & Guid.NewGuid().ToString("N"))
+        m_Folder = Path.Combine(Path.GetTempPath(), "engineplans-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(m_Folder)
     End Sub
 

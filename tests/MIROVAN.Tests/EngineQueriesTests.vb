@@ -16,7 +16,7 @@ Public Class EngineQueriesTests
     Private ReadOnly m_Folder As String
 
     Public Sub New()
-        m_Folder = Path.Combine(Path.GetTempPath(), "i31-" & Guid.NewGuid().ToString("N"))
+        m_Folder = Path.Combine(Path.GetTempPath(), "enginequeries-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(m_Folder)
     End Sub
 

@@ -10,7 +10,7 @@ Public Class ExplorerScrapeTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i59-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "explorerscrape-" & Guid.NewGuid().ToString("N"))
     Private Const OrdersXml As String = "<orders><order><item>Widget</item><qty>4</qty></order><order><item>Gadget</item><qty>7</qty></order></orders>"
 
     Public Sub New()

@@ -65,7 +65,7 @@ Public Class ExprUtilityTests
     End Sub
 
     Private Shared Function TempFolder() As String
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i35-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "exprutility-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
         Return folder
     End Function

@@ -12,7 +12,7 @@ Public Class FindSelectCopyTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i64-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "findselectcopy-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
@@ -34,11 +34,11 @@ Public Class FindSelectCopyTests
         For Each join As String() In {New String() {"ManagementPasswordMenu", "trvExplorer", "TreeFindToolStripMenuItem"}, New String() {"ManagementFilePackageMenu", "ExpTree1", "FindNodeTreeViewContextMenu"}, New String() {"RssFeedsMenu", "trvFeeds", "TreeFindToolStripMenuItem"}}
             Dim window As Form = OpenedFromMain(Of Form)(join(0))
             Dim tree As TreeView = Member(Of TreeView)(window, join(1))
-            Dim work As TreeNode = tree.Nodes.Add("i64 Work")
-            Dim home As TreeNode = work.Nodes.Add("i64 Home")
+            Dim work As TreeNode = tree.Nodes.Add("findme Work")
+            Dim home As TreeNode = work.Nodes.Add("findme Home")
             Click(window, join(2))
             Dim find As Designers.frmSearchText = Application.OpenForms.OfType(Of Designers.frmSearchText)().Last()
-            find.FindText = "i64"
+            find.FindText = "findme"
             find.btnFindNext.PerformClick()
             find.btnFindNext.PerformClick()
             Assert.Same(home, tree.SelectedNode)
@@ -105,7 +105,7 @@ Public Class FindSelectCopyTests
                Sub(window)
                    Dim raw As Control = Member(Of Control)(window, "txtDataRawText")
                    Dim box As RichTextBox = AllControls(raw).OfType(Of RichTextBox)().Single()
-                   raw.Text = "i64 alpha beta"
+                   raw.Text = "raw alpha beta"
                    box.Select(10, 4)
                    For Each item As String In {"TextCutToolStripMenuItem", "UndoToolStripMenuItem", "RedoToolStripMenuItem", "PasteToolStripMenuItem"}
                        ClickOn(window, raw, item)
@@ -115,7 +115,7 @@ Public Class FindSelectCopyTests
                    window.Close()
                End Sub)
         Click(AppUI.ReportingDataView, "FileNewDataSourceMenu")
-        Assert.Equal({"i64 alpha ", "i64 alpha beta", "i64 alpha ", "i64 alpha beta", "beta"}, texts)
+        Assert.Equal({"raw alpha ", "raw alpha beta", "raw alpha ", "raw alpha beta", "beta"}, texts)
     End Sub
 
     ''' <summary>

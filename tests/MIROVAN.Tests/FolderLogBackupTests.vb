@@ -15,7 +15,7 @@ Public Class FolderLogBackupTests
 
     Private Const PostgreConnection As String = "Host=127.0.0.1;Port=5432;Username=mirovan;Password=mirovan;Database=mirovan"
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue63-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "folderlogbackup-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
@@ -123,7 +123,7 @@ Public Class FolderLogBackupTests
     ''' </summary>
     <Fact>
     Public Sub Backup_OpenedPackageListsEachTablesRows()
-        Dim name As String = "backup63_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim name As String = "backuplist_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim server As New DataAccessLayer(DataSourceTypes.Postgre, PostgreConnection)
         server.ExecuteNonQuery("CREATE DATABASE " & name)
         server.Close()

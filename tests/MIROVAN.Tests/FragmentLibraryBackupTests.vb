@@ -11,7 +11,7 @@ Public Class FragmentLibraryBackupTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue60-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "fragmentsbackup-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Folder)

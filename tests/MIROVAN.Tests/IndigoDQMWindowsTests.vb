@@ -11,7 +11,7 @@ Public Class IndigoDQMWindowsTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue60-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "dqmwindows-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Main As frmDataAdmin
 
     Public Sub New()
@@ -28,9 +28,9 @@ Public Class IndigoDQMWindowsTests
     <Fact>
     Public Sub SearchDataQueriesListMenusActOnTheFoundQueriesAndRefreshSearchesAgain()
         Dim store = AppData.DataAssetStore
-        Dim user As String = "i60 " & Guid.NewGuid().ToString("N")
-        Dim queries = {New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "i60 a", .CreatedBy = user},
-                       New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "i60 b", .CreatedBy = user}}
+        Dim user As String = "dqm " & Guid.NewGuid().ToString("N")
+        Dim queries = {New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "dqm a", .CreatedBy = user},
+                       New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "dqm b", .CreatedBy = user}}
         For Each query In queries
             store.DataCommandQueries.Add(query)
         Next
@@ -40,15 +40,15 @@ Public Class IndigoDQMWindowsTests
             Dim list As ListView = Member(Of Object)(search, "lsvItems").ListView
             search.txtExecutedBy.Text = user
             Click(search, "RefreshToolStripButton")
-            Assert.Equal({"i60 a", "i60 b"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+            Assert.Equal({"dqm a", "dqm b"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
 
             list.Items(1).Selected = True
             Click(search, "mnuEditCopy")
-            Assert.Equal("i60 b", Clipboard.GetText())
+            Assert.Equal("dqm b", Clipboard.GetText())
             Dim csv As String = Path.Combine(Folder, "found.csv")
             AnswerFileDialog(csv)
             Click(search, "mnuFileExportCSV")
-            Assert.Equal("i60 a," & vbCrLf & "i60 b," & vbCrLf, File.ReadAllText(csv))
+            Assert.Equal("dqm a," & vbCrLf & "dqm b," & vbCrLf, File.ReadAllText(csv))
 
             ' A user with no query: the list's Refresh finds none.
             search.txtExecutedBy.Text = "nobody " & user
@@ -70,9 +70,9 @@ Public Class IndigoDQMWindowsTests
     <Fact>
     Public Sub PlanWindowQueryListSelectsInvertsAndRefreshesToThePlansItems()
         Dim queries As New MIROVAN.DataAssetEngine.DataCommandQueries
-        Dim plan As New MIROVAN.DataAssetEngine.DataExecutionPlan With {.PlanName = "i60 plan", .GUID = Guid.NewGuid().ToString(), .DataCommandQueries = queries}
+        Dim plan As New MIROVAN.DataAssetEngine.DataExecutionPlan With {.PlanName = "dqm plan", .GUID = Guid.NewGuid().ToString(), .DataCommandQueries = queries}
         plan.PlanItems = New MIROVAN.DataAssetEngine.DataExecutionPlanItems(plan)
-        For Each name As String In {"i60 first", "i60 second"}
+        For Each name As String In {"dqm first", "dqm second"}
             Dim query As New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = name, .GUID = Guid.NewGuid().ToString()}
             queries.Add(query)
             plan.PlanItems.Add(New MIROVAN.DataAssetEngine.DataExecutionPlanItem(query.GUID) With {.ExecutionOrder = plan.PlanItems.Count})
@@ -98,7 +98,7 @@ Public Class IndigoDQMWindowsTests
     <Fact>
     Public Sub DataSourceWindowFolderButtonMakesAFolderTheStoreKeepsAndRawTextCopies()
         Dim store = AppData.DataAssetStore
-        Dim name As String = "i60 folder " & Guid.NewGuid().ToString("N")
+        Dim name As String = "dqm folder " & Guid.NewGuid().ToString("N")
         Dim listed As Boolean = False, copied As String = Nothing
         Answer(Function(f) TypeOf f Is frmDataSource,
                Sub(dialog)
@@ -136,7 +136,7 @@ Public Class IndigoDQMWindowsTests
 
     <Fact>
     Public Sub DataReportPropertiesShowsTheReportAndTheLogExportsAsCsv()
-        Dim report As New MIROVAN.DataAssetEngine.DataReport With {.ReportName = "i60 report"}
+        Dim report As New MIROVAN.DataAssetEngine.DataReport With {.ReportName = "dqm report"}
         Dim shown As Object = Nothing
         Answer(Function(f) TypeOf f Is frmDataReport,
                Sub(dialog)

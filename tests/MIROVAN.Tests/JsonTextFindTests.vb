@@ -11,7 +11,7 @@ Public Class JsonTextFindTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i68-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "jsontextfind-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
@@ -72,7 +72,7 @@ Public Class JsonTextFindTests
                    find.FindText = "squeeze"
                    find.btnFindNext.PerformClick()
                    chosen = DirectCast(dialog, Designers.InsertFunctionForm).lsvItems.SelectedItems(0).Text
-                   find.FindText = "zzz68"
+                   find.FindText = "zzzz"
                    find.btnFindNext.PerformClick()
                    status = Member(Of ToolStripItem)(find, "ToolStripStatusLabel1").Text
                    find.Close()
@@ -80,7 +80,7 @@ Public Class JsonTextFindTests
                    dialog.Close()
                End Sub)
         Click(designer, "InsertFunctionToolStripMenuItem")
-        Assert.Equal({"squeeze", "'zzz68' was not found."}, {chosen, status})
+        Assert.Equal({"squeeze", "'zzzz' was not found."}, {chosen, status})
         Assert.False(findShown) ' its close box closes it
     End Sub
 

@@ -13,7 +13,7 @@ Public Class ListMenusTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "i68-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "listmenus-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly OldStore As String = Drd.ReportTemplateManagementForm.DefaultStoreFile
 
     Public Sub New()
@@ -33,7 +33,7 @@ Public Class ListMenusTests
     ''' </summary>
     Private Function TemplateList() As EnhListView
         Dim templates As New Drd.ReportTemplates()
-        For Each name As String In {"i68 a", "i68 b", "i68 c"}
+        For Each name As String In {"row a", "row b", "row c"}
             templates.Add(New Drd.ReportTemplate() With {.GUID = Guid.NewGuid().ToString(), .ReportName = name, .FolderGUID = ""})
         Next
         Drd.ReportTemplateManagementForm.DefaultStoreFile = Path.Combine(Folder, "Templates.xml")
@@ -84,9 +84,9 @@ Public Class ListMenusTests
     Public Sub OwnMenuCopy_CopiesTheRowsDelimited()
         Dim list As EnhListView = TemplateList()
         ClickOwn(list, "Copy-Space Delimited")
-        Assert.Equal("i68 a i68 b i68 c", Clipboard.GetText())
+        Assert.Equal("row a row b row c", Clipboard.GetText())
         ClickOwn(list, "Copy-Comma Delimited")
-        Assert.Equal("i68 a,i68 b,i68 c", Clipboard.GetText())
+        Assert.Equal("row a,row b,row c", Clipboard.GetText())
     End Sub
 
     ''' <summary>The list's own Select First, Select All and Invert Selection choose its rows.</summary>
@@ -110,11 +110,11 @@ Public Class ListMenusTests
         Dim text As String = Path.Combine(Folder, "list.txt")
         AnswerFileDialog(text)
         ClickOwn(list, "Export as...>Text")
-        Assert.Equal("i68 a" & vbCrLf & "i68 b" & vbCrLf & "i68 c" & vbCrLf, File.ReadAllText(text))
+        Assert.Equal("row a" & vbCrLf & "row b" & vbCrLf & "row c" & vbCrLf, File.ReadAllText(text))
         Dim csv As String = Path.Combine(Folder, "list.csv")
         AnswerFileDialog(csv)
         ClickOwn(list, "Export as...>CSV")
-        Assert.Equal("i68 a,," & vbCrLf & "i68 b,," & vbCrLf & "i68 c,," & vbCrLf, File.ReadAllText(csv))
+        Assert.Equal("row a,," & vbCrLf & "row b,," & vbCrLf & "row c,," & vbCrLf, File.ReadAllText(csv))
     End Sub
 
     ''' <summary>

@@ -15,7 +15,7 @@ Public Class MenuAndToolBarItemsTests
 
     Private Const PostgreConnection As String = "Host=127.0.0.1;Port=5432;Username=mirovan;Password=mirovan;Database=mirovan"
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue54-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "menus-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
@@ -94,9 +94,9 @@ Public Class MenuAndToolBarItemsTests
         Click(main, "ExpandAllXmlTreeViewMenu")
         Assert.True(xmlTree.Nodes(0).Nodes(0).IsExpanded)
 
-        AppEvents.OnLogUpdated("i54 query failed")
+        AppEvents.OnLogUpdated("menus query failed")
         Click(main, "ToolsErrorLogMenu")
-        Assert.Contains("i54 query failed", Member(Of Control)(AppUI.SystemStatus, "txtSystemLog").Text)
+        Assert.Contains("menus query failed", Member(Of Control)(AppUI.SystemStatus, "txtSystemLog").Text)
         Click(main, "ToolsPythonEditorMenu")
         Assert.NotNull(Application.OpenForms("RTFEditorForm"))
     End Sub
@@ -107,7 +107,7 @@ Public Class MenuAndToolBarItemsTests
     ''' </summary>
     <Fact>
     Public Sub MainWindowExportsTheStoreAndImportsItBack()
-        Dim name As String = "i54_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim name As String = "menus_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim dal As New DataAccessLayer(DataSourceTypes.Postgre, PostgreConnection)
         dal.ExecuteNonQuery("CREATE DATABASE " & name)
         dal.Close()
@@ -157,20 +157,20 @@ Public Class MenuAndToolBarItemsTests
     ''' </summary>
     <Fact>
     Public Sub SystemStatusCopiesSendsClearsAndCloses()
-        AppEvents.OnLogUpdated("i54 plan ran")
+        AppEvents.OnLogUpdated("menus plan ran")
         AppUI.ShowSystemStatus()
         Dim status As frmSystemStatus = AppUI.SystemStatus
         Dim log As Control = Member(Of Control)(status, "txtSystemLog")
         Click(status, "mnuEditSelectAll")
         Click(status, "mnuEditCopy")
-        Assert.Contains("i54 plan ran", Clipboard.GetText())
+        Assert.Contains("menus plan ran", Clipboard.GetText())
         Click(status, "mnuSendSystemLog")
         Assert.Equal("System Log " & Environment.MachineName, NewestMessage()(0))
-        Assert.Contains("i54 plan ran", NewestMessage()(1))
+        Assert.Contains("menus plan ran", NewestMessage()(1))
         Click(status, "mnuFileClear")
         Assert.Equal("", log.Text)
         Click(status, "RefreshListContextMenuItem")
-        Assert.Contains("i54 plan ran", log.Text)
+        Assert.Contains("menus plan ran", log.Text)
         Click(status, "mnuViewHideStatusBar")
         Assert.False(Member(Of StatusStrip)(status, "StatusStrip1").Visible)
         Dim options = AnswerClose("Form")
@@ -281,7 +281,7 @@ Public Class MenuAndToolBarItemsTests
         Dim edit As Action(Of String) = Sub(button)
                                             Answer(Function(f) f.Text = "Settings & Options",
                                                    Sub(f)
-                                                       AllControls(f).OfType(Of OptionsPDF)().Single().PDFSettings.HeaderText = "i54 " & button
+                                                       AllControls(f).OfType(Of OptionsPDF)().Single().PDFSettings.HeaderText = "menus " & button
                                                        AllControls(f).OfType(Of Button)().First(Function(b) b.Text = button).PerformClick()
                                                    End Sub)
                                             AppUI.ShowSettingsAndOptions()
@@ -290,7 +290,7 @@ Public Class MenuAndToolBarItemsTests
             edit("Cancel")
             Assert.Equal(before, settings.PDFSettings.HeaderText)
             edit("OK")
-            Assert.Equal("i54 OK", settings.PDFSettings.HeaderText)
+            Assert.Equal("menus OK", settings.PDFSettings.HeaderText)
         Finally
             settings.PDFSettings.HeaderText = before
             settings.SaveAll()

@@ -12,7 +12,7 @@ Public Class PasswordsPackagesTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i59-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "passwordspackages-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(m_Folder)
@@ -158,7 +158,7 @@ Public Class PasswordsPackagesTests
         Assert.Equal({"b.txt"}, packages.FileListView.SelectedItems.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
         find.Close()
 
-        packages.txtPackageName.Text = "eng59"
+        packages.txtPackageName.Text = "saved package"
         AnswerFileDialog(package)
         Click(packages, "mnuFileSaveAs")
         packages.Close()
@@ -167,7 +167,7 @@ Public Class PasswordsPackagesTests
         restarted.Show()
         AnswerRecent(package, New List(Of String))
         Click(restarted, "mnuFileRecent")
-        Assert.Equal("eng59", restarted.txtPackageName.Text)
+        Assert.Equal("saved package", restarted.txtPackageName.Text)
         Assert.Equal(package, restarted.FileNameStatusLabel.Text)
     End Sub
 

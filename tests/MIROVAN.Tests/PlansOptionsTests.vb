@@ -252,7 +252,7 @@ Public Class PlansOptionsTests
 
     <Fact>
     Public Sub ExecuteOnAChosenPlanRunsItWithItsProgressWindowAndLog()
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "issue29-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "plansoptions-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
         Dim csv As String = IO.Path.Combine(folder, "orders.csv")
         IO.File.WriteAllText(csv, "id,item,qty" & vbLf & "1,pen,5" & vbLf & "2,ink,2" & vbLf & "3,pad,7" & vbLf)
@@ -287,7 +287,7 @@ Public Class PlansOptionsTests
     <Fact>
     Public Sub ADuePlanRunsOnItsScheduleAndTheMainWindowShowsTheStoreAnew()
         Dim store = AppData.DataAssetStore
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "issue29-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "plansoptions-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
         Dim csv As String = IO.Path.Combine(folder, "orders.csv")
         IO.File.WriteAllText(csv, "id,item,qty" & vbLf & "1,pen,5" & vbLf & "2,ink,2" & vbLf)
@@ -330,7 +330,7 @@ Public Class PlansOptionsTests
     Public Sub NewDataExecutionPlanTakesQueriesAndOutputsFromTheSelectWindowsAndTheStoreKeepsIt()
         Dim store = AppData.DataAssetStore
         Dim tag As String = Guid.NewGuid().ToString("N")
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "issue29-" & tag)
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "plansoptions-" & tag)
         IO.Directory.CreateDirectory(folder)
         Dim csv As String = IO.Path.Combine(folder, "orders.csv")
         IO.File.WriteAllText(csv, "id,item,qty" & vbLf & "1,pen,5" & vbLf & "2,ink,2" & vbLf & "3,pad,7" & vbLf)

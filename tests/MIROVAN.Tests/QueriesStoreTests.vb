@@ -13,7 +13,7 @@ Public Class QueriesStoreTests
     Implements IDisposable
 
     Private ReadOnly Main As frmDataAdmin
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue42-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "queriesstore-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Added As New List(Of String)
 
     Public Sub New()
@@ -43,7 +43,7 @@ Public Class QueriesStoreTests
 
     ''' <summary>A CSV file of the test's folder, under a name of its own.</summary>
     Private Function CsvFile(ByVal ParamArray lines() As String) As String
-        Dim file As String = Path.Combine(Folder, "i42_" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".csv")
+        Dim file As String = Path.Combine(Folder, "queries_" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".csv")
         IO.File.WriteAllText(file, String.Join(vbLf, lines) & vbLf)
         Added.Add(Path.GetFileName(file))
         Return file
@@ -53,7 +53,7 @@ Public Class QueriesStoreTests
     Private Sub ChooseSource(ByVal file As String)
         Member(Of TabControl)("ExplorerTabControl").SelectedTab = Member(Of TabPage)("DataSourcesTabPage")
         Dim tree = Member(Of TreeView)("DataSourcesTreeView")
-        Dim node = tree.Nodes(0).Nodes.Add("i42", "i42")
+        Dim node = tree.Nodes(0).Nodes.Add("csv", "csv")
         node.Tag = New MIROVAN.DataAssetEngine.DataSourceConnection(MIROVAN.DataEngine.Core.DataSourceTypes.CSV, file)
         tree.SelectedNode = node
     End Sub

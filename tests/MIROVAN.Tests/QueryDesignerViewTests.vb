@@ -11,7 +11,7 @@ Public Class QueryDesignerViewTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i59-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "querydesignerview-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(m_Folder)

@@ -131,7 +131,7 @@ Public Class ReportBuildTests
     <Fact>
     Public Sub ReportOutput_SavesHTMLAndMakesPDFAndDocX()
         Dim reporting As Reporting = BuiltReport()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "i25-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "reportbuild-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Try
             Dim file As String = Path.Combine(folder, "sales.html")
@@ -239,7 +239,7 @@ Public Class ReportBuildTests
     ''' </summary>
     <Fact>
     Public Sub ReportItems_GroupingCalendarAndSubReport()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "i25-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "reportbuild-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Try
             Dim subFile As String = Path.Combine(folder, "staff.xml")

@@ -46,7 +46,7 @@ Public Class ReportDesignerEditorsTests
     ''' </summary>
     <Fact>
     Public Sub ItemGrid_ShowsAndSetsEachItemTypesProperties()
-        Dim data As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim data As String = Path.Combine(Path.GetTempPath(), "designereditors-" & Guid.NewGuid().ToString("N") & ".xml")
         File.WriteAllText(data, "<Sales><Orders><Id>1</Id><Amount>10</Amount></Orders><Orders><Id>2</Id><Amount>20</Amount></Orders></Sales>")
         Dim designer = OpenDesigner()
         Try
@@ -206,7 +206,7 @@ Public Class ReportDesignerEditorsTests
     ''' </summary>
     <Fact>
     Public Sub DrawingDesigner_NewToolsDrawTheirShapesAndUndoRestoresAllDeleted()
-        Dim svgFile As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".svg")
+        Dim svgFile As String = Path.Combine(Path.GetTempPath(), "designereditors-" & Guid.NewGuid().ToString("N") & ".svg")
         Dim onMouse = Function(name As String) GetType(Control).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         Using manager As New MIROVAN.DataReportDesigner.ReportManagementTools()
             manager.Show()
@@ -262,7 +262,7 @@ Public Class ReportDesignerEditorsTests
     ''' </summary>
     <Fact>
     Public Sub ItemEditors_EditTheChosenItemsValues()
-        Dim data As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim data As String = Path.Combine(Path.GetTempPath(), "designereditors-" & Guid.NewGuid().ToString("N") & ".xml")
         File.WriteAllText(data, "<Sales><Orders><Id>1</Id><Amount>10</Amount></Orders><Regions><Name>North-77</Name></Regions></Sales>")
         Dim designer = OpenDesigner()
         Try
@@ -338,7 +338,7 @@ Public Class ReportDesignerEditorsTests
     <Fact>
     Public Sub FolderForm_LocationIsPickedInTheFolderSelectWindow()
         Dim defaultStore As String = ReportFragmentLibraryForm.DefaultStoreFile
-        ReportFragmentLibraryForm.DefaultStoreFile = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N"), "Fragments.ENF")
+        ReportFragmentLibraryForm.DefaultStoreFile = Path.Combine(Path.GetTempPath(), "designereditors-" & Guid.NewGuid().ToString("N"), "Fragments.ENF")
         AppUI.ShowReportFragmentLibrary()
         Dim library As ReportFragmentLibraryForm = Application.OpenForms.OfType(Of ReportFragmentLibraryForm)().Last()
         Try
@@ -378,7 +378,7 @@ Public Class ReportDesignerEditorsTests
     ''' </summary>
     <Fact>
     Public Sub ChartDesigner_EditItemsEditTheChartsPartsAndSaveImageReportsItsOutcome()
-        Dim imageFile As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".png")
+        Dim imageFile As String = Path.Combine(Path.GetTempPath(), "designereditors-" & Guid.NewGuid().ToString("N") & ".png")
         AppUI.ShowChartDesigner()
         Dim chart As ReportChartDesignForm = Application.OpenForms.OfType(Of ReportChartDesignForm)().Last()
         Try
@@ -425,7 +425,7 @@ Public Class ReportDesignerEditorsTests
     ''' </summary>
     <Fact>
     Public Sub DrawingDesigner_OpenOnAFileThatIsNoDrawingIsReported()
-        Dim textFile As String = Path.Combine(Path.GetTempPath(), "i47-" & Guid.NewGuid().ToString("N") & ".drw")
+        Dim textFile As String = Path.Combine(Path.GetTempPath(), "designereditors-" & Guid.NewGuid().ToString("N") & ".drw")
         File.WriteAllText(textFile, "no drawing here")
         Using manager As New MIROVAN.DataReportDesigner.ReportManagementTools()
             manager.Show()

@@ -13,7 +13,7 @@ Public Class ReportDesignerManagerTests
     Private Const Sales As String = "<Sales><Orders><Region>North</Region><Amount>10</Amount></Orders><Orders><Region>South</Region><Amount>20</Amount></Orders><Regions><Name>North</Name></Regions></Sales>"
 
     Private Shared Function TempFile(ByVal extension As String, ByVal text As String) As String
-        Dim file As String = Path.Combine(Path.GetTempPath(), "i55-" & Guid.NewGuid().ToString("N") & extension)
+        Dim file As String = Path.Combine(Path.GetTempPath(), "designermanager-" & Guid.NewGuid().ToString("N") & extension)
         IO.File.WriteAllText(file, text)
         Return file
     End Function
@@ -111,11 +111,11 @@ Public Class ReportDesignerManagerTests
     ''' </summary>
     <Fact>
     Public Sub RecentFiles_MoreThanFiveAreReadBackAfterARestart()
-        Const key As String = "Software\MIROVAN\Tests\Issue75MRU"
+        Const key As String = "Software\MIROVAN\Tests\RecentReportsMRU"
         Dim saved As New Global.MIROVAN.UtilityLibrary.MRUFileManager()
         saved.Initialize(key)
         For i As Integer = 1 To 7
-            saved.Add("/tmp/i75-" & i & ".xml")
+            saved.Add("/tmp/recent-" & i & ".xml")
         Next
         Dim restarted As New Global.MIROVAN.UtilityLibrary.MRUFileManager()
         restarted.Initialize(key)

@@ -49,7 +49,7 @@ Public Class ReportDesignerTests
     End Function
 
     Private Shared Function TempFile(ByVal name As String, ByVal text As String) As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "i24-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "reportdesigner-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim file As String = Path.Combine(folder, name)
         If text IsNot Nothing Then IO.File.WriteAllText(file, text)

@@ -13,7 +13,7 @@ Public Class StorePlansTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i53-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "storeplans-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Main As frmDataAdmin
 
     Public Sub New()
@@ -75,7 +75,7 @@ Public Class StorePlansTests
                 Assert.True(store.SaveDataCommandQueries())
                 Dim output As New DataOutput With {.OutputName = "out csv", .SaveResultCSV = True, .SaveResultCSVTableName = "small", .SaveResultCSVLocation = outFile}
                 store.DataOutputs.Add(output)
-                Dim plan As New DataExecutionPlan With {.PlanName = "plan53", .ResultCSVWithHeader = True,
+                Dim plan As New DataExecutionPlan With {.PlanName = "restarted plan", .ResultCSVWithHeader = True,
                     .DataSchedule = New DataScheduleBase With {.Enabled = True, .StartTime = Date.Today.AddDays(1)}}
                 For Each query As DataCommandQuery In store.DataCommandQueries
                     plan.PlanItems.Add(New DataExecutionPlanItem(query.GUID) With {.ExecutionOrder = plan.PlanItems.Count + 1})
@@ -132,7 +132,7 @@ Public Class StorePlansTests
 
     <Fact>
     Public Sub EditOnADataSource_OpensItsWindowAndKeepsItsServer_AndSystemStatusShowsTheStoreActive()
-        Dim source As New MIROVAN.DataAssetEngine.DataSourceConnection(DataSourceTypes.MySQL, "Server=127.0.0.1;Database=mirovan;Uid=mirovan;Pwd=mirovan") With {.DataSourceName = "i53 maria"}
+        Dim source As New MIROVAN.DataAssetEngine.DataSourceConnection(DataSourceTypes.MySQL, "Server=127.0.0.1;Database=mirovan;Uid=mirovan;Pwd=mirovan") With {.DataSourceName = "mariadb store"}
         Member(Of PropertyGrid)(Main, "DataSourcePropertyGrid").SelectedObject = source
         Dim server As String = Nothing
         Answer(Function(f) TypeOf f Is frmDataSource,
@@ -144,12 +144,12 @@ Public Class StorePlansTests
             Member(Of ToolStripItem)(Main, "FileEditMenu").PerformClick()
             Assert.Equal("127.0.0.1", server)
             Assert.Equal("127.0.0.1", source.DataServerName)
-            Assert.Equal("i53 maria", source.GetDataName())
+            Assert.Equal("mariadb store", source.GetDataName())
             Dim stored As New DataStore
             Assert.True(stored.Load())
             Assert.Equal("127.0.0.1", stored.DataSources.Cast(Of MIROVAN.DataAssetEngine.DataSourceConnection).Single(Function(s) s.GUID = source.GUID).DataServerName)
         Finally
-            AppData.DataAssetStore.DeleteDataSource("i53 maria")
+            AppData.DataAssetStore.DeleteDataSource("mariadb store")
         End Try
         AppUI.ShowSystemStatus()
         Assert.Equal("Active", Member(Of TextBox)(AppUI.SystemStatus, "txtStatus").Text)
@@ -160,7 +160,7 @@ Public Class StorePlansTests
     Public Sub PropertiesPage_AFailedOpenKeepsNoFileToApplyTo()
         Dim bad As String = Path.Combine(m_Folder, "bad-copy.xml")
         File.WriteAllText(bad, "no xml")
-        Dim page As New frmPropertiesPage With {.SelectedObject = New DataOutput With {.OutputName = "i53 output"}}
+        Dim page As New frmPropertiesPage With {.SelectedObject = New DataOutput With {.OutputName = "store output"}}
         page.Show(Main)
         Dim message As String = Nothing
         Answer(Function(f) f.GetType().FullName.Contains("CommonDialog"),

@@ -57,7 +57,7 @@ Public Class TemplatesPublishingTests
     ''' </summary>
     <Fact>
     Public Sub TemplateManagement_ListsByFolderAndMakesEditsOpensAndDeletesTemplates()
-        Dim folderPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "i26_" & Guid.NewGuid().ToString("N"))
+        Dim folderPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "templates_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folderPath)
         Dim store As String = IO.Path.Combine(folderPath, "Templates.xml")
         Dim rdlFile As String = IO.Path.Combine(folderPath, "quarterly.rdl")
@@ -200,7 +200,7 @@ Public Class TemplatesPublishingTests
     ''' </summary>
     <Fact>
     Public Sub PublishManagement_PublishesAReportLogsEachRunAndDeletes()
-        Dim folderPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "i26p_" & Guid.NewGuid().ToString("N"))
+        Dim folderPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "publishing_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folderPath)
         Dim definitionFile As String = IO.Path.Combine(folderPath, "sales.drs")
         IO.File.WriteAllText(definitionFile, "<Reporting><Report><Name>Sales</Name><Title>Sales by region</Title></Report><ReportSections><ReportSection><ReportItems><ReportParagraph><Content>Quarter sales</Content></ReportParagraph></ReportItems></ReportSection></ReportSections></Reporting>")
@@ -259,7 +259,7 @@ Public Class TemplatesPublishingTests
     ''' </summary>
     <Fact>
     Public Sub PublishingWindow_KeepsChecksAsEnabledAndPublishesTheCheckedOnes()
-        Dim folderPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "i26w_" & Guid.NewGuid().ToString("N"))
+        Dim folderPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "publishwindow_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folderPath)
         Dim oldStore As String = ReportPublishManagementForm.DefaultStoreFile
         ReportPublishManagementForm.DefaultStoreFile = IO.Path.Combine(folderPath, "store")

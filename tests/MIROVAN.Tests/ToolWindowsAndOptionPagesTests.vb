@@ -11,7 +11,7 @@ Public Class ToolWindowsAndOptionPagesTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue44-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "toolpages-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
@@ -284,9 +284,9 @@ Public Class ToolWindowsAndOptionPagesTests
     Public Sub SearchDataQueriesFindsTheStoresQueriesByDateAndUserWithAndOrAndNamesTheStoreAndComputer()
         Dim store = AppData.DataAssetStore
         Dim day As New Date(2026, 12, 15)
-        Dim queries = {New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "i44 ann", .CreatedBy = "ann", .CreatedDate = day},
-                       New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "i44 bob", .CreatedBy = "bob", .CreatedDate = day, .CommandFile = "/q/bob.sql"},
-                       New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "i44 old", .CreatedBy = "ann", .CreatedDate = day.AddYears(-1)}}
+        Dim queries = {New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "search ann", .CreatedBy = "ann", .CreatedDate = day},
+                       New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "search bob", .CreatedBy = "bob", .CreatedDate = day, .CommandFile = "/q/bob.sql"},
+                       New MIROVAN.DataAssetEngine.DataCommandQuery With {.QueryName = "search old", .CreatedBy = "ann", .CreatedDate = day.AddYears(-1)}}
         AppUI.ShowDataAdmin()
         If store.DataCommandQueries Is Nothing Then store.DataCommandQueries = New MIROVAN.DataAssetEngine.DataCommandQueries
         For Each query In queries
@@ -304,14 +304,14 @@ Public Class ToolWindowsAndOptionPagesTests
             search.txtDate.Text = "2026-12-15"
             search.txtExecutedBy.Text = "ANN"
             search.cmdSearch.PerformClick()
-            Assert.Equal({"i44 ann"}, found())
+            Assert.Equal({"search ann"}, found())
             Member(Of RadioButton)(search, "optSearchOr").Checked = True
             search.cmdSearch.PerformClick()
-            Assert.Equal({"bob.sql", "i44 ann", "i44 old"}, found())
+            Assert.Equal({"bob.sql", "search ann", "search old"}, found())
             Assert.Equal("3 Items", Member(Of ToolStripItem)(search, "ItemsToolStripStatusLabel").Text)
 
             ' The query chosen in the list opens in the query designer.
-            list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "i44 ann").Selected = True
+            list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "search ann").Selected = True
             search.EditDataCommandQuery()
             Assert.Same(queries(0), Application.OpenForms.OfType(Of MIROVAN.DataAssetDesigner.DataQueryDesignerForm)().Last().DataCommand)
 
@@ -330,7 +330,7 @@ Public Class ToolWindowsAndOptionPagesTests
     Public Sub ExecutionSchedulesListsThePlansKeptInTheStoreEachAsDueNotDueOrDisabled()
         Dim store = AppData.DataAssetStore
         AppUI.ShowDataAdmin()
-        Dim names = {"i44 plan due " & Guid.NewGuid().ToString("N"), "i44 plan later " & Guid.NewGuid().ToString("N"), "i44 plan off " & Guid.NewGuid().ToString("N")}
+        Dim names = {"plan due " & Guid.NewGuid().ToString("N"), "plan later " & Guid.NewGuid().ToString("N"), "plan off " & Guid.NewGuid().ToString("N")}
         Dim starts = {Now.AddHours(-1), Now.AddYears(1), Now.AddHours(-1)}
         For index As Integer = 0 To 2
             Dim plan As New MIROVAN.DataAssetEngine.DataExecutionPlan With {.PlanName = names(index)}

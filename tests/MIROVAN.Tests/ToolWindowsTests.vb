@@ -13,7 +13,7 @@ Public Class ToolWindowsTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "issue30-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "toolwindows-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Folder)

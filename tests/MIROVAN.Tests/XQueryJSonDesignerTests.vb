@@ -12,7 +12,7 @@ Public Class XQueryJSonDesignerTests
     Inherits LicensedTest
     Implements IDisposable
 
-    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "i59b-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "xqueryjson-" & Guid.NewGuid().ToString("N"))
     Private Const OrdersXml As String = "<orders><order><item>Sprocket</item><qty>6</qty></order><order><item>Bolt</item><qty>2</qty></order></orders>"
 
     Public Sub New()
