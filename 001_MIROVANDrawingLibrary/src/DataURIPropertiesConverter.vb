@@ -29,14 +29,14 @@ Public Class DataURIPropertiesConverter
         If TypeOf value Is [String] Then
             Try
                 Dim s As String = value.ToString()
-                Dim thC As New DataURIBuilder()
+                Dim builder As New DataURIBuilder()
                 Dim spl As String() = s.Split(","c)
                 If Not Object.Equals(spl, Nothing) Then
                     If (spl.Length > 0) AndAlso (Not Object.Equals(spl(0), Nothing)) Then
-                        thC = New DataURIBuilder(Convert.ToString(spl(0)))
+                        builder = New DataURIBuilder(Convert.ToString(spl(0)))
                     End If
                 End If
-                Return thC
+                Return builder
             Catch ex As Exception
                 Throw New ArgumentException("Can not convert '" & CType(value, [String]) & "' to type " + value.[GetType]().ToString())
             End Try
@@ -47,8 +47,8 @@ Public Class DataURIPropertiesConverter
 
     Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
         If destinationType Is GetType(String) AndAlso TypeOf value Is DataURIBuilder Then
-            Dim thC As DataURIBuilder = CType(value, DataURIBuilder)
-            Return thC.ToString()
+            Dim builder As DataURIBuilder = CType(value, DataURIBuilder)
+            Return builder.ToString()
         End If
         Return MyBase.ConvertTo(context, culture, value, destinationType)
     End Function

@@ -233,7 +233,7 @@ Public Property Curved() As Boolean
     ''' The box takes in X..X1, Y..Y1 and every point. Rectangle.Contains leaves out the right and
     ''' bottom edges, so a click exactly on maxX or maxY misses.
     ''' </summary>
-    Public Overrides Function Contains(ByVal x__1 As Integer, ByVal y__2 As Integer) As Boolean
+    Public Overrides Function Contains(ByVal px As Integer, ByVal py As Integer) As Boolean
         Dim minX As Integer = X, minY As Integer = Y, maxX As Integer = X1, maxY As Integer = Y1
         For Each p As PointWrapper In m_points
             If minX > X + p.X Then
@@ -250,7 +250,7 @@ Public Property Curved() As Boolean
             End If
         Next
         Dim r As New Rectangle(minX, minY, maxX - minX, maxY - minY)
-        Return r.Contains(x__1, y__2)
+        Return r.Contains(px, py)
     End Function
     Public Overrides Sub Fit2grid(ByVal gridsize As Integer)
         MyBase.Fit2grid(gridsize)

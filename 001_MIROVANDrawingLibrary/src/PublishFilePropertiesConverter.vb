@@ -26,19 +26,19 @@ Public Class PublishFilePropertiesConverter
         If TypeOf (value) Is String Then
             Try
                 Dim sValue As String = value.ToString()
-                Dim Dim1 As New PublishFile()
+                Dim file As New PublishFile()
                 ' Only the text before the first comma is used: "index.html,PDF" sets File to
                 ' "index.html"; an empty string sets File to "". Split always returns at least one
                 ' element.
-                Dim Dims() As String = sValue.Split(","c)
-                If Not IsNothing(Dims) Then
-                    If Dims.Length > 0 Then
-                        If Not IsNothing(Dims(0)) Then
-                            Dim1.File = Convert.ToString(Dims(0))
+                Dim parts() As String = sValue.Split(","c)
+                If Not IsNothing(parts) Then
+                    If parts.Length > 0 Then
+                        If Not IsNothing(parts(0)) Then
+                            file.File = Convert.ToString(parts(0))
                         End If
                     End If
                 End If
-                Return Dim1
+                Return file
             Catch ex As Exception
                 ' Any failure while building the file is reported as an ArgumentException naming
                 ' the input.
@@ -53,9 +53,9 @@ Public Class PublishFilePropertiesConverter
         ' Other values or target types go to ExpandableObjectConverter, which lets the grid expand
         ' PublishFile's properties.
         If destinationType Is GetType(System.String) AndAlso TypeOf value Is PublishFile Then
-            Dim Dim1 As PublishFile = DirectCast(value, PublishFile)
+            Dim file As PublishFile = DirectCast(value, PublishFile)
 
-            Return Dim1.ToString()
+            Return file.ToString()
         End If
 
         Return MyBase.ConvertTo(context, culture, value, destinationType)

@@ -26,14 +26,14 @@ Public Class ViewPasswordWritePropertiesConverter
         If TypeOf value Is [String] Then
             Try
                 Dim s As String = value.ToString()
-                Dim thC As New ViewPasswordWrite()
+                Dim password As New ViewPasswordWrite()
                 Dim spl As String() = New String() {s}
                 If Not Object.Equals(spl, Nothing) Then
                     If (spl.Length > 0) AndAlso (Not Object.Equals(spl(0), Nothing)) Then
-                        thC.Password = Convert.ToString(spl(0))
+                        password.Password = Convert.ToString(spl(0))
                     End If
                 End If
-                Return thC
+                Return password
             Catch ex As Exception
                 Throw New ArgumentException("Can not convert '" & CType(value, [String]) & "' to type " + value.[GetType]().ToString())
             End Try
@@ -44,8 +44,8 @@ Public Class ViewPasswordWritePropertiesConverter
 
     Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
         If destinationType Is GetType(String) AndAlso TypeOf value Is ViewPasswordWrite Then
-            Dim thC As ViewPasswordWrite = DirectCast(value, ViewPasswordWrite)
-            Return thC.ToString()
+            Dim password As ViewPasswordWrite = DirectCast(value, ViewPasswordWrite)
+            Return password.ToString()
         End If
         Return MyBase.ConvertTo(context, culture, value, destinationType)
     End Function
