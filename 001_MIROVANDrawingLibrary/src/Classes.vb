@@ -428,7 +428,7 @@ Public Class ImageFunctions
             Throw New ArgumentNullException("Image")
         End If
         'Creating the new bitmap
-        Dim returnBitmap As New Bitmap(CInt(Image.Width), CInt(Image.Height))
+        Dim returnBitmap As New Bitmap(Image.Width, Image.Height)
         ' With the resolution matched to the source, DrawImage at a point draws pixel for
         ' pixel instead of rescaling by DPI.
         returnBitmap.SetResolution(Image.HorizontalResolution, Image.VerticalResolution)

@@ -52,7 +52,7 @@ Public Class ViewPassword
     Public ReadOnly Property Length() As Integer
         Get
             If Not [String].IsNullOrEmpty(Password) Then
-                Return CType(Password.Length, Integer)
+                Return Password.Length
             End If
             Return 0
         End Get
