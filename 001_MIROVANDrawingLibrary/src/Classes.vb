@@ -194,8 +194,7 @@ Public Class ImageFunctions
         Using ms As New System.IO.MemoryStream()
             Image.Save(ms, Format)
             Dim imageBytes As Byte() = ms.ToArray()
-            Dim base64String As String = Convert.ToBase64String(imageBytes)
-            Return base64String
+            Return Convert.ToBase64String(imageBytes)
         End Using
     End Function
 
@@ -218,8 +217,7 @@ Public Class ImageFunctions
                 resizedImage.Save(ms, Image.RawFormat)
             End Using
             imageBytes = ms.ToArray()
-            Dim base64String As String = Convert.ToBase64String(imageBytes)
-            Return base64String
+            Return Convert.ToBase64String(imageBytes)
         End Using
     End Function
     Public Shared Function ImageToBase64(ByVal Image As Image, ByVal Width As Integer, ByVal Height As Integer, ByVal Format As Imaging.ImageFormat) As String
@@ -229,8 +227,7 @@ Public Class ImageFunctions
                 resizedImage.Save(ms, Format)
             End Using
             imageBytes = ms.ToArray()
-            Dim base64String As String = Convert.ToBase64String(imageBytes)
-            Return base64String
+            Return Convert.ToBase64String(imageBytes)
         End Using
     End Function
     Public Shared Function Base64ToImage(ByVal Base64String As String) As Image
@@ -635,8 +632,7 @@ Public Class PaperKindSelectionConverter
         If TypeOf value Is String Then
             Try
                 ' Enum.Parse is case-sensitive and also accepts numeric strings.
-                Dim SelectedPaper As Printing.PaperKind = CType([Enum].Parse(GetType(Printing.PaperKind), value.ToString), PaperKind)
-                Return SelectedPaper
+                Return CType([Enum].Parse(GetType(Printing.PaperKind), value.ToString), PaperKind)
             Catch ex As Exception
                 Throw New ArgumentException("Can not convert '" & CType(value, String) & "' to type " & value.[GetType]().ToString())
             End Try

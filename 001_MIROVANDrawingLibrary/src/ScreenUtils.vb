@@ -8,7 +8,6 @@ Public Class ScreenUtils
         Dim p1 As PointF = unitrect.Location
         Dim x As Single = p1.X + unitrect.Width
         Dim y As Single = p1.Y + unitrect.Height
-        Dim p2 As New PointF(x, y)
-        Return p2
+        Return New PointF(x, y)
     End Function
 End Class

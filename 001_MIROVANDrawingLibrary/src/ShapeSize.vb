@@ -167,13 +167,11 @@ Public Class ShapeSize
         ' Half the difference between the diagonal and the width. Example: 30 by 40 gives diagonal
         ' 50, so dimX is 10 and dimY is 5.
         Dim Hyp As Double = Math.Sqrt(Math.Pow(Width, 2) + Math.Pow(Height, 2))
-        Dim dimX As Single = CSng(Hyp - Width) / 2
-        Return dimX
+        Return CSng(Hyp - Width) / 2
     End Function
     Protected Function GetDimY() As Single
         Dim Hyp As Double = Math.Sqrt(Math.Pow(Width, 2) + Math.Pow(Height, 2))
-        Dim dimY As Single = CSng(Hyp - Height) / 2
-        Return dimY
+        Return CSng(Hyp - Height) / 2
     End Function
     ''' <summary>
     ''' While locked, the size setters change nothing. The Str setters still store their text.

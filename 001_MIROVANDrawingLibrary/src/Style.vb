@@ -85,7 +85,6 @@ Public Class Style
     ''' MemberwiseClone is shallow, so reference-type fields are shared with the original.
     ''' </summary>
     Public Function DeepCopy() As Style
-        Dim dest = CType(Me.MemberwiseClone, Style)
-        Return dest
+        Return CType(Me.MemberwiseClone, Style)
     End Function
 End Class

@@ -77,8 +77,7 @@ Public Structure UnitPoint
     Public ReadOnly Property Point() As PointF
         Get
             ' Narrowing to Single loses precision beyond roughly seven significant digits.
-            Dim p As New PointF(CSng(m_x), CSng(m_y))
-            Return p
+            Return New PointF(CSng(m_x), CSng(m_y))
         End Get
     End Property
     Public Overrides Function ToString() As String
