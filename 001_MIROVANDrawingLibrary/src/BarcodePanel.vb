@@ -147,7 +147,7 @@ Public Class BarcodePanel
         BarCode.BackColor = Me.BackColor
         Dim oldImage As Image = BarCode.BackgroundImage
         ' A symbology value of 0 or empty Text clears the image instead of drawing.
-        If m_Symbology <> 0 AndAlso Not String.IsNullOrEmpty(Me.Text) Then
+        If m_Symbology <> BarcodeSymbology.Unknown AndAlso Not String.IsNullOrEmpty(Me.Text) Then
             Try
                 Dim barcodeDraw As BarcodeDraw = BarcodeDrawFactory.GetSymbology(m_Symbology)
                 Dim barcodeMetrics As BarcodeMetrics = barcodeDraw.GetDefaultMetrics(m_MaxBarHeight)
