@@ -73,7 +73,7 @@ Imports System.Drawing.Drawing2D
                 .AddLine(New PointF(Area.X + Area.Width, Area.Y + Area.Height - Area.Height / 3), _
                  New PointF(Area.X + Area.Width, Area.Y + rectangle.Height / 2))
             End With
-            reTurn gp
+            Return gp
         End Function
         Function CreateH(ByVal gp As System.Drawing.Drawing2D.GraphicsPath, ByVal Area As System.Drawing.RectangleF) As System.Drawing.Drawing2D.GraphicsPath
             ' The cap takes the right third of the width. With width 90, the cap is 30 wide and
@@ -96,7 +96,7 @@ Imports System.Drawing.Drawing2D
                  New PointF(Area.X + Area.Width - Area.Width / 3 + rectangle.Width / 2, Area.Y + Area.Height))
             End With
 
-            reTurn gp
+            Return gp
 
         End Function
 
