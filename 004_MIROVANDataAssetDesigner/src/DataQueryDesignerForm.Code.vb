@@ -212,7 +212,7 @@ Partial Public Class DataQueryDesignerForm
 
 #Region " Methods "
 
-    Private Sub Validations(ByVal e As Object, ByVal as1 As System.Xml.Schema.ValidationEventArgs)
+    Private Sub Validations(ByVal sender As Object, ByVal e As System.Xml.Schema.ValidationEventArgs)
 
     End Sub
 
@@ -278,19 +278,19 @@ Partial Public Class DataQueryDesignerForm
     Private Sub LoadSDT()
     End Sub
 
-    Private Sub TextEditorControl1_ActiveTextAreaControlLostFocus(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub TextEditorControl1_ActiveTextAreaControlLostFocus(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub TextEditorControl1_ActiveTextAreaControlGotFocus(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub TextEditorControl1_ActiveTextAreaControlGotFocus(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub BeginUpdateToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub BeginUpdateToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub EndUpdateToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub EndUpdateToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub ConnectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnOpenDataSource.Click, mnuFileOpenDataSource.Click
+    Private Sub ConnectToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOpenDataSource.Click, mnuFileOpenDataSource.Click
         Using dlg As New OpenFileDialog With {.Filter = "Data files (*.csv;*.xml;*.json;*.xlsx;*.xls)|*.csv;*.xml;*.json;*.xlsx;*.xls|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
             Select Case IO.Path.GetExtension(dlg.FileName).ToLowerInvariant()
@@ -305,11 +305,11 @@ Partial Public Class DataQueryDesignerForm
         ConnectDataSource()
     End Sub
 
-    Private Sub DisconnectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCloseDataSource.Click, mnuFileCloseDataSource.Click
+    Private Sub DisconnectToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCloseDataSource.Click, mnuFileCloseDataSource.Click
         DisconnectDataSource()
     End Sub
 
-    Private Sub OpenProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileOpenProject.Click, mnuFileOpen.Click, OpenToolStripButton.Click
+    Private Sub OpenProjectToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenProject.Click, mnuFileOpen.Click, OpenToolStripButton.Click
         Using dlg As New OpenFileDialog With {.Filter = "Query projects (*.xml)|*.xml|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) = DialogResult.OK Then OpenFile(dlg.FileName)
         End Using
@@ -319,8 +319,8 @@ Partial Public Class DataQueryDesignerForm
     ''' Saves the project (its source, connection and command) as XML to the file named by the
     ''' sender when it is a String (SaveFile), else to the project's file, asking for one if none.
     ''' </summary>
-    Private Sub SaveProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileSaveProject.Click, mnuFileSave.Click, SaveToolStripButton.Click, QuerySaveToolStripMenuItem.Click
-        Dim path As String = If(TryCast(e, String), FileName)
+    Private Sub SaveProjectToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveProject.Click, mnuFileSave.Click, SaveToolStripButton.Click, QuerySaveToolStripMenuItem.Click
+        Dim path As String = If(TryCast(sender, String), FileName)
         If String.IsNullOrEmpty(path) Then
             Using dlg As New SaveFileDialog With {.Filter = "Query projects (*.xml)|*.xml|All files (*.*)|*.*"}
                 If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
@@ -337,35 +337,35 @@ Partial Public Class DataQueryDesignerForm
         ProjectStatus = 0
     End Sub
 
-    Private Sub ContextMenuStrip_Opening(ByVal e As Object, ByVal as1 As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
     End Sub
 
-    Private Sub Layout1_DragDrop(ByVal e As Object, ByVal as1 As System.Windows.Forms.DragEventArgs)
+    Private Sub Layout1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
     End Sub
 
-    Private Sub Layout2_ItemDrag(ByVal e As Object, ByVal as1 As ItemDragEventArgs)
+    Private Sub Layout2_ItemDrag(ByVal sender As Object, ByVal e As ItemDragEventArgs)
     End Sub
 
-    Private Sub Layout1_MouseDoubleClick(ByVal e As Object, ByVal as1 As System.Windows.Forms.MouseEventArgs)
+    Private Sub Layout1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
     End Sub
 
-    Private Sub TreeView1_NodeMouseClick(ByVal e As Object, ByVal as1 As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs)
     End Sub
 
-    Private Sub TableViewTreeView_NodeMouseClick(ByVal e As Object, ByVal as1 As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    Private Sub TableViewTreeView_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs)
     End Sub
 
-    Private Sub InsertTableIntoXML(ByVal e As System.Windows.Forms.TreeNode, ByVal as1 As DataTable)
+    Private Sub InsertTableIntoXML(ByVal node As System.Windows.Forms.TreeNode, ByVal table As DataTable)
     End Sub
 
-    Private Sub InsertParametersCollectionIntoXML(ByVal e As System.Windows.Forms.TreeNode, ByVal as1 As System.Data.Common.DbParameterCollection)
+    Private Sub InsertParametersCollectionIntoXML(ByVal node As System.Windows.Forms.TreeNode, ByVal parameters As System.Data.Common.DbParameterCollection)
     End Sub
 
-    Private Function CreateElement(ByVal e As String) As System.Windows.Forms.TreeNode
+    Private Function CreateElement(ByVal name As String) As System.Windows.Forms.TreeNode
         Return Nothing
     End Function
 
-    Private Function FindNodeInSubTree(ByVal e As System.Windows.Forms.TreeNodeCollection, ByVal as1 As String) As System.Windows.Forms.TreeNode
+    Private Function FindNodeInSubTree(ByVal nodes As System.Windows.Forms.TreeNodeCollection, ByVal name As String) As System.Windows.Forms.TreeNode
         Return Nothing
     End Function
 
@@ -411,7 +411,7 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' The recent projects; the one picked there opens here (OpenMRUFile).
     ''' </summary>
-    Private Sub mnuFileRecent_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileRecent.Click
+    Private Sub mnuFileRecent_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileRecent.Click
         Dim recent As New RecentFilesForm With {.MRUFile = DataQueryFileMRU}
         recent.Show(Me)
     End Sub
@@ -470,7 +470,7 @@ Partial Public Class DataQueryDesignerForm
     Private Sub ResetEditors()
     End Sub
 
-    Private Function GetFileTitle(ByVal e As String) As String
+    Private Function GetFileTitle(ByVal fileName As String) As String
         Return Nothing
     End Function
 
@@ -511,7 +511,7 @@ Partial Public Class DataQueryDesignerForm
 
     End Sub
 
-    Private Sub DataQueryDesignerForm_Load(ByVal e As Object, ByVal as1 As EventArgs) Handles Me.Load
+    Private Sub DataQueryDesignerForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         If DataQueryProject Is Nothing Then NewProject()
         LoadMRU()
         LoadDataCommand()
@@ -519,7 +519,7 @@ Partial Public Class DataQueryDesignerForm
         If Not String.IsNullOrEmpty(ConnectionString) Then ConnectDataSource()
     End Sub
 
-    Private Sub NewToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles NewToolStripButton.Click, newToolStripMenuItem.Click
+    Private Sub NewToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NewToolStripButton.Click, newToolStripMenuItem.Click
         NewProject()
         txtCommandText.Text = ""
     End Sub
@@ -527,12 +527,12 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' Takes the source, connection and command of the query given, else of DataCommand.
     ''' </summary>
-    Private Sub LoadDataCommand(Optional ByVal e As MIROVAN.DataAssetEngine.DataCommandQuery = Nothing)
-        If e Is Nothing Then e = DataCommand
-        If e Is Nothing Then Return
-        DataSourceType = e.ResultDataType
-        ConnectionString = e.ConnectionString
-        CommandText = e.CommandText
+    Private Sub LoadDataCommand(Optional ByVal query As MIROVAN.DataAssetEngine.DataCommandQuery = Nothing)
+        If query Is Nothing Then query = DataCommand
+        If query Is Nothing Then Return
+        DataSourceType = query.ResultDataType
+        ConnectionString = query.ConnectionString
+        CommandText = query.CommandText
     End Sub
 
     Private Sub CloseProject(ByVal e As Object, Optional ByRef as1 As Boolean = False)
@@ -606,14 +606,14 @@ Partial Public Class DataQueryDesignerForm
         txtMessageLog.Text &= lblStatus.Text & vbCrLf
     End Sub
 
-    Private Sub btnExecute_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click, QueryExecuteToolStripMenuRun.Click
+    Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExecute.Click, DataToolStripMenuExecute.Click, QueryExecuteToolStripMenuRun.Click
         ExecuteQuery()
     End Sub
 
     ''' <summary>
     ''' Opens the XQuery designer on the XML of the result.
     ''' </summary>
-    Private Sub ToolsItemXQueryDesigner_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles ToolsItemXQueryDesigner.Click, btnXQuery.Click, XQueryOpenToolStripMenuItem.Click
+    Private Sub ToolsItemXQueryDesigner_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsItemXQueryDesigner.Click, btnXQuery.Click, XQueryOpenToolStripMenuItem.Click
         Dim designer As New XQueryDesignerForm With {.DataXML = DataXML}
         designer.Show(Me)
     End Sub
@@ -621,7 +621,7 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' Checks the command of the editor for the data source without running it.
     ''' </summary>
-    Private Sub btnCheckSql_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCheckSql.Click
+    Private Sub btnCheckSql_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCheckSql.Click
         Dim query As New DataAssetEngine.DataCommandQuery(DataSourceType, ConnectionString)
         lblStatus.Text = If(query.Check(txtCommandText.Text), "The command is valid.", "Error: " & query.ExecuteError)
         txtMessageLog.Text &= lblStatus.Text & vbCrLf
@@ -630,14 +630,14 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' Exports the result through the export dialog, in the format of the item clicked.
     ''' </summary>
-    Private Sub mnuFileExport_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuDataExport.Click, DataGridContextMenuSave.Click, mnuFileExportXML.Click, mnuFileExportGridXML.Click, mnuFileExportCSV.Click, mnuFileExportGridCSV.Click, mnuFileExportJSon.Click, mnuFileExportGridJson.Click, mnuFileExportXLSX.Click, mnuFileExportGridXLSX.Click
+    Private Sub mnuFileExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataExport.Click, DataGridContextMenuSave.Click, mnuFileExportXML.Click, mnuFileExportGridXML.Click, mnuFileExportCSV.Click, mnuFileExportGridCSV.Click, mnuFileExportJSon.Click, mnuFileExportGridJson.Click, mnuFileExportXLSX.Click, mnuFileExportGridXLSX.Click
         If TypeOf bindingSource.DataSource IsNot DataSet Then Return
         _exportForm = New DataExportForm With {.DataSet = DirectCast(bindingSource.DataSource, DataSet), .TableName = bindingSource.DataMember}
-        If e Is mnuFileExportCSV OrElse e Is mnuFileExportGridCSV Then
+        If sender Is mnuFileExportCSV OrElse sender Is mnuFileExportGridCSV Then
             _exportForm.ExportFormat = "CSV"
-        ElseIf e Is mnuFileExportJSon OrElse e Is mnuFileExportGridJson Then
+        ElseIf sender Is mnuFileExportJSon OrElse sender Is mnuFileExportGridJson Then
             _exportForm.ExportFormat = "JSON"
-        ElseIf e Is mnuFileExportXLSX OrElse e Is mnuFileExportGridXLSX Then
+        ElseIf sender Is mnuFileExportXLSX OrElse sender Is mnuFileExportGridXLSX Then
             _exportForm.ExportFormat = "XLSX"
         Else
             _exportForm.ExportFormat = "XML"
@@ -649,47 +649,47 @@ Partial Public Class DataQueryDesignerForm
     ''' Prints, previews or sets up the page for the text of the editor the item belongs to: the
     ''' message log, the XML results, the schema, the grid's result (as XML), else the command.
     ''' </summary>
-    Private Sub PrintText_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, mnuFilePreviewReport.Click, PrintToolStripButton.Click, QueryPrintToolStripMenuItem.Click, QueryPreviewToolStripMenuItem.Click, TextPrintToolStripMenuItem.Click, TextPreviewToolStripMenuItem.Click, XMLContextMenuPrint.Click, XMLContextMenuPrintPreview.Click, PrintSchemaToolStripMenuItem.Click, PreviewSchemaToolStripMenuItem.Click, DataGridContextMenuPrint.Click, DataGridContextMenuPrintPreview.Click
+    Private Sub PrintText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePageSetup.Click, mnuFilePrint.Click, mnuFilePreviewReport.Click, PrintToolStripButton.Click, QueryPrintToolStripMenuItem.Click, QueryPreviewToolStripMenuItem.Click, TextPrintToolStripMenuItem.Click, TextPreviewToolStripMenuItem.Click, XMLContextMenuPrint.Click, XMLContextMenuPrintPreview.Click, PrintSchemaToolStripMenuItem.Click, PreviewSchemaToolStripMenuItem.Click, DataGridContextMenuPrint.Click, DataGridContextMenuPrintPreview.Click
         Dim text As String = txtCommandText.Text
-        If e Is TextPrintToolStripMenuItem OrElse e Is TextPreviewToolStripMenuItem Then
+        If sender Is TextPrintToolStripMenuItem OrElse sender Is TextPreviewToolStripMenuItem Then
             text = txtMessageLog.Text
-        ElseIf e Is XMLContextMenuPrint OrElse e Is XMLContextMenuPrintPreview Then
+        ElseIf sender Is XMLContextMenuPrint OrElse sender Is XMLContextMenuPrintPreview Then
             text = XmlDataResults.Text
-        ElseIf e Is PrintSchemaToolStripMenuItem OrElse e Is PreviewSchemaToolStripMenuItem Then
+        ElseIf sender Is PrintSchemaToolStripMenuItem OrElse sender Is PreviewSchemaToolStripMenuItem Then
             text = XmlDataSchema.Text
-        ElseIf e Is DataGridContextMenuPrint OrElse e Is DataGridContextMenuPrintPreview Then
+        ElseIf sender Is DataGridContextMenuPrint OrElse sender Is DataGridContextMenuPrintPreview Then
             text = DataXML
         End If
-        TextPrinter.PrintText(text, e)
+        TextPrinter.PrintText(text, sender)
     End Sub
 
     ''' <summary>
     ''' Undo, Redo, Cut, Copy, Paste, Delete and Select All on the text box an Edit command acts on,
     ''' or on the results grid (Copy and Select All).
     ''' </summary>
-    Private Sub EditText_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuEditUndo.Click, mnuEditRedo.Click, mnuEditCut.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditDelete.Click, mnuEditSelectAll.Click, UndoToolStripButton.Click, RedoToolStripButton.Click, CutToolStripButton.Click, CopyToolStripButton.Click, PasteToolStripButton.Click, DeleteToolStripButton.Click, QueryUndoToolStripMenuItem.Click, QueryRedoToolStripMenuItem.Click, QueryCutToolStripMenuItem.Click, QueryCopyToolStripMenuItem.Click, QueryPasteToolStripMenuItem.Click, QueryDeleteToolStripMenuItem.Click, QuerySelectToolStripMenuItem.Click, TextCopyToolStripMenuItem.Click, TextSelectToolStripMenuItem.Click, XMLContextMenuCopy.Click, XMLContextMenuSelectAll.Click, CopySchemaToolStripMenuItem.Click, SelectAllSchemaToolStripMenuItem.Click, DataGridContextMenuCopy.Click, DataGridContextMenuSelectAll.Click
-        EditCommands.Run(EditCommands.Target(e, Me), e)
+    Private Sub EditText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditUndo.Click, mnuEditRedo.Click, mnuEditCut.Click, mnuEditCopy.Click, mnuEditPaste.Click, mnuEditDelete.Click, mnuEditSelectAll.Click, UndoToolStripButton.Click, RedoToolStripButton.Click, CutToolStripButton.Click, CopyToolStripButton.Click, PasteToolStripButton.Click, DeleteToolStripButton.Click, QueryUndoToolStripMenuItem.Click, QueryRedoToolStripMenuItem.Click, QueryCutToolStripMenuItem.Click, QueryCopyToolStripMenuItem.Click, QueryPasteToolStripMenuItem.Click, QueryDeleteToolStripMenuItem.Click, QuerySelectToolStripMenuItem.Click, TextCopyToolStripMenuItem.Click, TextSelectToolStripMenuItem.Click, XMLContextMenuCopy.Click, XMLContextMenuSelectAll.Click, CopySchemaToolStripMenuItem.Click, SelectAllSchemaToolStripMenuItem.Click, DataGridContextMenuCopy.Click, DataGridContextMenuSelectAll.Click
+        EditCommands.Run(EditCommands.Target(sender, Me), sender)
     End Sub
 
     ''' <summary>
     ''' The find, or find and replace, window on the text editor an Edit command acts on (the
     ''' command's when none has the focus).
     ''' </summary>
-    Private Sub mnuEditFind_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuEditFind.Click, mnuEditReplace.Click, FindToolStripButton.Click, QueryFindToolStripMenuItem.Click, QueryReplaceToolStripMenuItem.Click
-        Dim editor As Control = EditCommands.Target(e, Me)
+    Private Sub mnuEditFind_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditFind.Click, mnuEditReplace.Click, FindToolStripButton.Click, QueryFindToolStripMenuItem.Click, QueryReplaceToolStripMenuItem.Click
+        Dim editor As Control = EditCommands.Target(sender, Me)
         Do While editor IsNot Nothing AndAlso Not TypeOf editor Is ICSharpCode.TextEditor.TextEditorControl
             editor = editor.Parent
         Loop
         If editor Is Nothing Then editor = txtCommandText.Controls(0)
-        Dim find As New frmFindText(e Is mnuEditReplace OrElse e Is QueryReplaceToolStripMenuItem) With {.TextEditor = DirectCast(editor, ICSharpCode.TextEditor.TextEditorControl)}
+        Dim find As New frmFindText(sender Is mnuEditReplace OrElse sender Is QueryReplaceToolStripMenuItem) With {.TextEditor = DirectCast(editor, ICSharpCode.TextEditor.TextEditorControl)}
         find.Show(Me)
     End Sub
 
     ''' <summary>
     ''' The find window on the table tree or the XML tree.
     ''' </summary>
-    Private Sub FindTree_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles FindTreeViewContextMenu.Click, FindXMLTreeViewContextMenu.Click
-        Dim search As New frmSearchText("", "Find") With {.SearchControl = If(e Is FindTreeViewContextMenu, trvSchema, XmlDataTree)}
+    Private Sub FindTree_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FindTreeViewContextMenu.Click, FindXMLTreeViewContextMenu.Click
+        Dim search As New frmSearchText("", "Find") With {.SearchControl = If(sender Is FindTreeViewContextMenu, trvSchema, XmlDataTree)}
         search.Show(Me)
     End Sub
 
@@ -697,11 +697,11 @@ Partial Public Class DataQueryDesignerForm
     ''' The XML tree's Copy Selected, Copy Node XML and Copy Node Text take the chosen node's text,
     ''' XML or inner text, as the XML explorer's tree does.
     ''' </summary>
-    Private Sub XmlDataTreeCopy_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles CopySelectedToolStripMenuItem.Click, ToolStripMenuItem2.Click, ToolStripMenuItem3.Click
-        EditCommands.TreeCommand(XmlDataTree, e)
+    Private Sub XmlDataTreeCopy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CopySelectedToolStripMenuItem.Click, ToolStripMenuItem2.Click, ToolStripMenuItem3.Click
+        EditCommands.TreeCommand(XmlDataTree, sender)
     End Sub
 
-    Private Sub btnCopyXPath_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCopyXPath.Click
+    Private Sub btnCopyXPath_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCopyXPath.Click
         txtXPath.SelectAll()
         txtXPath.Copy()
     End Sub
@@ -709,23 +709,23 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' Saves the schema, or the XML, of the result to the file the save dialog names.
     ''' </summary>
-    Private Sub SaveSchema_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles SaveXSDToolStripMenuItem.Click, SaveSchemaToolStripMenuItem.Click, XMLContextMenuSave.Click
-        Dim xml As Boolean = e Is XMLContextMenuSave
+    Private Sub SaveSchema_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveXSDToolStripMenuItem.Click, SaveSchemaToolStripMenuItem.Click, XMLContextMenuSave.Click
+        Dim xml As Boolean = sender Is XMLContextMenuSave
         Using dlg As New SaveFileDialog With {.Filter = If(xml, "XML files (*.xml)|*.xml", "XSD files (*.xsd)|*.xsd") & "|All files (*.*)|*.*"}
             If dlg.ShowDialog(Me) = DialogResult.OK Then IO.File.WriteAllText(dlg.FileName, If(xml, DataXML, DataXSD))
         End Using
     End Sub
 
-    Private Sub SizeGridColumns_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles AutoSizeColumnHeaderToolStripMenuItem.Click, AutoSizeCellWidthToolStripMenuItem.Click
-        DataTableResultsGrid.AutoResizeColumns(If(e Is AutoSizeColumnHeaderToolStripMenuItem, DataGridViewAutoSizeColumnsMode.ColumnHeader, DataGridViewAutoSizeColumnsMode.AllCells))
+    Private Sub SizeGridColumns_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AutoSizeColumnHeaderToolStripMenuItem.Click, AutoSizeCellWidthToolStripMenuItem.Click
+        DataTableResultsGrid.AutoResizeColumns(If(sender Is AutoSizeColumnHeaderToolStripMenuItem, DataGridViewAutoSizeColumnsMode.ColumnHeader, DataGridViewAutoSizeColumnsMode.AllCells))
     End Sub
 
     ''' <summary>
     ''' Lists the tables again: the result's, else the database's; Hide This Table takes the chosen
     ''' table off the list.
     ''' </summary>
-    Private Sub RefreshSchema_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles RefreshToolStripButton.Click, mnuViewRefresh.Click, RefreshSchemaToolStripMenuItem.Click, RefreshTreeContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, _mnuShowAllTables.Click, _mnuHideThisTable.Click
-        If e Is _mnuHideThisTable Then
+    Private Sub RefreshSchema_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshToolStripButton.Click, mnuViewRefresh.Click, RefreshSchemaToolStripMenuItem.Click, RefreshTreeContextMenu.Click, RefreshXMLTreeViewContextMenu.Click, _mnuShowAllTables.Click, _mnuHideThisTable.Click
+        If sender Is _mnuHideThisTable Then
             If trvSchema.SelectedNode IsNot Nothing AndAlso trvSchema.SelectedNode.Parent Is Nothing Then trvSchema.SelectedNode.Remove()
         ElseIf TypeOf bindingSource.DataSource Is DataSet Then
             LoadSchema()
@@ -737,7 +737,7 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' The result and the messages go; the command stays.
     ''' </summary>
-    Private Sub ClearResult_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles ClearResultToolStripMenuItem.Click, ClearToolStripButton.Click
+    Private Sub ClearResult_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearResultToolStripMenuItem.Click, ClearToolStripButton.Click
         If DataCommand IsNot Nothing Then DataCommand.ClearResult()
         DataTableResultsGrid.DataSource = Nothing
         bindingSource.DataSource = Nothing
@@ -753,28 +753,28 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' Edit > GUID adds a new GUID to the end of the command.
     ''' </summary>
-    Private Sub GUIDToolStripMenuItem_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles GUIDToolStripMenuItem.Click
+    Private Sub GUIDToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GUIDToolStripMenuItem.Click
         txtCommandText.Text &= Guid.NewGuid().ToString()
     End Sub
 
-    Private Sub ReloadProject_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles ReloadToolStripButton.Click, mnuViewReload.Click
+    Private Sub ReloadProject_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ReloadToolStripButton.Click, mnuViewReload.Click
         If Not String.IsNullOrEmpty(FileName) Then OpenFile(FileName)
     End Sub
 
     ''' <summary>
     ''' Shows the page of the item: the tables, the result's grid or XML, the schema, the results.
     ''' </summary>
-    Private Sub ShowPage_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles _mnuView_1.Click, ShowDataToolStripMenuItem.Click, ShowDataXMLToolStripMenuItem.Click, mnuViewDataXSD.Click, _btnViewResults.Click
-        If e Is _mnuView_1 Then tabSchemaView.SelectedTab = tabTables
-        If e Is mnuViewDataXSD Then tabQueryView.SelectedTab = tabSchema
-        If e Is ShowDataToolStripMenuItem OrElse e Is _btnViewResults Then tabOutput.SelectedTab = tabDataView : tabResults.SelectedTab = tabDataResults
-        If e Is ShowDataXMLToolStripMenuItem Then tabOutput.SelectedTab = tabDataView : tabResults.SelectedTab = tabXMLResults
+    Private Sub ShowPage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _mnuView_1.Click, ShowDataToolStripMenuItem.Click, ShowDataXMLToolStripMenuItem.Click, mnuViewDataXSD.Click, _btnViewResults.Click
+        If sender Is _mnuView_1 Then tabSchemaView.SelectedTab = tabTables
+        If sender Is mnuViewDataXSD Then tabQueryView.SelectedTab = tabSchema
+        If sender Is ShowDataToolStripMenuItem OrElse sender Is _btnViewResults Then tabOutput.SelectedTab = tabDataView : tabResults.SelectedTab = tabDataResults
+        If sender Is ShowDataXMLToolStripMenuItem Then tabOutput.SelectedTab = tabDataView : tabResults.SelectedTab = tabXMLResults
     End Sub
 
     ''' <summary>
     ''' The result in the data view, where it is filtered.
     ''' </summary>
-    Private Sub mnuDataFilters_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuDataFilters.Click, DataFilterToolStripButton.Click, DataGridContextMenuDataFilter.Click
+    Private Sub mnuDataFilters_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataFilters.Click, DataFilterToolStripButton.Click, DataGridContextMenuDataFilter.Click
         If TypeOf bindingSource.DataSource IsNot DataSet Then Return
         Dim view As New DataViewForm With {.DataSource = bindingSource.DataSource}
         view.Show(Me)
@@ -783,8 +783,8 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' The result's XML in the XML explorer, its JSON in the JSON query designer.
     ''' </summary>
-    Private Sub btnOpenXML_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnOpenXML.Click, XMLOpenToolStripMenuItem.Click, btnOpenJson.Click
-        If e Is btnOpenJson Then
+    Private Sub btnOpenXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOpenXML.Click, XMLOpenToolStripMenuItem.Click, btnOpenJson.Click
+        If sender Is btnOpenJson Then
             Dim designer As New JSonQueryDesignerForm With {.DataJSon = JSonDataResults.Text}
             designer.Show(Me)
         Else
@@ -796,56 +796,56 @@ Partial Public Class DataQueryDesignerForm
     ''' <summary>
     ''' The command, or the result as CSV, in a new e-mail message.
     ''' </summary>
-    Private Sub mnuDataSend_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuDataSendQuery.Click, mnuDataSendResults.Click
-        Dim query As Boolean = e Is mnuDataSendQuery
+    Private Sub mnuDataSend_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDataSendQuery.Click, mnuDataSendResults.Click
+        Dim query As Boolean = sender Is mnuDataSendQuery
         If Not query AndAlso (DataCommand Is Nothing OrElse DataCommand.ResultData Is Nothing) Then Return
         MIROVAN.UtilityLibrary.Email.Send(Subject:=If(query, "Query", "Query results"), MessageBody:=If(query, txtCommandText.Text, DataCommand.ResultCSV))
     End Sub
 
-    Private Sub mnuHelpAbout_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuHelpAbout.Click
+    Private Sub mnuHelpAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpAbout.Click
         MIROVAN.DataAssetDesigner.ISetup.ShowAbout()
     End Sub
 
-    Private Sub mnuHelpHardwareID_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuHelpHardwareID.Click
+    Private Sub mnuHelpHardwareID_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpHardwareID.Click
         MIROVAN.DataAssetDesigner.ISetup.ShowHardwareID()
     End Sub
 
     Private Sub ExecuteProcessing()
     End Sub
 
-    Private Sub ProjectEditorToolStripDropDownButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub ProjectEditorToolStripDropDownButton_Click(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub DataQueryDesignerForm_FormClosed(ByVal e As Object, ByVal as1 As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub DataQueryDesignerForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
     End Sub
 
     ''' <summary>
     ''' Handles the closing form event.
     ''' </summary>
-    Private Sub DataQueryDesignerForm_FormClosing(ByVal e As Object, ByVal as1 As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub DataQueryDesignerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
 
 
     End Sub
 
-    Private Sub SchemaEditorToolStripDropDownButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub SchemaEditorToolStripDropDownButton_Click(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub TextEditorControl1_ActiveTextAreaControlDoubleClick(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub TextEditorControl1_ActiveTextAreaControlDoubleClick(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
     Private Sub Layout1_Refresh()
     End Sub
 
-    Private Sub GroupControl2_DoubleClick(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub GroupControl2_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub DataEditorToolStripDropDownButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub DataEditorToolStripDropDownButton_Click(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub BuilderEditorToolStripDropDownButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub BuilderEditorToolStripDropDownButton_Click(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub SaveToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub SaveToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
     Private Sub SaveProject()
@@ -860,21 +860,21 @@ Partial Public Class DataQueryDesignerForm
         End Using
     End Sub
 
-    Private Sub mnuFileSaveAs_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileSaveAs.Click, mnuFileSaveProjectAs.Click
+    Private Sub mnuFileSaveAs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileSaveAs.Click, mnuFileSaveProjectAs.Click
         SaveProjectAs()
     End Sub
 
-    Private Sub CloseProjectToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles mnuFileCloseProject.Click
-        NewToolStripButton_Click(e, as1)
+    Private Sub CloseProjectToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCloseProject.Click
+        NewToolStripButton_Click(sender, e)
     End Sub
 
-    Private Sub WordWrapToolStripButton_Click(ByVal e As Object, ByVal as1 As EventArgs)
+    Private Sub WordWrapToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs)
     End Sub
 
-    Private Sub GetStatusReportToolStripMenuItem_Click(ByVal e As Object, ByVal as1 As System.EventArgs)
+    Private Sub GetStatusReportToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub SendToServerToolStripMenuItem_Click(ByVal e As Object, ByVal as1 As System.EventArgs)
+    Private Sub SendToServerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
 
@@ -892,13 +892,13 @@ Partial Public Class DataQueryDesignerForm
     ''' OK keeps the editors in the designer's query and closes the designer; Cancel and File > Exit
     ''' close it.
     ''' </summary>
-    Private Sub btnOK_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnOK.Click
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
         SaveEditors()
         DialogResult = DialogResult.OK
         Close()
     End Sub
 
-    Private Sub btnCancel_Click(ByVal e As Object, ByVal as1 As EventArgs) Handles btnCancel.Click, mnuFileExit.Click, ExitToolStripButton.Click, mnuFileClose.Click
+    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click, mnuFileExit.Click, ExitToolStripButton.Click, mnuFileClose.Click
         DialogResult = DialogResult.Cancel
         Close()
     End Sub
@@ -910,29 +910,29 @@ Partial Public Class DataQueryDesignerForm
     Private Sub DiscardChanges()
     End Sub
 
-    Private Sub SaveFile(ByVal e As String)
+    Private Sub SaveFile(ByVal fileName As String)
         ' The file name is passed as the sender argument of the click handler, with
         ' EventArgs.Empty as the event data.
-        SaveProjectToolStripButton_Click(e, System.EventArgs.Empty)
+        SaveProjectToolStripButton_Click(fileName, System.EventArgs.Empty)
     End Sub
 
     ''' <summary>
     ''' Opens a file.
     ''' </summary>
-    ''' <param name="e">The file name that is about to be opened.</param>
+    ''' <param name="fileName">The file name that is about to be opened.</param>
     ''' <summary>
     ''' Opens a saved project: its source, connection and command.
     ''' </summary>
-    Public Sub OpenFile(ByVal e As String)
-        Using reader As New IO.StreamReader(e)
+    Public Sub OpenFile(ByVal fileName As String)
+        Using reader As New IO.StreamReader(fileName)
             Dim serializer As New Xml.Serialization.XmlSerializer(GetType(DataAssetEngine.DataQueryFilterProject))
             DataQueryProject = DirectCast(serializer.Deserialize(reader), DataAssetEngine.DataQueryFilterProject)
         End Using
         DataSourceType = CType(DataQueryProject.DataSourceType, DataEngine.Core.DataSourceTypes)
         ConnectionString = DataQueryProject.ConnectionString
         txtCommandText.Text = CommandText
-        FileNameTextBox.Text = e
-        DataQueryFileMRU.Add(e)
+        FileNameTextBox.Text = fileName
+        DataQueryFileMRU.Add(fileName)
         ConnectDataSource()
         ProjectStatus = 0
     End Sub

@@ -74,7 +74,7 @@ Partial Public Class XMLExplorerForm
     ''' This is raised on every size change, including each step while the user drags the border, so
     ''' work placed here runs many times.
     ''' </summary>
-    Private Sub XMLExplorer_SizeChanged(e As Object, as1 As System.EventArgs) Handles Me.SizeChanged
+    Private Sub XMLExplorer_SizeChanged(sender As Object, e As System.EventArgs) Handles Me.SizeChanged
     End Sub
 
     ''' <summary>
@@ -82,32 +82,32 @@ Partial Public Class XMLExplorerForm
     ''' validation errors and warnings. It has no Handles clause, so it runs only when attached to a
     ''' validator.
     ''' </summary>
-    Private Sub XMLValidationEventHandler(e As Object, as1 As System.Xml.Schema.ValidationEventArgs)
+    Private Sub XMLValidationEventHandler(sender As Object, e As System.Xml.Schema.ValidationEventArgs)
         m_CtpIsValid = False
-        m_LastError = String.Format("Line {0}, position {1}: {2}", as1.Exception.LineNumber, as1.Exception.LinePosition, as1.Message)
+        m_LastError = String.Format("Line {0}, position {1}: {2}", e.Exception.LineNumber, e.Exception.LinePosition, e.Message)
     End Sub
 
     ''' <summary>
     ''' This is raised only when FormClosing did not cancel the close.
     ''' </summary>
-    Private Sub XMLExplorerForm_Closed(e As Object, as1 As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub XMLExplorerForm_Closed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
     End Sub
 
     ''' <summary>
-    ''' FormClosing runs before FormClosed. Setting as1.Cancel to True keeps the form open, and
+    ''' FormClosing runs before FormClosed. Setting e.Cancel to True keeps the form open, and
     ''' FormClosed is then not raised.
     ''' </summary>
-    Private Sub XMLExplorerForm_Closing(e As Object, as1 As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub XMLExplorerForm_Closing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 
 #End Region
 
 #Region "Button / Button Style Size Events"
 
-    Private Sub sldSideScroll_GotFocus(e As Object, as1 As System.EventArgs)
+    Private Sub sldSideScroll_GotFocus(sender As Object, e As System.EventArgs)
     End Sub
 
-    Private Sub sldTextSize_GotFocus(e As Object, as1 As System.EventArgs)
+    Private Sub sldTextSize_GotFocus(sender As Object, e As System.EventArgs)
     End Sub
 
 #End Region
@@ -469,37 +469,37 @@ Partial Public Class XMLExplorerForm
 
     'Print Streaming Assets Dialog
 
-    Private Sub OptionsPrintPages_Click(e As Object, as1 As System.EventArgs)
+    Private Sub OptionsPrintPages_Click(sender As Object, e As System.EventArgs)
     End Sub
 
-    Private Sub PrintAction_Click(e As Object, as1 As System.EventArgs)
+    Private Sub PrintAction_Click(sender As Object, e As System.EventArgs)
     End Sub
 
     Private Sub BasicPageStream()
     End Sub
 
-    Private Sub XMLFilePrinting(e As PrintDocument)
+    Private Sub XMLFilePrinting(document As PrintDocument)
     End Sub
 
     Private Sub PreviewPageStream()
     End Sub
 
-    Private Sub XMLFilePreviewing(e As PrintDocument)
+    Private Sub XMLFilePreviewing(document As PrintDocument)
     End Sub
 
-    Private Sub ShowClipboard_Click(e As Object, as1 As System.EventArgs)
+    Private Sub ShowClipboard_Click(sender As Object, e As System.EventArgs)
     End Sub
 
-    Private Sub CommitFiles_Click(e As Object, as1 As System.EventArgs)
+    Private Sub CommitFiles_Click(sender As Object, e As System.EventArgs)
     End Sub
 
-    Private Sub PushCommit_Click(e As Object, as1 As System.EventArgs)
+    Private Sub PushCommit_Click(sender As Object, e As System.EventArgs)
     End Sub
 
-    Private Sub CloseFile_Click(e As Object, as1 As System.EventArgs)
+    Private Sub CloseFile_Click(sender As Object, e As System.EventArgs)
     End Sub
 
-    Private Sub CancelProcessing_Click(e As Object, as1 As System.EventArgs)
+    Private Sub CancelProcessing_Click(sender As Object, e As System.EventArgs)
     End Sub
 
     ''' <summary>
