@@ -51,7 +51,7 @@ Partial Public Class InsertFunctionForm
         If lsvItems.SelectedItems IsNot Nothing AndAlso _
                     lsvItems.SelectedItems.Count > 0 Then
             'Get the element selected
-            SelectedFunction = DirectCast(lsvItems.SelectedItems.Item(0), ListViewItem).Text
+            SelectedFunction = lsvItems.SelectedItems.Item(0).Text
             ' An item with empty text leaves the dialog open, so the caller never receives OK with
             ' an empty name from this path.
             If String.IsNullOrEmpty(Me.SelectedFunction) = False Then
@@ -171,7 +171,7 @@ Partial Public Class InsertFunctionForm
             ' btnOK has DialogResult OK, so the form closes with OK after this handler. With no
             ' selection the name keeps its previous value, which may be Nothing. Unlike the Insert
             ' path, this path trims the name.
-            Me.SelectedFunction = DirectCast(lsvItems.SelectedItems(0), ListViewItem).SubItems(0).Text.Trim
+            Me.SelectedFunction = lsvItems.SelectedItems(0).SubItems(0).Text.Trim
         End If
 
     End Sub

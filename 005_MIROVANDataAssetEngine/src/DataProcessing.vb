@@ -369,7 +369,7 @@ Public Class DataProcessing
     Public Function TryLoadDataFile(ByVal DataSourceType As DataSourceTypes, ByVal DataSourceURI As String) As Boolean
         ' A typed Nothing local is passed ByRef to the full overload. Callers of this form
         ' never see the connection it returns.
-        Dim _DataSourceConnection = DirectCast(Nothing, Object)
+        Dim _DataSourceConnection As Object = Nothing
 
         Return (TryLoadDataFile(DataSourceType, DataSourceURI, _DataSourceConnection))
     End Function
@@ -542,7 +542,7 @@ Public Class DataProcessing
 
     Public Function TryLoadData(ByVal DataSourceURI As String, ByVal DataCommandText As String) As Boolean
         ' Same pattern as the file overload: a throwaway local receives the ByRef connection.
-        Dim _DataSourceConnection = DirectCast(Nothing, Object)
+        Dim _DataSourceConnection As Object = Nothing
 
         Return (TryLoadData(DataSourceURI, DataCommandText, _DataSourceConnection))
     End Function
@@ -574,7 +574,7 @@ Public Class DataProcessing
 
     Public Function TryLoadData(ByVal DataSourceType As DataSourceConnection.DataRawTypes, ByVal DataSourceURI As String) As Boolean
         ' Same pattern for the raw-type overload: the connection output is discarded.
-        Dim _DataSourceConnection = DirectCast(Nothing, Object)
+        Dim _DataSourceConnection As Object = Nothing
 
         Return (TryLoadData(DataSourceType, DataSourceURI, _DataSourceConnection))
     End Function
@@ -641,7 +641,7 @@ Public Class DataProcessing
     ''' </summary>
     Public Shared Function RemoveDataRelations(ByVal DataSet As DataSet, ByVal DataTable As DataTable) As DataTable
 
-        Dim _OutputDataFormatTable As DataTable = DirectCast(DataTable.Copy, DataTable)
+        Dim _OutputDataFormatTable As DataTable = DataTable.Copy
 
         ' Each relation of the table in its own set is set to non-nested. When the table is
         ' written as XML, child rows then appear as separate elements instead of nested inside

@@ -49,7 +49,7 @@ Public Class XQueryProcessor
         ' Each load creates a new Processor, replacing any query compiled before.
         Me.Cap = New Processor
         Me.Comp = Me.Cap.NewXQueryCompiler()
-        Me.Eval = CType(Me.Comp.Compile(Query).Load(), XQueryEvaluator)
+        Me.Eval = Me.Comp.Compile(Query).Load()
 
         Return
     End Sub
@@ -65,7 +65,7 @@ Public Class XQueryProcessor
         Me.Cap = New Processor
         Me.Comp = Me.Cap.NewXQueryCompiler()
 
-        Me.Eval = CType(Me.Comp.Compile(System.IO.File.ReadAllText(Filename)).Load(), XQueryEvaluator)
+        Me.Eval = Me.Comp.Compile(System.IO.File.ReadAllText(Filename)).Load()
 
         Return
     End Sub
@@ -194,7 +194,7 @@ Public Class XQueryProcessor
         Dim Comp As XQueryCompiler = Cap.NewXQueryCompiler()
 
         Dim Bui As XdmNode = Cap.NewDocumentBuilder().Build(Input)
-        Dim Eval As XQueryEvaluator = CType(Comp.Compile(XQuery).Load(), XQueryEvaluator)
+        Dim Eval As XQueryEvaluator = Comp.Compile(XQuery).Load()
         Eval.ContextItem = Bui
 
         Dim Dest As New DomDestination()
@@ -210,7 +210,7 @@ Public Class XQueryProcessor
         Dim Comp As XQueryCompiler = Cap.NewXQueryCompiler()
 
         Dim Bui As XdmNode = Cap.NewDocumentBuilder().Build(Input)
-        Dim Eval As XQueryEvaluator = CType(Comp.Compile(XQuery).Load(), XQueryEvaluator)
+        Dim Eval As XQueryEvaluator = Comp.Compile(XQuery).Load()
         Eval.ContextItem = Bui
 
         Eval.Run(New TextWriterDestination(Output))
@@ -278,7 +278,7 @@ Public Class XQueryProcessor
         Dim Comp As XQueryCompiler = Cap.NewXQueryCompiler()
 
         Dim Bui As XdmNode = Cap.NewDocumentBuilder().Build(XmlReader.Create(New System.IO.StringReader(Input)))
-        Dim Eval As XQueryEvaluator = CType(Comp.Compile(XQuery).Load(), XQueryEvaluator)
+        Dim Eval As XQueryEvaluator = Comp.Compile(XQuery).Load()
         Eval.ContextItem = Bui
 
         ' The whole result sequence is held in memory before it is turned into text.
