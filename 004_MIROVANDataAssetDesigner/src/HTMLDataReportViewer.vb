@@ -197,8 +197,7 @@ Partial Public Class HTMLDataReportViewer
     Public Function GetHTMLReport(Optional ByVal addPageBreaks As Boolean = True, Optional ByVal bg As MIROVAN.DataReportEngine.TableRow.HAlign = MIROVAN.DataReportEngine.TableRow.HAlign.Right_Justify) As String
         'Builds a report based on the passed datatable and the current row config
 
-        Dim strHTML As String = ReportBuilder1.GetXMLReport(addPageBreaks, bg)
-        Return strHTML
+        Return ReportBuilder1.GetXMLReport(addPageBreaks, bg)
 
     End Function
 

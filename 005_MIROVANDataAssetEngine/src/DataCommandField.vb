@@ -74,10 +74,7 @@ Public Class DataCommandField
     End Function
 
     Public Function GetFilterExpression() As String
-        Dim s As String = ""
-
-
-        Return s
+        Return ""
     End Function
 
     Public Function GetFullName() As String

@@ -119,9 +119,7 @@ Public Class PythonScriptHost
             If (Script Is Nothing) Then Return Nothing
             If (Script.Trim = "") Then Return Nothing
 
-            Dim ScriptResult As Object = Me.FEng.Execute(Script, Me.FScope)
-
-            Return ScriptResult
+            Return Me.FEng.Execute(Script, Me.FScope)
 
 
         Catch aex As System.Reflection.AmbiguousMatchException

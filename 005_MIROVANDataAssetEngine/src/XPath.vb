@@ -75,8 +75,7 @@ Public Class XPath
         For Each s As String In NodeNames
             sNode &= IIf(sNode = "", "", "/") & s
         Next
-        Dim e As XmlNode = Node.SelectSingleNode(sNode)
-        Return e
+        Return Node.SelectSingleNode(sNode)
 
     End Function
 

@@ -88,8 +88,7 @@ Public Class XQueryProcessor
         Dim Dest As New DomDestination()
         Me.Eval.Run(Dest)
 
-        Dim Node As XmlNode = Dest.XmlDocument
-        Return Node
+        Return Dest.XmlDocument
     End Function
 
     Public Function Evaluate(ByVal Input As XmlNode,
@@ -200,9 +199,7 @@ Public Class XQueryProcessor
         Dim Dest As New DomDestination()
         Eval.Run(Dest)
 
-        Dim Node As XmlNode = Dest.XmlDocument
-
-        Return Node
+        Return Dest.XmlDocument
     End Function
 
     Public Shared Sub Run(ByVal XQuery As String, ByVal Input As XmlNode, ByVal Output As XmlWriter)
@@ -284,9 +281,7 @@ Public Class XQueryProcessor
         ' The whole result sequence is held in memory before it is turned into text.
         Dim Sout As XdmValue = Eval.Evaluate()
 
-        Dim Node As String = Sout.ToString
-
-        Return Node
+        Return Sout.ToString
     End Function
 
 #End Region
