@@ -977,7 +977,7 @@ Public Class DataStore
     ''' This DataType is the DataConnect enum, not the DataEngine one used by Open, so the two
     ''' values are not interchangeable between the methods.
     ''' </summary>
-    Public Function GetReportDataXML(Optional ByVal ReportName As String = "", Optional ByVal DataType As Global.MIROVAN.DataConnect.Core.DataSourceTypes = 0) As String
+    Public Function GetReportDataXML(Optional ByVal ReportName As String = "", Optional ByVal DataType As Global.MIROVAN.DataConnect.Core.DataSourceTypes = Global.MIROVAN.DataConnect.Core.DataSourceTypes.None) As String
 
         Return Nothing
     End Function
