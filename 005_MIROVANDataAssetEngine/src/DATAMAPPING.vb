@@ -159,7 +159,7 @@ Partial Public Class DataMapping
       Return Nothing
 
     End Get
-    Set(ByVal e As String)
+    Set(ByVal value As String)
 
     End Set
   End Property
@@ -174,7 +174,7 @@ Partial Public Class DataMapping
       Return Nothing
 
     End Get
-    Set(ByVal e As String)
+    Set(ByVal value As String)
 
     End Set
   End Property
@@ -190,7 +190,7 @@ Partial Public Class DataMapping
       Return Nothing
 
     End Get
-    Set(ByVal e As DataMappingColumns)
+    Set(ByVal value As DataMappingColumns)
 
     End Set
   End Property
@@ -210,7 +210,7 @@ Partial Public Class DataMapping
       Return Nothing
 
     End Get
-    Set(ByVal e As DataTableFilter)
+    Set(ByVal value As DataTableFilter)
 
     End Set
   End Property
@@ -229,7 +229,7 @@ Partial Public Class DataMapping
       Return Nothing
 
     End Get
-    Set(ByVal e As DataTableDistinct)
+    Set(ByVal value As DataTableDistinct)
 
     End Set
   End Property
@@ -244,7 +244,7 @@ Partial Public Class DataMapping
       Return Nothing
 
     End Get
-    Set(ByVal e As DataManipulator)
+    Set(ByVal value As DataManipulator)
 
     End Set
   End Property

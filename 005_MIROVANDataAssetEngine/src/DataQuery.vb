@@ -252,8 +252,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataOutputItems
         End Get
-        Set(ByVal e As DataOutputItems)
-            _DataOutputItems = e
+        Set(ByVal value As DataOutputItems)
+            _DataOutputItems = value
         End Set
     End Property
 
@@ -269,8 +269,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataSchedule
         End Get
-        Set(ByVal e As DataScheduleBase)
-            _DataSchedule = e
+        Set(ByVal value As DataScheduleBase)
+            _DataSchedule = value
         End Set
     End Property
 
@@ -282,8 +282,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataScript
         End Get
-        Set(ByVal e As DataScriptBase)
-            _DataScript = e
+        Set(ByVal value As DataScriptBase)
+            _DataScript = value
         End Set
     End Property
 
@@ -292,8 +292,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XQueryEngine
         End Get
-        Set(ByVal e As XQueryProcessor.XQueryEngines)
-            _XQueryEngine = e
+        Set(ByVal value As XQueryProcessor.XQueryEngines)
+            _XQueryEngine = value
         End Set
     End Property
 
@@ -302,8 +302,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataSourceInstance
         End Get
-        Set(ByVal e As DataQuery.DataSourceInstances)
-            _DataSourceInstance = e
+        Set(ByVal value As DataQuery.DataSourceInstances)
+            _DataSourceInstance = value
         End Set
     End Property
 
@@ -315,8 +315,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataSourceConnectionGUID
         End Get
-        Set(ByVal e As String)
-            _DataSourceConnectionGUID = e
+        Set(ByVal value As String)
+            _DataSourceConnectionGUID = value
         End Set
     End Property
 
@@ -330,8 +330,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ID
         End Get
-        Set(ByVal e As Integer)
-            _ID = e
+        Set(ByVal value As Integer)
+            _ID = value
         End Set
     End Property
 
@@ -344,8 +344,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _GUID
         End Get
-        Set(ByVal e As String)
-            _GUID = e
+        Set(ByVal value As String)
+            _GUID = value
         End Set
     End Property
 
@@ -358,8 +358,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _QueryName
         End Get
-        Set(ByVal e As String)
-            _QueryName = e
+        Set(ByVal value As String)
+            _QueryName = value
         End Set
     End Property
 
@@ -368,8 +368,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return MyBase.Description
         End Get
-        Set(ByVal e As String)
-            MyBase.Description = e
+        Set(ByVal value As String)
+            MyBase.Description = value
         End Set
     End Property
 
@@ -378,8 +378,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return MyBase.Reference
         End Get
-        Set(ByVal e As String)
-            MyBase.Reference = e
+        Set(ByVal value As String)
+            MyBase.Reference = value
         End Set
     End Property
 
@@ -388,8 +388,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return MyBase.Notes
         End Get
-        Set(ByVal e As String)
-            MyBase.Notes = e
+        Set(ByVal value As String)
+            MyBase.Notes = value
         End Set
     End Property
 
@@ -398,8 +398,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _CommandSource
         End Get
-        Set(ByVal e As DataStore.ResourceSources)
-            _CommandSource = e
+        Set(ByVal value As DataStore.ResourceSources)
+            _CommandSource = value
         End Set
     End Property
 
@@ -408,8 +408,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _CommandEncrypted
         End Get
-        Set(ByVal e As Boolean)
-            _CommandEncrypted = e
+        Set(ByVal value As Boolean)
+            _CommandEncrypted = value
         End Set
     End Property
 
@@ -418,8 +418,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _CommandText
         End Get
-        Set(ByVal e As String)
-            _CommandText = e
+        Set(ByVal value As String)
+            _CommandText = value
         End Set
     End Property
 
@@ -433,8 +433,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _CommandFile
         End Get
-        Set(ByVal e As String)
-            _CommandFile = e
+        Set(ByVal value As String)
+            _CommandFile = value
         End Set
     End Property
 
@@ -443,8 +443,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataFiltersEnabled
         End Get
-        Set(ByVal e As Boolean)
-            _DataFiltersEnabled = e
+        Set(ByVal value As Boolean)
+            _DataFiltersEnabled = value
         End Set
     End Property
 
@@ -453,8 +453,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataFiltersSource
         End Get
-        Set(ByVal e As DataStore.ResourceSources)
-            _DataFiltersSource = e
+        Set(ByVal value As DataStore.ResourceSources)
+            _DataFiltersSource = value
         End Set
     End Property
 
@@ -463,8 +463,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataFiltersFile
         End Get
-        Set(ByVal e As String)
-            _DataFiltersFile = e
+        Set(ByVal value As String)
+            _DataFiltersFile = value
         End Set
     End Property
 
@@ -473,8 +473,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataFilters
         End Get
-        Set(ByVal e As DataSetFilters)
-            _DataFilters = e
+        Set(ByVal value As DataSetFilters)
+            _DataFilters = value
         End Set
     End Property
 
@@ -483,8 +483,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataDistincts
         End Get
-        Set(ByVal e As DataSetDistincts)
-            _DataDistincts = e
+        Set(ByVal value As DataSetDistincts)
+            _DataDistincts = value
         End Set
     End Property
 
@@ -493,8 +493,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XQueryEnabled
         End Get
-        Set(ByVal e As Boolean)
-            _XQueryEnabled = e
+        Set(ByVal value As Boolean)
+            _XQueryEnabled = value
         End Set
     End Property
 
@@ -503,8 +503,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XQuerySource
         End Get
-        Set(ByVal e As DataStore.ResourceSources)
-            _XQuerySource = e
+        Set(ByVal value As DataStore.ResourceSources)
+            _XQuerySource = value
         End Set
     End Property
 
@@ -513,8 +513,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XQueryEncrypted
         End Get
-        Set(ByVal e As Boolean)
-            _XQueryEncrypted = e
+        Set(ByVal value As Boolean)
+            _XQueryEncrypted = value
         End Set
     End Property
 
@@ -523,8 +523,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XQueryText
         End Get
-        Set(ByVal e As String)
-            _XQueryText = e
+        Set(ByVal value As String)
+            _XQueryText = value
         End Set
     End Property
 
@@ -533,8 +533,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XQueryFile
         End Get
-        Set(ByVal e As String)
-            _XQueryFile = e
+        Set(ByVal value As String)
+            _XQueryFile = value
         End Set
     End Property
 
@@ -543,8 +543,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XQuerySchemaOption
         End Get
-        Set(ByVal e As DataQuery.SchemaOptions)
-            _XQuerySchemaOption = e
+        Set(ByVal value As DataQuery.SchemaOptions)
+            _XQuerySchemaOption = value
         End Set
     End Property
 
@@ -553,8 +553,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _PythonEnabled
         End Get
-        Set(ByVal e As Boolean)
-            _PythonEnabled = e
+        Set(ByVal value As Boolean)
+            _PythonEnabled = value
         End Set
     End Property
 
@@ -563,8 +563,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _PythonSource
         End Get
-        Set(ByVal e As DataStore.ResourceSources)
-            _PythonSource = e
+        Set(ByVal value As DataStore.ResourceSources)
+            _PythonSource = value
         End Set
     End Property
 
@@ -573,8 +573,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _PythonEncrypted
         End Get
-        Set(ByVal e As Boolean)
-            _PythonEncrypted = e
+        Set(ByVal value As Boolean)
+            _PythonEncrypted = value
         End Set
     End Property
 
@@ -583,8 +583,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _PythonText
         End Get
-        Set(ByVal e As String)
-            _PythonText = e
+        Set(ByVal value As String)
+            _PythonText = value
         End Set
     End Property
 
@@ -593,8 +593,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _PythonFile
         End Get
-        Set(ByVal e As String)
-            _PythonFile = e
+        Set(ByVal value As String)
+            _PythonFile = value
         End Set
     End Property
 
@@ -603,8 +603,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _PythonExecuteWhen
         End Get
-        Set(ByVal e As DataScriptBase.ExecuteWhens)
-            _PythonExecuteWhen = e
+        Set(ByVal value As DataScriptBase.ExecuteWhens)
+            _PythonExecuteWhen = value
         End Set
     End Property
 
@@ -613,8 +613,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _PythonDataOption
         End Get
-        Set(ByVal e As DataQuery.DataOptions)
-            _PythonDataOption = e
+        Set(ByVal value As DataQuery.DataOptions)
+            _PythonDataOption = value
         End Set
     End Property
 
@@ -623,8 +623,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _PythonSchemaOption
         End Get
-        Set(ByVal e As DataQuery.SchemaOptions)
-            _PythonSchemaOption = e
+        Set(ByVal value As DataQuery.SchemaOptions)
+            _PythonSchemaOption = value
         End Set
     End Property
 
@@ -633,8 +633,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _EnableFilterExpressionPrompt
         End Get
-        Set(ByVal e As Boolean)
-            _EnableFilterExpressionPrompt = e
+        Set(ByVal value As Boolean)
+            _EnableFilterExpressionPrompt = value
         End Set
     End Property
 
@@ -643,8 +643,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ResultDataName
         End Get
-        Set(ByVal e As String)
-            _ResultDataName = e
+        Set(ByVal value As String)
+            _ResultDataName = value
         End Set
     End Property
 
@@ -653,8 +653,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ResultTableName
         End Get
-        Set(ByVal e As String)
-            _ResultTableName = e
+        Set(ByVal value As String)
+            _ResultTableName = value
         End Set
     End Property
 
@@ -663,8 +663,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _NamespacePrefix
         End Get
-        Set(ByVal e As String)
-            _NamespacePrefix = e
+        Set(ByVal value As String)
+            _NamespacePrefix = value
         End Set
     End Property
 
@@ -673,8 +673,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _NamespaceURI
         End Get
-        Set(ByVal e As String)
-            _NamespaceURI = e
+        Set(ByVal value As String)
+            _NamespaceURI = value
         End Set
     End Property
 
@@ -685,8 +685,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _OmitXMLDeclaration
         End Get
-        Set(ByVal e As Boolean)
-            _OmitXMLDeclaration = e
+        Set(ByVal value As Boolean)
+            _OmitXMLDeclaration = value
         End Set
     End Property
 
@@ -695,8 +695,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _RemoveXMLNamespace
         End Get
-        Set(ByVal e As Boolean)
-            _RemoveXMLNamespace = e
+        Set(ByVal value As Boolean)
+            _RemoveXMLNamespace = value
         End Set
     End Property
 
@@ -705,8 +705,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultXML
         End Get
-        Set(ByVal e As Boolean)
-            _SaveResultXML = e
+        Set(ByVal value As Boolean)
+            _SaveResultXML = value
         End Set
     End Property
 
@@ -715,8 +715,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultXSD
         End Get
-        Set(ByVal e As Boolean)
-            _SaveResultXSD = e
+        Set(ByVal value As Boolean)
+            _SaveResultXSD = value
         End Set
     End Property
 
@@ -729,8 +729,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultXMLOption
         End Get
-        Set(ByVal e As DataQuery.SaveResultOptions)
-            _SaveResultXMLOption = e
+        Set(ByVal value As DataQuery.SaveResultOptions)
+            _SaveResultXMLOption = value
         End Set
     End Property
 
@@ -742,8 +742,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultXMLLocation
         End Get
-        Set(ByVal e As String)
-            _SaveResultXMLLocation = e
+        Set(ByVal value As String)
+            _SaveResultXMLLocation = value
         End Set
     End Property
 
@@ -756,8 +756,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultJSon
         End Get
-        Set(ByVal e As Boolean)
-            _SaveResultJSon = e
+        Set(ByVal value As Boolean)
+            _SaveResultJSon = value
         End Set
     End Property
 
@@ -766,8 +766,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultJSonOption
         End Get
-        Set(ByVal e As DataQuery.SaveResultOptions)
-            _SaveResultJSonOption = e
+        Set(ByVal value As DataQuery.SaveResultOptions)
+            _SaveResultJSonOption = value
         End Set
     End Property
 
@@ -779,8 +779,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultJSonLocation
         End Get
-        Set(ByVal e As String)
-            _SaveResultJSonLocation = e
+        Set(ByVal value As String)
+            _SaveResultJSonLocation = value
         End Set
     End Property
 
@@ -793,8 +793,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ResultCSVWithHeader
         End Get
-        Set(ByVal e As Boolean)
-            _ResultCSVWithHeader = e
+        Set(ByVal value As Boolean)
+            _ResultCSVWithHeader = value
         End Set
     End Property
 
@@ -807,8 +807,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ResultCSVSeparator
         End Get
-        Set(ByVal e As Char)
-            _ResultCSVSeparator = e
+        Set(ByVal value As Char)
+            _ResultCSVSeparator = value
         End Set
     End Property
 
@@ -817,8 +817,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ResultCSVTabDelimited
         End Get
-        Set(ByVal e As Boolean)
-            _ResultCSVTabDelimited = e
+        Set(ByVal value As Boolean)
+            _ResultCSVTabDelimited = value
         End Set
     End Property
 
@@ -830,8 +830,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ResultCSVTextQualifier
         End Get
-        Set(ByVal e As Char)
-            _ResultCSVTextQualifier = e
+        Set(ByVal value As Char)
+            _ResultCSVTextQualifier = value
         End Set
     End Property
 
@@ -844,8 +844,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultXLSX
         End Get
-        Set(ByVal e As Boolean)
-            _SaveResultXLSX = e
+        Set(ByVal value As Boolean)
+            _SaveResultXLSX = value
         End Set
     End Property
 
@@ -854,8 +854,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultCSV
         End Get
-        Set(ByVal e As Boolean)
-            _SaveResultCSV = e
+        Set(ByVal value As Boolean)
+            _SaveResultCSV = value
         End Set
     End Property
 
@@ -864,8 +864,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultCSVOption
         End Get
-        Set(ByVal e As DataQuery.SaveResultOptions)
-            _SaveResultCSVOption = e
+        Set(ByVal value As DataQuery.SaveResultOptions)
+            _SaveResultCSVOption = value
         End Set
     End Property
 
@@ -878,8 +878,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveResultCSVLocation
         End Get
-        Set(ByVal e As String)
-            _SaveResultCSVLocation = e
+        Set(ByVal value As String)
+            _SaveResultCSVLocation = value
         End Set
     End Property
 
@@ -892,7 +892,7 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return True
         End Get
-        Set(ByVal e As Boolean)
+        Set(ByVal value As Boolean)
         End Set
     End Property
 
@@ -901,7 +901,7 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return True
         End Get
-        Set(ByVal e As Boolean)
+        Set(ByVal value As Boolean)
         End Set
     End Property
 
@@ -914,8 +914,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _EnableHTMLReport
         End Get
-        Set(ByVal e As Boolean)
-            _EnableHTMLReport = e
+        Set(ByVal value As Boolean)
+            _EnableHTMLReport = value
         End Set
     End Property
 
@@ -928,8 +928,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _EnableRSSReport
         End Get
-        Set(ByVal e As Boolean)
-            _EnableRSSReport = e
+        Set(ByVal value As Boolean)
+            _EnableRSSReport = value
         End Set
     End Property
 
@@ -942,8 +942,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XSLTEnabled
         End Get
-        Set(ByVal e As Boolean)
-            _XSLTEnabled = e
+        Set(ByVal value As Boolean)
+            _XSLTEnabled = value
         End Set
     End Property
 
@@ -952,8 +952,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XSLTEncrypted
         End Get
-        Set(ByVal e As Boolean)
-            _XSLTEncrypted = e
+        Set(ByVal value As Boolean)
+            _XSLTEncrypted = value
         End Set
     End Property
 
@@ -962,8 +962,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XSLTSource
         End Get
-        Set(ByVal e As DataStore.ResourceSources)
-            _XSLTSource = e
+        Set(ByVal value As DataStore.ResourceSources)
+            _XSLTSource = value
         End Set
     End Property
 
@@ -972,8 +972,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XSLTText
         End Get
-        Set(ByVal e As String)
-            _XSLTText = e
+        Set(ByVal value As String)
+            _XSLTText = value
         End Set
     End Property
 
@@ -982,8 +982,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XSLTFile
         End Get
-        Set(ByVal e As String)
-            _XSLTFile = e
+        Set(ByVal value As String)
+            _XSLTFile = value
         End Set
     End Property
 
@@ -992,8 +992,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _XSLTExecuteWhen
         End Get
-        Set(ByVal e As DataScriptBase.ExecuteWhens)
-            _XSLTExecuteWhen = e
+        Set(ByVal value As DataScriptBase.ExecuteWhens)
+            _XSLTExecuteWhen = value
         End Set
     End Property
 
@@ -1006,8 +1006,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _HTMLReportOption
         End Get
-        Set(ByVal e As DataQuery.HTMLReportOptions)
-            _HTMLReportOption = e
+        Set(ByVal value As DataQuery.HTMLReportOptions)
+            _HTMLReportOption = value
         End Set
     End Property
 
@@ -1016,8 +1016,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _HTMLReportText
         End Get
-        Set(ByVal e As String)
-            _HTMLReportText = e
+        Set(ByVal value As String)
+            _HTMLReportText = value
         End Set
     End Property
 
@@ -1026,8 +1026,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _HTMLReportFile
         End Get
-        Set(ByVal e As String)
-            _HTMLReportFile = e
+        Set(ByVal value As String)
+            _HTMLReportFile = value
         End Set
     End Property
 
@@ -1036,8 +1036,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveHTMLReport
         End Get
-        Set(ByVal e As Boolean)
-            _SaveHTMLReport = e
+        Set(ByVal value As Boolean)
+            _SaveHTMLReport = value
         End Set
     End Property
 
@@ -1049,8 +1049,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveHTMLReportOption
         End Get
-        Set(ByVal e As DataQuery.SaveResultOptions)
-            _SaveHTMLReportOption = e
+        Set(ByVal value As DataQuery.SaveResultOptions)
+            _SaveHTMLReportOption = value
         End Set
     End Property
 
@@ -1059,8 +1059,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveHTMLReportLocation
         End Get
-        Set(ByVal e As String)
-            _SaveHTMLReportLocation = e
+        Set(ByVal value As String)
+            _SaveHTMLReportLocation = value
         End Set
     End Property
 
@@ -1069,8 +1069,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveHTMLReportToPDF
         End Get
-        Set(ByVal e As Boolean)
-            _SaveHTMLReportToPDF = e
+        Set(ByVal value As Boolean)
+            _SaveHTMLReportToPDF = value
         End Set
     End Property
 
@@ -1083,8 +1083,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveRSSFeed
         End Get
-        Set(ByVal e As Boolean)
-            _SaveRSSFeed = e
+        Set(ByVal value As Boolean)
+            _SaveRSSFeed = value
         End Set
     End Property
 
@@ -1093,8 +1093,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveRSSFeedWithXSLT
         End Get
-        Set(ByVal e As Boolean)
-            _SaveRSSFeedWithXSLT = e
+        Set(ByVal value As Boolean)
+            _SaveRSSFeedWithXSLT = value
         End Set
     End Property
 
@@ -1106,8 +1106,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveRSSFeedOption
         End Get
-        Set(ByVal e As DataQuery.SaveResultOptions)
-            _SaveRSSFeedOption = e
+        Set(ByVal value As DataQuery.SaveResultOptions)
+            _SaveRSSFeedOption = value
         End Set
     End Property
 
@@ -1116,8 +1116,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SaveRSSFeedLocation
         End Get
-        Set(ByVal e As String)
-            _SaveRSSFeedLocation = e
+        Set(ByVal value As String)
+            _SaveRSSFeedLocation = value
         End Set
     End Property
 
@@ -1131,8 +1131,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ReportInstance
         End Get
-        Set(ByVal e As DataQuery.ReportInstances)
-            _ReportInstance = e
+        Set(ByVal value As DataQuery.ReportInstances)
+            _ReportInstance = value
         End Set
     End Property
 
@@ -1141,8 +1141,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ReportType
         End Get
-        Set(ByVal e As DataReport.ReportTypes)
-            _ReportType = e
+        Set(ByVal value As DataReport.ReportTypes)
+            _ReportType = value
         End Set
     End Property
 
@@ -1151,8 +1151,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ReportFile
         End Get
-        Set(ByVal e As String)
-            _ReportFile = e
+        Set(ByVal value As String)
+            _ReportFile = value
         End Set
     End Property
 
@@ -1161,8 +1161,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataReportGUID
         End Get
-        Set(ByVal e As String)
-            _DataReportGUID = e
+        Set(ByVal value As String)
+            _DataReportGUID = value
         End Set
     End Property
 
@@ -1171,8 +1171,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataMigrationEnabled
         End Get
-        Set(ByVal e As Boolean)
-            _DataMigrationEnabled = e
+        Set(ByVal value As Boolean)
+            _DataMigrationEnabled = value
         End Set
     End Property
 
@@ -1181,8 +1181,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataDestinationInstance
         End Get
-        Set(ByVal e As DataQuery.DataSourceInstances)
-            _DataDestinationInstance = e
+        Set(ByVal value As DataQuery.DataSourceInstances)
+            _DataDestinationInstance = value
         End Set
     End Property
 
@@ -1191,8 +1191,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataDestinationType
         End Get
-        Set(ByVal e As MIROVAN.DataEngine.Core.DataSourceTypes)
-            _DataDestinationType = e
+        Set(ByVal value As MIROVAN.DataEngine.Core.DataSourceTypes)
+            _DataDestinationType = value
         End Set
     End Property
 
@@ -1201,8 +1201,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _EncryptDataDestinationConnectionString
         End Get
-        Set(ByVal e As Boolean)
-            _EncryptDataDestinationConnectionString = e
+        Set(ByVal value As Boolean)
+            _EncryptDataDestinationConnectionString = value
         End Set
     End Property
 
@@ -1216,8 +1216,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataDestinationConnectionString
         End Get
-        Set(ByVal e As String)
-            _DataDestinationConnectionString = e
+        Set(ByVal value As String)
+            _DataDestinationConnectionString = value
         End Set
     End Property
 
@@ -1230,8 +1230,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DestinationConnectionText
         End Get
-        Set(ByVal e As String)
-            _DestinationConnectionText = e
+        Set(ByVal value As String)
+            _DestinationConnectionText = value
         End Set
     End Property
 
@@ -1244,8 +1244,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataDestinationConnectionGUID
         End Get
-        Set(ByVal e As String)
-            _DataDestinationConnectionGUID = e
+        Set(ByVal value As String)
+            _DataDestinationConnectionGUID = value
         End Set
     End Property
 
@@ -1254,8 +1254,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataDestinationTableName
         End Get
-        Set(ByVal e As String)
-            _DataDestinationTableName = e
+        Set(ByVal value As String)
+            _DataDestinationTableName = value
         End Set
     End Property
 
@@ -1264,8 +1264,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _EnableDataMigrationWarning
         End Get
-        Set(ByVal e As Boolean)
-            _EnableDataMigrationWarning = e
+        Set(ByVal value As Boolean)
+            _EnableDataMigrationWarning = value
         End Set
     End Property
 
@@ -1274,8 +1274,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _EnableDataMigrationLog
         End Get
-        Set(ByVal e As Boolean)
-            _EnableDataMigrationLog = e
+        Set(ByVal value As Boolean)
+            _EnableDataMigrationLog = value
         End Set
     End Property
 
@@ -1284,8 +1284,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _AddExecutionData
         End Get
-        Set(ByVal e As Boolean)
-            _AddExecutionData = e
+        Set(ByVal value As Boolean)
+            _AddExecutionData = value
         End Set
     End Property
 
@@ -1294,8 +1294,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _EnableAutoExecute
         End Get
-        Set(ByVal e As Boolean)
-            _EnableAutoExecute = e
+        Set(ByVal value As Boolean)
+            _EnableAutoExecute = value
         End Set
     End Property
 
@@ -1304,8 +1304,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ExecuteScript
         End Get
-        Set(ByVal e As Boolean)
-            _ExecuteScript = e
+        Set(ByVal value As Boolean)
+            _ExecuteScript = value
         End Set
     End Property
 
@@ -1314,8 +1314,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ScriptFile
         End Get
-        Set(ByVal e As String)
-            _ScriptFile = e
+        Set(ByVal value As String)
+            _ScriptFile = value
         End Set
     End Property
 
@@ -1324,8 +1324,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ScriptArguments
         End Get
-        Set(ByVal e As String)
-            _ScriptArguments = e
+        Set(ByVal value As String)
+            _ScriptArguments = value
         End Set
     End Property
 
@@ -1334,8 +1334,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ScriptWait
         End Get
-        Set(ByVal e As Boolean)
-            _ScriptWait = e
+        Set(ByVal value As Boolean)
+            _ScriptWait = value
         End Set
     End Property
 
@@ -1344,8 +1344,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DataMapping
         End Get
-        Set(ByVal e As DataSourceMapping)
-            _DataMapping = e
+        Set(ByVal value As DataSourceMapping)
+            _DataMapping = value
         End Set
     End Property
 
@@ -1354,8 +1354,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _EnableSecurity
         End Get
-        Set(ByVal e As Boolean)
-            _EnableSecurity = e
+        Set(ByVal value As Boolean)
+            _EnableSecurity = value
         End Set
     End Property
 
@@ -1364,8 +1364,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _IsHidden
         End Get
-        Set(ByVal e As Boolean)
-            _IsHidden = e
+        Set(ByVal value As Boolean)
+            _IsHidden = value
         End Set
     End Property
 
@@ -1374,8 +1374,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _DisableExecution
         End Get
-        Set(ByVal e As Boolean)
-            _DisableExecution = e
+        Set(ByVal value As Boolean)
+            _DisableExecution = value
         End Set
     End Property
 
@@ -1388,8 +1388,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _SecurityProtocol
         End Get
-        Set(ByVal e As DataQuery.SecurityProtocols)
-            _SecurityProtocol = e
+        Set(ByVal value As DataQuery.SecurityProtocols)
+            _SecurityProtocol = value
         End Set
     End Property
 
@@ -1402,8 +1402,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _LastExecutedBy
         End Get
-        Set(ByVal e As String)
-            _LastExecutedBy = e
+        Set(ByVal value As String)
+            _LastExecutedBy = value
         End Set
     End Property
 
@@ -1415,8 +1415,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _LastExecutedDate
         End Get
-        Set(ByVal e As Date)
-            _LastExecutedDate = e
+        Set(ByVal value As Date)
+            _LastExecutedDate = value
         End Set
     End Property
 
@@ -1428,8 +1428,8 @@ Public Class DataQuery : Inherits DataSourceBase
         Get
             Return _ExecutedCount
         End Get
-        Set(ByVal e As Integer)
-            _ExecutedCount = e
+        Set(ByVal value As Integer)
+            _ExecutedCount = value
         End Set
     End Property
 
