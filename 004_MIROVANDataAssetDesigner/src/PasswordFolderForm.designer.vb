@@ -5,13 +5,13 @@ Partial Class PasswordFolderForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
-        If e Then
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
         End If
-        MyBase.Dispose(e)
+        MyBase.Dispose(disposing)
     End Sub
 
     'Required by the Windows Form Designer

@@ -4,13 +4,13 @@ Partial Class PythonPropertiesForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()>
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
             If components IsNot Nothing Then
                 components.Dispose()
             End If
         Finally
-            MyBase.Dispose(e)
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 

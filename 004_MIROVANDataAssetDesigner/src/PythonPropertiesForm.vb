@@ -8,8 +8,8 @@ Public Class PythonPropertiesForm
     Public Property Variables As Dictionary(Of String, Object)
 
 #Region " Form Load/Unload "
-    Private Sub PythonPropertiesForm_Load(e As Object, _
-                                          [as] As EventArgs) _
+    Private Sub PythonPropertiesForm_Load(sender As Object, _
+                                          e As EventArgs) _
         Handles MyBase.Load
 
         ' Columns must exist before rows are added.
@@ -55,8 +55,8 @@ Public Class PythonPropertiesForm
 
     End Sub
 
-    Private Sub lsvVariables_DoubleClick(e As Object,
-                                         [as] As EventArgs)
+    Private Sub lsvVariables_DoubleClick(sender As Object,
+                                         e As EventArgs)
 
     End Sub
 

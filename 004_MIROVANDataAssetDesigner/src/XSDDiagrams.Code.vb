@@ -537,7 +537,7 @@ Partial Public Class XSDDiagrams
 
 	End Sub
 
-	Private Sub PrintDocument1_BeginPrint(ByVal e As System.Drawing.Printing.PrintDocument)
+	Private Sub PrintDocument1_BeginPrint(ByVal document As System.Drawing.Printing.PrintDocument)
 
 	End Sub
 

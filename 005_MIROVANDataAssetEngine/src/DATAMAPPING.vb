@@ -69,7 +69,7 @@ Partial Public Class DataMapping
 
 #End Region
 
-  Protected Overrides Sub Dispose(ByVal e As Boolean)
+  Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
   End Sub
 

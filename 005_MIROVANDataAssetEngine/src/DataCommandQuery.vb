@@ -523,7 +523,7 @@ Imports SXS = System.Xml.Serialization
         ''' when reached from a finalizer. Other managed objects, such as the crawler, stream or
         ''' reader fields, may only be touched when it is True.
         ''' </summary>
-        Protected Overrides Sub Dispose(ByVal e As Boolean)
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
         End Sub
 

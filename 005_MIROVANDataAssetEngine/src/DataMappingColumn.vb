@@ -290,13 +290,13 @@ Public Class DataQueryEditor
     ''' The style returned here decides whether the property grid shows a modal button, a
     ''' drop-down, or no editor for Query. If it returns None, EditValue is never called.
     ''' </summary>
-    Public Overloads Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As UITypeEditorEditStyle
+    Public Overloads Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As UITypeEditorEditStyle
     End Function
 
     ''' <summary>
     ''' The object returned here becomes the new Query value. Returning the incoming value
     ''' leaves Query as it was.
     ''' </summary>
-    Public Overloads Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal ab As System.IServiceProvider, ByVal ac As Object) As Object
+    Public Overloads Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
     End Function
 End Class

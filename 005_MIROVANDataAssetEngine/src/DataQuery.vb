@@ -235,7 +235,7 @@ Public Class DataQuery : Inherits DataSourceBase
 
 #Region " Class Destructor: "
 
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
     End Sub
 
