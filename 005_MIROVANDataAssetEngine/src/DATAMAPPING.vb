@@ -269,7 +269,7 @@ Partial Public Class DataMapping
 
   End Function
 
-  Public Function SetRDL(ByVal e As String) As DataMapping
+  Public Function SetRDL(ByVal rdl As String) As DataMapping
 
     Return Nothing
 

@@ -289,11 +289,11 @@ Imports SXS = System.Xml.Serialization
         ''' Initialize runs only after MyBase.New has completed, so it can rely on whatever
         ''' DataQuery sets up in its own constructor.
         ''' </summary>
-        Public Sub New(ByVal e As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal p As String)
+        Public Sub New(ByVal dataSourceType As MIROVAN.DataEngine.Core.DataSourceTypes, ByVal connectionString As String)
             MyBase.New()
 
-            m_datasource = e
-            Me.ConnectionString = p
+            m_datasource = dataSourceType
+            Me.ConnectionString = connectionString
             Initialize()
         End Sub
 
@@ -302,7 +302,7 @@ Imports SXS = System.Xml.Serialization
         ''' This constructor follows the same order as the one above: the base constructor runs
         ''' first, then Initialize.
         ''' </summary>
-        Public Sub New(ByVal e As DataSourceConnection.DataLinkTypes)
+        Public Sub New(ByVal linkType As DataSourceConnection.DataLinkTypes)
             MyBase.New()
 
             Initialize()
@@ -561,9 +561,9 @@ Imports SXS = System.Xml.Serialization
 
         End Sub
 
-        Public Sub SetBusy(Optional ByVal e As Boolean = True)
+        Public Sub SetBusy(Optional ByVal busy As Boolean = True)
 
-            m_value = If(e, ExecuteStatus.Executing, ExecuteStatus.Ready)
+            m_value = If(busy, ExecuteStatus.Executing, ExecuteStatus.Ready)
 
         End Sub
 
@@ -582,10 +582,10 @@ Imports SXS = System.Xml.Serialization
             Return If(m_resultsDSC Is Nothing, Nothing, m_resultsDSC.Location)
         End Function
 
-        Public Function Check(Optional ByVal e As String = "") As Boolean
+        Public Function Check(Optional ByVal commandText As String = "") As Boolean
             ' The command (the given one, else the query's own) must be there, and on a file
             ' source it must read as a SELECT or an XPath expression.
-            Dim command As String = If(String.IsNullOrEmpty(e), GetDataCommand(), e)
+            Dim command As String = If(String.IsNullOrEmpty(commandText), GetDataCommand(), commandText)
             ' The error of an earlier Check or Execute does not stand for this one.
             If HasError Then m_value = ExecuteStatus.Ready
             Try
@@ -670,9 +670,9 @@ Imports SXS = System.Xml.Serialization
         End Function
 
 
-        Private Function GetQuery(ByVal e As String) As String
+        Private Function GetQuery(ByVal commandText As String) As String
 
-            Return If(e, String.Empty).Trim.TrimEnd(";"c)
+            Return If(commandText, String.Empty).Trim.TrimEnd(";"c)
         End Function
 
 
@@ -688,11 +688,11 @@ Imports SXS = System.Xml.Serialization
         ''' The rows of the data set that the command selects: an XPath expression (starting with /)
         ''' over its XML, or a SELECT on one of its tables.
         ''' </summary>
-        Friend Shared Function SelectDataCommand(ByVal e As DataSet, ByVal p As String) As DataSet
-            Dim command As String = If(p, String.Empty).Trim.TrimEnd(";"c)
+        Friend Shared Function SelectDataCommand(ByVal input As DataSet, ByVal commandText As String) As DataSet
+            Dim command As String = If(commandText, String.Empty).Trim.TrimEnd(";"c)
             If command.StartsWith("/") Then
                 Dim xml As New System.Xml.XmlDocument
-                xml.LoadXml(e.GetXml)
+                xml.LoadXml(input.GetXml)
                 Dim found As New System.Text.StringBuilder("<Results>")
                 For Each node As System.Xml.XmlNode In xml.SelectNodes(command)
                     found.Append(If(TypeOf node Is System.Xml.XmlElement, node.OuterXml, "<Value>" & System.Security.SecurityElement.Escape(node.Value) & "</Value>"))
@@ -705,7 +705,7 @@ Imports SXS = System.Xml.Serialization
             Dim m As System.Text.RegularExpressions.Match = m_SelectCommand.Match(command)
             If Not m.Success Then Throw New ArgumentException("The Data Command is not a valid SELECT or XPath expression: " & command)
             Dim name As String = IO.Path.GetFileNameWithoutExtension(m.Groups("from").Value.Trim("[]`'""".ToCharArray))
-            Dim table As DataTable = If(e.Tables.Contains(name), e.Tables(name), If(e.Tables.Count > 0, e.Tables(0), Nothing))
+            Dim table As DataTable = If(input.Tables.Contains(name), input.Tables(name), If(input.Tables.Count > 0, input.Tables(0), Nothing))
             If table Is Nothing Then Throw New ArgumentException("The Data Source holds no table " & name)
             Dim view As New DataView(table, m.Groups("where").Value, m.Groups("order").Value, DataViewRowState.CurrentRows)
             Dim columns As New List(Of String)
@@ -718,7 +718,7 @@ Imports SXS = System.Xml.Serialization
                     columns.Add(column.Trim.Trim("[]`""".ToCharArray))
                 Next
             End If
-            Dim result As New DataSet(e.DataSetName)
+            Dim result As New DataSet(input.DataSetName)
             result.Tables.Add(view.ToTable(table.TableName, m.Groups("distinct").Success, columns.ToArray))
             Return result
         End Function
@@ -727,9 +727,9 @@ Imports SXS = System.Xml.Serialization
         ''' The file an output is written to: the location itself, or for a directory the query's name
         ''' with the extension in it.
         ''' </summary>
-        Private Function GetOutputPath(ByVal e As DataQuery.SaveResultOptions, ByVal p As String, ByVal s As String) As String
-            If e = DataQuery.SaveResultOptions.Data_Output_Directory Then Return IO.Path.Combine(p, If(String.IsNullOrEmpty(QueryName), "DataCommandQuery", QueryName) & s)
-            Return p
+        Private Function GetOutputPath(ByVal saveOption As DataQuery.SaveResultOptions, ByVal location As String, ByVal extension As String) As String
+            If saveOption = DataQuery.SaveResultOptions.Data_Output_Directory Then Return IO.Path.Combine(location, If(String.IsNullOrEmpty(QueryName), "DataCommandQuery", QueryName) & extension)
+            Return location
         End Function
 
         Public Function GetDataNamespace() As DataNamespace
@@ -745,9 +745,9 @@ Imports SXS = System.Xml.Serialization
             Return MyBase.GetCommandText()
         End Function
 
-        Public Function PutDataCommand(ByVal e As String) As Boolean
+        Public Function PutDataCommand(ByVal commandText As String) As Boolean
 
-            SetCommandText(e)
+            SetCommandText(commandText)
             Return True
         End Function
 
@@ -845,15 +845,15 @@ Imports SXS = System.Xml.Serialization
             Return True
         End Function
 
-        Public Function ApplySelectFilter(ByVal e As String, Optional ByVal p As String = "") As Boolean
-            Return ApplyDataFilter(New DataSetFilter() With {.SelectFilter = e, .SortOrder = p})
+        Public Function ApplySelectFilter(ByVal selectFilter As String, Optional ByVal sortOrder As String = "") As Boolean
+            Return ApplyDataFilter(New DataSetFilter() With {.SelectFilter = selectFilter, .SortOrder = sortOrder})
         End Function
 
-        Public Function ApplyDataFilter(ByVal e As DataSetFilter) As Boolean
+        Public Function ApplyDataFilter(ByVal filter As DataSetFilter) As Boolean
             Dim ds As DataSet = TryCast(m_resultsdata, DataSet)
             If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return False
-            Dim table As DataTable = If(String.IsNullOrEmpty(e.TableName), ds.Tables(0), ds.Tables(e.TableName))
-            Dim filtered As DataTable = e.GetDataTable(table)
+            Dim table As DataTable = If(String.IsNullOrEmpty(filter.TableName), ds.Tables(0), ds.Tables(filter.TableName))
+            Dim filtered As DataTable = filter.GetDataTable(table)
             Dim index As Integer = ds.Tables.IndexOf(table)
             Dim result As New DataSet(ds.DataSetName)
             For Each t As DataTable In ds.Tables
@@ -928,18 +928,18 @@ Imports SXS = System.Xml.Serialization
         End Function
 
 
-        Public Sub UpdateExecuteStatus(ByVal e As String)
+        Public Sub UpdateExecuteStatus(ByVal status As String)
             If m_message Is Nothing Then m_message = New System.Text.StringBuilder
-            m_message.AppendLine(e)
-            RaiseEvent ExecuteProgress(Me, New System.ComponentModel.PropertyChangedEventArgs(e))
+            m_message.AppendLine(status)
+            RaiseEvent ExecuteProgress(Me, New System.ComponentModel.PropertyChangedEventArgs(status))
         End Sub
 
-        Public Sub OnExecute(ByVal e As String)
-            UpdateExecuteStatus(e)
+        Public Sub OnExecute(ByVal status As String)
+            UpdateExecuteStatus(status)
         End Sub
 
-        Private Sub DoDataSetError(ByVal e As Exception)
-            Dim message As String = If(e Is Nothing, "Unknown Error", e.GetBaseException().Message)
+        Private Sub DoDataSetError(ByVal ex As Exception)
+            Dim message As String = If(ex Is Nothing, "Unknown Error", ex.GetBaseException().Message)
             m_value = New ExecuteStatus() With {.Status = "Error", .Icon = "Error", .Code = ExecuteStatus.StatusCodes.Error, .Details = message, .Timestamp = Now}
             UpdateExecuteStatus("Error: " & message)
         End Sub

@@ -230,19 +230,19 @@ Imports System.Drawing.Design
     ''' Optional defaults are compiled into each caller, so changing Data_Query_Folder here only
     ''' takes effect after the callers are rebuilt.
     ''' </summary>
-    Public Function SelectFolders(Optional ByVal e As FolderTypes = FolderTypes.Data_Query_Folder) As Boolean
+    Public Function SelectFolders(Optional ByVal folderType As FolderTypes = FolderTypes.Data_Query_Folder) As Boolean
 
         Return True
     End Function
 
 
-    Public Function SelectByParentGUID(ByVal e As String) As Boolean
+    Public Function SelectByParentGUID(ByVal parentGUID As String) As Boolean
 
         Return True
 
     End Function
 
-    Public Function DeleteByParentGUID(ByVal e As String) As Boolean
+    Public Function DeleteByParentGUID(ByVal parentGUID As String) As Boolean
 
         Return True
 
@@ -273,7 +273,7 @@ End Class
     ''' Defaults to Data_Query_Folder, like DataFolder.SelectFolders. The default is compiled
     ''' into each caller.
     ''' </summary>
-    Public Overloads Function LoadFolders(Optional ByVal e As DataFolder.FolderTypes = DataFolder.FolderTypes.Data_Query_Folder) As Boolean
+    Public Overloads Function LoadFolders(Optional ByVal folderType As DataFolder.FolderTypes = DataFolder.FolderTypes.Data_Query_Folder) As Boolean
 
         Return True
     End Function

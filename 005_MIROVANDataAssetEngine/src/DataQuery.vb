@@ -1641,7 +1641,7 @@ Public Class DataQuery : Inherits DataSourceBase
         ExecutedCount = GetRowDataValue(NameOf(ExecutedCount), ExecutedCount)
     End Sub
 
-    Public Sub SetDataScheduleXML(ByVal e As String)
+    Public Sub SetDataScheduleXML(ByVal xml As String)
 
     End Sub
 
@@ -1650,7 +1650,7 @@ Public Class DataQuery : Inherits DataSourceBase
         Return Nothing
     End Function
 
-    Public Sub SetDataScriptXML(ByVal e As String)
+    Public Sub SetDataScriptXML(ByVal xml As String)
 
     End Sub
 
@@ -1659,11 +1659,11 @@ Public Class DataQuery : Inherits DataSourceBase
         Return Nothing
     End Function
 
-    Public Sub SetDataFiltersXML(ByVal e As String)
+    Public Sub SetDataFiltersXML(ByVal xml As String)
 
     End Sub
 
-    Public Sub SetDataDistinctsXML(ByVal e As String)
+    Public Sub SetDataDistinctsXML(ByVal xml As String)
 
     End Sub
 
@@ -1684,7 +1684,7 @@ Public Class DataQuery : Inherits DataSourceBase
         Return Nothing
     End Function
 
-    Public Sub SetDataMappingXML(ByVal e As String)
+    Public Sub SetDataMappingXML(ByVal xml As String)
 
     End Sub
 
@@ -1713,32 +1713,32 @@ Public Class DataQuery : Inherits DataSourceBase
         Return GetResourceText(_CommandSource, _CommandText, _CommandFile)
     End Function
 
-    Public Sub SetCommandText(ByVal e As String)
-        SetResourceText(_CommandSource, _CommandText, _CommandFile, e)
+    Public Sub SetCommandText(ByVal text As String)
+        SetResourceText(_CommandSource, _CommandText, _CommandFile, text)
     End Sub
 
     Public Function GetXQueryText() As String
         Return GetResourceText(_XQuerySource, _XQueryText, _XQueryFile)
     End Function
 
-    Public Sub SetXQueryText(ByVal e As String)
-        SetResourceText(_XQuerySource, _XQueryText, _XQueryFile, e)
+    Public Sub SetXQueryText(ByVal text As String)
+        SetResourceText(_XQuerySource, _XQueryText, _XQueryFile, text)
     End Sub
 
     Public Function GetXSLTText() As String
         Return GetResourceText(_XSLTSource, _XSLTText, _XSLTFile)
     End Function
 
-    Public Sub SetXSLTText(ByVal e As String)
-        SetResourceText(_XSLTSource, _XSLTText, _XSLTFile, e)
+    Public Sub SetXSLTText(ByVal text As String)
+        SetResourceText(_XSLTSource, _XSLTText, _XSLTFile, text)
     End Sub
 
     Public Function GetPythonText() As String
         Return GetResourceText(_PythonSource, _PythonText, _PythonFile)
     End Function
 
-    Public Sub SetPythonText(ByVal e As String)
-        SetResourceText(_PythonSource, _PythonText, _PythonFile, e)
+    Public Sub SetPythonText(ByVal text As String)
+        SetResourceText(_PythonSource, _PythonText, _PythonFile, text)
     End Sub
 
     Private Function GetDataOutputsXML() As String

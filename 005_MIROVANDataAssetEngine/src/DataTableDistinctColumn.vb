@@ -115,11 +115,11 @@ Public Class DataTableDistinctColumns : Inherits EngineCollectionBase(Of DataTab
         Return (From e In Me Where e.Enabled = True Select e.Name).ToArray()
     End Function
 
-    Public Function ToColumnNames(e As System.Data.DataTable) As String()
+    Public Function ToColumnNames(dataTable As System.Data.DataTable) As String()
         ' Also drops names the given table lacks. For example, enabled {"A", "B"} against a
         ' table with only column A gives {"A"}.
-        Return (From _e In Me Where e.Columns.Contains(_e.Name) AndAlso
-                                     _e.Enabled = True Select _e.Name).ToArray()
+        Return (From item In Me Where dataTable.Columns.Contains(item.Name) AndAlso
+                                     item.Enabled = True Select item.Name).ToArray()
     End Function
 
 #End Region

@@ -198,16 +198,16 @@ Public Class DataTableFilter : Inherits EngineClassBase
     ''' A Nothing argument returns False, so it is treated as no difference. Strings compare
     ''' with Visual Basic rules, so Nothing and "" do not count as different.
     ''' </summary>
-    Public Function IsDifferent(e As DataTableFilter) As Boolean
+    Public Function IsDifferent(other As DataTableFilter) As Boolean
 
-        If (e Is Nothing) Then Return False
+        If (other Is Nothing) Then Return False
 
         ' Check for Differences.
-        Return _Enabled <> e.Enabled OrElse _
-               _Select_Filter <> e.SelectFilter OrElse _
-               _Sort_Order <> e.SortOrder OrElse _
-               _Row_Limit <> e.RowLimit OrElse _
-               _Row_Start <> e.RowStart
+        Return _Enabled <> other.Enabled OrElse _
+               _Select_Filter <> other.SelectFilter OrElse _
+               _Sort_Order <> other.SortOrder OrElse _
+               _Row_Limit <> other.RowLimit OrElse _
+               _Row_Start <> other.RowStart
 
     End Function
 

@@ -91,13 +91,13 @@ Public Class PythonScriptHost
     ''' Dates use the sortable "s" pattern with no time zone; for other values the XmlConvert
     ''' overload is picked at run time from the value's type.
     ''' </summary>
-    Private Shared Function OutputAs(ByVal e As Object) As String
-        If (TypeOf e Is XElement Or TypeOf e Is XmlNode) Then
-            Return e.ToString
-        ElseIf (TypeOf e Is Date Or TypeOf e Is DateTime) Then
-            Return CType(e, Date).ToString("s")
+    Private Shared Function OutputAs(ByVal value As Object) As String
+        If (TypeOf value Is XElement Or TypeOf value Is XmlNode) Then
+            Return value.ToString
+        ElseIf (TypeOf value Is Date Or TypeOf value Is DateTime) Then
+            Return CType(value, Date).ToString("s")
         Else
-            Return Xml.XmlConvert.ToString(e)
+            Return Xml.XmlConvert.ToString(value)
         End If
     End Function
 

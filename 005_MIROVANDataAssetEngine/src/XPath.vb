@@ -181,11 +181,11 @@ Public Class XPath
     ''' Returns empty text rather than Nothing when the path is missing.
     ''' </summary>
     Public Shared Function GetNodeXML(ByVal Node As XmlNode, ByVal ParamArray NodeNames() As String) As String
-        Dim e As XmlNode = GetNodeItem(Node, NodeNames)
-        If (e Is Nothing) Then Return ""
-        If (e.InnerXml Is Nothing) Then Return ""
+        Dim item As XmlNode = GetNodeItem(Node, NodeNames)
+        If (item Is Nothing) Then Return ""
+        If (item.InnerXml Is Nothing) Then Return ""
 
-        Return e.InnerXml
+        Return item.InnerXml
     End Function
 
     Public Shared Function GetNodeItemXML(ByVal Node As XmlNode, ByVal ParamArray NodeNames() As String) As String

@@ -22,10 +22,10 @@ Public Class EventSink
     Public Shared Event BackupSettingsOpen()
 
     ''' <summary>
-    ''' ByRef parameters let a handler pass the builder p and dialog result q back to whoever
+    ''' ByRef parameters let a handler pass the builder and dialog result back to whoever
     ''' raises it.
     ''' </summary>
-    Public Shared Event OpenFileBackupEditor(ByVal e As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As DataBPKBuilderWrite, ByRef q As DialogResult)
+    Public Shared Event OpenFileBackupEditor(ByVal editorService As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef builder As DataBPKBuilderWrite, ByRef result As DialogResult)
 
     Public Shared Sub OnBackupSettingsChanged()
 
@@ -35,7 +35,7 @@ Public Class EventSink
 
     End Sub
 
-    Public Shared Sub OnOpenFileBackupEditor(ByVal e As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef p As DataBPKBuilderWrite, ByRef q As DialogResult)
+    Public Shared Sub OnOpenFileBackupEditor(ByVal editorService As System.Windows.Forms.Design.IWindowsFormsEditorService, ByRef builder As DataBPKBuilderWrite, ByRef result As DialogResult)
 
     End Sub
 
