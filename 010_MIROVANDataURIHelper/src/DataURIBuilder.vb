@@ -108,7 +108,7 @@ Public Class DataURIBuilder : Inherits DataURIBuilderBase
         ' Here File reads Parameter1, so the fallback matters only when an override of File
         ' returns Nothing. Concat turns Nothing into an empty string, so this never returns
         ' Nothing. The options follow the File, as SetData reads them back.
-        Return String.Concat(CStr(If(File IsNot Nothing, File, Parameter1)), GetParameters())
+        Return String.Concat(If(File IsNot Nothing, File, Parameter1), GetParameters())
     End Function
     ''' <summary>
     ''' This function reads a textfile from the URI location.

@@ -183,9 +183,7 @@ Public Class DataURIBuilderBase
                 Exit Property
             End If
 
-            Dim CompletePathandFile As String = value
-
-            Me.m_UriBuilder.Path = DirectCast(CompletePathandFile, String)
+            Me.m_UriBuilder.Path = value
         End Set
     End Property
 

@@ -54,9 +54,8 @@ Public Class DataCSVBuilderRead
 <FileDialogFilter("CSV files (*.csv)|*.csv|Text files (*.txt)|*.txt|All files (*.*)|*.*")> _
 Public Overrides Property File() As System.String
         Get
-            ' The value is already a String, so this cast never converts anything. Reading and
-            ' writing both defer entirely to the base File.
-            Return DirectCast(MyBase.File, System.String)
+            ' Reading and writing both defer entirely to the base File.
+            Return MyBase.File
         End Get
         Set(ByVal value As System.String)
             MyBase.File = value
@@ -112,7 +111,7 @@ Public Class DataCSVBuilderWrite
 <DisplayName("File")> _
 Public Overrides Property File() As System.String
         Get
-            Return DirectCast(MyBase.File, System.String)
+            Return MyBase.File
         End Get
         Set(ByVal value As System.String)
             MyBase.File = value
@@ -398,7 +397,7 @@ Public Class DataDRSBuilderRead
 <Description("The File resource referenced by the URI.")> _
 Public Overrides Property File() As System.String
         Get
-            Return DirectCast(MyBase.File, System.String)
+            Return MyBase.File
         End Get
         Set(ByVal value As System.String)
             MyBase.File = value
@@ -447,7 +446,7 @@ Public Class DataDRSBuilderWrite
 <RefreshProperties(RefreshProperties.All)> _
 Public Overrides Property File() As System.String
         Get
-            Return DirectCast(MyBase.File, System.String)
+            Return MyBase.File
         End Get
         Set(ByVal value As System.String)
             MyBase.File = value
@@ -499,7 +498,7 @@ Public Class DataFiltersBuilderRead
 <Category("Location")> _
 Public Overrides Property File() As System.String
         Get
-            Return DirectCast(MyBase.File, System.String)
+            Return MyBase.File
         End Get
         Set(ByVal value As System.String)
             MyBase.File = value
@@ -548,7 +547,7 @@ Public Class DataFiltersBuilderWrite
 <Editor(GetType(UIFilenameEditor), GetType(System.Drawing.Design.UITypeEditor))> _
 Public Overrides Property File() As System.String
         Get
-            Return DirectCast(MyBase.File, System.String)
+            Return MyBase.File
         End Get
         Set(ByVal value As System.String)
             MyBase.File = value
@@ -602,7 +601,7 @@ Public Class DataFPKBuilderWrite
 <RefreshProperties(RefreshProperties.All)> _
 Public Overrides Property File() As System.String
         Get
-            Return DirectCast(MyBase.File, System.String)
+            Return MyBase.File
         End Get
         Set(ByVal value As System.String)
             MyBase.File = value
@@ -654,7 +653,7 @@ Public Class DataHTMLBuilderRead
 <Category("Location")> _
 Public Overrides Property File() As System.String
         Get
-            Return DirectCast(MyBase.File, System.String)
+            Return MyBase.File
         End Get
         Set(ByVal value As System.String)
             MyBase.File = value
@@ -720,7 +719,7 @@ Public Class DataHTMLBuilderWrite
 <FileDialogFilter("HTML files (*.html)|*.html|HTM files (*.htm)|*.htm|All files (*.*)|*.*")> _
 Public Overrides Property File() As System.String
         Get
-            Return DirectCast(MyBase.File, System.String)
+            Return MyBase.File
         End Get
         Set(ByVal value As System.String)
             MyBase.File = value
