@@ -62,7 +62,7 @@ Public Class DataSourceTypesList
 	End Function
 
 	Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
-		Return DirectCast(value.ToString(), String)
+		Return value.ToString()
 	End Function
 
 End Class

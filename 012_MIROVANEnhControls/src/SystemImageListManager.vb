@@ -136,8 +136,8 @@ Public Class SystemImageListManager
         Dim sfi As New SHFILEINFO
         ' A Nothing path with SHGFI_SYSICONINDEX returns the handle of the system image list
         ' itself. Small and large need one call each.
-        SystemImageListManager.smallImageListHandle = SHGetFileInfo(Nothing, 0, sfi, CInt(System.Runtime.InteropServices.Marshal.SizeOf(sfi)), SHGFI_SMALLICON Or SHGFI_SYSICONINDEX)
-        SystemImageListManager.largeImageListHandle = SHGetFileInfo(Nothing, 0, sfi, CInt(System.Runtime.InteropServices.Marshal.SizeOf(sfi)), SHGFI_LARGEICON Or SHGFI_SYSICONINDEX)
+        SystemImageListManager.smallImageListHandle = SHGetFileInfo(Nothing, 0, sfi, System.Runtime.InteropServices.Marshal.SizeOf(sfi), SHGFI_SMALLICON Or SHGFI_SYSICONINDEX)
+        SystemImageListManager.largeImageListHandle = SHGetFileInfo(Nothing, 0, sfi, System.Runtime.InteropServices.Marshal.SizeOf(sfi), SHGFI_LARGEICON Or SHGFI_SYSICONINDEX)
         SystemImageListManager.isInitialized = True
         SystemImageListManager.imageListMutex.ReleaseMutex()
 

@@ -45,23 +45,23 @@ Public Class XMLToTreeView
 
 
         If (bAppend = True AndAlso tViewer.Nodes.Count > 0) Then
-            tViewer.Nodes.Add(New XmlTreeNode(CType(xmlDoc, XmlNode), Me))
+            tViewer.Nodes.Add(New XmlTreeNode(xmlDoc, Me))
             ' This is True only for an odd ChildNodes.Count. For 3, CInt(1.5) = 2, which is not
             ' 1.5.
             If CInt(xmlDoc.ChildNodes.Count / 2) <> ((xmlDoc.ChildNodes.Count / 2)) Then
-                If CInt(xmlDoc.ChildNodes.Count) = 1 Then
+                If xmlDoc.ChildNodes.Count = 1 Then
                     ' Do nothing if there is only one node, since it was already added in Add.
                 Else
                     ' If the node is odd, then do it again...
                     ' but only add once, as it would duplicate nodes.
-                    tViewer.Nodes.Add(New XmlTreeNode(CType(xmlDoc, XmlNode), Me))
+                    tViewer.Nodes.Add(New XmlTreeNode(xmlDoc, Me))
                 End If
             End If
         Else
             ' Unless appending, the existing tree nodes are cleared first, so the tree shows only
             ' this document's top-level nodes.
             If Not bAppend Then tViewer.Nodes.Clear()
-            LoadXML(CType(xmlDoc, XmlNode), tViewer.Nodes)
+            LoadXML(xmlDoc, tViewer.Nodes)
         End If
         blnIsUpdating = False
         tViewer.EndUpdate()

@@ -168,20 +168,20 @@ Partial Public Class XMLViewer
         Dim wParam As IntPtr
 
         'Apply View margins, I got 0.5 existing margins,I decided to add 0.25 margin on each side.
-        Width = Width - CInt(CDbl(DPI) * 0.5)
-        Height = Height - CInt(CDbl(DPI) * 0.5)
-        LeftMargin = x + CInt(CDbl(DPI) * 0.25)
-        TopMargin = y + CInt(CDbl(DPI) * 0.25)
-        PageWidth = Width - CInt(CDbl(DPI) * 0.25)
-        PageHeight = Height - CInt(CDbl(DPI) * 0.25)
+        Width = Width - CInt(DPI * 0.5)
+        Height = Height - CInt(DPI * 0.5)
+        LeftMargin = x + CInt(DPI * 0.25)
+        TopMargin = y + CInt(DPI * 0.25)
+        PageWidth = Width - CInt(DPI * 0.25)
+        PageHeight = Height - CInt(DPI * 0.25)
 
         g.PageUnit = GraphicsUnit.Inch
 
         'Calculate the area to print
-        FR.rc.Top = CInt((TopMargin) * CDbl(DPI) / 3600 * CDbl(360))
-        FR.rc.Bottom = CInt((TopMargin + PageHeight) * CDbl(DPI) / 3600 * CDbl(360))
-        FR.rc.Left = CInt(LeftMargin * CDbl(DPI) / 3600 * CDbl(360))
-        FR.rc.Right = CInt((LeftMargin + PageWidth) * CDbl(DPI) / 3600 * CDbl(360))
+        FR.rc.Top = CInt((TopMargin) * DPI / 3600 * CDbl(360))
+        FR.rc.Bottom = CInt((TopMargin + PageHeight) * DPI / 3600 * CDbl(360))
+        FR.rc.Left = CInt(LeftMargin * DPI / 3600 * CDbl(360))
+        FR.rc.Right = CInt((LeftMargin + PageWidth) * DPI / 3600 * CDbl(360))
 
         'Same area as page size 
         FR.rcPage = FR.rc

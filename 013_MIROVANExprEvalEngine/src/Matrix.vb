@@ -1105,7 +1105,7 @@ Public Class Matrix
             For y As Integer = 0 To Me.m_cols - 1 '// Loop through Matrix elements
                 ' Math.Round defaults to round-half-to-even, so 2.5 with e = 0 gives 2 and 3.5
                 ' gives 4. e must lie between 0 and 15, or Math.Round throws.
-                Round.m_values(x, y) = CDbl(Math.Round(Me.m_values(x, y), e))
+                Round.m_values(x, y) = Math.Round(Me.m_values(x, y), e)
             Next y
         Next x
     End Function
@@ -1166,7 +1166,7 @@ Public Class Matrix
             For c = 0 To Me.m_cols - 1
                 ' 0 gives -Infinity and negative values give NaN. Log2 and Log10 follow the
                 ' same rule.
-                Log.m_values(r, c) = Math.Log(CDbl(Me.m_values(r, c))) '// Set log to the matrix
+                Log.m_values(r, c) = Math.Log(Me.m_values(r, c)) '// Set log to the matrix
             Next c
         Next r
     End Function
@@ -1174,7 +1174,7 @@ Public Class Matrix
         Log2 = New Matrix(Me.m_rows, Me.m_cols) '// New Log2
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
-                Log2.m_values(r, c) = Math.Log(CDbl(Me.m_values(r, c)), 2) '// Set log2 to the matrix
+                Log2.m_values(r, c) = Math.Log(Me.m_values(r, c), 2) '// Set log2 to the matrix
             Next c
         Next r
     End Function
@@ -1182,7 +1182,7 @@ Public Class Matrix
         Log10 = New Matrix(Me.m_rows, Me.m_cols) '// New Log10
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
-                Log10.m_values(r, c) = Math.Log10(CDbl(Me.m_values(r, c))) '// Set log10 to the matrix
+                Log10.m_values(r, c) = Math.Log10(Me.m_values(r, c)) '// Set log10 to the matrix
             Next c
         Next r
     End Function
@@ -1191,7 +1191,7 @@ Public Class Matrix
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
                 ' Values outside [-1, 1] give NaN. Asin follows the same rule.
-                Acos.m_values(r, c) = Math.Acos(CDbl(Me.m_values(r, c))) '// Set Acos to the matrix
+                Acos.m_values(r, c) = Math.Acos(Me.m_values(r, c)) '// Set Acos to the matrix
             Next c
         Next r
     End Function
@@ -1199,7 +1199,7 @@ Public Class Matrix
         Asin = New Matrix(Me.m_rows, Me.m_cols) '// New Asin
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
-                Asin.m_values(r, c) = Math.Asin(CDbl(Me.m_values(r, c))) '// Set Asin to the matrix
+                Asin.m_values(r, c) = Math.Asin(Me.m_values(r, c)) '// Set Asin to the matrix
             Next c
         Next r
     End Function
@@ -1208,7 +1208,7 @@ Public Class Matrix
         Atan = New Matrix(Me.m_rows, Me.m_cols) '// New Atan
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
-                Atan.m_values(r, c) = Math.Atan(CDbl(Me.m_values(r, c))) '// Set Atan to the matrix
+                Atan.m_values(r, c) = Math.Atan(Me.m_values(r, c)) '// Set Atan to the matrix
             Next c
         Next r
     End Function
@@ -1217,7 +1217,7 @@ Public Class Matrix
         Ceiling = New Matrix(Me.m_rows, Me.m_cols) '// New Ceiling
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
-                Ceiling.m_values(r, c) = Math.Ceiling(CDbl(Me.m_values(r, c))) '// Set Ceiling to the matrix
+                Ceiling.m_values(r, c) = Math.Ceiling(Me.m_values(r, c)) '// Set Ceiling to the matrix
             Next c
         Next r
     End Function
@@ -1227,9 +1227,9 @@ Public Class Matrix
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
                 If Not Me.m_values(r, c) = 90 Then
-                    Cos.m_values(r, c) = Math.Cos(CDbl(Me.m_values(r, c))) '// Set Cos to the matrix
+                    Cos.m_values(r, c) = Math.Cos(Me.m_values(r, c)) '// Set Cos to the matrix
                 Else
-                    Cos.m_values(r, c) = Math.Cos(CDbl(Me.m_values(r, c)))
+                    Cos.m_values(r, c) = Math.Cos(Me.m_values(r, c))
                 End If
 
             Next c
@@ -1242,7 +1242,7 @@ Public Class Matrix
         Cosh = New Matrix(Me.m_rows, Me.m_cols) '// New Cosh
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
-                Cosh.m_values(r, c) = Math.Cosh(CDbl(Me.m_values(r, c))) '// Set Cosh to the matrix
+                Cosh.m_values(r, c) = Math.Cosh(Me.m_values(r, c)) '// Set Cosh to the matrix
             Next c
         Next r
     End Function
@@ -1250,7 +1250,7 @@ Public Class Matrix
         Floor = New Matrix(Me.m_rows, Me.m_cols) '// New Floor
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
-                Floor.m_values(r, c) = Math.Floor(CDbl(Me.m_values(r, c))) '// Set Floor to the matrix
+                Floor.m_values(r, c) = Math.Floor(Me.m_values(r, c)) '// Set Floor to the matrix
             Next c
         Next r
     End Function
@@ -1260,7 +1260,7 @@ Public Class Matrix
             For c = 0 To Me.m_cols - 1
                 ' Math.Sign throws ArithmeticException on NaN, so one NaN element aborts the
                 ' whole call.
-                Sign.m_values(r, c) = Math.Sign(CDbl(Me.m_values(r, c))) '// Set Sign to the matrix
+                Sign.m_values(r, c) = Math.Sign(Me.m_values(r, c)) '// Set Sign to the matrix
             Next c
         Next r
     End Function
@@ -1268,7 +1268,7 @@ Public Class Matrix
         Sinh = New Matrix(Me.m_rows, Me.m_cols) '// New Sinh
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
-                Sinh.m_values(r, c) = Math.Sinh(CDbl(Me.m_values(r, c))) '// Set Sinh to the matrix
+                Sinh.m_values(r, c) = Math.Sinh(Me.m_values(r, c)) '// Set Sinh to the matrix
             Next c
         Next r
     End Function
@@ -1277,7 +1277,7 @@ Public Class Matrix
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
                 ' The input is in radians, unlike Sin, which converts from degrees first.
-                Tan.m_values(r, c) = Math.Tan(CDbl(Me.m_values(r, c))) '// Set Tan to the matrix
+                Tan.m_values(r, c) = Math.Tan(Me.m_values(r, c)) '// Set Tan to the matrix
             Next c
         Next r
     End Function
@@ -1285,7 +1285,7 @@ Public Class Matrix
         Tanh = New Matrix(Me.m_rows, Me.m_cols) '// New Tanh
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
-                Tanh.m_values(r, c) = Math.Tanh(CDbl(Me.m_values(r, c))) '// Set Tanh to the matrix
+                Tanh.m_values(r, c) = Math.Tanh(Me.m_values(r, c)) '// Set Tanh to the matrix
             Next c
         Next r
     End Function
@@ -1293,7 +1293,7 @@ Public Class Matrix
         Truncate = New Matrix(Me.m_rows, Me.m_cols) '// New Truncate
         For r = 0 To Me.m_rows - 1
             For c = 0 To Me.m_cols - 1
-                Truncate.m_values(r, c) = Math.Truncate(CDbl(Me.m_values(r, c))) '// Set Truncate to the matrix
+                Truncate.m_values(r, c) = Math.Truncate(Me.m_values(r, c)) '// Set Truncate to the matrix
             Next c
         Next r
     End Function

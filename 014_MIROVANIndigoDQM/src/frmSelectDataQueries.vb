@@ -84,10 +84,10 @@ Public Class frmSelectDataQueries
             Dim count As Integer
 
             'Create array of selected names
-            ReDim selectedNames(CType(SelectedItems, Collections.IEnumerable).Cast(Of Object).Count)
+            ReDim selectedNames(SelectedItems.Cast(Of Object).Count)
             ' Each element is converted to DataCommandQuery here, so an element of any other type
             ' throws InvalidCastException.
-            For Each dc In CType(SelectedItems, Collections.IEnumerable)
+            For Each dc In SelectedItems
                 selectedNames(count) = dc.QueryName
                 count = count + 1
             Next

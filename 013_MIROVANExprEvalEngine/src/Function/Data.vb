@@ -34,7 +34,7 @@ Public Class [Data]
 
     Public Shared Function SQLToXML(ByVal args As Object()) As String
 
-        Return CStr("")
+        Return ""
 
     End Function
 
