@@ -82,8 +82,7 @@ Public Class DataJSonBuilderRead
     '''	</summary>
     Public Shared Function Parse(ByVal dataSource__ As String) As DataJSonBuilderRead
         ' Adds no checks; this is the same as calling New(String).
-        Dim nUri = New DataJSonBuilderRead(dataSource__)
-        Return nUri
+        Return New DataJSonBuilderRead(dataSource__)
     End Function
 
     '''	<summary>
@@ -171,8 +170,7 @@ Public Class DataJSonBuilderWrite
     End Property
 
     Public Shared Function Parse(ByVal dataURI__1 As String) As DataJSonBuilderWrite
-        Dim nUri = New DataJSonBuilderWrite(dataURI__1)
-        Return nUri
+        Return New DataJSonBuilderWrite(dataURI__1)
     End Function
 End Class
 #End Region

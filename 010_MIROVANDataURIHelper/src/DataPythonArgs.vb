@@ -70,8 +70,7 @@ Public Class DataPythonBuilderRead
     ''' Shortcut for New(String) that adds no validation.
     ''' </summary>
     Public Shared Function Parse(ByVal dataSource__ As String) As DataPythonBuilderRead
-        Dim nUri = New DataPythonBuilderRead(dataSource__)
-        Return nUri
+        Return New DataPythonBuilderRead(dataSource__)
     End Function
 
 End Class
@@ -122,8 +121,7 @@ Public Class DataPythonBuilderWrite
     End Property
 
     Public Shared Function Parse(ByVal dataURI__1 As String) As DataPythonBuilderWrite
-        Dim nUri = New DataPythonBuilderWrite(dataURI__1)
-        Return nUri
+        Return New DataPythonBuilderWrite(dataURI__1)
     End Function
 
 End Class

@@ -72,8 +72,7 @@ Public Class DataQueryBuilderRead
     ''' Same as New(String), with no extra checks.
     ''' </summary>
     Public Shared Function Parse(ByVal dataSource__ As String) As DataQueryBuilderRead
-        Dim nUri = New DataQueryBuilderRead(dataSource__)
-        Return nUri
+        Return New DataQueryBuilderRead(dataSource__)
     End Function
 
 End Class
@@ -125,8 +124,7 @@ Public Class DataQueryBuilderWrite
     End Property
 
     Public Shared Function Parse(ByVal dataURI__1 As String) As DataQueryBuilderWrite
-        Dim nUri = New DataQueryBuilderWrite(dataURI__1)
-        Return nUri
+        Return New DataQueryBuilderWrite(dataURI__1)
     End Function
 End Class
 

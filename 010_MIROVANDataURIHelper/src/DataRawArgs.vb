@@ -71,8 +71,7 @@ Public Class DataRawBuilderRead
     ''' Equivalent to New(String), with no validation added.
     ''' </summary>
     Public Shared Function Parse(ByVal dataSource__ As String) As DataRawBuilderRead
-        Dim nUri = New DataRawBuilderRead(dataSource__)
-        Return nUri
+        Return New DataRawBuilderRead(dataSource__)
     End Function
 
 End Class
@@ -122,8 +121,7 @@ Public Class DataRawBuilderWrite
     End Property
 
     Public Shared Function Parse(ByVal dataURI__1 As String) As DataRawBuilderWrite
-        Dim nUri = New DataRawBuilderWrite(dataURI__1)
-        Return nUri
+        Return New DataRawBuilderWrite(dataURI__1)
     End Function
 
 End Class

@@ -329,8 +329,7 @@ Public Class DataURIBuilderBase
     Public ReadOnly Property LocalPath As String
         Get
             Dim theUri As Uri = Me.URI
-            Dim tStr As String = theUri.LocalPath
-            Return tStr
+            Return theUri.LocalPath
 
         End Get
     End Property
@@ -610,8 +609,7 @@ Public Class DataURIBuilderBase
     ''' Get the Full Path to the File
     ''' </summary>
     Public Function GetFullPath() As String
-        Dim Result As String = Me.GetHostPath & Me.GetPath
-        Return Result
+        Return Me.GetHostPath & Me.GetPath
 
     End Function
 
@@ -622,8 +620,7 @@ Public Class DataURIBuilderBase
     Public Function GetHostPath() As String
 
         ' Calls the shared overload with this instance.
-        Dim Result As String = Me.GetHostPath(Me)
-        Return Result
+        Return Me.GetHostPath(Me)
 
     End Function
 

@@ -86,8 +86,7 @@ Public Class DataXMLBuilderSchema
 	Description("The XML Data has a Schema.")> _
 	Public Property HasSchema As Boolean
 		Get
-			Dim Result As Boolean = _has_schema
-			Return Result
+			Return _has_schema
 		End Get
 		Set(value As Boolean)
 			' Only the flag changes here. SchemaFile in the derived classes is not touched.
@@ -103,8 +102,7 @@ Public Class DataXMLBuilderSchema
 	Description("The XML Data Type either as a Dataset or XML Document.")> _
 	Public Property XMLDataType As XMLDataTypes
 		Get
-			Dim Result As XMLDataTypes = _data_type
-			Return Result
+			Return _data_type
 		End Get
 		Set(value As XMLDataTypes)
 			_data_type = value

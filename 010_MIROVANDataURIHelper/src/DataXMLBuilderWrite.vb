@@ -126,8 +126,7 @@ Public Class DataXMLBuilderWrite
 	Public Property Indented As Boolean
 		Get
 			' The field starts False, so Indented is False until it is set.
-			Dim Result As Boolean = _is_indented
-			Return Result
+			Return _is_indented
 		End Get
 		Set(value As Boolean)
 			_is_indented = value

@@ -33,8 +33,7 @@ Public Class XSDFilenameEditor
 	''' </summary>
 	<RefreshProperties(RefreshProperties.All)> _
 	Public Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
-		Dim Result As Object = MyBase.EditValue(context, provider, value)
-		Return Result
+		Return MyBase.EditValue(context, provider, value)
 	End Function
 
 End Class

@@ -259,8 +259,7 @@ Imports System.ComponentModel.Design
         <Browsable(False)> _
         Protected Friend ReadOnly Property Index() As Integer
             Get
-                Dim symbolIndex As Integer = -1
-                Return symbolIndex
+                Return -1
             End Get
         End Property
 

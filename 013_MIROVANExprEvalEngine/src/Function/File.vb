@@ -68,8 +68,7 @@ Public Class File
     End Function
 
     Public Shared Function FileReadExif(ByVal args() As Object) As String
-        Dim text As String = ReadFile(args(0))
-        Return text
+        Return ReadFile(args(0))
 
     End Function
 

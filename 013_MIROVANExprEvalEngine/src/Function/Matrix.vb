@@ -52,8 +52,7 @@ Namespace [Function]
         ''' one. It returns Nothing.
         ''' </summary>
         Public Shared Function CreateMatrix(ByVal e As String) As Object
-            Dim x As Object = vbNullString
-            Return x
+            Return vbNullString
 
         End Function
 
@@ -412,8 +411,7 @@ Namespace [Function]
         End Function
 
         Public Shared Function ReciprocalMatrix(ByVal e As Object()) As Object
-            Dim result As Object = vbNullString
-            Return result
+            Return vbNullString
         End Function
 
         Public Shared Function FlipHMatrix(ByVal e As Object()) As Object

@@ -42,8 +42,7 @@ Namespace [Function]
             ' Integer, throws InvalidCastException, and Nothing passes through. Nothing, empty
             ' strings and a lone vbCr are dropped. For example ("b", "", "a") gives "a||b".
             Dim list As List(Of String) = (From s In params.Select(Function(obj) obj).Cast(Of String)() Order By s Ascending Where Not (s Is Nothing OrElse s = String.Empty OrElse s = vbCr)).ToList()
-            Dim result As String = String.Join(delimiter, list.ToArray())
-            Return result
+            Return String.Join(delimiter, list.ToArray())
         End Function
 
         ''' <summary>
@@ -55,8 +54,7 @@ Namespace [Function]
         Public Shared Function SortDesc(params As Object()) As String
             Dim delimiter As String = "||"
             Dim list As List(Of String) = (From s In params.Select(Function(obj) obj).Cast(Of String)() Order By s Descending Where Not (s Is Nothing OrElse s = String.Empty OrElse s = vbCr)).ToList()
-            Dim result As String = String.Join(delimiter, list.ToArray())
-            Return result
+            Return String.Join(delimiter, list.ToArray())
         End Function
 
         ''' <summary>
@@ -73,8 +71,7 @@ Namespace [Function]
             ' Each value gets a random key and the list is ordered by that key. Empty entries are
             ' removed after the order is set, so they do not change where the kept values land.
             Dim list As List(Of String) = (From s In params.Select(Function(obj) obj).Cast(Of String)() Select item = New With {Key .[Sortkey] = rand.[Next](), Key .[Value] = s} Order By item.[Sortkey] Where Not (item.Value Is Nothing OrElse item.Value = String.Empty Or item.Value = vbCr) Select item.Value).ToList()
-            Dim result As String = String.Join(delimiter, list.ToArray())
-            Return result
+            Return String.Join(delimiter, list.ToArray())
         End Function
 
         ''' <summary>
@@ -88,8 +85,7 @@ Namespace [Function]
             ' Equality uses the default string comparer, so "A" and "a" are both kept. This
             ' function does not drop a lone vbCr, unlike the others.
             Dim list As List(Of String) = (From p In params.Select(Function(obj) obj).Cast(Of String)() Where Not (p Is Nothing OrElse p = String.Empty)).Distinct().ToList()
-            Dim result As String = String.Join(delimiter, list.ToArray())
-            Return result
+            Return String.Join(delimiter, list.ToArray())
         End Function
 
         ''' <summary>
@@ -103,8 +99,7 @@ Namespace [Function]
             ' The list is reversed before filtering. The result is the input read backwards,
             ' without empty entries.
             Dim list As List(Of String) = (From p In params.Select(Function(obj) obj).Cast(Of String)().Reverse() Where Not (p Is Nothing OrElse p = String.Empty OrElse p = vbCr)).ToList()
-            Dim result As String = String.Join(delimiter, list.ToArray())
-            Return result
+            Return String.Join(delimiter, list.ToArray())
         End Function
 
         ''' <summary>
@@ -122,8 +117,7 @@ Namespace [Function]
             Dim count As Integer = If(length >= 1, CInt(params(length - 1)), 0)
             Dim delimiter As String = "||"
             Dim list As List(Of String) = (From p In params.Select(Function(obj) obj).Cast(Of String)().Skip(count) Where Not (p Is Nothing OrElse p = String.Empty OrElse p = vbCr)).ToList()
-            Dim result As String = String.Join(delimiter, list.ToArray())
-            Return result
+            Return String.Join(delimiter, list.ToArray())
         End Function
 
         ''' <summary>
@@ -140,8 +134,7 @@ Namespace [Function]
             Dim count As Integer = If(length >= 1, CInt(params(length - 1)), 0)
             Dim delimiter As String = "||"
             Dim list As List(Of String) = (From p In params.Select(Function(obj) obj).Cast(Of String)().Take(count) Where Not (p Is Nothing OrElse p = String.Empty OrElse p = vbCr)).ToList()
-            Dim result As String = String.Join(delimiter, list.ToArray())
-            Return result
+            Return String.Join(delimiter, list.ToArray())
         End Function
 
         ''' <summary>
@@ -160,8 +153,7 @@ Namespace [Function]
             Dim start As Integer = If(length >= 2, CInt(params(length - 2)), 0)
             Dim delimiter As String = "||"
             Dim list As List(Of String) = (From p In params.Select(Function(obj) obj).Skip(start).Cast(Of String)() Take(count) Where Not (p Is Nothing OrElse p = String.Empty OrElse p = vbCr)).ToList()
-            Dim result As String = String.Join(delimiter, list.ToArray())
-            Return result
+            Return String.Join(delimiter, list.ToArray())
         End Function
 
         ''' <summary>
@@ -181,8 +173,7 @@ Namespace [Function]
             Dim list As List(Of String) = (From p In params.Select(Function(obj) obj).Cast(Of String)() Take(index) Where Not (p Is Nothing OrElse p = String.Empty OrElse p = vbCr)).ToList()
             Dim listBottom As List(Of String) = (From p In params.Select(Function(obj) obj).Cast(Of String)().Skip(index + count) Where Not (p Is Nothing OrElse p = String.Empty OrElse p = vbCr)).ToList()
             list.AddRange(listBottom)
-            Dim result As String = String.Join(delimiter, list.ToArray())
-            Return result
+            Return String.Join(delimiter, list.ToArray())
         End Function
 
         ''' <summary>
@@ -198,8 +189,7 @@ Namespace [Function]
             Dim index As Integer = If(length >= 2, CInt(params(length - 2)), 0)
             Dim delimiter As String = "||"
             Dim list As List(Of String) = (From p In params.Select(Function(obj) obj).Cast(Of String)().Take(index) Where Not (p Is Nothing OrElse p = String.Empty OrElse p = vbCr)).ToList()
-            Dim result As String = String.Join(delimiter, list.ToArray())
-            Return result
+            Return String.Join(delimiter, list.ToArray())
         End Function
 
         ''' <summary>

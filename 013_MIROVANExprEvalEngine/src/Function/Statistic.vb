@@ -99,14 +99,12 @@ Namespace [Function]
 
         Public Shared Function Median(params As Object()) As Object
             Dim total As Integer = 0
-            Dim m As Double = total / 2
-            Return m
+            Return total / 2
         End Function
 
         Public Shared Function MedianIf(params As Object()) As Object
             Dim total As Integer = 0
-            Dim m As Double = total / 2
-            Return m
+            Return total / 2
         End Function
 
         Public Shared Function SSqr(params As Object()) As Double
@@ -240,8 +238,7 @@ Namespace [Function]
                 ' (3, 9, 5) gives 6.
                 Dim maxValue As Double = Max(params)
                 Dim minValue As Double = Min(params)
-                Dim rangeValue As Double = maxValue - minValue
-                Return rangeValue
+                Return maxValue - minValue
             Catch
                 Return Nothing
             End Try
@@ -273,8 +270,7 @@ Namespace [Function]
 
         Public Shared Function Mode(params As Object()) As Object
             Dim total As Integer = 0
-            Dim m As Double = total / 2
-            Return m
+            Return total / 2
         End Function
 
         ''' <summary>
