@@ -265,11 +265,11 @@ Public Class frmSelectDataQueries
             Case Keys.End                ' End
             Case Keys.Delete                ' Delete
                 ' If you want to choose WHERE it is pressed with depressed shift-key, use the shift-parameter
-            Case 48 To 57                ' 0 - 9
+            Case Keys.D0 To Keys.D9                ' 0 - 9
                 ' Query both keycode and shift. If at same time with no depress, you'd probably just play a "click" sound
-            Case 65 To 90                ' All letter keys A-Z
+            Case Keys.A To Keys.Z                ' All letter keys A-Z
 
-            Case 96 To 105                ' Numpad keys 0-9
+            Case Keys.NumPad0 To Keys.NumPad9                ' Numpad keys 0-9
 
             Case Keys.Multiply                ' The multiply key on the Numpad
             Case Keys.Add                ' Numpad addition key
@@ -281,8 +281,8 @@ Public Class frmSelectDataQueries
             Case Keys.Left                ' left
             Case Keys.Insert                        ' Insert key
                 ' If you want to check if this is also pressed with shift or alt, detect the "shift" parameter
-            Case 91
-            Case 93
+            Case Keys.LWin
+            Case Keys.Apps
             Case Keys.Shift
             Case Keys.Alt
             Case Keys.Control
