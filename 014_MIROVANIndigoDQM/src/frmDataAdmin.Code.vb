@@ -613,7 +613,7 @@ Partial Public Class frmDataAdmin
 
 #Region " Menu & Layout Routines "
 
-    Private Sub InitializeMenus2()
+    Private Sub InitializeMenus()
 
     End Sub
 

@@ -22,7 +22,7 @@ Partial Public Class frmDataAdmin
     Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleExportClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportDataStoreMenu.Click
+    Private Sub HandleExportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportDataStoreMenu.Click
         ' The store's items, as one XML file the save dialog names.
         SaveFileDialog.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
         SaveFileDialog.DefaultExt = "xml"
@@ -48,7 +48,7 @@ Partial Public Class frmDataAdmin
         RefreshData()
     End Sub
 
-    Private Sub HandleRefreshClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshToolStripButton.Click, ViewRefreshMenu.Click, TreeContextRefreshMenu.Click, ReloadToolStripButton.Click
+    Private Sub HandleRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshToolStripButton.Click, ViewRefreshMenu.Click, TreeContextRefreshMenu.Click, ReloadToolStripButton.Click
         If sender Is ReloadToolStripButton Then ReloadData() Else RefreshData()
     End Sub
 
@@ -63,7 +63,7 @@ Partial Public Class frmDataAdmin
     Private Sub HandleCloseClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click, FileSaveMenu.Click, ExecuteSaveMenu.Click
+    Private Sub HandleSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click, FileSaveMenu.Click, ExecuteSaveMenu.Click
         ' The query box's text goes into the current query (a new one on the chosen source), which
         ' joins the store when it is new; then the store saves its items.
         If CommandTextReport.Text.Trim <> "" Then
@@ -75,7 +75,7 @@ Partial Public Class frmDataAdmin
         RefreshData()
     End Sub
 
-    Private Sub HandleDeleteClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripButton.Click, FileDeleteMenu.Click, TreeContextDeleteMenu.Click
+    Private Sub HandleDeleteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripButton.Click, FileDeleteMenu.Click, TreeContextDeleteMenu.Click
         ' The item of the node chosen in the explorer's open tree, after the user agrees.
         Dim tree As TreeView = ExplorerTabControl.SelectedTab.Controls.OfType(Of TreeView)().FirstOrDefault()
         If tree Is Nothing OrElse tree.SelectedNode Is Nothing OrElse tree.SelectedNode.Tag Is Nothing Then Return
@@ -313,7 +313,7 @@ Partial Public Class frmDataAdmin
     Private Sub HandleUndoClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleRedoClick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleRedoClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
     Private Sub HandleHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -498,7 +498,7 @@ Partial Public Class frmDataAdmin
     Private Sub HandleDoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleDragDrop2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleDragDrop(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
     Private Sub HandleImportAssetClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -568,7 +568,7 @@ Partial Public Class frmDataAdmin
     Private Sub HandleLoadStepWizardClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleGridRowEnter2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleGridRowEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
     ''' <summary>
@@ -666,7 +666,7 @@ Partial Public Class frmDataAdmin
     Private Sub HandleMouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub HandleScrollChanged2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleScrollChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
     Private Sub HandleZoomChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -285,7 +285,7 @@ Namespace MIROVAN.DataConnect
     FilteredProviders = dataConnectionForm.FilteredProviders
 
     ' Text and start position must be applied before the form is shown.
-    ShowDataConnect2(dataConnectionForm)
+    ShowDataConnect(dataConnectionForm)
 
     ' Any result other than OK is reported as Cancel and leaves this component's state unchanged.
     Try
@@ -306,7 +306,7 @@ Namespace MIROVAN.DataConnect
 
 #Region " Private Methods "
 
-  Private Sub ShowDataConnect2(ByVal DataConnectionForm As DataConnectionForm)
+  Private Sub ShowDataConnect(ByVal DataConnectionForm As DataConnectionForm)
     DataConnectionForm.Text = _Text
     DataConnectionForm.StartPosition = _StartPosition
   End Sub

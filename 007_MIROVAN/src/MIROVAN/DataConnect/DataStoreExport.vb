@@ -280,7 +280,7 @@ Namespace MIROVAN.DataConnect
 
         End Sub
 
-        Private Sub CT4(ByVal s As MIROVAN.DataConnect.Core.DataStoreConnection, ByVal itm As System.Windows.Forms.ListViewItem)
+        Private Sub FillConnectionItem(ByVal s As MIROVAN.DataConnect.Core.DataStoreConnection, ByVal itm As System.Windows.Forms.ListViewItem)
             With s
 
                 itm.Text = s.SystemName
