@@ -151,7 +151,7 @@ Public Class ReportItemFolderMove
 
         mobjReporting.ReportItems.ItemMove(Me.FolderType, mintSelectedFolderID)
 
-        Me.lblCurrentFolder.Text = "Current Folder:  " & mobjReporting.GetFolderNames(CType(Me.FolderType, ReportItemFolder.FolderTypes))
+        Me.lblCurrentFolder.Text = "Current Folder:  " & mobjReporting.GetFolderNames(Me.FolderType)
 
         Me.Close()
 

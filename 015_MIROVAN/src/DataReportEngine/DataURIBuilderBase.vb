@@ -561,7 +561,7 @@ Namespace DataReportEngine
                 ' serializeVisPwd with the source. Setting Host or Password on one changes the
                 ' other until Clear or a parse gives one of them a new builder. An argument that
                 ' is not a DataURIBuilderBase throws InvalidCastException.
-                Return CType(CType(obj, DataURIBuilderBase).MemberwiseClone(), System.Object)
+                Return CType(obj, DataURIBuilderBase).MemberwiseClone()
             End If
             Return Nothing
         End Function

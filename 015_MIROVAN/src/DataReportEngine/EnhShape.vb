@@ -329,7 +329,7 @@ Public Class EnhShape
         If Not _Image Is Nothing Then
 
             ImageX = CInt(Me.Width / 2) - CInt((_Image.Width / 2))
-            ImageY = CInt(Me.Height) - _Image.Height
+            ImageY = Me.Height - _Image.Height
 
 
         End If

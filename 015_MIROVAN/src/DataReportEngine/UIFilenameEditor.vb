@@ -31,7 +31,7 @@ Namespace DataReportEngine
         <RefreshProperties(RefreshProperties.All)> _
         Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
             ' Get the property descriptor
-            Dim property_descriptor As PropertyDescriptor = CType(context.PropertyDescriptor, PropertyDescriptor)
+            Dim property_descriptor As PropertyDescriptor = context.PropertyDescriptor
             ' Get the Filter Options
             Dim Attribute As FileDialogFilterAttribute = _
                 CType(context.PropertyDescriptor.Attributes(GetType(FileDialogFilterAttribute)), FileDialogFilterAttribute)

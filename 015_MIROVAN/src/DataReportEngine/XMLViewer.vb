@@ -146,15 +146,15 @@ Public Class XMLViewer
             ' inch). For example, cx 612 gives 12240 twips, which is 8.5 inches.
             .rcPage = New RECT() With {.top = 0,
                                           .left = 0,
-                                          .bottom = CInt(CInt(cy * 1440 / 72)),
-                                          .right = CInt(CInt(cx * 1440 / 72))
+                                          .bottom = CInt(cy * 1440 / 72),
+                                          .right = CInt(cx * 1440 / 72)
                                       }
             ' Margins are converted from pixels at 96 DPI, which is 15 twips per pixel. For
             ' example, topMargin 100 with y 28 and scaley 1 gives 72 px, or 1080 twips.
             .rc = New RECT() With {.top = CInt((topMargin - (y * scaley)) / scaley * 1440 / 96),
                                           .left = CInt((leftMargin - (x * scalex)) / scalex * 1440 / 96),
-                                          .bottom = CInt(CInt(cy * 1440 / 72)),
-                                          .right = CInt(CInt(cx * 1440 / 72))
+                                          .bottom = CInt(cy * 1440 / 72),
+                                          .right = CInt(cx * 1440 / 72)
                                       }
 
             'This actually draws the Rich Text to the page in preview or the print spooler.
