@@ -91,8 +91,7 @@ Namespace DataReportEngine
         ''' Set NoFormat to True to request output without formatting; it defaults to False.
         ''' </summary>
         Public Function ToOutput(Optional ByVal NoFormat As Boolean = False) As String
-            Dim output As String = Nothing
-            Return output
+            Return Nothing
         End Function
         Public Overrides Function ApplyExpression(ByVal input As String) As String
 

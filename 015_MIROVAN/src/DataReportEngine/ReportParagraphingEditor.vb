@@ -25,8 +25,7 @@ Public Class ReportParagraphingEditor
         provider As IServiceProvider, _
         value As Object) As Object
 
-        Dim ep As Object = Nothing
-        Return ep
+        Return Nothing
 
     End Function
 

@@ -26,8 +26,7 @@ Public Class ReportQRCodeEditor
         provider As IServiceProvider, _
         value As Object) As Object
 
-        Dim ep As Object = Nothing
-        Return ep
+        Return Nothing
 
     End Function
 
