@@ -172,7 +172,7 @@ Public Class ReportBuildLogDetailsForm
 
     End Sub
     Private bFormOpen As Boolean
-    Private Sub ReportInfoForm_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.FormClosed
+    Private Sub ReportBuildLogDetailsForm_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.FormClosed
         If Not IsClosing Then Exit Sub
         bFormOpen = False
 
@@ -185,7 +185,7 @@ Public Class ReportBuildLogDetailsForm
 
     End Sub
 
-    Private Sub ReportInfoForm_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub ReportBuildLogDetailsForm_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         IsClosing = Not eventArgs.Cancel
     End Sub
 
@@ -193,7 +193,7 @@ Public Class ReportBuildLogDetailsForm
         MessageBox.Show(Me, text, Me.Text, MessageBoxButtons.OK, icon)
     End Sub
 
-    Private Sub ReportInfoForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
+    Private Sub ReportBuildLogDetailsForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
 
 
         Me.cmdOK.Enabled = False

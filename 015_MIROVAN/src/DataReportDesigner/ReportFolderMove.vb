@@ -146,7 +146,7 @@ Public Class ReportFolderMove
     End Sub
     Private Sub UserControl1_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Validated
     End Sub
-    Private Sub FluidLayoutDialog_Load1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ReportFolderMove_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         GetData()
     End Sub
 

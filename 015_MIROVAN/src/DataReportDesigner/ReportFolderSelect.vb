@@ -136,22 +136,22 @@ Public Class ReportFolderSelect
     End Sub
 
 
-    Private Sub ReportFolderMove_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub ReportFolderSelect_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
 
     End Sub
-    Private Sub ReportFolderMove_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub ReportFolderSelect_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
 
     End Sub
     ''' <summary>
     ''' Unlike ReportFolderMove, closing leaves DialogResult as it was, so whatever was set before
     ''' closing is what ShowDialog returns.
     ''' </summary>
-    Private Sub ReportFolderMove_Closing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub ReportFolderSelect_Closing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Exit Sub
     End Sub
     Private Sub UserControl1_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Validated
     End Sub
-    Private Sub FluidLayoutDialog_Load1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ReportFolderSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         GetData()
     End Sub
 

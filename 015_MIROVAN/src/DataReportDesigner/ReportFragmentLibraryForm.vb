@@ -264,7 +264,7 @@ Partial Public Class ReportFragmentLibraryForm
     Private Sub trvFolders_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles trvFolders.MouseDoubleClick
 
     End Sub
-    Private Sub trvFolders_MouseUp(sender As Object, e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles trvFolders.NodeMouseClick
+    Private Sub trvFolders_NodeMouseClick(sender As Object, e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles trvFolders.NodeMouseClick
     End Sub
 
 #Region "Click Events"
@@ -398,7 +398,7 @@ Partial Public Class ReportFragmentLibraryForm
     ''' This handles lsvItems.Click, not ItemActivate, so it runs on every single click anywhere in
     ''' the list.
     ''' </summary>
-    Private Sub lsvItem_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvItems.Click
+    Private Sub lsvItems_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvItems.Click
         sender.Clicked()
     End Sub
 

@@ -165,7 +165,7 @@ Public Class ReportItemFolderMove
     ''' FormClosing runs inside Close(), after either button handler. mblnCancel ends up True only
     ''' when the Cancel button has focus at that moment.
     ''' </summary>
-    Private Sub ReportItemFolderSelect_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub ReportItemFolderMove_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         mblnCancel = Me.cmdCancel.Focused
 

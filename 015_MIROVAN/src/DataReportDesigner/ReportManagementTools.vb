@@ -275,7 +275,7 @@ Public Class ReportManagementTools
         Me.Close()
     End Sub
 
-    Private Sub lsvItems_DoubleClick(sender As Object, e As EventArgs) Handles OpenListContextMenuItem.Click
+    Private Sub OpenListContextMenuItem_Click(sender As Object, e As EventArgs) Handles OpenListContextMenuItem.Click
         ShowItemProperties()
     End Sub
 

@@ -36,7 +36,7 @@ Public Class ReportTemplateForm
 
     End Sub
 
-    Private Sub frmDataRepository_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub ReportTemplateForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' With no unsaved changes the form closes without asking, and the caller gets whatever
         ' DialogResult was already set.
         If IsDirty Then
