@@ -61,9 +61,9 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' This is wired to MouseEnter, not Click, so hovering over the item opens its submenu.
+    ''' Hovering over the item opens its submenu.
     ''' </summary>
-    Private Sub OpenToolsPopupMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolsPopupMenuItem.MouseEnter
+    Private Sub OpenToolsPopupMenuItem_MouseEnter(sender As Object, e As EventArgs) Handles OpenToolsPopupMenuItem.MouseEnter
         Me.OpenToolsPopupMenuItem.ShowDropDown()
     End Sub
 
