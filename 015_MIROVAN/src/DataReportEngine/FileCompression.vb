@@ -171,9 +171,7 @@ Public Class FileCompression
     Public Shared Function GetFiles(ByVal inputfolder As String) As ZipFile
 
 
-        Dim z As ZipFile = ZipFile.Read(inputfolder)
-
-        Return z
+        Return ZipFile.Read(inputfolder)
 
     End Function
 

@@ -949,9 +949,7 @@ Namespace DataReportEngine
         Public Shared Function GetRowStyleTags(e As ReportTableCellStyling) As String
 
             ' For any e, including Nothing, the result is String.Empty.
-            Dim sStyleTags As String = String.Empty
-
-            Return sStyleTags
+            Return String.Empty
 
         End Function
 

@@ -545,9 +545,7 @@ ERROR_HANDLER:
         End Property
 
         Public Function Search(ByVal pstrKey As String, Optional ByRef pobjResult As ReportExplorerItem = Nothing) As Boolean
-            Dim blnIsFound As Boolean = False
-
-            Return blnIsFound
+            Return False
         End Function
 
         ''' <summary>
@@ -598,9 +596,7 @@ ERROR_HANDLER:
         End Function
 
         Public Function GetCollection(ByVal pguidKey As Guid, Optional ByVal pblnIncludeNested As Boolean = True) As ReportExplorerItems
-            Dim objResult As ReportExplorerItems = Nothing
-
-            Return objResult
+            Return Nothing
         End Function
 
 #End Region

@@ -1266,9 +1266,7 @@ Public Class ReportGaugeBase
 
     Public Function GetGauge() As Gauges
 
-        Dim _g As Gauges = Nothing
-
-        Return _g
+        Return Nothing
 
     End Function
 
@@ -1380,9 +1378,7 @@ Public Class ReportGaugeBase
 
     Public Overloads Function ToOutput() As String
 
-        Dim _html As String = Nothing
-
-        Return _html
+        Return Nothing
 
     End Function
 

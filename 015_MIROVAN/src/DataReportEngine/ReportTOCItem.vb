@@ -282,9 +282,7 @@ Namespace DataReportEngine
                                               ByVal p As System.Globalization.CultureInfo,
                                               ByVal s As Object) As Object
 
-            Dim sTOCItem As ReportTOCItem = Nothing
-
-            Return sTOCItem
+            Return Nothing
 
         End Function
 
@@ -301,9 +299,7 @@ Namespace DataReportEngine
                                             ByVal s As Object,
                                             ByVal x As System.Type) As Object
 
-            Dim sTOCItem As ReportTOCItem = Nothing
-
-            Return sTOCItem
+            Return Nothing
 
         End Function
 

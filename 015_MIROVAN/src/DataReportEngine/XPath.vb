@@ -240,9 +240,7 @@ Namespace DataReportEngine
       If n Is Nothing Then Return ""
       ' OuterXml starts with "<![CDATA[" only when n is itself a CDATA section, so only that case
       ' is unwrapped.
-      Dim s As String = GetCData(n.OuterXml)
-
-      Return s
+      Return GetCData(n.OuterXml)
 
     End Function
 
@@ -253,9 +251,7 @@ Namespace DataReportEngine
 
       Dim n As XmlNode = GetNodeItem(node, NodeNames)
       If n Is Nothing Then Return ""
-      Dim s As String = GetCData(n.OuterXml)
-
-      Return s
+      Return GetCData(n.OuterXml)
 
     End Function
     Public Shared Function GetEmailName( _
