@@ -10,7 +10,7 @@ Namespace EnhControls
 ''' The property grid gets its converter for Hatch from the class named in this attribute.
 ''' </summary>
 <System.SerializableAttribute(), _
-TypeConverterAttribute(GetType(C9qNGhyvB6E8pbiRD1C.ScyvMMyUU5nAYpqemBY))> _
+TypeConverterAttribute(GetType(Converters.HatchConverter))> _
 Public Class Hatch
     Inherits BaseProperties
 
