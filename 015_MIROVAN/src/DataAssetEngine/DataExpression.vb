@@ -49,10 +49,9 @@ Namespace DataAssetEngine
                 Return _content
             End Get
             Set(ByVal value As String)
-                ' The DirectCast to String does nothing here. Because VB string <> treats Nothing
-                ' and "" as equal, assigning "" to a new expression raises no notification and
-                ' Content stays Nothing.
-                If (DirectCast(_content, String) <> value) Then SetPropertyAndNotify("Content", _content, _content, value)
+                ' VB string <> treats Nothing and "" as equal, so assigning "" to a new expression
+                ' raises no notification and Content stays Nothing.
+                If (_content <> value) Then SetPropertyAndNotify("Content", _content, _content, value)
             End Set
         End Property
 

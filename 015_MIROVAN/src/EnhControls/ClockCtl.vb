@@ -890,8 +890,8 @@ Category("Behavior"), Bindable(True),
     Public Sub ResizeClock()
         ' The frame width is taken off once per dimension. For example, a 200 x 150 control with
         ' FrameWidth 4 gives W 196 and H 146.
-        Dim W As Single = Me.Width - CSng(Me.FrameWidth)
-        Dim H As Single = Me.Height - CSng(Me.FrameWidth)
+        Dim W As Single = Me.Width - Me.FrameWidth
+        Dim H As Single = Me.Height - Me.FrameWidth
         ' At 5 pixels or less the clock is marked uninitialized and everything below is skipped.
         ' Rectangle, Radius and the hands keep their previous values.
         If W <= 5 OrElse H <= 5 Then

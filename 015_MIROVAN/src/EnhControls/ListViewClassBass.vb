@@ -269,7 +269,7 @@ Public Class ListViewClassBass
         Dim i As Integer = 0
         If HasItems() Then
             For i = 0 To lsvItems.Items.Count - 1
-                lsvItems.Items.Item(i).Checked = CBool(Checked)
+                lsvItems.Items.Item(i).Checked = Checked
             Next
         End If
     End Sub

@@ -529,7 +529,7 @@ Public Class DataCSV
         If Me._arColumnHeaders.Length Then
             ' Drops the trailing separator the loop appended and ends the header line: "Name,Age,"
             ' becomes "Name,Age" followed by CRLF.
-            Me._delimitCSV = CStr(Me._delimitCSV).Remove(CStr(Me._delimitCSV).Length - 1) & vbCrLf
+            Me._delimitCSV = Me._delimitCSV.Remove(Me._delimitCSV.Length - 1) & vbCrLf
         Else
             Me._delimitCSV = ""
         End If

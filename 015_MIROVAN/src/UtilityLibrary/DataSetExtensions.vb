@@ -256,7 +256,7 @@ Namespace UtilityLibrary
                     Else
                         totalCount += 1
                     End If
-                    Result = CDec(Result) + CDec(v)
+                    Result = CDec(Result) + v
                 Else
                     Result = Result & items.ToString
                 End If
@@ -267,7 +267,7 @@ Namespace UtilityLibrary
                 If Result = 0 Then
                     Return 0
                 Else
-                    Return CDec(Result) / CDec(totalCount)
+                    Return CDec(Result) / totalCount
                 End If
 
             Else

@@ -241,7 +241,7 @@ Public Class ListAttribute
     Public Sub New(ByVal s As String)
         ' The default delimiter is a comma. Each character of the delimiter separates entries, so
         ' ",;" splits "A,B;C" into A, B and C, and entries are not trimmed.
-        Me.New(CStr(s),  CStr(","))
+        Me.New(s, ",")
     End Sub
 
     ' Constructor

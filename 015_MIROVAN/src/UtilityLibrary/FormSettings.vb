@@ -32,7 +32,7 @@ Namespace UtilityLibrary
 
         Public Property State() As FormWindowState
             Get
-                Return CType(_state, FormWindowState)
+                Return _state
             End Get
             Set(ByVal value As FormWindowState)
                 _state = value

@@ -10,7 +10,7 @@ Public Class HeightAttribute
 
     Public ReadOnly Property Height() As Integer
         Get
-            Return CInt(_height)
+            Return _height
         End Get
     End Property
 	    ' Constructor

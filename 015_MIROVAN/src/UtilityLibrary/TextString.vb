@@ -34,7 +34,7 @@ Namespace UtilityLibrary
                 Return _Function
             End Get
             Set(ByVal value As Functions)
-                _Function = DirectCast(value, Functions)
+                _Function = value
             End Set
         End Property
         Private _Function As Functions
@@ -52,7 +52,7 @@ Namespace UtilityLibrary
                 Return _Position
             End Get
             Set(ByVal value As StringPositions)
-                _Position = DirectCast(value, StringPositions)
+                _Position = value
             End Set
         End Property
         Private _Position As StringPositions
@@ -67,10 +67,10 @@ Namespace UtilityLibrary
          Description("The String Char Mode as either a list of Chars or Char Codes separated by a Comma.")> _
         Public Property CharMode() As CharModes
             Get
-                Return DirectCast(_CharMode, CharModes)
+                Return _CharMode
             End Get
             Set(ByVal value As CharModes)
-                _CharMode = DirectCast(value, CharModes)
+                _CharMode = value
             End Set
         End Property
         Private _CharMode As CharModes
@@ -104,10 +104,10 @@ Namespace UtilityLibrary
          Description("The String Char Replace Mode as either a list of Chars or Char Codes separated by a Comma.")> _
         Public Property ReplaceMode() As CharModes
             Get
-                Return DirectCast(_ReplaceMode, CharModes)
+                Return _ReplaceMode
             End Get
             Set(ByVal value As CharModes)
-                _ReplaceMode = DirectCast(value, CharModes)
+                _ReplaceMode = value
             End Set
         End Property
         Private _ReplaceMode As CharModes
@@ -195,10 +195,10 @@ Namespace UtilityLibrary
          Description("The Comparison Method to use when calling Comparison Functions.")> _
         Public Property Compare() As CompareMethod
             Get
-                Return DirectCast(_Compare, CompareMethod)
+                Return _Compare
             End Get
             Set(ByVal value As CompareMethod)
-                _Compare = DirectCast(value, CompareMethod)
+                _Compare = value
             End Set
         End Property
         Private _Compare As CompareMethod
