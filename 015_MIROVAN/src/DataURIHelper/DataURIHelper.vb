@@ -351,8 +351,7 @@ Namespace DataURIHelper
 #Region "BuildURI"
         Public Shared Function BuildURI(strings As String, p As String) As String
             ' New Uri throws for null, relative or malformed text.
-            Dim text0 As String = BuildURI(New Uri(strings), p)
-            Return text0
+            Return BuildURI(New Uri(strings), p)
         End Function
         Public Shared Function BuildURI(uri As Uri, p As String) As String
             Dim text0 As String = ObjToStr(uri)
@@ -439,9 +438,7 @@ Namespace DataURIHelper
 
         Public Function GetFullPath() As String
 
-            Dim tempFile As String = m_URIBuilder.Uri.ToString
-
-            Return tempFile
+            Return m_URIBuilder.Uri.ToString
         End Function
         Public Function GetHostPath() As String
             Dim tempFile As String = m_URIBuilder.ToString
@@ -455,8 +452,7 @@ Namespace DataURIHelper
         Public Shared Function GetHostPath(DataURI As DataURIBuilderBase) As String
             ' Uses "::" rather than "://", matching the option format described under Constants.
             ' Scheme "http" with host "srv" gives "http::srv".
-            Dim tempFile As String = DataURI.m_URIBuilder.Scheme & "::" & DataURI.m_URIBuilder.Host
-            Return tempFile
+            Return DataURI.m_URIBuilder.Scheme & "::" & DataURI.m_URIBuilder.Host
 
         End Function
 

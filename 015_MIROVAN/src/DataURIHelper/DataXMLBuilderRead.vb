@@ -109,8 +109,7 @@ Namespace DataURIHelper
         ''' Looks only for the schema parameter.
         ''' </summary>
         Public Shared Function HasParams(ByVal uri As String) As Boolean
-            Dim b = DataURIBuilder.HasParam(uri, DataURIScheme.PARAM_SCHEMA)
-            Return b
+            Return DataURIBuilder.HasParam(uri, DataURIScheme.PARAM_SCHEMA)
         End Function
 
     End Class

@@ -130,8 +130,7 @@ Namespace DataURIHelper
         ''' False.
         ''' </summary>
         Public Shared Function HasParams(ByVal uri As String) As Boolean
-            Dim b = DataURIBuilder.HasParam(uri, DataURIScheme.PARAM_SCHEMA)
-            Return b
+            Return DataURIBuilder.HasParam(uri, DataURIScheme.PARAM_SCHEMA)
         End Function
 
     End Class

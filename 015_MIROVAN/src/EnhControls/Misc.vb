@@ -22,8 +22,7 @@ Partial Public NotInheritable Class BinarySerializer
     Public Shared Function DeSerialize(Of T)(ByVal stream As System.IO.Stream) As T
         Dim formatter As New BinaryFormatter()
         ' DirectCast throws when the stream holds a different type.
-        Dim O As T = DirectCast(formatter.Deserialize(stream), T)
-        Return O
+        Return DirectCast(formatter.Deserialize(stream), T)
     End Function
 
 End Class

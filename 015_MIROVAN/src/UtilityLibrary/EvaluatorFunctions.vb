@@ -208,8 +208,7 @@ Public Class EvaluatorFunctions
     Public Function [Date](ByVal yr As Double, ByVal mn As Double, ByVal dy As Double) As Date
         ' CInt rounds half to even, so 2.5 becomes 2; a month or day out of range for the calendar
         ' throws ArgumentOutOfRangeException.
-        Dim dt = New Date(CInt(yr), CInt(mn), CInt(dy))
-        Return dt
+        Return New Date(CInt(yr), CInt(mn), CInt(dy))
     End Function
 
     ''' <summary>

@@ -109,8 +109,7 @@ Namespace UtilityLibrary
          If loc <> -1 Then
             ' Splitting on a single space keeps empty entries for runs of spaces, so "a  b" gives
             ' three items.
-            Dim parseByWord As String() = strToParse.Split(" "c)
-            Return parseByWord
+            Return strToParse.Split(" "c)
          End If
          Return Nothing
       End Function

@@ -234,9 +234,7 @@ Namespace DataConnect.Core
 
 		Private Shared Function ConvertViewMethodArgumentToString(ByVal args As System.Object) As System.Collections.DictionaryEntry
 
-			Dim arg As System.Collections.DictionaryEntry = DirectCast(args, System.Collections.DictionaryEntry)
-
-			Return arg
+			Return DirectCast(args, System.Collections.DictionaryEntry)
 
 		End Function
 

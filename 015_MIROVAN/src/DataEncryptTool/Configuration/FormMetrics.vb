@@ -11,9 +11,7 @@ Public Class FormMetrics : Inherits FormSettings
     End Function
 
     Protected Overrides Function AppId() As String
-        Dim s As String = "DataEncryptionTool"
-
-        Return s
+        Return "DataEncryptionTool"
 
     End Function
 

@@ -116,8 +116,7 @@ Namespace DataEngine.Core
         <XmlIgnore()>
         Public ReadOnly Property Disposed() As Boolean
             Get
-                Dim Disp As Boolean = Me.m_Disposed
-                Return Disp
+                Return Me.m_Disposed
 
             End Get
         End Property
