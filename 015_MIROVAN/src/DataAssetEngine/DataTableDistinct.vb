@@ -162,7 +162,7 @@ Namespace DataAssetEngine
 				' Empty only when the setting is disabled and has no type. An enabled setting with
 				' no type is not empty. DistinctFunction, ColumnName and DistinctColumns play no
 				' part.
-				Return (Not _Enabled AndAlso _DistinctType = 0)
+				Return (Not _Enabled AndAlso _DistinctType = DistinctTypes.None)
 			End Get
 		End Property
 

@@ -10,7 +10,7 @@ Namespace UtilityLibrary
 
 #Region "Private Member Field"
         ''' <summary>
-        ''' Must stay equal to the interval set in InitializeComponent.
+        ''' The interval of timer1, set in InitializeComponent.
         ''' </summary>
         Private Const TimerInterval As Integer = 10
         Private components As IContainer = Nothing
@@ -63,7 +63,7 @@ Namespace UtilityLibrary
             '
             'timer1
             '
-            Me.timer1.Interval = 10
+            Me.timer1.Interval = TimerInterval
         End Sub
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
