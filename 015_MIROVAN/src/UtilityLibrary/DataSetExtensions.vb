@@ -306,12 +306,12 @@ Namespace UtilityLibrary
                         'Only perform this if the Result is also an Integer or Float
                         If IsNumeric(Result) Then
                             'Convert to Float AFTER we know we can do the conversion
-                            Dim num1 As Double = CDbl(Result)
+                            Dim resultNumber As Double = CDbl(Result)
                             ' Numbers compare as Double and the winner is stored as Double. A
                             ' numeric item is ignored while the running result is text.
-                            Dim num2 As Double = CDbl(objData)
-                            If num1 < num2 Then
-                                Result = num2
+                            Dim itemNumber As Double = CDbl(objData)
+                            If resultNumber < itemNumber Then
+                                Result = itemNumber
                             End If
                         End If
                     Else
@@ -343,10 +343,10 @@ Namespace UtilityLibrary
                         'Only perform this if the Result is also an Integer or Float
                         If IsNumeric(Result) Then
                             'Convert to Float AFTER we know we can do the conversion
-                            Dim num1 As Double = CDbl(Result)
-                            Dim num2 As Double = CDbl(objData)
-                            If num1 > num2 Then
-                                Result = num2
+                            Dim resultNumber As Double = CDbl(Result)
+                            Dim itemNumber As Double = CDbl(objData)
+                            If resultNumber > itemNumber Then
+                                Result = itemNumber
                             End If
                         End If
                     Else
