@@ -232,7 +232,7 @@ Namespace DataConnect.Core
 
 		End Function
 
-		Private Shared Function ConvertViewMethodArgumentToString(ByVal args As System.Object) As System.Collections.DictionaryEntry
+		Private Shared Function ConvertToDictionaryEntry(ByVal args As System.Object) As System.Collections.DictionaryEntry
 
 			Return DirectCast(args, System.Collections.DictionaryEntry)
 
@@ -256,7 +256,7 @@ Namespace DataConnect.Core
 				' Obtain the list of ODBC Connectors
 				For Each obj As System.Object In ODBC_SourcesList
 
-					enumList.Add(DataConnectStringHelper.ConvertViewMethodArgumentToString(obj))
+					enumList.Add(DataConnectStringHelper.ConvertToDictionaryEntry(obj))
 
 				Next
 
