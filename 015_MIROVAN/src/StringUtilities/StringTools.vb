@@ -73,7 +73,7 @@ Namespace Global.StringUtilities
     ''' </summary>
     Public Function ComparePlainStringToMd5Value(ByVal str As Object, ByVal md5str As Object) As Boolean
       Dim Hash As String = CalculateMD5Hash(str)
-      Return (CStr(Hash) = CStr(md5str))
+      Return (Hash = CStr(md5str))
     End Function
 
     Public Function BitRate(ByVal number As Object) As String
@@ -101,7 +101,7 @@ Namespace Global.StringUtilities
       Dim temp As String = ""
       For i As Integer = 0 To CStr(value).ToCharArray.Length - 1 Step 1
         charValue = CStr(Asc(CStr(CStr(value).ToCharArray.GetValue(i))))
-        temp = CStr(Hex(CType(charValue, Integer)))
+        temp = Hex(CType(charValue, Integer))
         If temp.Length = 1 Then
           temp = " 0" + temp
         Else
@@ -156,7 +156,7 @@ Namespace Global.StringUtilities
       Dim temp As String = ""
       For i As Integer = 0 To CStr(value).ToCharArray.Length - 1 Step 1
         charValue = CStr(CStr(value).ToCharArray.GetValue(i))
-        temp = CStr(Hex(AscW(charValue)))
+        temp = Hex(AscW(charValue))
         If temp.Length = 3 Then
           temp += vbNullChar
         End If

@@ -168,16 +168,16 @@ Public Class ImageFunctions
         If oldw > neww Then    ' if the original image is wider than the proposed new image
             ' use the smaller of the width and height ratios so that
             ' both sides fit inside the proposed new image
-            percent = Math.Min(CDbl(neww / oldw), CDbl(newh / oldh))
+            percent = Math.Min(neww / oldw, newh / oldh)
             ' Otherwise, if the original image is taller than the proposed new image
             ' When the original image isn't wider than it is tall, then use newW to newH ratio
             ' when the original image is narrower than the container
         ElseIf oldw < neww AndAlso oldh > newh Then
-            percent = (CDbl(newh / oldh))
+            percent = (newh / oldh)
         ElseIf oldw = neww AndAlso oldh > newh Then
-            percent = (CDbl(newh / oldh))
+            percent = (newh / oldh)
         ElseIf oldh < newh AndAlso oldw > neww Then
-            percent = (CDbl(newh / oldw))
+            percent = (newh / oldw)
         Else
             ' Images that already fit inside the target keep their original size and are never
             ' enlarged.
