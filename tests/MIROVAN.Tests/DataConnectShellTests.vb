@@ -155,7 +155,7 @@ Public Class DataConnectShellTests
         Catch ex As Exception
             failure = ex
         End Try
-        Using dialog As New ErrorDialogs2.ErrorDialog() With {._reportData = failure}
+        Using dialog As New ErrorDialogs.ErrorDialog() With {._reportData = failure}
             dialog.Show()
             Application.DoEvents()
             Assert.Equal("orders.csv is missing", dialog.lblMessage.Text)

@@ -1,4 +1,4 @@
-Namespace ErrorDialogs2
+Namespace ErrorDialogs
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ErrorDialog
 #Region "Windows Form Designer generated code "

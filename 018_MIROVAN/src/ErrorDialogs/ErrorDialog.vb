@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports MIROVAN.CoreLib
 Imports MIROVAN.UtilityLibrary.ErrorConstants
-Namespace ErrorDialogs2
+Namespace ErrorDialogs
 ''' <summary>
 ''' Compact error box that can expand to show txtErrorDetails. Like the report form, its buttons
 ''' store a choice and then clear ucIsActive.
