@@ -4,7 +4,7 @@ Imports System.Security.Cryptography
 
 Namespace ErrorHandling
 
-    Friend Module ErrorDialogs3
+    Friend Module ErrorDialogDefaults
 
         Public Const EnableTracing As Boolean = False
         ''' <summary>
