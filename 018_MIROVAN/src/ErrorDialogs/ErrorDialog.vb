@@ -78,7 +78,7 @@ Friend Class ErrorDialog
     End Sub
 
 	Private Sub UtilErrorMessageBox_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-		Me.lblContact.Text = CStr(ucUserProfile.ClientCompanyName)
+		Me.lblContact.Text = ucUserProfile.ClientCompanyName
 		' The error handed in as _reportData (an exception or Err) fills the message and details.
 		mvntErrorInfo = _reportData
 		Me.Text = Application.ProductName & " " & ErrorHandling.ErrorLabel

@@ -213,7 +213,7 @@ Public Class FeedItems
         Dim RSSItems As RSSItems
         Dim i As Integer
 
-        RSSItems = CType(Me.Search(Of RSSItems), RSSItems)
+        RSSItems = Me.Search(Of RSSItems)
         For i = 0 To RSSItems.Count - 1
             ' An empty HostSite marks every RSS item. Otherwise the host must match, ignoring case
             ' under Option Compare Text.
@@ -229,7 +229,7 @@ Public Class FeedItems
         Dim RSSItems As RSSItems
         Dim i As Integer
 
-        RSSItems = CType(Me.Search(Of RSSItems), RSSItems)
+        RSSItems = Me.Search(Of RSSItems)
         For i = 0 To RSSItems.Count - 1
             If HostSite = "" OrElse RSSItems(i).HostSite = HostSite Then
                 RSSItems(i).Saved = False

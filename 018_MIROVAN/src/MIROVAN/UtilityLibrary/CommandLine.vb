@@ -83,7 +83,7 @@ Namespace MIROVAN.UtilityLibrary
 
       If Index > 0 Then
         ' An Index larger than Count returns "" instead of throwing.
-        If CInt(_Cmdline.Count) >= Index Then
+        If _Cmdline.Count >= Index Then
           Result = CStr(_Cmdline.Item(Index))
         End If
       End If
@@ -101,7 +101,7 @@ Namespace MIROVAN.UtilityLibrary
       For Each ItemLine In _Cmdline
 
         ' The match is exact and case-sensitive. With duplicate tokens, the first one wins.
-        If CStr(ItemLine) = Parameter Then
+        If ItemLine = Parameter Then
           Result = Index
           Exit For
         End If

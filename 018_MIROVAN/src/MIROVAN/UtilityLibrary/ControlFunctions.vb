@@ -467,9 +467,9 @@ Namespace MIROVAN.UtilityLibrary
 
         ' The search is depth-first. A node is matched before its children, and an earlier
         ' sibling's subtree is searched before later siblings.
-        If (CompareCollators(CStr(tnNode.Text.ToLower.Trim), False, sSearch, 1, 1, Globalization.CompareOptions.None) = 0 _
+        If (CompareCollators(tnNode.Text.ToLower.Trim, False, sSearch, 1, 1, Globalization.CompareOptions.None) = 0 _
           AndAlso ExactSearch) OrElse _
-             (CompareCollators(CStr(tnNode.Text.ToLower.Trim), False, sSearch, 1, 1, Globalization.CompareOptions.IgnoreCase) = 0 _
+             (CompareCollators(tnNode.Text.ToLower.Trim, False, sSearch, 1, 1, Globalization.CompareOptions.IgnoreCase) = 0 _
           AndAlso Not ExactSearch) Then
 
           tnFound = tnNode

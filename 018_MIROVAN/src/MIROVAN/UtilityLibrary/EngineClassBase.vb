@@ -451,7 +451,7 @@ Public MustInherit Class EngineClassBase
     Public Function CopyObject() As EngineClassBase
 
         'deep copy
-        Return DirectCast(Me.DeepCopy(), EngineClassBase)
+        Return Me.DeepCopy()
 
     End Function
 

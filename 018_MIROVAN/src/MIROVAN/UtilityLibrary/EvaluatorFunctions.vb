@@ -117,7 +117,7 @@ Public Class EvaluatorFunctions
     Public Function Format(ByVal e As Object, ByVal style As String) As String
         ' Named styles such as "Percent" and patterns such as "0.00" both work. Format(3.14159,
         ' "0.00") gives "3.14" with the current culture's decimal separator.
-        Return CStr(Microsoft.VisualBasic.Strings.Format(e, style))
+        Return Microsoft.VisualBasic.Strings.Format(e, style)
     End Function
     ''' <summary>Returns a string that has been converted to uppercase</summary>
     ''' <param name="estr">String expression to be converted to uppercase. If estr contains Nothing, a runtime error occurs.</param>

@@ -217,8 +217,8 @@ Namespace MIROVAN.UtilityLibrary
                                            ByVal sizeOfResize As System.Drawing.Size) _
                                     As Bitmap
 
-            Dim newWidth As Integer = CInt(sizeOfResize.Width)
-            Dim newHeight As Integer = CInt(sizeOfResize.Height)
+            Dim newWidth As Integer = sizeOfResize.Width
+            Dim newHeight As Integer = sizeOfResize.Height
 
             Return ResizeImage(ImageToResize, newWidth, newHeight)
 
@@ -231,18 +231,18 @@ Namespace MIROVAN.UtilityLibrary
         Public Shared Function ResizeImage(ByVal ImageToResize As Image, ByVal width As Integer, ByVal height As Integer) As Bitmap
 
             'Create Bitmap object
-            Dim newImage As Bitmap = New Bitmap(CInt(width), CInt(height))
+            Dim newImage As Bitmap = New Bitmap(width, height)
 
             'Create graphics object
             Dim g As Graphics = Graphics.FromImage(newImage)
 
             'Clear graphics object with White
             Using whiteBrush As New SolidBrush(Color.White)
-                g.FillRectangle(whiteBrush, 0, 0, (CInt(width)), (CInt(height)))
+                g.FillRectangle(whiteBrush, 0, 0, width, height)
             End Using
 
             'Resize image
-            g.DrawImage(ImageToResize, New Rectangle(0, 0, (CInt(width)), (CInt(height))))
+            g.DrawImage(ImageToResize, New Rectangle(0, 0, width, height))
 
             g.Dispose()
 
@@ -257,18 +257,18 @@ Namespace MIROVAN.UtilityLibrary
         Public Shared Function ResizeImage(ByVal ImageToResize As Bitmap, ByVal width As Integer, ByVal height As Integer) As Bitmap
 
             'Create Bitmap object
-            Dim newImage As Bitmap = New Bitmap(CInt(width), CInt(height))
+            Dim newImage As Bitmap = New Bitmap(width, height)
 
             'Create graphics object
             Dim g As Graphics = Graphics.FromImage(newImage)
 
             'Clear graphics object with White
             Using whiteBrush As New SolidBrush(Color.White)
-                g.FillRectangle(whiteBrush, 0, 0, (CInt(width)), (CInt(height)))
+                g.FillRectangle(whiteBrush, 0, 0, width, height)
             End Using
 
             'Resize image
-            g.DrawImage(ImageToResize, New Rectangle(0, 0, (CInt(width)), (CInt(height))))
+            g.DrawImage(ImageToResize, New Rectangle(0, 0, width, height))
 
             g.Dispose()
 

@@ -746,7 +746,7 @@ Namespace MIROVAN.UtilityLibrary
             Me.m_FirstRecentFilesMenuItem = firstRecentFilesMenuItem
             If m_FirstRecentFilesMenuItem IsNot Nothing Then
                 ' Owner stays Nothing until the item has been placed on a strip.
-                Me.m_RecentFilesToolStrip = CType(m_FirstRecentFilesMenuItem.Owner, ToolStrip)
+                Me.m_RecentFilesToolStrip = m_FirstRecentFilesMenuItem.Owner
             End If
 
         End Sub
