@@ -179,8 +179,7 @@ Namespace MIROVAN.UtilityLibrary
             End If
             ' The converter resolves ImageFormat property names, so "jpg" is renamed first. For
             ' example, "photo.jpg" gives ".jpg", then "jpg", then "JPEG", then ImageFormat.Jpeg.
-            Dim editedImageFormat As ImageFormat = CType(System.ComponentModel.TypeDescriptor.GetConverter(GetType(ImageFormat)).ConvertFromString(extensionName), ImageFormat)
-            Return editedImageFormat
+            Return CType(System.ComponentModel.TypeDescriptor.GetConverter(GetType(ImageFormat)).ConvertFromString(extensionName), ImageFormat)
         End Function
 
         Public Shared Function ResizeImage(ByVal ImageToResize As Image, ByVal resizeFactor As Single) As Bitmap
