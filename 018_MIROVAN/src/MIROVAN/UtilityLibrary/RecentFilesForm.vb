@@ -5,7 +5,7 @@ Partial Public Class RecentFilesForm
 
 #Region " Form Events "
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub RecentFilesForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '- Set tab order
         btnOK.TabIndex = 0
@@ -18,11 +18,11 @@ Partial Public Class RecentFilesForm
         lsvItems.Focus()
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub RecentFilesForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Close()
     End Sub
 
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub RecentFilesForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
     End Sub
 
