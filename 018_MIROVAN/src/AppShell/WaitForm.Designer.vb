@@ -20,7 +20,7 @@ Partial Friend Class WaitForm
         Me.lblMessage.Margin = New System.Windows.Forms.Padding(30, 13, 78, 13)
         Me.lblMessage.Name = "lblMessage"
         '
-        'AboutBox_v2
+        'WaitForm
         '
         Me.AccessibleName = ""
         Me.ClientSize = New System.Drawing.Size(840, 174)
@@ -30,7 +30,7 @@ Partial Friend Class WaitForm
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "AboutBox_v2"
+        Me.Name = "WaitForm"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.TopMost = True
         Me.ResumeLayout(False)
