@@ -179,7 +179,7 @@ Namespace WindowInterop
 		''' <summary>
 		''' The fields match the Win32 POINT layout, X then Y.
 		''' </summary>
-		Friend Structure Point2
+		Friend Structure Coordinates
 
 			Public X As Int32
 			Public Y As Int32
@@ -202,7 +202,7 @@ Namespace WindowInterop
 		''' The point is converted in place through ByRef.
 		''' </summary>
 		<DllImport("user32.dll", EntryPoint:="ScreenToClient", CharSet:=CharSet.Auto)> _
-		Public Shared Function ScreenToClient(ByVal hWnd As IntPtr, <[In](), Out()> ByRef lpPoint As Point2) As Boolean
+		Public Shared Function ScreenToClient(ByVal hWnd As IntPtr, <[In](), Out()> ByRef lpPoint As Coordinates) As Boolean
 		End Function
 
 		<DllImport("user32.dll", EntryPoint:="DestroyWindow", CharSet:=CharSet.Auto)> _
