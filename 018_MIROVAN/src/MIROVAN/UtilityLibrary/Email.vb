@@ -19,13 +19,13 @@ Public Class Email
     Public Shared Sub Send(Optional ByVal RecipientTo As String = "",
                            Optional ByVal Subject As String = "",
                            Optional ByVal MessageBody As String = "",
-                           Optional ByVal Flag1 As String = "")
+                           Optional ByVal FlagRequest As String = "")
         ' A new Outlook mail message (olMailItem), shown for the user to complete and send.
         Dim message As Object = StartOutlook().CreateItem(0)
         message.To = RecipientTo
         message.Subject = Subject
         message.Body = MessageBody
-        If Flag1 <> "" Then message.FlagRequest = Flag1
+        If FlagRequest <> "" Then message.FlagRequest = FlagRequest
         message.Display()
     End Sub
 

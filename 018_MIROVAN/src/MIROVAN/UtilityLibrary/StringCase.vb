@@ -57,7 +57,7 @@ Public Class StringCase
 	''' Formats the case of a String.
 	''' </summary>	
 	Public Shared Function Format(ByVal input As String, ByVal case_x As [Case], ByVal regexPattern As Regex,
-		ByVal seperators As String, ByVal options__1 As RegexOptions) As String
+		ByVal seperators As String, ByVal options As RegexOptions) As String
 
 		Throw New NotSupportedException()
 
