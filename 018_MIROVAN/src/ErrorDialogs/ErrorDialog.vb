@@ -77,7 +77,7 @@ Friend Class ErrorDialog
         vDeactivateErrorMSGBOX()
     End Sub
 
-	Private Sub UtilErrorMessageBox_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+	Private Sub ErrorDialog_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Me.lblContact.Text = ucUserProfile.ClientCompanyName
 		' The error handed in as _reportData (an exception or Err) fills the message and details.
 		mvntErrorInfo = _reportData
