@@ -81,9 +81,8 @@ Namespace MIROVAN.RSSFeedEngine
             Me.VPassword = ""
             Me.VWebsite = ""
             Me.VCSSFile = ""
-            ' Zero is HTML_Output_All, meaning no exclusion flag is set and the full content is
-            ' output.
-            Me.VHTMLOutputOption = 0
+            ' HTML_Output_All sets no exclusion flag, so the full content is output.
+            Me.VHTMLOutputOption = FeedRSS.HTMLOutputOptions.HTML_Output_All
 
             Me.FEnableAutoUpdate = True
             Me.FEnableUpdateAlert = True
