@@ -999,14 +999,14 @@ Public MustInherit Class EngineClassBase
 
     Public Sub SetException(ByVal e As System.Exception, Optional ByVal pMethod As String = "")
 
-        Dim errmsg1 As String = e.Message
+        Dim errmsg As String = e.Message
         ere = e
 
         ' The exception is always kept in LastException, but the Err-style fields are filled only
         ' when HandleExceptions is True. The code is 0 because an Exception carries no Err number.
         If l_HandleExceptions Then
             ieCodeValue = 0
-            ieErrDescription = errmsg1
+            ieErrDescription = errmsg
             ieErrSource = e.Source
         End If
         ' This rethrows whether or not HandleExceptions is set, which is the reverse of SetError.
