@@ -330,6 +330,8 @@ Public Class ToolWindowsAndOptionPagesTests
     Public Sub ExecutionSchedulesListsThePlansKeptInTheStoreEachAsDueNotDueOrDisabled()
         Dim store = AppData.DataAssetStore
         AppUI.ShowDataAdmin()
+        ' The data view runs due plans each second; held still here, a due plan stays due until the list is read.
+        store.DisableScheduling()
         Dim names = {"plan due " & Guid.NewGuid().ToString("N"), "plan later " & Guid.NewGuid().ToString("N"), "plan off " & Guid.NewGuid().ToString("N")}
         Dim starts = {Now.AddHours(-1), Now.AddYears(1), Now.AddHours(-1)}
         For index As Integer = 0 To 2
@@ -353,6 +355,7 @@ Public Class ToolWindowsAndOptionPagesTests
             For Each name In names
                 store.DeleteDataExecutionPlan(name)
             Next
+            store.EnableScheduling()
         End Try
         Assert.Contains(names(0) & ": due", text)
         Assert.Contains(names(1) & ": not due", text)
