@@ -271,19 +271,19 @@ Namespace Global.BorderConverters
 ''' </summary>
 Friend Class BorderPropertiesConverter: Inherits ExpandableObjectConverter
 
-    Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
-        Return p IsNot GetType(String)
+    Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
+        Return sourceType IsNot GetType(String)
     End Function
 
-    Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
         Return true
     End Function
 
-    Public Overrides Function ConvertFrom(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
+    Public Overrides Function ConvertFrom(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object) As Object
         return nothing
     End Function
 
-    Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+    Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
         return nothing
     End Function
 

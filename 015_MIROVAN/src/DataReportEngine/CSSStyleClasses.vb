@@ -20,18 +20,18 @@ Namespace DataReportEngine
                 StyleClassValue = Value
             End Set
         End Property
-        Public Overrides Function GetStandardValues(ByVal e As ITypeDescriptorContext) As TypeConverter.StandardValuesCollection
+        Public Overrides Function GetStandardValues(ByVal context As ITypeDescriptorContext) As TypeConverter.StandardValuesCollection
 
             GetStandardValues = New StandardValuesCollection(CSSStyleClasses.StyleClass())
         End Function
-        Public Overrides Function GetStandardValuesSupported(ByVal e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesSupported(ByVal context As ITypeDescriptorContext) As Boolean
             Return True
         End Function
         ''' <summary>
         ''' Because the list is exclusive, the property grid offers only the listed names, without
         ''' free-text entry.
         ''' </summary>
-        Public Overrides Function GetStandardValuesExclusive(ByVal e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesExclusive(ByVal context As ITypeDescriptorContext) As Boolean
             Return True
         End Function
     End Class

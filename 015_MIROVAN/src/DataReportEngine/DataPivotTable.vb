@@ -260,19 +260,19 @@ Namespace DataReportEngine
         Public Sub New()
         End Sub
         '
-        Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
             ' Reports only the source types the base class can convert. ConvertFrom is not overridden,
             ' so the base class does any actual conversion.
-            Return MyBase.CanConvertFrom(e, p)
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
-        Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
             ' Reports every target type as convertible, whatever type is asked for.
             Return True
         End Function
-        Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+        Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
             ' Passes straight to the base converter, so the collapsed grid row shows the base
             ' TypeConverter text, which for a string target is the object's ToString.
-            Return MyBase.ConvertTo(e, p, s, x)
+            Return MyBase.ConvertTo(context, culture, value, destinationType)
         End Function
         '
     End Class

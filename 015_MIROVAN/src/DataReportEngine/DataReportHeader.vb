@@ -31,18 +31,18 @@ Namespace DataReportEngine
 	''' </summary>
 	Public Class ReportCSSFilePropertiesConverter : Inherits ReportBasePropertiesConverter
 
-		Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As Type) As Boolean
-			Return MyBase.CanConvertFrom(e, p)
+		Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
+			Return MyBase.CanConvertFrom(context, sourceType)
 		End Function
 
-		Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+		Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
 			Return True
 		End Function
 
 		''' <summary>
 		''' Returns Nothing for any value and any target type.
 		''' </summary>
-		Public Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As Type) As Object
+		Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
 
 			Return Nothing
 
@@ -52,13 +52,13 @@ Namespace DataReportEngine
 	Public Class ReportCSSFileEditor
 		Inherits System.Drawing.Design.UITypeEditor
 
-		Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+		Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
 			Return Nothing
 
 		End Function
 
-		Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+		Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
 			Return Nothing
 
@@ -676,13 +676,13 @@ Namespace DataReportEngine
 	Public Class ReportDataColumnQueryContextEditor
 		Inherits System.Drawing.Design.UITypeEditor
 
-		Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+		Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
 			Return Nothing
 
 		End Function
 
-		Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+		Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
 			Return Nothing
 
@@ -697,13 +697,13 @@ Namespace DataReportEngine
 	Public Class ReportDataColumnRuleContextEditor
 		Inherits System.Drawing.Design.UITypeEditor
 
-		Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+		Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
 			Return Nothing
 
 		End Function
 
-		Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+		Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
 			Return Nothing
 

@@ -2,9 +2,9 @@ Namespace DataReportEngine
 Partial Class EnhShape
     Inherits System.Windows.Forms.Control
 
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
-        MyBase.Dispose(e)
+        MyBase.Dispose(disposing)
 
     End Sub
 

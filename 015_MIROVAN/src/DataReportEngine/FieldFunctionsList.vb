@@ -56,16 +56,16 @@ Public Class FieldFunctionsList
     ''' <summary>
     ''' values_ stays Nothing until LoadList or the Values setter runs.
     ''' </summary>
-    Public Overrides Function GetStandardValues(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
+    Public Overrides Function GetStandardValues(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
         Return New StandardValuesCollection(values_)
     End Function
-    Public Overrides Function GetStandardValuesSupported(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+    Public Overrides Function GetStandardValuesSupported(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
         Return True
     End Function
     ''' <summary>
     ''' True limits the grid to these names, so typed text outside the list is refused.
     ''' </summary>
-    Public Overrides Function GetStandardValuesExclusive(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+    Public Overrides Function GetStandardValuesExclusive(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
         Return True
     End Function
 

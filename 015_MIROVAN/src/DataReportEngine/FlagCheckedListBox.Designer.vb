@@ -5,10 +5,10 @@ Partial Class FlagCheckedListBox
     Inherits CheckedListBox
 
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(e As Boolean)
+    Protected Overrides Sub Dispose(disposing As Boolean)
         
 
-        MyBase.Dispose(e)
+        MyBase.Dispose(disposing)
     End Sub
 
     Private components As System.ComponentModel.IContainer

@@ -227,19 +227,19 @@ Namespace Global.ShapePropertyConverters
 ''' </summary>
 Friend Class ShapePropertiesConverter: Inherits ExpandableObjectConverter
 
-    Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
         Return true
     End Function
 
-    Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
         Return true
     End Function
 
-    Public Overrides Function ConvertFrom(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
+    Public Overrides Function ConvertFrom(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object) As Object
         return nothing
     End Function
 
-    Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+    Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
         return nothing
     End Function
 
@@ -254,19 +254,19 @@ Namespace Global.GradientConverters
 ''' </summary>
 Friend Class GradientPropertiesConverter: Inherits ExpandableObjectConverter
 
-    Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
         Return true
     End Function
 
-    Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
         Return true
     End Function
 
-    Public Overrides Function ConvertFrom(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
+    Public Overrides Function ConvertFrom(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object) As Object
         return nothing
     End Function
 
-    Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+    Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
         return nothing
     End Function
 

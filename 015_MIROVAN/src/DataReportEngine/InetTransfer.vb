@@ -146,7 +146,7 @@ Public Class InetTransfer
     ''' Sets the flags so that IsBusy reads False and IsCompleted and Cancelled read True once the
     ''' instance is disposed.
     ''' </summary>
-    Protected Overrides Sub Dispose(e As Boolean)
+    Protected Overrides Sub Dispose(disposing As Boolean)
         m_isBusy = False
         m_wasCancelled = True
         m_IsCompleted = True

@@ -9,11 +9,11 @@ Namespace DataReportEngine
 Public Class PublishFilePropertiesConverter
     Inherits ExpandableObjectConverter
 
-    Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, t As Type) As Boolean
+    Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
 
         ' The HTML page writer PublishFile derives from is the only source type refused. Every
         ' other type is reported as convertible.
-        If t Is GetType(DataHTMLBuilderWrite) Then
+        If sourceType Is GetType(DataHTMLBuilderWrite) Then
 
             Return False
 
@@ -25,7 +25,7 @@ Public Class PublishFilePropertiesConverter
 
     End Function
 
-    Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, t As Type) As Boolean
+    Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
 
         Return True
 

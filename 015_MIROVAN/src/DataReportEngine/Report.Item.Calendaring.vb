@@ -785,7 +785,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Disposes of the Resources used by the <see cref="ReportCalendaring">Report Calendar</see>.
         ''' </summary>
-        Protected Overrides Sub Dispose(e As Boolean)
+        Protected Overrides Sub Dispose(disposing As Boolean)
 
         End Sub
 
@@ -956,16 +956,16 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Returns whether the <see cref="ReportCalendarPropertiesConverter">Converter</see> can convert from a <see cref="String">String</see> object to the expected <see cref="Type">type</see> for the <see cref="ReportCalendarPropertiesConverter">Converter</see>.
         ''' </summary>
-        Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
+        Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
             ' ConvertFrom is not overridden in this class, so only the source types the inherited
             ' ExpandableObjectConverter converts are reported.
-            Return MyBase.CanConvertFrom(e, p)
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
 
         ''' <summary>
         ''' Returns whether the <see cref="ReportCalendarPropertiesConverter">Converter</see> can convert to a <see cref="String">String</see> object from the expected <see cref="Type">type</see> for the <see cref="ReportCalendarPropertiesConverter">Converter</see>.
         ''' </summary>
-        Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+        Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
             ' This answers True for every destination type, not only String. Any destination type
             ' asked for is therefore passed on to ConvertTo below.
             Return True
@@ -978,7 +978,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Converts to a <see cref="String">String</see> object for the <see cref="ReportCalendarPropertiesConverter">Converter</see>.
         ''' </summary>
-        Overrides Function ConvertTo(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+        Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
             Return Nothing
         End Function
 
@@ -1013,7 +1013,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Returns the <see cref="UITypeEditorEditStyle">Edit Style</see> for the <see cref="ReportCalendarPropertiesConverter">Calendaring Properties Editor</see>.
         ''' </summary>
-        Overrides Function GetEditStyle(e As ITypeDescriptorContext) As Drawing.Design.UITypeEditorEditStyle
+        Overrides Function GetEditStyle(context As ITypeDescriptorContext) As Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
@@ -1024,7 +1024,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Edits the Value for the <see cref="ReportCalendarPropertiesConverter">Calendaring Properties Editor</see>.
         ''' </summary>
-        Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+        Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
             Return Nothing
         End Function
 

@@ -213,7 +213,7 @@ Namespace DataReportEngine
         ''' False when called from a finalizer. In the False case, other managed objects may already
         ''' have been finalized.
         ''' </summary>
-        Protected Overrides Sub Dispose(e As Boolean)
+        Protected Overrides Sub Dispose(disposing As Boolean)
 
         End Sub
 

@@ -9,7 +9,7 @@ Namespace DataReportEngine
         ''' <summary>Gets the Type of Editor to use to edit the Property.</summary>
         ''' <param name="e">An <see cref="System.ComponentModel.ITypeDescriptorContext"/> that can be used to gain additional context information.</param>
         ''' <returns>A <see cref="System.Drawing.Design.UITypeEditor"/> <c>EditorStyle</c> enumeration value.</returns>
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             ' The property grid reads this style to choose its button: Modal shows an ellipsis and
             ' DropDown shows an arrow. None shows no button, and then EditValue is never reached.
@@ -22,9 +22,9 @@ Namespace DataReportEngine
         ''' <param name="p">A service provider object through which editing services can be obtained.</param>
         ''' <param name="s">The Property Value to Edit.</param>
         ''' <returns>The new Property Value Modified by the Property Page Editor.</returns>
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext,
-                                            ByVal p As System.IServiceProvider,
-                                            ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext,
+                                            ByVal provider As System.IServiceProvider,
+                                            ByVal value As Object) As Object
 
             ' The property grid assigns whatever object is returned here back to the property. To
             ' keep the value unchanged, return s itself.

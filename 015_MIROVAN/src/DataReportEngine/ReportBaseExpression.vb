@@ -179,18 +179,18 @@ Namespace DataReportEngine
       ''' Accepts only the source types the base class accepts; no ConvertFrom override exists, so the base
       ''' class decides what actually converts.
       ''' </summary>
-      Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-         Return MyBase.CanConvertFrom(e, p)
+      Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
+         Return MyBase.CanConvertFrom(context, sourceType)
       End Function
       ''' <summary>
       ''' Reports every target type as supported; ConvertTo below leaves the result to the base
       ''' class.
       ''' </summary>
-      Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+      Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
          Return True
       End Function
-      Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
-         Return MyBase.ConvertTo(e, p, s, x)
+      Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
+         Return MyBase.ConvertTo(context, culture, value, destinationType)
       End Function
    End Class
 End Namespace

@@ -99,11 +99,11 @@ Namespace DataReportEngine
    ''' </summary>
    Public Class ReportFieldContextEditor
       Inherits UITypeEditor
-      Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+      Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
          Return UITypeEditorEditStyle.DropDown
       End Function
-      Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
-         Return MyBase.EditValue(e, p, s)
+      Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
+         Return MyBase.EditValue(context, provider, value)
       End Function
    End Class
 End Namespace

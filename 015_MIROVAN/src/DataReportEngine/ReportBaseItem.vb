@@ -76,23 +76,23 @@ Namespace DataReportEngine
    End Class
    Public Class ReportItemTextEditor
       Inherits UITypeEditor
-      Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+      Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
          ' Drop-down style for Comments; the base EditValue returns the value unchanged.
          Return UITypeEditorEditStyle.DropDown
       End Function
-      Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
-         Return MyBase.EditValue(e, p, s)
+      Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
+         Return MyBase.EditValue(context, provider, value)
       End Function
    End Class
    Public Class ReportXMLEditor
       Inherits UITypeEditor
-      Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+      Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
          ' Modal opens a dialog instead of a drop-down; the value still comes back unchanged from
          ' the base.
          Return UITypeEditorEditStyle.Modal
       End Function
-      Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
-         Return MyBase.EditValue(e, p, s)
+      Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
+         Return MyBase.EditValue(context, provider, value)
       End Function
    End Class
 End Namespace

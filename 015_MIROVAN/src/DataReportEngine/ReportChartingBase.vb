@@ -72,7 +72,7 @@ Namespace DataReportEngine
     ''' Develops the Report Base Chart Dispose Method for Memory Collection
     ''' </summary>
     ''' <param name="e">The boolean value of whether the Report Base Chart should be disposed or not?</param>
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
     End Sub
     ''' <summary>
     ''' Sets or Gets the Report Base Chart Editor

@@ -7,11 +7,11 @@ Namespace DataReportEngine
 Public Class ReportChartingBaseEditor
     Inherits System.Drawing.Design.UITypeEditor
 
-    Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+    Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
     End Function
 
-    Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+    Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
     End Function
 
@@ -29,12 +29,12 @@ Public Class ChartImageSelector
     ''' True for every context, so the grid reserves a preview box beside the value and paints it
     ''' through PaintValue.
     ''' </summary>
-    Public Overrides Function GetPaintValueSupported(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+    Public Overrides Function GetPaintValueSupported(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
         Return True
     End Function
 
     <RefreshProperties(RefreshProperties.All)> _
-    Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+    Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
     End Function
 

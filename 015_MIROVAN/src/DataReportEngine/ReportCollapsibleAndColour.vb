@@ -48,23 +48,23 @@ Public Class ReportCollapsiblePropertiesConverter
     ''' True for every type, so the grid treats the value as convertible from any source, typed text
     ''' included.
     ''' </summary>
-    Public Overloads Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+    Public Overloads Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
         Return True
     End Function
-    Public Overloads Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+    Public Overloads Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
         Return True
     End Function
     ''' <summary>
     ''' Returns Nothing for any input and culture.
     ''' </summary>
-    Public Overloads Overrides Function ConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object) As Object
+    Public Overloads Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
 
         Return Nothing
     End Function
     ''' <summary>
     ''' Returns Nothing for every target type, whatever the value.
     ''' </summary>
-    Public Overloads Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+    Public Overloads Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
 
 
         Return Nothing
@@ -74,7 +74,7 @@ End Class
 Public Class ReportCollapsibleEditor
     Inherits System.Drawing.Design.UITypeEditor
 
-    Public Overloads Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+    Public Overloads Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
 
     End Function
@@ -82,8 +82,8 @@ Public Class ReportCollapsibleEditor
     ''' <summary>
     ''' Returns Nothing whatever value the grid passes in.
     ''' </summary>
-    Public Overloads Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, _
-                                                  ByVal s As Object) As Object
+    Public Overloads Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, _
+                                                  ByVal value As Object) As Object
 
 
         Return Nothing
@@ -165,12 +165,12 @@ End Class
 Public Class ReportCollapsibleItemPropertiesConverter
     Inherits ReportBasePropertiesConverter
 
-    Public Overloads Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+    Public Overloads Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
 
         Return True
     End Function
 
-    Public Overloads Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+    Public Overloads Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
 
         Return True
     End Function
@@ -178,8 +178,8 @@ Public Class ReportCollapsibleItemPropertiesConverter
     ''' <summary>
     ''' Returns Nothing for any input and culture.
     ''' </summary>
-    Public Overloads Overrides Function ConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo _
-                                                    , ByVal s As Object) As Object
+    Public Overloads Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo _
+                                                    , ByVal value As Object) As Object
 
         Return Nothing
     End Function
@@ -187,8 +187,8 @@ Public Class ReportCollapsibleItemPropertiesConverter
     ''' <summary>
     ''' Returns Nothing for every target type, whatever the value.
     ''' </summary>
-    Public Overloads Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo _
-                                                  , ByVal s As Object, ByVal x As System.Type) As Object
+    Public Overloads Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo _
+                                                  , ByVal value As Object, ByVal destinationType As System.Type) As Object
 
 
         Return Nothing
@@ -199,13 +199,13 @@ End Class
 Public Class ReportCollapsibleItemEditor
     Inherits System.Drawing.Design.UITypeEditor
 
-    Public Overloads Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+    Public Overloads Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
 
     End Function
 
-    Public Overloads Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, _
-                                                  ByVal s As Object) As Object
+    Public Overloads Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, _
+                                                  ByVal value As Object) As Object
 
 
         Return Nothing
@@ -278,12 +278,12 @@ End Class
 Public Class ReportColourPropertiesConverter
     Inherits ExpandableObjectConverter
 
-    Public Overloads Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+    Public Overloads Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
 
-        Return MyBase.CanConvertFrom(e, p)
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
-    Public Overloads Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+    Public Overloads Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
 
 
         Return True
@@ -292,7 +292,7 @@ Public Class ReportColourPropertiesConverter
     ''' <summary>
     ''' Returns Nothing for every target type, String included, whatever the value.
     ''' </summary>
-    Public Overloads Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) _
+    Public Overloads Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) _
                                                   As Object
 
 
