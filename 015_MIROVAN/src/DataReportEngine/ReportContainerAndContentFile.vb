@@ -38,7 +38,7 @@ Namespace DataReportEngine
     Inherits ReportBaseTable
 
 
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
     End Sub
 
@@ -407,28 +407,28 @@ Namespace DataReportEngine
 
 #Region " Class Methods "
 
-    Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext,
-    ByVal p As System.Type) As Boolean
+    Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext,
+    ByVal sourceType As System.Type) As Boolean
 
     End Function
 
 
-    Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext,
-    ByVal p As System.Type) As Boolean
+    Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext,
+    ByVal destinationType As System.Type) As Boolean
 
     End Function
 
 
-    Public Overrides Function ConvertFrom(ByVal e As ITypeDescriptorContext,
-    ByVal p As System.Globalization.CultureInfo, ByVal s As Object) As Object
+    Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext,
+    ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
 
 
     End Function
 
 
-    Public Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext,
-    ByVal p As System.Globalization.CultureInfo, ByVal s As Object,
-    ByVal x As System.Type) As Object
+    Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext,
+    ByVal culture As System.Globalization.CultureInfo, ByVal value As Object,
+    ByVal destinationType As System.Type) As Object
 
     End Function
 
@@ -458,14 +458,14 @@ Namespace DataReportEngine
 #Region " Class Methods "
 
 
-    Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As _
+    Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As _
     UITypeEditorEditStyle
 
     End Function
 
 
-    Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext,
-    ByVal p As IServiceProvider, ByVal s As Object) As Object
+    Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext,
+    ByVal provider As IServiceProvider, ByVal value As Object) As Object
 
     End Function
 
@@ -583,14 +583,14 @@ Namespace DataReportEngine
 #Region " Class Methods "
 
 
-    Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As _
+    Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As _
     UITypeEditorEditStyle
 
     End Function
 
 
-    Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext,
-    ByVal p As IServiceProvider, ByVal s As Object) As Object
+    Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext,
+    ByVal provider As IServiceProvider, ByVal value As Object) As Object
 
     End Function
 
@@ -687,28 +687,28 @@ Namespace DataReportEngine
 
 #Region " Class Methods "
 
-    Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext,
-    ByVal p As System.Type) As Boolean
+    Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext,
+    ByVal sourceType As System.Type) As Boolean
 
     End Function
 
 
-    Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext,
-    ByVal p As System.Type) As Boolean
+    Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext,
+    ByVal destinationType As System.Type) As Boolean
 
     End Function
 
 
-    Public Overrides Function ConvertFrom(ByVal e As ITypeDescriptorContext,
-    ByVal p As System.Globalization.CultureInfo, ByVal s As Object) As Object
+    Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext,
+    ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
 
 
     End Function
 
 
-    Public Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext,
-    ByVal p As System.Globalization.CultureInfo, ByVal s As Object,
-    ByVal x As System.Type) As Object
+    Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext,
+    ByVal culture As System.Globalization.CultureInfo, ByVal value As Object,
+    ByVal destinationType As System.Type) As Object
 
     End Function
 
@@ -734,14 +734,14 @@ Namespace DataReportEngine
 #Region " Class Methods "
 
 
-    Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As _
+    Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As _
     UITypeEditorEditStyle
 
     End Function
 
 
-    Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext,
-    ByVal p As IServiceProvider, ByVal s As Object) As Object
+    Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext,
+    ByVal provider As IServiceProvider, ByVal value As Object) As Object
 
     End Function
 

@@ -728,27 +728,27 @@ Namespace DataReportEngine
         ''' Every type is reported as convertible. Whether a conversion succeeds is left to the base
         ''' ConvertFrom and ConvertTo.
         ''' </summary>
-        Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
+        Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
 
             Return True
 
         End Function
 
-        Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+        Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
 
             Return True
 
         End Function
 
-        Public Overrides Function ConvertFrom(e As ITypeDescriptorContext, p As CultureInfo, s As Object) As Object
+        Public Overrides Function ConvertFrom(context As ITypeDescriptorContext, culture As CultureInfo, value As Object) As Object
 
-            Return MyBase.ConvertFrom(e, p, s)
+            Return MyBase.ConvertFrom(context, culture, value)
 
         End Function
 
-        Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As CultureInfo, s As Object, x As Type) As Object
+        Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As CultureInfo, value As Object, destinationType As Type) As Object
 
-            Return MyBase.ConvertTo(e, p, s, x)
+            Return MyBase.ConvertTo(context, culture, value, destinationType)
 
         End Function
 
@@ -761,14 +761,14 @@ Namespace DataReportEngine
 
 #Region "Methods"
 
-        Public Overrides Function GetEditStyle(e As System.ComponentModel.ITypeDescriptorContext) As Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As Drawing.Design.UITypeEditorEditStyle
 
             ' Modal shows an ellipsis button in the property grid.
             Return Drawing.Design.UITypeEditorEditStyle.Modal
 
         End Function
 
-        Public Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
 
             Return Nothing
 

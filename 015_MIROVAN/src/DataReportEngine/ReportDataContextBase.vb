@@ -542,14 +542,14 @@ Public Class ReportDataContextFilePropertiesConverter
 	''' <summary>
 	''' Returns whether this converter can convert the object to the specified type, using the specified context.
 	''' </summary>
-	Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal t As Type) As Boolean
+	Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
 		Return True
 	End Function
 
 	''' <summary>
 	''' Returns whether this converter can convert an object to the given destination type using the context.
 	''' </summary>
-	Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal t As Type) As Boolean
+	Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
 		Return True
 	End Function
 
@@ -563,7 +563,7 @@ Public Class ReportDataContextFilePropertiesConverter
 	''' <summary>
 	''' Converts the given value object to the specified type, using the specified context and culture information.
 	''' </summary>
-	Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal info As System.Globalization.CultureInfo, ByVal value As Object, ByVal t As Type) As Object
+	Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal info As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
 		Return Nothing
 	End Function
 
@@ -715,14 +715,14 @@ Public Class ReportDataContextLimitPropertiesConverter
 	''' <summary>
 	''' Returns whether this converter can convert the object to the specified type, using the specified context.
 	''' </summary>
-	Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal t As Type) As Boolean
+	Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
 		Return True
 	End Function
 
 	''' <summary>
 	''' Returns whether this converter can convert an object to the given destination type using the context.
 	''' </summary>
-	Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal t As Type) As Boolean
+	Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
 		Return True
 	End Function
 
@@ -736,7 +736,7 @@ Public Class ReportDataContextLimitPropertiesConverter
 	''' <summary>
 	''' Converts the given value object to the specified type, using the specified context and culture information.
 	''' </summary>
-	Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal info As System.Globalization.CultureInfo, ByVal value As Object, ByVal t As Type) As Object
+	Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal info As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
 		Return Nothing
 	End Function
 

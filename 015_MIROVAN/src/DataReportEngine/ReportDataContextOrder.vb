@@ -15,9 +15,9 @@ Public Class ReportDataContextLimitEditor
 Inherits System.Drawing.Design.UITypeEditor
 
 #Region " Methods "
-  Public Overloads Overrides Function GetEditStyle(e As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+  Public Overloads Overrides Function GetEditStyle(context As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
   End Function
-  Public Overloads Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+  Public Overloads Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
   End Function
 
 #End Region
@@ -115,14 +115,14 @@ Inherits ReportBasePropertiesConverter
 
 #Region "Methods"
 
-  Public Overloads Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As System.Type) As Boolean
+  Public Overloads Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As System.Type) As Boolean
   End Function
-  Public Overloads Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As System.Type) As Boolean
+  Public Overloads Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As System.Type) As Boolean
   End Function
 
-  Public Overloads Overrides Function ConvertFrom(e As ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object) As Object
+  Public Overloads Overrides Function ConvertFrom(context As ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object) As Object
   End Function
-  Public Overloads Overrides Function ConvertTo(e As ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As System.Type) As Object
+  Public Overloads Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As System.Type) As Object
   End Function
 
 #End Region
@@ -135,9 +135,9 @@ Public Class ReportDataContextOrderEditor
 Inherits System.Drawing.Design.UITypeEditor
 
 #Region "Methods"
-  Public Overloads Overrides Function GetEditStyle(e As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+  Public Overloads Overrides Function GetEditStyle(context As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
   End Function
-  Public Overloads Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+  Public Overloads Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
   End Function
 
 #End Region
@@ -172,11 +172,11 @@ Inherits StringConverter
   ''' The three overrides set the drop-down list and say whether its values are the only ones
   ''' allowed.
   ''' </summary>
-  Public Overloads Overrides Function GetStandardValues(e As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
+  Public Overloads Overrides Function GetStandardValues(context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
   End Function
-  Public Overloads Overrides Function GetStandardValuesSupported(e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+  Public Overloads Overrides Function GetStandardValuesSupported(context As System.ComponentModel.ITypeDescriptorContext) As Boolean
   End Function
-  Public Overloads Overrides Function GetStandardValuesExclusive(e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+  Public Overloads Overrides Function GetStandardValuesExclusive(context As System.ComponentModel.ITypeDescriptorContext) As Boolean
   End Function
 
 #End Region

@@ -85,9 +85,9 @@ Inherits System.Drawing.Design.UITypeEditor
 
 #Region " Methods "
 
-  Public Overloads Overrides Function GetEditStyle(e As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+  Public Overloads Overrides Function GetEditStyle(context As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
   End Function
-  Public Overloads Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+  Public Overloads Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
   End Function
 
 #End Region

@@ -50,11 +50,11 @@ Inherits StringConverter
 
 #Region "Methods"
 
-  Public Overloads Overrides Function GetStandardValues(e As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
+  Public Overloads Overrides Function GetStandardValues(context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
   End Function
-  Public Overloads Overrides Function GetStandardValuesSupported(e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+  Public Overloads Overrides Function GetStandardValuesSupported(context As System.ComponentModel.ITypeDescriptorContext) As Boolean
   End Function
-  Public Overloads Overrides Function GetStandardValuesExclusive(e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+  Public Overloads Overrides Function GetStandardValuesExclusive(context As System.ComponentModel.ITypeDescriptorContext) As Boolean
   End Function
 
   Public Shared Sub LoadList()

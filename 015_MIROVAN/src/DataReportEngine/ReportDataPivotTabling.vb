@@ -78,9 +78,9 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">Boolean to Dispose of Unmanaged Resources.</param>
         ''' <remarks></remarks>
-        Protected Overrides Sub Dispose(ByVal e As Boolean)
-            If e AndAlso GridView IsNot Nothing Then GridView.Dispose()
-            MyBase.Dispose(e)
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing AndAlso GridView IsNot Nothing Then GridView.Dispose()
+            MyBase.Dispose(disposing)
         End Sub
 
 #Region "Properties"

@@ -104,11 +104,11 @@ Namespace DataReportEngine
         ''' <param name="p">Type Object</param>
         ''' <returns>Boolean</returns>
 
-        Public Overloads Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
+        Public Overloads Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
 
             ' Answers for the source types the inherited ConvertFrom converts, so the grid does not
             ' offer the value for typing as text.
-            Return MyBase.CanConvertFrom(e, p)
+            Return MyBase.CanConvertFrom(context, sourceType)
 
         End Function
 
@@ -119,7 +119,7 @@ Namespace DataReportEngine
         ''' <param name="p">Type Object</param>
         ''' <returns>Boolean</returns>
 
-        Public Overloads Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+        Public Overloads Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
 
             ' Answers True for every destination type. What gets produced is decided only by
             ' ConvertTo below.
@@ -136,7 +136,7 @@ Namespace DataReportEngine
         ''' <param name="x">The Type Object</param>
         ''' <returns>Object</returns>
 
-        Public Overloads Overrides Function ConvertTo(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+        Public Overloads Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
 
             ' Returns Nothing for every value, culture and destination type, so a request for
             ' display text gets Nothing rather than a string.
@@ -153,13 +153,13 @@ Namespace DataReportEngine
         Inherits UITypeEditor
 
 
-        Public Overrides Function GetEditStyle(e As ITypeDescriptorContext) As UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As ITypeDescriptorContext) As UITypeEditorEditStyle
             ' Nothing in an enum-typed return becomes the value 0, which is neither Modal nor
             ' DropDown.
             Return Nothing
         End Function
 
-        Public Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
 
             ' Returns Nothing whatever s holds; the value passed in is not handed back to the
             ' caller.

@@ -288,17 +288,17 @@ Namespace DataReportEngine
             DataColumnsType = columns
         End Sub
 
-        Public Overrides Function GetStandardValues(e As ITypeDescriptorContext) As TypeConverter.StandardValuesCollection
+        Public Overrides Function GetStandardValues(context As ITypeDescriptorContext) As TypeConverter.StandardValuesCollection
             Load()
             Return New StandardValuesCollection(DataColumns)
         End Function
-        Public Overrides Function GetStandardValuesSupported(e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesSupported(context As ITypeDescriptorContext) As Boolean
             Return True
         End Function
         ''' <summary>
         ''' True limits the grid to a dropdown of these names instead of free text.
         ''' </summary>
-        Public Overrides Function GetStandardValuesExclusive(e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesExclusive(context As ITypeDescriptorContext) As Boolean
             Return True
         End Function
 

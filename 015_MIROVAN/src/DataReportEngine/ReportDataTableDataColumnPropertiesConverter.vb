@@ -22,21 +22,21 @@ Public Class ReportDataTableDataColumnPropertiesConverter
     ''' Source types are reported as convertible only where the base converter supports them. The property grid asks CanConvertFrom with
     ''' String to decide whether the value cell accepts typed text.
     ''' </summary>
-    Public Overloads Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+    Public Overloads Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
 
-        Return MyBase.CanConvertFrom(e, p)
+        Return MyBase.CanConvertFrom(context, sourceType)
 
     End Function
 
 
-    Public Overloads Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+    Public Overloads Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
 
         Return True
 
     End Function
 
-    Public Overloads Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As CultureInfo, ByVal s As Object, _
-        ByVal x As Type) As Object
+    Public Overloads Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object, _
+        ByVal destinationType As Type) As Object
 
         Return Nothing
 

@@ -20,20 +20,20 @@ Public Class ReportDataTableDistinctPropertiesConverter
     ''' Every source type is reported as convertible. The property grid uses the String answer to
     ''' decide whether the value cell can be typed into.
     ''' </summary>
-    Public Overloads Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+    Public Overloads Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
         Return True
     End Function
 
-    Public Overloads Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+    Public Overloads Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
         Return True
     End Function
 
-    Public Overloads Overrides Function ConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As CultureInfo, ByVal s As Object) As Object
+    Public Overloads Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object) As Object
         Return Nothing
     End Function 'ConvertFrom
 
-    Public Overloads Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As CultureInfo, ByVal s As Object, _
-        ByVal x As Type) As Object
+    Public Overloads Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object, _
+        ByVal destinationType As Type) As Object
         Return Nothing
     End Function 'ConvertTo
 

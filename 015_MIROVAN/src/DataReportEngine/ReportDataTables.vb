@@ -18,13 +18,13 @@ Namespace DataReportEngine
 
     Public Class ReportDataFilterTextEditor : Inherits UITypeEditor
 
-        Public Overloads Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overloads Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             Return Nothing
 
         End Function
 
-        Public Overloads Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overloads Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
             Return Nothing
 
@@ -34,13 +34,13 @@ Namespace DataReportEngine
 
     Public Class ReportDataSortTextEditor : Inherits UITypeEditor
 
-        Public Overloads Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overloads Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             Return Nothing
 
         End Function
 
-        Public Overloads Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overloads Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
             Return Nothing
 
@@ -118,13 +118,13 @@ Namespace DataReportEngine
 
     Public Class ReportDataTableGroupEditor : Inherits UITypeEditor
 
-        Public Overloads Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overloads Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             Return Nothing
 
         End Function
 
-        Public Overloads Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overloads Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
             Return Nothing
 
@@ -326,13 +326,13 @@ Namespace DataReportEngine
 
     Public Class ReportDataTableGroupHeaderEditor : Inherits UITypeEditor
 
-        Public Overloads Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overloads Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             Return Nothing
 
         End Function
 
-        Public Overloads Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overloads Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
             Return Nothing
 

@@ -60,7 +60,7 @@ Namespace DataReportEngine
 
 #Region "  Class Constructor and Destructor  "
 
-        Protected Overrides Sub Dispose(e As Boolean)
+        Protected Overrides Sub Dispose(disposing As Boolean)
         End Sub
 
 #End Region
@@ -503,11 +503,11 @@ Namespace DataReportEngine
     Public Class ReportDataTableEditor
         Inherits System.Drawing.Design.UITypeEditor
 
-        Public Overrides Function GetEditStyle(e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
-        Public Overrides Function EditValue(e As System.ComponentModel.ITypeDescriptorContext, p As System.IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As System.ComponentModel.ITypeDescriptorContext, provider As System.IServiceProvider, value As Object) As Object
             Return Nothing
         End Function
 
