@@ -158,19 +158,19 @@ Namespace DataReportEngine
         End Property
 #End Region
 #Region "IStandardConstantsList"
-        Public Overrides Function GetStandardValues(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
+        Public Overrides Function GetStandardValues(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
             ' Each call wraps the shared Constants array, so every dropdown shows the same five
             ' entries.
             Return New StandardValuesCollection(ReportDataConstantsList.Constants)
         End Function
-        Public Overrides Function GetStandardValuesSupported(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesSupported(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
             Return True
         End Function
         ''' <summary>
         ''' Returning True limits the grid to the dropdown entries, so free text cannot be typed for
         ''' a property using this converter.
         ''' </summary>
-        Public Overrides Function GetStandardValuesExclusive(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesExclusive(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
             Return True
         End Function
 #End Region

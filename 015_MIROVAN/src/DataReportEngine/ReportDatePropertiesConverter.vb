@@ -8,20 +8,20 @@ Namespace DataReportEngine
 Public Class ReportDatePropertiesConverter
     Inherits ExpandableObjectConverter
 
-    Public Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-        Return MyBase.CanConvertFrom(e, p)
+    Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
     'Overrides the ConvertTo method of TypeConverter.
-    Public Overrides Function ConvertTo(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+    Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
         ' The collapsed row text is the object's own ToString.
-        If x Is GetType(System.String) Then
-            Return (s.ToString())
+        If destinationType Is GetType(System.String) Then
+            Return (value.ToString())
         End If
-        Return MyBase.ConvertTo(e, p, s, x)
+        Return MyBase.ConvertTo(context, culture, value, destinationType)
     End Function
 
-    Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+    Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
         Return True
     End Function
 

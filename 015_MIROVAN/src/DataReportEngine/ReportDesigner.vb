@@ -359,20 +359,20 @@ Namespace DataReportEngine
         ''' Defers to the base for source types, while CanConvertTo returns True for every target
         ''' type.
         ''' </summary>
-        Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
 
-            Return MyBase.CanConvertFrom(e, p)
+            Return MyBase.CanConvertFrom(context, sourceType)
 
         End Function
 
-        Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
 
             Return True
 
         End Function
 
         '  Overrides ConvertTo method
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
 
             ' Every conversion yields Nothing, so the collapsed border row shows no summary text.
             ' ExpandableObjectConverter still lists the sub-properties.
@@ -968,7 +968,7 @@ Namespace DataReportEngine
         End Sub
 
 
-        Public Overrides Function GetEditStyle(e As ITypeDescriptorContext) As UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As ITypeDescriptorContext) As UITypeEditorEditStyle
 
             ' With edit style None, the grid shows neither a drop-down nor an ellipsis button for
             ' these properties, so it does not call EditValue.
@@ -976,7 +976,7 @@ Namespace DataReportEngine
 
         End Function
 
-        Public Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
 
             ' Any caller of EditValue receives Nothing, not the value passed in as s.
             Return Nothing

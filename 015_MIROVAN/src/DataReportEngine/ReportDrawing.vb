@@ -804,7 +804,7 @@ Namespace DataReportEngine
         ''' <param name="s"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
             ' The grid assigns whatever this returns to the property. Returning the incoming value
             ' s unchanged leaves the property as it was. Dialogs are shown through the

@@ -10,15 +10,15 @@ Namespace DataReportEngine
     Public Class ReportDrawingBase64PropertiesConverter
         Inherits ReportBasePropertiesConverter
 
-        Public Overloads Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            Return MyBase.CanConvertFrom(e, p)
+        Public Overloads Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
 
-        Public Overloads Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Public Overloads Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
             Return True
         End Function
 
-        Public Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As System.Type) As Object
             Return Nothing
         End Function
 
@@ -35,15 +35,15 @@ Namespace DataReportEngine
         ''' Modal makes the property grid show an ellipsis button, which calls EditValue when
         ''' clicked.
         ''' </summary>
-        Public Overloads Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+        Public Overloads Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
             Return UITypeEditorEditStyle.Modal
         End Function
 
         ''' <summary>
         ''' Returning the same object it was given leaves the property value unchanged.
         ''' </summary>
-        Public Overloads Overrides Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
-            Return s
+        Public Overloads Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
+            Return value
         End Function
 
     End Class

@@ -7,26 +7,26 @@ Namespace DataReportEngine
 Public Class ReportDrawingPointPropertiesConverter
     Inherits ExpandableObjectConverter
 
-    Public Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+    Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
         Return True
     End Function
 
     'Overrides the ConvertFrom method of TypeConverter.
-    Public Overrides Function ConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object) As Object
+    Public Overrides Function ConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
         ' Parses the entered text into a report Point.
-        Dim v As System.Drawing.Point = CType(New System.Drawing.PointConverter().ConvertFrom(e, p, s.ToString()), System.Drawing.Point)
+        Dim v As System.Drawing.Point = CType(New System.Drawing.PointConverter().ConvertFrom(context, culture, value.ToString()), System.Drawing.Point)
         Return New ReportDrawing.Point(v.X, v.Y)
     End Function
 
-    Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+    Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
         Return True
     End Function
 
     'Overrides the ConvertTo method of TypeConverter.
-    Public Overrides Function ConvertTo(e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+    Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
         ' The collapsed row text is the object's own ToString.
-        If x Is GetType(System.String) Then
-            Return (s.ToString())
+        If destinationType Is GetType(System.String) Then
+            Return (value.ToString())
         End If
     End Function
 

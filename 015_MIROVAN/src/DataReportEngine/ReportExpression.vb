@@ -83,11 +83,11 @@ Namespace DataReportEngine
 
         Inherits UITypeEditor
 
-        Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
             Return Nothing
         End Function
 
-        Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
             Return Nothing
         End Function
 
@@ -299,22 +299,22 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Returns True for every type, so the grid offers conversion from any source type.
         ''' </summary>
-        Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
             Return True
         End Function
 
         ''' <summary>
         ''' Returns True for every target type, so the grid offers conversion to any type.
         ''' </summary>
-        Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
             Return True
         End Function
 
-        Public Overrides Function ConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As CultureInfo, ByVal s As Object) As Object
+        Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object) As Object
             Return Nothing
         End Function
 
-        Public Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As CultureInfo, ByVal s As Object, ByVal x As Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
             Return Nothing
         End Function
 

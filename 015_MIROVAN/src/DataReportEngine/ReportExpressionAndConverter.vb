@@ -66,15 +66,15 @@ Namespace DataReportEngine
     Public Class ReportExpressionPropertiesConverter
         Inherits ExpandableObjectConverter
 
-        Public Overloads Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            Return MyBase.CanConvertFrom(e, p)
+        Public Overloads Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
 
-        Public Overloads Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Public Overloads Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
             Return True
         End Function
 
-        Public Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As System.Type) As Object
             Return Nothing
         End Function
 

@@ -77,15 +77,15 @@ Public Class ReportForeColourPropertiesConverter
 	Public Sub New()
 	End Sub
 
-	Public Overloads Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext,p As System.Type) As Boolean
-		Return MyBase.CanConvertFrom(e, p)
+	Public Overloads Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext,sourceType As System.Type) As Boolean
+		Return MyBase.CanConvertFrom(context, sourceType)
 	End Function
 
-	Public Overloads Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext,p As System.Type) As Boolean
+	Public Overloads Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext,destinationType As System.Type) As Boolean
 		Return true
 	End Function
 
-	Public Overrides Function ConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As System.Type) As Object
+	Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As System.Type) As Object
 
     Return Nothing
 

@@ -15,28 +15,28 @@ Namespace DataReportEngine
 		''' <summary>
 		''' Can Convert From
 		''' </summary>
-		Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
+		Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
 			Return true
 		End Function
 
 		''' <summary>
 		''' Can Convert To
 		''' </summary>
-		Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+		Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
 			Return true
 		End Function
 
 		''' <summary>
 		''' Convert From
 		''' </summary>
-		Public Overrides Function ConvertFrom(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
+		Public Overrides Function ConvertFrom(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object) As Object
 			Return Nothing
 		End Function
 
 		''' <summary>
 		''' Convert To
 		''' </summary>
-		Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+		Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
 			Return Nothing
 		End Function
 
@@ -51,14 +51,14 @@ Namespace DataReportEngine
 		''' <summary>
 		''' Get Edit Style
 		''' </summary>
-		Public Overrides Function GetEditStyle(e As ITypeDescriptorContext) As UITypeEditorEditStyle
+		Public Overrides Function GetEditStyle(context As ITypeDescriptorContext) As UITypeEditorEditStyle
 			Return Nothing
 		End Function
 
 		''' <summary>
 		''' Edit Value
 		''' </summary>
-		Public Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+		Public Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
 			Return Nothing
 		End Function
 	End Class
@@ -227,21 +227,21 @@ Namespace DataReportEngine
 		''' <summary>
 		''' Can Convert From
 		''' </summary>
-		Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
-			Return MyBase.CanConvertFrom(e, p)
+		Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
+			Return MyBase.CanConvertFrom(context, sourceType)
 		End Function
 
 		''' <summary>
 		''' Can Convert To
 		''' </summary>
-		Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+		Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
 			Return true
 		End Function
 
 		''' <summary>
 		''' Convert To
 		''' </summary>
-		Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+		Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
 			Return Nothing
 		End Function
 	End Class
@@ -255,14 +255,14 @@ Namespace DataReportEngine
 		''' <summary>
 		''' Get Edit Style
 		''' </summary>
-		Public Overrides Function GetEditStyle(e As ITypeDescriptorContext) As UITypeEditorEditStyle
+		Public Overrides Function GetEditStyle(context As ITypeDescriptorContext) As UITypeEditorEditStyle
 			Return Nothing
 		End Function
 
 		''' <summary>
 		''' Edit Value
 		''' </summary>
-		Public Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+		Public Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
 			Return Nothing
 		End Function
 	End Class

@@ -153,11 +153,11 @@ Namespace DataReportEngine
     ''' <summary>
     ''' Returns True for every type, so the grid sends any entered value to ConvertFrom.
     ''' </summary>
-    Public Overrides Function CanConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertFrom(context As ComponentModel.ITypeDescriptorContext, sourceType As Type) As Boolean
       Return True
     End Function
 
-    Public Overrides Function CanConvertTo(e As ComponentModel.ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertTo(context As ComponentModel.ITypeDescriptorContext, destinationType As Type) As Boolean
       Return True
     End Function
 
@@ -165,11 +165,11 @@ Namespace DataReportEngine
     ''' A ReportHeader source is returned as it is; any other value keeps the header the property
     ''' already holds. Only when there is none is a new ReportHeader with default fields returned.
     ''' </summary>
-    Public Overrides Function ConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
+    Public Overrides Function ConvertFrom(context As ComponentModel.ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object) As Object
 
-      If TypeOf s Is ReportHeader Then Return s
-      If e IsNot Nothing AndAlso e.PropertyDescriptor IsNot Nothing AndAlso e.Instance IsNot Nothing Then
-        Dim oCurrent As ReportHeader = TryCast(e.PropertyDescriptor.GetValue(e.Instance), ReportHeader)
+      If TypeOf value Is ReportHeader Then Return value
+      If context IsNot Nothing AndAlso context.PropertyDescriptor IsNot Nothing AndAlso context.Instance IsNot Nothing Then
+        Dim oCurrent As ReportHeader = TryCast(context.PropertyDescriptor.GetValue(context.Instance), ReportHeader)
         If oCurrent IsNot Nothing Then Return oCurrent
       End If
 
@@ -182,7 +182,7 @@ Namespace DataReportEngine
     ''' Always returns the fixed grid label, whatever the requested type x. The header's contents do
     ''' not appear in the grid cell.
     ''' </summary>
-    Public Overrides Function ConvertTo(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+    Public Overrides Function ConvertTo(context As ComponentModel.ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
 
       Return "Report Header"
 
@@ -199,16 +199,16 @@ Namespace DataReportEngine
     ''' <summary>
     ''' Returns the value it was given, so opening the editor leaves the header unchanged.
     ''' </summary>
-    Public Overrides Function EditValue(e As ComponentModel.ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+    Public Overrides Function EditValue(context As ComponentModel.ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
 
-      Return s
+      Return value
 
     End Function
 
     ''' <summary>
     ''' Modal makes the property grid show an ellipsis button for this property.
     ''' </summary>
-    Public Overrides Function GetEditStyle(e As ComponentModel.ITypeDescriptorContext) As UITypeEditorEditStyle
+    Public Overrides Function GetEditStyle(context As ComponentModel.ITypeDescriptorContext) As UITypeEditorEditStyle
 
       Return UITypeEditorEditStyle.Modal
 
@@ -588,11 +588,11 @@ Namespace DataReportEngine
 
 #Region "Methods and Functions"
 
-    Public Overrides Function CanConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertFrom(context As ComponentModel.ITypeDescriptorContext, sourceType As Type) As Boolean
       Return True
     End Function
 
-    Public Overrides Function CanConvertTo(e As ComponentModel.ITypeDescriptorContext, p As Type) As Boolean
+    Public Overrides Function CanConvertTo(context As ComponentModel.ITypeDescriptorContext, destinationType As Type) As Boolean
       Return True
     End Function
 
@@ -601,11 +601,11 @@ Namespace DataReportEngine
     ''' holds. Only when there is none is the result a new ruler with default fields: Position Below,
     ''' NoShade False and an empty BuildOption.
     ''' </summary>
-    Public Overrides Function ConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
+    Public Overrides Function ConvertFrom(context As ComponentModel.ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object) As Object
 
-      If TypeOf s Is ReportHorizontalRuler Then Return s
-      If e IsNot Nothing AndAlso e.PropertyDescriptor IsNot Nothing AndAlso e.Instance IsNot Nothing Then
-        Dim oCurrent As ReportHorizontalRuler = TryCast(e.PropertyDescriptor.GetValue(e.Instance), ReportHorizontalRuler)
+      If TypeOf value Is ReportHorizontalRuler Then Return value
+      If context IsNot Nothing AndAlso context.PropertyDescriptor IsNot Nothing AndAlso context.Instance IsNot Nothing Then
+        Dim oCurrent As ReportHorizontalRuler = TryCast(context.PropertyDescriptor.GetValue(context.Instance), ReportHorizontalRuler)
         If oCurrent IsNot Nothing Then Return oCurrent
       End If
 
@@ -617,7 +617,7 @@ Namespace DataReportEngine
     ''' <summary>
     ''' Fixed grid label, whatever the requested type x.
     ''' </summary>
-    Public Overrides Function ConvertTo(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+    Public Overrides Function ConvertTo(context As ComponentModel.ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
 
       Return "Report Horizontal Ruler"
 
@@ -631,13 +631,13 @@ Namespace DataReportEngine
 
 #Region "Methods and Functions"
 
-    Public Overrides Function EditValue(e As ComponentModel.ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+    Public Overrides Function EditValue(context As ComponentModel.ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
 
-      Return s
+      Return value
 
     End Function
 
-    Public Overrides Function GetEditStyle(e As ComponentModel.ITypeDescriptorContext) As UITypeEditorEditStyle
+    Public Overrides Function GetEditStyle(context As ComponentModel.ITypeDescriptorContext) As UITypeEditorEditStyle
 
       Return UITypeEditorEditStyle.Modal
 

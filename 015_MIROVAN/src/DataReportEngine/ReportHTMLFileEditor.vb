@@ -12,11 +12,11 @@ Namespace DataReportEngine
         ''' Nothing here is the enum's zero value, UITypeEditorEditStyle.None, so the property grid
         ''' offers no editor button.
         ''' </summary>
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
             Return Nothing
         End Function
 

@@ -53,19 +53,19 @@ Namespace DataReportEngine
         ''' Returning True for every type means the grid will call ConvertFrom and ConvertTo for any
         ''' source or target type.
         ''' </summary>
-        Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
             Return True
         End Function
 
-        Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
             Return True
         End Function
 
-        Public Overrides Function ConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object) As Object
+        Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
             Return Nothing
         End Function
 
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
             Return Nothing
         End Function
     End Class
@@ -76,11 +76,11 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Nothing becomes UITypeEditorEditStyle.None, the enum's zero value.
         ''' </summary>
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
             Return Nothing
         End Function
 
@@ -93,12 +93,12 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Nothing becomes UITypeEditorEditStyle.None, the enum's zero value.
         ''' </summary>
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
         <RefreshPropertiesAttribute(System.ComponentModel.RefreshProperties.All)> _
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
             Return Nothing
 
@@ -177,15 +177,15 @@ Namespace DataReportEngine
 
         Inherits ReportBasePropertiesConverter
 
-        Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            Return MyBase.CanConvertFrom(e, p)
+        Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
 
-        Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
             Return True
         End Function
 
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
             Return Nothing
         End Function
     End Class
@@ -197,11 +197,11 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Nothing becomes UITypeEditorEditStyle.None, the enum's zero value.
         ''' </summary>
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
 
             Return Nothing
@@ -218,7 +218,7 @@ Namespace DataReportEngine
         Inherits ImageValueEditor
 
         <RefreshProperties(System.ComponentModel.RefreshProperties.All)> _
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As System.Object) As System.Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As System.Object) As System.Object
 
 
             Return Nothing

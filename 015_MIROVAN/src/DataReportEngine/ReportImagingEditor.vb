@@ -12,13 +12,13 @@ Public Class ReportImagingEditor
     ''' Nothing becomes the enum's zero value, None, so the property grid shows no edit button for
     ''' this editor.
     ''' </summary>
-    Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+    Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
 
         Return Nothing
 
     End Function
 
-    Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+    Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
         Return Nothing
 
