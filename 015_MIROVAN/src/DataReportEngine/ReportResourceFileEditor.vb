@@ -14,11 +14,11 @@ Namespace DataReportEngine
     Public Class ReportResourceFileEditor
         Inherits UITypeEditor
 
-        Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
         End Function
 
-        Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
 
         End Function
 
@@ -27,12 +27,12 @@ Namespace DataReportEngine
     Public Class UIResourceFilenameEditor
         Inherits UITypeEditor
 
-        Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
         End Function
 
         <RefreshProperties(RefreshProperties.All)> _
-        Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
 
         End Function
 
@@ -72,18 +72,18 @@ Namespace DataReportEngine
         ''' <summary>
         ''' This returns True only for the source types the base converter converts.
         ''' </summary>
-        Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            Return MyBase.CanConvertFrom(e, p)
+        Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
 
         ''' <summary>
         ''' This returns True for every target type, whatever p is.
         ''' </summary>
-        Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As System.Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
             Return True
         End Function
 
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
 
         End Function
 
@@ -121,14 +121,14 @@ Namespace DataReportEngine
             End Get
         End Property
 
-        Public Overrides Function GetStandardValues(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
+        Public Overrides Function GetStandardValues(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
 
         End Function
 
         ''' <summary>
         ''' Standard values are supported, so the property grid shows a drop-down for this property.
         ''' </summary>
-        Public Overrides Function GetStandardValuesSupported(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesSupported(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
             Return True
         End Function
 
@@ -136,7 +136,7 @@ Namespace DataReportEngine
         ''' Exclusive means the grid only accepts entries from the list and rejects any other typed
         ''' text.
         ''' </summary>
-        Public Overrides Function GetStandardValuesExclusive(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesExclusive(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
             Return True
         End Function
 
@@ -299,11 +299,11 @@ Namespace DataReportEngine
     Public Class ReportRunningTotalSelector
         Inherits UITypeEditor
 
-        Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
         End Function
 
-        Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
 
         End Function
 

@@ -109,10 +109,10 @@ Namespace DataReportEngine
         ''' <param name="e">The object's Context.</param>
         ''' <returns>The Edit style as an UITypeEditorEditStyle Value.</returns>
         ''' <remarks></remarks>
-        Public Overrides Function GetEditStyle(e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             ' UITypeEditor's default edit style is None, so the property grid shows no drop-down
             ' or dialog button for this editor.
-            Return MyBase.GetEditStyle(e)
+            Return MyBase.GetEditStyle(context)
         End Function
 
         ''' <summary>
@@ -123,10 +123,10 @@ Namespace DataReportEngine
         ''' <param name="s">The Object to be edited.</param>
         ''' <returns>The Edited Object.</returns>
         ''' <remarks></remarks>
-        Public Overrides Function EditValue(e As System.ComponentModel.ITypeDescriptorContext, p As System.IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As System.ComponentModel.ITypeDescriptorContext, provider As System.IServiceProvider, value As Object) As Object
             ' The base UITypeEditor returns the incoming value unchanged. Editing through this
             ' editor therefore never alters the TOC item.
-            Return MyBase.EditValue(e, p, s)
+            Return MyBase.EditValue(context, provider, value)
         End Function
 
     End Class

@@ -141,10 +141,10 @@ Namespace DataReportEngine
         ''' <param name="p">The Source Type being evaluated for Conversion.</param>
         ''' <returns>Returns a Boolean value of whether the Conversion introspection is available on this object.</returns>
         ''' <remarks></remarks>
-        Public Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+        Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
             ' Only the base rules apply here. TypeConverter accepts an InstanceDescriptor as a
             ' source and never plain strings, so the shape cannot be typed in as text.
-            Return MyBase.CanConvertFrom(e, p)
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
 
         ''' <summary>
@@ -154,10 +154,10 @@ Namespace DataReportEngine
         ''' <param name="p">The Destination Type being evaluated for Conversion.</param>
         ''' <returns>Returns a Boolean value of whether the Conversion introspection is available on this object.</returns>
         ''' <remarks></remarks>
-        Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+        Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, destinationType As System.Type) As Boolean
             ' Conversion to String is allowed by the base. That is what lets the grid show a
             ' caption next to the expandable node.
-            Return MyBase.CanConvertTo(e, p)
+            Return MyBase.CanConvertTo(context, destinationType)
         End Function
 
         ''' <summary>
@@ -169,10 +169,10 @@ Namespace DataReportEngine
         ''' <param name="x">The Destination Type for Conversion.</param>
         ''' <returns>Returns the Converted Value as an Object.</returns>
         ''' <remarks>Converts the specified object to another object.</remarks>
-        Public Overrides Function ConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As System.Type) As Object
+        Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As System.Type) As Object
             ' The base turns the shape into a string through its ToString, so the caption shown is
             ' the shape's Name.
-            Return MyBase.ConvertTo(e, p, s, x)
+            Return MyBase.ConvertTo(context, culture, value, destinationType)
         End Function
 
     End Class

@@ -38,7 +38,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets the Report Styles in a StandardValuesCollection.
         ''' </summary>
-        Public Overrides Function GetStandardValues(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
+        Public Overrides Function GetStandardValues(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
 
             Return Nothing
 
@@ -48,7 +48,7 @@ Namespace DataReportEngine
         ''' Returning True makes the property grid show a drop-down list for any property that uses
         ''' this converter.
         ''' </summary>
-        Public Overrides Function GetStandardValuesSupported(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesSupported(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
 
             Return True
 
@@ -58,7 +58,7 @@ Namespace DataReportEngine
         ''' Returning True makes the drop-down non-editable, so the grid accepts only the listed
         ''' values and not typed text.
         ''' </summary>
-        Public Overrides Function GetStandardValuesExclusive(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesExclusive(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
 
             Return True
 
@@ -140,7 +140,7 @@ Namespace DataReportEngine
     Public Class ReportStylingEditor
         Inherits System.Drawing.Design.UITypeEditor
 
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             Return Nothing
 
@@ -150,7 +150,7 @@ Namespace DataReportEngine
         ''' The property grid stores whatever this returns as the property's new value, so returning
         ''' the incoming value leaves the property unchanged.
         ''' </summary>
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
             Return Nothing
 
@@ -263,7 +263,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Overrides the CanConvertFrom Property.
         ''' </summary>
-        Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As Type) _
+        Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As Type) _
              As Boolean
 
             Return True
@@ -273,7 +273,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Overrides the CanConvertTo Object.
         ''' </summary>
-        Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As Type) _
+        Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As Type) _
              As Boolean
 
             Return True
@@ -283,7 +283,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Overrides the ConvertFrom Method.
         ''' </summary>
-        Public Overrides Function ConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object) _
+        Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) _
              As Object
 
             Return Nothing
@@ -293,8 +293,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Overrides the ConvertTo Object.
         ''' </summary>
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, _
-        ByVal x As Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, _
+        ByVal destinationType As Type) As Object
 
             Return Nothing
 
@@ -406,7 +406,7 @@ Namespace DataReportEngine
     Public Class ReportStylingRuleEditor
         Inherits System.Drawing.Design.UITypeEditor
 
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             Return Nothing
 
@@ -416,7 +416,7 @@ Namespace DataReportEngine
         ''' The property grid stores whatever this returns as the new rule value, so returning the
         ''' incoming value leaves the rule unchanged.
         ''' </summary>
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
             Return Nothing
 

@@ -379,7 +379,7 @@ Namespace DataReportEngine
 
         End Sub
 
-        Protected Overrides Sub Dispose(ByVal e As Boolean)
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
         End Sub
 
@@ -427,22 +427,22 @@ Namespace DataReportEngine
 
 #Region "Public Methods"
 
-        Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
             Return True
 
         End Function
 
-        Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
             CanConvertTo = True
 
         End Function
 
-        Public Overrides Function ConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object) As Object
+        Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
             ConvertFrom = Nothing
 
         End Function
 
-        Public Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
             Return Nothing
 
         End Function
@@ -460,12 +460,12 @@ Namespace DataReportEngine
         ''' With edit style None, the property grid shows no editor button for this type, so the
         ''' grid never calls EditValue.
         ''' </summary>
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             GetEditStyle = UITypeEditorEditStyle.None
 
         End Function
 
-        Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
             EditValue = Nothing
 
         End Function
@@ -603,12 +603,12 @@ Namespace DataReportEngine
         ''' As with ReportTOCEditor, None means the grid offers no editor button and does not reach
         ''' EditValue.
         ''' </summary>
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             GetEditStyle = UITypeEditorEditStyle.None
 
         End Function
 
-        Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
             EditValue = Nothing
 
         End Function

@@ -250,7 +250,7 @@ Namespace DataReportEngine
         ''' <param name="e">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
         ''' <param name="p">A <see cref="T:System.Type" /> that represents the type you want to convert from.</param>
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
-        Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
 
             ' Answers True for every source type and ignores the context. The grid therefore
             ' treats the item as convertible from text as well as from any other type.
@@ -264,7 +264,7 @@ Namespace DataReportEngine
         ''' <param name="e">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
         ''' <param name="p">A <see cref="T:System.Type" /> that represents the type you want to convert to.</param>
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
-        Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
 
             ' Likewise answers True for every destination type, whatever the context.
             Return True
@@ -278,9 +278,9 @@ Namespace DataReportEngine
         ''' <param name="p">The <see cref="T:System.Globalization.CultureInfo" /> to use as the current culture.</param>
         ''' <param name="s">The <see cref="T:System.Object" /> to convert.</param>
         ''' <returns>The converted object.</returns>
-        Public Overrides Function ConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext,
-                                              ByVal p As System.Globalization.CultureInfo,
-                                              ByVal s As Object) As Object
+        Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext,
+                                              ByVal culture As System.Globalization.CultureInfo,
+                                              ByVal value As Object) As Object
 
             Return Nothing
 
@@ -294,10 +294,10 @@ Namespace DataReportEngine
         ''' <param name="s">The <see cref="T:System.Object" /> to convert.</param>
         ''' <param name="x">The <see cref="T:System.Type" /> to convert the <paramref name="s" /> parameter to.</param>
         ''' <returns>An <see cref="T:System.Object" /> that represents the converted value.</returns>
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext,
-                                            ByVal p As System.Globalization.CultureInfo,
-                                            ByVal s As Object,
-                                            ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext,
+                                            ByVal culture As System.Globalization.CultureInfo,
+                                            ByVal value As Object,
+                                            ByVal destinationType As System.Type) As Object
 
             Return Nothing
 
@@ -319,7 +319,7 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The e.</param>
         ''' <returns>UITypeEditorEditStyle.</returns>
-        Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
 
         End Function
 
@@ -331,9 +331,9 @@ Namespace DataReportEngine
         ''' <param name="s">The s.</param>
         ''' <returns>System.Object.</returns>
         Public Overrides Function EditValue(
-        ByVal e As ITypeDescriptorContext,
-        ByVal p As IServiceProvider,
-        ByVal s As Object) As Object
+        ByVal context As ITypeDescriptorContext,
+        ByVal provider As IServiceProvider,
+        ByVal value As Object) As Object
 
         End Function
 

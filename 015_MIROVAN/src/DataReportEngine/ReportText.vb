@@ -72,7 +72,7 @@ Namespace DataReportEngine
         ''' Disposes the current instance of the Report Text Object.
         ''' </summary>
         ''' <param name="e"></param>
-        Protected Overrides Sub Dispose(e As Boolean)
+        Protected Overrides Sub Dispose(disposing As Boolean)
 
         End Sub
 
@@ -202,7 +202,7 @@ Namespace DataReportEngine
         ''' The property grid calls this first to decide which button, if any, to show beside the
         ''' property, before it ever calls EditValue.
         ''' </summary>
-        Public Overrides Function GetEditStyle(e As ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
@@ -210,7 +210,7 @@ Namespace DataReportEngine
         ''' The grid assigns the returned object back to the edited property. p supplies designer
         ''' services such as the editor service used to show a dialog.
         ''' </summary>
-        Public Overrides Function EditValue(e As ComponentModel.ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As ComponentModel.ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
             Return Nothing
         End Function
 
@@ -223,11 +223,11 @@ Namespace DataReportEngine
     Public Class ReportTextEditor
         Inherits System.Drawing.Design.UITypeEditor
 
-        Public Overrides Function GetEditStyle(e As ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
-        Public Overrides Function EditValue(e As ComponentModel.ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As ComponentModel.ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
 
             Return Nothing
 

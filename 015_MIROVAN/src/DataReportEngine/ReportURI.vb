@@ -152,10 +152,10 @@ Namespace DataReportEngine
         ''' <param name="e">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
         ''' <param name="p">A <see cref="T:System.Type" /> that represents the type you want to convert from.</param>
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
-        Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
 
             ' Reports the source types the base converter supports.
-            Return MyBase.CanConvertFrom(e, p)
+            Return MyBase.CanConvertFrom(context, sourceType)
 
         End Function
 
@@ -165,10 +165,10 @@ Namespace DataReportEngine
         ''' <param name="e">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
         ''' <param name="p">A <see cref="T:System.Type" /> that represents the type you want to convert to.</param>
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
-        Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
 
             ' Reports the destination types the base converter supports.
-            Return MyBase.CanConvertTo(e, p)
+            Return MyBase.CanConvertTo(context, destinationType)
 
         End Function
 
@@ -179,13 +179,13 @@ Namespace DataReportEngine
         ''' <param name="p">The <see cref="T:System.Globalization.CultureInfo" /> to use as the current culture.</param>
         ''' <param name="s">The <see cref="T:System.Object" /> to convert.</param>
         ''' <returns>The converted object.</returns>
-        Public Overrides Function ConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext,
-                                              ByVal p As System.Globalization.CultureInfo,
-                                              ByVal s As Object) As Object
+        Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext,
+                                              ByVal culture As System.Globalization.CultureInfo,
+                                              ByVal value As Object) As Object
 
             Dim sReportURI As ReportURIBaseQuery = Nothing
 
-                Return MyBase.ConvertFrom(e, p, s)
+                Return MyBase.ConvertFrom(context, culture, value)
 
         End Function
 
@@ -197,14 +197,14 @@ Namespace DataReportEngine
         ''' <param name="s">The <see cref="T:System.Object" /> to convert.</param>
         ''' <param name="x">The <see cref="T:System.Type" /> to convert the <paramref name="s" /> parameter to.</param>
         ''' <returns>An <see cref="T:System.Object" /> that represents the converted value.</returns>
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext,
-                                            ByVal p As System.Globalization.CultureInfo,
-                                            ByVal s As Object,
-                                            ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext,
+                                            ByVal culture As System.Globalization.CultureInfo,
+                                            ByVal value As Object,
+                                            ByVal destinationType As System.Type) As Object
 
             Dim sReportURI As ReportURIBaseQuery = Nothing
 
-            Return MyBase.ConvertTo(e, p, s, x)
+            Return MyBase.ConvertTo(context, culture, value, destinationType)
 
         End Function
 
@@ -226,7 +226,7 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The e.</param>
         ''' <returns>UITypeEditorEditStyle.</returns>
-        Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
 
         End Function
 
@@ -238,9 +238,9 @@ Namespace DataReportEngine
         ''' <param name="s">The s.</param>
         ''' <returns>System.Object.</returns>
         Public Overrides Function EditValue(
-        ByVal e As ITypeDescriptorContext,
-        ByVal p As IServiceProvider,
-        ByVal s As Object) As Object
+        ByVal context As ITypeDescriptorContext,
+        ByVal provider As IServiceProvider,
+        ByVal value As Object) As Object
 
         End Function
 
@@ -431,10 +431,10 @@ Namespace DataReportEngine
         ''' <param name="e">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
         ''' <param name="p">A <see cref="T:System.Type" /> that represents the type you want to convert from.</param>
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
-        Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
 
             ' Answers for the source types the base converter supports.
-            Return MyBase.CanConvertFrom(e, p)
+            Return MyBase.CanConvertFrom(context, sourceType)
 
         End Function
 
@@ -444,10 +444,10 @@ Namespace DataReportEngine
         ''' <param name="e">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
         ''' <param name="p">A <see cref="T:System.Type" /> that represents the type you want to convert to.</param>
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
-        Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
 
             ' Answers for the destination types the base converter supports.
-            Return MyBase.CanConvertTo(e, p)
+            Return MyBase.CanConvertTo(context, destinationType)
 
         End Function
 
@@ -458,13 +458,13 @@ Namespace DataReportEngine
         ''' <param name="p">The <see cref="T:System.Globalization.CultureInfo" /> to use as the current culture.</param>
         ''' <param name="s">The <see cref="T:System.Object" /> to convert.</param>
         ''' <returns>The converted object.</returns>
-        Public Overrides Function ConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext,
-                                              ByVal p As System.Globalization.CultureInfo,
-                                              ByVal s As Object) As Object
+        Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext,
+                                              ByVal culture As System.Globalization.CultureInfo,
+                                              ByVal value As Object) As Object
 
             Dim sReportURI As ReportURIQuery = Nothing
 
-                Return MyBase.ConvertFrom(e, p, s)
+                Return MyBase.ConvertFrom(context, culture, value)
 
         End Function
 
@@ -476,14 +476,14 @@ Namespace DataReportEngine
         ''' <param name="s">The <see cref="T:System.Object" /> to convert.</param>
         ''' <param name="x">The <see cref="T:System.Type" /> to convert the <paramref name="s" /> parameter to.</param>
         ''' <returns>An <see cref="T:System.Object" /> that represents the converted value.</returns>
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext,
-                                            ByVal p As System.Globalization.CultureInfo,
-                                            ByVal s As Object,
-                                            ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext,
+                                            ByVal culture As System.Globalization.CultureInfo,
+                                            ByVal value As Object,
+                                            ByVal destinationType As System.Type) As Object
 
             Dim sReportURI As ReportURIQuery = Nothing
 
-            Return MyBase.ConvertTo(e, p, s, x)
+            Return MyBase.ConvertTo(context, culture, value, destinationType)
 
         End Function
 
@@ -504,7 +504,7 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The e.</param>
         ''' <returns>UITypeEditorEditStyle.</returns>
-        Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
 
         End Function
 
@@ -516,9 +516,9 @@ Namespace DataReportEngine
         ''' <param name="s">The s.</param>
         ''' <returns>System.Object.</returns>
         Public Overrides Function EditValue(
-    ByVal e As ITypeDescriptorContext,
-    ByVal p As IServiceProvider,
-    ByVal s As Object) As Object
+    ByVal context As ITypeDescriptorContext,
+    ByVal provider As IServiceProvider,
+    ByVal value As Object) As Object
 
         End Function
 

@@ -480,11 +480,11 @@ Public Class ReportXMLFileEditor
     ''' <summary>
     ''' Modal makes the grid show a "..." button, which calls EditValue.
     ''' </summary>
-    Public Overrides Function GetEditStyle(e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+    Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
         Return UITypeEditorEditStyle.Modal
     End Function
 
-    Public Overrides Function EditValue(e As System.ComponentModel.ITypeDescriptorContext, p As System.IServiceProvider, s As Object) As Object
+    Public Overrides Function EditValue(context As System.ComponentModel.ITypeDescriptorContext, provider As System.IServiceProvider, value As Object) As Object
         Return Nothing
     End Function
 
@@ -631,19 +631,19 @@ End Class
 Public Class ReportXSLTPropertiesConverter
     Inherits ReportBasePropertiesConverter
 
-    Public Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+    Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
         Return True
     End Function
 
-    Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+    Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, destinationType As System.Type) As Boolean
         Return True
     End Function
 
-    Public Overrides Function ConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object) As Object
+    Public Overrides Function ConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object) As Object
         Return Nothing
     End Function
 
-    Public Overrides Function ConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As System.Type) As Object
+    Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As System.Type) As Object
         Return Nothing
     End Function
 

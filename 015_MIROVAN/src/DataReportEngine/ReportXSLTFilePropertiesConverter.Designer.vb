@@ -4,16 +4,16 @@ Namespace DataReportEngine
 Public Class ReportXSLTFilePropertiesConverter
 	Inherits ReportBasePropertiesConverter
 
-	Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
+	Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
 		Return True
 	End Function
-	Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+	Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
 		Return True
 	End Function
-	Public Overrides Function ConvertFrom(e As ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object) As Object
+	Public Overrides Function ConvertFrom(context As ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object) As Object
 		Return Nothing
 	End Function
-	Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As Type) As Object
+	Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As Type) As Object
 		Return Nothing
 	End Function
 End Class

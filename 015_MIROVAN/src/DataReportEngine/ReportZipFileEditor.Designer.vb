@@ -5,11 +5,11 @@ Namespace DataReportEngine
 Public Class ReportZipFileEditor
 	Inherits UITypeEditor
 
-	Public Overrides Function GetEditStyle(e As ITypeDescriptorContext) As UITypeEditorEditStyle
+	Public Overrides Function GetEditStyle(context As ITypeDescriptorContext) As UITypeEditorEditStyle
 		Return Nothing
 	End Function
 
-	Public Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+	Public Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
 		Return Nothing
 	End Function
 End Class

@@ -4,13 +4,13 @@ Namespace DataReportEngine
 Public Class ReportZipFilePropertiesConverter
 	Inherits ReportBasePropertiesConverter
 
-	Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
-		Return MyBase.CanConvertFrom(e, p)
+	Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
+		Return MyBase.CanConvertFrom(context, sourceType)
 	End Function
-	Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+	Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
 		Return True
 	End Function
-	Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As Type) As Object
+	Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As Type) As Object
 		Return Nothing
 	End Function
 End Class

@@ -530,7 +530,7 @@ Namespace DataReportEngine
         ''' <param name="p">Type t</param>
         ''' <returns>True or False</returns>
         ''' <remarks>Overrides Default Functionality</remarks>
-        Public Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+        Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
             ' Returns True for every source type, so the property grid passes any typed text or
             ' object on to ConvertFrom.
             Return True
@@ -543,7 +543,7 @@ Namespace DataReportEngine
         ''' <param name="p">Type t</param>
         ''' <returns>True or False</returns>
         ''' <remarks>Overrides Default Functionality</remarks>
-        Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+        Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, destinationType As System.Type) As Boolean
             ' Returns True for every destination type, so the grid asks ConvertTo for display
             ' strings as well as any other type it needs.
             Return True
@@ -557,7 +557,7 @@ Namespace DataReportEngine
         ''' <param name="s">Object value</param>
         ''' <returns>A String</returns>
         ''' <remarks>Overrides Default Functionality</remarks>
-        Public Overrides Function ConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object) As Object
+        Public Overrides Function ConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object) As Object
             Return Nothing
         End Function
 
@@ -570,9 +570,9 @@ Namespace DataReportEngine
         ''' <param name="x">Type type</param>
         ''' <returns>An Object</returns>
         ''' <remarks>Overrides Default Functionality</remarks>
-        Public Overrides Function ConvertTo(e As System.ComponentModel.ITypeDescriptorContext, _
-                                            p As System.Globalization.CultureInfo, _
-                                            s As Object, ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, _
+                                            culture As System.Globalization.CultureInfo, _
+                                            value As Object, ByVal destinationType As System.Type) As Object
             Return Nothing
         End Function
 
@@ -600,7 +600,7 @@ Namespace DataReportEngine
         ''' <param name="e">ITypeDescriptorContext</param>
         ''' <returns>UITypeEditorEditStyle</returns>
         ''' <remarks>Creates a Modal Sub-Window inside the Property Grid</remarks>
-        Public Overrides Function GetEditStyle(e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
@@ -612,9 +612,9 @@ Namespace DataReportEngine
         ''' <param name="s">The Report Data Manipulator Object</param>
         ''' <returns>Object</returns>
         ''' <remarks>Overrides Default Functionality</remarks>
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, _
-                                            ByVal p As System.IServiceProvider, _
-                                            ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, _
+                                            ByVal provider As System.IServiceProvider, _
+                                            ByVal value As Object) As Object
             Return Nothing
         End Function
 
@@ -735,14 +735,14 @@ Namespace DataReportEngine
         ''' Supplies the drop-down entries. The grid calls this each time the list opens, so the
         ''' entries reflect the list at that moment.
         ''' </summary>
-        Public Overrides Function GetStandardValues(e As ITypeDescriptorContext) As TypeConverter.StandardValuesCollection
+        Public Overrides Function GetStandardValues(context As ITypeDescriptorContext) As TypeConverter.StandardValuesCollection
             Return Nothing
         End Function
 
         ''' <summary>
         ''' True tells the property grid to show a drop-down for the property.
         ''' </summary>
-        Public Overrides Function GetStandardValuesSupported(e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesSupported(context As ITypeDescriptorContext) As Boolean
             Return True
         End Function
 
@@ -751,7 +751,7 @@ Namespace DataReportEngine
         ''' in the list, so the list must hold every valid namespace, including the one already
         ''' saved on an item.
         ''' </summary>
-        Public Overrides Function GetStandardValuesExclusive(e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesExclusive(context As ITypeDescriptorContext) As Boolean
             Return True
         End Function
 

@@ -185,20 +185,20 @@ End Class
 ''' </summary>
 Public Class TextPropertiesConverter: Inherits ExpandableObjectConverter
 
-    Public Overrides Function CanConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Type) As Boolean
-        Return MyBase.CanConvertFrom(e, p)
+    Public Overrides Function CanConvertFrom(context As ComponentModel.ITypeDescriptorContext, sourceType As Type) As Boolean
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
-    Public Overrides Function CanConvertTo(e As ComponentModel.ITypeDescriptorContext, p As Type) As Boolean
-        Return MyBase.CanConvertTo(e, p)
+    Public Overrides Function CanConvertTo(context As ComponentModel.ITypeDescriptorContext, destinationType As Type) As Boolean
+        Return MyBase.CanConvertTo(context, destinationType)
     End Function
 
-    Public Overrides Function ConvertFrom(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object) As Object
-        Return MyBase.ConvertFrom(e, p, s)
+    Public Overrides Function ConvertFrom(context As ComponentModel.ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object) As Object
+        Return MyBase.ConvertFrom(context, culture, value)
     End Function
 
-    Public Overrides Function ConvertTo(e As ComponentModel.ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
-        Return MyBase.ConvertTo(e, p, s, x)
+    Public Overrides Function ConvertTo(context As ComponentModel.ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
+        Return MyBase.ConvertTo(context, culture, value, destinationType)
     End Function
 
 End Class

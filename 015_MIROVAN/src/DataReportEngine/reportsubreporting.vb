@@ -410,13 +410,13 @@ Namespace DataReportEngine
         ''' <summary>
         ''' References to the data context and loaded sub report are released before base disposal.
         ''' </summary>
-        Protected Overrides Sub Dispose(ByVal e As Boolean)
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
             Me.DataContext = Nothing
 
             Me._Reporting = Nothing
 
-            MyBase.Dispose(e)
+            MyBase.Dispose(disposing)
 
         End Sub
 #End Region
@@ -624,16 +624,16 @@ Namespace DataReportEngine
 #Region "Methods"
 #Region "Public"
 #Region "Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle"
-        Public Overrides Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
 
             Return UITypeEditorEditStyle.Modal
 
         End Function
 #End Region
 #Region "Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object"
-        Public Overrides Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
 
-            Return s
+            Return value
 
         End Function
 #End Region
@@ -715,31 +715,31 @@ Namespace DataReportEngine
         ''' Accepts the source types the base converter converts and every target type; conversions
         ''' it does not handle fall through to the base converter.
         ''' </summary>
-        Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
 
-            Return MyBase.CanConvertFrom(e, p)
+            Return MyBase.CanConvertFrom(context, sourceType)
 
         End Function
 #End Region
 #Region "Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean"
-        Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
 
             Return True
 
         End Function
 #End Region
 #Region "Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As CultureInfo, ByVal s As Object, ByVal x As Type) As Object"
-        Public Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
 
             Dim ReportContentFile As ReportSubReportingFile = Nothing
 
-            If TypeOf s Is ReportSubReportingFile Then
+            If TypeOf value Is ReportSubReportingFile Then
 
-                ReportContentFile = CType(s, ReportSubReportingFile)
+                ReportContentFile = CType(value, ReportSubReportingFile)
 
             End If
 
-            If (ReportContentFile IsNot Nothing) AndAlso (x IsNot GetType(String)) Then
+            If (ReportContentFile IsNot Nothing) AndAlso (destinationType IsNot GetType(String)) Then
 
                 ' Wrapping in a PropertyBag lets the grid show the file as an expandable node
                 ' titled "Report Sub Reporting File".
@@ -747,7 +747,7 @@ Namespace DataReportEngine
 
             Else
 
-                Return MyBase.ConvertTo(e, p, s, x)
+                Return MyBase.ConvertTo(context, culture, value, destinationType)
 
             End If
 
@@ -772,16 +772,16 @@ Namespace DataReportEngine
 #Region "Methods"
 #Region "Public"
 #Region "Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle"
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             Return UITypeEditorEditStyle.Modal
 
         End Function
 #End Region
 #Region "Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object"
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
-            Return s
+            Return value
 
         End Function
 #End Region
