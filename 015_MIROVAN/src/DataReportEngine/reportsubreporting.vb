@@ -406,7 +406,7 @@ Namespace DataReportEngine
 
 #Region "Methods"
 #Region "Public"
-#Region "Overrides Sub Dispose(ByVal e As Boolean)"
+#Region "Overrides Sub Dispose(ByVal disposing As Boolean)"
         ''' <summary>
         ''' References to the data context and loaded sub report are released before base disposal.
         ''' </summary>
@@ -623,14 +623,14 @@ Namespace DataReportEngine
 
 #Region "Methods"
 #Region "Public"
-#Region "Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle"
+#Region "Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle"
         Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
 
             Return UITypeEditorEditStyle.Modal
 
         End Function
 #End Region
-#Region "Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object"
+#Region "Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object"
         Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
 
             Return value
@@ -710,7 +710,7 @@ Namespace DataReportEngine
 
 #Region "Methods"
 #Region "Public"
-#Region "Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean"
+#Region "Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean"
         ''' <summary>
         ''' Accepts the source types the base converter converts and every target type; conversions
         ''' it does not handle fall through to the base converter.
@@ -721,14 +721,14 @@ Namespace DataReportEngine
 
         End Function
 #End Region
-#Region "Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean"
+#Region "Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean"
         Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
 
             Return True
 
         End Function
 #End Region
-#Region "Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As CultureInfo, ByVal s As Object, ByVal x As Type) As Object"
+#Region "Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object"
         Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
 
             Dim ReportContentFile As ReportSubReportingFile = Nothing
@@ -771,14 +771,14 @@ Namespace DataReportEngine
 
 #Region "Methods"
 #Region "Public"
-#Region "Function GetEditStyle(ByVal e As ITypeDescriptorContext) As UITypeEditorEditStyle"
+#Region "Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle"
         Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             Return UITypeEditorEditStyle.Modal
 
         End Function
 #End Region
-#Region "Function EditValue(ByVal e As ITypeDescriptorContext, ByVal p As IServiceProvider, ByVal s As Object) As Object"
+#Region "Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object"
         Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
             Return value
