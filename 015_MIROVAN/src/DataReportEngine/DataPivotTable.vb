@@ -168,16 +168,16 @@ Namespace DataReportEngine
         End Property
 
         '
-        Public Overrides Sub SetReport(ByVal e As Report)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
         End Sub
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
         End Sub
         Public Overrides Sub SetNamespace(ByVal e As String)
 
         End Sub
-        Public Overrides Sub SetItem(ByVal e As Global.MIROVAN.DataReportEngine.Report, ByVal p As Global.MIROVAN.DataReportEngine.ReportBase)
+        Public Overrides Sub SetItem(ByVal Owner As Global.MIROVAN.DataReportEngine.Report, ByVal Parent As Global.MIROVAN.DataReportEngine.ReportBase)
         End Sub
-        Public Overrides Sub SetItem(ByVal e As Global.MIROVAN.DataReportEngine.Report, ByVal p As Global.MIROVAN.DataReportEngine.ReportBase, ByVal s As Object)
+        Public Overrides Sub SetItem(ByVal Owner As Global.MIROVAN.DataReportEngine.Report, ByVal Parent As Global.MIROVAN.DataReportEngine.ReportBase, ByVal contextItem As Object)
         End Sub
         '
         Public Overloads Function RuleToBoolean() As Boolean

@@ -879,7 +879,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the <see cref="ReportCalendaring">Calendar</see> to the <see cref="Report">Report</see> source.
         ''' </summary>
-        Overrides Sub SetReport(e As Report)
+        Overrides Sub SetReport(Owner As Report)
 
         End Sub
 
@@ -890,7 +890,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets a Parent to the <see cref="ReportCalendaring">Calendar</see> from the <see cref="ReportBase">Report Base</see> source.
         ''' </summary>
-        Overrides Sub SetParent(e As ReportBase)
+        Overrides Sub SetParent(Parent As ReportBase)
 
         End Sub
 
@@ -903,7 +903,7 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e"><see cref="Report">Report</see> source.</param>
         ''' <param name="p"><see cref="ReportBase">Report Base</see> source.</param>
-        Overrides Sub SetItem(e As Report, p As ReportBase)
+        Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
         End Sub
 
@@ -913,7 +913,7 @@ Namespace DataReportEngine
         ''' <param name="e"><see cref="Report">Report</see> source.</param>
         ''' <param name="s">Object source.</param>
         ''' <param name="p"><see cref="ReportBase">Report Base</see> source.</param>
-        Overrides Sub SetItem(e As Report, p As ReportBase, ByVal s As Object)
+        Overrides Sub SetItem(Owner As Report, Parent As ReportBase, ByVal contextItem As Object)
 
         End Sub
 

@@ -191,13 +191,13 @@ Namespace DataReportEngine
 
         ''' <summary>Assigns a Parent Highest Report Item to the Object.</summary>
         ''' <param name="e">The Parent Highest Report Item to Assign.</param>
-        Public Overrides Sub SetReport(ByVal e As Report)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
 
         End Sub
 
         ''' <summary> Assigns a Parent Report Item.</summary>
         ''' <param name="e">The Parent Report Item to Assign.</param>
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 
         End Sub
 
@@ -209,16 +209,16 @@ Namespace DataReportEngine
         ''' <summary>Assigns the Item Object to the Report Base Item.</summary>
         ''' <param name="e">The Highest Parent Report Object.</param>
         ''' <param name="p">The Report Base Object.</param>
-        Public Overloads Overrides Sub SetItem(ByVal e As Report,
-                                               ByVal p As ReportBase)
+        Public Overloads Overrides Sub SetItem(ByVal Owner As Report,
+                                               ByVal Parent As ReportBase)
 
         End Sub
 
         ''' <summary>Assigns the Item Object to the Report Base Item.</summary>
         ''' <param name="e">The Highest Parent Report Object.</param>
         ''' <param name="p">The Report Item Object.</param>
-        Public Overloads Overrides Sub SetItem(ByVal e As Report,
-                                               ByVal p As Object)
+        Public Overloads Overrides Sub SetItem(ByVal Owner As Report,
+                                               ByVal contextItem As Object)
 
         End Sub
 
@@ -226,9 +226,9 @@ Namespace DataReportEngine
         ''' <param name="e">The Highest Parent Report Object.</param>
         ''' <param name="p">The Report Item Object.</param>
         ''' <param name="s">The Report Context Item Object.</param>
-        Public Overloads Overrides Sub SetItem(ByVal e As Report,
-                                               ByVal p As ReportBase,
-                                               ByVal s As Object)
+        Public Overloads Overrides Sub SetItem(ByVal Owner As Report,
+                                               ByVal Parent As ReportBase,
+                                               ByVal contextItem As Object)
 
         End Sub
 

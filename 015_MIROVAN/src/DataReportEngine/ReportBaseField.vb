@@ -54,20 +54,20 @@ Namespace DataReportEngine
       Public Function ToOutput() As String
          Return Nothing
       End Function
-      Public Overrides Sub SetReport(ByVal e As Report)
-         MyBase.SetReport(e)
+      Public Overrides Sub SetReport(ByVal Owner As Report)
+         MyBase.SetReport(Owner)
          Dim itm As ReportBaseField
          ' Fields may be Nothing, since neither constructor creates the collection; the loop is
          ' then skipped. The base call comes first, then each
          ' subfield, which recurses into its own subfields.
          If m_Fields IsNot Nothing Then
             For Each itm In m_Fields.Values
-               itm.SetReport(e)
+               itm.SetReport(Owner)
             Next
          End If
       End Sub
-      Public Overrides Sub SetParent(ByVal e As ReportBase)
-         MyBase.SetParent(e)
+      Public Overrides Sub SetParent(ByVal Parent As ReportBase)
+         MyBase.SetParent(Parent)
          ' Subfields get this field as parent, not e, and the report as it stands after the base
          ' call, so that call must stay first.
          If Me.Fields IsNot Nothing Then
@@ -76,16 +76,16 @@ Namespace DataReportEngine
             Next
          End If
       End Sub
-      Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
-         MyBase.SetItem(e, p)
+      Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
+         MyBase.SetItem(Owner, Parent)
          If Me.Fields IsNot Nothing Then
             For Each ob In Me.Fields
                ob.SetItem(m_Report, Me)
             Next
          End If
       End Sub
-      Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
-         MyBase.SetItem(e, p, s)
+      Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
+         MyBase.SetItem(Owner, Parent, contextItem)
          If Me.Fields IsNot Nothing Then
             For Each ob In Me.Fields
                ' The source s is not passed on; subfields always receive Nothing.

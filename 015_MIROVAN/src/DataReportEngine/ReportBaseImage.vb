@@ -82,30 +82,30 @@ Namespace DataReportEngine
       Public Function OutputBackImage() As String
          Return Nothing
       End Function
-      Public Overrides Sub SetReport(ByVal e As Report)
+      Public Overrides Sub SetReport(ByVal Owner As Report)
          ' Sets the report directly without calling MyBase.SetReport, then passes it on to the
          ' file.
-         m_Report = e
+         m_Report = Owner
          If Not m_File Is Nothing Then
-            m_File.SetReport(e)
+            m_File.SetReport(Owner)
          End If
       End Sub
-      Public Overrides Sub SetParent(ByVal e As ReportBase)
-         m_Parent = e
+      Public Overrides Sub SetParent(ByVal Parent As ReportBase)
+         m_Parent = Parent
          ' With no parent, the current m_Report is kept rather than cleared.
-         If e Is Nothing = False Then
-            m_Report = e.Report
+         If Parent Is Nothing = False Then
+            m_Report = Parent.Report
          End If
          If Not m_File Is Nothing Then
-            m_File.SetParent(e)
+            m_File.SetParent(Parent)
          End If
       End Sub
-      Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
-         MyBase.SetItem(e, p)
+      Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
+         MyBase.SetItem(Owner, Parent)
          If Not m_File Is Nothing Then
             ' The file receives the image's own parent p, not this image, unlike ReportBaseField,
             ' which passes itself.
-            m_File.SetItem(e, p)
+            m_File.SetItem(Owner, Parent)
          End If
       End Sub
       ''' <summary>
@@ -115,10 +115,10 @@ Namespace DataReportEngine
       ''' <param name="p">The Parent Object</param>
       ''' <param name="s">The Source of the Setting</param>
       ''' <remarks></remarks>
-      Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
-         MyBase.SetItem(e, p, s)
+      Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
+         MyBase.SetItem(Owner, Parent, contextItem)
          If Not m_File Is Nothing Then
-            m_File.SetItem(e, p, s)
+            m_File.SetItem(Owner, Parent, contextItem)
          End If
       End Sub
    End Class

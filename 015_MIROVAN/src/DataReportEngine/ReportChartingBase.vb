@@ -932,13 +932,13 @@ Namespace DataReportEngine
     ''' Develops the Set Report Method
     ''' </summary>
     ''' <param name="e">The Report</param>
-    Public Overrides Sub SetReport(ByVal e As Report)
+    Public Overrides Sub SetReport(ByVal Owner As Report)
     End Sub
     ''' <summary>
     ''' Develops the Set Parent Report Base Chart Method
     ''' </summary>
     ''' <param name="e">The Report Base</param>
-    Public Overrides Sub SetParent(ByVal e As ReportBase)
+    Public Overrides Sub SetParent(ByVal Parent As ReportBase)
     End Sub
     ''' <summary>
     ''' Develops the Set Report Base Chart Namespace
@@ -951,7 +951,7 @@ Namespace DataReportEngine
     ''' </summary>
     ''' <param name="e">The Report</param>
     ''' <param name="p">The ReportBase</param>
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
     End Sub
     ''' <summary>
     ''' Set the Report Base Chart Item
@@ -959,7 +959,7 @@ Namespace DataReportEngine
     ''' <param name="e">The Report</param>
     ''' <param name="p">The ReportBase</param>
     ''' <param name="s">The Report Base Chart Property</param>
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
     End Sub
     ''' <summary>
     ''' Develops a Report Base Chart Copy

@@ -129,11 +129,11 @@ Public Class ReportCollapsibleItem
     ''' <summary>
     ''' Empty override with no MyBase call, so the base SetReport logic never runs for this item.
     ''' </summary>
-    Public Overrides Sub SetReport(ByVal e As Report)
+    Public Overrides Sub SetReport(ByVal Owner As Report)
 
     End Sub
 
-    Public Overrides Sub SetParent(ByVal e As ReportBase)
+    Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 
     End Sub
 
@@ -145,18 +145,18 @@ Public Class ReportCollapsibleItem
     ''' VB picks among the SetItem overloads by the static type of the second argument; a ReportBase
     ''' comes here, anything else goes to the Object form.
     ''' </summary>
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
     End Sub
 
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As Object)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal contextItem As Object)
 
     End Sub
 
     ''' <summary>
     ''' Three-argument form; like the others it does nothing and never calls the base.
     ''' </summary>
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
     End Sub
 

@@ -92,11 +92,11 @@ Public Class ReportConstant
     ''' Position is reset to None before the base attaches the report, so a constant never carries
     ''' its earlier position into another report.
     ''' </summary>
-    Public Overrides Sub SetReport(ByVal e As MIROVAN.DataReportEngine.Report)
+    Public Overrides Sub SetReport(ByVal Owner As MIROVAN.DataReportEngine.Report)
 
         Me.Position = OutputPositions.None
 
-        MyBase.SetReport(e)
+        MyBase.SetReport(Owner)
 
     End Sub
 
@@ -104,17 +104,17 @@ Public Class ReportConstant
     ''' The base parent is set first, then the content file gets the same parent. ContentFile must
     ''' be set before this is called.
     ''' </summary>
-    Public Overrides Sub SetParent(ByVal e As MIROVAN.DataReportEngine.ReportBase)
+    Public Overrides Sub SetParent(ByVal Parent As MIROVAN.DataReportEngine.ReportBase)
 
-        MyBase.SetParent(e)
+        MyBase.SetParent(Parent)
 
-        Me.ContentFile.SetParent(e)
+        Me.ContentFile.SetParent(Parent)
 
     End Sub
 
-    Public Overrides Sub SetItem(ByVal e As MIROVAN.DataReportEngine.Report, ByVal p As MIROVAN.DataReportEngine.ReportBase)
+    Public Overrides Sub SetItem(ByVal Owner As MIROVAN.DataReportEngine.Report, ByVal Parent As MIROVAN.DataReportEngine.ReportBase)
 
-        MyBase.SetItem(e, p)
+        MyBase.SetItem(Owner, Parent)
 
     End Sub
 

@@ -260,13 +260,13 @@ Namespace DataReportEngine
     End Sub
 
 
-    Public Overrides Sub SetReport(ByVal e As Report)
-      MyBase.SetReport(e)
-      If mReportItems IsNot Nothing Then mReportItems.SetReport(e)
+    Public Overrides Sub SetReport(ByVal Owner As Report)
+      MyBase.SetReport(Owner)
+      If mReportItems IsNot Nothing Then mReportItems.SetReport(Owner)
     End Sub
 
-    Public Overrides Sub SetParent(ByVal e As ReportBase)
-      MyBase.SetParent(e)
+    Public Overrides Sub SetParent(ByVal Parent As ReportBase)
+      MyBase.SetParent(Parent)
     End Sub
 
     Public Overrides Sub SetNamespace(ByVal e As String)
@@ -277,18 +277,18 @@ Namespace DataReportEngine
     ''' Three SetItem overloads; an argument typed as ReportBase binds here, one typed only as
     ''' Object binds to the Object overload.
     ''' </summary>
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
     End Sub
 
     ''' <summary>
     ''' Reached for a second argument whose static type is not ReportBase.
     ''' </summary>
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As Object)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal contextItem As Object)
 
     End Sub
 
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
     End Sub
 
@@ -365,19 +365,19 @@ Namespace DataReportEngine
 
 #Region " Class Public Methods "
 
-    Public Overrides Sub SetReport(ByVal e As Report)
+    Public Overrides Sub SetReport(ByVal Owner As Report)
 
     End Sub
 
-    Public Overrides Sub SetParent(ByVal e As ReportBase)
+    Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 
     End Sub
 
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
     End Sub
 
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
     End Sub
 

@@ -457,24 +457,24 @@ Namespace DataReportEngine
         ''' The context setters only forward to the base. Statistics collections need their own
         ''' SetReport and SetItem calls.
         ''' </summary>
-        Public Overrides Sub SetReport(ByVal e As Report)
-            MyBase.SetReport(e)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
+            MyBase.SetReport(Owner)
         End Sub
 
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
-            MyBase.SetParent(e)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
+            MyBase.SetParent(Parent)
         End Sub
 
         Public Overrides Sub SetNamespace(ByVal e As String)
             MyBase.SetNamespace(e)
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
-            MyBase.SetItem(e, p)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
+            MyBase.SetItem(Owner, Parent)
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
-            MyBase.SetItem(e, p, s)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
+            MyBase.SetItem(Owner, Parent, contextItem)
         End Sub
 
 #End Region

@@ -387,14 +387,14 @@ Public Class ReportDataContextBase
 	''' <summary>
 	''' Sets the Parent Report Object
 	''' </summary>
-	Public Overrides Sub SetReport(ByVal r As Report)
+	Public Overrides Sub SetReport(ByVal Owner As Report)
 
 	End Sub
 
 	''' <summary>
 	''' Sets the Parent ItemBase
 	''' </summary>
-	Public Overrides Sub SetParent(ByVal p As ReportBase)
+	Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 
 	End Sub
 
@@ -408,14 +408,14 @@ Public Class ReportDataContextBase
 	''' <summary>
 	''' Sets the ReportItem to its Report and Parent
 	''' </summary>
-	Public Overrides Sub SetItem(ByVal r As Report, ByVal p As ReportBase)
+	Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
 	End Sub
 
 	''' <summary>
 	''' Sets the ReportItem to its Report and Parent
 	''' </summary>
-	Public Overrides Sub SetItem(ByVal r As Report, ByVal p As ReportBase, ByVal s As Object)
+	Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
 	End Sub
 

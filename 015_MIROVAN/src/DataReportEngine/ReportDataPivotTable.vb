@@ -82,16 +82,16 @@ Namespace DataReportEngine
         ''' <param name="e">The Parent Report</param>
         ''' <remarks>Because of the linear, recusive nature of the structure we can set all of the parent report 
         ''' references of an entire report by simply setting the root report reference.</remarks>
-        Public Overrides Sub SetReport(e As Report)
-            MyBase.SetReport(e)
+        Public Overrides Sub SetReport(Owner As Report)
+            MyBase.SetReport(Owner)
         End Sub
 
         ''' <summary>
         ''' Override of Set Parent Reporting Object for setting the Parent of the Class
         ''' </summary>
         ''' <param name="e">The Reporting Base Object</param>
-        Public Overrides Sub SetParent(e As ReportBase)
-            MyBase.SetParent(e)
+        Public Overrides Sub SetParent(Parent As ReportBase)
+            MyBase.SetParent(Parent)
         End Sub
 
         ''' <summary>
@@ -100,7 +100,7 @@ Namespace DataReportEngine
         ''' <param name="e">The Parent Report</param>
         ''' <param name="p">The Parent Reporting Base Item</param>
         ''' <remarks>Next, we set the ReportItemBase to this (ourself) via SetItem (each overridden in our descendant classes).</remarks>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
         End Sub
 
@@ -111,7 +111,7 @@ Namespace DataReportEngine
         ''' <param name="p">The Parent Reporting Base Item</param>
         ''' <param name="s">The incoming Report Element Object from the Report Library Template - to be cast to the correct Type of this Class</param>
         ''' <remarks>This is called when the object is a ReportItemBase, ReportOverlay or ReportDataSelection</remarks>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
         End Sub
 

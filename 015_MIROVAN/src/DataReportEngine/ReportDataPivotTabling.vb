@@ -634,12 +634,12 @@ Namespace DataReportEngine
         ''' Overrides, unlike the Overloads members in this class, is dispatched virtually, so a
         ''' call made through a base-class reference reaches this method.
         ''' </summary>
-        Public Overrides Sub SetReport(ByVal e As Report)
-            MyBase.SetReport(e)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
+            MyBase.SetReport(Owner)
         End Sub
 
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
-            MyBase.SetParent(e)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
+            MyBase.SetParent(Parent)
         End Sub
 
         Public Overloads Sub SetNamespace()
@@ -650,11 +650,11 @@ Namespace DataReportEngine
 
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
         End Sub
 

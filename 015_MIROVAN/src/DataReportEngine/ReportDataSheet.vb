@@ -75,11 +75,11 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">Report Object</param>
 
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
 
             ' Only forwards to ReportDataSheeting. This class adds nothing to report assignment,
             ' so changes to how the report is attached belong in the base classes.
-            MyBase.SetReport(e)
+            MyBase.SetReport(Owner)
 
         End Sub
 
@@ -88,11 +88,11 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">Parent Object</param>
 
-        Public Overrides Sub SetParent(e As ReportBase)
+        Public Overrides Sub SetParent(Parent As ReportBase)
 
             ' Parent handling is left entirely to the base class; nothing extra happens at this
             ' level.
-            MyBase.SetParent(e)
+            MyBase.SetParent(Parent)
 
         End Sub
 
@@ -103,11 +103,11 @@ Namespace DataReportEngine
         ''' <param name="p">The Parent Object for the Report Item</param>
         ''' <remarks>This Method is usually called from the parent Object</remarks>
 
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
             ' Both SetItem overloads pass their arguments on unchanged. A parent calling either
             ' one reaches ReportDataSheeting.SetItem, which forwards again to ReportBaseTable.
-            MyBase.SetItem(e, p)
+            MyBase.SetItem(Owner, Parent)
 
         End Sub
 
@@ -120,11 +120,11 @@ Namespace DataReportEngine
         ''' <param name="s">The Report Item or Collection Item</param>
         ''' <remarks>This Method is usually called from the parent Object</remarks>
 
-        Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
             ' s is passed through as given with no type check here, so any object the base accepts
             ' is accepted.
-            MyBase.SetItem(e, p, s)
+            MyBase.SetItem(Owner, Parent, contextItem)
 
         End Sub
 

@@ -290,12 +290,12 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">Report Object</param>
 
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
 
             ' Report assignment is left to ReportBaseTable. ContentFile, Expressions, Fields and
             ' DataContext are not touched here. ReportDataSheet overrides this again and forwards
             ' here, so a call on a sheet passes through both levels unchanged.
-            MyBase.SetReport(e)
+            MyBase.SetReport(Owner)
 
         End Sub
 
@@ -304,11 +304,11 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">Parent Object</param>
 
-        Public Overrides Sub SetParent(e As ReportBase)
+        Public Overrides Sub SetParent(Parent As ReportBase)
 
             ' Forwards the parent to ReportBaseTable as given. As with SetReport, a call on
             ' ReportDataSheet arrives here first and adds nothing on the way.
-            MyBase.SetParent(e)
+            MyBase.SetParent(Parent)
 
         End Sub
 
@@ -319,10 +319,10 @@ Namespace DataReportEngine
         ''' <param name="p">The Parent Object for the Report Item</param>
         ''' <remarks>This Method is usually called from the parent Object</remarks>
 
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
             ' This overload has no item argument; e and p reach the base exactly as passed.
-            MyBase.SetItem(e, p)
+            MyBase.SetItem(Owner, Parent)
 
         End Sub
 
@@ -335,11 +335,11 @@ Namespace DataReportEngine
         ''' <param name="s">The Report Item or Collection Item</param>
         ''' <remarks>This Method is usually called from the parent Object</remarks>
 
-        Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
             ' s goes to the base untouched, so the base alone decides which kinds of item it
             ' accepts.
-            MyBase.SetItem(e, p, s)
+            MyBase.SetItem(Owner, Parent, contextItem)
 
         End Sub
 

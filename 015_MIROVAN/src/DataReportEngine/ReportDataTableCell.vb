@@ -219,14 +219,14 @@ Public Class ReportDataTableCell
     ''' <summary>
     ''' Sets the Report for the Report Item.
     ''' </summary>
-    Public Overrides Sub SetReport(ByVal e As MIROVAN.DataReportEngine.Report)
+    Public Overrides Sub SetReport(ByVal Owner As MIROVAN.DataReportEngine.Report)
 
     End Sub
 
     ''' <summary>
     ''' Sets the Parent for the Report Item.
     ''' </summary>
-    Public Overrides Sub SetParent(ByVal e As MIROVAN.DataReportEngine.ReportBase)
+    Public Overrides Sub SetParent(ByVal Parent As MIROVAN.DataReportEngine.ReportBase)
 
     End Sub
 
@@ -240,14 +240,14 @@ Public Class ReportDataTableCell
     ''' <summary>
     ''' Sets the Report and Parent for the Report Item.
     ''' </summary>
-    Public Overrides Sub SetItem(ByVal e As MIROVAN.DataReportEngine.Report, ByVal p As MIROVAN.DataReportEngine.ReportBase)
+    Public Overrides Sub SetItem(ByVal Owner As MIROVAN.DataReportEngine.Report, ByVal Parent As MIROVAN.DataReportEngine.ReportBase)
 
     End Sub
 
     ''' <summary>
     ''' Sets the Report and Parent for the Report Item.
     ''' </summary>
-    Public Overrides Sub SetItem(ByVal e As MIROVAN.DataReportEngine.Report, ByVal p As MIROVAN.DataReportEngine.ReportBase, ByVal s As Object)
+    Public Overrides Sub SetItem(ByVal Owner As MIROVAN.DataReportEngine.Report, ByVal Parent As MIROVAN.DataReportEngine.ReportBase, ByVal contextItem As Object)
 
     End Sub
 

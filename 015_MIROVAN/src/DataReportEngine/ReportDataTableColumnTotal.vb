@@ -229,14 +229,14 @@ Namespace DataReportEngine
         ''' Passes the report to the child collections. Fields, ValueStyles and ValueRules must
         ''' already be assigned or this throws.
         ''' </summary>
-        Public Overrides Sub SetReport(ByVal e As Report)
-            MyBase.SetReport(e)
-            Me.Fields.SetReport(e)
-            Me.ValueStyles.SetReport(e)
-            Me.ValueRules.SetReport(e)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
+            MyBase.SetReport(Owner)
+            Me.Fields.SetReport(Owner)
+            Me.ValueStyles.SetReport(Owner)
+            Me.ValueRules.SetReport(Owner)
         End Sub
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
-            MyBase.SetParent(e)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
+            MyBase.SetParent(Parent)
         End Sub
         ''' <summary>
         ''' Same rule as SetReport: all three child collections must be assigned.
@@ -253,25 +253,25 @@ Namespace DataReportEngine
         ''' ReportDataTable or CType throws. When no column matches, the previous link stays and the
         ''' value stylings are not bound.
         ''' </summary>
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
-            If Not (p Is Nothing) Then
-                Dim MyTable As ReportDataTable = CType(p, ReportDataTable)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
+            If Not (Parent Is Nothing) Then
+                Dim MyTable As ReportDataTable = CType(Parent, ReportDataTable)
                 Dim MyColumn As ReportDataTableColumn = MyTable.TableColumns.Find(Function(column) column.Name = Me.Name)
                 If Not (MyColumn Is Nothing) Then
                     Me.RDTRDC = MyColumn
                     ' Value stylings are keyed "Total" here. The three-argument overload passes
                     ' the caller's key instead.
-                    Me.ValueStyles.SetItem(e, Me, "Total")
+                    Me.ValueStyles.SetItem(Owner, Me, "Total")
                 End If
             End If
         End Sub
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
-            If Not (p Is Nothing) Then
-                Dim MyTable As ReportDataTable = CType(p, ReportDataTable)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
+            If Not (Parent Is Nothing) Then
+                Dim MyTable As ReportDataTable = CType(Parent, ReportDataTable)
                 Dim MyColumn As ReportDataTableColumn = MyTable.TableColumns.Find(Function(column) column.Name = Me.Name)
                 If Not (MyColumn Is Nothing) Then
                     Me.RDTRDC = MyColumn
-                    Me.ValueStyles.SetItem(e, Me, s)
+                    Me.ValueStyles.SetItem(Owner, Me, contextItem)
                 End If
             End If
         End Sub

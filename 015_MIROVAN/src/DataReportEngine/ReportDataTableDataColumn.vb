@@ -67,15 +67,15 @@ Namespace DataReportEngine
         Public Sub New()
         End Sub
 
-        Public Overrides Sub SetReport(ByVal e As Report)
-            MyBase.SetReport(e)
-            Me.ValueRules.SetReport(e)
-            Me.TotalValueRules.SetReport(e)
-            Me.ValueStylings.SetReport(e)
-            Me.TotalValueStyles.SetReport(e)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
+            MyBase.SetReport(Owner)
+            Me.ValueRules.SetReport(Owner)
+            Me.TotalValueRules.SetReport(Owner)
+            Me.ValueStylings.SetReport(Owner)
+            Me.TotalValueStyles.SetReport(Owner)
         End Sub
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
-            MyBase.SetParent(e)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
+            MyBase.SetParent(Parent)
         End Sub
         Public Overrides Sub SetNamespace(ByVal e As String)
             MyBase.SetNamespace(e)
@@ -88,21 +88,21 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Stylings are always keyed "Values" and "Total". A Nothing p skips the binding.
         ''' </summary>
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
-            If Not (p Is Nothing) Then
-                Dim MyTable As ReportDataTable = CType(p, ReportDataTable)
-                Me.ValueStylings.SetItem(e, Me, "Values")
-                Me.TotalValueStyles.SetItem(e, Me, "Total")
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
+            If Not (Parent Is Nothing) Then
+                Dim MyTable As ReportDataTable = CType(Parent, ReportDataTable)
+                Me.ValueStylings.SetItem(Owner, Me, "Values")
+                Me.TotalValueStyles.SetItem(Owner, Me, "Total")
             End If
         End Sub
         ''' <summary>
         ''' Binds exactly as the two-argument overload does, with the same fixed keys.
         ''' </summary>
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
-            If Not (p Is Nothing) Then
-                Dim MyTable As ReportDataTable = CType(p, ReportDataTable)
-                Me.ValueStylings.SetItem(e, Me, "Values")
-                Me.TotalValueStyles.SetItem(e, Me, "Total")
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
+            If Not (Parent Is Nothing) Then
+                Dim MyTable As ReportDataTable = CType(Parent, ReportDataTable)
+                Me.ValueStylings.SetItem(Owner, Me, "Values")
+                Me.TotalValueStyles.SetItem(Owner, Me, "Total")
             End If
         End Sub
 
