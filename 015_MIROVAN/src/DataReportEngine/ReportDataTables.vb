@@ -98,11 +98,11 @@ Namespace DataReportEngine
             End Set
         End Property
 
-        Public Overrides Sub SetReport(ByVal r As Report)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
             Return
         End Sub
 
-        Public Overrides Sub SetParent(ByVal p As ReportBase)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
             Return
         End Sub
 
@@ -266,11 +266,11 @@ Namespace DataReportEngine
             Return
         End Sub
 
-        Public Overrides Sub SetReport(ByVal r As Report)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
             Return
         End Sub
 
-        Public Overrides Sub SetParent(ByVal p As ReportBase)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
             Return
         End Sub
 

@@ -46,13 +46,13 @@ Public Class ReportDataTree
         End Set
     End Property
 
-    Public Overrides Sub SetReport(ByVal e As Report)
+    Public Overrides Sub SetReport(ByVal Owner As Report)
     End Sub
-    Public Overrides Sub SetParent(ByVal e As ReportBase)
+    Public Overrides Sub SetParent(ByVal Parent As ReportBase)
     End Sub
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
     End Sub
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
     End Sub
 
 End Class

@@ -1249,14 +1249,14 @@ Namespace DataReportEngine
 		''' Set the Report for the Report Item.
 		''' </summary>
 		''' <param name="e">Report</param>
-		Public Overrides Sub SetReport(ByVal e As Report)
+		Public Overrides Sub SetReport(ByVal Owner As Report)
 		End Sub
 
 		''' <summary>
 		''' Set the Parent for the Report Item.
 		''' </summary>
 		''' <param name="e">ReportBase</param>
-		Public Overrides Sub SetParent(ByVal e As ReportBase)
+		Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 		End Sub
 
 		''' <summary>
@@ -1264,7 +1264,7 @@ Namespace DataReportEngine
 		''' </summary>
 		''' <param name="e">Report Class</param>
 		''' <param name="p">Report Base Class</param>
-		Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+		Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 		End Sub
 
 		''' <summary>
@@ -1273,7 +1273,7 @@ Namespace DataReportEngine
 		''' <param name="e">Report</param>
 		''' <param name="p">Report Base</param>
 		''' <param name="s">Report Item Draw State</param>
-		Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+		Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 		End Sub
 
 #End Region

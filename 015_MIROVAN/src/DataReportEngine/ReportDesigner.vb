@@ -213,25 +213,25 @@ Namespace DataReportEngine
         ''' <summary>
         ''' RowStyling and AltRowStyling are not given the report, parent or namespace here.
         ''' </summary>
-        Public Overrides Sub SetReport(e As Report)
-            MyBase.SetReport(e)
+        Public Overrides Sub SetReport(Owner As Report)
+            MyBase.SetReport(Owner)
 
         End Sub
 
 
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
-            MyBase.SetParent(e)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
+            MyBase.SetParent(Parent)
         End Sub
 
         Public Overrides Sub SetNamespace(ByVal e As String)
 
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
         End Sub
 
@@ -656,15 +656,15 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e"></param>
         ''' <remarks></remarks>
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
 
             ' The report is stored on the cell first and then handed to the contained items. A
             ' cell with no ReportItems just records it.
-            Report = e
+            Report = Owner
 
             If Not ReportItems Is Nothing Then
 
-                ReportItems.SetReport(e)
+                ReportItems.SetReport(Owner)
 
             End If
 
@@ -714,7 +714,7 @@ Namespace DataReportEngine
 
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
         End Sub
 

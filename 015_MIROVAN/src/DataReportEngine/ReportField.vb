@@ -42,11 +42,11 @@ Namespace DataReportEngine
             Return Nothing
         End Function
 
-        Public Overrides Sub SetReport(ByVal e As Report)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
 
         End Sub
 
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 
         End Sub
 
@@ -54,11 +54,11 @@ Namespace DataReportEngine
 
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
         End Sub
 

@@ -54,30 +54,30 @@ Namespace DataReportEngine
     ''' <summary>
     ''' Calls the base class unchanged. The override adds nothing to ReportContainer's behaviour.
     ''' </summary>
-    Public Overrides Sub SetReport(e As Report)
+    Public Overrides Sub SetReport(Owner As Report)
 
-      MyBase.SetReport(e)
+      MyBase.SetReport(Owner)
 
     End Sub
 
-    Public Overrides Sub SetParent(e As ReportBase)
+    Public Overrides Sub SetParent(Parent As ReportBase)
 
-      MyBase.SetParent(e)
+      MyBase.SetParent(Parent)
 
     End Sub
 
     ''' <summary>
     ''' Both SetItem overloads call the matching base overload with the same arguments.
     ''' </summary>
-    Public Overrides Sub SetItem(e As Report, p As ReportBase)
+    Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
-      MyBase.SetItem(e, p)
+      MyBase.SetItem(Owner, Parent)
 
     End Sub
 
-    Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
+    Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
-      MyBase.SetItem(e, p, s)
+      MyBase.SetItem(Owner, Parent, contextItem)
 
     End Sub
 

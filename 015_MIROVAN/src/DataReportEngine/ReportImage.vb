@@ -30,18 +30,18 @@ Namespace DataReportEngine
         Description("Includes the Report Item in the Report Table of Contents."), Category("Report Output")> _
         Public Property TOC() As ReportTOCItem
 
-        Public Overrides Sub SetReport(ByVal e As Report)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
         End Sub
 
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 
 
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
         End Sub
 
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
         End Sub
 
     End Class

@@ -736,7 +736,7 @@ Public Class ReportImaging
     ''' Report Item object.
     ''' </param>
     Public Overrides Sub SetItem(ByVal pReport As Report,
-                                 ByVal p As ReportBase)
+                                 ByVal Parent As ReportBase)
 
     End Sub
     ''' <summary>
@@ -752,7 +752,7 @@ Public Class ReportImaging
     ''' Report Data Object.
     ''' </param>
     Public Overrides Sub SetItem(ByVal pReport As Report,
-                                 ByVal p As ReportBase, ByVal o As Object)
+                                 ByVal Parent As ReportBase, ByVal contextItem As Object)
 
     End Sub
     ''' <summary>

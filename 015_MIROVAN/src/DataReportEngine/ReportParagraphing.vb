@@ -598,10 +598,10 @@ Public Class ReportParagraphing
     ''' </summary>
     ''' <param name="e">The Report.</param>
     ''' <remarks>Set Report</remarks>
-    Public Overrides Sub SetReport(ByVal e As Report)
+    Public Overrides Sub SetReport(ByVal Owner As Report)
 
         ' Set Report ...
-        Me.Report = e
+        Me.Report = Owner
 
     End Sub
 
@@ -620,20 +620,20 @@ Public Class ReportParagraphing
     ''' </summary>
     ''' <param name="e">The Parent Report Tree Collection.</param>
     ''' <remarks>Set the Parent</remarks>
-    Public Overrides Sub SetParent(ByVal e As ReportBase)
+    Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 
-        Me.Parent = e
+        Me.Parent = Parent
 
     End Sub
 
     '  Localize the Report Item Instance.
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
         ' Set the Parent Report, Parent Collection and Parent Report List / Collection
-        Me.SetReport(e)
+        Me.SetReport(Owner)
 
         ' Set the Parent and Report List / Collection ... 
-        Me.SetParent(p)
+        Me.SetParent(Parent)
 
     End Sub
 
@@ -641,10 +641,10 @@ Public Class ReportParagraphing
     ''' The extra argument s is ignored. This overload behaves exactly like the two-argument
     ''' SetItem.
     ''' </summary>
-    Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+    Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
         ' Set the Parent and Report List / Collection ... 
-        Me.SetItem(e, p)
+        Me.SetItem(Owner, Parent)
 
     End Sub
 

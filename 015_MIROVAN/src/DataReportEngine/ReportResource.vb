@@ -113,7 +113,7 @@ Public Class ReportResource
         End Set
     End Property
 
-    Public Overrides Sub SetReport(ByVal e As Report)
+    Public Overrides Sub SetReport(ByVal Owner As Report)
 
     End Sub
 

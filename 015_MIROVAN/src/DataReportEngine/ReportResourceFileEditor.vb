@@ -418,27 +418,27 @@ Namespace DataReportEngine
 
         End Sub
 
-        Public Overrides Sub SetReport(e As Report)
-            MyBase.SetReport(e)
+        Public Overrides Sub SetReport(Owner As Report)
+            MyBase.SetReport(Owner)
         End Sub
 
-        Public Overrides Sub SetParent(e As ReportBase)
-            MyBase.SetParent(e)
+        Public Overrides Sub SetParent(Parent As ReportBase)
+            MyBase.SetParent(Parent)
         End Sub
 
         Public Overrides Sub SetNamespace(e As String)
 
         End Sub
 
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
         End Sub
 
-        Public Overrides Sub SetItem(e As Report, p As Object)
+        Public Overrides Sub SetItem(Owner As Report, contextItem As Object)
 
         End Sub
 
-        Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
 
         End Sub

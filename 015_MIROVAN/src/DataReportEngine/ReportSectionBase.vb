@@ -180,10 +180,10 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The Report for the Report Section.</param>
         ''' <remarks></remarks>
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
             ' Adds nothing to the base behaviour. Any section-specific step belongs around this
             ' call, and the base call has to stay so the shared report wiring still runs.
-            MyBase.SetReport(e)
+            MyBase.SetReport(Owner)
         End Sub
 
         ''' <summary>
@@ -191,10 +191,10 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The Parent for the Report Section.</param>
         ''' <remarks></remarks>
-        Public Overrides Sub SetParent(e As ReportBase)
+        Public Overrides Sub SetParent(Parent As ReportBase)
             ' The parent is recorded only by the base. Keep this call so sections stay linked into
             ' the report tree like any other container.
-            MyBase.SetParent(e)
+            MyBase.SetParent(Parent)
         End Sub
 
         ''' <summary>
@@ -203,11 +203,11 @@ Namespace DataReportEngine
         ''' <param name="e">The Report for the Report Section.</param>
         ''' <param name="p">The Parent for the Report Section.</param>
         ''' <remarks></remarks>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
             ' This forwards both the report and the parent in one step. Replacing it with separate
             ' SetReport and SetParent calls would bypass whatever ordering the base applies
             ' between them.
-            MyBase.SetItem(e, p)
+            MyBase.SetItem(Owner, Parent)
         End Sub
 
     End Class

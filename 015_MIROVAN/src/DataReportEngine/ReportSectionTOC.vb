@@ -41,10 +41,10 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The Report for the Report Table of Contents Item.</param>
         ''' <remarks></remarks>
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
             ' A pure pass-through. The TOC item keeps the report exactly as ReportTOCItem does, so
             ' changes to report binding belong in the base.
-            MyBase.SetReport(e)
+            MyBase.SetReport(Owner)
         End Sub
 
         ''' <summary>
@@ -52,10 +52,10 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The Parent for the Report Table of Contents Item.</param>
         ''' <remarks></remarks>
-        Public Overrides Sub SetParent(e As ReportBase)
+        Public Overrides Sub SetParent(Parent As ReportBase)
             ' Parent handling is inherited unchanged. Index and Ruler are not re-parented here, so
             ' they get no report or parent from this call.
-            MyBase.SetParent(e)
+            MyBase.SetParent(Parent)
         End Sub
 
         ''' <summary>
@@ -75,10 +75,10 @@ Namespace DataReportEngine
         ''' <param name="e">The Report for the Report Table of Contents Item.</param>
         ''' <param name="p">The Parent for the Report Table of Contents Item.</param>
         ''' <remarks></remarks>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
             ' This is the two-argument form. The three-argument overload below is a separate
             ' override and does not route through this one.
-            MyBase.SetItem(e, p)
+            MyBase.SetItem(Owner, Parent)
         End Sub
 
         ''' <summary>
@@ -88,10 +88,10 @@ Namespace DataReportEngine
         ''' <param name="p">The Parent for the Report Table of Contents Item.</param>
         ''' <param name="s">The Source Object for the Report Table of Contents Item.</param>
         ''' <remarks></remarks>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
             ' The source object is handed to the base as is, with no type check or null check at
             ' this level.
-            MyBase.SetItem(e, p, s)
+            MyBase.SetItem(Owner, Parent, contextItem)
         End Sub
 
     End Class

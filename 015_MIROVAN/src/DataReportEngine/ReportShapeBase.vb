@@ -142,14 +142,14 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The Report for the Report Object.</param>
         ''' <remarks></remarks>
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
             ' Nothing is ignored and the earlier report stays attached. A shape can be rebound to
             ' another report but never detached here.
-            If e Is Nothing Then Exit Sub
+            If Owner Is Nothing Then Exit Sub
 
             ' The base SetReport is not called. Only the Report reference changes, and anything
             ' the base would set up alongside it is skipped.
-            Report = e
+            Report = Owner
         End Sub
 
         ''' <summary>

@@ -51,23 +51,23 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the main Report Item to a Child Item.
         ''' </summary>
-        Public Overrides Sub SetReport(ByVal e As Report)
-            MyBase.SetReport(e)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
+            MyBase.SetReport(Owner)
 
         End Sub
 
         ''' <summary>
         ''' Sets the Report Item to a Child of the Parent Item.
         ''' </summary>
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
-            MyBase.SetParent(e)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
+            MyBase.SetParent(Parent)
 
         End Sub
 
         ''' <summary>
         ''' Sets the parts of a Child Item.
         ''' </summary>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
 
         End Sub
@@ -75,7 +75,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the parts of a Child Item.
         ''' </summary>
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
         End Sub
 

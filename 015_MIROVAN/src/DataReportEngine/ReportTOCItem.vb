@@ -193,7 +193,7 @@ Namespace DataReportEngine
         ''' Sets the report.
         ''' </summary>
         ''' <param name="e">The Report.</param>
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
 
         End Sub
 
@@ -201,7 +201,7 @@ Namespace DataReportEngine
         ''' Sets the parent.
         ''' </summary>
         ''' <param name="e">The ReportBase.</param>
-        Public Overrides Sub SetParent(e As ReportBase)
+        Public Overrides Sub SetParent(Parent As ReportBase)
 
 
         End Sub
@@ -219,7 +219,7 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The Report.</param>
         ''' <param name="p">The parent ReportBase.</param>
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
         End Sub
 
@@ -229,7 +229,7 @@ Namespace DataReportEngine
         ''' <param name="e">The report.</param>
         ''' <param name="p">The parent reportbase.</param>
         ''' <param name="s">The reportbase.</param>
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
         End Sub
 

@@ -180,16 +180,16 @@ Namespace DataReportEngine
         Public Sub Build()
         End Sub
 
-        Public Overrides Sub SetReport(ByVal e As Report)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
         End Sub
 
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
         End Sub
 
         Public Overrides Sub SetNamespace(ByVal e As String)
         End Sub
 
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
         End Sub
 
         ''' <summary>

@@ -256,7 +256,7 @@ Namespace DataReportEngine
         ''' Gets / Set the Report Item Parent to the specified Report Collection
         ''' </summary>
         ''' <param name="e"></param>
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
 
         End Sub
 
@@ -264,7 +264,7 @@ Namespace DataReportEngine
         ''' Gets / Sets the Report Item Parent
         ''' </summary>
         ''' <param name="e"></param>
-        Public Overrides Sub SetParent(e As ReportBase)
+        Public Overrides Sub SetParent(Parent As ReportBase)
 
         End Sub
 
@@ -273,7 +273,7 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e"></param>
         ''' <param name="p"></param>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
         End Sub
 
@@ -283,7 +283,7 @@ Namespace DataReportEngine
         ''' <param name="e"></param>
         ''' <param name="p"></param>
         ''' <param name="s"></param>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
         End Sub
 

@@ -152,7 +152,7 @@ Namespace DataReportEngine
         ''' Gets / Sets the Report Collection for the Report Item
         ''' </summary>
         ''' <param name="e"></param>
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
 
         End Sub
 
@@ -160,7 +160,7 @@ Namespace DataReportEngine
         ''' Gets / Sets the SubReport Item to the Parent Item.
         ''' </summary>
         ''' <param name="e"></param>
-        Public Overrides Sub SetParent(e As ReportBase)
+        Public Overrides Sub SetParent(Parent As ReportBase)
         End Sub
 
         ''' <summary>
@@ -174,7 +174,7 @@ Namespace DataReportEngine
         ''' Gets / Sets the Report Item to the specified Report Collection.
         ''' </summary>
         ''' <param name="e"></param>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
         End Sub
 
@@ -183,7 +183,7 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e"></param>
         ''' <param name="p"></param>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
         End Sub
 
@@ -399,7 +399,7 @@ Namespace DataReportEngine
         ''' Gets / Sets the Report Text Item Report Collection and Namespace.
         ''' </summary>
         ''' <param name="e"></param>
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
 
         End Sub
 
@@ -407,7 +407,7 @@ Namespace DataReportEngine
         ''' Gets / Sets the Report Text Item Parent.
         ''' </summary>
         ''' <param name="e"></param>
-        Public Overrides Sub SetParent(e As ReportBase)
+        Public Overrides Sub SetParent(Parent As ReportBase)
         End Sub
 
         ''' <summary>
@@ -415,7 +415,7 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e"></param>
         ''' <param name="p"></param>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
         End Sub
 
         ''' <summary>
@@ -424,7 +424,7 @@ Namespace DataReportEngine
         ''' <param name="e"></param>
         ''' <param name="p"></param>
         ''' <param name="s"></param>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
         End Sub
 
 #End Region

@@ -103,7 +103,7 @@ Namespace DataReportEngine
         ''' Sets the report.
         ''' </summary>
         ''' <param name="e">The report.</param>
-        Public Overrides Sub SetReport(e As MIROVAN.DataReportEngine.Report)
+        Public Overrides Sub SetReport(Owner As MIROVAN.DataReportEngine.Report)
 
         End Sub
 
@@ -111,7 +111,7 @@ Namespace DataReportEngine
         ''' Sets the parent.
         ''' </summary>
         ''' <param name="e">The ReportBase.</param>
-        Public Overrides Sub SetParent(e As MIROVAN.DataReportEngine.ReportBase)
+        Public Overrides Sub SetParent(Parent As MIROVAN.DataReportEngine.ReportBase)
 
         End Sub
 
@@ -120,7 +120,7 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The report.</param>
         ''' <param name="p">The parent ReportBase.</param>
-        Public Overrides Sub SetItem(e As MIROVAN.DataReportEngine.Report, p As MIROVAN.DataReportEngine.ReportBase)
+        Public Overrides Sub SetItem(Owner As MIROVAN.DataReportEngine.Report, Parent As MIROVAN.DataReportEngine.ReportBase)
 
         End Sub
 
@@ -131,9 +131,9 @@ Namespace DataReportEngine
         ''' <param name="p">The parent reportbase.</param>
         ''' <param name="s">The reportbase.</param>
         Public Overrides Sub SetItem(
-        ByVal e As MIROVAN.DataReportEngine.Report,
-        ByVal p As MIROVAN.DataReportEngine.ReportBase,
-        ByVal s As Object)
+        ByVal Owner As MIROVAN.DataReportEngine.Report,
+        ByVal Parent As MIROVAN.DataReportEngine.ReportBase,
+        ByVal contextItem As Object)
 
         End Sub
 
@@ -381,7 +381,7 @@ Namespace DataReportEngine
         ''' Overrides the parent reportbase method. Sets the report item reference.
         ''' </summary>
         ''' <param name="e">The reportbase.</param>
-        Public Overrides Sub SetReport(ByVal e As Report)
+        Public Overrides Sub SetReport(ByVal Owner As Report)
 
         End Sub
 
@@ -389,7 +389,7 @@ Namespace DataReportEngine
         ''' Overrides the parent reportbase method. Sets the parent of the current reportbase item.
         ''' </summary>
         ''' <param name="e">The parent ReportBase.</param>
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 
 
         End Sub
@@ -399,7 +399,7 @@ Namespace DataReportEngine
         ''' </summary>
         ''' <param name="e">The report item.</param>
         ''' <param name="p">The parent reportbase.</param>
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
         End Sub
 
@@ -409,7 +409,7 @@ Namespace DataReportEngine
         ''' <param name="e"></param>
         ''' <param name="p"></param>
         ''' <param name="s"></param>
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
         End Sub
 

@@ -154,36 +154,36 @@ Public Class ReportValueBase
     ''' The Expressions and Fields collections must already exist here. A Nothing collection throws
     ''' NullReferenceException.
     ''' </summary>
-    Public Overrides Sub SetReport(e As Report)
-        MyBase.SetReport(e)
-        Me._expressions.SetReport(e)
-        Me._fields.SetReport(e)
+    Public Overrides Sub SetReport(Owner As Report)
+        MyBase.SetReport(Owner)
+        Me._expressions.SetReport(Owner)
+        Me._fields.SetReport(Owner)
     End Sub
 
     ''' <summary>
     ''' This value, not the given parent, becomes the parent of its expressions and fields. Lookups
     ''' from them then start at this value.
     ''' </summary>
-    Public Overrides Sub SetParent(e As ReportBase)
-        MyBase.SetParent(e)
+    Public Overrides Sub SetParent(Parent As ReportBase)
+        MyBase.SetParent(Parent)
         Me._expressions.SetParent(Me)
         Me._fields.SetParent(Me)
     End Sub
 
-    Public Overrides Sub SetItem(e As Report, p As ReportBase)
-        MyBase.SetItem(e, p)
-        Me._expressions.SetItem(e, Me)
-        Me._fields.SetItem(e, Me)
+    Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
+        MyBase.SetItem(Owner, Parent)
+        Me._expressions.SetItem(Owner, Me)
+        Me._fields.SetItem(Owner, Me)
     End Sub
 
     ''' <summary>
     ''' The extra argument goes only to the base call. The child collections get the two-argument
     ''' overload.
     ''' </summary>
-    Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
-        MyBase.SetItem(e, p, s)
-        Me._expressions.SetItem(e, Me)
-        Me._fields.SetItem(e, Me)
+    Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
+        MyBase.SetItem(Owner, Parent, contextItem)
+        Me._expressions.SetItem(Owner, Me)
+        Me._fields.SetItem(Owner, Me)
     End Sub
 
     ''' <summary>
@@ -592,34 +592,34 @@ Public Class ReportXSLT
         Return True
     End Function
 
-    Public Overrides Sub SetReport(e As Report)
-        MyBase.SetReport(e)
-        Me._expressions.SetReport(e)
-        Me._fields.SetReport(e)
+    Public Overrides Sub SetReport(Owner As Report)
+        MyBase.SetReport(Owner)
+        Me._expressions.SetReport(Owner)
+        Me._fields.SetReport(Owner)
     End Sub
 
     ''' <summary>
     ''' Unlike SetItem, this passes the given parent on to the expressions and fields.
     ''' </summary>
-    Public Overrides Sub SetParent(e As ReportBase)
-        MyBase.SetParent(e)
-        Me._expressions.SetParent(e)
-        Me._fields.SetParent(e)
+    Public Overrides Sub SetParent(Parent As ReportBase)
+        MyBase.SetParent(Parent)
+        Me._expressions.SetParent(Parent)
+        Me._fields.SetParent(Parent)
     End Sub
 
-    Public Overrides Sub SetItem(e As Report, p As ReportBase)
-        MyBase.SetItem(e, p)
-        Me._expressions.SetItem(e, Me)
-        Me._fields.SetItem(e, Me)
+    Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
+        MyBase.SetItem(Owner, Parent)
+        Me._expressions.SetItem(Owner, Me)
+        Me._fields.SetItem(Owner, Me)
     End Sub
 
     ''' <summary>
     ''' The extra argument is passed on to the expressions and fields, unlike in ReportValueBase.
     ''' </summary>
-    Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
-        MyBase.SetItem(e, p, s)
-        Me._expressions.SetItem(e, Me, s)
-        Me._fields.SetItem(e, Me, s)
+    Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
+        MyBase.SetItem(Owner, Parent, contextItem)
+        Me._expressions.SetItem(Owner, Me, contextItem)
+        Me._fields.SetItem(Owner, Me, contextItem)
     End Sub
 
 End Class

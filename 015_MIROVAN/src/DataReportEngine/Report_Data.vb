@@ -471,7 +471,7 @@ Namespace DataReportEngine
         ''' <param name="e">The Parent Report</param>
         ''' <remarks>Because of the linear, recusive nature of the structure we can set all of the parent report 
         ''' references of an entire report by simply setting the root report reference.</remarks>
-        Public Overrides Sub SetReport(e As Report)
+        Public Overrides Sub SetReport(Owner As Report)
 
         End Sub
 
@@ -479,7 +479,7 @@ Namespace DataReportEngine
         ''' Override of Set Parent Reporting Object for setting the Parent of the Class
         ''' </summary>
         ''' <param name="e">The Reporting Base Object</param>
-        Public Overrides Sub SetParent(e As ReportBase)
+        Public Overrides Sub SetParent(Parent As ReportBase)
 
         End Sub
 
@@ -497,7 +497,7 @@ Namespace DataReportEngine
         ''' <param name="e">The Parent Report</param>
         ''' <param name="p">The Parent Reporting Base Item</param>
         ''' <remarks>Next, we set the ReportItemBase to this (ourself) via SetItem (each overridden in our descendant classes).</remarks>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
         End Sub
 
@@ -508,7 +508,7 @@ Namespace DataReportEngine
         ''' <param name="p">The Parent Reporting Base Item</param>
         ''' <param name="s">The incoming Report Element Object from the Report Library Template - to be cast to the correct Type of this Class</param>
         ''' <remarks>This is called when the object is a ReportItemBase, ReportOverlay or ReportDataSelection</remarks>
-        Public Overrides Sub SetItem(e As Report, p As ReportBase, s As Object)
+        Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
         End Sub
 

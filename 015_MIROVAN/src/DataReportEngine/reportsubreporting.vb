@@ -541,26 +541,26 @@ Namespace DataReportEngine
 
         End Sub
 #End Region
-#Region "Sub SetReport(ByVal e As Report)"
-        Public Overrides Sub SetReport(ByVal e As Report)
+#Region "Sub SetReport(ByVal Owner As Report)"
+        Public Overrides Sub SetReport(ByVal Owner As Report)
 
-            Me.Report = e
-
-        End Sub
-#End Region
-#Region "Sub SetParent(ByVal e As ReportBase)"
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
-
-            Me.Parent = e
+            Me.Report = Owner
 
         End Sub
 #End Region
-#Region "Sub SetItem(ByVal e As Report, ByVal p As ReportBase)"
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+#Region "Sub SetParent(ByVal Parent As ReportBase)"
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 
-            Me.Report = e
+            Me.Parent = Parent
 
-            Me.Parent = p
+        End Sub
+#End Region
+#Region "Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)"
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
+
+            Me.Report = Owner
+
+            Me.Parent = Parent
 
             ' This overload drops the loaded sub report, so LoadSubReport must run again before
             ' Reporting or ToOutput return content. The three-argument overload keeps it.
@@ -568,12 +568,12 @@ Namespace DataReportEngine
 
         End Sub
 #End Region
-#Region "Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)"
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+#Region "Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)"
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
-            Me.Report = e
+            Me.Report = Owner
 
-            Me.Parent = p
+            Me.Parent = Parent
 
         End Sub
 #End Region
@@ -842,39 +842,39 @@ Namespace DataReportEngine
 
 #Region "Methods"
 #Region "Public"
-#Region "Sub SetReport(ByVal e As Report)"
-        Public Overrides Sub SetReport(ByVal e As Report)
+#Region "Sub SetReport(ByVal Owner As Report)"
+        Public Overrides Sub SetReport(ByVal Owner As Report)
 
-            Me.Report = e
-
-        End Sub
-#End Region
-#Region "Sub SetParent(ByVal e As ReportBase)"
-        Public Overrides Sub SetParent(ByVal e As ReportBase)
-
-            Me.Parent = e
+            Me.Report = Owner
 
         End Sub
 #End Region
-#Region "Sub SetItem(ByVal e As Report, ByVal p As ReportBase)"
+#Region "Sub SetParent(ByVal Parent As ReportBase)"
+        Public Overrides Sub SetParent(ByVal Parent As ReportBase)
+
+            Me.Parent = Parent
+
+        End Sub
+#End Region
+#Region "Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)"
         ''' <summary>
         ''' Unlike the sub-report item, this resets no loaded state; it only rebinds the report and
         ''' parent.
         ''' </summary>
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase)
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
-            Me.Report = e
+            Me.Report = Owner
 
-            Me.Parent = p
+            Me.Parent = Parent
 
         End Sub
 #End Region
-#Region "Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)"
-        Public Overrides Sub SetItem(ByVal e As Report, ByVal p As ReportBase, ByVal s As Object)
+#Region "Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)"
+        Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
-            Me.Report = e
+            Me.Report = Owner
 
-            Me.Parent = p
+            Me.Parent = Parent
 
         End Sub
 #End Region
