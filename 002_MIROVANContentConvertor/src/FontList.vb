@@ -39,7 +39,7 @@ Public Class FontList
 
 #Region " Implementation: Methods - (Public) "
 
-    Public Overrides Function GetStandardValues(ByVal e As ITypeDescriptorContext) As TypeConverter.StandardValuesCollection
+    Public Overrides Function GetStandardValues(ByVal context As ITypeDescriptorContext) As TypeConverter.StandardValuesCollection
 
         Return New StandardValuesCollection(Fonts)
 
@@ -49,7 +49,7 @@ Public Class FontList
     ''' Returning True tells the property grid that this converter supplies a value list, so the
     ''' property is edited through a drop-down rather than a plain text box.
     ''' </summary>
-    Public Overrides Function GetStandardValuesSupported(ByVal e As ITypeDescriptorContext) As Boolean
+    Public Overrides Function GetStandardValuesSupported(ByVal context As ITypeDescriptorContext) As Boolean
 
         Return True
 
@@ -59,7 +59,7 @@ Public Class FontList
     ''' True makes that list exclusive. The property grid then offers the listed values as the
     ''' only choices instead of accepting freely typed text.
     ''' </summary>
-    Public Overrides Function GetStandardValuesExclusive(ByVal e As ITypeDescriptorContext) As Boolean
+    Public Overrides Function GetStandardValuesExclusive(ByVal context As ITypeDescriptorContext) As Boolean
 
         Return True
 

@@ -15,7 +15,7 @@ Public Class PrinterSelectionConverter
     ''' <summary>
     ''' True tells the grid to ask GetStandardValues for a list of choices.
     ''' </summary>
-    Public Overrides Function GetStandardValuesSupported(ByVal e As ITypeDescriptorContext) As Boolean
+    Public Overrides Function GetStandardValuesSupported(ByVal context As ITypeDescriptorContext) As Boolean
         Return True
     End Function
 
@@ -23,11 +23,11 @@ Public Class PrinterSelectionConverter
     ''' Returning True limits the grid to a drop-down of listed values, so typed text outside that
     ''' list is not accepted.
     ''' </summary>
-    Public Overrides Function GetStandardValuesExclusive(ByVal e As ITypeDescriptorContext) As Boolean
+    Public Overrides Function GetStandardValuesExclusive(ByVal context As ITypeDescriptorContext) As Boolean
         Return True
     End Function
 
-    Public Overrides Function GetStandardValues(ByVal e As ITypeDescriptorContext) As StandardValuesCollection
+    Public Overrides Function GetStandardValues(ByVal context As ITypeDescriptorContext) As StandardValuesCollection
         Return Nothing
     End Function
 
