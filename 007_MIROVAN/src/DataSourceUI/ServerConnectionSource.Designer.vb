@@ -5,9 +5,9 @@ Partial Class ServerConnectionSource
 
     'UserControl overrides dispose to clean up the component list.
 
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
-        MyBase.Dispose(e)
+        MyBase.Dispose(disposing)
 
     End Sub
 

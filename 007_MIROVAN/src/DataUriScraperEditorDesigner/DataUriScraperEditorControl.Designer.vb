@@ -12,11 +12,11 @@ Partial Class DataUriScraperEditorControl
     Private components As Object
 
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
-        If e AndAlso Me.components IsNot Nothing Then
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso Me.components IsNot Nothing Then
             DirectCast(Me.components, System.IDisposable).Dispose()
         End If
-        MyBase.Dispose(e)
+        MyBase.Dispose(disposing)
 
     End Sub
 
