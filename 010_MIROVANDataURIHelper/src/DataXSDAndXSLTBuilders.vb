@@ -17,18 +17,18 @@ Public Class DataXSDPropertiesConverter
   ''' Returns True for every source type, so the property grid treats any input as convertible and
   ''' passes it on to ConvertFrom.
   ''' </summary>
-  Public Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal o As [Type]) As Boolean
+  Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As [Type]) As Boolean
     Return True
   End Function
   ''' <summary>
   ''' Also True for every target type, so every conversion request reaches ConvertTo.
   ''' </summary>
-  Public Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal o As [Type]) As Boolean
+  Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As [Type]) As Boolean
     Return True
   End Function
-  Public Overrides Function ConvertFrom(ByVal e As ITypeDescriptorContext, ByVal o As System.Globalization.CultureInfo, ByVal p As Object) As Object
+  Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
   End Function
-  Public Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal o As System.Globalization.CultureInfo, ByVal p As Object, ByVal q As Type) As Object
+  Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
   End Function
 End Class
 ''' <summary>
