@@ -4,9 +4,9 @@ Partial Class ClockCtl
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overloads Overrides Sub Dispose(ByVal e As Boolean)
-        MyBase.Dispose(e)
-        If e Then
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        MyBase.Dispose(disposing)
+        If disposing Then
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If

@@ -14,20 +14,20 @@ Imports System.ComponentModel.Design
     ''' <summary>
     ''' Reports only the types the base converter can handle; the work stays with the base converter.
     ''' </summary>
-    Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal x As System.Type) As Boolean
-        Return MyBase.CanConvertFrom(e, x)
+    Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
-    Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal x As System.Type) As Boolean
+    Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
         Return True
     End Function
 
-    Public Overrides Function ConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal x As System.Globalization.CultureInfo, ByVal y As Object) As Object
-        Return MyBase.ConvertFrom(e, x, y)
+    Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
+        Return MyBase.ConvertFrom(context, culture, value)
     End Function
 
-    Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal x As System.Globalization.CultureInfo, ByVal y As Object, ByVal ab As System.Type) As Object
-        Return MyBase.ConvertTo(e, x, y, ab)
+    Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
+        Return MyBase.ConvertTo(context, culture, value, destinationType)
     End Function
 
 End Class

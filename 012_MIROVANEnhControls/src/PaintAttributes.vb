@@ -96,8 +96,8 @@ Imports System.ComponentModel.Design
                 Return m_Brush
             End Get
         End Property
-        Public Overrides Function Equals(ByVal e As Object) As Boolean
-            Dim other As PaintAttributes = TryCast(e, PaintAttributes)
+        Public Overrides Function Equals(ByVal obj As Object) As Boolean
+            Dim other As PaintAttributes = TryCast(obj, PaintAttributes)
             If other Is Nothing Then Return False
             Return Object.Equals(Me.m_PaintObject, other.m_PaintObject) AndAlso Me.m_PenWidth = other.m_PenWidth AndAlso Me.m_Color = other.m_Color
         End Function
@@ -117,11 +117,11 @@ Imports System.ComponentModel.Design
     ''' </summary>
     Public Class PaintAttributesConverter
         Inherits ExpandableObjectConverter
-        Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            If p Is GetType(PaintAttributes) Then Return True
-            Return MyBase.CanConvertTo(e, p)
+        Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
+            If destinationType Is GetType(PaintAttributes) Then Return True
+            Return MyBase.CanConvertTo(context, destinationType)
         End Function
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
             Return Nothing
         End Function
     End Class
@@ -131,14 +131,14 @@ Imports System.ComponentModel.Design
     ''' </summary>
     Public Class PercentageConverter
         Inherits TypeConverter
-        Public Overrides Function CanConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            If p Is GetType(String) Then Return True
-            Return MyBase.CanConvertFrom(e, p)
+        Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As System.Type) As Boolean
+            If sourceType Is GetType(String) Then Return True
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
-        Public Overrides Function ConvertFrom(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object) As Object
+        Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
             Return Nothing
         End Function
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
             Return Nothing
         End Function
     End Class
@@ -318,13 +318,13 @@ Imports System.ComponentModel.Design
         Friend Overrides Sub Paint(ByVal e As PaintEventArgs)
         End Sub
         ' Free up resources when disposed.
-        Protected Overrides Sub Dispose(ByVal e As Boolean)
-            If e Then
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then
                 If Me.m_OwnsFont AndAlso Me.m_Font IsNot Nothing Then
                     Me.m_Font.Dispose()
                 End If
             End If
-            MyBase.Dispose(e)
+            MyBase.Dispose(disposing)
         End Sub
     End Class
     ''' <summary>
@@ -332,11 +332,11 @@ Imports System.ComponentModel.Design
     ''' </summary>
     Public Class SymbolConverter
         Inherits ExpandableObjectConverter
-        Public Overrides Function CanConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Type) As Boolean
-            If p Is GetType(Symbol) Then Return True
-            Return MyBase.CanConvertTo(e, p)
+        Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As System.Type) As Boolean
+            If destinationType Is GetType(Symbol) Then Return True
+            Return MyBase.CanConvertTo(context, destinationType)
         End Function
-        Public Overrides Function ConvertTo(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
             Return Nothing
         End Function
     End Class
