@@ -4,12 +4,12 @@ Partial Class frmDataManagementTools
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         On Error GoTo eh
-        If e AndAlso components IsNot Nothing Then
+        If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
-        MyBase.Dispose(e)
+        MyBase.Dispose(disposing)
         Exit Sub
 
 eh:

@@ -4,8 +4,8 @@ Partial Class frmSystemStatus
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
-        MyBase.Dispose(e)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        MyBase.Dispose(disposing)
     End Sub
 
     'Required by the Windows Form Designer
