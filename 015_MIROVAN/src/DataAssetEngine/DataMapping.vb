@@ -34,7 +34,7 @@ Namespace DataAssetEngine
 
 #Region "Methods"
 
-        Protected Overrides Sub Dispose(ByVal e As Boolean)
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
         End Sub
         Public Sub Clear()

@@ -188,17 +188,17 @@ Namespace DataAssetEngine
         ''' <summary>
         ''' Overrides the <see cref="DataSourceBase.Dispose(Boolean)"></see> method of the <see cref="DataSourceBase"></see> base class.
         ''' </summary>
-        ''' <param name="e">The overriden <see cref="System.Boolean"></see> value.</param>
+        ''' <param name="disposing">The overriden <see cref="System.Boolean"></see> value.</param>
         <EditorBrowsable(EditorBrowsableState.Never)> _
-        Protected Overrides Sub Dispose(ByVal e As Boolean)
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
             ' The flag is set only once, but the base Dispose below is reached on every call. That
             ' includes repeated calls, so the base must tolerate being called again.
             If Not Me.IsDisposed Then
 
-                ' Only a call with e = True marks this query disposed. A call with e = False
+                ' Only a call with disposing = True marks this query disposed. A call with disposing = False
                 ' leaves IsDisposed as it was.
-                If e Then
+                If disposing Then
 
                     Me.IsDisposed = True
 
@@ -207,8 +207,8 @@ Namespace DataAssetEngine
             End If
 
             ' This call sits outside both checks, so the base class runs its own disposal for
-            ' every value of e and on every repeat.
-            MyBase.Dispose(e)
+            ' every value of disposing and on every repeat.
+            MyBase.Dispose(disposing)
 
         End Sub
 

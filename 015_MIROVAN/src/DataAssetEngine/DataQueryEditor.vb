@@ -13,13 +13,13 @@ Namespace DataAssetEngine
     Public Class DataQueryEditor
         Inherits UITypeEditor
 
-        Public Overrides Function GetEditStyle(e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
             Return Nothing
 
         End Function
 
-        Public Overrides Function EditValue(e As System.ComponentModel.ITypeDescriptorContext, p As System.IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As System.ComponentModel.ITypeDescriptorContext, provider As System.IServiceProvider, value As Object) As Object
 
             Return Nothing
 

@@ -331,22 +331,22 @@ Namespace DataAssetEngine
         ''' into its own properties. Both the source type check and the conversion itself are left
         ''' to the inherited CanConvertFrom and ConvertFrom.
         ''' </summary>
-        Public Overrides Function CanConvertFrom(e As ITypeDescriptorContext, p As Type) As Boolean
-            Return MyBase.CanConvertFrom(e, p)
+        Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
+            Return MyBase.CanConvertFrom(context, sourceType)
         End Function
 
         ''' <summary>
         ''' Reports True for every destination type. The actual work is done by the base ConvertTo
         ''' below, so a type the base cannot handle still fails at conversion time, not here.
         ''' </summary>
-        Public Overrides Function CanConvertTo(e As ITypeDescriptorContext, p As Type) As Boolean
+        Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
             Return True
         End Function
 
-        Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As Globalization.CultureInfo, s As Object, x As Type) As Object
+        Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
             ' Delegating to the base means the property grid shows the text the base TypeConverter
             ' produces for this object.
-            Return MyBase.ConvertTo(e, p, s, x)
+            Return MyBase.ConvertTo(context, culture, value, destinationType)
         End Function
 
     End Class
@@ -356,16 +356,16 @@ Namespace DataAssetEngine
     Public Class DataMappingEditor
         Inherits UITypeEditor
 
-        Public Overrides Function GetEditStyle(e As ITypeDescriptorContext) As UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As ITypeDescriptorContext) As UITypeEditorEditStyle
             ' The base UITypeEditor returns UITypeEditorEditStyle.None, so the property grid shows
             ' no drop-down or dialog button for this property.
-            Return MyBase.GetEditStyle(e)
+            Return MyBase.GetEditStyle(context)
         End Function
 
-        Public Overrides Function EditValue(e As ITypeDescriptorContext, p As IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As ITypeDescriptorContext, provider As IServiceProvider, value As Object) As Object
             ' The base implementation returns the passed value unchanged, so editing through this
             ' editor leaves the mapping as it was.
-            Return MyBase.EditValue(e, p, s)
+            Return MyBase.EditValue(context, provider, value)
         End Function
 
     End Class

@@ -131,7 +131,7 @@ Public Class DataStore
     ''' This follows the Dispose(Boolean) pattern. The argument is True when called from Dispose()
     ''' and False when called from a finalizer.
     ''' </summary>
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
     End Sub
 
     Public Overridable Sub Clear()

@@ -174,7 +174,7 @@ Namespace DataAssetEngine
         ''' Nothing or no columns gives an empty list. Otherwise a blank first entry lets the user
         ''' choose no column, because the list is exclusive.
         ''' </summary>
-        Public Overrides Function GetStandardValues(ByVal e As ITypeDescriptorContext) As StandardValuesCollection
+        Public Overrides Function GetStandardValues(ByVal context As ITypeDescriptorContext) As StandardValuesCollection
             Dim values As New List(Of String)
 
             values.Clear()
@@ -193,14 +193,14 @@ Namespace DataAssetEngine
             Return (New StandardValuesCollection(values.ToArray))
         End Function
 
-        Public Overrides Function GetStandardValuesSupported(ByVal e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesSupported(ByVal context As ITypeDescriptorContext) As Boolean
             Return (True)
         End Function
 
         ''' <summary>
         ''' True limits the property grid to the listed values.
         ''' </summary>
-        Public Overrides Function GetStandardValuesExclusive(ByVal e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesExclusive(ByVal context As ITypeDescriptorContext) As Boolean
             Return (True)
         End Function
 #End Region
@@ -279,7 +279,7 @@ Namespace DataAssetEngine
         ''' <summary>
         ''' The blank first entry lets the user choose no table from the exclusive list.
         ''' </summary>
-        Public Overrides Function GetStandardValues(ByVal e As ITypeDescriptorContext) As StandardValuesCollection
+        Public Overrides Function GetStandardValues(ByVal context As ITypeDescriptorContext) As StandardValuesCollection
             Dim values As New List(Of String)
 
             values.Clear()
@@ -298,11 +298,11 @@ Namespace DataAssetEngine
             Return (New StandardValuesCollection(values.ToArray))
         End Function
 
-        Public Overrides Function GetStandardValuesSupported(ByVal e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesSupported(ByVal context As ITypeDescriptorContext) As Boolean
             Return (True)
         End Function
 
-        Public Overrides Function GetStandardValuesExclusive(ByVal e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesExclusive(ByVal context As ITypeDescriptorContext) As Boolean
             Return (True)
         End Function
 #End Region

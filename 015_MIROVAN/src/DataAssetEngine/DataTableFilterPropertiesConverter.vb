@@ -15,14 +15,14 @@ Namespace DataAssetEngine
         ''' Answers True for every context and source type, so the property grid treats any input as
         ''' convertible.
         ''' </summary>
-        Public Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+        Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
             Return True
         End Function
 
         ''' <summary>
         ''' Answers True for every context and destination type.
         ''' </summary>
-        Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+        Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, destinationType As System.Type) As Boolean
             Return True
         End Function
 
@@ -30,7 +30,7 @@ Namespace DataAssetEngine
         ''' Ignores the culture, the value and the destination type, and returns Nothing on every
         ''' call.
         ''' </summary>
-        Public Overrides Function ConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As System.Type) As Object
+        Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As System.Type) As Object
             Return Nothing
         End Function
 
@@ -45,7 +45,7 @@ Namespace DataAssetEngine
         ''' <summary>
         ''' Returns the default value of UITypeEditorEditStyle for every context.
         ''' </summary>
-        Public Overrides Function GetEditStyle(e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
@@ -53,7 +53,7 @@ Namespace DataAssetEngine
         ''' Returns Nothing whatever the context, provider or incoming value, so the value passed in
         ''' as s is not handed back.
         ''' </summary>
-        Public Overrides Function EditValue(e As System.ComponentModel.ITypeDescriptorContext, p As System.IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As System.ComponentModel.ITypeDescriptorContext, provider As System.IServiceProvider, value As Object) As Object
             Return Nothing
         End Function
 
@@ -69,18 +69,18 @@ Namespace DataAssetEngine
         ''' Answers True for every context and source type, so the property grid treats any input as
         ''' convertible.
         ''' </summary>
-        Public Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+        Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
             Return True
         End Function
 
-        Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+        Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, destinationType As System.Type) As Boolean
             Return True
         End Function
 
         ''' <summary>
         ''' Returns Nothing for every value, culture and destination type.
         ''' </summary>
-        Public Overrides Function ConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As System.Type) As Object
+        Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As System.Type) As Object
             Return Nothing
         End Function
 
@@ -92,14 +92,14 @@ Namespace DataAssetEngine
     Public Class DataTableDistinctEditor
         Inherits UITypeEditor
 
-        Public Overrides Function GetEditStyle(e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
         ''' <summary>
         ''' Returns Nothing on every call; the incoming value s is not returned.
         ''' </summary>
-        Public Overrides Function EditValue(e As System.ComponentModel.ITypeDescriptorContext, p As System.IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As System.ComponentModel.ITypeDescriptorContext, provider As System.IServiceProvider, value As Object) As Object
             Return Nothing
         End Function
 
@@ -111,14 +111,14 @@ Namespace DataAssetEngine
     Public Class DataXSLTEditor
         Inherits UITypeEditor
 
-        Public Overrides Function GetEditStyle(e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             Return Nothing
         End Function
 
         ''' <summary>
         ''' Returns Nothing on every call; the incoming value s is not returned.
         ''' </summary>
-        Public Overrides Function EditValue(e As System.ComponentModel.ITypeDescriptorContext, p As System.IServiceProvider, s As Object) As Object
+        Public Overrides Function EditValue(context As System.ComponentModel.ITypeDescriptorContext, provider As System.IServiceProvider, value As Object) As Object
             Return Nothing
         End Function
 

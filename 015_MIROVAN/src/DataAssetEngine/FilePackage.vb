@@ -433,7 +433,7 @@ Namespace DataAssetEngine
 
 #Region " Dispose "
 
-        Protected Overrides Sub Dispose(ByVal e As Boolean)
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         End Sub
 
 #End Region

@@ -60,7 +60,7 @@ Public Class DataSource
     ''' <summary>
     ''' This overrides the base class's Dispose(Boolean).
     ''' </summary>
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         '
     End Sub
 
