@@ -10,15 +10,15 @@ Public Class PrinterSelectionConverter
     ''' True here together with GetStandardValuesExclusive means the grid offers a drop-down list
     ''' and rejects typed text not in it.
     ''' </summary>
-    Public Overrides Function GetStandardValuesSupported(ByVal e As ITypeDescriptorContext) As Boolean
+    Public Overrides Function GetStandardValuesSupported(ByVal context As ITypeDescriptorContext) As Boolean
         Return True
     End Function
 
-    Public Overrides Function GetStandardValuesExclusive(ByVal e As ITypeDescriptorContext) As Boolean
+    Public Overrides Function GetStandardValuesExclusive(ByVal context As ITypeDescriptorContext) As Boolean
         Return True
     End Function
 
-    Public Overrides Function GetStandardValues(ByVal e As ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
+    Public Overrides Function GetStandardValues(ByVal context As ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
         Return Nothing
     End Function
 End Class

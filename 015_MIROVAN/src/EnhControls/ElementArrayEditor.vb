@@ -39,12 +39,12 @@ Namespace EnhControls
         ''' The brush is released only when p is True. Callers must not use the brush after the args
         ''' are disposed.
         ''' </summary>
-        Protected Overrides Sub Dispose(ByVal p As Boolean)
-            If p Then
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then
                 If Not Me.Brush Is Nothing Then Me.Brush.Dispose()
             End If
 
-            MyBase.Dispose(p)
+            MyBase.Dispose(disposing)
         End Sub
 
     End Class

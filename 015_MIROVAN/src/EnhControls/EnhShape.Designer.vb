@@ -3,7 +3,7 @@ Namespace EnhControls
 Partial Class EnhShape
     Inherits System.Windows.Forms.Control
 
-    Protected Overloads Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
 
     End Sub
 

@@ -5,11 +5,11 @@ Partial Class ProgressIndicator
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
-        If e AndAlso components IsNot Nothing Then
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
-        MyBase.Dispose(e)
+        MyBase.Dispose(disposing)
     End Sub
 
     'Required by the Windows Form Designer

@@ -12,16 +12,16 @@ Namespace Global.Helpers
     ''' arguments.
     ''' </summary>
     Friend Class ShapePropertiesConverter : Inherits ExpandableObjectConverter
-        Public Overrides Function CanConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+        Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
             Return True
         End Function
-        Public Overrides Function CanConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Type) As Boolean
+        Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, destinationType As System.Type) As Boolean
             Return True
         End Function
-        Public Overrides Function ConvertFrom(e As System.ComponentModel.ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object) As Object
+        Public Overrides Function ConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object) As Object
             Return Nothing
         End Function
-        Public Overrides Function ConvertTo(e As System.ComponentModel.ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As System.Type) As Object
+        Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As System.Type) As Object
             Return Nothing
         End Function
     End Class

@@ -902,7 +902,7 @@ Namespace RSSFeedEngine
 
         End Sub
 
-        Protected Overrides Sub Dispose(ByVal e As Boolean)
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
         End Sub
 

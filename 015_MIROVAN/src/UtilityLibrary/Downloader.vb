@@ -177,10 +177,10 @@ Public Class Downloader
     ''' <summary>
     ''' Disposes the Downloader
     ''' </summary>
-    ''' <param name="e"></param>
+    ''' <param name="disposing"></param>
     ''' <remarks></remarks>
-    Protected Overrides Sub Dispose(e As Boolean)
-        If e Then
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing Then
             Me.CloseDownload()
         End If
     End Sub

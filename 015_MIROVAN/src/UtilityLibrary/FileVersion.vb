@@ -154,13 +154,13 @@ Namespace UtilityLibrary
         Inherits ExpandableObjectConverter
 
         'Creates properties.
-        Public Overrides Function CanConvertFrom(ByVal c As ComponentModel.ITypeDescriptorContext, _
-                                                 ByVal s As System.Type) As Boolean
+        Public Overrides Function CanConvertFrom(ByVal context As ComponentModel.ITypeDescriptorContext, _
+                                                 ByVal sourceType As System.Type) As Boolean
 
             ' With no descriptor context, no conversion is offered. With one, every source type is
             ' accepted, and ConvertFrom passes anything that is not a string to the base
             ' converter.
-            If c Is Nothing Then
+            If context Is Nothing Then
                 Return False
             End If
 
@@ -168,11 +168,11 @@ Namespace UtilityLibrary
 
         End Function
 
-        Public Overrides Function CanConvertTo(ByVal c As ComponentModel.ITypeDescriptorContext, _
-                                               ByVal s As System.Type) As Boolean
+        Public Overrides Function CanConvertTo(ByVal context As ComponentModel.ITypeDescriptorContext, _
+                                               ByVal destinationType As System.Type) As Boolean
 
             ' This follows the same rule as CanConvertFrom: no context means no conversion.
-            If c Is Nothing Then
+            If context Is Nothing Then
                 Return False
             End If
 
@@ -180,34 +180,34 @@ Namespace UtilityLibrary
 
         End Function
 
-        Public Overrides Function ConvertFrom(ByVal c As System.ComponentModel.ITypeDescriptorContext,
+        Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext,
                                               ByVal culture As System.Globalization.CultureInfo,
-                                              ByVal o As Object) As Object
-            Dim obj = TryCast(o, String)
+                                              ByVal value As Object) As Object
+            Dim obj = TryCast(value, String)
 
             If obj IsNot Nothing Then
                 ' Text typed into the grid row is turned into a new FileVersion through Parse.
                 Return FileVersion.Parse(obj)
             End If
 
-            Return MyBase.ConvertFrom(c, culture, o)
+            Return MyBase.ConvertFrom(context, culture, value)
         End Function
 
-        Public Overrides Function ConvertTo(ByVal c As ComponentModel.ITypeDescriptorContext, _
+        Public Overrides Function ConvertTo(ByVal context As ComponentModel.ITypeDescriptorContext, _
                                             ByVal culture As Globalization.CultureInfo, _
-                                            ByVal o As Object, _
-                                            ByVal t As Type) As Object
+                                            ByVal value As Object, _
+                                            ByVal destinationType As Type) As Object
 
-            Dim obj = TryCast(o, FileVersion)
+            Dim obj = TryCast(value, FileVersion)
 
             ' Only a FileVersion going to String is handled here, and it uses the dotted form from
             ' ToString. Every other pair is passed to the base converter.
-            If t Is GetType(String) AndAlso obj IsNot Nothing Then
+            If destinationType Is GetType(String) AndAlso obj IsNot Nothing Then
                 Dim s As [String] = obj.ToString
                 Return s
             End If
 
-            Return MyBase.ConvertTo(c, culture, o, t)
+            Return MyBase.ConvertTo(context, culture, value, destinationType)
 
         End Function
     End Class
@@ -219,16 +219,16 @@ Namespace UtilityLibrary
     Public Class UpDownValueEditor
         Inherits UITypeEditor
 
-        Public Overrides Function GetEditStyle(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
             ' DropDown makes the property grid show an arrow button next to each version part.
             Return UITypeEditorEditStyle.DropDown
         End Function
 
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext,
-                                            ByVal p As System.IServiceProvider,
-                                            ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext,
+                                            ByVal provider As System.IServiceProvider,
+                                            ByVal value As Object) As Object
 
-            Return s
+            Return value
         End Function
 
     End Class

@@ -22,15 +22,15 @@ Namespace UtilityLibrary
         ''' </summary>
         Private Shared fs() As String = Split(Formats, Delimiter)
 
-        Public Overrides Function GetStandardValues(ByVal e As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
+        Public Overrides Function GetStandardValues(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
             Return New StandardValuesCollection(FormatStringList.fs)
         End Function
 
-        Public Overrides Function GetStandardValuesSupported(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesSupported(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
             Return True
         End Function
 
-        Public Overrides Function GetStandardValuesExclusive(ByVal e As System.ComponentModel.ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesExclusive(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
             ' Exclusive values make the grid offer a fixed drop-down list instead of free text.
             Return True
         End Function

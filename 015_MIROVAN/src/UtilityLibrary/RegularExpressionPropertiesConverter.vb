@@ -16,15 +16,15 @@ Namespace UtilityLibrary
 
 #Region "Type Conversion Methods"
 
-		Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
-			Return MyBase.CanConvertFrom(e, p)
+		Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
+			Return MyBase.CanConvertFrom(context, sourceType)
 		End Function
 
-		Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+		Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
 			Return True
 		End Function
 
-        Public Overrides Function ConvertTo(e As ITypeDescriptorContext, p As System.Globalization.CultureInfo, s As Object, x As Type) As Object
+        Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As Type) As Object
             Return Nothing
         End Function
 

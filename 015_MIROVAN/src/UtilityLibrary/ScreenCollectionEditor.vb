@@ -100,7 +100,7 @@ Namespace UtilityLibrary
         End Function
         Sub NoCopy()
         End Sub
-        Public Overrides Function EditValue(ByVal e As System.ComponentModel.ITypeDescriptorContext, ByVal p As System.IServiceProvider, ByVal s As Object) As Object
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
             Return Nothing
         End Function
         Private Sub SetSource(ByVal sender As Object, ByVal e As EventArgs)
@@ -114,12 +114,12 @@ Namespace UtilityLibrary
         ''' <summary>
         ''' NotOverridable, so subclasses cannot change how new items are created.
         ''' </summary>
-        Protected NotOverridable Overrides Function CreateInstance(ByVal e As Type) As Object
-            Return MyBase.CreateInstance(e)
+        Protected NotOverridable Overrides Function CreateInstance(ByVal itemType As Type) As Object
+            Return MyBase.CreateInstance(itemType)
         End Function
 
-        Protected Overrides Sub DestroyInstance(ByVal e As Object)
-            MyBase.DestroyInstance(e)
+        Protected Overrides Sub DestroyInstance(ByVal instance As Object)
+            MyBase.DestroyInstance(instance)
         End Sub
 
         Protected Overrides Function CreateCollectionForm() As CollectionForm
