@@ -501,8 +501,8 @@ Public Class FeedFolder
         System.ComponentModel.LicenseManager.Validate(GetType(FeedFolder))
     End Sub
 
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
-        MyBase.Dispose(e)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        MyBase.Dispose(disposing)
     End Sub
 
     Private Sub mFeedItems_Changed(ByVal sender As IEngineCollectionBase, ByVal e As CollectionChangedEventArgs)

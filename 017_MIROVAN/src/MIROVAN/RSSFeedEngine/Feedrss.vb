@@ -346,7 +346,7 @@ Namespace MIROVAN.RSSFeedEngine
         '''<summary>
         '''Disposes the Feed Item.
         '''</summary>
-        Protected Overrides Sub Dispose(ByVal E As Boolean)
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         End Sub
 
         '''<summary>
