@@ -89,12 +89,12 @@ Namespace MIROVAN.UtilityLibrary
         LicenseManager.Validate(GetType(InetTransfer))
     End Sub
 
-    Protected Overrides Sub Dispose(ByVal e As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
         ' The base class is disposed first; this instance's own handles are released after it.
-        MyBase.Dispose(e)
+        MyBase.Dispose(disposing)
 
-        If e Then
+        If disposing Then
 
             ' Null-conditional calls let Dispose run before any request or response was created.
             InetLock?.Dispose()

@@ -50,21 +50,21 @@ Namespace MIROVAN.UtilityLibrary
 
 #Region "Methods"
 
-        Public Overrides Function GetStandardValues(ByVal e As ITypeDescriptorContext) As StandardValuesCollection
+        Public Overrides Function GetStandardValues(ByVal context As ITypeDescriptorContext) As StandardValuesCollection
             Return Nothing
         End Function
 
         ''' <summary>
         ''' True makes a property grid show these values as a drop-down.
         ''' </summary>
-        Public Overrides Function GetStandardValuesSupported(ByVal e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesSupported(ByVal context As ITypeDescriptorContext) As Boolean
             Return True
         End Function
 
         ''' <summary>
         ''' True limits the editor to the listed values, so free text cannot be typed in.
         ''' </summary>
-        Public Overrides Function GetStandardValuesExclusive(ByVal e As ITypeDescriptorContext) As Boolean
+        Public Overrides Function GetStandardValuesExclusive(ByVal context As ITypeDescriptorContext) As Boolean
             Return True
         End Function
 

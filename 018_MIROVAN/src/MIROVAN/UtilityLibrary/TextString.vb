@@ -201,15 +201,15 @@ Public Class TextStringPropertiesConverter : Inherits ExpandableObjectConverter
     ''' Only the source types ExpandableObjectConverter converts are reported. It also supplies the
     ''' sub-property list.
     ''' </summary>
-    Public Overloads Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
-        Return MyBase.CanConvertFrom(e, p)
+    Public Overloads Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
-    Public Overloads Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+    Public Overloads Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
         Return True
     End Function
 
-    Public Overloads Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+    Public Overloads Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
 
         Return Nothing
 
@@ -342,15 +342,15 @@ End Class
 <LicenseProvider(GetType(LicensingTypes.LicenseKeyProvider))> _
 Public Class RegularExpressionPropertiesConverter : Inherits ExpandableObjectConverter
 
-    Public Overloads Overrides Function CanConvertFrom(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
-        Return MyBase.CanConvertFrom(e, p)
+    Public Overloads Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
+        Return MyBase.CanConvertFrom(context, sourceType)
     End Function
 
-    Public Overloads Overrides Function CanConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As Type) As Boolean
+    Public Overloads Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
         Return True
     End Function
 
-    Public Overloads Overrides Function ConvertTo(ByVal e As ITypeDescriptorContext, ByVal p As System.Globalization.CultureInfo, ByVal s As Object, ByVal x As System.Type) As Object
+    Public Overloads Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As System.Type) As Object
 
         Return Nothing
 
