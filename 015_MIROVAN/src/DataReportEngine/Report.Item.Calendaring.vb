@@ -901,8 +901,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the <see cref="ReportCalendaring">Calendar</see> to the <see cref="ReportBase">Report Object</see> source.
         ''' </summary>
-        ''' <param name="e"><see cref="Report">Report</see> source.</param>
-        ''' <param name="p"><see cref="ReportBase">Report Base</see> source.</param>
+        ''' <param name="Owner"><see cref="Report">Report</see> source.</param>
+        ''' <param name="Parent"><see cref="ReportBase">Report Base</see> source.</param>
         Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
         End Sub
@@ -910,9 +910,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the <see cref="ReportCalendaring">Calendar</see> to the <see cref="ReportBase">Report Object</see> source.
         ''' </summary>
-        ''' <param name="e"><see cref="Report">Report</see> source.</param>
-        ''' <param name="s">Object source.</param>
-        ''' <param name="p"><see cref="ReportBase">Report Base</see> source.</param>
+        ''' <param name="Owner"><see cref="Report">Report</see> source.</param>
+        ''' <param name="contextItem">Object source.</param>
+        ''' <param name="Parent"><see cref="ReportBase">Report Base</see> source.</param>
         Overrides Sub SetItem(Owner As Report, Parent As ReportBase, ByVal contextItem As Object)
 
         End Sub

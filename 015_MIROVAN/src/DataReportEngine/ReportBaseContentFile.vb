@@ -51,20 +51,20 @@ Namespace DataReportEngine
         End Function
 
         ''' <summary>Assigns a Parent Highest Report Item to the Object.</summary>
-        ''' <param name="e">The Parent Highest Report Item to Assign.</param>
+        ''' <param name="Owner">The Parent Highest Report Item to Assign.</param>
         Public Overrides Sub SetReport(ByVal Owner As Report)
 
         End Sub
 
         ''' <summary> Assigns a Parent Report Item.</summary>
-        ''' <param name="e">The Parent Report Item to Assign.</param>
+        ''' <param name="Parent">The Parent Report Item to Assign.</param>
         Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 
         End Sub
 
         ''' <summary>Assigns the Item Object to the Report Base Item.</summary>
-        ''' <param name="e">The Highest Parent Report Object.</param>
-        ''' <param name="p">The Report Base Object.</param>
+        ''' <param name="Owner">The Highest Parent Report Object.</param>
+        ''' <param name="Parent">The Report Base Object.</param>
         Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
         End Sub

@@ -7,7 +7,7 @@ Namespace DataReportEngine
         Inherits System.Drawing.Design.UITypeEditor
 
         ''' <summary>Gets the Type of Editor to use to edit the Property.</summary>
-        ''' <param name="e">An <see cref="System.ComponentModel.ITypeDescriptorContext"/> that can be used to gain additional context information.</param>
+        ''' <param name="context">An <see cref="System.ComponentModel.ITypeDescriptorContext"/> that can be used to gain additional context information.</param>
         ''' <returns>A <see cref="System.Drawing.Design.UITypeEditor"/> <c>EditorStyle</c> enumeration value.</returns>
         Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
 
@@ -18,9 +18,9 @@ Namespace DataReportEngine
         End Function
 
         ''' <summary>Displays a Property Page Editor for the Report Item Base Class.</summary>
-        ''' <param name="e">An <see cref="System.ComponentModel.ITypeDescriptorContext"/> that can be used to gain additional context information.</param>
-        ''' <param name="p">A service provider object through which editing services can be obtained.</param>
-        ''' <param name="s">The Property Value to Edit.</param>
+        ''' <param name="context">An <see cref="System.ComponentModel.ITypeDescriptorContext"/> that can be used to gain additional context information.</param>
+        ''' <param name="provider">A service provider object through which editing services can be obtained.</param>
+        ''' <param name="value">The Property Value to Edit.</param>
         ''' <returns>The new Property Value Modified by the Property Page Editor.</returns>
         Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext,
                                             ByVal provider As System.IServiceProvider,

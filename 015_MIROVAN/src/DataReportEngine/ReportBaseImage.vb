@@ -111,9 +111,9 @@ Namespace DataReportEngine
       ''' <summary>
       ''' Sets the References for the Report Items.
       ''' </summary>
-      ''' <param name="e">The Report Reference</param>
-      ''' <param name="p">The Parent Object</param>
-      ''' <param name="s">The Source of the Setting</param>
+      ''' <param name="Owner">The Report Reference</param>
+      ''' <param name="Parent">The Parent Object</param>
+      ''' <param name="contextItem">The Source of the Setting</param>
       ''' <remarks></remarks>
       Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
          MyBase.SetItem(Owner, Parent, contextItem)

@@ -71,7 +71,7 @@ Namespace DataReportEngine
     ''' <summary>
     ''' Develops the Report Base Chart Dispose Method for Memory Collection
     ''' </summary>
-    ''' <param name="e">The boolean value of whether the Report Base Chart should be disposed or not?</param>
+    ''' <param name="disposing">The boolean value of whether the Report Base Chart should be disposed or not?</param>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
     End Sub
     ''' <summary>
@@ -931,13 +931,13 @@ Namespace DataReportEngine
     ''' <summary>
     ''' Develops the Set Report Method
     ''' </summary>
-    ''' <param name="e">The Report</param>
+    ''' <param name="Owner">The Report</param>
     Public Overrides Sub SetReport(ByVal Owner As Report)
     End Sub
     ''' <summary>
     ''' Develops the Set Parent Report Base Chart Method
     ''' </summary>
-    ''' <param name="e">The Report Base</param>
+    ''' <param name="Parent">The Report Base</param>
     Public Overrides Sub SetParent(ByVal Parent As ReportBase)
     End Sub
     ''' <summary>
@@ -949,16 +949,16 @@ Namespace DataReportEngine
     ''' <summary>
     ''' Set the Report Base Chart Item
     ''' </summary>
-    ''' <param name="e">The Report</param>
-    ''' <param name="p">The ReportBase</param>
+    ''' <param name="Owner">The Report</param>
+    ''' <param name="Parent">The ReportBase</param>
     Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
     End Sub
     ''' <summary>
     ''' Set the Report Base Chart Item
     ''' </summary>
-    ''' <param name="e">The Report</param>
-    ''' <param name="p">The ReportBase</param>
-    ''' <param name="s">The Report Base Chart Property</param>
+    ''' <param name="Owner">The Report</param>
+    ''' <param name="Parent">The ReportBase</param>
+    ''' <param name="contextItem">The Report Base Chart Property</param>
     Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
     End Sub
     ''' <summary>

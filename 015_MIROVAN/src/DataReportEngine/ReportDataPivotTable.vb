@@ -79,7 +79,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Parent Report for the Report Item and all of it's sub-items
         ''' </summary>
-        ''' <param name="e">The Parent Report</param>
+        ''' <param name="Owner">The Parent Report</param>
         ''' <remarks>Because of the linear, recusive nature of the structure we can set all of the parent report 
         ''' references of an entire report by simply setting the root report reference.</remarks>
         Public Overrides Sub SetReport(Owner As Report)
@@ -89,7 +89,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Override of Set Parent Reporting Object for setting the Parent of the Class
         ''' </summary>
-        ''' <param name="e">The Reporting Base Object</param>
+        ''' <param name="Parent">The Reporting Base Object</param>
         Public Overrides Sub SetParent(Parent As ReportBase)
             MyBase.SetParent(Parent)
         End Sub
@@ -97,8 +97,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Report Element from the Templates to this Report and Parent Report Item
         ''' </summary>
-        ''' <param name="e">The Parent Report</param>
-        ''' <param name="p">The Parent Reporting Base Item</param>
+        ''' <param name="Owner">The Parent Report</param>
+        ''' <param name="Parent">The Parent Reporting Base Item</param>
         ''' <remarks>Next, we set the ReportItemBase to this (ourself) via SetItem (each overridden in our descendant classes).</remarks>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
@@ -107,9 +107,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Report Element from the Templates to this Report and Parent Report Item
         ''' </summary>
-        ''' <param name="e">The Parent Report</param>
-        ''' <param name="p">The Parent Reporting Base Item</param>
-        ''' <param name="s">The incoming Report Element Object from the Report Library Template - to be cast to the correct Type of this Class</param>
+        ''' <param name="Owner">The Parent Report</param>
+        ''' <param name="Parent">The Parent Reporting Base Item</param>
+        ''' <param name="contextItem">The incoming Report Element Object from the Report Library Template - to be cast to the correct Type of this Class</param>
         ''' <remarks>This is called when the object is a ReportItemBase, ReportOverlay or ReportDataSelection</remarks>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 

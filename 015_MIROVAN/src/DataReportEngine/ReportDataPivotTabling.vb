@@ -76,7 +76,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Disposes of the Report Properties and Database Object.
         ''' </summary>
-        ''' <param name="e">Boolean to Dispose of Unmanaged Resources.</param>
+        ''' <param name="disposing">Boolean to Dispose of Unmanaged Resources.</param>
         ''' <remarks></remarks>
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             If disposing AndAlso GridView IsNot Nothing Then GridView.Dispose()

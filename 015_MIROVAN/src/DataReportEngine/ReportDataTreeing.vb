@@ -1248,31 +1248,31 @@ Namespace DataReportEngine
 		''' <summary>
 		''' Set the Report for the Report Item.
 		''' </summary>
-		''' <param name="e">Report</param>
+		''' <param name="Owner">Report</param>
 		Public Overrides Sub SetReport(ByVal Owner As Report)
 		End Sub
 
 		''' <summary>
 		''' Set the Parent for the Report Item.
 		''' </summary>
-		''' <param name="e">ReportBase</param>
+		''' <param name="Parent">ReportBase</param>
 		Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 		End Sub
 
 		''' <summary>
 		''' Set the Item for the Report Item.
 		''' </summary>
-		''' <param name="e">Report Class</param>
-		''' <param name="p">Report Base Class</param>
+		''' <param name="Owner">Report Class</param>
+		''' <param name="Parent">Report Base Class</param>
 		Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 		End Sub
 
 		''' <summary>
 		''' Set the Item for the Report Item.
 		''' </summary>
-		''' <param name="e">Report</param>
-		''' <param name="p">Report Base</param>
-		''' <param name="s">Report Item Draw State</param>
+		''' <param name="Owner">Report</param>
+		''' <param name="Parent">Report Base</param>
+		''' <param name="contextItem">Report Item Draw State</param>
 		Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 		End Sub
 

@@ -654,7 +654,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Report Element Parent Report
         ''' </summary>
-        ''' <param name="e"></param>
+        ''' <param name="Owner"></param>
         ''' <remarks></remarks>
         Public Overrides Sub SetReport(Owner As Report)
 

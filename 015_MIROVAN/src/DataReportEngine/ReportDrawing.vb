@@ -799,9 +799,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Edits the specified value using the specified GDI+ service
         ''' </summary>
-        ''' <param name="e"></param>
-        ''' <param name="p"></param>
-        ''' <param name="s"></param>
+        ''' <param name="context"></param>
+        ''' <param name="provider"></param>
+        ''' <param name="value"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object

@@ -732,7 +732,7 @@ Public Class ReportImaging
     ''' <param name="pReport">
     ''' Report object.
     ''' </param>
-    ''' <param name="p">
+    ''' <param name="Parent">
     ''' Report Item object.
     ''' </param>
     Public Overrides Sub SetItem(ByVal pReport As Report,
@@ -745,10 +745,10 @@ Public Class ReportImaging
     ''' <param name="pReport">
     ''' Report object.
     ''' </param>
-    ''' <param name="p">
+    ''' <param name="Parent">
     ''' Report Item object.
     ''' </param>
-    ''' <param name="o">
+    ''' <param name="contextItem">
     ''' Report Data Object.
     ''' </param>
     Public Overrides Sub SetItem(ByVal pReport As Report,

@@ -596,7 +596,7 @@ Public Class ReportParagraphing
     ''' <summary>
     ''' Set the Report for the Report Paragraph.
     ''' </summary>
-    ''' <param name="e">The Report.</param>
+    ''' <param name="Owner">The Report.</param>
     ''' <remarks>Set Report</remarks>
     Public Overrides Sub SetReport(ByVal Owner As Report)
 
@@ -618,7 +618,7 @@ Public Class ReportParagraphing
     ''' <summary>
     ''' Set the Report Item Parent Report Tree Collection.
     ''' </summary>
-    ''' <param name="e">The Parent Report Tree Collection.</param>
+    ''' <param name="Parent">The Parent Report Tree Collection.</param>
     ''' <remarks>Set the Parent</remarks>
     Public Overrides Sub SetParent(ByVal Parent As ReportBase)
 

@@ -178,7 +178,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Collection for the Report Section.
         ''' </summary>
-        ''' <param name="e">The Report for the Report Section.</param>
+        ''' <param name="Owner">The Report for the Report Section.</param>
         ''' <remarks></remarks>
         Public Overrides Sub SetReport(Owner As Report)
             ' Adds nothing to the base behaviour. Any section-specific step belongs around this
@@ -189,7 +189,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Parent for the Report Section.
         ''' </summary>
-        ''' <param name="e">The Parent for the Report Section.</param>
+        ''' <param name="Parent">The Parent for the Report Section.</param>
         ''' <remarks></remarks>
         Public Overrides Sub SetParent(Parent As ReportBase)
             ' The parent is recorded only by the base. Keep this call so sections stay linked into
@@ -200,8 +200,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Item for the Report Section.
         ''' </summary>
-        ''' <param name="e">The Report for the Report Section.</param>
-        ''' <param name="p">The Parent for the Report Section.</param>
+        ''' <param name="Owner">The Report for the Report Section.</param>
+        ''' <param name="Parent">The Parent for the Report Section.</param>
         ''' <remarks></remarks>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
             ' This forwards both the report and the parent in one step. Replacing it with separate

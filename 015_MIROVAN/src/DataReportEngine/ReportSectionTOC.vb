@@ -39,7 +39,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Collection for the Report Table of Contents Item.
         ''' </summary>
-        ''' <param name="e">The Report for the Report Table of Contents Item.</param>
+        ''' <param name="Owner">The Report for the Report Table of Contents Item.</param>
         ''' <remarks></remarks>
         Public Overrides Sub SetReport(Owner As Report)
             ' A pure pass-through. The TOC item keeps the report exactly as ReportTOCItem does, so
@@ -50,7 +50,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Parent for the Report Table of Contents Item.
         ''' </summary>
-        ''' <param name="e">The Parent for the Report Table of Contents Item.</param>
+        ''' <param name="Parent">The Parent for the Report Table of Contents Item.</param>
         ''' <remarks></remarks>
         Public Overrides Sub SetParent(Parent As ReportBase)
             ' Parent handling is inherited unchanged. Index and Ruler are not re-parented here, so
@@ -72,8 +72,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Item for the Report Table of Contents Item.
         ''' </summary>
-        ''' <param name="e">The Report for the Report Table of Contents Item.</param>
-        ''' <param name="p">The Parent for the Report Table of Contents Item.</param>
+        ''' <param name="Owner">The Report for the Report Table of Contents Item.</param>
+        ''' <param name="Parent">The Parent for the Report Table of Contents Item.</param>
         ''' <remarks></remarks>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
             ' This is the two-argument form. The three-argument overload below is a separate
@@ -84,9 +84,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Item for the Report Table of Contents Item.
         ''' </summary>
-        ''' <param name="e">The Report for the Report Table of Contents Item.</param>
-        ''' <param name="p">The Parent for the Report Table of Contents Item.</param>
-        ''' <param name="s">The Source Object for the Report Table of Contents Item.</param>
+        ''' <param name="Owner">The Report for the Report Table of Contents Item.</param>
+        ''' <param name="Parent">The Parent for the Report Table of Contents Item.</param>
+        ''' <param name="contextItem">The Source Object for the Report Table of Contents Item.</param>
         ''' <remarks></remarks>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
             ' The source object is handed to the base as is, with no type check or null check at
@@ -106,7 +106,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets the Edit Style for the Report User-Interface Type Editor.
         ''' </summary>
-        ''' <param name="e">The object's Context.</param>
+        ''' <param name="context">The object's Context.</param>
         ''' <returns>The Edit style as an UITypeEditorEditStyle Value.</returns>
         ''' <remarks></remarks>
         Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
@@ -118,9 +118,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Allows the Edit Value to be either Nothing or the Report Item.
         ''' </summary>
-        ''' <param name="e">The object's Context.</param>
-        ''' <param name="p">The Service Provider.</param>
-        ''' <param name="s">The Object to be edited.</param>
+        ''' <param name="context">The object's Context.</param>
+        ''' <param name="provider">The Service Provider.</param>
+        ''' <param name="value">The Object to be edited.</param>
         ''' <returns>The Edited Object.</returns>
         ''' <remarks></remarks>
         Public Overrides Function EditValue(context As System.ComponentModel.ITypeDescriptorContext, provider As System.IServiceProvider, value As Object) As Object

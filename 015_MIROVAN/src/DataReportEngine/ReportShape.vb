@@ -137,8 +137,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Determines if Conversion is possible from a Type.
         ''' </summary>
-        ''' <param name="e">The Type Descriptor Context.</param>
-        ''' <param name="p">The Source Type being evaluated for Conversion.</param>
+        ''' <param name="context">The Type Descriptor Context.</param>
+        ''' <param name="sourceType">The Source Type being evaluated for Conversion.</param>
         ''' <returns>Returns a Boolean value of whether the Conversion introspection is available on this object.</returns>
         ''' <remarks></remarks>
         Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
@@ -150,8 +150,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Determines if Conversion is possible to a Type.
         ''' </summary>
-        ''' <param name="e">The Type Descriptor Context.</param>
-        ''' <param name="p">The Destination Type being evaluated for Conversion.</param>
+        ''' <param name="context">The Type Descriptor Context.</param>
+        ''' <param name="destinationType">The Destination Type being evaluated for Conversion.</param>
         ''' <returns>Returns a Boolean value of whether the Conversion introspection is available on this object.</returns>
         ''' <remarks></remarks>
         Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, destinationType As System.Type) As Boolean
@@ -163,10 +163,10 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Converts the Core Object to the defined Destination Type.
         ''' </summary>
-        ''' <param name="e">The Type Descriptor Context.</param>
-        ''' <param name="p">The Culture Information.</param>
-        ''' <param name="s">The Core Object.</param>
-        ''' <param name="x">The Destination Type for Conversion.</param>
+        ''' <param name="context">The Type Descriptor Context.</param>
+        ''' <param name="culture">The Culture Information.</param>
+        ''' <param name="value">The Core Object.</param>
+        ''' <param name="destinationType">The Destination Type for Conversion.</param>
         ''' <returns>Returns the Converted Value as an Object.</returns>
         ''' <remarks>Converts the specified object to another object.</remarks>
         Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object, destinationType As System.Type) As Object

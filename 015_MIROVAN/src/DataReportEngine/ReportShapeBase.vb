@@ -140,7 +140,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Collection for the Report Object.
         ''' </summary>
-        ''' <param name="e">The Report for the Report Object.</param>
+        ''' <param name="Owner">The Report for the Report Object.</param>
         ''' <remarks></remarks>
         Public Overrides Sub SetReport(Owner As Report)
             ' Nothing is ignored and the earlier report stays attached. A shape can be rebound to

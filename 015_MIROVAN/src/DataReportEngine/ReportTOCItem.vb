@@ -192,7 +192,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the report.
         ''' </summary>
-        ''' <param name="e">The Report.</param>
+        ''' <param name="Owner">The Report.</param>
         Public Overrides Sub SetReport(Owner As Report)
 
         End Sub
@@ -200,7 +200,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the parent.
         ''' </summary>
-        ''' <param name="e">The ReportBase.</param>
+        ''' <param name="Parent">The ReportBase.</param>
         Public Overrides Sub SetParent(Parent As ReportBase)
 
 
@@ -217,8 +217,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the item.
         ''' </summary>
-        ''' <param name="e">The Report.</param>
-        ''' <param name="p">The parent ReportBase.</param>
+        ''' <param name="Owner">The Report.</param>
+        ''' <param name="Parent">The parent ReportBase.</param>
         Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase)
 
         End Sub
@@ -226,9 +226,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the item.
         ''' </summary>
-        ''' <param name="e">The report.</param>
-        ''' <param name="p">The parent reportbase.</param>
-        ''' <param name="s">The reportbase.</param>
+        ''' <param name="Owner">The report.</param>
+        ''' <param name="Parent">The parent reportbase.</param>
+        ''' <param name="contextItem">The reportbase.</param>
         Public Overrides Sub SetItem(ByVal Owner As Report, ByVal Parent As ReportBase, ByVal contextItem As Object)
 
         End Sub
@@ -247,8 +247,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Returns whether this converter can convert an object of one type to the type of this converter.
         ''' </summary>
-        ''' <param name="e">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
-        ''' <param name="p">A <see cref="T:System.Type" /> that represents the type you want to convert from.</param>
+        ''' <param name="context">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
+        ''' <param name="sourceType">A <see cref="T:System.Type" /> that represents the type you want to convert from.</param>
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
         Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
 
@@ -261,8 +261,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Returns whether this converter can convert the object to the specified type, using the specified context.
         ''' </summary>
-        ''' <param name="e">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
-        ''' <param name="p">A <see cref="T:System.Type" /> that represents the type you want to convert to.</param>
+        ''' <param name="context">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
+        ''' <param name="destinationType">A <see cref="T:System.Type" /> that represents the type you want to convert to.</param>
         ''' <returns>true if this converter can perform the conversion; otherwise, false.</returns>
         Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
 
@@ -274,9 +274,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Converts the given object to the type of this converter, using the specified context and culture information.
         ''' </summary>
-        ''' <param name="e">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
-        ''' <param name="p">The <see cref="T:System.Globalization.CultureInfo" /> to use as the current culture.</param>
-        ''' <param name="s">The <see cref="T:System.Object" /> to convert.</param>
+        ''' <param name="context">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
+        ''' <param name="culture">The <see cref="T:System.Globalization.CultureInfo" /> to use as the current culture.</param>
+        ''' <param name="value">The <see cref="T:System.Object" /> to convert.</param>
         ''' <returns>The converted object.</returns>
         Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext,
                                               ByVal culture As System.Globalization.CultureInfo,
@@ -289,10 +289,10 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Converts the given value object to the specified type, using the specified context and culture information.
         ''' </summary>
-        ''' <param name="e">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
-        ''' <param name="p">A <see cref="T:System.Globalization.CultureInfo" />. If null is passed, the current culture is assumed.</param>
-        ''' <param name="s">The <see cref="T:System.Object" /> to convert.</param>
-        ''' <param name="x">The <see cref="T:System.Type" /> to convert the <paramref name="s" /> parameter to.</param>
+        ''' <param name="context">An <see cref="T:System.ComponentModel.ITypeDescriptorContext" /> that provides a format context.</param>
+        ''' <param name="culture">A <see cref="T:System.Globalization.CultureInfo" />. If null is passed, the current culture is assumed.</param>
+        ''' <param name="value">The <see cref="T:System.Object" /> to convert.</param>
+        ''' <param name="destinationType">The <see cref="T:System.Type" /> to convert the <paramref name="s" /> parameter to.</param>
         ''' <returns>An <see cref="T:System.Object" /> that represents the converted value.</returns>
         Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext,
                                             ByVal culture As System.Globalization.CultureInfo,
@@ -317,7 +317,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets the edit style.
         ''' </summary>
-        ''' <param name="e">The e.</param>
+        ''' <param name="context">The e.</param>
         ''' <returns>UITypeEditorEditStyle.</returns>
         Public Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
 
@@ -326,9 +326,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Edits the value.
         ''' </summary>
-        ''' <param name="e">The e.</param>
-        ''' <param name="p">The p.</param>
-        ''' <param name="s">The s.</param>
+        ''' <param name="context">The e.</param>
+        ''' <param name="provider">The p.</param>
+        ''' <param name="value">The s.</param>
         ''' <returns>System.Object.</returns>
         Public Overrides Function EditValue(
         ByVal context As ITypeDescriptorContext,

@@ -255,7 +255,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets / Set the Report Item Parent to the specified Report Collection
         ''' </summary>
-        ''' <param name="e"></param>
+        ''' <param name="Owner"></param>
         Public Overrides Sub SetReport(Owner As Report)
 
         End Sub
@@ -263,7 +263,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets / Sets the Report Item Parent
         ''' </summary>
-        ''' <param name="e"></param>
+        ''' <param name="Parent"></param>
         Public Overrides Sub SetParent(Parent As ReportBase)
 
         End Sub
@@ -271,8 +271,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets / Sets the Report Table Item to the specified Report Collection and Report Base as Parent
         ''' </summary>
-        ''' <param name="e"></param>
-        ''' <param name="p"></param>
+        ''' <param name="Owner"></param>
+        ''' <param name="Parent"></param>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
         End Sub
@@ -280,9 +280,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets / Sets the Report Table Item to the specified Report Collection and Report Base as Parent and Object as State
         ''' </summary>
-        ''' <param name="e"></param>
-        ''' <param name="p"></param>
-        ''' <param name="s"></param>
+        ''' <param name="Owner"></param>
+        ''' <param name="Parent"></param>
+        ''' <param name="contextItem"></param>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
         End Sub

@@ -71,7 +71,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Disposes the current instance of the Report Text Object.
         ''' </summary>
-        ''' <param name="e"></param>
+        ''' <param name="disposing"></param>
         Protected Overrides Sub Dispose(disposing As Boolean)
 
         End Sub
@@ -151,7 +151,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets / Sets the Report Collection for the Report Item
         ''' </summary>
-        ''' <param name="e"></param>
+        ''' <param name="Owner"></param>
         Public Overrides Sub SetReport(Owner As Report)
 
         End Sub
@@ -159,7 +159,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets / Sets the SubReport Item to the Parent Item.
         ''' </summary>
-        ''' <param name="e"></param>
+        ''' <param name="Parent"></param>
         Public Overrides Sub SetParent(Parent As ReportBase)
         End Sub
 
@@ -173,7 +173,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets / Sets the Report Item to the specified Report Collection.
         ''' </summary>
-        ''' <param name="e"></param>
+        ''' <param name="Owner"></param>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
         End Sub
@@ -181,8 +181,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets / Sets the Report Item to the specified Report Collection and Report Object.
         ''' </summary>
-        ''' <param name="e"></param>
-        ''' <param name="p"></param>
+        ''' <param name="Owner"></param>
+        ''' <param name="Parent"></param>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
         End Sub
@@ -398,7 +398,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets / Sets the Report Text Item Report Collection and Namespace.
         ''' </summary>
-        ''' <param name="e"></param>
+        ''' <param name="Owner"></param>
         Public Overrides Sub SetReport(Owner As Report)
 
         End Sub
@@ -406,24 +406,24 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Gets / Sets the Report Text Item Parent.
         ''' </summary>
-        ''' <param name="e"></param>
+        ''' <param name="Parent"></param>
         Public Overrides Sub SetParent(Parent As ReportBase)
         End Sub
 
         ''' <summary>
         ''' GEts / Sets the Report Text Item to the specified Report Collection and Parent.
         ''' </summary>
-        ''' <param name="e"></param>
-        ''' <param name="p"></param>
+        ''' <param name="Owner"></param>
+        ''' <param name="Parent"></param>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
         End Sub
 
         ''' <summary>
         ''' Gets / Sets the Report Text Item to the specified Report Collection, Parent and State.
         ''' </summary>
-        ''' <param name="e"></param>
-        ''' <param name="p"></param>
-        ''' <param name="s"></param>
+        ''' <param name="Owner"></param>
+        ''' <param name="Parent"></param>
+        ''' <param name="contextItem"></param>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
         End Sub
 

@@ -468,7 +468,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Parent Report for the Report Item and all of it's sub-items
         ''' </summary>
-        ''' <param name="e">The Parent Report</param>
+        ''' <param name="Owner">The Parent Report</param>
         ''' <remarks>Because of the linear, recusive nature of the structure we can set all of the parent report 
         ''' references of an entire report by simply setting the root report reference.</remarks>
         Public Overrides Sub SetReport(Owner As Report)
@@ -478,7 +478,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Override of Set Parent Reporting Object for setting the Parent of the Class
         ''' </summary>
-        ''' <param name="e">The Reporting Base Object</param>
+        ''' <param name="Parent">The Reporting Base Object</param>
         Public Overrides Sub SetParent(Parent As ReportBase)
 
         End Sub
@@ -494,8 +494,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Report Element from the Templates to this Report and Parent Report Item
         ''' </summary>
-        ''' <param name="e">The Parent Report</param>
-        ''' <param name="p">The Parent Reporting Base Item</param>
+        ''' <param name="Owner">The Parent Report</param>
+        ''' <param name="Parent">The Parent Reporting Base Item</param>
         ''' <remarks>Next, we set the ReportItemBase to this (ourself) via SetItem (each overridden in our descendant classes).</remarks>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase)
 
@@ -504,9 +504,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Sets the Report Element from the Templates to this Report and Parent Report Item
         ''' </summary>
-        ''' <param name="e">The Parent Report</param>
-        ''' <param name="p">The Parent Reporting Base Item</param>
-        ''' <param name="s">The incoming Report Element Object from the Report Library Template - to be cast to the correct Type of this Class</param>
+        ''' <param name="Owner">The Parent Report</param>
+        ''' <param name="Parent">The Parent Reporting Base Item</param>
+        ''' <param name="contextItem">The incoming Report Element Object from the Report Library Template - to be cast to the correct Type of this Class</param>
         ''' <remarks>This is called when the object is a ReportItemBase, ReportOverlay or ReportDataSelection</remarks>
         Public Overrides Sub SetItem(Owner As Report, Parent As ReportBase, contextItem As Object)
 
@@ -526,8 +526,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Determine if this Can Convert From some other Expandable List Type
         ''' </summary>
-        ''' <param name="e">ITypeDescriptorContext </param>
-        ''' <param name="p">Type t</param>
+        ''' <param name="context">ITypeDescriptorContext </param>
+        ''' <param name="sourceType">Type t</param>
         ''' <returns>True or False</returns>
         ''' <remarks>Overrides Default Functionality</remarks>
         Public Overrides Function CanConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, sourceType As System.Type) As Boolean
@@ -539,8 +539,8 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Determine if we Can Convert To some other Expandable List Type
         ''' </summary>
-        ''' <param name="e">ITypeDescriptorContext </param>
-        ''' <param name="p">Type t</param>
+        ''' <param name="context">ITypeDescriptorContext </param>
+        ''' <param name="destinationType">Type t</param>
         ''' <returns>True or False</returns>
         ''' <remarks>Overrides Default Functionality</remarks>
         Public Overrides Function CanConvertTo(context As System.ComponentModel.ITypeDescriptorContext, destinationType As System.Type) As Boolean
@@ -552,9 +552,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Converts from some other Expandable List Type to this Expandable List Type
         ''' </summary>
-        ''' <param name="e">ITypeDescriptorContext </param>
-        ''' <param name="p">CultureInfo culture</param>
-        ''' <param name="s">Object value</param>
+        ''' <param name="context">ITypeDescriptorContext </param>
+        ''' <param name="culture">CultureInfo culture</param>
+        ''' <param name="value">Object value</param>
         ''' <returns>A String</returns>
         ''' <remarks>Overrides Default Functionality</remarks>
         Public Overrides Function ConvertFrom(context As System.ComponentModel.ITypeDescriptorContext, culture As System.Globalization.CultureInfo, value As Object) As Object
@@ -564,10 +564,10 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Converts to some other type from this type
         ''' </summary>
-        ''' <param name="e">ITypeDescriptorContext</param>
-        ''' <param name="p">CultureInfo </param>
-        ''' <param name="s">Object value</param>
-        ''' <param name="x">Type type</param>
+        ''' <param name="context">ITypeDescriptorContext</param>
+        ''' <param name="culture">CultureInfo </param>
+        ''' <param name="value">Object value</param>
+        ''' <param name="destinationType">Type type</param>
         ''' <returns>An Object</returns>
         ''' <remarks>Overrides Default Functionality</remarks>
         Public Overrides Function ConvertTo(context As System.ComponentModel.ITypeDescriptorContext, _
@@ -597,7 +597,7 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Return the Editor Style as a Modal Window
         ''' </summary>
-        ''' <param name="e">ITypeDescriptorContext</param>
+        ''' <param name="context">ITypeDescriptorContext</param>
         ''' <returns>UITypeEditorEditStyle</returns>
         ''' <remarks>Creates a Modal Sub-Window inside the Property Grid</remarks>
         Public Overrides Function GetEditStyle(context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
@@ -607,9 +607,9 @@ Namespace DataReportEngine
         ''' <summary>
         ''' Creates and returns the Editor for the Data Manipulator
         ''' </summary>
-        ''' <param name="e">ITypeDescriptorContext </param>
-        ''' <param name="p">IServiceProvider </param>
-        ''' <param name="s">The Report Data Manipulator Object</param>
+        ''' <param name="context">ITypeDescriptorContext </param>
+        ''' <param name="provider">IServiceProvider </param>
+        ''' <param name="value">The Report Data Manipulator Object</param>
         ''' <returns>Object</returns>
         ''' <remarks>Overrides Default Functionality</remarks>
         Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, _
