@@ -135,8 +135,8 @@ Imports System.Xml.Serialization, System.Security.Cryptography, System.Text
     Public Shared Function EncryptData(ByVal toEncrypt() As Byte, Optional ByVal pass As String = "") As Byte()
         Dim aesAlg As AesCryptoServiceProvider = New AesCryptoServiceProvider, memoryStream As New IO.MemoryStream
         With aesAlg
-            .Key = Encoding.UTF8.GetBytes(pass)
             .GenerateIV()
+            .Key = GetKey(pass, .IV)
         End With
         memoryStream.Write(aesAlg.IV, 0, aesAlg.IV.Length)
         With New CryptoStream(memoryStream, aesAlg.CreateEncryptor(), CryptoStreamMode.Write)
@@ -147,19 +147,31 @@ Imports System.Xml.Serialization, System.Security.Cryptography, System.Text
     End Function
 
     Public Shared Function DecryptData(ByVal toDecrypt() As Byte, Optional ByVal pass As String = "") As Byte()
-        Dim aesAlg As New AesCryptoServiceProvider With {.Key = Encoding.UTF8.GetBytes(pass)},
+        Dim aesAlg As New AesCryptoServiceProvider,
             initVector(aesAlg.IV.Length - 1) As Byte, _
             memoryStream As New IO.MemoryStream(toDecrypt), decrypted As New IO.MemoryStream
         With aesAlg
-            .Key = Encoding.UTF8.GetBytes(pass)
             Buffer.BlockCopy(toDecrypt, 0, initVector, 0, aesAlg.IV.Length)
             .IV = initVector
+            .Key = GetKey(pass, initVector)
         End With
         With New CryptoStream(memoryStream, aesAlg.CreateDecryptor(), CryptoStreamMode.Read)
             memoryStream.Seek(initVector.Length, IO.SeekOrigin.Begin)
             .CopyTo(decrypted)
         End With
         Return decrypted.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The AES key for the password: its own bytes where they make a 128, 192 or 256 bit key,
+    ''' else a 256 bit key derived from it, salted with the data's IV.
+    ''' </summary>
+    Private Shared Function GetKey(ByVal pass As String, ByVal salt() As Byte) As Byte()
+        Dim key() As Byte = Encoding.UTF8.GetBytes(pass)
+        If key.Length = 16 OrElse key.Length = 24 OrElse key.Length = 32 Then Return key
+        Using derived As New Rfc2898DeriveBytes(pass, salt, 10000)
+            Return derived.GetBytes(32)
+        End Using
     End Function
 
 End Class

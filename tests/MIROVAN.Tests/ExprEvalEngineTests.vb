@@ -54,4 +54,11 @@ Public Class ExprEvalEngineTests
         Assert.Equal(code, errors.First().Code)
     End Sub
 
+    <Fact>
+    Public Sub EncryptionBase_EncryptsAndDecryptsWithAPasswordOfAnyLength()
+        Dim secret As String = EncryptionBase.EncryptData("Server=db;Pwd=1", "secret")
+        Assert.Equal("Server=db;Pwd=1", EncryptionBase.DecryptData(secret, "secret"))
+        Assert.Equal("abc", EncryptionBase.DecryptData(EncryptionBase.EncryptData("abc")))
+    End Sub
+
 End Class
