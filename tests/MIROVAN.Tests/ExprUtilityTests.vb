@@ -250,4 +250,13 @@ Public Class ExprUtilityTests
         Assert.Throws(Of MIROVAN.UtilityLibrary.ExpressionEvaluator.ParserException)(Function() evaluator.Evaluate("1 +"))
     End Sub
 
+    <Fact>
+    Public Sub PasswordCheck_ComplexNeedsLettersNumbersSpecialCharactersAndLength()
+        Assert.True(MIROVAN.UtilityLibrary.PasswordCheck.IsPasswordComplex("Summer-2024"))
+        Assert.False(MIROVAN.UtilityLibrary.PasswordCheck.IsPasswordComplex(""))
+        Assert.False(MIROVAN.UtilityLibrary.PasswordCheck.IsPasswordComplex("summer2024"))
+        Assert.False(MIROVAN.UtilityLibrary.PasswordCheck.IsPasswordComplex("Summer-!"))
+        Assert.False(MIROVAN.UtilityLibrary.PasswordCheck.IsPasswordComplex("Sum-24"))
+    End Sub
+
 End Class

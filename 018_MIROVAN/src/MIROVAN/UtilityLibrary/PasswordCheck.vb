@@ -8,7 +8,7 @@ Namespace MIROVAN.UtilityLibrary
         ''' </summary>
         ''' <returns>When it is strong enough, return true</returns>
         Public Shared Function IsPasswordComplex(ByVal PassWord As String) As Boolean
-            Return True
+            Return System.Text.RegularExpressions.Regex.IsMatch(If(PassWord, ""), "^(?=.*\p{L})(?=.*\d)(?=.*[^\p{L}\d]).{8,}$")
         End Function
 
         ''' <summary>
