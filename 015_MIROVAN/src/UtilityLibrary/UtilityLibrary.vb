@@ -244,8 +244,8 @@ Namespace UtilityLibrary
       ''' and determines if they are a match.
       ''' </summary>
       Public Shared Function IsPasswordMatched(ByVal CryptPassword As String, ByVal DecryptPassword As String) As Boolean
-         ' Returns True for any pair of arguments.
-         Return True
+         ' A match when the plain password, encrypted with itself, gives the encrypted one.
+         Return StringEncryption.AES_Encrypt(DecryptPassword, DecryptPassword) = CryptPassword
       End Function
 
       ''' <summary>
