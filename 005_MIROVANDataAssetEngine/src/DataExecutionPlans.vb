@@ -143,15 +143,19 @@ Public Class DataExecutionPlans
 
     End Function
     ''' <summary>
-    ''' Every plan's connections are closed. A failure on one plan does not stop the loop.
+    ''' Every plan's connections are closed. A failure on one plan does not stop the loop;
+    ''' True only when every plan's connections closed.
     ''' </summary>
     Public Function CloseConnections() As Boolean
 
+        Dim Closed As Boolean = True
         For Each Plan In Me.Values
 
             Dim Err As Boolean = Plan.Connections.CloseConnections()
+            Closed = Closed AndAlso Err
 
         Next
+        Return Closed
 
     End Function
 End Class

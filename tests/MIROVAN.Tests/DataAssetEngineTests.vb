@@ -20,4 +20,13 @@ Public Class DataAssetEngineTests
         Assert.False(New DataExecutionPlan() With {.GUID = Guid.NewGuid().ToString()}.LoadPlan())
     End Sub
 
+    <Fact>
+    Public Sub ExecutionPlans_CloseConnectionsReportsThatEveryPlanClosed()
+        Dim plans As New DataExecutionPlans()
+        plans.Add(New DataExecutionPlan())
+        plans.Add(New DataExecutionPlan())
+
+        Assert.True(plans.CloseConnections())
+    End Sub
+
 End Class
