@@ -54,6 +54,8 @@ Public Class DataMappingColumn
         ' This overload must also set Enabled, because constructor overloads don't chain here.
         ' Without it, columns built by name would start disabled.
         Enabled = True
+        Name = columnName
+        Me.Expression = New DataExpression With {.Content = expression}
     End Sub
 
     Private Sub Dispose()
