@@ -393,15 +393,15 @@ Public Class DataWebScraperBuilder
         ' keys that this string leaves out.
         SetDefaults()
 
-        ' Each segment is split into key and value. Keys not listed below are ignored, so
-        ' parameters meant for other builders pass through. A listed key whose segment has no
-        ' value separator throws when args(1) is read.
+        ' Each segment is split into key and value at its first "=", so a value keeps its own.
+        ' Keys not listed below are ignored, so parameters meant for other builders pass
+        ' through. A listed key whose segment has no value separator throws when args(1) is read.
         Dim param() As String = value.Split(CChar(DataURIBuilder.paramURISplit))
         Dim args() As String
 
         Dim i As Integer, m As Integer = param.Length
         While (i < m)
-            args = param(i).Split(CChar(DataURIBuilder.paramEq))
+            args = param(i).Split(New Char() {CChar(DataURIBuilder.paramEq)}, 2)
 
             Select Case (args(0))
                 Case "columnnames"

@@ -26,6 +26,18 @@ Public Class DataURIHelperTests
     End Sub
 
     <Fact>
+    Public Sub WebScraperDataURI_KeepsFiltersThatHoldAnEqualsSign()
+        Dim scraper As New DataWebScraperBuilder()
+        scraper.CrawlFilter = "http://example.com/list?page=2"
+        scraper.ContentFilter = "class=price"
+
+        Dim read As DataWebScraperBuilder = DataWebScraperBuilder.Parse(scraper.GetBuilder())
+
+        Assert.Equal("http://example.com/list?page=2", read.CrawlFilter)
+        Assert.Equal("class=price", read.ContentFilter)
+    End Sub
+
+    <Fact>
     Public Sub TextFile_WrittenAndReadThroughItsURI()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "DataURIHelperTests.txt")
         IO.File.Delete(path)
