@@ -604,11 +604,11 @@ Public Class DataWebScraperBuilder
         End If
 
         If (value.StartsWith(DataWebScraperBuilder.schemeDataURI)) Then value = value.Substring(DataWebScraperBuilder.schemeDataURI.Length + 1)
-        Return value.Contains(defHTMLEncodingParse.ToString.ToLower) OrElse value.Contains(defWebCrawler.ToString.ToLower) OrElse value.Contains(defMaxCrawlPages.ToString.ToLower) OrElse value.Contains(defMaxCrawlDepth.ToString.ToLower) OrElse value.Contains(defCrawlAction.ToString.ToLower) OrElse _
-            value.Contains(defCrawlConfigFile) OrElse _
-            value.Contains(defCrawlFilter) OrElse value.Contains(defCrawlFilterFile) OrElse value.Contains(defCrawlFilterAction.ToString.ToLower) OrElse _
-            value.Contains(defLinkURLFilter) OrElse value.Contains(defLinkURLFilterFile) OrElse value.Contains(defLinkURLFilterAction.ToString.ToLower) OrElse _
-            value.Contains(defLinkDomainFilter) OrElse value.Contains(defLinkDomainFilterFile) OrElse value.Contains(defLinkDomainFilterAction.ToString.ToLower) OrElse _
-            value.Contains(defContentFilter) OrElse value.Contains(defContentFilterFile) OrElse value.Contains(defContentFilterAction.ToString.ToLower)
+        Return value.Contains("htmlencodingparse=") OrElse value.Contains("webcrawler=") OrElse value.Contains("maxpages=") OrElse value.Contains("maxdepth=") OrElse value.Contains("crawlaction=") OrElse _
+            value.Contains("configfile=") OrElse _
+            value.Contains("crawlfilter=") OrElse value.Contains("filterfile=") OrElse value.Contains("crawlfilteraction=") OrElse _
+            value.Contains("linkurlfilter=") OrElse value.Contains("linkurlfilterfile=") OrElse value.Contains("urlfilteraction=") OrElse _
+            value.Contains("linkdomainfilter=") OrElse value.Contains("linkdomainfilterfile=") OrElse value.Contains("domainfilteraction=") OrElse _
+            value.Contains("contentfilter=") OrElse value.Contains("contentfilterfile=") OrElse value.Contains("contentfilteraction=")
     End Function
 End Class

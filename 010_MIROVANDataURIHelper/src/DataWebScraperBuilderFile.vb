@@ -166,6 +166,6 @@ Public Class DataWebScraperBuilderFile
         End If
 
         If (value.StartsWith(DataWebScraperBuilderFile.schemeDataURI)) Then value = value.Substring(DataWebScraperBuilderFile.schemeDataURI.Length + 1)
-        Return value.Contains(defStart.ToString.ToLower) OrElse value.Contains(defMaxURLs.ToString.ToLower)
+        Return value.Contains("start=") OrElse value.Contains("maxurls=")
     End Function
 End Class

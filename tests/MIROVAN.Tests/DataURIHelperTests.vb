@@ -38,6 +38,19 @@ Public Class DataURIHelperTests
     End Sub
 
     <Fact>
+    Public Sub WebScraperDataURI_HasParamsOnlyWhereItsOptionsAreWritten()
+        Dim scraper As New DataWebScraperBuilderFile()
+        Assert.False(DataWebScraperBuilderFile.HasParams(scraper.GetBuilder()))
+
+        scraper.MaxURLs = 7
+        Assert.True(DataWebScraperBuilderFile.HasParams(scraper.GetBuilder()))
+
+        scraper.MaxURLs = 0
+        scraper.MaxCrawlPages = 25
+        Assert.True(DataWebScraperBuilder.HasParams(scraper.GetBuilder()))
+    End Sub
+
+    <Fact>
     Public Sub TextFile_WrittenAndReadThroughItsURI()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "DataURIHelperTests.txt")
         IO.File.Delete(path)
