@@ -184,7 +184,7 @@ Public Class DataXLSBuilderRead
         End If
 
         If (value.StartsWith(DataURIBuilder.schemeDataURI)) Then value = value.Substring(DataURIBuilder.schemeDataURI.Length + 1)
-        Return value.Contains((DataXLSBuilderRead.defHasHeader).ToString.ToLower)
+        Return value.Contains("hasheader=")
     End Function
 
     Private Const defFile As String = "Default.xls"

@@ -51,6 +51,16 @@ Public Class DataURIHelperTests
     End Sub
 
     <Fact>
+    Public Sub XLSDataURI_HasParamsWhereItsHeaderOptionIsWritten()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "book.xls")
+        Dim xls As New DataXLSBuilderRead() With {.File = file}
+        Assert.False(DataXLSBuilderRead.HasParams(xls.GetBuilder()))
+
+        xls.HasHeader = False
+        Assert.True(DataXLSBuilderRead.HasParams(xls.GetBuilder()))
+    End Sub
+
+    <Fact>
     Public Sub TextFile_WrittenAndReadThroughItsURI()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "DataURIHelperTests.txt")
         IO.File.Delete(path)
