@@ -157,8 +157,7 @@ Public Class DataXLSBuilderRead
         End If
 
         If (Not (DataURIBuilder.defNamesPrefix.Equals(Me.UserColumnNamesPrefix))) Then
-            ' The prefix is written in lower case, so a prefix "Col_" reads back as "col_".
-            s &= DataURIBuilder.paramValQ & "columnnamesprefix" & DataURIBuilder.paramEq & Me.UserColumnNamesPrefix.ToString.ToLower
+            s &= DataURIBuilder.paramValQ & "columnnamesprefix" & DataURIBuilder.paramEq & Me.UserColumnNamesPrefix.ToString
         End If
 
         If (Not (DataURIBuilder.defColumnsIndex.Equals(Me.UserColumnsIndex))) Then

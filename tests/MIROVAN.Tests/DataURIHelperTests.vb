@@ -61,6 +61,14 @@ Public Class DataURIHelperTests
     End Sub
 
     <Fact>
+    Public Sub XLSDataURI_ReadsBackTheColumnPrefixAsTyped()
+        Dim xls As New DataXLSBuilderRead() With {.File = IO.Path.Combine(IO.Path.GetTempPath(), "book.xls")}
+        xls.UserColumnNamesPrefix("Col_")
+
+        Assert.Equal("Col_", DataXLSBuilderRead.Parse(xls.GetBuilder()).UserColumnNamesPrefix())
+    End Sub
+
+    <Fact>
     Public Sub TextFile_WrittenAndReadThroughItsURI()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "DataURIHelperTests.txt")
         IO.File.Delete(path)
