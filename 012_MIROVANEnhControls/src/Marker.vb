@@ -214,11 +214,13 @@ Public Class Marker
     Private Sub CreateCirclePath()
 
         Dim ptGrPath As GraphicsPath = New GraphicsPath()
+        ' A dot Length across, its top on the element's radius above the centre.
+        ptGrPath.AddEllipse(-Me.Length / 2.0F, -Me.ClockRadius * Me.RelativeRadius, Me.Length, Me.Length)
 
-        ' The translation comes from PivotalPoint, not from the clock centre used by
-        ' CreateSimplePath.
+        ' Pure translation to the clock centre, as CreateSimplePath uses.
         If Not (mtxTransform Is Nothing) Then mtxTransform.Dispose()
-        mtxTransform = New Matrix(1, 0, 0, 1, Me.PivotalPoint.X, Me.PivotalPoint.Y)
+        mtxTransform = New Matrix(1, 0, 0, 1, Me.PivotalPoint.X + Me.ClockRadius, Me.PivotalPoint.Y + Me.ClockRadius)
+        ptGrPath.Transform(mtxTransform)
 
         ' The stored path is a copy built from the points and types of the local path.
         If Not ptGrPat Is Nothing Then ptGrPat.Dispose()
@@ -229,6 +231,8 @@ Public Class Marker
     Private Sub CreateSimplePath(ByVal pvtLocation As PointF)
 
         Dim ptGrPath As GraphicsPath = New GraphicsPath()
+        ' A tick Length long, reaching inwards from the element's radius above the centre.
+        ptGrPath.AddLine(0.0F, -Me.ClockRadius * Me.RelativeRadius, 0.0F, Me.Length - Me.ClockRadius * Me.RelativeRadius)
 
         ' The old matrix and path are disposed before being replaced, so their GDI+ handles
         ' are released.
@@ -238,6 +242,7 @@ Public Class Marker
         ' Pure translation to the clock centre. For example, ClockRadius 50 gives an offset of
         ' (50, 50).
         mtxTransform = New Matrix(1, 0, 0, 1, pvtLocation.X, pvtLocation.Y)
+        ptGrPath.Transform(mtxTransform)
 
         If Not ptGrPat Is Nothing Then ptGrPat.Dispose()
 

@@ -1,3 +1,5 @@
+Imports System.Drawing
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports MIROVAN.EnhControls
 
@@ -24,6 +26,22 @@ Public Class EnhControlsTests
         Dim names As String() = {"File10", "File9", "file2", "File009b", "File1"}
         Array.Sort(names, StringLogicalComparer.Default)
         Assert.Equal(New String() {"File1", "File9", "File009b", "File10", "file2"}, names)
+    End Sub
+
+    <Theory>
+    <InlineData(MarkerStyle.Regular)>
+    <InlineData(MarkerStyle.DotCircle)>
+    Public Sub Marker_PaintsAtTheTopOfTheClockFace(ByVal style As MarkerStyle)
+        ' A clock 50 in radius centred at (50, 50); the marker sits on its rim, 10 long.
+        Using marker As New Marker("twelve", 1.0F, 0.2F, 2.0F, Color.Black, 50.0F, 50.0F) With {.Style = style},
+              bmp As New Bitmap(100, 100), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.White)
+            GetType(Marker).GetMethod("Paint", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(marker, {New PaintEventArgs(g, New Rectangle(0, 0, 100, 100))})
+
+            Dim dark = Function(area As Rectangle) Enumerable.Range(area.Left, area.Width).Sum(Function(x) Enumerable.Range(area.Top, area.Height).Count(Function(y) bmp.GetPixel(x, y).GetBrightness() < 0.5F))
+            Assert.True(dark(New Rectangle(40, 0, 20, 12)) > 5)
+            Assert.Equal(dark(New Rectangle(0, 0, 100, 100)), dark(New Rectangle(40, 0, 20, 12)))
+        End Using
     End Sub
 
 End Class
