@@ -98,4 +98,77 @@ Public Class DrawingLibraryTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A drawing of every kind of shape, saved by the canvas control, opens again, and its shapes
+    ''' saved as an objects file load onto another drawing; a file holding a type that no drawing
+    ''' holds is refused by both loads before an object of that type is made.
+    ''' </summary>
+    <Fact>
+    Public Sub CanvasCtl_OpensSavedDrawingsAndObjectsButMakesNoOtherTypeFromAFile()
+        Dim imageFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "drawing-" & Guid.NewGuid().ToString("N") & ".png")
+        Dim objectsFile As String = IO.Path.ChangeExtension(imageFile, ".sobj")
+        Using image As New Bitmap(40, 30)
+            image.Save(imageFile, Imaging.ImageFormat.Png)
+        End Using
+        Try
+            Dim saved As New CanvasCtl
+            With saved.Canvas
+                .AddRect(10, 10, 60, 60, Color.Black, Color.Red, 1, True)
+                .AddEllipse(70, 10, 120, 60, Color.Black, Color.Blue, 1, True)
+                .AddRRect(130, 10, 180, 60, Color.Black, Color.Green, 1, False)
+                .AddLine(10, 70, 60, 120, Color.Black, 2)
+                .AddArc(70, 70, 120, 120, Color.Black, Color.Red, 1, False)
+                .AddStar(130, 70, 180, 120, Color.Black, Color.Red, 1, True)
+                .AddTriangle(10, 130, 60, 180, Color.Black, Color.Red, 1, True)
+                .AddDiamond(70, 130, 120, 180, Color.Black, Color.Red, 1, True)
+                .AddPie(130, 130, 180, 180, Color.Black, Color.Red, 1, True)
+                .AddCylinder(10, 190, 60, 240, Color.Black, Color.Red, 1, True)
+                .AddPlainTextBox(70, 190, 120, 240, "Harbour open", Color.Black, Color.White, 1, False)
+                .AddImageBox(130, 190, 180, 240, imageFile, Color.Black, 1)
+                .AddGauge(10, 250, 60, 300, Color.Black, 1)
+                .AddQRCode(70, 250, 120, 300, Color.Black, 1)
+                .AddBarcode(130, 250, 180, 300, Color.Black, 1)
+                .AddBlockBar(10, 310, 60, 360, Color.Black, 1)
+                .AddClock(70, 310, 120, 360, Color.Black, 1)
+            End With
+            Dim opened As New CanvasCtl
+            opened.Deserialize(saved.Serialize())
+            Assert.Equal(17, opened.Canvas.Count)
+            Assert.Equal(saved.Canvas.Shapes.Select(Function(s) s.GetType()), opened.Canvas.Shapes.Select(Function(s) s.GetType()))
+
+            saved.SelectAll()
+            AnswerFileDialog(objectsFile)
+            Assert.True(saved.SaveObjects())
+            AnswerFileDialog(objectsFile)
+            Assert.True(opened.LoadObjects())
+            Assert.Equal(34, opened.Canvas.Count)
+
+            Dim other As Byte()
+            Using stream As New IO.MemoryStream
+                Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(stream, New ArrayList From {New NotADrawing})
+                other = stream.ToArray()
+            End Using
+            Assert.Throws(Of Runtime.Serialization.SerializationException)(Sub() opened.Deserialize(other))
+            IO.File.WriteAllBytes(objectsFile, other)
+            AnswerFileDialog(objectsFile)
+            AnswerMessageBox("OK")
+            Assert.False(opened.LoadObjects())
+            Assert.Equal(34, opened.Canvas.Count)
+            Assert.Equal(0, NotADrawing.Made)
+        Finally
+            IO.File.Delete(imageFile)
+            IO.File.Delete(objectsFile)
+        End Try
+    End Sub
+
+    ''' <summary>A type that no drawing holds; it counts the objects of it that a load makes.</summary>
+    <Serializable>
+    Private Class NotADrawing
+        Public Shared Made As Integer
+        <Runtime.Serialization.OnDeserialized>
+        Private Sub Loaded(ByVal context As Runtime.Serialization.StreamingContext)
+            Made += 1
+        End Sub
+    End Class
+
 End Class
