@@ -67,4 +67,12 @@ Public Class DataReportEngineTests
         Assert.Equal(4, filter.GetDataTable(SalesData()).Rows.Count)
     End Sub
 
+    ''' <summary>
+    ''' Text turned into HTML keeps its lines apart: each line ends with the report's line break.
+    ''' </summary>
+    <Fact>
+    Public Sub TextToHTML_EndsEachLineWithALineBreak()
+        Assert.Equal("Harbour open<br />Gate 4 closed<br />", New MIROVAN.DataReportEngine.TextToHTML().ToHtml("Harbour open" & vbCrLf & "Gate 4 closed"))
+    End Sub
+
 End Class

@@ -1,7 +1,7 @@
 Namespace DataReportEngine
 
 Public Class TextToHTML
-    Dim sBreak As String
+    Dim sBreak As String = ReportItemSize.NewLine
     Dim sLink As String
     Dim sSpace As String
     ''' <summary>
