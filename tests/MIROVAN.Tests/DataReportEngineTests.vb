@@ -75,4 +75,13 @@ Public Class DataReportEngineTests
         Assert.Equal("Harbour open<br />Gate 4 closed<br />", New MIROVAN.DataReportEngine.TextToHTML().ToHtml("Harbour open" & vbCrLf & "Gate 4 closed"))
     End Sub
 
+    ''' <summary>
+    ''' The text's own characters stay text in the HTML: an ampersand or angle bracket in it is
+    ''' encoded, not taken as markup.
+    ''' </summary>
+    <Fact>
+    Public Sub TextToHTML_EncodesTheCharactersOfTheText()
+        Assert.Equal("Fish &amp; Chips &lt;fresh&gt;<br />", New MIROVAN.DataReportEngine.TextToHTML().ToHtml("Fish & Chips <fresh>"))
+    End Sub
+
 End Class

@@ -29,10 +29,10 @@ Public Class TextToHTML
       sBuilder.Append(sBreak)
     End Sub
     ''' <summary>
-    ''' Each line is appended as it stands, followed by sBreak.
+    ''' Each line is appended HTML-encoded, so its text shows as written, followed by sBreak.
     ''' </summary>
     Private Sub ConvertSpacesToHTML(sLine As String, ByVal sBuilder As System.Text.StringBuilder, ConvertSpaces As Boolean)
-      sBuilder.Append(sLine)
+      sBuilder.Append(System.Net.WebUtility.HtmlEncode(sLine))
       sBuilder.Append(sBreak)
     End Sub
   End Class
