@@ -440,9 +440,8 @@ Partial Public Class frmSearchDataQueries
     End Sub
 
     Private Sub txtDate_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDate.KeyDown
-        ' KeyValue carries no modifier bits, so this matches the A key whether or not Ctrl or
-        ' Shift is held.
-        If e.KeyValue = Keys.A Then
+        ' Ctrl+A selects the whole date; a plain A is typed, as in "Jan".
+        If e.Control AndAlso e.KeyCode = Keys.A Then
             Me.txtDate.SelectAll()
         End If
     End Sub

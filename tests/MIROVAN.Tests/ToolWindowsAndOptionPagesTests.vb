@@ -319,6 +319,13 @@ Public Class ToolWindowsAndOptionPagesTests
             search.cmdSearch.PerformClick()
             Assert.Empty(found())
             Assert.Equal("Not a date: not a date", Member(Of ToolStripItem)(search, "ItemsToolStripStatusLabel").Text)
+            ' A typed "a" stays in the date; Ctrl+A selects the whole date.
+            Dim keyDown = GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+            search.txtDate.Text = "J" : search.txtDate.SelectionStart = 1
+            keyDown.Invoke(search.txtDate, {New KeyEventArgs(Keys.A)})
+            Assert.Equal(0, search.txtDate.SelectionLength)
+            keyDown.Invoke(search.txtDate, {New KeyEventArgs(Keys.Control Or Keys.A)})
+            Assert.Equal(1, search.txtDate.SelectionLength)
         Finally
             For Each query In queries
                 store.DataCommandQueries.Remove(query)
