@@ -94,7 +94,7 @@ Partial Public Class XSDDiagrams
 
 	Public Property XSDContent As String
 		Get
-			Return Me.BindingSource1.Position.ToString
+			Return Me.XSDEditor.Text
 		End Get
 		Set(ByVal value As String)
 			' The value is treated as a file path or resource name and loaded, not as schema

@@ -77,6 +77,7 @@ Public Class XsdDiagramsTests
         Assert.True(orders.ChildElements(0).ElementBox.Left > orders.ElementBox.Right)
         Assert.Equal(diagrams.Drawing1.Diagram.BoundingBox.Size, diagrams.Drawing1.Size)
         Assert.Contains("CustomerType", diagrams.XSDEditor.Text)
+        Assert.Equal(OrdersXsd, diagrams.XSDContent)
 
         OpenFile(diagrams, WriteFile("library.xsd", LibraryXsd))
         Assert.Equal({"library (book (title : string, isbn : string))", "book (title : string, isbn : string)"},
