@@ -209,9 +209,9 @@ Public Class frmSelectDataQueries
     Private Sub UseWildCards()
         ' Sets the current search state within the form.
         If Me.bUseWildcard Then
-            UseWildCards()
+            Me.bUseWildcard = False
         Else
-            UseWildCards()
+            Me.bUseWildcard = True
         End If
     End Sub
 
