@@ -195,6 +195,19 @@ Public Class ReportBuildTests
     End Sub
 
     ''' <summary>
+    ''' The HTML report builder in pages: each page of RowsPerPage rows is a table of its own that
+    ''' opens with the headings.
+    ''' </summary>
+    <Fact>
+    Public Sub HTMLReportBuilder_PagesOpenATableEach()
+        Dim builder As New HTMLReportBuilder() With {.TableConfig = New MIROVAN.DataReportEngine.TableRow With {.PagedPrint = True}, .RowsPerPage = 2}
+        Dim html As String = builder.GetHTMLReport(Data().Tables("Sales"))
+        Assert.Equal(2, System.Text.RegularExpressions.Regex.Matches(html, "<table title='Sales'").Count)
+        Assert.Equal(2, System.Text.RegularExpressions.Regex.Matches(html, "</table>").Count)
+        Assert.Matches("(?s)</table>\s*<table [^>]*>\s*<tr [^>]*><th [^>]*>\s*Region\s*</th>.*East.*</table>\s*$", html)
+    End Sub
+
+    ''' <summary>
     ''' Groups write their own items; a paragraph whose rule query fails is left out (and logged);
     ''' images come out as embedded PNGs: a base64 picture, a QR code, and a picture file, whose
     ''' missing file is reported in place.

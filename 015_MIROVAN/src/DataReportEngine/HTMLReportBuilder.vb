@@ -277,7 +277,7 @@ Public Class HTMLReportBuilder
                         _file = GetNextDefaultFile()
                         'Start New Page
                         rowCurrent = 0
-                        bodyBuilder.AppendLine(tableBuilder.ToString())
+                        bodyBuilder.AppendFormat("<table title='{0}' align='{1}' valign={2} class='{3}'>", rowBase.Heading, rowBase.HorizontalAlign, rowBase.VerticalAlign, rowBase.CSSClass).AppendLine()
                         bodyBuilder.AppendLine(headerBuilder.ToString())
                     Else
                         noPageBreak = False
