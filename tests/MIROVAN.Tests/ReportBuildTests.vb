@@ -196,15 +196,23 @@ Public Class ReportBuildTests
 
     ''' <summary>
     ''' The HTML report builder in pages: each page of RowsPerPage rows is a table of its own that
-    ''' opens with the headings.
+    ''' opens with the headings; a long table builds all its rows.
     ''' </summary>
     <Fact>
-    Public Sub HTMLReportBuilder_PagesOpenATableEach()
+    Public Sub HTMLReportBuilder_PagesAndLongTables()
         Dim builder As New HTMLReportBuilder() With {.TableConfig = New MIROVAN.DataReportEngine.TableRow With {.PagedPrint = True}, .RowsPerPage = 2}
         Dim html As String = builder.GetHTMLReport(Data().Tables("Sales"))
         Assert.Equal(2, System.Text.RegularExpressions.Regex.Matches(html, "<table title='Sales'").Count)
         Assert.Equal(2, System.Text.RegularExpressions.Regex.Matches(html, "</table>").Count)
         Assert.Matches("(?s)</table>\s*<table [^>]*>\s*<tr [^>]*><th [^>]*>\s*Region\s*</th>.*East.*</table>\s*$", html)
+
+        Dim table As New DataTable("Readings")
+        table.Columns.Add("Reading", GetType(Integer))
+        For i As Integer = 1 To 33000
+            table.Rows.Add(i)
+        Next
+        html = New HTMLReportBuilder().GetHTMLReport(table)
+        Assert.Contains(">" & Environment.NewLine & "33000" & Environment.NewLine & "</td>", html)
     End Sub
 
     ''' <summary>

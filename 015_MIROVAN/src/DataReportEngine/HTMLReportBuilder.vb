@@ -228,10 +228,9 @@ Public Class HTMLReportBuilder
         Dim tableBuilder As New System.Text.StringBuilder
         Dim bodyBuilder As New System.Text.StringBuilder
         Dim rowBuilder As New System.Text.StringBuilder
-        ' The counters are Short, so more than 32,767 rows throws OverflowException.
-        Dim rowsTotal As Short
-        Dim rowsCurrent As Short
-        Dim rowCurrent As Short
+        Dim rowsTotal As Integer
+        Dim rowsCurrent As Integer
+        Dim rowCurrent As Integer
         Dim noPageBreak As Boolean
         rowsTotal = 0
         ' A missing table gives zero rows; headings are still built and an empty table is
