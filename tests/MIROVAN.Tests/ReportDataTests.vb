@@ -132,6 +132,25 @@ Public Class ReportDataTests
     End Sub
 
     ''' <summary>
+    ''' A report data source item's field: the values of the field in the rows its column selects,
+    ''' joined by commas (an empty field gives an empty value).
+    ''' </summary>
+    <Fact>
+    Public Sub ReportDataSourceItem_JoinsTheFieldOfTheSelectedRows()
+        Dim table As New DataTable("Depots")
+        table.Columns.Add("Open", GetType(Boolean))
+        table.Columns.Add("Region", GetType(String))
+        table.Rows.Add(True, "North")
+        table.Rows.Add(False, "South")
+        table.Rows.Add(True, "East")
+        Dim item As New ReportDataSourceItem() With {.Data = table}
+        Assert.Equal("North,East", item.GetFieldValue(New ReportDataColumn() With {.Name = "Open"}, "Region"))
+
+        table.Rows.Add(True, DBNull.Value)
+        Assert.Equal("North,East,", item.GetFieldValue(New ReportDataColumn() With {.Name = "Open"}, "Region"))
+    End Sub
+
+    ''' <summary>
     ''' Report properties: Support > Create Support File opens the window with no item; Open reads
     ''' the report item a file holds into the grid, Publish writes its HTML, Save writes it back.
     ''' </summary>

@@ -278,8 +278,8 @@ Namespace DataReportEngine
         End Function
 
         ''' <summary>
-        ''' Returns the value of column p from the last row only. It returns an empty string when e
-        ''' is Nothing or has no rows.
+        ''' Returns the values of column p in the rows of e, joined by s (a DBNull value as an empty
+        ''' one). It returns an empty string when e is Nothing or has no rows.
         ''' </summary>
         Private Function JoinFieldValues(ByVal e As DataTable, ByVal p As String, ByVal s As String) As String
 
@@ -291,8 +291,7 @@ Namespace DataReportEngine
 
             For Each OutputRow As DataRow In e.Rows
                 indexOutputRow += 1
-                ' A DBNull in column p cannot be converted to String and throws here.
-                S1 = OutputRow(p)
+                S1 &= If(indexOutputRow > 1, s, "") & If(OutputRow.IsNull(p), "", OutputRow(p))
             Next
 
             Return S1
