@@ -133,7 +133,8 @@ Public Class ReportDataTests
 
     ''' <summary>
     ''' A report data source item's field: the values of the field in the rows its column selects,
-    ''' joined by commas (an empty field gives an empty value).
+    ''' joined by commas (an empty field gives an empty value); its CSV form writes an empty field
+    ''' as an empty value.
     ''' </summary>
     <Fact>
     Public Sub ReportDataSourceItem_JoinsTheFieldOfTheSelectedRows()
@@ -148,6 +149,7 @@ Public Class ReportDataTests
 
         table.Rows.Add(True, DBNull.Value)
         Assert.Equal("North,East,", item.GetFieldValue(New ReportDataColumn() With {.Name = "Open"}, "Region"))
+        Assert.EndsWith("""Region"";""East""" & vbNewLine & """Open"";""True""" & vbNewLine & """Region"";""""", item.ToCSV())
     End Sub
 
     ''' <summary>

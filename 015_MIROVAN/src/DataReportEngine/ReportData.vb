@@ -335,8 +335,8 @@ Namespace DataReportEngine
                     If S.Length > 0 Then S &= vbNewLine
                     scolumn = TeXEngine.CleanString(Column.ColumnName)
 
-                    ' A DBNull cell cannot be converted to String and throws here.
-                    V = Row.Item(indexColumn)
+                    ' A DBNull cell is written as an empty value.
+                    V = If(Row.IsNull(indexColumn), "", Row.Item(indexColumn))
                     ' Semicolons in a value are encoded as %3B so they cannot be read as the field
                     ' separator.
                     V = Replace(V, ";", "%3B")
