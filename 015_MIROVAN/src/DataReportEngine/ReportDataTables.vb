@@ -148,9 +148,7 @@ Namespace DataReportEngine
         Public Sub New(ByVal name As String, ByVal fontSize As Single, ByVal fontStyle As FontStyle)
             MyBase.New()
 
-            ' These two lines change the ReportFont instance Font already holds rather than
-            ' assigning a new one, so Font must be non-null by this point or the assignment
-            ' throws.
+            Me.Font = New ReportFont With {.Name = name}
             Me.Font.Size = fontSize
             Me.Font.Style = fontStyle
 
