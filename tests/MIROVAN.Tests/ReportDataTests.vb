@@ -188,6 +188,30 @@ Public Class ReportDataTests
     End Sub
 
     ''' <summary>
+    ''' Report properties: a paragraph opened into the grid keeps its text, and Publish writes it.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportProperties_ShowsAParagraphWithItsText()
+        Dim source As String = Path.Combine(m_Folder, "para.xml")
+        Call New ReportParagraph() With {.Content = "Harbour closed on Sunday"}.Serialize(source)
+        AppUI.ShowReportLicenseFile()
+        Dim form As ReportPropertiesForm = Windows.Forms.Application.OpenForms.OfType(Of ReportPropertiesForm)().Single()
+        Try
+            AnswerFileDialog(source)
+            form.btnOpen.PerformClick()
+            form.Properties.Refresh()
+            Windows.Forms.Application.DoEvents()
+            Assert.Equal("Harbour closed on Sunday", Assert.IsType(Of ReportParagraph)(form.ReportItem).Content)
+
+            AnswerFileDialog(Path.Combine(m_Folder, "para.html"))
+            form.btnPublish.PerformClick()
+            Assert.Contains("Harbour closed on Sunday", File.ReadAllText(Path.Combine(m_Folder, "para.html")))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Report properties: an item opened, edited and saved closes without asking to save again.
     ''' </summary>
     <Fact>

@@ -519,10 +519,10 @@ Public Class ReportParagraphing
     XmlIgnore()> _
     Public Property Editor() As ReportParagraphing
         Get
-            ' Reading this property runs Build, which overwrites Content. Merely showing the item
-            ' in a property grid therefore replaces its Content. The property is XmlIgnore and its
-            ' setter discards the value, so it is never saved.
-            Me.Build()
+            ' Reading this property runs Build on a paragraph with no Content yet, which gives it
+            ' the fixed text; Content that is set stays. The property is XmlIgnore and its setter
+            ' discards the value, so it is never saved.
+            If String.IsNullOrEmpty(Me.Content) Then Me.Build()
             Return Me
         End Get
         Set(value As ReportParagraphing)
