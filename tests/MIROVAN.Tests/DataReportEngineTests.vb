@@ -30,6 +30,22 @@ Public Class DataReportEngineTests
         Assert.Equal("", XPath.Evaluate(XPathExpression.Compile("/report/row[@region='East']"), ReportData()))
     End Sub
 
+    ''' <summary>
+    ''' A report version typed in the property grid with fewer than four parts takes the parts
+    ''' given, in order, and the rest as 0.
+    ''' </summary>
+    <Fact>
+    Public Sub FileVersion_TypedWithFewerPartsTakesThoseGiven()
+        Dim converter As ComponentModel.TypeConverter = ComponentModel.TypeDescriptor.GetConverter(GetType(FileVersion))
+        Dim typed As FileVersion = CType(converter.ConvertFrom("1.2"), FileVersion)
+        Assert.Equal("1", typed.Version)
+        Assert.Equal("2", typed.Major)
+        Assert.Equal("0", typed.Minor)
+        Assert.Equal("1.2.0.0", converter.ConvertToString(typed))
+        Assert.Equal("3.0.0.0", converter.ConvertToString(converter.ConvertFrom("3")))
+        Assert.Equal("1.2.3.4", converter.ConvertToString(converter.ConvertFrom("1.2.3.4")))
+    End Sub
+
     Private Shared Function SalesData() As DataSet
         Dim sales As New DataTable("Sales")
         sales.Columns.Add("Region", GetType(String))

@@ -73,6 +73,7 @@ Public Property [Special]() As String
     Public Shared Function Parse(ByVal text As String) As FileVersion
         Dim dotIndex As Integer
         Dim result As New FileVersion
+        text &= String.Concat(Enumerable.Repeat(".0", Math.Max(0, 4 - text.Split("."c).Length)))
         dotIndex = text.IndexOf(".")
         result.Version = text.Substring(0, dotIndex)
         text = text.Substring(dotIndex + 1)
