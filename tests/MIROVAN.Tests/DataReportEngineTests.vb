@@ -46,6 +46,31 @@ Public Class DataReportEngineTests
         Assert.Equal("1.2.3.4", converter.ConvertToString(converter.ConvertFrom("1.2.3.4")))
     End Sub
 
+    ''' <summary>
+    ''' The grid's editor service: the drop-down closes at once.
+    ''' </summary>
+    Private Class DropDownService
+        Implements IServiceProvider, Windows.Forms.Design.IWindowsFormsEditorService
+        Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
+            Return Me
+        End Function
+        Public Sub CloseDropDown() Implements Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown
+        End Sub
+        Public Sub DropDownControl(ByVal control As Windows.Forms.Control) Implements Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
+        End Sub
+        Public Function ShowDialog(ByVal dialog As Windows.Forms.Form) As Windows.Forms.DialogResult Implements Windows.Forms.Design.IWindowsFormsEditorService.ShowDialog
+            Return Windows.Forms.DialogResult.None
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' A version part's up/down drop-down opens on a part over 100 too, and gives it back.
+    ''' </summary>
+    <Fact>
+    Public Sub FileVersion_PartEditorOpensOnAPartOver100()
+        Assert.Equal("2024", New UpDownValueEditor().EditValue(Nothing, New DropDownService(), "2024"))
+    End Sub
+
     Private Shared Function SalesData() As DataSet
         Dim sales As New DataTable("Sales")
         sales.Columns.Add("Region", GetType(String))

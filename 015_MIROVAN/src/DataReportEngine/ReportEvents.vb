@@ -122,12 +122,13 @@ Public Class UpDownValueEditor
         Return System.Drawing.Design.UITypeEditorEditStyle.DropDown
     End Function
     ''' <summary>
-    ''' CInt throws InvalidCastException on non-numeric text. NumericUpDown keeps its default 0 to
-    ''' 100 range, so values outside it throw ArgumentOutOfRangeException. The chosen value comes back
+    ''' CInt throws InvalidCastException on non-numeric text. NumericUpDown takes 0 up to the largest
+    ''' Integer, so a negative value throws ArgumentOutOfRangeException. The chosen value comes back
     ''' as text.
     ''' </summary>
     Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
         Dim nCtrl As New System.Windows.Forms.NumericUpDown
+        nCtrl.Maximum = Integer.MaxValue
         nCtrl.Value = CInt(value)
         Dim editorService As System.Windows.Forms.Design.IWindowsFormsEditorService = Nothing
         If provider IsNot Nothing Then
