@@ -288,6 +288,10 @@ Public Class ReportBuildTests
             Assert.Contains("<td>Bo</td><td>East</td>", html.Substring(html.IndexOf("Staff list")))
             Assert.DoesNotContain("<html>", html.Substring(html.IndexOf("Staff list")))
             Assert.Contains("<p>The end</p>", html)
+
+            Dim picked As New ReportSubReporting() With {.ContentFile = New ReportSubReportingFile() With {.DataURI = New DataURIBuilder(New Uri(subFile))}}
+            picked.Build()
+            Assert.Contains("<p>Staff list</p>", picked.ToOutput())
         Finally
             Directory.Delete(folder, True)
         End Try

@@ -689,10 +689,10 @@ Namespace DataReportEngine
         End Sub
 
         ''' <summary>
-        ''' The file's location as text: its data URI, else its literal URI.
+        ''' The file's location as text: its data URI's location, else its literal URI.
         ''' </summary>
         Public Function ToXml() As String
-            If Me.DataURI IsNot Nothing Then Return Me.DataURI.ToString()
+            If Me.DataURI IsNot Nothing Then Return Me.DataURI.GetLocation()
             Return Me.URI
         End Function
     End Class
