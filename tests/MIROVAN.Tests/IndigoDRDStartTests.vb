@@ -139,6 +139,35 @@ Public Class IndigoDRDStartTests
     End Sub
 
     ''' <summary>
+    ''' While the program runs from its tray menu, closing the manager only hides it, each time:
+    ''' shown again from the tray and closed again, it hides again.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportManager_OnTheStartMenuHidesOnEveryClose()
+        Dim forms = StartForms()
+        Dim main = forms.Item1
+        AppUI.Settings.UsingStartMenu = True
+        Try
+            main.Show()
+            main.ReportManagerPopupMenuItem.PerformClick()
+            Dim manager = AppUI.ReportManagementTools
+            manager.mnuFileClose.PerformClick()
+            Assert.False(manager.Visible)
+            main.ReportManagerPopupMenuItem.PerformClick()
+            Assert.Same(manager, AppUI.ReportManagementTools)
+            Assert.True(manager.Visible)
+            manager.mnuFileClose.PerformClick()
+            Assert.False(manager.Visible)
+            Assert.False(manager.IsDisposed)
+        Finally
+            AppUI.Settings.UsingStartMenu = False
+            CloseOthers()
+            main.Dispose()
+            forms.Item2.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The manager lists the reports of the program's data store (a PostgreSQL store made for the
     ''' test): name, description, count and store in the status bar; opening an item opens the
     ''' designer with the report's XML. A store it can't reach leaves the list empty.

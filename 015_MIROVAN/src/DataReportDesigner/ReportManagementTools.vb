@@ -78,11 +78,10 @@ Public Class ReportManagementTools
             If DataClosing = True Then Exit Sub
             If TreeClosing = True Then Exit Sub
             If WE8Closing = True Then Exit Sub
-            ' DataClosing is set here and cleared nowhere in this class, so only the first refused
-            ' close hides the form. Later requests are still cancelled but return before reaching
-            ' Hide.
+            ' DataClosing is set only while Hide runs, so each refused close hides the form.
             DataClosing = True
             Me.Hide()
+            DataClosing = False
         End If
 
     End Sub
