@@ -68,7 +68,7 @@ Namespace UtilityLibrary
         ''' <param name="Ctrl">Control to load</param>
         ''' <param name="file">File to load XML from</param>
         ''' <remarks>working only for the main form, others not opening </remarks>
-        Public Shared Sub DeserialiseFile(ByVal Ctrl As Control, ByVal file As String)
+        Public Shared Sub DeserialiseFile(ByRef Ctrl As Control, ByVal file As String)
 
             ' function that takes any object and serializes it to XML
             Dim writer As New Serialization.XmlSerializer(Ctrl.GetType)
@@ -100,7 +100,7 @@ Namespace UtilityLibrary
         ''' <param name="Ctrl">Control to load</param>
         ''' <param name="xml">XML string</param>
         ''' <remarks>working only for the main form, others not opening </remarks>
-        Public Shared Sub DeserialiseXML(ByVal Ctrl As Control, ByVal xml As String)
+        Public Shared Sub DeserialiseXML(ByRef Ctrl As Control, ByVal xml As String)
 
             ' Ctrl must not be Nothing, because its runtime type selects the serializer.
             Dim sr As New StringReader(xml)
