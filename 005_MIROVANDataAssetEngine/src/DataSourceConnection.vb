@@ -490,6 +490,12 @@ Public Class DataSourceConnections
 
 #Region "Load/Close Connections"
 	Function LoadAll() As Boolean
+		' The data source connections of the data store.
+		Dim store As New DataStore
+		store.Initialize()
+		If Not store.LoadDataSources() Then Return False
+		Me.Clear()
+		Me.AddRange(store.DataSources)
 		Return True
 	End Function
 	Function CloseConnections() As Boolean

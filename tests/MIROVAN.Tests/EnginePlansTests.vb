@@ -132,6 +132,11 @@ Public Class EnginePlansTests
                 Dim outputs As New DataOutputs
                 Assert.True(outputs.LoadAll(), "load outputs")
                 Assert.Equal({"csv-out", "xml-out"}, outputs.Select(Function(o) o.OutputName).ToArray())
+                store.DataSources.Add(New MIROVAN.DataAssetEngine.DataSourceConnection(DataSourceTypes.CSV, m_Folder) With {.DataSourceName = "orders folder"})
+                Assert.True(store.SaveDataSources(), "save sources")
+                Dim sources As New MIROVAN.DataAssetEngine.DataSourceConnections
+                Assert.True(sources.LoadAll(), "load sources")
+                Assert.Equal("orders folder", sources.Single().GetDataName())
 
                 Dim plan As New DataExecutionPlan() With {.PlanName = "out plan", .GUID = Guid.NewGuid().ToString(), .EnableLog = True, .EnableSnapShot = True, .ResultCSVWithHeader = True}
                 plan.DataOutputItems = New DataOutputItems(plan)

@@ -16,10 +16,8 @@ Namespace DataAssetEngine
         Public Function LoadAll() As Boolean
             With Me
                 Dim oDSCs As New DataStore.DataSourceConnections
-                oDSCs.LoadbyCommandName(DataStore.DataSourceConnections.COMMAND_GET_ALL_DATA_SOURECE_CONNECTIONS, Me.Connection)
-                ' Marking every row Added makes the Update below write each one as a new row, and
-                ' AcceptChanges then clears those states.
-                .Rows.SetAllRowsToRowState(DataSets.DataRowState.Added)
+                .LoadbyCommandName(DataStore.DataSourceConnections.COMMAND_GET_ALL_DATA_SOURECE_CONNECTIONS, Me.Connection)
+                ' The loaded rows are unchanged, so the Update below writes none of them back.
                 .Update(Me.Connection)
                 .AcceptChanges()
             End With
