@@ -35,6 +35,8 @@ Namespace DataAssetEngine
             ' Chains to the parameterless constructor, which runs InitialiseProperties, so
             ' ColumnIndex is never Nothing after either constructor.
             Me.New
+            Name = mvarName
+            Me.Expression = New DataExpression With {.Content = mvarDataExpression}
 
         End Sub
 
