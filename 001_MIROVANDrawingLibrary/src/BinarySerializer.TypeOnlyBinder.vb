@@ -7,7 +7,10 @@ Partial Public NotInheritable Class BinarySerializer
     ''' <summary>
     ''' This binder ensures that types defined in this library are deserialized
     ''' properly even if the assembly name changed. It replaces the assembly
-    ''' name inside the type name with the name of the current assembly.
+    ''' name inside the type name with the name of the current assembly. It admits only the types
+    ''' a canvas and its shapes are saved with: this library's, System.Drawing's, enums, Padding,
+    ''' ArrayList and List(Of T) of these; any other type stops the load with a
+    ''' SerializationException before an object of it is made.
     ''' </summary>
     Public Class TypeOnlyBinder
         Inherits SerializationBinder
@@ -18,7 +21,17 @@ Partial Public NotInheritable Class BinarySerializer
         End Sub
         Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
             Dim currentAssembly As String = Assembly.GetExecutingAssembly().GetName().Name
-            Return Binder(currentAssembly, assemblyName, typeName)
+            Dim found As Type = Binder(currentAssembly, assemblyName, typeName)
+            If found Is Nothing Then found = Type.GetType(typeName & ", " & assemblyName)
+            If Not IsDrawingType(found) Then Throw New SerializationException("The file holds " & typeName & ", which is no part of a drawing.")
+            Return found
+        End Function
+        Private Shared Function IsDrawingType(ByVal t As Type) As Boolean
+            If t Is Nothing Then Return False
+            If t.IsArray Then Return IsDrawingType(t.GetElementType())
+            If t.IsEnum OrElse t Is GetType(ArrayList) OrElse t Is GetType(Padding) Then Return True
+            If t.IsGenericType Then Return (t.Assembly Is Assembly.GetExecutingAssembly() OrElse t.GetGenericTypeDefinition() Is GetType(List(Of ))) AndAlso t.GetGenericArguments().All(AddressOf IsDrawingType)
+            Return t.Assembly Is Assembly.GetExecutingAssembly() OrElse t.Assembly Is GetType(Color).Assembly
         End Function
         Private Function Binder(ByVal currentAssembly As String, ByVal assemblyName As String, ByVal typeName As String) As Type
             ' Only the simple name before the first comma is replaced, case-insensitively,

@@ -578,8 +578,7 @@ Partial Public Class CanvasCtl
     Public Sub Deserialize(ByVal Bytes() As Byte)
         If License.CheckLicense = False Then Exit Sub
         Using stream As New MemoryStream(Bytes)
-            Dim formatter As New BinaryFormatter With {.Binder = New DrawingTypesBinder}
-            m_Canvas = DirectCast(formatter.Deserialize(stream), Canvas)
+            m_Canvas = BinarySerializer.DeSerialize(Of Canvas)(stream)
             m_Canvas.SetPublishXML(m_Canvas.PublishFileXML)
             m_Canvas.afterLoad()
             If m_Canvas.Margins Is Nothing Then m_Canvas.Margins = New Printing.Margins(50, 50, 50, 50)
@@ -635,7 +634,7 @@ Partial Public Class CanvasCtl
                 save.Filter = "frame files (*.sobj)|*.sobj|All files (*.*)|*.*"
                 If save.ShowDialog() = DialogResult.OK AndAlso InlineAssignHelper(fileout, save.OpenFile()) IsNot Nothing Then
                     Using fileout
-                        Dim formatter As New BinaryFormatter With {.Binder = New DrawingTypesBinder}
+                        Dim formatter As New BinaryFormatter With {.Binder = BinarySerializer.TypeOnlyBinder.Default}
                         l = CType(formatter.Deserialize(fileout), ArrayList)
                         m_Canvas.Add(l)
                         fileout.Close()
@@ -668,29 +667,6 @@ Partial Public Class CanvasCtl
         End Try
         Return FileName
     End Function
-
-    ''' <summary>
-    ''' Binds a drawing's or an objects file's types as TypeOnlyBinder does, and admits only the
-    ''' types a canvas and its shapes are saved with: this library's, System.Drawing's, enums,
-    ''' Padding, ArrayList and List(Of T) of these. Any other type stops the load with a
-    ''' SerializationException before an object of it is made.
-    ''' </summary>
-    Private Class DrawingTypesBinder
-        Inherits BinarySerializer.TypeOnlyBinder
-        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
-            Dim found As Type = MyBase.BindToType(assemblyName, typeName)
-            If found Is Nothing Then found = Type.GetType(typeName & ", " & assemblyName)
-            If Not IsDrawingType(found) Then Throw New SerializationException("The file holds " & typeName & ", which is no part of a drawing.")
-            Return found
-        End Function
-        Private Shared Function IsDrawingType(ByVal t As Type) As Boolean
-            If t Is Nothing Then Return False
-            If t.IsArray Then Return IsDrawingType(t.GetElementType())
-            If t.IsEnum OrElse t Is GetType(ArrayList) OrElse t Is GetType(Padding) Then Return True
-            If t.IsGenericType Then Return (t.Assembly Is GetType(Canvas).Assembly OrElse t.GetGenericTypeDefinition() Is GetType(List(Of ))) AndAlso t.GetGenericArguments().All(AddressOf IsDrawingType)
-            Return t.Assembly Is GetType(Canvas).Assembly OrElse t.Assembly Is GetType(Color).Assembly
-        End Function
-    End Class
 #End Region
 
 #End Region
