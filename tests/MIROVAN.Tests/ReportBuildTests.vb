@@ -196,15 +196,22 @@ Public Class ReportBuildTests
 
     ''' <summary>
     ''' The HTML report builder in pages: each page of RowsPerPage rows is a table of its own that
-    ''' opens with the headings; a long table builds all its rows.
+    ''' opens with the headings, and each page file holds its own; a long table builds all its rows.
     ''' </summary>
     <Fact>
     Public Sub HTMLReportBuilder_PagesAndLongTables()
-        Dim builder As New HTMLReportBuilder() With {.TableConfig = New MIROVAN.DataReportEngine.TableRow With {.PagedPrint = True}, .RowsPerPage = 2}
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim builder As New HTMLReportBuilder() With {.TableConfig = New MIROVAN.DataReportEngine.TableRow With {.PagedPrint = True}, .RowsPerPage = 2, .ReportFile = Path.Combine(folder, "Sales.html")}
         Dim html As String = builder.GetHTMLReport(Data().Tables("Sales"))
         Assert.Equal(2, System.Text.RegularExpressions.Regex.Matches(html, "<table title='Sales'").Count)
         Assert.Equal(2, System.Text.RegularExpressions.Regex.Matches(html, "</table>").Count)
         Assert.Matches("(?s)</table>\s*<table [^>]*>\s*<tr [^>]*><th [^>]*>\s*Region\s*</th>.*East.*</table>\s*$", html)
+        ' Each page file holds its own table: its headings and its rows.
+        Assert.Matches("(?s)^<table title='Sales'[^>]*>\s*<tr [^>]*><th [^>]*>\s*Region\s*</th>.*North.*South.*</table>\s*$", File.ReadAllText(Path.Combine(folder, "Sales_1.html")))
+        Assert.Matches("(?s)^<table title='Sales'[^>]*>\s*<tr [^>]*><th [^>]*>\s*Region\s*</th>.*East.*</table>\s*$", File.ReadAllText(Path.Combine(folder, "Sales_2.html")))
+        Assert.DoesNotContain("North", File.ReadAllText(Path.Combine(folder, "Sales_2.html")))
+        Directory.Delete(folder, True)
 
         Dim table As New DataTable("Readings")
         table.Columns.Add("Reading", GetType(Integer))

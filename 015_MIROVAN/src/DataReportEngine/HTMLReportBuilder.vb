@@ -20,7 +20,7 @@ Public Class HTMLReportBuilder
     Private _css As String              'The Report CSS
     Private _cssFile As String          'The Report CSS File
     Private _headerInc As String        'The Report Header Include File
-    Private _builder As System.Text.StringBuilder
+    Private _builder As System.Text.StringBuilder 'The Page written by WriteFile
     Private _footerInc As String        'The Report Footer Include File
     Private _deleteOnExit As Boolean    'Flag for Deleting the File on Epic Fail
     ''' <summary>
@@ -200,6 +200,7 @@ Public Class HTMLReportBuilder
     Public Sub ClearFile()
     End Sub
     Public Sub WriteFile()
+        System.IO.File.WriteAllText(_file, _builder.ToString())
     End Sub
     Public Sub CloseReport()
     End Sub
@@ -232,6 +233,7 @@ Public Class HTMLReportBuilder
         Dim rowsCurrent As Integer
         Dim rowCurrent As Integer
         Dim noPageBreak As Boolean
+        Dim pageStart As Integer
         rowsTotal = 0
         ' A missing table gives zero rows; headings are still built and an empty table is
         ' produced.
@@ -259,6 +261,7 @@ Public Class HTMLReportBuilder
             Next
             headerBuilder.AppendLine("</tr>")
         End If
+        _builder = New System.Text.StringBuilder().AppendFormat("<table title='{0}' align='{1}' valign={2} class='{3}'>", rowBase.Heading, rowBase.HorizontalAlign, rowBase.VerticalAlign, rowBase.CSSClass).AppendLine().AppendLine(headerBuilder.ToString())
         If _data IsNot Nothing Then
             For Each row As DataRow In _data.Rows
                 rowsCurrent += 1
@@ -271,11 +274,14 @@ Public Class HTMLReportBuilder
                         'Write Footer
                         bodyBuilder.AppendLine("</table>")
                         'Create Page
+                        _builder.Append(bodyBuilder.ToString(pageStart, bodyBuilder.Length - pageStart))
                         WriteFile()
                         'Increment Page
                         _file = GetNextDefaultFile()
                         'Start New Page
                         rowCurrent = 0
+                        _builder = New System.Text.StringBuilder
+                        pageStart = bodyBuilder.Length
                         bodyBuilder.AppendFormat("<table title='{0}' align='{1}' valign={2} class='{3}'>", rowBase.Heading, rowBase.HorizontalAlign, rowBase.VerticalAlign, rowBase.CSSClass).AppendLine()
                         bodyBuilder.AppendLine(headerBuilder.ToString())
                     Else
@@ -296,6 +302,11 @@ Public Class HTMLReportBuilder
                 rowBuilder.AppendLine("</tr>")
                 bodyBuilder.AppendLine(rowBuilder.ToString)
             Next
+            ' The last page is written with the rows after the last break.
+            If rowBase.PagedPrint Then
+                _builder.Append(bodyBuilder.ToString(pageStart, bodyBuilder.Length - pageStart)).AppendLine("</table>")
+                WriteFile()
+            End If
         End If
         ' The wrapper is built after the loop, so bodyBuilder already holds every row.
         tableBuilder.AppendFormat("<table title='{0}' align='{1}' valign={2} class='{3}'>", rowBase.Heading, rowBase.HorizontalAlign, rowBase.VerticalAlign, rowBase.CSSClass)
