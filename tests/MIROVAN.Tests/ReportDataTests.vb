@@ -325,6 +325,17 @@ Public Class ReportDataTests
         Assert.Null(ReportImaging.GetImage(imaging))
         imaging.QRCode.Value = "https://example.org/harbour"
         Assert.True(ReportImaging.GetImage(imaging).Width > 20)
+        imaging.QRCode.Scale = 6
+        imaging.QRCode.Version = 5
+        imaging.QRCode.ErrorCorrect = ThoughtWorks.QRCode.Codec.QRCodeEncoder.ERROR_CORRECTION.H
+        imaging.QRCode.Color = New ReportColour() With {.ForeColor = System.Drawing.Color.Navy}
+        Using image As System.Drawing.Bitmap = DirectCast(ReportImaging.GetImage(imaging), System.Drawing.Bitmap)
+            Assert.Equal(37 * 6, image.Width)
+            Assert.Equal(System.Drawing.Color.Navy.ToArgb(), image.GetPixel(0, 0).ToArgb())
+            Dim read As ZXing.Result = New ZXing.BarcodeReader() With {.Options = New ZXing.Common.DecodingOptions() With {.PureBarcode = True}}.Decode(image)
+            Assert.Equal("https://example.org/harbour", read.Text)
+            Assert.Equal("H", read.ResultMetadata(ZXing.ResultMetadataType.ERROR_CORRECTION_LEVEL).ToString())
+        End Using
 
         imaging = New ReportImaging() With {.ImageType = ReportImaging.ImageTypes.Picture, .ContentFile = New ReportImageFile() With {.URI = Path.Combine(m_Folder, "dot.png")}}
         Assert.Equal(3, ReportImaging.GetImage(imaging).Width)

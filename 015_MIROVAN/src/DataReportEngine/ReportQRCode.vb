@@ -185,11 +185,16 @@ Public Class ReportQRCode
     ''' <remarks>Returns a PNG Image.</remarks>
     Public Function GetImage() As System.Drawing.Image
 
-        ' Only the text from ToString reaches the encoder here. ErrorCorrect, EncodeMode, Version,
-        ' Color and Scale are not passed to it.
+        ' The text from ToString goes to the encoder with ErrorCorrect and Version, and with Color
+        ' and Scale where they are set (else the encoder's black and scale of 3). EncodeMode is not
+        ' passed: its unset value (ALPHA_NUMERIC) would drop the UTF-8 text encoding.
         Dim _QRCode As MIROVAN.DrawingLibrary.QRCode = New MIROVAN.DrawingLibrary.QRCode
 
         _QRCode.Value = Me.ToString
+        _QRCode.ErrorCorrect = Me.ErrorCorrect
+        _QRCode.Version = Me.Version
+        If Me.Scale > 0 Then _QRCode.Scale = Me.Scale
+        If Me.Color IsNot Nothing AndAlso Not Me.Color.ForeColor.IsEmpty Then _QRCode.PenColor = Me.Color.ForeColor
 
         ' The folder is checked before encoding. A missing folder raises a plain Exception that
         ' includes the path, and no image is produced.
@@ -214,6 +219,9 @@ Public Class ReportQRCode
         Dim _QRCode As MIROVAN.DrawingLibrary.QRCode = New MIROVAN.DrawingLibrary.QRCode
 
         _QRCode.Value = Me.ToString
+        _QRCode.ErrorCorrect = Me.ErrorCorrect
+        _QRCode.Version = Me.Version
+        If Me.Scale > 0 Then _QRCode.Scale = Me.Scale
 
         If (IO.Directory.Exists(Me.Report.GetPath) = False) Then
 
@@ -230,7 +238,7 @@ Public Class ReportQRCode
 
     ''' <summary>
     ''' Unlike GetImage, this does not check the report's folder. It returns the base64 text from
-    ''' the encoder built from Value.
+    ''' the encoder built from Value and the code's settings, as GetImage builds it.
     ''' </summary>
     Public Overridable Function GetBase64() As String
 
@@ -238,6 +246,10 @@ Public Class ReportQRCode
         Dim g As MIROVAN.DrawingLibrary.QRCode = New MIROVAN.DrawingLibrary.QRCode
 
         g.Value = Me.ToString
+        g.ErrorCorrect = Me.ErrorCorrect
+        g.Version = Me.Version
+        If Me.Scale > 0 Then g.Scale = Me.Scale
+        If Me.Color IsNot Nothing AndAlso Not Me.Color.ForeColor.IsEmpty Then g.PenColor = Me.Color.ForeColor
 
         ' The code as a PNG image in base64; an empty value gives no image and an empty string.
         Using image As System.Drawing.Image = g.GetImage
