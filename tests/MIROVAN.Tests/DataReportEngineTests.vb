@@ -125,4 +125,24 @@ Public Class DataReportEngineTests
         Assert.Equal("Fish &amp; Chips &lt;fresh&gt;<br />", New MIROVAN.DataReportEngine.TextToHTML().ToHtml("Fish & Chips <fresh>"))
     End Sub
 
+    ''' <summary>
+    ''' A download from a server that takes the connection but never answers ends after the
+    ''' transfer's time out, with no text and TimeOut set.
+    ''' </summary>
+    <Fact>
+    Public Sub InetTransfer_EndsAfterItsTimeOutWhenTheServerNeverAnswers()
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Try
+            Dim transfer As New MIROVAN.DataReportEngine.InetTransfer() With {.AsyncTimeOut = 1}
+            Dim address As String = "http://127.0.0.1:" & DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port & "/data.txt"
+            Dim download As Threading.Tasks.Task(Of String) = Threading.Tasks.Task.Run(Function() transfer.DownloadString(address))
+            Assert.True(download.Wait(20000))
+            Assert.Equal("", download.Result)
+            Assert.True(transfer.TimeOut)
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
+
 End Class

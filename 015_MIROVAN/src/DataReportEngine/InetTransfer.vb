@@ -354,7 +354,7 @@ Public Class InetTransfer
             Me.m_Request = WebRequest.Create(addr)
             ' Converts seconds to milliseconds, for example 60 * 1000 = 60000. Any value above
             ' 2147483 seconds overflows the Integer product. WebRequest.Timeout governs
-            ' synchronous GetResponse, so it does not end the wait below.
+            ' synchronous GetResponse only, so the wait below keeps the same time itself.
             Me.m_Request.Timeout = Me.AsyncTimeOut * 1000
 
             'Code for web request.
@@ -411,8 +411,11 @@ Public Class InetTransfer
     End Sub
 
     Private Sub WaitForResponse()
-        ' WaitOne is called without a timeout and waits indefinitely.
-        Me.m_ResetEvent.WaitOne()
+        ' The wait ends after AsyncTimeOut seconds; the request is then aborted and TimeOut reads True.
+        If Not Me.m_ResetEvent.WaitOne(Me.AsyncTimeOut * 1000) Then
+            Me.m_TimedOut = True
+            Me.m_Request.Abort()
+        End If
     End Sub
 
     ''' <summary>
