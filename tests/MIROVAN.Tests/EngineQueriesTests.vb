@@ -346,6 +346,16 @@ Public Class EngineQueriesTests
     End Sub
 
     <Fact>
+    Public Sub ConnectionBuilder_ReadsServerAndDatabaseFromItsConnectionString()
+        Dim builder As New DataConnectionBuilder(DataSourceTypes.MySQL, MariaDBConnection)
+        Assert.Equal("127.0.0.1", builder.DataServerName)
+        Assert.Equal("mirovan", builder.DatabaseName)
+        builder.ConnectionString = "Server=db.local;Database=sales"
+        Assert.Equal("db.local", builder.DataServerName)
+        Assert.Equal("sales", builder.GetKey("database"))
+    End Sub
+
+    <Fact>
     Public Sub DataCsvAndSchema_ReadCsvAndXmlIntoDataSets()
         Dim csv As New DataCSV(OrdersCsv())
         Assert.Equal(3, csv.RowCount)

@@ -49,7 +49,7 @@ Namespace DataEngine.Core
         ''' </summary>
         Public Sub New(ByVal dataType As DataSourceTypes, ByVal connString As String)
             dsType = dataType
-            Me.conString = connString
+            Me.ConnectionString = connString
         End Sub
 
 
@@ -147,9 +147,10 @@ Namespace DataEngine.Core
                 Return conString
             End Get
             Set(ByVal connstring As String)
-                ' Setting the text does not parse it into dbBuilder, and SetKey does not change
-                ' this text, so the two stay independent.
+                ' Setting the text parses it into dbBuilder, whose keys the name lookups read.
+                ' SetKey does not change this text.
                 Me.conString = connstring
+                dbBuilder.ConnectionString = connstring
             End Set
         End Property
 
