@@ -246,6 +246,36 @@ Public Class ReportDataTests
     End Sub
 
     ''' <summary>
+    ''' Report properties: Yes to saving on close, then Cancel in the save dialog, keeps the window
+    ''' open with its edits unsaved, so the next close asks again.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportProperties_StaysOpenWhenTheSaveOnCloseIsCancelled()
+        Dim source As String = Path.Combine(m_Folder, "note.xml")
+        Call New ReportText() With {.Content = "Harbour closed"}.Serialize(source)
+        AppUI.ShowReportLicenseFile()
+        Dim form As ReportPropertiesForm = Windows.Forms.Application.OpenForms.OfType(Of ReportPropertiesForm)().Single()
+        Try
+            AnswerFileDialog(source)
+            form.btnOpen.PerformClick()
+            CType(form.ReportItem, ReportText).Content = "Harbour open"
+            form.SetIsDirty()
+            AnswerMessageBox("Yes")
+            Answer(Function(f) f.GetType().FullName.Contains("CommonDialog"),
+                   Sub(dialog) AllControls(dialog).OfType(Of Windows.Forms.Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick())
+            form.Close()
+            Assert.False(form.IsDisposed)
+            Assert.Equal("Harbour open", CType(form.ReportItem, ReportText).Content)
+
+            AnswerMessageBox("No")
+            form.Close()
+            Assert.True(form.IsDisposed)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Report properties on an image item: a picture item saved to a file opens in the window with
     ''' its image in the preview, and an edited picture is saved back.
     ''' </summary>

@@ -113,8 +113,8 @@ Public Class ReportPropertiesForm
                 If DisableDesigners Then
                     Select Case MessageBox.Show("Save Changes?", "Report Editor", MessageBoxButtons.YesNoCancel)
                         Case Windows.Forms.DialogResult.Yes
-                            ' The form stays open unless SaveData returns True. Every path shown
-                            ' in SaveData returns True.
+                            ' The form stays open unless SaveData returns True. A cancelled save
+                            ' dialog returns False.
                             e.Cancel = Not SaveData()
                         Case Windows.Forms.DialogResult.No
                             ' No discards the changes. FinishClose always returns True, so Cancel
@@ -263,12 +263,13 @@ Public Class ReportPropertiesForm
     End Sub
 
     ''' <summary>
-    ''' Returns True on every path, including when there is no engine object, so callers always
-    ''' treat the save as done.
+    ''' Returns False when the save dialog is cancelled, so the edits stay unsaved; True on every
+    ''' other path, including when there is no engine object.
     ''' </summary>
     Public Function SaveData() As Boolean
         Cursor = Cursors.WaitCursor
         booSaving = True
+        Dim saved As Boolean = True
 
         Dim SaveAsCommand As New Command(Of Object)(Sub(sender)
 
@@ -282,9 +283,14 @@ Public Class ReportPropertiesForm
                                                          End If
 
                                                          SelectedFile = DisplayFileSaveDialog(mobjEngineClass, "Binary Document|*.bin|Encrypted XML Document|*.xml|Encrypted JSON Document|*.json")
+                                                         If SelectedFile = "" Then
+                                                             saved = False
+                                                             booSaving = False
+                                                             Cursor = Cursors.Default
+                                                             Exit Sub
+                                                         End If
 
-                                                         ' The title shows the file written ("" when the dialog
-                                                         ' was cancelled).
+                                                         ' The title shows the file written.
                                                          Text = "Report Properties :: " & SelectedFile
 
                                                          SetIsDirty(False)
@@ -300,7 +306,7 @@ Public Class ReportPropertiesForm
         'Form Name
         CheckFormName()
 
-        Return True
+        Return saved
     End Function
 
     Private Function FinishClose() As Boolean
