@@ -19,6 +19,12 @@ Public Class MIROVANLibraryTests
 
             Assert.Equal("//catalog//book[2]/title[1]", bar.XPath)
             Assert.Equal("Beta", document.SelectSingleNode(bar.XPath).InnerText)
+
+            ' The copy button copies the path of the selected child node, which selects it.
+            bar.SetNavOptions()
+            bar.btnCopyXPath.PerformClick()
+            Assert.Equal("//book[2]/title[1]", Windows.Forms.Clipboard.GetText())
+            Assert.Equal("Beta", document.SelectSingleNode(Windows.Forms.Clipboard.GetText()).InnerText)
         End Using
     End Sub
 

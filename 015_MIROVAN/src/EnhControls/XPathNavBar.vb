@@ -307,7 +307,7 @@ Public Class XPathNavBar
 
         Clipboard.Clear()
 
-        Clipboard.SetText(m_XmlTreeView.SelectedNode.Parent.Text & m_XmlTreeView.SelectedNode.Text)
+        Clipboard.SetText(FindXPathEndingAt(m_XmlTreeView.SelectedNode, "/"))
     End Sub
 
     Private Sub lblNext_MouseEnter(sender As Object, e As System.EventArgs) Handles lblNext.MouseEnter
@@ -461,7 +461,7 @@ Public Class XPathNavBar
         End If
     End Sub
 
-    Private Sub btnCopyXPath_Click_1(sender As Object, e As EventArgs) Handles btnCopyXPath.Click
+    Private Sub btnCopyXPath_Click_1(sender As Object, e As EventArgs)
         If m_XmlTreeView Is Nothing Then Exit Sub
         If m_XmlTreeView.SelectedNode Is Nothing Then Exit Sub
 
