@@ -275,6 +275,21 @@ Public Class ToolWindowsTests
         Assert.True(feed.IsValidURL())
     End Sub
 
+    ''' <summary>
+    ''' The feed store's items (017 FeedItems): SearchRSS keeps to each filter it is given.
+    ''' </summary>
+    <Fact>
+    Public Sub FeedItemsSearchesFindTheEntriesAsked()
+        Dim items As New MIROVAN.RSSFeedEngine.FeedItems
+        Dim daily As New MIROVAN.RSSFeedEngine.RSSItem With {.GUID = Guid.NewGuid().ToString(), .Link = "http://shop/daily", .HostSite = "shop", .RSSSaveAs = "daily.xml"}
+        Dim weekly As New MIROVAN.RSSFeedEngine.RSSItem With {.GUID = Guid.NewGuid().ToString(), .Link = "http://shop/weekly", .HostSite = "shop", .RSSSaveAs = "weekly.xml"}
+        items.Add(daily)
+        items.Add(weekly)
+        Dim found As New MIROVAN.RSSFeedEngine.RSSItems
+        Assert.True(items.SearchRSS("shop", RSSSaveAs:="weekly.xml", match:=found))
+        Assert.Equal({weekly}, found.Cast(Of MIROVAN.RSSFeedEngine.RSSItem)().ToArray())
+    End Sub
+
     <Fact>
     Public Sub SystemStatusShowsTheDataStoreAndTheSystemLog()
         Dim store = AppData.DataAssetStore

@@ -157,6 +157,7 @@ Public Class FeedItems
                     With CType(sFeedItem, RSSItem)
                         If CheckValue(.HostSite, HostSite) AndAlso _
                           CheckValue(.ServerPath, ServerPath) AndAlso _
+                          CheckValue(.RSSSaveAs, RSSSaveAs) AndAlso _
                           CheckValue(.RSSFileName, RSSFileName) AndAlso _
                           CheckValue(.RSSURL, RSSURL) Then
                             ' Matches are gathered only when the caller passes a collection. With

@@ -332,11 +332,12 @@ Public Class RSSItem
     End Property
 
     ''' <summary>
-    ''' Where the item's feed is kept: the site, the path on it, the RSS file and the feed's URL
-    ''' (SearchRSS filters on them).
+    ''' Where the item's feed is kept: the site, the path on it, the name it is saved as, the RSS
+    ''' file and the feed's URL (SearchRSS filters on them).
     ''' </summary>
     <System.ComponentModel.Browsable(False)> Public Property HostSite() As String
     <System.ComponentModel.Browsable(False)> Public Property ServerPath() As String
+    <System.ComponentModel.Browsable(False)> Public Property RSSSaveAs() As String
     <System.ComponentModel.Browsable(False)> Public Property RSSFileName() As String
     <System.ComponentModel.Browsable(False)> Public Property RSSURL() As String
 
