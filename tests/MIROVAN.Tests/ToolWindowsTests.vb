@@ -276,7 +276,8 @@ Public Class ToolWindowsTests
     End Sub
 
     ''' <summary>
-    ''' The feed store's items (017 FeedItems): SearchRSS keeps to each filter it is given.
+    ''' The feed store's items (017 FeedItems): SearchRSS keeps to each filter it is given; a search
+    ''' cancelled from its Progress event stops, and the later ones find their entries again.
     ''' </summary>
     <Fact>
     Public Sub FeedItemsSearchesFindTheEntriesAsked()
@@ -288,6 +289,16 @@ Public Class ToolWindowsTests
         Dim found As New MIROVAN.RSSFeedEngine.RSSItems
         Assert.True(items.SearchRSS("shop", RSSSaveAs:="weekly.xml", match:=found))
         Assert.Equal({weekly}, found.Cast(Of MIROVAN.RSSFeedEngine.RSSItem)().ToArray())
+
+        Dim cancel As MIROVAN.RSSFeedEngine.FeedItems.ProgressEventHandler = Sub(rows) items.CancelSearch()
+        AddHandler items.Progress, cancel
+        Assert.False(items.Search(weekly.GUID))
+        RemoveHandler items.Progress, cancel
+        Assert.Same(weekly, items(New Guid(weekly.GUID)))
+        Assert.Same(daily, items.Add(New MIROVAN.RSSFeedEngine.RSSItem With {.GUID = daily.GUID}))
+        Assert.Equal(2, items.Count)
+        Assert.True(items.Remove(New Guid(daily.GUID)))
+        Assert.Equal(1, items.Count)
     End Sub
 
     <Fact>

@@ -87,10 +87,11 @@ Public Class FeedItems
     Public Overloads Function Search(ByVal key As String, Optional ByRef match As FeedItem = Nothing) As Boolean
         Dim sO As FeedItem
 
+        mSearchCancelled = False
         For Each sO In Me
-            ' The flag is only ever set, never cleared, so after CancelSearch every search on this
-            ' collection stops at once and reports no match. Nested collections check their own
-            ' flag.
+            ' The flag is cleared as each search starts, so CancelSearch (from a Progress handler)
+            ' stops only the search under way, which then reports no match. Nested collections
+            ' check their own flag.
             If Me.SearchCancelled = True Then
                 Exit For
             End If
@@ -118,6 +119,7 @@ Public Class FeedItems
     Public Overloads Function SearchURL(ByVal key As String, Optional ByRef match As FeedItem = Nothing) As Boolean
         Dim sO As FeedItem
 
+        mSearchCancelled = False
         For Each sO In Me
             If Me.SearchCancelled = True Then
                 Exit For
