@@ -24,7 +24,7 @@ Public Class FindViewTextTests
 
     ''' <summary>
     ''' The query designer's Edit > Replace: Replace, then Replace All, with no Find Next before,
-    ''' replace the find box's word.
+    ''' replace the find box's word; so does a new window's Replace All pressed first.
     ''' </summary>
     <Fact>
     Public Sub FindAndReplace_ReplaceBeforeAnyFindNextTakesTheFindBox()
@@ -39,6 +39,14 @@ Public Class FindViewTextTests
         Assert.Equal("SELECT item, quantity FROM orders WHERE qty > 2 ORDER BY qty DESC", designer.txtCommandText.Text)
         Member(Of Button)(finder, "btnReplaceAll").PerformClick()
         Assert.Equal("SELECT item, quantity FROM orders WHERE quantity > 2 ORDER BY quantity DESC", designer.txtCommandText.Text)
+
+        ' A new window's Replace All, pressed first of all, replaces the find box's word too.
+        Click(designer, "mnuEditReplace")
+        finder = Application.OpenForms.OfType(Of frmFindText)().Last()
+        Member(Of ComboBox)(finder, "cboWord").Text = "item"
+        Member(Of TextBox)(finder, "txtReplacewith").Text = "product"
+        Member(Of Button)(finder, "btnReplaceAll").PerformClick()
+        Assert.Equal("SELECT product, quantity FROM orders WHERE quantity > 2 ORDER BY quantity DESC", designer.txtCommandText.Text)
     End Sub
 
     ''' <summary>
