@@ -105,6 +105,11 @@ Public Class Marker
             OnPropertyChanged(New PropertyChangedEventArgs("Marker - Style"))
         End Set
     End Property
+
+    ''' <summary>
+    ''' Raised as a Custom-style marker is painted; the handler supplies the image to draw.
+    ''' </summary>
+    <NonSerialized> Public Event CustomElementRequest As EventHandler(Of ElementImageEventArgs)
 #End Region
 
 #Region "Length"
@@ -175,6 +180,7 @@ Public Class Marker
                 Dim hClockCenter As PointF = New PointF(Me.PivotalPoint.X + Me.ClockRadius, Me.PivotalPoint.Y + Me.ClockRadius)
 
                 Dim iArg As New ElementImageEventArgs(Me.PaintAttributes, e, hClockCenter)
+                RaiseEvent CustomElementRequest(Me, iArg)
 
                 ' No image supplied means nothing is drawn for this marker.
                 If iArg.CustomElementImageSource Is Nothing Then Return

@@ -44,4 +44,18 @@ Public Class EnhControlsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Marker_CustomStyleDrawsTheImageItsHandlerGives()
+        Using marker As New Marker("twelve", 1.0F, 0.2F, 2.0F, Color.Black, 50.0F, 50.0F) With {.Style = MarkerStyle.Custom},
+              image As New Bitmap(4, 4), bmp As New Bitmap(100, 100), g As Graphics = Graphics.FromImage(bmp)
+            Using fill As Graphics = Graphics.FromImage(image)
+                fill.Clear(Color.Red)
+            End Using
+            AddHandler marker.CustomElementRequest, Sub(sender, e) e.CustomElementImageSource = image
+            g.Clear(Color.White)
+            GetType(Marker).GetMethod("Paint", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(marker, {New PaintEventArgs(g, New Rectangle(0, 0, 100, 100))})
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(2, 2).ToArgb())
+        End Using
+    End Sub
+
 End Class
