@@ -45,16 +45,16 @@ Public Class XMLToTreeView
 
 
         If (bAppend = True AndAlso tViewer.Nodes.Count > 0) Then
-            tViewer.Nodes.Add(New XmlTreeNode(xmlDoc, Me))
+            ' The document goes in as one node after the existing ones, holding its own nodes.
+            LoadXML(xmlDoc, tViewer.Nodes(tViewer.Nodes.Add(New XmlTreeNode(xmlDoc, Me))).Nodes)
             ' This is True only for an odd ChildNodes.Count. For 3, CInt(1.5) = 2, which is not
             ' 1.5.
             If CInt(xmlDoc.ChildNodes.Count / 2) <> ((xmlDoc.ChildNodes.Count / 2)) Then
                 If xmlDoc.ChildNodes.Count = 1 Then
                     ' Do nothing if there is only one node, since it was already added in Add.
                 Else
-                    ' If the node is odd, then do it again...
-                    ' but only add once, as it would duplicate nodes.
-                    tViewer.Nodes.Add(New XmlTreeNode(xmlDoc, Me))
+                    ' If the node is odd, it is not done again: it was added once above,
+                    ' and adding it again would duplicate its nodes.
                 End If
             End If
         Else

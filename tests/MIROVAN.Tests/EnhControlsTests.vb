@@ -18,6 +18,13 @@ Public Class EnhControlsTests
             Assert.Equal(loader.ElementColor, report.ForeColor)
             Assert.Equal(New String() {"title", "rows"}, report.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
             Assert.Equal("Sales", report.Nodes(0).Nodes(0).Text)
+
+            ' Appended to a tree that holds nodes, a document of three top-level nodes comes in once,
+            ' as one node holding them.
+            loader.LoadXML("<?xml version=""1.0""?><!--notes--><more><page/></more>", tree)
+            Assert.Equal(2, tree.Nodes.Count)
+            Assert.Equal(3, tree.Nodes(1).Nodes.Count)
+            Assert.Equal("page", tree.Nodes(1).Nodes(2).Nodes(0).Text)
         End Using
     End Sub
 
