@@ -122,9 +122,12 @@ Public Class frmSelectDataQueries
             sSearchText = txtSearch.Text
         End If
 
+        ' The list is filled from the name box, so the name searched for goes there.
+        txtSearch.Text = sSearchText
         Me.PopulateQueriesList()
 
         Me.Cursor = Cursors.Default
+        Search = Me.lsvItems.Items.Count > 0
     End Function
 
     ' Insert a TreeQuery node into the lsvItems ListView.

@@ -344,6 +344,7 @@ Public Class PlansOptionsTests
         store.SaveDataOutputs()
         Dim name As String = "plan " & tag
         Dim nameless As Boolean = False, emptySearch As String = Nothing
+        Dim found As Boolean = False, listed As String() = Nothing
         Try
             OnNextForm(Of frmDataExecutionPlan)(
                 Sub(dialog)
@@ -356,6 +357,9 @@ Public Class PlansOptionsTests
                     OnNextForm(Of frmSelectDataQueries)(
                         Sub(choose)
                             Dim lsv As Object = Member(Of Object)(choose, "lsvItems")
+                            ' A search by name lists the queries whose name fits it.
+                            found = choose.Search("plan * " & tag)
+                            listed = CType(lsv.Items, IEnumerable).Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
                             For Each row As ListViewItem In CType(lsv.Items, IEnumerable)
                                 row.Selected = row.Text.EndsWith(tag)
                             Next
@@ -379,6 +383,8 @@ Public Class PlansOptionsTests
             Click("FileNewDataExecutionPlanMenu")
             Assert.True(nameless)
             Assert.Contains("Filter is Empty", emptySearch)
+            Assert.True(found)
+            Assert.Equal({big.QueryName, ids.QueryName}, listed.OrderBy(Function(n) n).ToArray())
             Dim plan = store.DataExecutionPlans.Single(Function(p) p.PlanName = name)
             Assert.Equal("orders run", plan.Description)
             Assert.Equal({big.GUID, ids.GUID}, plan.PlanItems.Cast(Of MIROVAN.DataAssetEngine.DataExecutionPlanItem)().OrderBy(Function(i) i.ExecutionOrder).Select(Function(i) i.DataCommandQueryGUID).ToArray())
