@@ -335,9 +335,9 @@ Partial Public Class frmDataExecutionPlan
 
     Public Function CheckChanged() As Boolean
 
-        ' Every call marks the form dirty. The function never assigns a result, so callers always
-        ' get False.
+        ' Every call marks the form dirty, and tells the caller the form has changed.
         Me.IsDirty = True
+        Return Me.IsDirty
 
     End Function
 

@@ -344,7 +344,7 @@ Public Class PlansOptionsTests
         store.SaveDataOutputs()
         Dim name As String = "plan " & tag
         Dim nameless As Boolean = False, emptySearch As String = Nothing
-        Dim found As Boolean = False, listed As String() = Nothing
+        Dim found As Boolean = False, listed As String() = Nothing, changed As Boolean = False
         Try
             OnNextForm(Of frmDataExecutionPlan)(
                 Sub(dialog)
@@ -378,6 +378,7 @@ Public Class PlansOptionsTests
                             Member(Of Button)(choose, "btnSelect").PerformClick()
                         End Sub)
                     Member(Of ToolStripItem)(dialog, "DataOutputsAddContextMenu").PerformClick()
+                    changed = dialog.CheckChanged()
                     Member(Of Button)(dialog, "cmdOK").PerformClick()
                 End Sub)
             Click("FileNewDataExecutionPlanMenu")
@@ -385,6 +386,7 @@ Public Class PlansOptionsTests
             Assert.Contains("Filter is Empty", emptySearch)
             Assert.True(found)
             Assert.Equal({big.QueryName, ids.QueryName}, listed.OrderBy(Function(n) n).ToArray())
+            Assert.True(changed)
             Dim plan = store.DataExecutionPlans.Single(Function(p) p.PlanName = name)
             Assert.Equal("orders run", plan.Description)
             Assert.Equal({big.GUID, ids.GUID}, plan.PlanItems.Cast(Of MIROVAN.DataAssetEngine.DataExecutionPlanItem)().OrderBy(Function(i) i.ExecutionOrder).Select(Function(i) i.DataCommandQueryGUID).ToArray())
