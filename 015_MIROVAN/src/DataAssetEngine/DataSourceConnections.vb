@@ -15,7 +15,6 @@ Namespace DataAssetEngine
         ''' <remarks></remarks>
         Public Function LoadAll() As Boolean
             With Me
-                Dim oDSCs As New DataStore.DataSourceConnections
                 .LoadbyCommandName(DataStore.DataSourceConnections.COMMAND_GET_ALL_DATA_SOURECE_CONNECTIONS, Me.Connection)
                 ' The loaded rows are unchanged, so the Update below writes none of them back.
                 .Update(Me.Connection)
