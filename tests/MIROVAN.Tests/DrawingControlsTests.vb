@@ -235,4 +235,36 @@ Public Class DrawingControlsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A click on a column header sorts on that column and a second click on it turns the order
+    ''' over; SelectedIndex chooses the row it is given, and ItemSelected says whether one is chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub EnhListView_ColumnClickSortsAndSelectedIndexChoosesTheRow()
+        Using list As New MIROVAN.EnhControls.EnhListView()
+            list.View = View.Details
+            list.Columns.Add("Fruit")
+            list.Columns.Add("Colour")
+            list.Items.Add(New ListViewItem(New String() {"pear", "yellow"}))
+            list.Items.Add(New ListViewItem(New String() {"apple", "red"}))
+            list.Items.Add(New ListViewItem(New String() {"fig", "black"}))
+            Assert.NotEqual(IntPtr.Zero, list.ListView.Handle)
+            Dim names = Function() list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+            Dim clickColumn = Sub(column As Integer) GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list.ListView, New Object() {New ColumnClickEventArgs(column)})
+
+            clickColumn(0)
+            Assert.Equal(New String() {"apple", "fig", "pear"}, names())
+            clickColumn(0)
+            Assert.Equal(New String() {"pear", "fig", "apple"}, names())
+            clickColumn(1)
+            Assert.Equal(New String() {"fig", "apple", "pear"}, names())
+
+            Assert.False(list.ItemSelected)
+            list.SelectedIndex = 2
+            Assert.True(list.ItemSelected)
+            Assert.Equal(2, list.SelectedIndex)
+            Assert.Equal("pear", list.SelectedText)
+        End Using
+    End Sub
+
 End Class

@@ -67,7 +67,7 @@ Public Class ListViewClassBass
     Private mnuFixSpacing As MIROVAN.FlatStyle.MyMenuItem
 
     ''' <summary>
-    ''' Rebuilt on every column click; Nothing until the first click.
+    ''' Built when a column is clicked that was not the last one clicked; Nothing until the first click.
     ''' </summary>
     Private columnSorter As ListComparer
 
@@ -161,7 +161,7 @@ Public Class ListViewClassBass
 
     Public ReadOnly Property ItemSelected() As Boolean
         Get
-            Return Not lsvItems.SelectedItems Is Nothing
+            Return lsvItems.SelectedItems.Count > 0
         End Get
     End Property
 
@@ -310,7 +310,9 @@ Public Class ListViewClassBass
                 Debug.Print("list box count=" & lsvItems.Items.Count & ".  Requested selectedindex=" & Value)
                 Throw New System.IO.FileNotFoundException("listboxplus.selectedindex set to invalid index", "<listbox>")
             End If
-            ' Only the focus rectangle moves; the selection is left as it was.
+            ' The item becomes the only one selected, and it takes the focus.
+            ClearSelection()
+            lsvItems.Items(Value).Selected = True
             lsvItems.Items(Value).Focused = True
         End Set
     End Property
@@ -1259,19 +1261,19 @@ Public Class ListViewClassBass
     End Sub
 
     ''' <summary>
-    ''' The sort runs on the comparer built by the previous click, before it is replaced; the first
-    ''' click only builds a comparer.
+    ''' Sorts on the clicked column; a click on another column builds its comparer, and clicking
+    ''' the same column again turns the order over.
     ''' </summary>
     Private Sub lsvItems_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsvItems.ColumnClick
         Dim j As Integer
         j = e.Column
 
-        If Not columnSorter Is Nothing Then
-            columnSorter.Sort()
+        If columnSorter Is Nothing OrElse sortColumn IsNot lsvItems.Columns(j) Then
+            sortColumn = lsvItems.Columns(j)
+            columnSorter = New ListComparer(sortColumn, lsvItems)
         End If
 
-        sortColumn = lsvItems.Columns(j)
-        columnSorter = New ListComparer(sortColumn, lsvItems)
+        columnSorter.Sort()
 
     End Sub
 
