@@ -145,4 +145,55 @@ Public Class DataReportEngineTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A file property whose save dialog does not ask before overwriting.
+    ''' </summary>
+    Private Class SaveTarget
+        <SaveFile(False), FileDialogFilter("Text files|*.txt")>
+        Public Property Target As String = ""
+    End Class
+
+    ''' <summary>
+    ''' The property grid's context for the editor: the property edited on its object.
+    ''' </summary>
+    Private Class PropertyContext
+        Implements ComponentModel.ITypeDescriptorContext
+        Private ReadOnly _instance As Object
+        Private ReadOnly _property As ComponentModel.PropertyDescriptor
+        Public Sub New(ByVal instance As Object, ByVal name As String)
+            _instance = instance
+            _property = ComponentModel.TypeDescriptor.GetProperties(instance)(name)
+        End Sub
+        Public ReadOnly Property Container As ComponentModel.IContainer Implements ComponentModel.ITypeDescriptorContext.Container
+        Public ReadOnly Property Instance As Object Implements ComponentModel.ITypeDescriptorContext.Instance
+            Get
+                Return _instance
+            End Get
+        End Property
+        Public ReadOnly Property PropertyDescriptor As ComponentModel.PropertyDescriptor Implements ComponentModel.ITypeDescriptorContext.PropertyDescriptor
+            Get
+                Return _property
+            End Get
+        End Property
+        Public Sub OnComponentChanged() Implements ComponentModel.ITypeDescriptorContext.OnComponentChanged
+        End Sub
+        Public Function OnComponentChanging() As Boolean Implements ComponentModel.ITypeDescriptorContext.OnComponentChanging
+            Return True
+        End Function
+        Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
+            Return Nothing
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The "..." of a file property marked SaveFile(False) opens the save dialog and gives back
+    ''' the file chosen in it.
+    ''' </summary>
+    <Fact>
+    Public Sub UIFilenameEditor_SaveFileWithoutOverwritePromptOpensTheSaveDialog()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "uifilename_target.txt")
+        AnswerFileDialog(file)
+        Assert.Equal(file, New UIFilenameEditor().EditValue(New PropertyContext(New SaveTarget(), "Target"), Nothing, ""))
+    End Sub
+
 End Class

@@ -39,10 +39,8 @@ Namespace DataReportEngine
             ' "Text|pattern" pairs, and a malformed one throws ArgumentException when assigned.
             Dim Filter As String = If(Attribute IsNot Nothing, Attribute.Filter, "All Files|*.*")
             ' Use the FileDialogs
-            If context.PropertyDescriptor.Attributes.Matches(New SaveFileAttribute) Then
-                ' Matches compares through Attribute.Equals, which compares field values. This
-                ' branch is taken only for a SaveFileAttribute whose OverwritePrompt is True; one
-                ' made with False falls through to the checks below.
+            If context.PropertyDescriptor.Attributes(GetType(SaveFileAttribute)) IsNot Nothing Then
+                ' Any SaveFileAttribute takes this branch, whatever its OverwritePrompt.
                 Dim Attr As SaveFileAttribute = _
                     CType(context.PropertyDescriptor.Attributes(GetType(SaveFileAttribute)), SaveFileAttribute)
                 Using dlg As New SaveFileDialog()
@@ -62,8 +60,8 @@ Namespace DataReportEngine
                     End If
                 End With
                 End Using
-            ElseIf context.PropertyDescriptor.Attributes.Matches(New OpenFileAttribute) Then
-                ' As above, only an OpenFileAttribute with CheckFileExists True matches.
+            ElseIf context.PropertyDescriptor.Attributes(GetType(OpenFileAttribute)) IsNot Nothing Then
+                ' As above, any OpenFileAttribute, whatever its CheckFileExists.
                 Dim Attr As OpenFileAttribute = _
                     CType(context.PropertyDescriptor.Attributes(GetType(OpenFileAttribute)), OpenFileAttribute)
                 Using dlg As New OpenFileDialog()
@@ -78,8 +76,8 @@ Namespace DataReportEngine
                     End If
                 End With
                 End Using
-            ElseIf context.PropertyDescriptor.Attributes.Matches(New OpenFolderAttribute) Then
-                ' As above, only an OpenFolderAttribute with ShowNewFolderButton True matches.
+            ElseIf context.PropertyDescriptor.Attributes(GetType(OpenFolderAttribute)) IsNot Nothing Then
+                ' As above, any OpenFolderAttribute, whatever its ShowNewFolderButton.
                 Dim Attr As OpenFolderAttribute = _
                     CType(context.PropertyDescriptor.Attributes(GetType(OpenFolderAttribute)), OpenFolderAttribute)
                 Using dlg As New FolderBrowserDialog()
@@ -168,7 +166,7 @@ Namespace DataReportEngine
         ''' Override the Default Constructor.
         ''' </summary>
         Public Sub New()
-            ' The default of True is what the editor's Matches check compares against.
+            ' True by default.
             P_OverwritePrompt = True
         End Sub
 
@@ -215,7 +213,7 @@ Namespace DataReportEngine
         ''' Override the Default Constructor.
         ''' </summary>
         Public Sub New()
-            ' True by default, which is what the editor's Matches check compares against.
+            ' True by default.
             CheckFileExists = True
         End Sub
 
@@ -262,7 +260,7 @@ Namespace DataReportEngine
         ''' Override the Default Constructor. 
         ''' </summary> 
         Public Sub New()
-            ' True by default, which is what the editor's Matches check compares against.
+            ' True by default.
             ShowNewFolderButton = True
         End Sub
 
