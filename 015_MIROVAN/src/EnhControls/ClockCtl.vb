@@ -934,10 +934,8 @@ Category("Behavior"), Bindable(True),
         If SecondHand Is Nothing Then SecondHand = New Hand
 
 
-        ' This uses half the radius. With Radius 73 and FrameWidth 4 the second hand gets 36.5 -
-        ' 34 = 2.5. With Radius 60 and FrameWidth 0 the result is 0, so it is computed again at
-        ' the next resize.
-        If SecondHand.Length = 0 Then SecondHand.Length = Me.Radius / 2 - (30 + Me.FrameWidth)
+        ' The second hand is the longest: with Radius 73 and FrameWidth 4 it gets 73 - 7 = 66.
+        If SecondHand.Length = 0 Then SecondHand.Length = Me.Radius - (3 + Me.FrameWidth)
 
         If CenterPoint Is Nothing Then CenterPoint = New Center
 
