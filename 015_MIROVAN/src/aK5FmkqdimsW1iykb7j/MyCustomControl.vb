@@ -110,13 +110,13 @@ Friend Class MyCustomControl
         Dim pr As Object = e
         If TypeOf pr Is Object Then
             If TypeOf pr Is System.Windows.Forms.ComboBox Then
-                ' A throwaway TextBox carries the combo's selected text, so selectCurLine gets a
+                ' A throwaway TextBox carries the combo's text, its one line, so selectCurLine gets a
                 ' text box rather than the combo.
                 Dim id As New System.Windows.Forms.TextBox
                 If DirectCast(pr, System.Windows.Forms.ComboBox).Text <> "" Then
                     DirectCast(pr, System.Windows.Forms.ComboBox).SelectionLength = 0
                     DirectCast(pr, System.Windows.Forms.ComboBox).SelectionStart = Math.Max(0, DirectCast(pr, System.Windows.Forms.ComboBox).Text.IndexOf(" "))
-                    id.Text = DirectCast(pr, System.Windows.Forms.ComboBox).SelectedText
+                    id.Text = DirectCast(pr, System.Windows.Forms.ComboBox).Text
                     Return (selectCurLine(id, ""))
                 End If
             ElseIf TypeOf pr Is System.Windows.Forms.TextBox Then
