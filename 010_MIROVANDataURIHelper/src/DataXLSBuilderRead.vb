@@ -39,6 +39,8 @@ Public Class DataXLSBuilderRead
     ''' <param name="uri">A <see cref="T:System.Uri"/>.</param>
     Public Sub New(ByVal uri As Uri)
         MyBase.New(uri)
+        ' The base sets no defaults from a Uri, so HasHeader starts at its default here.
+        Me.HasHeader = DataXLSBuilderRead.defHasHeader
     End Sub
 
     ''' <summary>

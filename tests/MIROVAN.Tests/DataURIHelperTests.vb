@@ -61,6 +61,16 @@ Public Class DataURIHelperTests
     End Sub
 
     <Fact>
+    Public Sub XLSDataURI_HasAHeaderByDefaultFromEveryConstructor()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "book.xls")
+
+        Assert.True(New DataXLSBuilderRead().HasHeader)
+        Assert.True(New DataXLSBuilderRead(file).HasHeader)
+        Assert.True(New DataXLSBuilderRead(New Uri(file)).HasHeader)
+        Assert.True(New DataXLSXBuilderRead(New Uri(file)).HasHeader)
+    End Sub
+
+    <Fact>
     Public Sub XLSDataURI_ReadsBackTheColumnPrefixAsTyped()
         Dim xls As New DataXLSBuilderRead() With {.File = IO.Path.Combine(IO.Path.GetTempPath(), "book.xls")}
         xls.UserColumnNamesPrefix("Col_")
