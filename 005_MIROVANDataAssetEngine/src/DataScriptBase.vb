@@ -281,13 +281,10 @@ Public Class DataScriptBase
         End Get
         Set(ByVal value As Boolean)
             _Encrypted = value
-            ' Any assignment, True or False, moves the pending PasswordString into Password and
-            ' then always empties PasswordString. If PasswordString is empty, Password is cleared,
-            ' so a password set before this call is lost.
+            ' Any assignment, True or False, moves a pending PasswordString into Password and
+            ' then always empties PasswordString. With nothing pending, Password stays as it is.
             If _SecurityPasswordString <> String.Empty Then
                 _SecurityPassword = _SecurityPasswordString
-            Else
-                _SecurityPassword = String.Empty
             End If
             _SecurityPasswordString = String.Empty
 

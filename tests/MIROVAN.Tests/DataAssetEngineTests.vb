@@ -29,4 +29,16 @@ Public Class DataAssetEngineTests
         Assert.True(plans.CloseConnections())
     End Sub
 
+    <Fact>
+    Public Sub DataScript_KeepsItsPasswordWhenEncryptedIsTicked()
+        Dim script As New DataScriptBase() With {.UserName = "runner", .Password = "s3cret"}
+        script.Encrypted = True
+
+        Assert.Equal("s3cret", script.Password)
+
+        script.PasswordString = "stored"
+        script.Encrypted = False
+        Assert.Equal("stored", script.Password)
+    End Sub
+
 End Class
