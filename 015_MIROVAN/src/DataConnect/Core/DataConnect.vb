@@ -86,8 +86,8 @@ Namespace DataConnect.Core
 		Public Overridable Property ConnectionString As String
 			Get
 				' When EncryptConnectionString is True, _ConnectionString holds the encrypted
-				' text, so every read decrypts it again. The flag only decides how this property
-				' reads and writes; changing the flag leaves the stored text as it is.
+				' text, so every read decrypts it again. Changing the flag encrypts or decrypts
+				' the stored text to match.
 				If (Me.EncryptConnectionString = True) Then
 					Return Me.GetDecrypted()
 				Else
@@ -114,6 +114,9 @@ Namespace DataConnect.Core
 				Return Me._EncryptConnectionString
 			End Get
 			Set(value As Boolean)
+				If (value <> Me._EncryptConnectionString) AndAlso Not String.IsNullOrEmpty(Me._ConnectionString) Then
+					If (value = True) Then Me.ToEncrypted() Else Me._ConnectionString = Me.GetDecrypted()
+				End If
 				Me._EncryptConnectionString = value
 				Me.OnPropertyChanged("EncryptConnectionString")
 			End Set
