@@ -521,26 +521,23 @@ Public Class DataCSV : Implements IDisposable
                     Else
                         lastIndex = -1
                         ' The qualifier goes into the pattern unescaped, so it must be a character
-                        ' that is literal in a regular expression. The search runs over GetCSV,
-                        ' which reflects only the columns added so far.
-                        match = Regex.Match(Me.GetCSV(), String.Concat(Me.TextQualifier, "[^", Me.TextQualifier, "]*", Me.TextQualifier), RegexOptions.Singleline Or RegexOptions.CultureInvariant)
+                        ' that is literal in a regular expression. The search runs over this line,
+                        ' and a span's ends are counted in columns (the separators before them), as
+                        ' N2 is.
+                        match = Regex.Match(row, String.Concat(Me.TextQualifier, "[^", Me.TextQualifier, "]*", Me.TextQualifier), RegexOptions.Singleline Or RegexOptions.CultureInvariant)
 
                         While match.Success
-                            lastIndex = (match.Index + match.Length)
-                            If match.Index <= N2 AndAlso N2 < lastIndex Then
-                                ' Jump to the end of the span, and the loop step then moves past
-                                ' it.
-                                N2 = (lastIndex - 1)
-                                s = (header(N2) & Me.Separator)
+                            lastIndex = (row.Substring(0, match.Index + match.Length).Split(Me.Separator).Length - 1)
+                            If (row.Substring(0, match.Index).Split(Me.Separator).Length - 1) = N2 Then
+                                ' The cells of the span that starts here join back into one, and the
+                                ' loop step then moves past them.
+                                s = String.Join(Me.Separator, header, N2, lastIndex - N2 + 1)
+                                N2 = lastIndex
                                 Exit While
                             End If
 
                             match = match.NextMatch
                         End While
-
-                        ' lastIndex is set on every match, so the cell is skipped whenever at
-                        ' least one quoted span was found.
-                        If lastIndex <> -1 Then Continue For
                     End If
 
                     If InRow Then
@@ -576,7 +573,6 @@ Public Class DataCSV : Implements IDisposable
                         'Get Columns
                         If .StartsWith(Me.TextQualifier) Then
                             s = s.Substring(1)
-                            N2 -= 1
                         End If
 
                         For Each C As String In New String() {Me.TextQualifier}

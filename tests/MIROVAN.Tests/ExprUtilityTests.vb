@@ -64,6 +64,15 @@ Public Class ExprUtilityTests
         Assert.Equal("", DataWebSpider.GetBody(""))
     End Sub
 
+    <Fact>
+    Public Sub DataCSV_ReadsHeaderCellsInTheQualifier()
+        Dim csv As New DataCSV()
+        csv.Load("""Name"",""Last, First"",Age" & vbLf & "Ann,Lee,30" & vbLf & "Bob,Ray,41" & vbLf, ","c, """"c, True)
+        Assert.Equal(New String() {"Name", "Last, First", "Age"}, csv.DataTable.Columns.Cast(Of Data.DataColumn)().Select(Function(c) c.ColumnName).ToArray())
+        Assert.Equal(2, csv.RowCount)
+        Assert.Equal("41", csv.DataTable.Rows(1)("Age"))
+    End Sub
+
     Private Shared Function TempFolder() As String
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "exprutility-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
