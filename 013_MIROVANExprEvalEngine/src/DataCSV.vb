@@ -501,7 +501,7 @@ Public Class DataCSV : Implements IDisposable
             ' With ',' as separator the pattern is "[,]". The separator sits in a character class
             ' unescaped, so ']', '\' or '^' change its meaning.
             splitPattern = String.Concat("[", Me.Separator, "]")
-            If InRow Then splitPattern &= String.Format("|[\r\n]*(?=[{0}])", Me.TextQualifier)
+            If InRow Then splitPattern &= String.Format("|[\r\n]+(?=[{0}])", Me.TextQualifier)
 
             ' Each line is split on its own, with the row mode pattern once InRow is set.
             header = New Regex(splitPattern).Split(row)

@@ -71,6 +71,12 @@ Public Class ExprUtilityTests
         Assert.Equal(New String() {"Name", "Last, First", "Age"}, csv.DataTable.Columns.Cast(Of Data.DataColumn)().Select(Function(c) c.ColumnName).ToArray())
         Assert.Equal(2, csv.RowCount)
         Assert.Equal("41", csv.DataTable.Rows(1)("Age"))
+
+        ' Its own CSV (every entry in the qualifier) reads back.
+        Dim back As New DataCSV()
+        back.Load("""Name"",""Age""" & vbLf & """Ann"",""30""" & vbLf, ","c, """"c, True)
+        Assert.Equal("Ann", back.DataTable.Rows(0)("Name"))
+        Assert.Equal("30", back.DataTable.Rows(0)("Age"))
     End Sub
 
     Private Shared Function TempFolder() As String
