@@ -487,8 +487,8 @@ Public Class DataCSV : Implements IDisposable
         'Init Header
         Me._dataset.Tables(0).Clear()
 
-        'Split Each Row
-        rows = Me._data.Split(System.Environment.NewLine)
+        'Split Each Row (at CR, LF or both, whatever the system's own line end)
+        rows = Me._data.Split(ControlChars.Cr, ControlChars.Lf)
 
         'Get the Column Header or generate based on number of total columns
         Dim header() As String, n As Integer, N2 As Integer, InRow As Boolean, dr As DataRow, s As String

@@ -74,7 +74,7 @@ Public Class ExprUtilityTests
 
         ' Its own CSV (every entry in the qualifier) reads back.
         Dim back As New DataCSV()
-        back.Load("""Name"",""Age""" & vbLf & """Ann"",""30""" & vbLf, ","c, """"c, True)
+        back.Load("""Name"",""Age""" & vbCrLf & """Ann"",""30""" & vbCrLf, ","c, """"c, True)
         Assert.Equal("Ann", back.DataTable.Rows(0)("Name"))
         Assert.Equal("30", back.DataTable.Rows(0)("Age"))
     End Sub
