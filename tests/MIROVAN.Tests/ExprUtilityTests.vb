@@ -258,6 +258,22 @@ Public Class ExprUtilityTests
     End Sub
 
     <Fact>
+    Public Sub DataEncryption_ChangedReachesTheHandlersOfTheType()
+        Dim told As Integer = 0
+        Dim handler As MIROVAN.UtilityLibrary.EncryptionBase.ChangedEventHandler = Sub(sender, e) told += 1
+        AddHandler MIROVAN.UtilityLibrary.DataEncryption.Changed, handler
+        Try
+            Dim encryption As New MIROVAN.UtilityLibrary.DataEncryption With {.Password = "Abc123!xyz"}
+            encryption.OnChanged()
+            Assert.Equal(1, told)
+            encryption.Clear()
+            Assert.Equal(2, told)
+        Finally
+            RemoveHandler MIROVAN.UtilityLibrary.DataEncryption.Changed, handler
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UtilityExpressionEvaluator_JoinsTextWithAmpersand()
         Dim evaluator As New MIROVAN.UtilityLibrary.ExpressionEvaluator()
         Assert.Equal("abcd", evaluator.Evaluate("""ab"" & ""cd"""))

@@ -155,6 +155,7 @@ Public Class DataEncryption
     ''' </summary>
     Public Shadows Sub Clear()
         MyBase.Clear()
+        RaiseEvent Changed(Me, EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -170,6 +171,7 @@ Public Class DataEncryption
     ''' </summary>
     Public Shadows Sub OnChanged()
         MyBase.OnChanged()
+        RaiseEvent Changed(Me, EventArgs.Empty)
     End Sub
 
 #End Region
