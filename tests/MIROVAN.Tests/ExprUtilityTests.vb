@@ -274,6 +274,20 @@ Public Class ExprUtilityTests
     End Sub
 
     <Fact>
+    Public Sub EngineClassBase_CopyPropertiesMarksTheCopyAsAskedAndLeavesTheSource()
+        Dim source As New MIROVAN.UtilityLibrary.TextCleaner With {.Name = "Trim names"}
+        Dim sourceDirty As Integer = 0
+        AddHandler source.Dirty, Sub() sourceDirty += 1
+        Dim target As MIROVAN.UtilityLibrary.EngineClassBase = New MIROVAN.UtilityLibrary.TextCleaner()
+        source.CopyProperties(target, True)
+        Assert.Equal("Trim names", DirectCast(target, MIROVAN.UtilityLibrary.TextCleaner).Name)
+        Assert.True(target.IsDirty)
+        Assert.False(source.IsDirty)
+        Assert.Equal(0, sourceDirty)
+        Assert.False(source.CopyProperties(False).IsDirty)
+    End Sub
+
+    <Fact>
     Public Sub UtilityExpressionEvaluator_JoinsTextWithAmpersand()
         Dim evaluator As New MIROVAN.UtilityLibrary.ExpressionEvaluator()
         Assert.Equal("abcd", evaluator.Evaluate("""ab"" & ""cd"""))

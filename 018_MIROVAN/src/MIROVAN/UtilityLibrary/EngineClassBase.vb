@@ -483,11 +483,11 @@ Public MustInherit Class EngineClassBase
     ''' </summary>
     Public Overridable Sub CopyProperties(ByVal Dest As EngineClassBase, Optional ByVal pDirty As Boolean = False)
 
-        ' Both SetIsDirty calls act on this instance, not on Dest, so the source ends up dirty and
-        ' raises Dirty once, whatever pDirty is.
-        SetIsDirty(False, True)
+        ' Both SetIsDirty calls act on Dest: the copy ends dirty only when pDirty asks for it, and
+        ' the source keeps its own state.
+        Dest.SetIsDirty(False, True)
         Util.CloneProperties(Me, Dest)
-        SetIsDirty(True, True)
+        Dest.SetIsDirty(pDirty, True)
 
     End Sub
     ''' <summary>
