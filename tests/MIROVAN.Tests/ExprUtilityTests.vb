@@ -288,6 +288,12 @@ Public Class ExprUtilityTests
     End Sub
 
     <Fact>
+    Public Sub ParseURL_QueryStringIsThePartAfterTheQuestionMark()
+        Assert.Equal("id=7&name=a", New MIROVAN.UtilityLibrary.ParseURL With {.Uri = "http://example.com/report.aspx?id=7&name=a#top"}.QueryString)
+        Assert.Equal("", New MIROVAN.UtilityLibrary.ParseURL With {.Uri = "http://example.com/report.aspx"}.QueryString)
+    End Sub
+
+    <Fact>
     Public Sub UtilityExpressionEvaluator_JoinsTextWithAmpersand()
         Dim evaluator As New MIROVAN.UtilityLibrary.ExpressionEvaluator()
         Assert.Equal("abcd", evaluator.Evaluate("""ab"" & ""cd"""))

@@ -108,8 +108,9 @@ Namespace MIROVAN.UtilityLibrary
         ''' Parse the URL's query string values
         ''' </summary>
         ''' <param name="url">A URL string to parse the Query String from</param>
-        Private Function ExtractQueryString(ByVal url As String) As Short
-            Return 0
+        Private Function ExtractQueryString(ByVal url As String) As String
+            Dim query As Integer = If(url, String.Empty).IndexOf("?"c)
+            Return If(query < 0, String.Empty, url.Substring(query + 1).Split("#"c)(0))
         End Function
 
         ''' <summary>
@@ -153,7 +154,7 @@ Namespace MIROVAN.UtilityLibrary
         ''' </summary>
         Public ReadOnly Property QueryString As String
             Get
-                Return String.Empty
+                Return mQueryString
             End Get
         End Property
 
