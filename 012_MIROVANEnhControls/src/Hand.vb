@@ -100,6 +100,11 @@ Public Class Hand
             OnPropertyChanged(New PropertyChangedEventArgs(Me.GetType.Name))
         End Set
     End Property
+
+    ''' <summary>
+    ''' Raised as a Customize-style hand is painted; the handler supplies the image to draw.
+    ''' </summary>
+    <NonSerialized()> Public Event CustomElementRequest As EventHandler(Of ElementImageEventArgs)
 #End Region
 
 #Region "Value"
@@ -238,6 +243,7 @@ Public Class Hand
             If Me.Style = HandStyle.Customize Then
 
                 Dim args As New ElementImageEventArgs(Me.PaintAttributes, e, _paint_vaue, hClockCenter)
+                RaiseEvent CustomElementRequest(Me, args)
 
                 Dim pt As PointF = Me.PivotalPoint
 

@@ -65,4 +65,18 @@ Public Class EnhControlsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Hand_CustomizeStyleDrawsTheImageItsHandlerGives()
+        Using hand As New Hand("hour", 0.8F, 0.2F, 4.0F, 50.0F, 3) With {.Style = HandStyle.Customize},
+              image As New Bitmap(4, 4), bmp As New Bitmap(100, 100), g As Graphics = Graphics.FromImage(bmp)
+            Using fill As Graphics = Graphics.FromImage(image)
+                fill.Clear(Color.Red)
+            End Using
+            AddHandler hand.CustomElementRequest, Sub(sender, e) e.CustomElementImageSource = image
+            g.Clear(Color.White)
+            GetType(Hand).GetMethod("Paint", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(hand, {New PaintEventArgs(g, New Rectangle(0, 0, 100, 100))})
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(2, 2).ToArgb())
+        End Using
+    End Sub
+
 End Class
