@@ -155,20 +155,20 @@ Public Class ConnectDialogTests
     End Sub
 
     ''' <summary>
-    ''' A database source's server, database and user come from its keys, a file source's folder
-    ''' and file from its path; an empty string names none.
+    ''' A database source's server, database, user and password come from its keys, a file source's
+    ''' folder and file from its path; an empty string names none.
     ''' </summary>
     <Theory>
-    <InlineData(MIROVAN.DataConnect.Core.DataSourceTypes.Postgre, Postgres, "127.0.0.1|mirovan|mirovan")>
-    <InlineData(MIROVAN.DataConnect.Core.DataSourceTypes.MySQL, "Server=db1;Database=sales;Uid=ann", "db1|sales|ann")>
-    <InlineData(MIROVAN.DataConnect.Core.DataSourceTypes.CSV, "/data/in/people.csv", "/data/in|people.csv|")>
-    <InlineData(MIROVAN.DataConnect.Core.DataSourceTypes.CSV, "", "||")>
+    <InlineData(MIROVAN.DataConnect.Core.DataSourceTypes.Postgre, Postgres, "127.0.0.1|mirovan|mirovan|mirovan")>
+    <InlineData(MIROVAN.DataConnect.Core.DataSourceTypes.MySQL, "Server=db1;Database=sales;Uid=ann;Pwd=pw1", "db1|sales|ann|pw1")>
+    <InlineData(MIROVAN.DataConnect.Core.DataSourceTypes.CSV, "/data/in/people.csv", "/data/in|people.csv||")>
+    <InlineData(MIROVAN.DataConnect.Core.DataSourceTypes.CSV, "", "|||")>
     Public Sub DialogHandsBackWhatTheConnectionStringNames(ByVal type As MIROVAN.DataConnect.Core.DataSourceTypes, ByVal connection As String, ByVal expected As String)
         Dim chosen As New MIROVAN.DataConnect.Core.DataConnectionBase(type) With {.ConnectionString = connection}
         Using form As New MIROVAN.DataConnect.DataConnectionForm(chosen)
             Dim dialog As New MIROVAN.DataConnect.DataConnectDialog()
             dialog.PopulateData(form)
-            Assert.Equal(expected, dialog.ServerName & "|" & dialog.Database & "|" & dialog.UserID)
+            Assert.Equal(expected, dialog.ServerName & "|" & dialog.Database & "|" & dialog.UserID & "|" & dialog.Password)
         End Using
     End Sub
 

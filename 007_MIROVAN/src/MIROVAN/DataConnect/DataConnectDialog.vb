@@ -213,11 +213,12 @@ Namespace MIROVAN.DataConnect
     ' DataConnectionBase.
     _ConnectionString = DataConnection.ConnectionString
 
-    ' Server, database and user as the connection string names them (a file source: its folder
-    ' and file name); an empty string names none.
+    ' Server, database, user and password as the connection string names them (a file source: its
+    ' folder and file name); an empty string names none.
     _ServerName = Nothing
     _Database = Nothing
     _UserID = Nothing
+    _Password = Nothing
     If String.IsNullOrEmpty(_ConnectionString) Then Exit Sub
     Dim source As New MIROVAN.DataEngine.Core.DataSource(CType(CInt(_DataSourceType), MIROVAN.DataEngine.Core.DataSourceTypes), _ConnectionString)
     _ServerName = source.Location
@@ -230,8 +231,11 @@ Namespace MIROVAN.DataConnect
         For Each key As String In New String() {"User ID", "Uid", "Username", "User Name", "User"}
           If builder.TryGetValue(key, value) Then _UserID = Convert.ToString(value) : Exit For
         Next
+        For Each key As String In New String() {"Password", "Pwd"}
+          If builder.TryGetValue(key, value) Then _Password = Convert.ToString(value) : Exit For
+        Next
       Catch ex As ArgumentException
-        ' A string that is no list of keys names no user.
+        ' A string that is no list of keys names no user or password.
       End Try
     End If
 
