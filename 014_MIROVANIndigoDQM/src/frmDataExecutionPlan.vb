@@ -68,8 +68,7 @@ Partial Public Class frmDataExecutionPlan
 
 
     ''' <summary>
-    ''' This starts as True and SaveData sets it to False before saving. It stays False even if the
-    ''' save then fails.
+    ''' This starts as True and SaveData sets it to False once the save has succeeded.
     ''' </summary>
     Private mFolderChanged As Boolean = True
     Public Property FolderChanged() As Boolean
@@ -409,13 +408,13 @@ Partial Public Class frmDataExecutionPlan
             Me.ToggleDataCommandSpecificItems(False)
 
             ' At least one timeout entry must exist. On an empty list this throws, and the handler
-            ' below swallows it.
+            ' below reports it.
             Me.cboCommandTimeout.SelectedIndex = 0
 
             Me.TimedExecutionSchedule = Nothing
 
-            ' HasLoaded is set before the description, providers and grid are filled, so it is
-            ' True even if a later step fails.
+            ' HasLoaded is set before the description, providers and grid are filled; the handler
+            ' below clears it again if a later step fails.
             Me.HasLoaded = True
             ' Each load resets HasSaved, so it only reports a save made after this load.
             Me.HasSaved = False
@@ -439,7 +438,9 @@ Partial Public Class frmDataExecutionPlan
 
             Me.GotoLastView()
         Catch ex As Exception
-
+            ' A load that stops part way has not loaded; the user is told why.
+            Me.HasLoaded = False
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
 
             Me.ListView1.EndUpdate()
@@ -519,8 +520,6 @@ Partial Public Class frmDataExecutionPlan
 
     Public Sub SaveData()
         Try
-            Me.FolderChanged = False
-
             ' Only DataCommand, All and DataCommandQuery save a screen. Any other mode goes
             ' straight to SetProperties.
             Select Case Me.DataExecutionPlanEditMode
@@ -534,11 +533,12 @@ Partial Public Class frmDataExecutionPlan
             ' OriginalData.
             Me.SetProperties(Me.DataExecutionPlan)
 
-            ' This is reached only if every step above succeeded. An exception leaves HasSaved
-            ' unchanged and is swallowed.
+            ' This is reached only if every step above succeeded. An exception leaves HasSaved and
+            ' FolderChanged unchanged, and the user is told why.
+            Me.FolderChanged = False
             Me.HasSaved = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -695,6 +695,8 @@ Partial Public Class frmDataExecutionPlan
             Me.Items.Clear()
             Dim plan As DataAssetEngine.DataExecutionPlan = DirectCast(Me.FindForm(), frmDataExecutionPlan).DataExecutionPlan
             If plan Is Nothing Then Exit Sub
+            ' A new plan, not yet kept in the store, has no GUID and so no data folder to read.
+            If plan.DataOutputItems Is Nothing AndAlso String.IsNullOrEmpty(plan.GUID) Then plan.DataOutputItems = New DataOutputItems(plan)
             If plan.DataOutputItems Is Nothing Then plan.LoadDataOutputs()
             For Each item As DataOutputItem In plan.DataOutputItems.Cast(Of DataOutputItem).OrderBy(Function(i) i.ExecutionOrder)
                 Dim output As DataOutput = AppData.DataAssetStore.DataOutputs.Cast(Of DataOutput).FirstOrDefault(Function(o) o.GUID = item.DataOutputGUID)

@@ -345,6 +345,7 @@ Public Class PlansOptionsTests
         Dim name As String = "plan " & tag
         Dim nameless As Boolean = False, emptySearch As String = Nothing
         Dim found As Boolean = False, listed As String() = Nothing, changed As Boolean = False
+        Dim overflow As String = Nothing, refused As Boolean = False
         Try
             OnNextForm(Of frmDataExecutionPlan)(
                 Sub(dialog)
@@ -353,6 +354,13 @@ Public Class PlansOptionsTests
                     Member(Of Button)(dialog, "cmdOK").PerformClick()
                     nameless = dialog.Visible
                     Member(Of TextBox)(dialog, "txtName").Text = name
+                    ' A timeout too large to keep is refused with the reason; the window stays
+                    ' open with its change still to save.
+                    Member(Of ComboBox)(dialog, "cboCommandTimeout").Text = "99999999999"
+                    ReadMessageBox(Sub(text) overflow = text)
+                    Member(Of Button)(dialog, "cmdOK").PerformClick()
+                    refused = dialog.Visible AndAlso dialog.FolderChanged
+                    Member(Of ComboBox)(dialog, "cboCommandTimeout").Text = "60"
                     Member(Of TextBox)(dialog, "ucAssetDescription").Text = "orders run"
                     OnNextForm(Of frmSelectDataQueries)(
                         Sub(choose)
@@ -383,12 +391,15 @@ Public Class PlansOptionsTests
                 End Sub)
             Click("FileNewDataExecutionPlanMenu")
             Assert.True(nameless)
+            Assert.True(refused)
+            Assert.Contains("overflow", overflow)
             Assert.Contains("Filter is Empty", emptySearch)
             Assert.True(found)
             Assert.Equal({big.QueryName, ids.QueryName}, listed.OrderBy(Function(n) n).ToArray())
             Assert.True(changed)
             Dim plan = store.DataExecutionPlans.Single(Function(p) p.PlanName = name)
             Assert.Equal("orders run", plan.Description)
+            Assert.Equal(60, plan.CommandTimeout)
             Assert.Equal({big.GUID, ids.GUID}, plan.PlanItems.Cast(Of MIROVAN.DataAssetEngine.DataExecutionPlanItem)().OrderBy(Function(i) i.ExecutionOrder).Select(Function(i) i.DataCommandQueryGUID).ToArray())
             Dim reloaded As New MIROVAN.DataAssetEngine.DataStoreScheduling
             reloaded.Load()
@@ -421,6 +432,28 @@ Public Class PlansOptionsTests
             store.DeleteDataOutput(output.OutputName)
             store.DeleteDataCommandQuery(big.QueryName)
             store.DeleteDataCommandQuery(ids.QueryName)
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub APlanWhoseOutputsFileIsDamagedOpensWithTheReasonAndNotAsLoaded()
+        Dim plan As New MIROVAN.DataAssetEngine.DataExecutionPlan With {.GUID = Guid.NewGuid().ToString(), .PlanName = "plan damaged"}
+        Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "MIROVAN", "DataAssetEngine", "Data", plan.GUID)
+        IO.Directory.CreateDirectory(folder)
+        IO.File.WriteAllText(IO.Path.Combine(folder, "DataOutputItems.xml"), "<DataOutputItems><DataOutputItem>")
+        Dim reason As String = Nothing, loaded As Boolean = True
+        Try
+            ReadMessageBox(Sub(text) reason = text)
+            OnNextForm(Of frmDataExecutionPlan)(
+                Sub(dialog)
+                    loaded = dialog.HasLoaded
+                    Member(Of Button)(dialog, "cmdCancel").PerformClick()
+                End Sub)
+            Main.ShowDataExecutionPlan(plan)
+            Assert.False(loaded)
+            Assert.False(String.IsNullOrEmpty(reason))
+        Finally
             IO.Directory.Delete(folder, True)
         End Try
     End Sub
