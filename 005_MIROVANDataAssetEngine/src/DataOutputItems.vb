@@ -110,9 +110,10 @@ Public Class DataOutputItems
 
     ''' <summary>
     ''' Reads the items from the data folder of the plan with the given GUID; False when it holds
-    ''' none.
+    ''' none, or when there is no GUID (a new plan, not yet kept in the store, has no data folder).
     ''' </summary>
     Public Function LoadData(ByVal DataGUID As String) As Boolean
+        If String.IsNullOrEmpty(DataGUID) Then Return False
         Dim file As String = DataFile(DataGUID, "DataOutputItems")
         If Not IO.File.Exists(file) Then Return False
         Dim loaded As DataOutputItems = DirectCast(FromXml(GetType(DataOutputItems), IO.File.ReadAllText(file)), DataOutputItems)

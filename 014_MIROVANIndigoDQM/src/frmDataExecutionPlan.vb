@@ -695,8 +695,6 @@ Partial Public Class frmDataExecutionPlan
             Me.Items.Clear()
             Dim plan As DataAssetEngine.DataExecutionPlan = DirectCast(Me.FindForm(), frmDataExecutionPlan).DataExecutionPlan
             If plan Is Nothing Then Exit Sub
-            ' A new plan, not yet kept in the store, has no GUID and so no data folder to read.
-            If plan.DataOutputItems Is Nothing AndAlso String.IsNullOrEmpty(plan.GUID) Then plan.DataOutputItems = New DataOutputItems(plan)
             If plan.DataOutputItems Is Nothing Then plan.LoadDataOutputs()
             For Each item As DataOutputItem In plan.DataOutputItems.Cast(Of DataOutputItem).OrderBy(Function(i) i.ExecutionOrder)
                 Dim output As DataOutput = AppData.DataAssetStore.DataOutputs.Cast(Of DataOutput).FirstOrDefault(Function(o) o.GUID = item.DataOutputGUID)
